@@ -1,0 +1,1356 @@
+Option Strict Off
+Option Explicit On
+
+'''<summary>
+'''Represents a strongly typed in-memory cache of data.
+'''</summary>
+<Global.System.Serializable(),  _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0"),  _
+ Global.System.ComponentModel.ToolboxItem(true),  _
+ Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedDataSetSchema"),  _
+ Global.System.Xml.Serialization.XmlRootAttribute("dsBalanceSheetConsolidated"),  _
+ Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.DataSet")>  _
+Public Class dsBalanceSheetConsolidated
+    Inherits Global.System.Data.DataSet
+    
+    Private tableBalanceSheet As BalanceSheetDataTable
+    
+    Private _schemaSerializationMode As Global.System.Data.SchemaSerializationMode = Global.System.Data.SchemaSerializationMode.IncludeSchema
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Sub New()
+        MyBase.New
+        Me.BeginInit
+        Me.InitClass
+        Dim schemaChangedHandler As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+        AddHandler MyBase.Tables.CollectionChanged, schemaChangedHandler
+        AddHandler MyBase.Relations.CollectionChanged, schemaChangedHandler
+        Me.EndInit
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+        MyBase.New(info, context, false)
+        If (Me.IsBinarySerialized(info, context) = true) Then
+            Me.InitVars(false)
+            Dim schemaChangedHandler1 As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+            AddHandler Me.Tables.CollectionChanged, schemaChangedHandler1
+            AddHandler Me.Relations.CollectionChanged, schemaChangedHandler1
+            Return
+        End If
+        Dim strSchema As String = CType(info.GetValue("XmlSchema", GetType(String)),String)
+        If (Me.DetermineSchemaSerializationMode(info, context) = Global.System.Data.SchemaSerializationMode.IncludeSchema) Then
+            Dim ds As Global.System.Data.DataSet = New Global.System.Data.DataSet()
+            ds.ReadXmlSchema(New Global.System.Xml.XmlTextReader(New Global.System.IO.StringReader(strSchema)))
+            If (Not (ds.Tables("BalanceSheet")) Is Nothing) Then
+                MyBase.Tables.Add(New BalanceSheetDataTable(ds.Tables("BalanceSheet")))
+            End If
+            Me.DataSetName = ds.DataSetName
+            Me.Prefix = ds.Prefix
+            Me.Namespace = ds.Namespace
+            Me.Locale = ds.Locale
+            Me.CaseSensitive = ds.CaseSensitive
+            Me.EnforceConstraints = ds.EnforceConstraints
+            Me.Merge(ds, false, Global.System.Data.MissingSchemaAction.Add)
+            Me.InitVars
+        Else
+            Me.ReadXmlSchema(New Global.System.Xml.XmlTextReader(New Global.System.IO.StringReader(strSchema)))
+        End If
+        Me.GetSerializationData(info, context)
+        Dim schemaChangedHandler As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+        AddHandler MyBase.Tables.CollectionChanged, schemaChangedHandler
+        AddHandler Me.Relations.CollectionChanged, schemaChangedHandler
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.ComponentModel.Browsable(false),  _
+     Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
+    Public ReadOnly Property BalanceSheet() As BalanceSheetDataTable
+        Get
+            Return Me.tableBalanceSheet
+        End Get
+    End Property
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.ComponentModel.BrowsableAttribute(true),  _
+     Global.System.ComponentModel.DesignerSerializationVisibilityAttribute(Global.System.ComponentModel.DesignerSerializationVisibility.Visible)>  _
+    Public Overrides Property SchemaSerializationMode() As Global.System.Data.SchemaSerializationMode
+        Get
+            Return Me._schemaSerializationMode
+        End Get
+        Set
+            Me._schemaSerializationMode = value
+        End Set
+    End Property
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.ComponentModel.DesignerSerializationVisibilityAttribute(Global.System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public Shadows ReadOnly Property Tables() As Global.System.Data.DataTableCollection
+        Get
+            Return MyBase.Tables
+        End Get
+    End Property
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.ComponentModel.DesignerSerializationVisibilityAttribute(Global.System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public Shadows ReadOnly Property Relations() As Global.System.Data.DataRelationCollection
+        Get
+            Return MyBase.Relations
+        End Get
+    End Property
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Protected Overrides Sub InitializeDerivedDataSet()
+        Me.BeginInit
+        Me.InitClass
+        Me.EndInit
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Overrides Function Clone() As Global.System.Data.DataSet
+        Dim cln As dsBalanceSheetConsolidated = CType(MyBase.Clone,dsBalanceSheetConsolidated)
+        cln.InitVars
+        cln.SchemaSerializationMode = Me.SchemaSerializationMode
+        Return cln
+    End Function
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Protected Overrides Function ShouldSerializeTables() As Boolean
+        Return false
+    End Function
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Protected Overrides Function ShouldSerializeRelations() As Boolean
+        Return false
+    End Function
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Protected Overrides Sub ReadXmlSerializable(ByVal reader As Global.System.Xml.XmlReader)
+        If (Me.DetermineSchemaSerializationMode(reader) = Global.System.Data.SchemaSerializationMode.IncludeSchema) Then
+            Me.Reset
+            Dim ds As Global.System.Data.DataSet = New Global.System.Data.DataSet()
+            ds.ReadXml(reader)
+            If (Not (ds.Tables("BalanceSheet")) Is Nothing) Then
+                MyBase.Tables.Add(New BalanceSheetDataTable(ds.Tables("BalanceSheet")))
+            End If
+            Me.DataSetName = ds.DataSetName
+            Me.Prefix = ds.Prefix
+            Me.Namespace = ds.Namespace
+            Me.Locale = ds.Locale
+            Me.CaseSensitive = ds.CaseSensitive
+            Me.EnforceConstraints = ds.EnforceConstraints
+            Me.Merge(ds, false, Global.System.Data.MissingSchemaAction.Add)
+            Me.InitVars
+        Else
+            Me.ReadXml(reader)
+            Me.InitVars
+        End If
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Protected Overrides Function GetSchemaSerializable() As Global.System.Xml.Schema.XmlSchema
+        Dim stream As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+        Me.WriteXmlSchema(New Global.System.Xml.XmlTextWriter(stream, Nothing))
+        stream.Position = 0
+        Return Global.System.Xml.Schema.XmlSchema.Read(New Global.System.Xml.XmlTextReader(stream), Nothing)
+    End Function
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Friend Overloads Sub InitVars()
+        Me.InitVars(true)
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Friend Overloads Sub InitVars(ByVal initTable As Boolean)
+        Me.tableBalanceSheet = CType(MyBase.Tables("BalanceSheet"),BalanceSheetDataTable)
+        If (initTable = true) Then
+            If (Not (Me.tableBalanceSheet) Is Nothing) Then
+                Me.tableBalanceSheet.InitVars
+            End If
+        End If
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Sub InitClass()
+        Me.DataSetName = "dsBalanceSheetConsolidated"
+        Me.Prefix = ""
+        Me.Namespace = "http://tempuri.org/dsBalanceSheetConsolidated.xsd"
+        Me.EnforceConstraints = true
+        Me.SchemaSerializationMode = Global.System.Data.SchemaSerializationMode.IncludeSchema
+        Me.tableBalanceSheet = New BalanceSheetDataTable()
+        MyBase.Tables.Add(Me.tableBalanceSheet)
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Function ShouldSerializeBalanceSheet() As Boolean
+        Return false
+    End Function
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Sub SchemaChanged(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CollectionChangeEventArgs)
+        If (e.Action = Global.System.ComponentModel.CollectionChangeAction.Remove) Then
+            Me.InitVars
+        End If
+    End Sub
+    
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Shared Function GetTypedDataSetSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
+        Dim ds As dsBalanceSheetConsolidated = New dsBalanceSheetConsolidated()
+        Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
+        Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
+        Dim any As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
+        any.Namespace = ds.Namespace
+        sequence.Items.Add(any)
+        type.Particle = sequence
+        Dim dsSchema As Global.System.Xml.Schema.XmlSchema = ds.GetSchemaSerializable
+        If xs.Contains(dsSchema.TargetNamespace) Then
+            Dim s1 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+            Dim s2 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+            Try 
+                Dim schema As Global.System.Xml.Schema.XmlSchema = Nothing
+                dsSchema.Write(s1)
+                Dim schemas As Global.System.Collections.IEnumerator = xs.Schemas(dsSchema.TargetNamespace).GetEnumerator
+                Do While schemas.MoveNext
+                    schema = CType(schemas.Current,Global.System.Xml.Schema.XmlSchema)
+                    s2.SetLength(0)
+                    schema.Write(s2)
+                    If (s1.Length = s2.Length) Then
+                        s1.Position = 0
+                        s2.Position = 0
+                        
+                        Do While ((s1.Position <> s1.Length)  _
+                                    AndAlso (s1.ReadByte = s2.ReadByte))
+                            
+                            
+                        Loop
+                        If (s1.Position = s1.Length) Then
+                            Return type
+                        End If
+                    End If
+                    
+                Loop
+            Finally
+                If (Not (s1) Is Nothing) Then
+                    s1.Close
+                End If
+                If (Not (s2) Is Nothing) Then
+                    s2.Close
+                End If
+            End Try
+        End If
+        xs.Add(dsSchema)
+        Return type
+    End Function
+    
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0")>  _
+    Public Delegate Sub BalanceSheetRowChangeEventHandler(ByVal sender As Object, ByVal e As BalanceSheetRowChangeEvent)
+    
+    '''<summary>
+    '''Represents the strongly named DataTable class.
+    '''</summary>
+    <Global.System.Serializable(),  _
+     Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0"),  _
+     Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedTableSchema")>  _
+    Public Class BalanceSheetDataTable
+        Inherits Global.System.Data.TypedTableBase(Of BalanceSheetRow)
+        
+        Private columngl1_name As Global.System.Data.DataColumn
+        
+        Private columngl2_nolevel As Global.System.Data.DataColumn
+        
+        Private columngl2_name As Global.System.Data.DataColumn
+        
+        Private columngl3_nolevel As Global.System.Data.DataColumn
+        
+        Private columngl3_name As Global.System.Data.DataColumn
+        
+        Private columngl4_code As Global.System.Data.DataColumn
+        
+        Private columngl4_name As Global.System.Data.DataColumn
+        
+        Private columnToDate As Global.System.Data.DataColumn
+        
+        Private columnbalance_string As Global.System.Data.DataColumn
+        
+        Private columntotal_amount As Global.System.Data.DataColumn
+        
+        Private columnproject1 As Global.System.Data.DataColumn
+        
+        Private columnproject2 As Global.System.Data.DataColumn
+        
+        Private columnproject3 As Global.System.Data.DataColumn
+        
+        Private columnproject4 As Global.System.Data.DataColumn
+        
+        Private columnproject5 As Global.System.Data.DataColumn
+        
+        Private columnproject6 As Global.System.Data.DataColumn
+        
+        Private columnproject7 As Global.System.Data.DataColumn
+        
+        Private columnproject8 As Global.System.Data.DataColumn
+        
+        Private columnproject9 As Global.System.Data.DataColumn
+        
+        Private columnproject10 As Global.System.Data.DataColumn
+        
+        Private columntotal_amount_last As Global.System.Data.DataColumn
+        
+        Private columnother_total_amount As Global.System.Data.DataColumn
+        
+        Private columnother_total_amount_last As Global.System.Data.DataColumn
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub New()
+            MyBase.New
+            Me.TableName = "BalanceSheet"
+            Me.BeginInit
+            Me.InitClass
+            Me.EndInit
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub New(ByVal table As Global.System.Data.DataTable)
+            MyBase.New
+            Me.TableName = table.TableName
+            If (table.CaseSensitive <> table.DataSet.CaseSensitive) Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If (table.Locale.ToString <> table.DataSet.Locale.ToString) Then
+                Me.Locale = table.Locale
+            End If
+            If (table.Namespace <> table.DataSet.Namespace) Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+            Me.InitVars
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property gl1_nameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columngl1_name
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property gl2_nolevelColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columngl2_nolevel
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property gl2_nameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columngl2_name
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property gl3_nolevelColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columngl3_nolevel
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property gl3_nameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columngl3_name
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property gl4_codeColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columngl4_code
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property gl4_nameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columngl4_name
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property ToDateColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnToDate
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property balance_stringColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnbalance_string
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property total_amountColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columntotal_amount
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project1Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject1
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project2Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject2
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project3Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject3
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project4Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject4
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project5Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject5
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project6Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject6
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project7Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject7
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project8Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject8
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project9Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject9
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property project10Column() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnproject10
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property total_amount_lastColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columntotal_amount_last
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property other_total_amountColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnother_total_amount
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property other_total_amount_lastColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnother_total_amount_last
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.ComponentModel.Browsable(false)>  _
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Default ReadOnly Property Item(ByVal index As Integer) As BalanceSheetRow
+            Get
+                Return CType(Me.Rows(index),BalanceSheetRow)
+            End Get
+        End Property
+        
+        Public Event BalanceSheetRowChanging As BalanceSheetRowChangeEventHandler
+        
+        Public Event BalanceSheetRowChanged As BalanceSheetRowChangeEventHandler
+        
+        Public Event BalanceSheetRowDeleting As BalanceSheetRowChangeEventHandler
+        
+        Public Event BalanceSheetRowDeleted As BalanceSheetRowChangeEventHandler
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Sub AddBalanceSheetRow(ByVal row As BalanceSheetRow)
+            Me.Rows.Add(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Function AddBalanceSheetRow( _
+                    ByVal gl1_name As String,  _
+                    ByVal gl2_nolevel As Boolean,  _
+                    ByVal gl2_name As String,  _
+                    ByVal gl3_nolevel As Boolean,  _
+                    ByVal gl3_name As String,  _
+                    ByVal gl4_code As String,  _
+                    ByVal gl4_name As String,  _
+                    ByVal ToDate As Decimal,  _
+                    ByVal balance_string As String,  _
+                    ByVal total_amount As Decimal,  _
+                    ByVal project1 As Decimal,  _
+                    ByVal project2 As Decimal,  _
+                    ByVal project3 As Decimal,  _
+                    ByVal project4 As Decimal,  _
+                    ByVal project5 As Decimal,  _
+                    ByVal project6 As Decimal,  _
+                    ByVal project7 As Decimal,  _
+                    ByVal project8 As Decimal,  _
+                    ByVal project9 As Decimal,  _
+                    ByVal project10 As Decimal,  _
+                    ByVal total_amount_last As Decimal,  _
+                    ByVal other_total_amount As Decimal,  _
+                    ByVal other_total_amount_last As Decimal) As BalanceSheetRow
+            Dim rowBalanceSheetRow As BalanceSheetRow = CType(Me.NewRow,BalanceSheetRow)
+            Dim columnValuesArray() As Object = New Object() {gl1_name, gl2_nolevel, gl2_name, gl3_nolevel, gl3_name, gl4_code, gl4_name, ToDate, balance_string, total_amount, project1, project2, project3, project4, project5, project6, project7, project8, project9, project10, total_amount_last, other_total_amount, other_total_amount_last}
+            rowBalanceSheetRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowBalanceSheetRow)
+            Return rowBalanceSheetRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As BalanceSheetDataTable = CType(MyBase.Clone,BalanceSheetDataTable)
+            cln.InitVars
+            Return cln
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New BalanceSheetDataTable()
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columngl1_name = MyBase.Columns("gl1_name")
+            Me.columngl2_nolevel = MyBase.Columns("gl2_nolevel")
+            Me.columngl2_name = MyBase.Columns("gl2_name")
+            Me.columngl3_nolevel = MyBase.Columns("gl3_nolevel")
+            Me.columngl3_name = MyBase.Columns("gl3_name")
+            Me.columngl4_code = MyBase.Columns("gl4_code")
+            Me.columngl4_name = MyBase.Columns("gl4_name")
+            Me.columnToDate = MyBase.Columns("ToDate")
+            Me.columnbalance_string = MyBase.Columns("balance_string")
+            Me.columntotal_amount = MyBase.Columns("total_amount")
+            Me.columnproject1 = MyBase.Columns("project1")
+            Me.columnproject2 = MyBase.Columns("project2")
+            Me.columnproject3 = MyBase.Columns("project3")
+            Me.columnproject4 = MyBase.Columns("project4")
+            Me.columnproject5 = MyBase.Columns("project5")
+            Me.columnproject6 = MyBase.Columns("project6")
+            Me.columnproject7 = MyBase.Columns("project7")
+            Me.columnproject8 = MyBase.Columns("project8")
+            Me.columnproject9 = MyBase.Columns("project9")
+            Me.columnproject10 = MyBase.Columns("project10")
+            Me.columntotal_amount_last = MyBase.Columns("total_amount_last")
+            Me.columnother_total_amount = MyBase.Columns("other_total_amount")
+            Me.columnother_total_amount_last = MyBase.Columns("other_total_amount_last")
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columngl1_name = New Global.System.Data.DataColumn("gl1_name", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columngl1_name)
+            Me.columngl2_nolevel = New Global.System.Data.DataColumn("gl2_nolevel", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columngl2_nolevel)
+            Me.columngl2_name = New Global.System.Data.DataColumn("gl2_name", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columngl2_name)
+            Me.columngl3_nolevel = New Global.System.Data.DataColumn("gl3_nolevel", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columngl3_nolevel)
+            Me.columngl3_name = New Global.System.Data.DataColumn("gl3_name", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columngl3_name)
+            Me.columngl4_code = New Global.System.Data.DataColumn("gl4_code", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columngl4_code)
+            Me.columngl4_name = New Global.System.Data.DataColumn("gl4_name", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columngl4_name)
+            Me.columnToDate = New Global.System.Data.DataColumn("ToDate", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnToDate)
+            Me.columnbalance_string = New Global.System.Data.DataColumn("balance_string", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnbalance_string)
+            Me.columntotal_amount = New Global.System.Data.DataColumn("total_amount", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columntotal_amount)
+            Me.columnproject1 = New Global.System.Data.DataColumn("project1", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject1)
+            Me.columnproject2 = New Global.System.Data.DataColumn("project2", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject2)
+            Me.columnproject3 = New Global.System.Data.DataColumn("project3", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject3)
+            Me.columnproject4 = New Global.System.Data.DataColumn("project4", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject4)
+            Me.columnproject5 = New Global.System.Data.DataColumn("project5", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject5)
+            Me.columnproject6 = New Global.System.Data.DataColumn("project6", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject6)
+            Me.columnproject7 = New Global.System.Data.DataColumn("project7", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject7)
+            Me.columnproject8 = New Global.System.Data.DataColumn("project8", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject8)
+            Me.columnproject9 = New Global.System.Data.DataColumn("project9", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject9)
+            Me.columnproject10 = New Global.System.Data.DataColumn("project10", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnproject10)
+            Me.columntotal_amount_last = New Global.System.Data.DataColumn("total_amount_last", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columntotal_amount_last)
+            Me.columnother_total_amount = New Global.System.Data.DataColumn("other_total_amount", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnother_total_amount)
+            Me.columnother_total_amount_last = New Global.System.Data.DataColumn("other_total_amount_last", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnother_total_amount_last)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function NewBalanceSheetRow() As BalanceSheetRow
+            Return CType(Me.NewRow,BalanceSheetRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New BalanceSheetRow(builder)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(BalanceSheetRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            RaiseEvent BalanceSheetRowChanged(Me, New BalanceSheetRowChangeEvent(CType(e.Row,BalanceSheetRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            RaiseEvent BalanceSheetRowChanging(Me, New BalanceSheetRowChangeEvent(CType(e.Row,BalanceSheetRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+            RaiseEvent BalanceSheetRowDeleted(Me, New BalanceSheetRowChangeEvent(CType(e.Row,BalanceSheetRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleting(e)
+            RaiseEvent BalanceSheetRowDeleting(Me, New BalanceSheetRowChangeEvent(CType(e.Row,BalanceSheetRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub RemoveBalanceSheetRow(ByVal row As BalanceSheetRow)
+            Me.Rows.Remove(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Shared Function GetTypedTableSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
+            Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
+            Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
+            Dim ds As dsBalanceSheetConsolidated = New dsBalanceSheetConsolidated()
+            Dim any1 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
+            any1.Namespace = "http://www.w3.org/2001/XMLSchema"
+            any1.MinOccurs = New Decimal(0)
+            any1.MaxOccurs = Decimal.MaxValue
+            any1.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any1)
+            Dim any2 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
+            any2.Namespace = "urn:schemas-microsoft-com:xml-diffgram-v1"
+            any2.MinOccurs = New Decimal(1)
+            any2.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any2)
+            Dim attribute1 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute()
+            attribute1.Name = "namespace"
+            attribute1.FixedValue = ds.Namespace
+            type.Attributes.Add(attribute1)
+            Dim attribute2 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute()
+            attribute2.Name = "tableTypeName"
+            attribute2.FixedValue = "BalanceSheetDataTable"
+            type.Attributes.Add(attribute2)
+            type.Particle = sequence
+            Dim dsSchema As Global.System.Xml.Schema.XmlSchema = ds.GetSchemaSerializable
+            If xs.Contains(dsSchema.TargetNamespace) Then
+                Dim s1 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+                Dim s2 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+                Try 
+                    Dim schema As Global.System.Xml.Schema.XmlSchema = Nothing
+                    dsSchema.Write(s1)
+                    Dim schemas As Global.System.Collections.IEnumerator = xs.Schemas(dsSchema.TargetNamespace).GetEnumerator
+                    Do While schemas.MoveNext
+                        schema = CType(schemas.Current,Global.System.Xml.Schema.XmlSchema)
+                        s2.SetLength(0)
+                        schema.Write(s2)
+                        If (s1.Length = s2.Length) Then
+                            s1.Position = 0
+                            s2.Position = 0
+                            
+                            Do While ((s1.Position <> s1.Length)  _
+                                        AndAlso (s1.ReadByte = s2.ReadByte))
+                                
+                                
+                            Loop
+                            If (s1.Position = s1.Length) Then
+                                Return type
+                            End If
+                        End If
+                        
+                    Loop
+                Finally
+                    If (Not (s1) Is Nothing) Then
+                        s1.Close
+                    End If
+                    If (Not (s2) Is Nothing) Then
+                        s2.Close
+                    End If
+                End Try
+            End If
+            xs.Add(dsSchema)
+            Return type
+        End Function
+    End Class
+    
+    '''<summary>
+    '''Represents strongly named DataRow class.
+    '''</summary>
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0")>  _
+    Public Class BalanceSheetRow
+        Inherits Global.System.Data.DataRow
+        
+        Private tableBalanceSheet As BalanceSheetDataTable
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
+            MyBase.New(rb)
+            Me.tableBalanceSheet = CType(Me.Table,BalanceSheetDataTable)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property gl1_name() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.gl1_nameColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'gl1_name' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.gl1_nameColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property gl2_nolevel() As Boolean
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.gl2_nolevelColumn),Boolean)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'gl2_nolevel' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.gl2_nolevelColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property gl2_name() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.gl2_nameColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'gl2_name' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.gl2_nameColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property gl3_nolevel() As Boolean
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.gl3_nolevelColumn),Boolean)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'gl3_nolevel' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.gl3_nolevelColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property gl3_name() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.gl3_nameColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'gl3_name' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.gl3_nameColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property gl4_code() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.gl4_codeColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'gl4_code' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.gl4_codeColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property gl4_name() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.gl4_nameColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'gl4_name' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.gl4_nameColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property ToDate() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.ToDateColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'ToDate' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.ToDateColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property balance_string() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.balance_stringColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'balance_string' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.balance_stringColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property total_amount() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.total_amountColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'total_amount' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.total_amountColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project1() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project1Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project1' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project1Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project2() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project2Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project2' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project2Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project3() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project3Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project3' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project3Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project4() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project4Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project4' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project4Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project5() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project5Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project5' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project5Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project6() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project6Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project6' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project6Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project7() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project7Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project7' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project7Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project8() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project8Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project8' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project8Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project9() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project9Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project9' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project9Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property project10() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.project10Column),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'project10' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.project10Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property total_amount_last() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.total_amount_lastColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'total_amount_last' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.total_amount_lastColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property other_total_amount() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.other_total_amountColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'other_total_amount' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.other_total_amountColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property other_total_amount_last() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableBalanceSheet.other_total_amount_lastColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'other_total_amount_last' in table 'BalanceSheet' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableBalanceSheet.other_total_amount_lastColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isgl1_nameNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.gl1_nameColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setgl1_nameNull()
+            Me(Me.tableBalanceSheet.gl1_nameColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isgl2_nolevelNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.gl2_nolevelColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setgl2_nolevelNull()
+            Me(Me.tableBalanceSheet.gl2_nolevelColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isgl2_nameNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.gl2_nameColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setgl2_nameNull()
+            Me(Me.tableBalanceSheet.gl2_nameColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isgl3_nolevelNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.gl3_nolevelColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setgl3_nolevelNull()
+            Me(Me.tableBalanceSheet.gl3_nolevelColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isgl3_nameNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.gl3_nameColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setgl3_nameNull()
+            Me(Me.tableBalanceSheet.gl3_nameColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isgl4_codeNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.gl4_codeColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setgl4_codeNull()
+            Me(Me.tableBalanceSheet.gl4_codeColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isgl4_nameNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.gl4_nameColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setgl4_nameNull()
+            Me(Me.tableBalanceSheet.gl4_nameColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function IsToDateNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.ToDateColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub SetToDateNull()
+            Me(Me.tableBalanceSheet.ToDateColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isbalance_stringNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.balance_stringColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setbalance_stringNull()
+            Me(Me.tableBalanceSheet.balance_stringColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Istotal_amountNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.total_amountColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Settotal_amountNull()
+            Me(Me.tableBalanceSheet.total_amountColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject1Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project1Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject1Null()
+            Me(Me.tableBalanceSheet.project1Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject2Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project2Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject2Null()
+            Me(Me.tableBalanceSheet.project2Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject3Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project3Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject3Null()
+            Me(Me.tableBalanceSheet.project3Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject4Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project4Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject4Null()
+            Me(Me.tableBalanceSheet.project4Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject5Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project5Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject5Null()
+            Me(Me.tableBalanceSheet.project5Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject6Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project6Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject6Null()
+            Me(Me.tableBalanceSheet.project6Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject7Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project7Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject7Null()
+            Me(Me.tableBalanceSheet.project7Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject8Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project8Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject8Null()
+            Me(Me.tableBalanceSheet.project8Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject9Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project9Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject9Null()
+            Me(Me.tableBalanceSheet.project9Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isproject10Null() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.project10Column)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setproject10Null()
+            Me(Me.tableBalanceSheet.project10Column) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Istotal_amount_lastNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.total_amount_lastColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Settotal_amount_lastNull()
+            Me(Me.tableBalanceSheet.total_amount_lastColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isother_total_amountNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.other_total_amountColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setother_total_amountNull()
+            Me(Me.tableBalanceSheet.other_total_amountColumn) = Global.System.Convert.DBNull
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function Isother_total_amount_lastNull() As Boolean
+            Return Me.IsNull(Me.tableBalanceSheet.other_total_amount_lastColumn)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub Setother_total_amount_lastNull()
+            Me(Me.tableBalanceSheet.other_total_amount_lastColumn) = Global.System.Convert.DBNull
+        End Sub
+    End Class
+    
+    '''<summary>
+    '''Row event argument class
+    '''</summary>
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0")>  _
+    Public Class BalanceSheetRowChangeEvent
+        Inherits Global.System.EventArgs
+        
+        Private eventRow As BalanceSheetRow
+        
+        Private eventAction As Global.System.Data.DataRowAction
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub New(ByVal row As BalanceSheetRow, ByVal action As Global.System.Data.DataRowAction)
+            MyBase.New
+            Me.eventRow = row
+            Me.eventAction = action
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Row() As BalanceSheetRow
+            Get
+                Return Me.eventRow
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
+            Get
+                Return Me.eventAction
+            End Get
+        End Property
+    End Class
+End Class

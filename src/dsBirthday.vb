@@ -1,0 +1,2 @@
+Partial Class dsBirthday
+End Class

@@ -1,0 +1,5 @@
+Partial Class dsDailyCollection
+    Partial Public Class dtCollectionDataTable
+    End Class
+
+End Class

@@ -1,0 +1,2 @@
+Partial Public Class dsDividend
+End Class

@@ -1,0 +1,6 @@
+Partial Public Class dsIssuedChecks
+    Partial Class IssuedChecksDataTable
+
+    End Class
+
+End Class

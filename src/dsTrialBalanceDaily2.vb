@@ -1,0 +1,2 @@
+Partial Class dsTrialBalanceDaily2
+End Class

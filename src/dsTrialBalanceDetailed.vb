@@ -1,0 +1,6 @@
+Partial Class dsTrialBalanceDetailed
+    Partial Class TrialBalanceDataTable
+
+    End Class
+
+End Class

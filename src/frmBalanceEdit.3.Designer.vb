@@ -1,0 +1,4 @@
+Partial Class frmBalanceEdit
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmChartofAccounts
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,1015 @@
+Partial Class frmClientVerification7
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponentPart2()
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle8 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle14 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle15 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle16 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle17 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle18 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle20 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle22 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle23 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle24 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle25 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle26 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle27 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle28 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle30 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle7 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle37 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle38 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle39 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle41 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle42 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle43 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        '
+        'check_in_loan
+        '
+        DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        Me.check_in_loan.DefaultCellStyle = DataGridViewCellStyle1
+        Me.check_in_loan.HeaderText = "Chk"
+        Me.check_in_loan.Name = "check_in_loan"
+        Me.check_in_loan.ReadOnly = True
+        Me.check_in_loan.Width = 30
+        '
+        'idtran
+        '
+        Me.idtran.DataPropertyName = "idtran"
+        Me.idtran.HeaderText = "idtran"
+        Me.idtran.Name = "idtran"
+        Me.idtran.ReadOnly = True
+        Me.idtran.Visible = False
+        '
+        'idtrandet_loan
+        '
+        Me.idtrandet_loan.DataPropertyName = "idtrandet"
+        Me.idtrandet_loan.HeaderText = "idtrandet"
+        Me.idtrandet_loan.Name = "idtrandet_loan"
+        Me.idtrandet_loan.ReadOnly = True
+        Me.idtrandet_loan.Visible = False
+        '
+        'idgl4_loan
+        '
+        Me.idgl4_loan.DataPropertyName = "idgl4"
+        Me.idgl4_loan.HeaderText = "idgl4"
+        Me.idgl4_loan.Name = "idgl4_loan"
+        Me.idgl4_loan.ReadOnly = True
+        Me.idgl4_loan.Visible = False
+        '
+        'DataGridViewLoans
+        '
+        Me.DataGridViewLoans.AllowUserToAddRows = False
+        Me.DataGridViewLoans.AllowUserToDeleteRows = False
+        Me.DataGridViewLoans.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.DisplayedCells
+        Me.DataGridViewLoans.BackgroundColor = System.Drawing.Color.WhiteSmoke
+        Me.DataGridViewLoans.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
+        DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle8.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle8.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle8.ForeColor = System.Drawing.Color.Black
+        DataGridViewCellStyle8.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle8.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle8.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DataGridViewLoans.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle8
+        Me.DataGridViewLoans.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridViewLoans.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.doc_num1, Me.short_name, Me.total_loan_amount, Me.loan_amount, Me.date_granted, Me.first_paydate, Me.maturity, Me.amortization, Me.terms, Me.addon, Me.service_add_on, Me.diminishing, Me.service_amount, Me.service_rate, Me.idloan, Me.idgl41, Me.idclient, Me.interest, Me.service_fee, Me.closed, Me.principal, Me.interest_rate, Me.interest_type})
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DataGridViewLoans.DefaultCellStyle = DataGridViewCellStyle2
+        Me.DataGridViewLoans.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridViewLoans.GridColor = System.Drawing.Color.White
+        Me.DataGridViewLoans.Location = New System.Drawing.Point(3, 3)
+        Me.DataGridViewLoans.Name = "DataGridViewLoans"
+        Me.DataGridViewLoans.ReadOnly = True
+        Me.DataGridViewLoans.RowHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
+        DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle3.SelectionBackColor = System.Drawing.Color.LightGray
+        DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DataGridViewLoans.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
+        Me.DataGridViewLoans.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.DataGridViewLoans.Size = New System.Drawing.Size(955, 154)
+        Me.DataGridViewLoans.StandardTab = True
+        Me.DataGridViewLoans.TabIndex = 0
+        '
+        'TableLayoutPanel3
+        '
+        Me.TableLayoutPanel3.AutoSize = True
+        Me.TableLayoutPanel3.BackColor = System.Drawing.Color.Transparent
+        Me.TableLayoutPanel3.ColumnCount = 10
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 16.66667!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 109.0!))
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonPassbookLoanCustom, 8, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonNotes, 4, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonCoMaker, 3, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonAmortization, 2, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.Label7, 7, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.TextBoxLineNumberLoans, 6, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonPrintLedgerLoan, 5, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonInterestComputation, 1, 0)
+        Me.TableLayoutPanel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel3.Location = New System.Drawing.Point(0, 349)
+        Me.TableLayoutPanel3.Margin = New System.Windows.Forms.Padding(0)
+        Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
+        Me.TableLayoutPanel3.RowCount = 1
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle())
+        Me.TableLayoutPanel3.Size = New System.Drawing.Size(961, 42)
+        Me.TableLayoutPanel3.TabIndex = 2
+        '
+        'ButtonPassbookLoanCustom
+        '
+        Me.ButtonPassbookLoanCustom.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonPassbookLoanCustom.Location = New System.Drawing.Point(737, 3)
+        Me.ButtonPassbookLoanCustom.Name = "ButtonPassbookLoanCustom"
+        Me.ButtonPassbookLoanCustom.Size = New System.Drawing.Size(106, 36)
+        Me.ButtonPassbookLoanCustom.TabIndex = 1
+        Me.ButtonPassbookLoanCustom.Text = "Passbook-F8"
+        Me.ButtonPassbookLoanCustom.UseVisualStyleBackColor = True
+        '
+        'ButtonNotes
+        '
+        Me.ButtonNotes.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonNotes.Location = New System.Drawing.Point(359, 3)
+        Me.ButtonNotes.Name = "ButtonNotes"
+        Me.ButtonNotes.Size = New System.Drawing.Size(106, 36)
+        Me.ButtonNotes.TabIndex = 7
+        Me.ButtonNotes.TabStop = False
+        Me.ButtonNotes.Text = "Notes"
+        Me.ButtonNotes.UseVisualStyleBackColor = True
+        '
+        'ButtonCoMaker
+        '
+        Me.ButtonCoMaker.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonCoMaker.Location = New System.Drawing.Point(247, 3)
+        Me.ButtonCoMaker.Name = "ButtonCoMaker"
+        Me.ButtonCoMaker.Size = New System.Drawing.Size(106, 36)
+        Me.ButtonCoMaker.TabIndex = 8
+        Me.ButtonCoMaker.TabStop = False
+        Me.ButtonCoMaker.Text = "Co-Maker Index"
+        Me.ButtonCoMaker.UseVisualStyleBackColor = True
+        '
+        'ButtonAmortization
+        '
+        Me.ButtonAmortization.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonAmortization.Location = New System.Drawing.Point(135, 3)
+        Me.ButtonAmortization.Name = "ButtonAmortization"
+        Me.ButtonAmortization.Size = New System.Drawing.Size(106, 36)
+        Me.ButtonAmortization.TabIndex = 9
+        Me.ButtonAmortization.TabStop = False
+        Me.ButtonAmortization.Text = "Amortization"
+        Me.ButtonAmortization.UseVisualStyleBackColor = True
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label7.Location = New System.Drawing.Point(638, 4)
+        Me.Label7.Margin = New System.Windows.Forms.Padding(4)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(92, 34)
+        Me.Label7.TabIndex = 3
+        Me.Label7.Text = "Next Line Number"
+        '
+        'TextBoxLineNumberLoans
+        '
+        Me.TextBoxLineNumberLoans.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxLineNumberLoans.Location = New System.Drawing.Point(585, 5)
+        Me.TextBoxLineNumberLoans.Margin = New System.Windows.Forms.Padding(5)
+        Me.TextBoxLineNumberLoans.MaxLength = 2
+        Me.TextBoxLineNumberLoans.Name = "TextBoxLineNumberLoans"
+        Me.TextBoxLineNumberLoans.Size = New System.Drawing.Size(44, 24)
+        Me.TextBoxLineNumberLoans.TabIndex = 0
+        Me.TextBoxLineNumberLoans.Text = "1"
+        Me.TextBoxLineNumberLoans.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'ButtonPrintLedgerLoan
+        '
+        Me.ButtonPrintLedgerLoan.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonPrintLedgerLoan.Location = New System.Drawing.Point(471, 3)
+        Me.ButtonPrintLedgerLoan.Name = "ButtonPrintLedgerLoan"
+        Me.ButtonPrintLedgerLoan.Size = New System.Drawing.Size(106, 36)
+        Me.ButtonPrintLedgerLoan.TabIndex = 2
+        Me.ButtonPrintLedgerLoan.Text = "Ledger"
+        Me.ButtonPrintLedgerLoan.UseVisualStyleBackColor = True
+        '
+        'ButtonInterestComputation
+        '
+        Me.ButtonInterestComputation.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonInterestComputation.Location = New System.Drawing.Point(23, 3)
+        Me.ButtonInterestComputation.Name = "ButtonInterestComputation"
+        Me.ButtonInterestComputation.Size = New System.Drawing.Size(106, 36)
+        Me.ButtonInterestComputation.TabIndex = 10
+        Me.ButtonInterestComputation.TabStop = False
+        Me.ButtonInterestComputation.Text = "Interest Computation F9"
+        Me.ButtonInterestComputation.UseVisualStyleBackColor = True
+        '
+        'TableLayoutPanel8
+        '
+        Me.TableLayoutPanel8.AutoSize = True
+        Me.TableLayoutPanel8.BackColor = System.Drawing.Color.White
+        Me.TableLayoutPanel8.ColumnCount = 9
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 182.0!))
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 86.0!))
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 22.0!))
+        Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel8.Controls.Add(Me.TextBoxInterestBalance, 5, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me.TextBoxServiceBalance, 6, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me.TextBoxPrincipalBalance, 4, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me.Label17, 1, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me.TextBoxDebitBalance, 2, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me.TextBoxCreditBalance, 3, 0)
+        Me.TableLayoutPanel8.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel8.Location = New System.Drawing.Point(3, 323)
+        Me.TableLayoutPanel8.Name = "TableLayoutPanel8"
+        Me.TableLayoutPanel8.RowCount = 1
+        Me.TableLayoutPanel8.RowStyles.Add(New System.Windows.Forms.RowStyle())
+        Me.TableLayoutPanel8.Size = New System.Drawing.Size(955, 23)
+        Me.TableLayoutPanel8.TabIndex = 3
+        '
+        'TextBoxInterestBalance
+        '
+        Me.TextBoxInterestBalance.BackColor = System.Drawing.Color.White
+        Me.TextBoxInterestBalance.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxInterestBalance.ForeColor = System.Drawing.Color.Black
+        Me.TextBoxInterestBalance.Location = New System.Drawing.Point(530, 1)
+        Me.TextBoxInterestBalance.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxInterestBalance.Name = "TextBoxInterestBalance"
+        Me.TextBoxInterestBalance.ReadOnly = True
+        Me.TextBoxInterestBalance.Size = New System.Drawing.Size(98, 20)
+        Me.TextBoxInterestBalance.TabIndex = 1
+        Me.TextBoxInterestBalance.TabStop = False
+        Me.TextBoxInterestBalance.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBoxServiceBalance
+        '
+        Me.TextBoxServiceBalance.BackColor = System.Drawing.Color.White
+        Me.TextBoxServiceBalance.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxServiceBalance.ForeColor = System.Drawing.Color.Black
+        Me.TextBoxServiceBalance.Location = New System.Drawing.Point(630, 1)
+        Me.TextBoxServiceBalance.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxServiceBalance.Name = "TextBoxServiceBalance"
+        Me.TextBoxServiceBalance.ReadOnly = True
+        Me.TextBoxServiceBalance.Size = New System.Drawing.Size(80, 20)
+        Me.TextBoxServiceBalance.TabIndex = 0
+        Me.TextBoxServiceBalance.TabStop = False
+        Me.TextBoxServiceBalance.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBoxPrincipalBalance
+        '
+        Me.TextBoxPrincipalBalance.BackColor = System.Drawing.Color.White
+        Me.TextBoxPrincipalBalance.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxPrincipalBalance.ForeColor = System.Drawing.Color.Black
+        Me.TextBoxPrincipalBalance.Location = New System.Drawing.Point(430, 1)
+        Me.TextBoxPrincipalBalance.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxPrincipalBalance.Name = "TextBoxPrincipalBalance"
+        Me.TextBoxPrincipalBalance.ReadOnly = True
+        Me.TextBoxPrincipalBalance.Size = New System.Drawing.Size(98, 20)
+        Me.TextBoxPrincipalBalance.TabIndex = 2
+        Me.TextBoxPrincipalBalance.TabStop = False
+        Me.TextBoxPrincipalBalance.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.Location = New System.Drawing.Point(187, 5)
+        Me.Label17.Margin = New System.Windows.Forms.Padding(5)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(36, 13)
+        Me.Label17.TabIndex = 3
+        Me.Label17.Text = "Totals"
+        Me.Label17.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'TextBoxDebitBalance
+        '
+        Me.TextBoxDebitBalance.BackColor = System.Drawing.Color.White
+        Me.TextBoxDebitBalance.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxDebitBalance.ForeColor = System.Drawing.Color.Black
+        Me.TextBoxDebitBalance.Location = New System.Drawing.Point(229, 1)
+        Me.TextBoxDebitBalance.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxDebitBalance.Name = "TextBoxDebitBalance"
+        Me.TextBoxDebitBalance.ReadOnly = True
+        Me.TextBoxDebitBalance.Size = New System.Drawing.Size(99, 20)
+        Me.TextBoxDebitBalance.TabIndex = 5
+        Me.TextBoxDebitBalance.TabStop = False
+        Me.TextBoxDebitBalance.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBoxCreditBalance
+        '
+        Me.TextBoxCreditBalance.BackColor = System.Drawing.Color.White
+        Me.TextBoxCreditBalance.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxCreditBalance.ForeColor = System.Drawing.Color.Black
+        Me.TextBoxCreditBalance.Location = New System.Drawing.Point(330, 1)
+        Me.TextBoxCreditBalance.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxCreditBalance.Name = "TextBoxCreditBalance"
+        Me.TextBoxCreditBalance.ReadOnly = True
+        Me.TextBoxCreditBalance.Size = New System.Drawing.Size(98, 20)
+        Me.TextBoxCreditBalance.TabIndex = 4
+        Me.TextBoxCreditBalance.TabStop = False
+        Me.TextBoxCreditBalance.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TabPageLoanHistory
+        '
+        Me.TabPageLoanHistory.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.TabPageLoanHistory.Controls.Add(Me.TableLayoutPanelHistory)
+        Me.TabPageLoanHistory.Location = New System.Drawing.Point(4, 34)
+        Me.TabPageLoanHistory.Name = "TabPageLoanHistory"
+        Me.TabPageLoanHistory.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPageLoanHistory.Size = New System.Drawing.Size(967, 397)
+        Me.TabPageLoanHistory.TabIndex = 8
+        Me.TabPageLoanHistory.Text = "Loan History"
+        Me.TabPageLoanHistory.UseVisualStyleBackColor = True
+        '
+        'TableLayoutPanelHistory
+        '
+        Me.TableLayoutPanelHistory.ColumnCount = 1
+        Me.TableLayoutPanelHistory.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanelHistory.Controls.Add(Me.DataGridViewLoanHistory, 0, 0)
+        Me.TableLayoutPanelHistory.Controls.Add(Me.DataGridViewLoanHistoryDetail, 0, 1)
+        Me.TableLayoutPanelHistory.Controls.Add(Me.TableLayoutPanel6, 0, 3)
+        Me.TableLayoutPanelHistory.Controls.Add(Me.TableLayoutPanelLoanHistory, 0, 2)
+        Me.TableLayoutPanelHistory.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanelHistory.Location = New System.Drawing.Point(3, 3)
+        Me.TableLayoutPanelHistory.Name = "TableLayoutPanelHistory"
+        Me.TableLayoutPanelHistory.RowCount = 4
+        Me.TableLayoutPanelHistory.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanelHistory.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanelHistory.RowStyles.Add(New System.Windows.Forms.RowStyle())
+        Me.TableLayoutPanelHistory.RowStyles.Add(New System.Windows.Forms.RowStyle())
+        Me.TableLayoutPanelHistory.Size = New System.Drawing.Size(961, 391)
+        Me.TableLayoutPanelHistory.TabIndex = 0
+        '
+        'DataGridViewLoanHistory
+        '
+        Me.DataGridViewLoanHistory.AllowUserToAddRows = False
+        Me.DataGridViewLoanHistory.AllowUserToDeleteRows = False
+        Me.DataGridViewLoanHistory.BackgroundColor = System.Drawing.Color.WhiteSmoke
+        DataGridViewCellStyle37.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle37.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle37.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle37.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle37.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle37.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle37.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DataGridViewLoanHistory.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle37
+        Me.DataGridViewLoanHistory.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridViewLoanHistory.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.doc_num_h, Me.short_name_h, Me.total_loan_amount_h, Me.date_granted_h, Me.maturity_h, Me.amortization_h, Me.terms_h, Me.addon_h, Me.service_add_on_h, Me.diminishing_h, Me.service_amount_h, Me.service_rate_h, Me.idloan_h, Me.idgl4_h, Me.idclient_h, Me.interest_h, Me.service_fee_h, Me.closed_h, Me.principal_h, Me.loan_amount_h, Me.interest_rate_h, Me.interest_type_h})
+        DataGridViewCellStyle38.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle38.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle38.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle38.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle38.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle38.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle38.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DataGridViewLoanHistory.DefaultCellStyle = DataGridViewCellStyle38
+        Me.DataGridViewLoanHistory.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridViewLoanHistory.Location = New System.Drawing.Point(3, 3)
+        Me.DataGridViewLoanHistory.Name = "DataGridViewLoanHistory"
+        Me.DataGridViewLoanHistory.ReadOnly = True
+        DataGridViewCellStyle39.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle39.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle39.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle39.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle39.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle39.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle39.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DataGridViewLoanHistory.RowHeadersDefaultCellStyle = DataGridViewCellStyle39
+        Me.DataGridViewLoanHistory.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.DataGridViewLoanHistory.Size = New System.Drawing.Size(955, 155)
+        Me.DataGridViewLoanHistory.StandardTab = True
+        Me.DataGridViewLoanHistory.TabIndex = 0
+        '
+        'doc_num_h
+        '
+        Me.doc_num_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.doc_num_h.DataPropertyName = "doc_num"
+        Me.doc_num_h.HeaderText = "Reference"
+        Me.doc_num_h.Name = "doc_num_h"
+        Me.doc_num_h.ReadOnly = True
+        Me.doc_num_h.Width = 80
+        '
+        'short_name_h
+        '
+        Me.short_name_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.short_name_h.DataPropertyName = "short_name"
+        Me.short_name_h.HeaderText = "Loan Type"
+        Me.short_name_h.Name = "short_name_h"
+        Me.short_name_h.ReadOnly = True
+        '
+        'total_loan_amount_h
+        '
+        Me.total_loan_amount_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.total_loan_amount_h.DataPropertyName = "total_loan_amount"
+        DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle4.Format = "N2"
+        Me.total_loan_amount_h.DefaultCellStyle = DataGridViewCellStyle4
+        Me.total_loan_amount_h.HeaderText = "Total Loan"
+        Me.total_loan_amount_h.Name = "total_loan_amount_h"
+        Me.total_loan_amount_h.ReadOnly = True
+        Me.total_loan_amount_h.Width = 80
+        '
+        'date_granted_h
+        '
+        Me.date_granted_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.date_granted_h.DataPropertyName = "date_granted"
+        DataGridViewCellStyle14.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle14.Format = "MMM-dd-yyyy"
+        Me.date_granted_h.DefaultCellStyle = DataGridViewCellStyle14
+        Me.date_granted_h.HeaderText = "Granted"
+        Me.date_granted_h.Name = "date_granted_h"
+        Me.date_granted_h.ReadOnly = True
+        Me.date_granted_h.Width = 80
+        '
+        'maturity_h
+        '
+        Me.maturity_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.maturity_h.DataPropertyName = "maturity"
+        DataGridViewCellStyle15.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle15.Format = "MMM-dd-yyyy"
+        Me.maturity_h.DefaultCellStyle = DataGridViewCellStyle15
+        Me.maturity_h.HeaderText = "Maturity"
+        Me.maturity_h.Name = "maturity_h"
+        Me.maturity_h.ReadOnly = True
+        Me.maturity_h.Width = 80
+        '
+        'amortization_h
+        '
+        Me.amortization_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.amortization_h.DataPropertyName = "amortization"
+        DataGridViewCellStyle16.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle16.Format = "N2"
+        Me.amortization_h.DefaultCellStyle = DataGridViewCellStyle16
+        Me.amortization_h.HeaderText = "Amortization"
+        Me.amortization_h.Name = "amortization_h"
+        Me.amortization_h.ReadOnly = True
+        Me.amortization_h.Width = 80
+        '
+        'terms_h
+        '
+        Me.terms_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.terms_h.DataPropertyName = "terms"
+        DataGridViewCellStyle17.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle17.Format = "N2"
+        Me.terms_h.DefaultCellStyle = DataGridViewCellStyle17
+        Me.terms_h.HeaderText = "Terms"
+        Me.terms_h.Name = "terms_h"
+        Me.terms_h.ReadOnly = True
+        Me.terms_h.Width = 50
+        '
+        'addon_h
+        '
+        Me.addon_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.addon_h.DataPropertyName = "addon"
+        Me.addon_h.HeaderText = "Add Interest"
+        Me.addon_h.Name = "addon_h"
+        Me.addon_h.ReadOnly = True
+        Me.addon_h.Width = 50
+        '
+        'service_add_on_h
+        '
+        Me.service_add_on_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.service_add_on_h.DataPropertyName = "service_add_on"
+        Me.service_add_on_h.HeaderText = "Add Service"
+        Me.service_add_on_h.Name = "service_add_on_h"
+        Me.service_add_on_h.ReadOnly = True
+        Me.service_add_on_h.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.service_add_on_h.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        Me.service_add_on_h.Width = 50
+        '
+        'diminishing_h
+        '
+        Me.diminishing_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.diminishing_h.DataPropertyName = "diminishing"
+        Me.diminishing_h.HeaderText = "Dim"
+        Me.diminishing_h.Name = "diminishing_h"
+        Me.diminishing_h.ReadOnly = True
+        Me.diminishing_h.Width = 40
+        '
+        'service_amount_h
+        '
+        Me.service_amount_h.DataPropertyName = "service_amount"
+        Me.service_amount_h.HeaderText = "service_amount"
+        Me.service_amount_h.Name = "service_amount_h"
+        Me.service_amount_h.ReadOnly = True
+        Me.service_amount_h.Visible = False
+        '
+        'service_rate_h
+        '
+        Me.service_rate_h.DataPropertyName = "service_rate"
+        Me.service_rate_h.HeaderText = "service_rate"
+        Me.service_rate_h.Name = "service_rate_h"
+        Me.service_rate_h.ReadOnly = True
+        Me.service_rate_h.Visible = False
+        '
+        'idloan_h
+        '
+        Me.idloan_h.DataPropertyName = "idloan"
+        Me.idloan_h.HeaderText = "idloan"
+        Me.idloan_h.Name = "idloan_h"
+        Me.idloan_h.ReadOnly = True
+        Me.idloan_h.Visible = False
+        '
+        'idgl4_h
+        '
+        Me.idgl4_h.DataPropertyName = "idgl4"
+        Me.idgl4_h.HeaderText = "idgl4"
+        Me.idgl4_h.Name = "idgl4_h"
+        Me.idgl4_h.ReadOnly = True
+        Me.idgl4_h.Visible = False
+        '
+        'idclient_h
+        '
+        Me.idclient_h.DataPropertyName = "idclient"
+        Me.idclient_h.HeaderText = "idclient"
+        Me.idclient_h.Name = "idclient_h"
+        Me.idclient_h.ReadOnly = True
+        Me.idclient_h.Visible = False
+        '
+        'interest_h
+        '
+        Me.interest_h.DataPropertyName = "interest"
+        Me.interest_h.HeaderText = "interest"
+        Me.interest_h.Name = "interest_h"
+        Me.interest_h.ReadOnly = True
+        Me.interest_h.Visible = False
+        '
+        'service_fee_h
+        '
+        Me.service_fee_h.DataPropertyName = "service_fee"
+        Me.service_fee_h.HeaderText = "service_fee"
+        Me.service_fee_h.Name = "service_fee_h"
+        Me.service_fee_h.ReadOnly = True
+        Me.service_fee_h.Visible = False
+        '
+        'closed_h
+        '
+        Me.closed_h.DataPropertyName = "closed"
+        Me.closed_h.HeaderText = "closed"
+        Me.closed_h.Name = "closed_h"
+        Me.closed_h.ReadOnly = True
+        Me.closed_h.Visible = False
+        '
+        'principal_h
+        '
+        Me.principal_h.DataPropertyName = "principal"
+        Me.principal_h.HeaderText = "principal"
+        Me.principal_h.Name = "principal_h"
+        Me.principal_h.ReadOnly = True
+        Me.principal_h.Visible = False
+        '
+        'loan_amount_h
+        '
+        Me.loan_amount_h.DataPropertyName = "loan_amount"
+        Me.loan_amount_h.HeaderText = "loan_amount"
+        Me.loan_amount_h.Name = "loan_amount_h"
+        Me.loan_amount_h.ReadOnly = True
+        Me.loan_amount_h.Visible = False
+        '
+        'interest_rate_h
+        '
+        Me.interest_rate_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.interest_rate_h.DataPropertyName = "interest_rate"
+        DataGridViewCellStyle18.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle18.Format = "N2"
+        Me.interest_rate_h.DefaultCellStyle = DataGridViewCellStyle18
+        Me.interest_rate_h.HeaderText = "Interest Rate"
+        Me.interest_rate_h.Name = "interest_rate_h"
+        Me.interest_rate_h.ReadOnly = True
+        Me.interest_rate_h.Width = 50
+        '
+        'interest_type_h
+        '
+        Me.interest_type_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.interest_type_h.DataPropertyName = "interest_type"
+        Me.interest_type_h.HeaderText = "Interest Type"
+        Me.interest_type_h.Name = "interest_type_h"
+        Me.interest_type_h.ReadOnly = True
+        Me.interest_type_h.Width = 50
+        '
+        'DataGridViewLoanHistoryDetail
+        '
+        Me.DataGridViewLoanHistoryDetail.AllowUserToAddRows = False
+        Me.DataGridViewLoanHistoryDetail.AllowUserToDeleteRows = False
+        Me.DataGridViewLoanHistoryDetail.AllowUserToResizeColumns = False
+        Me.DataGridViewLoanHistoryDetail.AllowUserToResizeRows = False
+        Me.DataGridViewLoanHistoryDetail.BackgroundColor = System.Drawing.Color.WhiteSmoke
+        DataGridViewCellStyle41.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle41.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle41.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle41.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle41.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle41.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle41.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DataGridViewLoanHistoryDetail.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle41
+        Me.DataGridViewLoanHistoryDetail.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridViewLoanHistoryDetail.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.item_no_h, Me.doc_date_h, Me.doc_type_h, Me.doc_num_hd, Me.debit_h, Me.credit_h, Me.balance_h, Me.principal_hd, Me.interest_hd, Me.service_h, Me.fines_h, Me.payment_h, Me.check_in_h, Me.idtran_h, Me.idtrandet_h, Me.idgl4_hd})
+        DataGridViewCellStyle42.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle42.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle42.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle42.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle42.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle42.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle42.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DataGridViewLoanHistoryDetail.DefaultCellStyle = DataGridViewCellStyle42
+        Me.DataGridViewLoanHistoryDetail.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridViewLoanHistoryDetail.Location = New System.Drawing.Point(3, 164)
+        Me.DataGridViewLoanHistoryDetail.Name = "DataGridViewLoanHistoryDetail"
+        Me.DataGridViewLoanHistoryDetail.ReadOnly = True
+        DataGridViewCellStyle43.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle43.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle43.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle43.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle43.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle43.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle43.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DataGridViewLoanHistoryDetail.RowHeadersDefaultCellStyle = DataGridViewCellStyle43
+        Me.DataGridViewLoanHistoryDetail.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.DataGridViewLoanHistoryDetail.Size = New System.Drawing.Size(955, 155)
+        Me.DataGridViewLoanHistoryDetail.StandardTab = True
+        Me.DataGridViewLoanHistoryDetail.TabIndex = 1
+        '
+        'item_no_h
+        '
+        Me.item_no_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.item_no_h.DataPropertyName = "item_no"
+        DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle5.Format = "N0"
+        Me.item_no_h.DefaultCellStyle = DataGridViewCellStyle5
+        Me.item_no_h.HeaderText = "No."
+        Me.item_no_h.Name = "item_no_h"
+        Me.item_no_h.ReadOnly = True
+        Me.item_no_h.Width = 30
+        '
+        'doc_date_h
+        '
+        Me.doc_date_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.doc_date_h.DataPropertyName = "doc_date"
+        DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle6.Format = "d"
+        Me.doc_date_h.DefaultCellStyle = DataGridViewCellStyle6
+        Me.doc_date_h.HeaderText = "Date"
+        Me.doc_date_h.Name = "doc_date_h"
+        Me.doc_date_h.ReadOnly = True
+        Me.doc_date_h.Width = 70
+        '
+        'doc_type_h
+        '
+        Me.doc_type_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.doc_type_h.DataPropertyName = "doc_type"
+        DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        Me.doc_type_h.DefaultCellStyle = DataGridViewCellStyle7
+        Me.doc_type_h.HeaderText = "Ref"
+        Me.doc_type_h.Name = "doc_type_h"
+        Me.doc_type_h.ReadOnly = True
+        Me.doc_type_h.Width = 30
+        '
+        'doc_num_hd
+        '
+        Me.doc_num_hd.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.doc_num_hd.DataPropertyName = "doc_num"
+        DataGridViewCellStyle20.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        Me.doc_num_hd.DefaultCellStyle = DataGridViewCellStyle20
+        Me.doc_num_hd.HeaderText = "Number"
+        Me.doc_num_hd.Name = "doc_num_hd"
+        Me.doc_num_hd.ReadOnly = True
+        Me.doc_num_hd.Width = 80
+        '
+        'debit_h
+        '
+        Me.debit_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.debit_h.DataPropertyName = "debit"
+        DataGridViewCellStyle22.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle22.Format = "N2"
+        Me.debit_h.DefaultCellStyle = DataGridViewCellStyle22
+        Me.debit_h.HeaderText = "Debit"
+        Me.debit_h.Name = "debit_h"
+        Me.debit_h.ReadOnly = True
+        Me.debit_h.Width = 80
+        '
+        'credit_h
+        '
+        Me.credit_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.credit_h.DataPropertyName = "credit"
+        DataGridViewCellStyle23.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle23.Format = "N2"
+        Me.credit_h.DefaultCellStyle = DataGridViewCellStyle23
+        Me.credit_h.HeaderText = "Credit"
+        Me.credit_h.Name = "credit_h"
+        Me.credit_h.ReadOnly = True
+        Me.credit_h.Width = 80
+        '
+        'balance_h
+        '
+        Me.balance_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.balance_h.DataPropertyName = "balance"
+        DataGridViewCellStyle24.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle24.Format = "N2"
+        Me.balance_h.DefaultCellStyle = DataGridViewCellStyle24
+        Me.balance_h.HeaderText = "Principal"
+        Me.balance_h.Name = "balance_h"
+        Me.balance_h.ReadOnly = True
+        Me.balance_h.Width = 90
+        '
+        'principal_hd
+        '
+        Me.principal_hd.DataPropertyName = "principal"
+        DataGridViewCellStyle25.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle25.Format = "N2"
+        Me.principal_hd.DefaultCellStyle = DataGridViewCellStyle25
+        Me.principal_hd.HeaderText = "Principal"
+        Me.principal_hd.Name = "principal_hd"
+        Me.principal_hd.ReadOnly = True
+        Me.principal_hd.Visible = False
+        '
+        'interest_hd
+        '
+        Me.interest_hd.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.interest_hd.DataPropertyName = "interest"
+        DataGridViewCellStyle26.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle26.Format = "N2"
+        Me.interest_hd.DefaultCellStyle = DataGridViewCellStyle26
+        Me.interest_hd.HeaderText = "Interest"
+        Me.interest_hd.Name = "interest_hd"
+        Me.interest_hd.ReadOnly = True
+        Me.interest_hd.Width = 70
+        '
+        'service_h
+        '
+        Me.service_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.service_h.DataPropertyName = "service"
+        DataGridViewCellStyle27.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle27.Format = "N2"
+        Me.service_h.DefaultCellStyle = DataGridViewCellStyle27
+        Me.service_h.HeaderText = "Service"
+        Me.service_h.Name = "service_h"
+        Me.service_h.ReadOnly = True
+        Me.service_h.Width = 70
+        '
+        'fines_h
+        '
+        Me.fines_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.fines_h.DataPropertyName = "fines"
+        DataGridViewCellStyle28.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle28.Format = "N2"
+        Me.fines_h.DefaultCellStyle = DataGridViewCellStyle28
+        Me.fines_h.HeaderText = "Fines"
+        Me.fines_h.Name = "fines_h"
+        Me.fines_h.ReadOnly = True
+        Me.fines_h.Width = 70
+        '
+        'payment_h
+        '
+        Me.payment_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.payment_h.DataPropertyName = "payment"
+        DataGridViewCellStyle30.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle30.Format = "N2"
+        Me.payment_h.DefaultCellStyle = DataGridViewCellStyle30
+        Me.payment_h.HeaderText = "Payment"
+        Me.payment_h.Name = "payment_h"
+        Me.payment_h.ReadOnly = True
+        Me.payment_h.Width = 80
+        '
+        'check_in_h
+        '
+        Me.check_in_h.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.check_in_h.DataPropertyName = "check_in"
+        Me.check_in_h.HeaderText = "Chk"
+        Me.check_in_h.Name = "check_in_h"
+        Me.check_in_h.ReadOnly = True
+        Me.check_in_h.Width = 30
+        '
+        'idtran_h
+        '
+        Me.idtran_h.DataPropertyName = "idtran"
+        Me.idtran_h.HeaderText = "idtran"
+        Me.idtran_h.Name = "idtran_h"
+        Me.idtran_h.ReadOnly = True
+        Me.idtran_h.Visible = False
+        '
+        'idtrandet_h
+        '
+        Me.idtrandet_h.DataPropertyName = "idtrandet"
+        Me.idtrandet_h.HeaderText = "idtrandet"
+        Me.idtrandet_h.Name = "idtrandet_h"
+        Me.idtrandet_h.ReadOnly = True
+        Me.idtrandet_h.Visible = False
+        '
+        'idgl4_hd
+        '
+        Me.idgl4_hd.DataPropertyName = "idgl4"
+        Me.idgl4_hd.HeaderText = "idgl4"
+        Me.idgl4_hd.Name = "idgl4_hd"
+        Me.idgl4_hd.ReadOnly = True
+        Me.idgl4_hd.Visible = False
+        '
+        'TableLayoutPanel6
+        '
+        Me.TableLayoutPanel6.AutoSize = True
+        Me.TableLayoutPanel6.BackColor = System.Drawing.Color.White
+        Me.TableLayoutPanel6.ColumnCount = 6
+        Me.TableLayoutPanel6.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 55.55555!))
+        Me.TableLayoutPanel6.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel6.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel6.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 22.22223!))
+        Me.TableLayoutPanel6.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 22.22223!))
+        Me.TableLayoutPanel6.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
+        Me.TableLayoutPanel6.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel6.Controls.Add(Me.TextBoxLineNumberLoanHistory, 1, 0)
+        Me.TableLayoutPanel6.Controls.Add(Me.Label16, 2, 0)
+        Me.TableLayoutPanel6.Controls.Add(Me.ButtonPrintLedgerLoan2, 3, 0)
+        Me.TableLayoutPanel6.Controls.Add(Me.ButtonPassbookLoanCustom2, 4, 0)
+        Me.TableLayoutPanel6.Controls.Add(Me.ButtonPrintLoanHistory, 0, 0)
+        Me.TableLayoutPanel6.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel6.Location = New System.Drawing.Point(0, 350)
+        Me.TableLayoutPanel6.Margin = New System.Windows.Forms.Padding(0)
+        Me.TableLayoutPanel6.Name = "TableLayoutPanel6"
+        Me.TableLayoutPanel6.RowCount = 1
+        Me.TableLayoutPanel6.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel6.Size = New System.Drawing.Size(961, 41)
+        Me.TableLayoutPanel6.TabIndex = 2
+        '
+        'TextBoxLineNumberLoanHistory
+        '
+        Me.TextBoxLineNumberLoanHistory.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBoxLineNumberLoanHistory.Location = New System.Drawing.Point(445, 3)
+        Me.TextBoxLineNumberLoanHistory.MaxLength = 2
+        Me.TextBoxLineNumberLoanHistory.Name = "TextBoxLineNumberLoanHistory"
+        Me.TextBoxLineNumberLoanHistory.Size = New System.Drawing.Size(44, 24)
+        Me.TextBoxLineNumberLoanHistory.TabIndex = 0
+        Me.TextBoxLineNumberLoanHistory.Text = "1"
+        Me.TextBoxLineNumberLoanHistory.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label16
+        '
+        Me.Label16.AutoSize = True
+        Me.Label16.Location = New System.Drawing.Point(496, 4)
+        Me.Label16.Margin = New System.Windows.Forms.Padding(4)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(67, 13)
+        Me.Label16.TabIndex = 4
+        Me.Label16.Text = "Line Number"
+        '
+        'ButtonPrintLedgerLoan2
+        '
+        Me.ButtonPrintLedgerLoan2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonPrintLedgerLoan2.Location = New System.Drawing.Point(570, 3)
+        Me.ButtonPrintLedgerLoan2.Name = "ButtonPrintLedgerLoan2"
+        Me.ButtonPrintLedgerLoan2.Size = New System.Drawing.Size(170, 35)
+        Me.ButtonPrintLedgerLoan2.TabIndex = 2
+        Me.ButtonPrintLedgerLoan2.Text = "Ledger"
+        Me.ButtonPrintLedgerLoan2.UseVisualStyleBackColor = True
+        '
+        'ButtonPassbookLoanCustom2
+        '
+        Me.ButtonPassbookLoanCustom2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ButtonPassbookLoanCustom2.Location = New System.Drawing.Point(746, 3)
+        Me.ButtonPassbookLoanCustom2.Name = "ButtonPassbookLoanCustom2"
+        Me.ButtonPassbookLoanCustom2.Size = New System.Drawing.Size(170, 35)
+        Me.ButtonPassbookLoanCustom2.TabIndex = 1
+        Me.ButtonPassbookLoanCustom2.Text = "Print Passbook"
+        Me.ButtonPassbookLoanCustom2.UseVisualStyleBackColor = True
+        '
+        'ButtonPrintLoanHistory
+        '
+        Me.ButtonPrintLoanHistory.Location = New System.Drawing.Point(3, 3)
+        Me.ButtonPrintLoanHistory.Name = "ButtonPrintLoanHistory"
+        Me.ButtonPrintLoanHistory.Size = New System.Drawing.Size(105, 30)
+        Me.ButtonPrintLoanHistory.TabIndex = 5
+        Me.ButtonPrintLoanHistory.Text = "Print Passbook-F8"
+        Me.ButtonPrintLoanHistory.UseVisualStyleBackColor = True
+        Me.ButtonPrintLoanHistory.Visible = False
+        '
+        'TableLayoutPanelLoanHistory
+        '
+        Me.TableLayoutPanelLoanHistory.AutoSize = True
+        Me.TableLayoutPanelLoanHistory.BackColor = System.Drawing.Color.White
+        Me.TableLayoutPanelLoanHistory.ColumnCount = 6
+        Me.TableLayoutPanelLoanHistory.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 300.0!))
+        Me.TableLayoutPanelLoanHistory.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 50.0!))
+        Me.TableLayoutPanelLoanHistory.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanelLoanHistory.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanelLoanHistory.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanelLoanHistory.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanelLoanHistory.Controls.Add(Me.TextBoxServiceBalance2, 4, 0)
+        Me.TableLayoutPanelLoanHistory.Controls.Add(Me.TextBoxInterestBalance2, 3, 0)
+        Me.TableLayoutPanelLoanHistory.Controls.Add(Me.TextBoxPrincipalBalance2, 2, 0)
+        Me.TableLayoutPanelLoanHistory.Controls.Add(Me.Label18, 1, 0)
+        Me.TableLayoutPanelLoanHistory.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanelLoanHistory.Location = New System.Drawing.Point(3, 325)
+        Me.TableLayoutPanelLoanHistory.Name = "TableLayoutPanelLoanHistory"
+        Me.TableLayoutPanelLoanHistory.RowCount = 1
+        Me.TableLayoutPanelLoanHistory.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanelLoanHistory.Size = New System.Drawing.Size(955, 22)
+        Me.TableLayoutPanelLoanHistory.TabIndex = 3
+        '
+        'TextBoxServiceBalance2
+        '
+        Me.TextBoxServiceBalance2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!)
+        Me.TextBoxServiceBalance2.Location = New System.Drawing.Point(517, 1)
+        Me.TextBoxServiceBalance2.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxServiceBalance2.Name = "TextBoxServiceBalance2"
+        Me.TextBoxServiceBalance2.Size = New System.Drawing.Size(75, 20)
+        Me.TextBoxServiceBalance2.TabIndex = 0
+        Me.TextBoxServiceBalance2.TabStop = False
+        Me.TextBoxServiceBalance2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBoxInterestBalance2
+        '
+        Me.TextBoxInterestBalance2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!)
+        Me.TextBoxInterestBalance2.Location = New System.Drawing.Point(435, 1)
+        Me.TextBoxInterestBalance2.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxInterestBalance2.Name = "TextBoxInterestBalance2"
+        Me.TextBoxInterestBalance2.Size = New System.Drawing.Size(80, 20)
+        Me.TextBoxInterestBalance2.TabIndex = 1
+        Me.TextBoxInterestBalance2.TabStop = False
+        Me.TextBoxInterestBalance2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBoxPrincipalBalance2
+        '
+        Me.TextBoxPrincipalBalance2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!)
+        Me.TextBoxPrincipalBalance2.Location = New System.Drawing.Point(351, 1)
+        Me.TextBoxPrincipalBalance2.Margin = New System.Windows.Forms.Padding(1)
+        Me.TextBoxPrincipalBalance2.Name = "TextBoxPrincipalBalance2"
+        Me.TextBoxPrincipalBalance2.Size = New System.Drawing.Size(82, 20)
+        Me.TextBoxPrincipalBalance2.TabIndex = 2
+        Me.TextBoxPrincipalBalance2.TabStop = False
+        Me.TextBoxPrincipalBalance2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label18
+        '
+        Me.Label18.AutoSize = True
+        Me.Label18.Location = New System.Drawing.Point(303, 0)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(36, 13)
+        Me.Label18.TabIndex = 3
+        Me.Label18.Text = "Totals"
+        '
+        'TabPageDebitAccounts
+        '
+        Me.TabPageDebitAccounts.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.TabPageDebitAccounts.Controls.Add(Me.TableLayoutPanelDebitAccounts)
+        Me.TabPageDebitAccounts.Location = New System.Drawing.Point(4, 34)
+        Me.TabPageDebitAccounts.Name = "TabPageDebitAccounts"
+        Me.TabPageDebitAccounts.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPageDebitAccounts.Size = New System.Drawing.Size(967, 397)
+        Me.TabPageDebitAccounts.TabIndex = 9
+        Me.TabPageDebitAccounts.Text = "Debit Accounts"
+        Me.TabPageDebitAccounts.UseVisualStyleBackColor = True
+        '
+        'TableLayoutPanelDebitAccounts
+        '
+        Me.TableLayoutPanelDebitAccounts.ColumnCount = 1
+        Me.TableLayoutPanelDebitAccounts.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanelDebitAccounts.Controls.Add(Me.DataGridViewDebitAccounts, 0, 0)
+        Me.TableLayoutPanelDebitAccounts.Controls.Add(Me.DataGridViewDebitAccountsDetails, 0, 1)
+        Me.TableLayoutPanelDebitAccounts.Controls.Add(Me.TableLayoutPanel10, 0, 2)
+        Me.TableLayoutPanelDebitAccounts.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanelDebitAccounts.Location = New System.Drawing.Point(3, 3)
+        Me.TableLayoutPanelDebitAccounts.Name = "TableLayoutPanelDebitAccounts"
+        Me.TableLayoutPanelDebitAccounts.RowCount = 3
+        Me.TableLayoutPanelDebitAccounts.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanelDebitAccounts.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanelDebitAccounts.RowStyles.Add(New System.Windows.Forms.RowStyle())
+        Me.TableLayoutPanelDebitAccounts.Size = New System.Drawing.Size(961, 391)
+        Me.TableLayoutPanelDebitAccounts.TabIndex = 0
+        '
+        'DataGridViewDebitAccounts
+        '
+        Me.DataGridViewDebitAccounts.AllowUserToAddRows = False
+        Me.DataGridViewDebitAccounts.AllowUserToDeleteRows = False
+        Me.DataGridViewDebitAccounts.BackgroundColor = System.Drawing.Color.WhiteSmoke
+    End Sub
+
+End Class

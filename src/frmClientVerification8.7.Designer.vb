@@ -1,0 +1,64 @@
+Partial Class frmClientVerification8
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanelHistory As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents DataGridViewLoanHistory As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewLoanHistoryDetail As System.Windows.Forms.DataGridView
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TextBoxClientCodeHead As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxClientNameHead As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TextBoxServiceBalance As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxInterestBalance As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxPrincipalBalance As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonShowImages As System.Windows.Forms.Button
+    Friend WithEvents TextBoxLineNumberLoanHistory As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents ButtonPrintLoanHistory As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrintCustom As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrintLedger As System.Windows.Forms.Button
+    Friend WithEvents ButtonPassbookLoanCustom As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrintLedgerLoan As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanelLoanHistory As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TextBoxServiceBalance2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxInterestBalance2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxPrincipalBalance2 As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonPrintLedgerLoan2 As System.Windows.Forms.Button
+    Friend WithEvents ButtonPassbookLoanCustom2 As System.Windows.Forms.Button
+    Friend WithEvents ButtonRefreshClient As System.Windows.Forms.Button
+    Friend WithEvents TabPageDebitAccounts As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanelDebitAccounts As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents DataGridViewDebitAccounts As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewDebitAccountsDetails As System.Windows.Forms.DataGridView
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents date_debit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents doc_type As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents doc_num As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents debit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents credit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents balance As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents check_in As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idtrandet As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ButtonStatement2 As System.Windows.Forms.Button
+    Friend WithEvents ButtonCreditStatement As System.Windows.Forms.Button
+    Friend WithEvents ButtonNotes As System.Windows.Forms.Button
+    Friend WithEvents ButtonCoMaker As System.Windows.Forms.Button
+    Friend WithEvents ButtonAmortization As System.Windows.Forms.Button
+
+End Class

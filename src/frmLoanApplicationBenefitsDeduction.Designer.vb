@@ -1,0 +1,65 @@
+Partial Class frmLoanApplicationBenefitsDeduction
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents LabelTitle As System.Windows.Forms.Label
+    Friend WithEvents ButtonSave As System.Windows.Forms.Button
+    Friend WithEvents TabControlLoanApplication As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageLoanApplication As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageAmortization As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageCoMaker As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageOtherDetails As System.Windows.Forms.TabPage
+    Friend WithEvents ButtonAdd As System.Windows.Forms.Button
+    Friend WithEvents ButtonDelete As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanelLoanApplication As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents LabelTerms As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxLoanNumber As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxClientCode As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxClientName As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxLoanAmount As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxTerms As System.Windows.Forms.TextBox
+    Friend WithEvents ComboBoxModePayment As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBoxNumberPayment As System.Windows.Forms.TextBox
+    Friend WithEvents LabelInterestType As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxInterestRate As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxServiceFeeRate As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents DateTimePickerDateGranted As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePickerFirstPayment As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePickerMaturityDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TextBoxAmortization As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxPrincipal As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxInterest As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxServiceFee As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBoxServiceFeeAmortize As System.Windows.Forms.CheckBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents DateTimePickerDocDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TableLayoutPanelOtherDetails As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxNotes As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBoxLitigation As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxRestructured As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxReleased As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxPosted As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxClosed As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCancelled As System.Windows.Forms.CheckBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents DataGridViewAmortization As System.Windows.Forms.DataGridView
+    Friend WithEvents TableLayoutPanelCoMaker As System.Windows.Forms.TableLayoutPanel
+
+End Class

@@ -1,0 +1,67 @@
+Partial Class frmLoanApplication_ZALVATIA2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonSelectDocNumber As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel13 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents ButtonCalculateAmort2 As System.Windows.Forms.Button
+    Friend WithEvents CheckBoxNocheck As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxRestructured As System.Windows.Forms.CheckBox
+    Friend WithEvents doc_num_loan As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents doc_num_ar As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents client_code As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents account_name As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents gl4_code As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents gl4_name As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents debit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents credit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents debit2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents credit2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idtrandet_netproceed As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idtran1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idgl4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idclient As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idloan As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idaccount_register As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idloan_previous As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn21 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn23 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn24 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn25 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn26 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn27 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn28 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CheckBoxVariableDates As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanel14 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1stHalf As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel15 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2ndHalf As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonRefresh As System.Windows.Forms.Button
+    Friend WithEvents ButtonCreditAccount As System.Windows.Forms.Button
+    Friend WithEvents ButtonDeleteItemCheck As System.Windows.Forms.Button
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmTranCashCollection
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanelButtons As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents LabelTitle As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanelTran As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanelTrandet As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents dgvTranDet As System.Windows.Forms.DataGridView
+    Friend WithEvents BindingNavigator_TranDet As System.Windows.Forms.BindingNavigator
+    Friend WithEvents BindingNavigatorCountItem As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents BindingNavigatorPositionItem As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TableLayoutPanelCheck As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents dgvCheck As System.Windows.Forms.DataGridView
+    Friend WithEvents BindingNavigator_Check As System.Windows.Forms.BindingNavigator
+    Friend WithEvents BindingNavigatorCountItem1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents BindingNavigatorPositionItem1 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents btnRefreshData As System.Windows.Forms.Button
+    Friend WithEvents BindingNavigator_Tran As System.Windows.Forms.BindingNavigator
+    Friend WithEvents BindingNavigatorCountItem2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents BindingNavigatorMoveFirstItem2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMovePreviousItem2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorPositionItem2 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents BindingNavigatorSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorMoveNextItem2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMoveLastItem2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TextBoxDocNum As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxExplanation As System.Windows.Forms.TextBox
+    Friend WithEvents btnAddExp As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents CheckBoxCancelled As CheckBox
+    Friend WithEvents CheckBoxPosted As CheckBox
+    Friend WithEvents TextBoxUser As TextBox
+    Friend WithEvents TextBoxDocType As TextBox
+    Friend WithEvents TextBoxCollector As TextBox
+    Friend WithEvents DateTimePickerDocDate As DateTimePicker
+    Friend WithEvents TableLayoutPanelExplanation As TableLayoutPanel
+    Friend WithEvents TextBoxDocNumID As TextBox
+    Friend WithEvents ToolStripButtonTrandetDelete As ToolStripButton
+    Friend WithEvents ToolStripButtonCheckDelete As ToolStripButton
+    Friend WithEvents ToolStripButtonTranDelete As ToolStripButton
+    Friend WithEvents ToolStripButtonAddTranDet As ToolStripButton
+    Friend WithEvents ToolStripButtonAddCheck As ToolStripButton
+    Friend WithEvents ToolStripButtonBankCheck As ToolStripButton
+    Friend WithEvents ToolStripButtonBankBranchCheck As ToolStripButton
+    Friend WithEvents ToolStripButtonLoan As ToolStripButton
+    Friend WithEvents ToolStripButtonAccount As ToolStripButton
+    Friend WithEvents ToolStripButtonGL As ToolStripButton
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmTranCashCollection2
+    Inherits System.Windows.Forms.Form
+
+End Class
