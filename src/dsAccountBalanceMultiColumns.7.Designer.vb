@@ -644,23 +644,4 @@ Partial Public Class dsAccountBalanceMultiColumns
             End Get
         End Property
     End Class
-    
-    Public Delegate Sub AccountBalance1RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance1RowChangeEvent)
-    
-    Public Delegate Sub AccountBalance2RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance2RowChangeEvent)
-    
-    Public Delegate Sub AccountBalance3RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance3RowChangeEvent)
-    
-    Public Delegate Sub AccountBalance4RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance4RowChangeEvent)
-    
-    Public Delegate Sub AccountBalance5RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance5RowChangeEvent)
-    
-    Public Delegate Sub AccountBalance6RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance6RowChangeEvent)
-    
-    Public Delegate Sub AccountBalance7RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance7RowChangeEvent)
-    
-    Public Delegate Sub AccountBalance8RowChangeEventHandler(ByVal sender As Object, ByVal e As AccountBalance8RowChangeEvent)
-    
-    Public Delegate Sub client_dataRowChangeEventHandler(ByVal sender As Object, ByVal e As client_dataRowChangeEvent)
-    
 End Class

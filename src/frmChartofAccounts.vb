@@ -1,6 +1,5 @@
 Imports MySql.Data.MySqlClient
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmChartofAccounts
     Inherits System.Windows.Forms.Form
 

@@ -77,8 +77,5 @@ Partial Public Class frmClient
 
     Private head_account_info As ModuleStructures.CLIENT_INFO
 
-    Private audit_str As String
-    Private audit_doc_date As String
-    Private audit_reference As String
 
 End Class

@@ -84,10 +84,5 @@ Partial Public Class frmLoanApplicationWithShare
     ''' <summary>
     ''' Like Client_ID and Loan_ID, these Integer fields read 0 until assigned.
     ''' </summary>
-    Dim IDTran As Integer
-    Dim IDBank As Integer
-    Dim IDBankPDC As Integer
-    Dim IDBankGL As Integer
-    Dim IDCheck As Integer
 
 End Class
