@@ -79,6 +79,9 @@ Module ModuleEpsonPrinting
                 ' Close the handle to the printer.
                 Call ClosePrinter(lhPrinter)
 
+            Catch ex As DllNotFoundException
+                ' No spooler (winspool.drv) here: the printer stand-in keeps the document as a file.
+                Stubs.PrinterOutput.Write(di.pDocName, origString)
             Catch ex As Exception
                 MsgBox("Error occurred: " & ex.ToString)
             Finally

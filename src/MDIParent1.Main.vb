@@ -1,0 +1,132 @@
+Imports MySql.Data.MySqlClient
+
+Partial Public Class MDIParent1
+
+    ' Enabled/Visible of every menu item as the designer leaves them, so that a logout can
+    ' hand the next login the same menu that the first one had.
+    Private menu_start_state As New Dictionary(Of ToolStripItem, Boolean())
+
+    Private Sub MDIParent1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        SaveMenuState(MenuStrip.Items)
+        ShowLogin()
+    End Sub
+
+    Private Sub SaveMenuState(ByVal items As ToolStripItemCollection)
+        For Each item As ToolStripItem In items
+            menu_start_state(item) = New Boolean() {item.Enabled, item.Available}
+            If TypeOf item Is ToolStripMenuItem Then SaveMenuState(CType(item, ToolStripMenuItem).DropDownItems)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Login: OK sets up the project and the menus (SetMenu_4380); Abort (the database was just
+    ''' created) ends the program; a failed login leaves the window with File > Login to try again.
+    ''' </summary>
+    Private Sub ShowLogin()
+        Dim fLogin As New frmLogin
+        Select Case fLogin.ShowDialog(Me)
+            Case System.Windows.Forms.DialogResult.OK
+                ProjectID = My.Settings.ProjectID
+                gsProjectName = GetProjectName(ProjectID)
+                gbInitial_Mode = Get_Initial_Mode(ProjectID)
+                Get_SystemDate()
+
+                If GetFreeTrial("pw") Then
+                    If DialogFreeTrial.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+                        ComputerRegistrationToolStripMenuItem1.PerformClick()
+                    End If
+                End If
+
+                SetMenu_4380()
+                LoginToolStripMenuItem.Visible = False
+                LogoutToolStripMenuItem.Visible = True
+            Case System.Windows.Forms.DialogResult.Abort
+                Me.Close()
+        End Select
+        fLogin.Dispose()
+    End Sub
+
+    Private Sub LoginToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoginToolStripMenuItem.Click
+        ShowLogin()
+    End Sub
+
+    Private Sub LogoutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LogoutToolStripMenuItem.Click
+        CloseAllToolStripMenuItem_Click(sender, e)
+        Add_Audit_Trail("LOGOUT", "", "")
+        myConn.Close()
+        For Each pair As KeyValuePair(Of ToolStripItem, Boolean()) In menu_start_state
+            pair.Key.Enabled = pair.Value(0)
+            pair.Key.Available = pair.Value(1)
+        Next
+        gsUserLogin = ""
+        gsUser = ""
+        StatusUserName.Text = ""
+        StatusInitial.Text = "Logged out."
+        ShowLogin()
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub MDIParent1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If myConn.State = ConnectionState.Open Then
+            Add_Audit_Trail("LOGOUT", "", "")
+            myConn.Close()
+        End If
+    End Sub
+
+    Private Sub MDIParent1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F1 AndAlso Me.ActiveMdiChild Is Nothing AndAlso CitrusGuideToolStripMenuItem.Enabled Then
+            CitrusGuideToolStripMenuItem.PerformClick()
+        End If
+    End Sub
+
+    Private Sub SelectProjectToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectProjectToolStripMenuItem.Click
+        Dim fm As New frmSelectProject
+        If fm.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+            CloseAllToolStripMenuItem_Click(sender, e)
+            ProjectID = fm.idproject_return
+            gsProjectName = GetProjectName(ProjectID)
+            gbInitial_Mode = Get_Initial_Mode(ProjectID)
+            My.Settings.ProjectID = ProjectID
+            My.Settings.Save()
+            StatusProject.Text = "Project: " & gsProjectName
+            StatusServer.ForeColor = If(gbInitial_Mode, Color.Black, Color.Red)
+        End If
+        fm.Dispose()
+    End Sub
+
+    Private Sub ChangePasswordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChangePasswordToolStripMenuItem.Click
+        Dim fm As New frmChangePassword
+        fm.ShowDialog(Me)
+        fm.Dispose()
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
+        AboutBox1.ShowDialog(Me)
+    End Sub
+
+    Private Sub CascadeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CascadeToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+
+    Private Sub TileVerticalToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TileVerticalToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.TileVertical)
+    End Sub
+
+    Private Sub TileHorizontalToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TileHorizontalToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+
+    Private Sub ArrangeIconsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ArrangeIconsToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.ArrangeIcons)
+    End Sub
+
+    Private Sub CloseAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CloseAllToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            ChildForm.Close()
+        Next
+    End Sub
+
+End Class

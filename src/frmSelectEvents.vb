@@ -1,0 +1,114 @@
+Imports MySql.Data.MySqlClient
+
+''' <summary>
+''' Picker of the recorded events, newest first, searched by description.
+''' Read idevents_return, events_desc_return and events_date_return after a DialogResult of OK.
+''' </summary>
+Public Class frmSelectEvents
+    Private myAdapter As New MySqlDataAdapter
+    Private myDataSet As New DataSet
+    Private myBindingSource As New BindingSource
+    Protected idevents As Object
+    Protected events_desc As Object
+    Protected events_date As Object
+
+    Public ReadOnly Property idevents_return() As Object
+        Get
+            Return idevents
+        End Get
+    End Property
+    Public ReadOnly Property events_desc_return() As Object
+        Get
+            Return events_desc
+        End Get
+    End Property
+    Public ReadOnly Property events_date_return() As Object
+        Get
+            Return events_date
+        End Get
+    End Property
+
+    Public Sub New()
+        InitializeComponent()
+        ModuleDatagridview2.Set_DataGridview_Properties5(DataGridView)
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub frmSelectEvents_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Tab Then
+            DataGridView.Focus()
+        End If
+        If e.KeyCode = Keys.Divide Then
+            TextBoxSearch.Focus()
+        End If
+    End Sub
+
+    Private Sub frmSelectEvents_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Try
+            Application.DoEvents()
+            myAdapter = CreateAdapterCommands_Select()
+            FillData()
+            TextBoxSearch.Focus()
+            TextBoxSearch.SelectAll()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Function CreateAdapterCommands_Select() As MySqlDataAdapter
+        Dim adapter As New MySqlDataAdapter
+        adapter.SelectCommand = New MySqlCommand("SELECT idevents, events_date, events_desc FROM events WHERE events_desc LIKE @search ORDER BY events_date DESC", myConn)
+        adapter.SelectCommand.Parameters.Add("@search", MySqlDbType.VarChar)
+        Return adapter
+    End Function
+
+    Private Sub FillData()
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            myDataSet.Tables.Clear()
+            myAdapter.SelectCommand.Parameters("@search").Value = "%" & Trim(TextBoxSearch.Text) & "%"
+            myAdapter.Fill(myDataSet, "list")
+            myBindingSource.DataSource = myDataSet.Tables(0)
+            DataGridView.DataSource = myBindingSource
+            ButtonSelect.Enabled = myDataSet.Tables(0).Rows.Count > 0
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub TextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
+        If myAdapter.SelectCommand Is Nothing Then Exit Sub
+        FillData()
+    End Sub
+
+    Private Sub ButtonSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSelect.Click
+        ' With no rows there is nothing to hand back, and the caller sees Cancel.
+        If DataGridView.CurrentRow Is Nothing Then
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
+            Exit Sub
+        End If
+        With DataGridView.CurrentRow
+            idevents = .Cells("idevents1").Value
+            events_desc = .Cells("events_desc1").Value
+            events_date = .Cells("events_date1").Value
+        End With
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+    End Sub
+
+    Private Sub DataGridView_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellDoubleClick
+        If e.RowIndex >= 0 Then ButtonSelect.PerformClick()
+    End Sub
+
+    Private Sub DataGridView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            e.Handled = True
+            ButtonSelect.PerformClick()
+        End If
+    End Sub
+
+End Class

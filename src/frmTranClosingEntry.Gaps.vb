@@ -1,0 +1,1630 @@
+Imports MySql.Data.MySqlClient
+Imports System.ComponentModel
+
+Partial Public Class frmTranClosingEntry
+
+    ' (as in frmTranForwardBalance)
+    ''' <summary>
+    ''' Focus goes back to the Add button after posting.
+    ''' </summary>
+    Private Sub ButtonPost_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonPost.Click
+        PostTran()
+        btnAdd.Focus()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ButtonSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSearch.Click
+        SearchDocument()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ButtonSetDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetDate.Click
+        ' Setting a date needs at least one of future or past-period dates allowed.
+        If bAllowFutureDate = False And bAllowPastPeriodDate = False Then
+            MsgBox("Setting Date not allowed", MsgBoxStyle.Information, "Lock in Period")
+            Exit Sub
+        End If
+        Dim myDialog As DialogSetDate
+        Dim dsetdate As frmLoginSetDate
+        dsetdate = New frmLoginSetDate
+        myDialog = New DialogSetDate
+        Try
+            If bAllowUsersToChangeDate = True Then
+                myDialog.DocNum_pass = TextBoxDocNum.Text
+                myDialog.UserName_pass = gsUser
+                ' Only OK applies the date; cancelling leaves the picker unchanged.
+                If myDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    DateTimePickerDocDate.Value = myDialog.setdate_return
+                End If
+            Else
+                If dsetdate.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ' The date dialog receives the authorising login's user name, not the
+                    ' signed-in user.
+                    myDialog.UserName_pass = dsetdate.UserName_return
+                    If myDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        DateTimePickerDocDate.Value = myDialog.setdate_return
+                    End If
+                Else
+                    Exit Sub
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+        Finally
+            ' Finally also runs on the Exit Sub above, so both dialogs are disposed on every path,
+            ' including a cancelled login.
+            dsetdate.Dispose()
+            myDialog.Dispose()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ButtonStartingNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStartingNumber.Click
+        StartingNumber()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub CheckBoxCancelled_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxCancelled.Click
+        CancelTran()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub CheckBoxPosted_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxPosted.Click
+        PostTran()
+    End Sub
+
+    ' (as in frmTranCashCollectionReprint)
+    Private Sub CheckBoxSummary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxSummary.Click
+        ' Only administrators may change the summary flag, and only once a document is loaded.
+        If Not gbAdminStatus Then Exit Sub
+        If IDTran = 0 Then Exit Sub
+        Try
+            If CheckBoxSummary.Checked = True Then
+                If MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                    CheckBoxSummary.Checked = False
+                    ' EndEdit pushes the checkbox change into the bound row first, so the Update
+                    ' that follows sends it to the database.
+                    Me.myBindingSourceTran.EndEdit()
+                    Me.myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
+                    MsgBox("Document was UN-SUMMARIZED.", MsgBoxStyle.Information, Me.Text)
+                Else : Exit Sub
+                End If
+            Else
+                If MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                    Me.Cursor = Cursors.WaitCursor
+                    ' Lets the wait cursor appear before the blocking Update starts.
+                    Application.DoEvents()
+                    CheckBoxSummary.Checked = True
+                    Me.myBindingSourceTran.EndEdit()
+                    Me.myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
+                    MsgBox("Document was SUMMARIZED.", MsgBoxStyle.Information, Me.Text)
+                Else : Exit Sub
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            ' Finally also runs on the Exit Sub paths inside Try, so the cursor is always
+            ' restored.
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' TextBoxDocNumID is bound to iddoc_num, so every move of the doc-number navigator lands here.
+    ''' CheckforChanges must run before FillData_Tran, because the fill clears the datasets that
+    ''' hold the unsaved edits of the previous voucher.
+    ''' </summary>
+    Private Sub TextBoxDocNumID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxDocNumID.TextChanged
+        Try
+            CheckforChanges()
+            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
+            Cursor = Cursors.WaitCursor
+            Application.DoEvents()
+
+            FillData_Tran()
+
+            If myDataSetTran.Tables(0).Rows.Count > 0 Then
+                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
+                FillData_TranDet(IDTran)
+                FillData_Explanation(IDTran)
+            Else
+                ' With no tran row for the chosen number, the old detail lines and explanation are
+                ' cleared. Otherwise the grid would keep showing the previous voucher.
+                myDataSetTranDet.Tables(0).Clear()
+                myDataSetExp.Tables(0).Clear()
+            End If
+            RefreshTotals()
+            UpdateReadOnlyStatus()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready"
+            Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub TextBoxExplanation_GotFocus(sender As Object, e As EventArgs) Handles TextBoxExplanation.GotFocus
+        ExplanationColor_GotFocus(TextBoxExplanation)
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub TextBoxExplanation_LostFocus(sender As Object, e As EventArgs) Handles TextBoxExplanation.LostFocus
+        ExplanationColor_LostFocus(TextBoxExplanation)
+    End Sub
+
+    ' (as in frmTranCashCollectionReprint)
+    Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
+        Dim searchtext As String = Trim(TextBoxSearch.Text.ToString)
+        ' Doubling apostrophes keeps a typed quote from ending the string literal in the filter
+        ' expression.
+        searchtext = searchtext.Replace("'", "''")
+        ' Client code and account name match anywhere in the text. The loan reference matches only
+        ' as a prefix.
+        Me.myBindingSourceTranDet.Filter = "client_code LIKE '%" & searchtext & "%' or account_name LIKE '%" & searchtext & "%' or doc_num_loan LIKE '" & searchtext & "%' "
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonAccount_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonAccount.Click
+        UpdateAccountReference()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonAddTranDet_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonAddTranDet.Click
+        AddTrandetItem()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonClient.Click
+        UpdateClient()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonF1Help_Click(sender As Object, e As EventArgs) Handles ToolStripButtonF1Help.Click
+        F1Help()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonGL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonGL.Click
+        UpdateGL()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonHotKeys_Click(sender As Object, e As EventArgs) Handles ToolStripButtonHotKeys.Click
+        HotKeys()
+    End Sub
+
+    ' (as in frmTranCashCollectionReprint)
+    Private Sub ToolStripButtonItemExplanation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonItemExplanation.Click
+        Item_Explanation()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonLoan_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonLoan.Click
+        UpdateLoanPreviousBalance()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonLoanReleased_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonLoanReleased.Click
+        UpdateLoanNewRelease()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonTranDelete_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonTranDelete.Click
+        Try
+            ' Only an admin or a user with AddRight may delete, and a posted document is never
+            ' deleted here.
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' There is no document to delete when the header table is empty.
+            If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+
+                ' The audit values are read before the row is removed, while the form still shows
+                ' the document being deleted.
+                audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                audit_reference = "#" & TextBoxDocNum.Text
+                audit_activity = "DELETE"
+                audit_str = audit_reference & " / " & audit_doc_date
+
+                MDIParent1.StatusInitial.Text = "Deleting record. Please wait..."
+                ' DoEvents lets the status text repaint before the blocking database update.
+                Application.DoEvents()
+
+                Dim DocNum As String
+                DocNum = TextBoxDocNumID.Text
+
+                myBindingSourceTran.RemoveCurrent()
+                myBindingSourceTran.EndEdit()
+                ' This sends the header delete to the database.
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+
+                If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                    myBindingSourceDocNumUsed.RemoveCurrent()
+                End If
+
+                If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                    RefreshData()
+                End If
+
+                Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+                MsgBox("Delete successful.", vbInformation, "Delete")
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), vbExclamation, Me.Text)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready"
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonTrandetDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonTrandetDelete.Click
+        Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+            ' DefaultButton2 makes No the default answer, so Enter does not delete.
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                Dim idcheck As String = ""
+                If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
+                    idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")
+                End If
+                ' The removal is written to the database at once by the adapter, without waiting
+                ' for Save.
+                myBindingSourceTranDet.RemoveCurrent()
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                RefreshTotals()
+                MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        AddNewDocument()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnAddExp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddExp.Click
+        Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+            ' For an Integer, Nothing compares as 0, so this exits while no transaction is loaded.
+            If IDTran = Nothing Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            
+            ' A transaction has at most one explanation row. The first press adds a placeholder
+            ' row and unlocks the text box. Later presses only focus it.
+            If myDataSetExp.Tables(0).Rows.Count = 0 Then
+                Dim explanation As DataRow = myDataSetExp.Tables(0).NewRow()
+                explanation("idtran") = IDTran
+                explanation("explanation") = "<Explanation>"
+                myDataSetExp.Tables(0).Rows.Add(explanation)
+                TextBoxExplanation.ReadOnly = False
+                TextBoxExplanation.Focus()
+            Else
+                TextBoxExplanation.Focus()
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnRefreshData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshData.Click
+        RefreshData()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        SaveDocument()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTranDet.CellEndEdit
+        Try
+            Dim dvr As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            Dim column As String = dgvTranDet.Columns(e.ColumnIndex).Name
+
+            ' Debit and credit are exclusive on a line. Entering debit 500 on a line with credit
+            ' 200 sets credit to 0.
+            Select Case column
+                Case "debit"
+                    If Not dvr("debit") = 0 Then
+                        dvr("credit") = 0
+                    End If
+                Case "credit"
+                    If Not dvr("credit") = 0 Then
+                        dvr("debit") = 0
+                    End If
+            End Select
+
+            ' A line linked to a check keeps the link only while it carries a credit above 0. A
+            ' debit or zero credit releases the check and clears idcheck and check_in.
+            If Not IsDBNull(dvr("idcheck")) Then
+                Dim idcheck As String = Nothing
+                idcheck = dvr("idcheck")
+                If idcheck IsNot Nothing Then
+                    Dim credit As Double = dvr("credit")
+                    If credit > 0 Then ' CR Collection
+                        UpdateChecksSearch(idcheck)
+                    Else
+                        UpdateChecksSearch(idcheck)
+                        dvr("idcheck") = DBNull.Value
+                        dvr("check_in") = DBNull.Value
+                    End If
+                End If
+            Else
+                RefreshTotals()
+            End If
+            dvr = Nothing
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvTranDet.CellValidating
+        Try
+            Dim cell As DataGridViewCell = dgvTranDet(e.ColumnIndex, e.RowIndex)
+
+            ' Checks run only for a cell being edited, so programmatic value changes pass
+            ' untouched.
+            If cell.IsInEditMode Then
+                Dim idtrandet As Integer = 0
+                If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) Then
+                    idtrandet = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")
+                End If
+                Dim strvalue As String = Trim(cell.EditedFormattedValue)
+                Dim column As String = dgvTranDet.Columns(e.ColumnIndex).Name
+                Select Case column
+                    Case "debit"
+                        If strvalue = "" Then
+                            MsgBox("Empty debit not allowed.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                        ' A line without a saved idtrandet (DBNull or 0) cannot take an amount.
+                        ' The account or loan must be picked first. Both messages can show for one
+                        ' cell.
+                        If idtrandet <= 0 Then
+                            MsgBox("Please enter account/loan first.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                    Case "credit"
+                        If strvalue = "" Then
+                            MsgBox("Empty credit not allowed.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                        If idtrandet <= 0 Then
+                            MsgBox("Please enter account/loan first.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                End Select
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvTranDet.DoubleClick
+        ' With no detail lines there is no current row to read.
+        If Not myDataSetTranDet.Tables(0).Rows.Count > 0 Then Exit Sub
+        Dim dgvr As DataGridViewRow = dgvTranDet.CurrentRow
+        If dgvr.Cells("doc_num_ar").Selected = True Then
+            UpdateAccountReference()
+        ElseIf dgvr.Cells("doc_num_loan").Selected = True Then
+            UpdateLoanPreviousBalance()
+        ElseIf dgvr.Cells("gl4_code").Selected = True Then
+            UpdateGL()
+        ElseIf dgvr.Cells("gl4_name").Selected = True Then
+            UpdateGL()
+        ElseIf dgvr.Cells("client_code").Selected = True Then
+            UpdateClient()
+        ElseIf dgvr.Cells("account_name").Selected = True Then
+            UpdateClient()
+        End If
+        dgvr = Nothing
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvTranDet.EditingControlShowing
+        Dim tb As TextBox = TryCast(e.Control, TextBox)
+        If tb IsNot Nothing Then
+            With dgvTranDet
+                ' Routes keystrokes of the debit and credit editors through
+                ' TextBox_DecimalNumberOnly_KeyPress.
+                If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
+                    AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
+                End If
+            End With
+        End If
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvTranDet.KeyDown
+        Try
+            Select Case e.KeyCode
+                Case Keys.Enter
+                    Dim dgvr As DataGridViewRow = dgvTranDet.CurrentRow
+                    If dgvr.Cells("doc_num_ar").Selected = True Then
+                        UpdateAccountReference()
+                    ElseIf dgvr.Cells("doc_num_loan").Selected = True Then
+                        UpdateLoanPreviousBalance()
+                    ElseIf dgvr.Cells("client_code").Selected = True Then
+                        UpdateClient()
+                    ElseIf dgvr.Cells("account_name").Selected = True Then
+                        UpdateClient()
+                    ElseIf dgvr.Cells("gl4_code").Selected = True Then
+                        UpdateGL()
+                    ElseIf dgvr.Cells("gl4_name").Selected = True Then
+                        UpdateGL()
+                    ElseIf dgvr.Cells("check_in").Selected = True Then
+                        UpdateChecks()
+                    End If
+                    dgvr = Nothing
+                    e.SuppressKeyPress = True
+                Case Keys.Add
+                    AddTrandetItem()
+                    e.SuppressKeyPress = True
+                Case Keys.Down
+                    ' Position is compared with a table row index, which matches only while the
+                    ' detail binding source is unsorted.
+                    Dim lastrow As Integer = myDataSetTranDet.Tables(0).Rows.Count - 1
+                    ' Down on the last line appends a new line instead of stopping.
+                    If lastrow = myBindingSourceTranDet.Position Then
+                        AddTrandetItem()
+                    End If
+                Case Keys.Up
+                    Dim lastrow As Integer = myDataSetTranDet.Tables(0).Rows.Count - 1
+                    If lastrow = myBindingSourceTranDet.Position Then
+                        ' Up on the last line drops it only if it was never saved (idtrandet is
+                        ' DBNull). SuppressKeyPress keeps the cursor from also moving up.
+                        If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) Then
+                            myBindingSourceTranDet.RemoveCurrent()
+                            e.SuppressKeyPress = True
+                            dgvTranDet.Refresh()
+                        End If
+                    End If
+                Case Keys.F10
+                    UpdateLoanPreviousBalance()
+            End Select
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Information)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' When focus leaves the grid, the first line that still has no idtrandet is dropped. Such a
+    ''' line was added by AddTrandetItem but never linked to an account register item. Find returns
+    ''' only the first match, so at most one line goes per leave.
+    ''' </summary>
+    Private Sub dgvTranDet_Leave(sender As Object, e As System.EventArgs) Handles dgvTranDet.Leave
+
+        'trandet
+        Dim rowIndex As Integer = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
+        If rowIndex >= 0 Then
+            myBindingSourceTranDet.Position = rowIndex
+            myBindingSourceTranDet.RemoveCurrent()
+        End If
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub CheckforChanges()
+        Try
+            ' Users without rights and posted vouchers get no save prompt, so their pending edits
+            ' are dropped on navigation.
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            ' EndEdit pushes values still pending in bound controls into the DataSets. Without it
+            ' HasChanges would miss an edit the user has not left yet.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+            myBindingSourceExp.EndEdit()
+
+            If myDataSetExp.HasChanges Or myDataSetTran.HasChanges Or myDataSetTranDet.HasChanges Then
+                If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Me.Text) = MsgBoxResult.Yes Then
+                    SaveDocument()
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub StartingNumber()
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            fSelectStartingNumber.iddoc_type_pass = DocType_ID
+
+            If fSelectStartingNumber.ShowDialog = Windows.Forms.DialogResult.OK Then
+                TextBoxStartingNumber.Text = fSelectStartingNumber.doc_num_return
+                StartingNumber_iddoc_num = fSelectStartingNumber.iddoc_num_return
+                ' Choosing a starting number also starts a new document from it right away.
+                AddNewDocument_Auto(StartingNumber_iddoc_num, TextBoxStartingNumber.Text)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Tran()
+        Try
+            Dim iddoc_num As String = Nothing
+            If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                If myBindingSourceDocNumUsed.Position >= 0 Then
+                    ' Position indexes the binding source's view, used here as a row index into
+                    ' the table. That holds only while myBindingSourceDocNumUsed has no sort or
+                    ' filter. With no rows, iddoc_num stays Nothing.
+                    iddoc_num = myDataSetDocNumUsed.Tables(0).Rows(myBindingSourceDocNumUsed.Position)("iddoc_num")
+                End If
+            End If
+
+            ' Fill creates a new "tran" table, so the binding source is pointed at it again below.
+            ' Controls bound to myBindingSourceTran follow without rebinding.
+            myDataSetTran.Tables.Clear()
+
+            ' CInt on an empty DocType_ID throws, and the Catch shows the message. Shown sets
+            ' DocType_ID before the first fill.
+            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
+            myAdapterTran.Fill(myDataSetTran, "tran")
+
+            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Cursor = Cursors.Default
+
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub RefreshData()
+        Try
+            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
+            Cursor = Cursors.WaitCursor
+            Application.DoEvents()
+
+            FillData_Users()
+            FillData_Tran()
+            IDTran = 0
+            If myDataSetTran.Tables(0).Rows.Count > 0 Then
+                ' Reads idtran at the current position of the tran binding source. IDTran stays 0
+                ' when nothing is found, and the detail and explanation fills then run for id 0.
+                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
+            End If
+            FillData_TranDet(IDTran)
+            FillData_Explanation(IDTran)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready."
+            Cursor = Cursors.Default
+
+            dgvTranDet.Focus()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub SearchDocument()
+        Try
+            fSelectDocumentUsed.iddoc_type_pass = DocType_ID
+
+            If fSelectDocumentUsed.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' Find returns -1 when the number is not yet in the local list. It is then added
+                ' so the binding source can move to it.
+                Dim ifound As Integer = myBindingSourceDocNumUsed.Find("iddoc_num", fSelectDocumentUsed.iddoc_num_return)
+                If ifound < 0 Then
+                    Dim ur = myDataSetDocNumUsed.Tables(0).NewRow
+                    ur("iddoc_num") = fSelectDocumentUsed.iddoc_num_return
+                    ur("doc_num") = fSelectDocumentUsed.doc_num_return
+                    ur("idproject") = ProjectID
+                    ur("iddoc_type") = DocType_ID
+                    ur("used") = True
+                    myDataSetDocNumUsed.Tables(0).Rows.Add(ur)
+
+                    myBindingSourceDocNumUsed.MoveLast()
+                Else
+                    myBindingSourceDocNumUsed.Position = ifound
+                End If
+
+                dgvTranDet.Focus()
+
+            End If
+        Catch ex As Exception
+
+            ' Database errors are matched by message text. Missing required columns and duplicate
+            ' keys get a short message, and anything else is shown as it is.
+            If ex.Message Like "*Column*" Then
+
+                MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
+
+            ElseIf ex.Message Like "*Duplicate*" Then
+
+                MsgBox("Duplicate entry. Try again.", MsgBoxStyle.Exclamation, Me.Text)
+
+            Else
+                MsgBox(ex.Message)
+            End If
+
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Opens the collection hot keys page as an MDI child. An existing window is found by the same
+    ''' title that is set below.
+    ''' </summary>
+    Private Sub HotKeys()
+
+
+        Dim frmChild As Form
+        For Each frmChild In MDIParent1.MdiChildren
+            If frmChild.Text = "Collection Hot Keys" Then
+                frmChild.BringToFront()
+                Exit Sub
+            End If
+        Next frmChild
+
+        Dim frmH As New frmHelp
+        frmH.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
+
+        frmH.Text = "Collection Hot Keys"
+        frmH.MdiParent = MDIParent1
+        frmH.Show()
+        frmH.Focus()
+        ' Moves focus into the browser control so the page receives the keyboard.
+        frmH.WebBrowser1.Focus()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Totals are reset to 0.00 first, so an empty voucher shows zeros. A positive difference means
+    ''' debits exceed credits; for example, 1,500.00 debit less 1,200.50 credit shows 299.50.
+    ''' </summary>
+    Private Sub RefreshTotals()
+        TextBoxDifference.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalDebit.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalCredit.Text = FormatNumber(0, 2, True, True)
+        If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+            Dim TotalDebit As Double
+            Dim TotalCredit As Double
+            TotalDebit = myDataSetTranDet.Tables(0).Compute("sum(debit)", "")
+            TotalCredit = myDataSetTranDet.Tables(0).Compute("sum(credit)", "")
+            TextBoxTotalDebit.Text = FormatNumber(TotalDebit, 2, True, True)
+            TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2, True, True)
+            TextBoxDifference.Text = FormatNumber(TotalDebit - TotalCredit, 2, True, True)
+        End If
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Reuses an open help window found by its title. The title must match the text set below, or a
+    ''' second copy opens.
+    ''' </summary>
+    Private Sub F1Help()
+        Try
+            Dim frmChild As Form
+            For Each frmChild In MDIParent1.MdiChildren
+                If frmChild.Text = "Help - Journal Voucher" Then
+                    frmChild.BringToFront()
+                    Exit Sub
+                End If
+            Next frmChild
+
+
+            Dim frmH As New frmHelp
+            ' The page is read from a folder under the program's start folder.
+            frmH.url_wp = Application.StartupPath & "\PelleBex Reference Manual\Journal Voucher.html"
+
+            frmH.Text = "Help - Journal Voucher"
+            frmH.MdiParent = MDIParent1
+            frmH.Show()
+            frmH.Focus()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateAccountReference()
+        Dim myReturnStr As String
+        Dim ex As Exception
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub 'if no transaction then exit
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            ' A line is linked only once. Any line that already carries a check, register, loan or
+            ' GL account is left alone.
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub
+
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
+
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
+
+            If Me.fSelectAccountRegister.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    .Cells("idtran1").Value = IDTran
+
+                    .Cells("doc_num_ar").Value = fSelectAccountRegister.doc_num_return
+                    .Cells("idgl4").Value = fSelectAccountRegister.Idgl4_return
+                    .Cells("idclient").Value = fSelectAccountRegister.idclient_return
+
+                    .Cells("client_code").Value = fSelectAccountRegister.client_code_return
+                    .Cells("account_name").Value = fSelectAccountRegister.client_name_return
+
+                    .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
+                    .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
+
+                    .Cells("idcheck").Value = Nothing
+                    .Cells("doc_num_loan").Value = Nothing
+
+                    ' The first save inserts the line so the database assigns its id. GetLastID
+                    ' reads that id back, and only then can the account register link be written.
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myReturnStr = GetLastID()
+                    ' A zero id means no insert id came back, so no link row is written.
+                    If Not myReturnStr = 0 Then
+                        'TRANDETACC ADD
+                        Call TrandetAccountAdd(myReturnStr, CStr(fSelectAccountRegister.idaccount_register_return))
+                    End If
+                    ' Storing the new id also keeps the line from being dropped when focus leaves
+                    ' the grid.
+                    .Cells("idtrandet").Value = myReturnStr
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                End With
+                ' The cursor moves to the credit cell so the amount can be typed right after
+                ' linking.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddNewDocument()
+
+        Dim iddoc_num As String = Nothing
+        Dim doc_num As String = Nothing
+
+        ' The row is created before the Try so the Catch can remove it. Otherwise a failed header
+        ' would stay pending and be inserted again by a later Update.
+        Dim r = myDataSetTran.Tables(0).NewRow
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            ' The starting number seeds the search for unused document numbers, so a new document
+            ' cannot be made without it.
+            If Trim(TextBoxStartingNumber.Text) = "" Then
+                MsgBox("Please enter Starting number.", MsgBoxStyle.Information, Me.Text)
+                ButtonStartingNumber.Focus()
+                Exit Sub
+            End If
+
+            'REFRESH DOC DATE
+            DateTimePickerDocDate.Value = gsSystemDate
+
+            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
+            fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
+
+            If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                iddoc_num = fSelectDocumentUnused.iddoc_num_return
+                doc_num = fSelectDocumentUnused.doc_num_return
+
+                r("idproject") = ProjectID
+                r("iddoc_num") = iddoc_num
+                r("idusers") = gsUserID
+                r("iddoc_type") = DocType_ID
+                r("doc_date") = DateTimePickerDocDate.Value
+                r("cancelled") = False
+                r("posted") = False
+                r("date_created") = GetServerDate()
+                r("update_tag") = False
+
+                r("summary") = False
+                r("reprint") = False
+
+                myDataSetTran.Tables(0).Rows.Add(r)
+                myBindingSourceTran.EndEdit()
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+
+                Dim newIdTran As String = GetLastID()
+
+                'ADD USED
+                Dim ur = myDataSetDocNumUsed.Tables(0).NewRow
+
+                ur("iddoc_num") = iddoc_num
+                ur("doc_num") = doc_num
+                ur("idproject") = ProjectID
+                ur("iddoc_type") = DocType_ID
+                ur("used") = True
+                myDataSetDocNumUsed.Tables(0).Rows.Add(ur)
+
+                ' MoveLast selects the number just added, which is the new document.
+                myBindingSourceDocNumUsed.MoveLast()
+
+                dgvTranDet.Focus()
+
+                ' A first detail line is opened at once, because saving exits when there are no
+                ' detail lines.
+                AddTrandetItem()
+
+            End If
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+            myDataSetTran.Tables(0).Rows.Remove(r)
+        Finally
+            Cursor = Cursors.Default
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecks()
+
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If IDTran = 0 Then Exit Sub 'if no transaction then exit
+        If CheckBoxPosted.Checked = True Then Exit Sub
+
+        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+            MsgBox("No items found.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        ' The current line must carry a positive credit amount.
+        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
+            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        Dim idclient As String = Nothing
+        Dim account_name As String = Nothing
+        Dim amount As Double = 0
+        Dim check_in As String = Nothing
+        Dim idcheck As String = Nothing
+        Dim doc_num_loan As String = Nothing
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            ' The current line must have a client.
+            If IsDBNull(.Item("idclient")) = True Then
+                MsgBox("No client found.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+            If idclient = Nothing Then
+                idclient = .Item("idclient")
+            ElseIf Not idclient = .Item("idclient") Then
+                MsgBox("Client is not the same.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+
+            account_name = .Item("account_name")
+
+            .Item("check_in") = check_in
+        End With
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            .Item("idcheck") = idcheck
+        End With
+
+        RefreshTotals()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub SaveDocument()
+        Try
+
+            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'CHECK RIGHTS
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            'EXIT IF NO DATA IN DATAGRIDVIEW
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
+            ' can miss them.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+
+            myBindingSourceExp.EndEdit()
+
+            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
+                ' The header is updated before its lines, and the lines before the Exp table.
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterExp.Update(myDataSetExp.Tables(0))
+                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateClient()
+
+        Try
+
+            'exit if normal user and no add right
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            'EXIT IF NEW DOCUMENT
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+
+            'EXIT IF POSTED
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'exit if no data
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            'exit if account kuhaan
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then
+                Exit Sub
+            End If
+            'exit if account kuhaan
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then
+                Exit Sub
+            End If
+
+            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                Dim myDataGridViewRow As DataGridViewRow = dgvTranDet.CurrentRow
+
+                'DELETE RECORD IN TABLE TRANDET_ACCOUNT AND TRANDET_LOAN IF ANY
+                If IsDBNull(myDataGridViewRow.Cells("doc_num_loan").Value) = False Then
+                    TrandetLoanDelete(myDataGridViewRow.Cells("idtrandet").Value)
+                    myDataGridViewRow.Cells("doc_num_loan") = Nothing
+                End If
+                'DELETE RECORD IN TABLE TRANDET_ACCOUNT AND TRANDET_LOAN IF ANY
+                If IsDBNull(myDataGridViewRow.Cells("doc_num_ar").Value) = False Then
+                    TrandetAccountDelete(myDataGridViewRow.Cells("idtrandet").Value)
+                    myDataGridViewRow.Cells("doc_num_loan") = Nothing
+                End If
+
+                ' These values go only into the grid cells. They reach the dataset and the
+                ' database when SaveDocument runs EndEdit and Update.
+                myDataGridViewRow.Cells("idclient").Value = fSelectClient.Idclient_return
+                myDataGridViewRow.Cells("client_code").Value = fSelectClient.client_code_return
+                myDataGridViewRow.Cells("account_name").Value = fSelectClient.client_name_return
+
+                myDataGridViewRow = Nothing
+
+                ' Focus moves to the GL column so the account can be picked next.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("gl4_code", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    Private Sub Item_Explanation()
+        If dgvTranDet.RowCount = 0 Then Exit Sub
+        Dim row_active As DataGridViewRow
+        row_active = dgvTranDet.CurrentRow
+        ' This is the zero-based position of the row in the grid.
+        fItemExplanation.item_number_pass = row_active.Index
+        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
+        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
+        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
+        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
+        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
+        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
+        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
+        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
+        ' Passed without appending "", unlike the cells above, so a null id reaches the
+        ' explanation form as is.
+        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
+        fItemExplanation.ShowDialog()
+        row_active = Nothing
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' This routine also unposts when the document is already posted.
+    ''' </summary>
+    Private Sub PostTran()
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+
+            ' Only an admin may unpost, and only when Compare_SystemDate_DocDate allows changes
+            ' for the document date.
+            If CheckBoxPosted.Checked = True Then
+                If gbAdminStatus = False Then Exit Sub
+                If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
+                    MsgBox("Modification Not Allowed", vbExclamation, "Post Transaction")
+                    Exit Sub
+                End If
+
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    CheckBoxPosted.Checked = False
+                    myBindingSourceTran.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "UN-POSTED"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+                End If
+            Else
+                ' An IDTran of zero means no document is loaded.
+                If IDTran = 0 Then
+                    MsgBox("Nothing to post.", vbInformation, Me.Text)
+                    Exit Sub
+                End If
+
+                If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                    MsgBox("Nothing to post.", vbInformation, Me.Text)
+                    Exit Sub
+                End If
+
+                'save 
+                If myDataSetTranDet.HasChanges = True Then
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End If
+
+                'delete rows debit=0 and credit=0
+                Dim drarr() As DataRow
+                Dim counter As Integer = 0
+                Dim ctr_postran As Integer
+                Dim idtrandet As String
+                Dim Position As Integer
+                ' Lines with both debit and credit at zero are removed through the binding source
+                ' and deleted from the database before posting.
+                drarr = myDataSetTranDet.Tables(0).Select("debit=0 and credit=0")
+                If drarr.Count > 0 Then
+                    For ctr_postran = 0 To drarr.Count - 1
+                        idtrandet = drarr(ctr_postran)("idtrandet")
+                        Position = myBindingSourceTranDet.Find("idtrandet", idtrandet)
+                        If Position >= 0 Then
+                            myBindingSourceTranDet.RemoveAt(Position)
+                        End If
+                    Next
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End If
+
+                ' If every line was zero, nothing is left after the purge.
+                If myDataSetTranDet.Tables(0).Rows.Count = 0 Then
+                    MsgBox("Nothing to Post", vbExclamation, Me.Text)
+                    Exit Sub
+                End If
+
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+
+
+                    MDIParent1.StatusInitial.Text = "Posting transaction..."
+                    Me.Cursor = Cursors.WaitCursor
+                    Application.DoEvents()
+
+                    'check debit=credit
+                    Dim TotalDebit As Double = 0
+                    Dim TotalCredit As Double = 0
+                    ' Both sums are rounded to cents before comparing, so floating error does not
+                    ' block a balanced voucher. For example, 100.10 + 200.20 sums to
+                    ' 300.29999999999995 as a Double, but rounds to 300.3 and equals a credit of
+                    ' 300.30.
+                    TotalDebit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(debit)", ""), 2)
+                    TotalCredit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(credit)", ""), 2)
+
+                    ' These exits come after the confirmation prompt. The status text and cursor
+                    ' are reset in Finally.
+                    If TotalDebit = 0 And TotalCredit = 0 Then
+                        MsgBox("Nothing to post.", vbInformation, Me.Text)
+                        Exit Sub
+
+                    ElseIf Not TotalDebit = TotalCredit Then
+                        MsgBox("Unbalance. Posting failed.", vbExclamation, Me.Text)
+                        Exit Sub
+
+                    End If
+
+                    'idloan = check if released
+                    Dim idloan As String = ""
+                    ' A cancelled document is posted with every amount forced to zero, and its
+                    ' loan release is cleared. Otherwise the loan is marked released. Only the
+                    ' first grid row's idloan is consulted.
+                    If CheckBoxCancelled.Checked = True Then
+                        With dgvTranDet
+
+                            'update to zero amount
+                            If .RowCount > 0 Then
+                                For i = 0 To .RowCount - 1
+                                    .Rows(i).Cells("debit").Value = 0
+                                    .Rows(i).Cells("credit").Value = 0
+                                Next
+                            End If
+                        End With
+
+                        'update released
+                        idloan = (dgvTranDet.Rows(0).Cells("idloan").Value) & ""
+                        If Not idloan = "" Then
+                            LoanReleased_UnSet(idloan)
+                        End If
+                    Else
+                        idloan = (dgvTranDet.Rows(0).Cells("idloan").Value) & ""
+                        If Not idloan = "" Then
+                            LoanReleased_Set(idloan)
+                        End If
+                    End If
+
+                    'update posted
+                    CheckBoxPosted.Checked = True
+
+                    'save
+                    myBindingSourceTran.EndEdit()
+                    myBindingSourceTranDet.EndEdit()
+                    myBindingSourceExp.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterExp.Update(myDataSetExp.Tables(0))
+                    RefreshTotals()
+
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "POSTED"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+                    MsgBox("Transaction was posted.", vbInformation, Me.Text)
+
+                End If
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready"
+            Me.Cursor = Cursors.Default
+            dgvTranDet.Focus()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Explanation(ByVal id As Integer)
+        Try
+            myDataSetExp.Tables.Clear()
+
+            myAdapterExp.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterExp.Fill(myDataSetExp, "explanation")
+
+            myBindingSourceExp.DataSource = myDataSetExp.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' A posted document locks amounts, check_in, the explanation and the date button. When
+    ''' unposted, amounts are editable only for an admin or a user with AddRight. The explanation is
+    ''' editable only when it already has text.
+    ''' </summary>
+    Private Sub UpdateReadOnlyStatus()
+        Try
+
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Green
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+                dgvTranDet.Columns("check_in").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                ButtonSetDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.Black
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+                Else
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                    dgvTranDet.Columns("credit").ReadOnly = False
+                End If
+
+                If Not TextBoxExplanation.Text = "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True
+                End If
+
+                ButtonSetDate.Enabled = True
+            End If
+
+            If CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Red
+            Else
+                CheckBoxCancelled.ForeColor = Color.Black
+            End If
+
+            If CheckBoxSummary.Checked = True Then
+                CheckBoxSummary.ForeColor = Color.Green
+            Else
+                CheckBoxSummary.ForeColor = Color.Black
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateLoanNewRelease()
+
+        Dim dttemp As New DataTable
+        Dim mydatadapter As New MySqlDataAdapter
+        Dim cmd As New MySqlCommand
+
+        Try
+
+            'exit if normal user and no add right
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            'EXIT IF NEW DOCUMENT
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+
+            'EXIT IF POSTED
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'DELETE INCOMPLETE ENTRY IF ANY
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                ' A trailing line with no idtrandet was never saved. It is dropped so the imported
+                ' lines are not appended after a blank or half-filled row.
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) = True Then
+                    myBindingSourceTranDet.RemoveCurrent()
+                    dgvTranDet.Refresh()
+                End If
+            End If
+
+            If fSelectLoanNewRelease.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                ' DoEvents lets the wait cursor show before the query runs.
+                Me.Cursor = Cursors.WaitCursor
+                Windows.Forms.Application.DoEvents()
+
+                Dim selectedIdloan As String = ""
+                selectedIdloan = fSelectLoanNewRelease.Idloan_return
+
+                'borrower
+                Dim bdoc_num_loan, bclient_code, baccount_name, bgl4code, bgl4name As String
+                Dim bdebit, bcredit As Double
+
+                'net proceeds
+                Dim netproceed_idloan, doc_num_ar, netproceed_idaccount_register, idgl4, idclient As String
+
+                cmd.Connection = myConn
+
+                cmd.CommandText = "SELECT tn.idgl4,g.gl4_code, g.gl4_name, tn.idclient, c.client_code, c.account_name, tn.debit, tn.credit, dl.doc_num as doc_num_loan, da.doc_num as doc_num_ar, tn.idloan_previous, tn.idaccount_register" _
+                & " FROM trandet_netproceed tn" _
+                & " LEFT JOIN gl4 g ON tn.idgl4=g.idgl4" _
+                & " LEFT JOIN client c ON tn.idclient=c.idclient" _
+                & " LEFT JOIN loan l ON tn.idloan_previous=l.idloan" _
+                & " LEFT JOIN account_register a ON tn.idaccount_register=a.idaccount_register" _
+                & " LEFT JOIN doc_num dl ON l.iddoc_num=dl.iddoc_num" _
+                & " LEFT JOIN doc_num da ON a.iddoc_num=da.iddoc_num" _
+                & " WHERE tn.idloan=@idloan"
+                ' The loan id is passed as a parameter, not joined into the SQL text.
+                cmd.Parameters.AddWithValue("@idloan", selectedIdloan)
+                mydatadapter.SelectCommand = cmd
+                mydatadapter.Fill(dttemp)
+
+                With dttemp
+
+                    ' When the loan has no net proceeds lines, nothing is added or reloaded.
+                    If .Rows.Count > 0 Then
+
+                        For i = 0 To .Rows.Count - 1
+
+                            ' The gl4 and client columns are cast straight to String. Every net
+                            ' proceeds line must have them non-null, or the loop stops with an
+                            ' exception and the remaining lines are not imported.
+                            idgl4 = .Rows(i)("idgl4")
+                            bgl4code = .Rows(i)("gl4_code")
+                            bgl4name = .Rows(i)("gl4_name")
+                            idclient = .Rows(i)("idclient")
+                            bclient_code = .Rows(i)("client_code")
+                            baccount_name = .Rows(i)("account_name")
+                            bdebit = .Rows(i)("debit")
+                            bcredit = .Rows(i)("credit")
+                            ' Appending "" turns DBNull from the LEFT JOINs into an empty string.
+                            ' A line with no previous loan or account register then fails the <>
+                            ' "" tests below instead of throwing.
+                            netproceed_idloan = .Rows(i)("idloan_previous") & ""
+                            bdoc_num_loan = .Rows(i)("doc_num_loan") & ""
+
+                            netproceed_idaccount_register = .Rows(i)("idaccount_register") & ""
+                            doc_num_ar = .Rows(i)("doc_num_ar") & ""
+
+                            Dim myDataRow As DataRow = myDataSetTranDet.Tables(0).NewRow
+
+                            myDataRow("idtran") = IDTran
+
+                            If netproceed_idloan <> "" Then
+                                myDataRow("idloan") = netproceed_idloan
+                                myDataRow("doc_num_loan") = bdoc_num_loan
+                            End If
+
+                            If netproceed_idaccount_register <> "" Then
+                                myDataRow("idaccount_register") = netproceed_idaccount_register
+                                myDataRow("doc_num_ar") = doc_num_ar
+                            End If
+
+                            myDataRow("idgl4") = idgl4
+                            myDataRow("gl4_code") = bgl4code
+                            myDataRow("gl4_name") = bgl4name
+                            myDataRow("idclient") = idclient
+                            myDataRow("client_code") = bclient_code
+                            myDataRow("account_name") = baccount_name
+                            myDataRow("debit") = bdebit
+                            myDataRow("credit") = bcredit
+
+                            myDataSetTranDet.Tables(0).Rows.Add(myDataRow)
+
+                            ' Each line is sent on its own so that GetLastID returns this line's
+                            ' id. The trandet_loan and trandet_account links below need that id.
+                            myBindingSourceTranDet.EndEdit()
+                            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                            Dim idtrandet As String = GetLastID()
+
+                            If idtrandet <> 0 Then
+                                'add trandet account to table trandet_account'
+                                If netproceed_idloan <> "" Then
+                                    TrandetLoanAdd(idtrandet, netproceed_idloan)
+                                End If
+                                If netproceed_idaccount_register <> "" Then
+                                    TrandetAccountAdd(idtrandet, netproceed_idaccount_register)
+                                End If
+                            End If
+
+                        Next
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                        ' The grid is reloaded from the database so that every imported line shows
+                        ' the idtrandet it was saved under.
+                        FillData_TranDet(IDTran)
+
+                        RefreshTotals()
+
+                    End If
+
+                End With
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            ' The Finally also runs on the early Exit Sub paths, so the cursor always returns to
+            ' the default.
+            dttemp.Dispose()
+            mydatadapter.Dispose()
+            cmd.Dispose()
+            Cursor = Cursors.Default
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Each fill makes a new table, so the grid and navigator are rebound every time.
+    ''' </summary>
+    Private Sub FillData_TranDet(ByVal id As Integer)
+        Try
+            myDataSetTranDet.Tables.Clear()
+
+            myAdapterTranDet.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterTranDet.Fill(myDataSetTranDet, "trandet")
+
+            myBindingSourceTranDet.DataSource = myDataSetTranDet.Tables(0)
+            dgvTranDet.DataSource = myBindingSourceTranDet
+            BindingNavigator_TranDet.BindingSource = myBindingSourceTranDet
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
+
+        ' Comparing a String to Nothing with = is also true for an empty string, so both skip the
+        ' refresh.
+        If idcheck_in = Nothing Then Exit Sub
+
+        RefreshTotals()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddTrandetItem()
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' A new line is refused while the last line still has no GL account, so at most one
+            ' unlinked line is pending at a time.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
+                    Exit Sub
+                End If
+            End If
+
+            'add item
+            Dim myRow As DataRow
+            myRow = myDataSetTranDet.Tables(0).NewRow
+            myRow("idtran") = IDTran
+            ' New lines start at zero on both sides. Any line still zero at posting time is
+            ' deleted.
+            myRow("debit") = "0"
+            myRow("credit") = "0"
+            myDataSetTranDet.Tables(0).Rows.Add(myRow)
+            myBindingSourceTranDet.MoveLast()
+
+            ' The cursor moves to the first column of the new line for entry.
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Before any change, the date check runs ahead of the admin check. A document can be cancelled
+    ''' only once it is loaded.
+    ''' </summary>
+    Private Sub CancelTran()
+        If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
+            MsgBox("Modification Not Allowed", vbExclamation, "Cancel Transaction")
+            Exit Sub
+        End If
+
+        If gbAdminStatus = False Then Exit Sub
+
+        If IDTran = 0 Then Exit Sub
+
+        Try
+            If CheckBoxCancelled.Checked = True Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    ' Un-cancelling clears only the cancelled flag; the document stays posted.
+                    CheckBoxCancelled.Checked = False
+                    myBindingSourceTran.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "UN-CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+                End If
+            Else
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    Me.Cursor = Cursors.WaitCursor
+                    Application.DoEvents()
+
+                    CheckBoxCancelled.Checked = True
+                    ' Cancelling also marks the document posted, which makes it read-only.
+                    CheckBoxPosted.Checked = True
+                    'save
+                    myBindingSourceTran.EndEdit()
+                    myBindingSourceTranDet.EndEdit()
+                    myBindingSourceExp.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterExp.Update(myDataSetExp.Tables(0))
+
+                    RefreshTotals()
+
+                    'posted
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+
+                    MsgBox("Document was CANCELLED.", vbInformation, Me.Text)
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+End Class

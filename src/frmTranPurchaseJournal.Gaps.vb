@@ -1,0 +1,1321 @@
+Imports MySql.Data.MySqlClient
+Imports System.ComponentModel
+
+Partial Public Class frmTranPurchaseJournal
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub CheckBoxCancelled_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxCancelled.Click
+        CancelTran()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub CheckBoxPosted_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxPosted.Click
+        PostTran()
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    Private Sub DateTimePickerDocDate_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles DateTimePickerDocDate.Validating
+        DateTimePickerDocDate.Value = DateValidation(DateTimePickerDocDate.Value)
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' TextBoxDocNumID is bound to iddoc_num, so every move of the doc-number navigator lands here.
+    ''' CheckforChanges must run before FillData_Tran, because the fill clears the datasets that
+    ''' hold the unsaved edits of the previous voucher.
+    ''' </summary>
+    Private Sub TextBoxDocNumID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxDocNumID.TextChanged
+        Try
+            CheckforChanges()
+            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
+            Cursor = Cursors.WaitCursor
+            Application.DoEvents()
+
+            FillData_Tran()
+
+            If myDataSetTran.Tables(0).Rows.Count > 0 Then
+                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
+                FillData_TranDet(IDTran)
+                FillData_Explanation(IDTran)
+            Else
+                ' With no tran row for the chosen number, the old detail lines and explanation are
+                ' cleared. Otherwise the grid would keep showing the previous voucher.
+                myDataSetTranDet.Tables(0).Clear()
+                myDataSetExp.Tables(0).Clear()
+            End If
+            RefreshTotals()
+            UpdateReadOnlyStatus()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready"
+            Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonAccount_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonAccount.Click
+        UpdateAccountReference()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonAddTranDet_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonAddTranDet.Click
+        AddTrandetItem()
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    Private Sub ToolStripButtonGL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonGL.Click
+        UpdateGL()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonLoan_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonLoan.Click
+        UpdateLoanPreviousBalance()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonTranDelete_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonTranDelete.Click
+        Try
+            ' Only an admin or a user with AddRight may delete, and a posted document is never
+            ' deleted here.
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' There is no document to delete when the header table is empty.
+            If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+
+                ' The audit values are read before the row is removed, while the form still shows
+                ' the document being deleted.
+                audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                audit_reference = "#" & TextBoxDocNum.Text
+                audit_activity = "DELETE"
+                audit_str = audit_reference & " / " & audit_doc_date
+
+                MDIParent1.StatusInitial.Text = "Deleting record. Please wait..."
+                ' DoEvents lets the status text repaint before the blocking database update.
+                Application.DoEvents()
+
+                Dim DocNum As String
+                DocNum = TextBoxDocNumID.Text
+
+                myBindingSourceTran.RemoveCurrent()
+                myBindingSourceTran.EndEdit()
+                ' This sends the header delete to the database.
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+
+                If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                    myBindingSourceDocNumUsed.RemoveCurrent()
+                End If
+
+                If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                    RefreshData()
+                End If
+
+                Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+                MsgBox("Delete successful.", vbInformation, "Delete")
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), vbExclamation, Me.Text)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready"
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub ToolStripButtonTrandetDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonTrandetDelete.Click
+        Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+            ' DefaultButton2 makes No the default answer, so Enter does not delete.
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                Dim idcheck As String = ""
+                If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
+                    idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")
+                End If
+                ' The removal is written to the database at once by the adapter, without waiting
+                ' for Save.
+                myBindingSourceTranDet.RemoveCurrent()
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                RefreshTotals()
+                MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        AddNewDocument()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnAddExp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddExp.Click
+        Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+            ' For an Integer, Nothing compares as 0, so this exits while no transaction is loaded.
+            If IDTran = Nothing Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            
+            ' A transaction has at most one explanation row. The first press adds a placeholder
+            ' row and unlocks the text box. Later presses only focus it.
+            If myDataSetExp.Tables(0).Rows.Count = 0 Then
+                Dim explanation As DataRow = myDataSetExp.Tables(0).NewRow()
+                explanation("idtran") = IDTran
+                explanation("explanation") = "<Explanation>"
+                myDataSetExp.Tables(0).Rows.Add(explanation)
+                TextBoxExplanation.ReadOnly = False
+                TextBoxExplanation.Focus()
+            Else
+                TextBoxExplanation.Focus()
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranClosingEntry)
+    ''' <summary>
+    ''' Me.Close raises FormClosing, so the close button goes through the same unsaved-changes check
+    ''' as closing the window.
+    ''' </summary>
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnRefreshData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshData.Click
+        RefreshData()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        SaveDocument()
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTranDet.CellEndEdit
+        Try
+            Dim dvr As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            Dim column As String = dgvTranDet.Columns(e.ColumnIndex).Name
+
+            ' Debit and credit are exclusive on a line. Entering debit 500 on a line with credit
+            ' 200 sets credit to 0.
+            Select Case column
+                Case "debit"
+                    If Not dvr("debit") = 0 Then
+                        dvr("credit") = 0
+                    End If
+                Case "credit"
+                    If Not dvr("credit") = 0 Then
+                        dvr("debit") = 0
+                    End If
+            End Select
+
+            ' A line linked to a check keeps the link only while it carries a credit above 0. A
+            ' debit or zero credit releases the check and clears idcheck and check_in.
+            If Not IsDBNull(dvr("idcheck")) Then
+                Dim idcheck As String = Nothing
+                idcheck = dvr("idcheck")
+                If idcheck IsNot Nothing Then
+                    Dim credit As Double = dvr("credit")
+                    If credit > 0 Then ' CR Collection
+                        UpdateChecksSearch(idcheck)
+                    Else
+                        UpdateChecksSearch(idcheck)
+                        dvr("idcheck") = DBNull.Value
+                        dvr("check_in") = DBNull.Value
+                    End If
+                End If
+            Else
+                RefreshTotals()
+            End If
+            dvr = Nothing
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvTranDet.CellValidating
+        Try
+            Dim cell As DataGridViewCell = dgvTranDet(e.ColumnIndex, e.RowIndex)
+
+            ' Checks run only for a cell being edited, so programmatic value changes pass
+            ' untouched.
+            If cell.IsInEditMode Then
+                Dim idtrandet As Integer = 0
+                If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) Then
+                    idtrandet = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")
+                End If
+                Dim strvalue As String = Trim(cell.EditedFormattedValue)
+                Dim column As String = dgvTranDet.Columns(e.ColumnIndex).Name
+                Select Case column
+                    Case "debit"
+                        If strvalue = "" Then
+                            MsgBox("Empty debit not allowed.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                        ' A line without a saved idtrandet (DBNull or 0) cannot take an amount.
+                        ' The account or loan must be picked first. Both messages can show for one
+                        ' cell.
+                        If idtrandet <= 0 Then
+                            MsgBox("Please enter account/loan first.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                    Case "credit"
+                        If strvalue = "" Then
+                            MsgBox("Empty credit not allowed.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                        If idtrandet <= 0 Then
+                            MsgBox("Please enter account/loan first.", MsgBoxStyle.Information, Text)
+                            e.Cancel = True
+                        End If
+                End Select
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvTranDet.DoubleClick
+        ' With no detail lines there is no current row to read.
+        If Not myDataSetTranDet.Tables(0).Rows.Count > 0 Then Exit Sub
+        Dim dgvr As DataGridViewRow = dgvTranDet.CurrentRow
+        If dgvr.Cells("doc_num_ar").Selected = True Then
+            UpdateAccountReference()
+        ElseIf dgvr.Cells("doc_num_loan").Selected = True Then
+            UpdateLoanPreviousBalance()
+        ElseIf dgvr.Cells("gl4_code").Selected = True Then
+            UpdateGL()
+        ElseIf dgvr.Cells("gl4_name").Selected = True Then
+            UpdateGL()
+        ElseIf dgvr.Cells("client_code").Selected = True Then
+            UpdateClient()
+        ElseIf dgvr.Cells("account_name").Selected = True Then
+            UpdateClient()
+        End If
+        dgvr = Nothing
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvTranDet.EditingControlShowing
+        Dim tb As TextBox = TryCast(e.Control, TextBox)
+        If tb IsNot Nothing Then
+            With dgvTranDet
+                ' Routes keystrokes of the debit and credit editors through
+                ' TextBox_DecimalNumberOnly_KeyPress.
+                If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
+                    AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
+                End If
+            End With
+        End If
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub dgvTranDet_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvTranDet.KeyDown
+        Try
+            Select Case e.KeyCode
+                Case Keys.Enter
+                    Dim dgvr As DataGridViewRow = dgvTranDet.CurrentRow
+                    If dgvr.Cells("doc_num_ar").Selected = True Then
+                        UpdateAccountReference()
+                    ElseIf dgvr.Cells("doc_num_loan").Selected = True Then
+                        UpdateLoanPreviousBalance()
+                    ElseIf dgvr.Cells("client_code").Selected = True Then
+                        UpdateClient()
+                    ElseIf dgvr.Cells("account_name").Selected = True Then
+                        UpdateClient()
+                    ElseIf dgvr.Cells("gl4_code").Selected = True Then
+                        UpdateGL()
+                    ElseIf dgvr.Cells("gl4_name").Selected = True Then
+                        UpdateGL()
+                    ElseIf dgvr.Cells("check_in").Selected = True Then
+                        UpdateChecks()
+                    End If
+                    dgvr = Nothing
+                    e.SuppressKeyPress = True
+                Case Keys.Add
+                    AddTrandetItem()
+                    e.SuppressKeyPress = True
+                Case Keys.Down
+                    ' Position is compared with a table row index, which matches only while the
+                    ' detail binding source is unsorted.
+                    Dim lastrow As Integer = myDataSetTranDet.Tables(0).Rows.Count - 1
+                    ' Down on the last line appends a new line instead of stopping.
+                    If lastrow = myBindingSourceTranDet.Position Then
+                        AddTrandetItem()
+                    End If
+                Case Keys.Up
+                    Dim lastrow As Integer = myDataSetTranDet.Tables(0).Rows.Count - 1
+                    If lastrow = myBindingSourceTranDet.Position Then
+                        ' Up on the last line drops it only if it was never saved (idtrandet is
+                        ' DBNull). SuppressKeyPress keeps the cursor from also moving up.
+                        If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) Then
+                            myBindingSourceTranDet.RemoveCurrent()
+                            e.SuppressKeyPress = True
+                            dgvTranDet.Refresh()
+                        End If
+                    End If
+                Case Keys.F10
+                    UpdateLoanPreviousBalance()
+            End Select
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Information)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' When focus leaves the grid, the first line that still has no idtrandet is dropped. Such a
+    ''' line was added by AddTrandetItem but never linked to an account register item. Find returns
+    ''' only the first match, so at most one line goes per leave.
+    ''' </summary>
+    Private Sub dgvTranDet_Leave(sender As Object, e As System.EventArgs) Handles dgvTranDet.Leave
+
+        'trandet
+        Dim rowIndex As Integer = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
+        If rowIndex >= 0 Then
+            myBindingSourceTranDet.Position = rowIndex
+            myBindingSourceTranDet.RemoveCurrent()
+        End If
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Totals are reset to 0.00 first, so an empty voucher shows zeros. A positive difference means
+    ''' debits exceed credits; for example, 1,500.00 debit less 1,200.50 credit shows 299.50.
+    ''' </summary>
+    Private Sub RefreshTotals()
+        TextBoxDifference.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalDebit.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalCredit.Text = FormatNumber(0, 2, True, True)
+        If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+            Dim TotalDebit As Double
+            Dim TotalCredit As Double
+            TotalDebit = myDataSetTranDet.Tables(0).Compute("sum(debit)", "")
+            TotalCredit = myDataSetTranDet.Tables(0).Compute("sum(credit)", "")
+            TextBoxTotalDebit.Text = FormatNumber(TotalDebit, 2, True, True)
+            TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2, True, True)
+            TextBoxDifference.Text = FormatNumber(TotalDebit - TotalCredit, 2, True, True)
+        End If
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    ''' <summary>
+    ''' Copies every net proceed line of the chosen new loan into this transaction. Each line keeps
+    ''' its links to the earlier loan and account record when those exist.
+    ''' </summary>
+    Private Sub UpdateLoanNewRelease()
+        ' These are created before the Try so the Finally can dispose them.
+        Dim dt As New DataTable
+        Dim myAdapter As New MySqlDataAdapter
+        Dim myCommand As New MySqlCommand
+        Try
+            'check rights
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'delete empty row
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) = True Then
+                    myBindingSourceTranDet.RemoveCurrent()
+                    dgvTranDet.Refresh()
+                End If
+            End If
+
+            If fSelectLoanNewRelease.ShowDialog = DialogResult.OK Then
+                Me.Cursor = Cursors.WaitCursor
+                ' Lets the wait cursor paint before the query blocks the UI thread.
+                Application.DoEvents()
+
+                Dim strIdloan As String = ""
+                Dim strClientCode, Client_name As String
+                Dim strIdclient As String
+                Dim doc_num_loan, doc_num_ar As String
+                Dim idaccount_register, idloan_previous As String
+                Dim strIdgl4, gl4_code, gl4_name As String
+                Dim dblDebit, dblCredit As Double
+
+                strIdloan = fSelectLoanNewRelease.Idloan_return
+                myCommand.Connection = myConn
+                'ALL BALANCE
+                myCommand.CommandText = "SELECT tn.idgl4,g.gl4_code, g.gl4_name, tn.idclient, c.client_code, c.account_name, tn.debit, tn.credit, dl.doc_num as doc_num_loan, da.doc_num as doc_num_ar, tn.idloan_previous, tn.idaccount_register FROM trandet_netproceed tn LEFT JOIN gl4 g ON tn.idgl4=g.idgl4 LEFT JOIN client c ON tn.idclient=c.idclient LEFT JOIN loan l ON tn.idloan_previous=l.idloan LEFT JOIN account_register a ON tn.idaccount_register=a.idaccount_register LEFT JOIN doc_num dl ON l.iddoc_num=dl.iddoc_num LEFT JOIN doc_num da ON a.iddoc_num=da.iddoc_num WHERE tn.idloan=@idloan"
+                ' The loan id is passed as a parameter, not concatenated into the SQL.
+                myCommand.Parameters.AddWithValue("@idloan", strIdloan)
+                myAdapter.SelectCommand = myCommand
+                myAdapter.Fill(dt)
+                With dt
+                    If .Rows.Count > 0 Then
+                        For intCounter = 0 To .Rows.Count - 1
+                            ' These fields are assigned straight to String and Double, so a NULL
+                            ' from the LEFT JOINs throws here. That ends the copy and leaves lines
+                            ' saved in earlier passes in place.
+                            strIdgl4 = .Rows(intCounter)("idgl4")
+                            gl4_code = .Rows(intCounter)("gl4_code")
+                            gl4_name = .Rows(intCounter)("gl4_name")
+                            strIdclient = .Rows(intCounter)("idclient")
+                            strClientCode = .Rows(intCounter)("client_code")
+                            Client_name = .Rows(intCounter)("account_name")
+                            dblDebit = .Rows(intCounter)("debit")
+                            dblCredit = .Rows(intCounter)("credit")
+
+                            ' Appending "" turns DBNull into an empty string, so an absent
+                            ' previous loan or account record reads as "" below.
+                            idloan_previous = .Rows(intCounter)("idloan_previous") & ""
+                            doc_num_loan = .Rows(intCounter)("doc_num_loan") & ""
+                            idaccount_register = .Rows(intCounter)("idaccount_register") & ""
+                            doc_num_ar = .Rows(intCounter)("doc_num_ar") & ""
+
+                            Dim drTranDetNew As DataRow = myDataSetTranDet.Tables(0).NewRow
+                            drTranDetNew("idtran") = IDTran
+                            ' The loan and AR references are set only when present, leaving the
+                            ' other columns NULL.
+                            If idloan_previous <> "" Then
+                                drTranDetNew("idloan") = idloan_previous
+                                drTranDetNew("doc_num_loan") = doc_num_loan
+                            End If
+                            If idaccount_register <> "" Then
+                                drTranDetNew("idaccount_register") = idaccount_register
+                                drTranDetNew("doc_num_ar") = doc_num_ar
+                            End If
+
+                            drTranDetNew("idgl4") = strIdgl4
+                            drTranDetNew("gl4_code") = gl4_code
+                            drTranDetNew("gl4_name") = gl4_name
+
+                            drTranDetNew("idclient") = strIdclient
+                            drTranDetNew("client_code") = strClientCode
+                            drTranDetNew("account_name") = Client_name
+
+                            drTranDetNew("debit") = dblDebit
+                            drTranDetNew("credit") = dblCredit
+                            myDataSetTranDet.Tables(0).Rows.Add(drTranDetNew)
+                            myBindingSourceTranDet.EndEdit()
+                            ' Each line is saved before GetLastID is read, so the link calls below
+                            ' use the id obtained right after this row's insert.
+                            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                            'TRANDET_LOAN
+                            Dim strIdtrandet As String = GetLastID()
+                            ' The string is compared with the number 0, so an id of zero skips
+                            ' creating the loan and account links for this line.
+                            If strIdtrandet <> 0 Then
+                                If idloan_previous <> "" Then
+                                    TrandetLoanAdd(strIdtrandet, idloan_previous)
+                                End If
+                                If idaccount_register <> "" Then
+                                    TrandetAccountAdd(strIdtrandet, idaccount_register)
+                                End If
+                            End If
+                        Next
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                        ' Reloads the details from the database so the grid shows the stored rows
+                        ' with their ids before the totals are recomputed.
+                        FillData_TranDet(IDTran)
+                        RefreshTotals()
+                    End If
+                End With
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            ' Exit Sub inside the Try also runs this block, so the cursor is reset and the objects
+            ' are disposed on every path.
+            dt.Dispose()
+            myAdapter.Dispose()
+            myCommand.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Tran()
+        Try
+            Dim iddoc_num As String = Nothing
+            If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                If myBindingSourceDocNumUsed.Position >= 0 Then
+                    ' Position indexes the binding source's view, used here as a row index into
+                    ' the table. That holds only while myBindingSourceDocNumUsed has no sort or
+                    ' filter. With no rows, iddoc_num stays Nothing.
+                    iddoc_num = myDataSetDocNumUsed.Tables(0).Rows(myBindingSourceDocNumUsed.Position)("iddoc_num")
+                End If
+            End If
+
+            ' Fill creates a new "tran" table, so the binding source is pointed at it again below.
+            ' Controls bound to myBindingSourceTran follow without rebinding.
+            myDataSetTran.Tables.Clear()
+
+            ' CInt on an empty DocType_ID throws, and the Catch shows the message. Shown sets
+            ' DocType_ID before the first fill.
+            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
+            myAdapterTran.Fill(myDataSetTran, "tran")
+
+            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Cursor = Cursors.Default
+
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub RefreshData()
+        Try
+            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
+            Cursor = Cursors.WaitCursor
+            Application.DoEvents()
+
+            FillData_Users()
+            FillData_Tran()
+            IDTran = 0
+            If myDataSetTran.Tables(0).Rows.Count > 0 Then
+                ' Reads idtran at the current position of the tran binding source. IDTran stays 0
+                ' when nothing is found, and the detail and explanation fills then run for id 0.
+                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
+            End If
+            FillData_TranDet(IDTran)
+            FillData_Explanation(IDTran)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready."
+            Cursor = Cursors.Default
+
+            dgvTranDet.Focus()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecks()
+
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If IDTran = 0 Then Exit Sub 'if no transaction then exit
+        If CheckBoxPosted.Checked = True Then Exit Sub
+
+        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+            MsgBox("No items found.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        ' The current line must carry a positive credit amount.
+        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
+            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        Dim idclient As String = Nothing
+        Dim account_name As String = Nothing
+        Dim amount As Double = 0
+        Dim check_in As String = Nothing
+        Dim idcheck As String = Nothing
+        Dim doc_num_loan As String = Nothing
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            ' The current line must have a client.
+            If IsDBNull(.Item("idclient")) = True Then
+                MsgBox("No client found.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+            If idclient = Nothing Then
+                idclient = .Item("idclient")
+            ElseIf Not idclient = .Item("idclient") Then
+                MsgBox("Client is not the same.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+
+            account_name = .Item("account_name")
+
+            .Item("check_in") = check_in
+        End With
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            .Item("idcheck") = idcheck
+        End With
+
+        RefreshTotals()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddNewDocument()
+
+        Dim iddoc_num As String = Nothing
+        Dim doc_num As String = Nothing
+
+        ' The row is created before the Try so the Catch can remove it. Otherwise a failed header
+        ' would stay pending and be inserted again by a later Update.
+        Dim r = myDataSetTran.Tables(0).NewRow
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            ' The starting number seeds the search for unused document numbers, so a new document
+            ' cannot be made without it.
+            If Trim(TextBoxStartingNumber.Text) = "" Then
+                MsgBox("Please enter Starting number.", MsgBoxStyle.Information, Me.Text)
+                ButtonStartingNumber.Focus()
+                Exit Sub
+            End If
+
+            'REFRESH DOC DATE
+            DateTimePickerDocDate.Value = gsSystemDate
+
+            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
+            fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
+
+            If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                iddoc_num = fSelectDocumentUnused.iddoc_num_return
+                doc_num = fSelectDocumentUnused.doc_num_return
+
+                r("idproject") = ProjectID
+                r("iddoc_num") = iddoc_num
+                r("idusers") = gsUserID
+                r("iddoc_type") = DocType_ID
+                r("doc_date") = DateTimePickerDocDate.Value
+                r("cancelled") = False
+                r("posted") = False
+                r("date_created") = GetServerDate()
+                r("update_tag") = False
+
+                r("summary") = False
+                r("reprint") = False
+
+                myDataSetTran.Tables(0).Rows.Add(r)
+                myBindingSourceTran.EndEdit()
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+
+                Dim newIdTran As String = GetLastID()
+
+                'ADD USED
+                Dim ur = myDataSetDocNumUsed.Tables(0).NewRow
+
+                ur("iddoc_num") = iddoc_num
+                ur("doc_num") = doc_num
+                ur("idproject") = ProjectID
+                ur("iddoc_type") = DocType_ID
+                ur("used") = True
+                myDataSetDocNumUsed.Tables(0).Rows.Add(ur)
+
+                ' MoveLast selects the number just added, which is the new document.
+                myBindingSourceDocNumUsed.MoveLast()
+
+                dgvTranDet.Focus()
+
+                ' A first detail line is opened at once, because saving exits when there are no
+                ' detail lines.
+                AddTrandetItem()
+
+            End If
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+            myDataSetTran.Tables(0).Rows.Remove(r)
+        Finally
+            Cursor = Cursors.Default
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateAccountReference()
+        Dim myReturnStr As String
+        Dim ex As Exception
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub 'if no transaction then exit
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            ' A line is linked only once. Any line that already carries a check, register, loan or
+            ' GL account is left alone.
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub
+
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
+
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
+
+            If Me.fSelectAccountRegister.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    .Cells("idtran1").Value = IDTran
+
+                    .Cells("doc_num_ar").Value = fSelectAccountRegister.doc_num_return
+                    .Cells("idgl4").Value = fSelectAccountRegister.Idgl4_return
+                    .Cells("idclient").Value = fSelectAccountRegister.idclient_return
+
+                    .Cells("client_code").Value = fSelectAccountRegister.client_code_return
+                    .Cells("account_name").Value = fSelectAccountRegister.client_name_return
+
+                    .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
+                    .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
+
+                    .Cells("idcheck").Value = Nothing
+                    .Cells("doc_num_loan").Value = Nothing
+
+                    ' The first save inserts the line so the database assigns its id. GetLastID
+                    ' reads that id back, and only then can the account register link be written.
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myReturnStr = GetLastID()
+                    ' A zero id means no insert id came back, so no link row is written.
+                    If Not myReturnStr = 0 Then
+                        'TRANDETACC ADD
+                        Call TrandetAccountAdd(myReturnStr, CStr(fSelectAccountRegister.idaccount_register_return))
+                    End If
+                    ' Storing the new id also keeps the line from being dropped when focus leaves
+                    ' the grid.
+                    .Cells("idtrandet").Value = myReturnStr
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                End With
+                ' The cursor moves to the credit cell so the amount can be typed right after
+                ' linking.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub CheckforChanges()
+        Try
+            ' Users without rights and posted vouchers get no save prompt, so their pending edits
+            ' are dropped on navigation.
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            ' EndEdit pushes values still pending in bound controls into the DataSets. Without it
+            ' HasChanges would miss an edit the user has not left yet.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+            myBindingSourceExp.EndEdit()
+
+            If myDataSetExp.HasChanges Or myDataSetTran.HasChanges Or myDataSetTranDet.HasChanges Then
+                If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Me.Text) = MsgBoxResult.Yes Then
+                    SaveDocument()
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub SaveDocument()
+        Try
+
+            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'CHECK RIGHTS
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            'EXIT IF NO DATA IN DATAGRIDVIEW
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
+            ' can miss them.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+
+            myBindingSourceExp.EndEdit()
+
+            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
+                ' The header is updated before its lines, and the lines before the Exp table.
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterExp.Update(myDataSetExp.Tables(0))
+                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    ''' <summary>
+    ''' A client can be set only on lines not tied to an AR or loan document, because those lines
+    ''' take their client from the linked record.
+    ''' </summary>
+    Private Sub UpdateClient()
+        Try
+            'check rights
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) Then
+                Exit Sub
+            End If
+
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) Then
+                Exit Sub
+            End If
+
+            If fSelectClient.ShowDialog = DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+
+                    'delete link between trandet and loan
+                    If Not IsDBNull(.Cells("doc_num_loan").Value) Then
+                        TrandetLoanDelete(.Cells("idtrandet").Value)
+                        .Cells("doc_num_loan") = Nothing
+                    End If
+
+                    'delete link between trandet and account_register
+                    If Not IsDBNull(.Cells("doc_num_ar").Value) Then
+                        TrandetAccountDelete(.Cells("idtrandet").Value)
+                        .Cells("doc_num_loan") = Nothing
+                    End If
+
+                    ' Written through the grid cells, not the DataRow, and not saved here. The
+                    ' change stays pending until the next save of the detail table.
+                    .Cells("idclient").Value = fSelectClient.Idclient_return
+                    .Cells("client_code").Value = fSelectClient.client_code_return
+                    .Cells("account_name").Value = fSelectClient.client_name_return
+                End With
+
+                'change current field/cell
+                dgvTranDet.CurrentCell = dgvTranDet.Item("gl4_code", dgvTranDet.CurrentRow.Index)
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' This routine also unposts when the document is already posted.
+    ''' </summary>
+    Private Sub PostTran()
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+
+            ' Only an admin may unpost, and only when Compare_SystemDate_DocDate allows changes
+            ' for the document date.
+            If CheckBoxPosted.Checked = True Then
+                If gbAdminStatus = False Then Exit Sub
+                If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
+                    MsgBox("Modification Not Allowed", vbExclamation, "Post Transaction")
+                    Exit Sub
+                End If
+
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    CheckBoxPosted.Checked = False
+                    myBindingSourceTran.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "UN-POSTED"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+                End If
+            Else
+                ' An IDTran of zero means no document is loaded.
+                If IDTran = 0 Then
+                    MsgBox("Nothing to post.", vbInformation, Me.Text)
+                    Exit Sub
+                End If
+
+                If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                    MsgBox("Nothing to post.", vbInformation, Me.Text)
+                    Exit Sub
+                End If
+
+                'save 
+                If myDataSetTranDet.HasChanges = True Then
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End If
+
+                'delete rows debit=0 and credit=0
+                Dim drarr() As DataRow
+                Dim counter As Integer = 0
+                Dim ctr_postran As Integer
+                Dim idtrandet As String
+                Dim Position As Integer
+                ' Lines with both debit and credit at zero are removed through the binding source
+                ' and deleted from the database before posting.
+                drarr = myDataSetTranDet.Tables(0).Select("debit=0 and credit=0")
+                If drarr.Count > 0 Then
+                    For ctr_postran = 0 To drarr.Count - 1
+                        idtrandet = drarr(ctr_postran)("idtrandet")
+                        Position = myBindingSourceTranDet.Find("idtrandet", idtrandet)
+                        If Position >= 0 Then
+                            myBindingSourceTranDet.RemoveAt(Position)
+                        End If
+                    Next
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End If
+
+                ' If every line was zero, nothing is left after the purge.
+                If myDataSetTranDet.Tables(0).Rows.Count = 0 Then
+                    MsgBox("Nothing to Post", vbExclamation, Me.Text)
+                    Exit Sub
+                End If
+
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+
+
+                    MDIParent1.StatusInitial.Text = "Posting transaction..."
+                    Me.Cursor = Cursors.WaitCursor
+                    Application.DoEvents()
+
+                    'check debit=credit
+                    Dim TotalDebit As Double = 0
+                    Dim TotalCredit As Double = 0
+                    ' Both sums are rounded to cents before comparing, so floating error does not
+                    ' block a balanced voucher. For example, 100.10 + 200.20 sums to
+                    ' 300.29999999999995 as a Double, but rounds to 300.3 and equals a credit of
+                    ' 300.30.
+                    TotalDebit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(debit)", ""), 2)
+                    TotalCredit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(credit)", ""), 2)
+
+                    ' These exits come after the confirmation prompt. The status text and cursor
+                    ' are reset in Finally.
+                    If TotalDebit = 0 And TotalCredit = 0 Then
+                        MsgBox("Nothing to post.", vbInformation, Me.Text)
+                        Exit Sub
+
+                    ElseIf Not TotalDebit = TotalCredit Then
+                        MsgBox("Unbalance. Posting failed.", vbExclamation, Me.Text)
+                        Exit Sub
+
+                    End If
+
+                    'idloan = check if released
+                    Dim idloan As String = ""
+                    ' A cancelled document is posted with every amount forced to zero, and its
+                    ' loan release is cleared. Otherwise the loan is marked released. Only the
+                    ' first grid row's idloan is consulted.
+                    If CheckBoxCancelled.Checked = True Then
+                        With dgvTranDet
+
+                            'update to zero amount
+                            If .RowCount > 0 Then
+                                For i = 0 To .RowCount - 1
+                                    .Rows(i).Cells("debit").Value = 0
+                                    .Rows(i).Cells("credit").Value = 0
+                                Next
+                            End If
+                        End With
+
+                        'update released
+                        idloan = (dgvTranDet.Rows(0).Cells("idloan").Value) & ""
+                        If Not idloan = "" Then
+                            LoanReleased_UnSet(idloan)
+                        End If
+                    Else
+                        idloan = (dgvTranDet.Rows(0).Cells("idloan").Value) & ""
+                        If Not idloan = "" Then
+                            LoanReleased_Set(idloan)
+                        End If
+                    End If
+
+                    'update posted
+                    CheckBoxPosted.Checked = True
+
+                    'save
+                    myBindingSourceTran.EndEdit()
+                    myBindingSourceTranDet.EndEdit()
+                    myBindingSourceExp.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterExp.Update(myDataSetExp.Tables(0))
+                    RefreshTotals()
+
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "POSTED"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+                    MsgBox("Transaction was posted.", vbInformation, Me.Text)
+
+                End If
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready"
+            Me.Cursor = Cursors.Default
+            dgvTranDet.Focus()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Explanation(ByVal id As Integer)
+        Try
+            myDataSetExp.Tables.Clear()
+
+            myAdapterExp.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterExp.Fill(myDataSetExp, "explanation")
+
+            myBindingSourceExp.DataSource = myDataSetExp.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' A posted document locks amounts, check_in, the explanation and the date button. When
+    ''' unposted, amounts are editable only for an admin or a user with AddRight. The explanation is
+    ''' editable only when it already has text.
+    ''' </summary>
+    Private Sub UpdateReadOnlyStatus()
+        Try
+
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Green
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+                dgvTranDet.Columns("check_in").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                ButtonSetDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.Black
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+                Else
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                    dgvTranDet.Columns("credit").ReadOnly = False
+                End If
+
+                If Not TextBoxExplanation.Text = "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True
+                End If
+
+                ButtonSetDate.Enabled = True
+            End If
+
+            If CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Red
+            Else
+                CheckBoxCancelled.ForeColor = Color.Black
+            End If
+
+            If CheckBoxSummary.Checked = True Then
+                CheckBoxSummary.ForeColor = Color.Green
+            Else
+                CheckBoxSummary.ForeColor = Color.Black
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Each fill makes a new table, so the grid and navigator are rebound every time.
+    ''' </summary>
+    Private Sub FillData_TranDet(ByVal id As Integer)
+        Try
+            myDataSetTranDet.Tables.Clear()
+
+            myAdapterTranDet.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterTranDet.Fill(myDataSetTranDet, "trandet")
+
+            myBindingSourceTranDet.DataSource = myDataSetTranDet.Tables(0)
+            dgvTranDet.DataSource = myBindingSourceTranDet
+            BindingNavigator_TranDet.BindingSource = myBindingSourceTranDet
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
+
+        ' Comparing a String to Nothing with = is also true for an empty string, so both skip the
+        ' refresh.
+        If idcheck_in = Nothing Then Exit Sub
+
+        RefreshTotals()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddTrandetItem()
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' A new line is refused while the last line still has no GL account, so at most one
+            ' unlinked line is pending at a time.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
+                    Exit Sub
+                End If
+            End If
+
+            'add item
+            Dim myRow As DataRow
+            myRow = myDataSetTranDet.Tables(0).NewRow
+            myRow("idtran") = IDTran
+            ' New lines start at zero on both sides. Any line still zero at posting time is
+            ' deleted.
+            myRow("debit") = "0"
+            myRow("credit") = "0"
+            myDataSetTranDet.Tables(0).Rows.Add(myRow)
+            myBindingSourceTranDet.MoveLast()
+
+            ' The cursor moves to the first column of the new line for entry.
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Before any change, the date check runs ahead of the admin check. A document can be cancelled
+    ''' only once it is loaded.
+    ''' </summary>
+    Private Sub CancelTran()
+        If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
+            MsgBox("Modification Not Allowed", vbExclamation, "Cancel Transaction")
+            Exit Sub
+        End If
+
+        If gbAdminStatus = False Then Exit Sub
+
+        If IDTran = 0 Then Exit Sub
+
+        Try
+            If CheckBoxCancelled.Checked = True Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    ' Un-cancelling clears only the cancelled flag; the document stays posted.
+                    CheckBoxCancelled.Checked = False
+                    myBindingSourceTran.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "UN-CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+                End If
+            Else
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    Me.Cursor = Cursors.WaitCursor
+                    Application.DoEvents()
+
+                    CheckBoxCancelled.Checked = True
+                    ' Cancelling also marks the document posted, which makes it read-only.
+                    CheckBoxPosted.Checked = True
+                    'save
+                    myBindingSourceTran.EndEdit()
+                    myBindingSourceTranDet.EndEdit()
+                    myBindingSourceExp.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterExp.Update(myDataSetExp.Tables(0))
+
+                    RefreshTotals()
+
+                    'posted
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+
+                    MsgBox("Document was CANCELLED.", vbInformation, Me.Text)
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+End Class

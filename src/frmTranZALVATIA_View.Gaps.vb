@@ -1,0 +1,390 @@
+Imports MySql.Data.MySqlClient
+Imports System.ComponentModel
+
+Partial Public Class frmTranZALVATIA_View
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub ToolStripButtonGL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonGL.Click
+        UpdateGL()
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub ToolStripButtonClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonClient.Click
+        UpdateClient()
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub ToolStripButtonLoanReleased_Click(sender As Object, e As EventArgs) Handles ToolStripButtonLoanReleased.Click
+        UpdateLoanNewRelease()
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub ToolStripButtonF1Help_Click(sender As Object, e As EventArgs) Handles ToolStripButtonF1Help.Click
+        F1Help()
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub ToolStripButtonHotKeys_Click(sender As Object, e As EventArgs) Handles ToolStripButtonHotKeys.Click
+        HotKeys()
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub TextBoxExplanation_GotFocus(sender As Object, e As EventArgs) Handles TextBoxExplanation.GotFocus
+        ExplanationColor_GotFocus(TextBoxExplanation)
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub TextBoxExplanation_LostFocus(sender As Object, e As EventArgs) Handles TextBoxExplanation.LostFocus
+        ExplanationColor_LostFocus(TextBoxExplanation)
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub DateTimePickerDocDate_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles DateTimePickerDocDate.Validating
+        DateTimePickerDocDate.Value = DateValidation(DateTimePickerDocDate.Value)
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub ButtonPrintDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintDoc.Click
+        If Not (gbAdminStatus Or AddRight) Then Exit Sub
+        If dgvTranDet.Rows.Count <= 0 Then Exit Sub
+
+        fPrintingCustomJV.doc_num_pass = TextBoxDocNum.Text
+        fPrintingCustomJV.doc_date_pass = DateTimePickerDocDate.Text
+
+        Dim explanation As String = TextBoxExplanation.Text
+        fPrintingCustomJV.explanation_pass = explanation
+
+        Dim client_code As String
+        ' Client and account shown on the printout come from the first grid line only. Appending
+        ' "" turns a DBNull cell into an empty string.
+        client_code = dgvTranDet.Rows(0).Cells.Item("client_code").Value & ""
+
+        Dim account_name As String
+        account_name = dgvTranDet.Rows(0).Cells.Item("account_name").Value & ""
+
+        fPrintingCustomJV.client_code_pass = client_code
+        fPrintingCustomJV.account_name_pass = account_name
+
+        Dim amount_in_words As String
+        ' The total credit text must parse as a number or this throws. Under a culture with comma
+        ' grouping, "1,250.50" becomes "1250.5" before being spelled out.
+        amount_in_words = SpellNumber(CStr(CDbl(TextBoxTotalCredit.Text)))
+        fPrintingCustomJV.amount_in_words_pass = amount_in_words
+
+        fPrintingCustomJV.idtran_pass = IDTran
+        fPrintingCustomJV.entered_by_pass = Trim(TextBoxUser.Text)
+        ' The grid itself is handed over, so the printout reads the lines as they currently appear
+        ' on screen.
+        fPrintingCustomJV.dgvTrandet_pass = dgvTranDet
+
+        fPrintingCustomJV.ShowDialog()
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    ''' <summary>
+    ''' These focus handlers only change colours and leave the data untouched.
+    ''' </summary>
+    Private Sub dgvTranDet_LostFocus(sender As Object, e As EventArgs) Handles dgvTranDet.LostFocus
+        ColumnHeaderColor_LostFocus(dgvTranDet)
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub UpdateLoanNewRelease()
+        Dim dtLoan As New DataTable
+        Dim adtLoan As New MySqlDataAdapter
+        Dim cmd As New MySqlCommand
+        Try
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                ' If the last line was never saved (no idtrandet), it is dropped first, so the
+                ' imported lines are not mixed with an unsaved blank row.
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idtrandet")) Then
+                    myBindingSourceTranDet.RemoveCurrent()
+                    dgvTranDet.Refresh()
+                End If
+            End If
+
+            If fSelectLoanNewRelease.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Me.Cursor = Cursors.WaitCursor
+                ' DoEvents lets the wait cursor appear before the query blocks the form.
+                Application.DoEvents()
+
+                Dim idloan As String = ""
+                idloan = fSelectLoanNewRelease.Idloan_return
+
+                cmd.Connection = myConn
+                cmd.CommandText = "SELECT tn.idgl4,g.gl4_code, g.gl4_name, tn.idclient, " &
+                                  "c.client_code, c.account_name, tn.debit, tn.credit, " &
+                                  "dl.doc_num as doc_num_loan, da.doc_num as doc_num_ar, tn.idloan_previous, " &
+                               "tn.idaccount_register " &
+                               "FROM trandet_netproceed tn " &
+                               "LEFT JOIN gl4 g ON tn.idgl4=g.idgl4 " &
+                               "LEFT JOIN client c ON tn.idclient=c.idclient " &
+                               "LEFT JOIN loan l ON tn.idloan_previous=l.idloan " &
+                               "LEFT JOIN account_register a ON tn.idaccount_register=a.idaccount_register " &
+                               "LEFT JOIN doc_num dl ON l.iddoc_num=dl.iddoc_num " &
+                               "LEFT JOIN doc_num da ON a.iddoc_num=da.iddoc_num " &
+                               "WHERE tn.idloan=@idloan"
+                ' The loan id is passed as a parameter rather than joined into the SQL text.
+                cmd.Parameters.AddWithValue("@idloan", idloan)
+
+                adtLoan.SelectCommand = cmd
+                adtLoan.Fill(dtLoan)
+
+                With dtLoan
+                    If .Rows.Count > 0 Then
+                        Dim i As Integer
+                        Dim idgl4, idclient, idloan_previous, idaccount_register As String
+                        Dim gl4_code, gl4_name, client_code, account_name, doc_num_loan, doc_num_ar As String
+                        Dim debit, credit As Double
+
+                        For i = 0 To .Rows.Count - 1
+
+                            ' These fields are read without the & "" guard, so a null GL, client,
+                            ' debit or credit in a net-proceeds row raises an error and stops the
+                            ' import at that row. Rows saved before it stay saved.
+                            idgl4 = .Rows(i).Item("idgl4")
+                            gl4_code = .Rows(i).Item("gl4_code")
+                            gl4_name = .Rows(i).Item("gl4_name")
+
+                            idclient = .Rows(i).Item("idclient")
+                            client_code = .Rows(i).Item("client_code")
+                            account_name = .Rows(i).Item("account_name")
+
+                            debit = .Rows(i).Item("debit")
+                            credit = .Rows(i).Item("credit")
+
+                            ' Previous-loan and account-register links are optional; appending ""
+                            ' turns DBNull into "" so the checks below can test for an empty
+                            ' string.
+                            idloan_previous = .Rows(i).Item("idloan_previous") & ""
+                            doc_num_loan = .Rows(i).Item("doc_num_loan") & ""
+                            idaccount_register = .Rows(i).Item("idaccount_register") & ""
+                            doc_num_ar = .Rows(i).Item("doc_num_ar") & ""
+
+                            Dim newRow As DataRow = myDataSetTranDet.Tables(0).NewRow
+                            newRow.Item("idtran") = IDTran
+                            If idloan_previous <> "" Then
+                                newRow.Item("idloan") = idloan_previous
+                                newRow.Item("doc_num_loan") = doc_num_loan
+                            End If
+                            If idaccount_register <> "" Then
+                                newRow.Item("idaccount_register") = idaccount_register
+                                newRow.Item("doc_num_ar") = doc_num_ar
+                            End If
+                            newRow.Item("idgl4") = idgl4
+                            newRow.Item("gl4_code") = gl4_code
+                            newRow.Item("gl4_name") = gl4_name
+                            newRow.Item("idclient") = idclient
+                            newRow.Item("client_code") = client_code
+                            newRow.Item("account_name") = account_name
+                            newRow.Item("debit") = debit
+                            newRow.Item("credit") = credit
+
+                            ' Each line is saved as soon as it is added, so GetLastID returns this
+                            ' line's id and the link rows can point at it.
+                            myDataSetTranDet.Tables(0).Rows.Add(newRow)
+                            myBindingSourceTranDet.EndEdit()
+                            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                            Dim newidtrandet As String = GetLastID()
+                            ' Link rows are written only when an id came back for the saved line.
+                            If newidtrandet <> 0 Then
+                                If idloan_previous <> "" Then
+                                    TrandetLoanAdd(newidtrandet, idloan_previous)
+                                End If
+                                If idaccount_register <> "" Then
+                                    TrandetAccountAdd(newidtrandet, idaccount_register)
+                                End If
+                            End If
+                        Next
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                        ' Reloading from the database replaces the locally built rows with the
+                        ' stored ones, including their assigned ids, before the totals are
+                        ' recomputed.
+                        FillData_TranDet(IDTran)
+                        RefreshTotals()
+                    End If
+                End With
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            dtLoan.Dispose()
+            adtLoan.Dispose()
+            cmd.Dispose()
+            ' The Finally block also runs on the early Exit Sub paths, so the cursor is always
+            ' restored and the command and adapter are always disposed.
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub UpdateClient()
+        Try
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' A client can only be attached once the line has a GL account. The user is told why
+            ' rather than the call silently doing nothing.
+            If IsDBNull(dgvTranDet.CurrentRow.Cells.Item("idgl4").Value) Then
+                MsgBox("Please enter a GL Account", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
+
+            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    If Not IsDBNull(.Cells.Item("doc_num_loan").Value) Then
+                        TrandetLoanDelete(.Cells.Item("idtrandet").Value)
+                        .Cells.Item("doc_num_loan") = Nothing
+                    End If
+                    If Not IsDBNull(.Cells.Item("doc_num_ar").Value) Then
+                        TrandetAccountDelete(.Cells.Item("idtrandet").Value)
+                        .Cells.Item("doc_num_loan") = Nothing
+                    End If
+
+                    .Cells.Item("idclient").Value = fSelectClient.Idclient_return
+                    .Cells.Item("client_code").Value = fSelectClient.client_code_return
+                    .Cells.Item("account_name").Value = fSelectClient.client_name_return
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End With
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub F1Help()
+        Try
+            ' Help windows are found by title, so the text searched here must match the title set
+            ' below. An open one is brought forward instead of opening a second.
+            For Each mdichild As Form In MDIParent1.MdiChildren
+                If mdichild.Text = "How to Receive Collection" Then
+                    mdichild.BringToFront()
+                    Return
+                End If
+            Next
+
+            Dim fhelp As New frmHelp
+            ' The page is read from a folder under the application's startup path.
+            fhelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\HowtoReceiveCollection.html"
+            fhelp.Text = "How to Receive Collection"
+            fhelp.MdiParent = MDIParent1
+            fhelp.Show()
+            fhelp.Focus()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+        For Each mdichild As Form In MDIParent1.MdiChildren
+            If mdichild.Text = "Collection Hot Keys" Then
+                mdichild.BringToFront()
+                Return
+            End If
+        Next
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub HotKeys()
+        ' This uses the same title lookup as the F1 help, so this string must equal the title
+        ' given at creation.
+        For Each mdichild As Form In MDIParent1.MdiChildren
+            If mdichild.Text = "Collection Hot Keys" Then
+                mdichild.BringToFront()
+                Return
+            End If
+        Next
+
+        Dim fhelp As New frmHelp
+        fhelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
+        fhelp.Text = "Collection Hot Keys"
+        fhelp.MdiParent = MDIParent1
+        fhelp.Show()
+        fhelp.Focus()
+        ' Focus moves to the browser control after Show so the page takes keyboard input.
+        fhelp.WebBrowser1.Focus()
+
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    Public Function SpellNumber(ByVal MyNumber As String) As String
+        'For Advanced Users
+        ' 
+        ' You can Set a maximum of 99,999,999,999.99 in the MyNumber parameter
+        '
+        Dim Dollars, Cents, Temp As String
+        Dim DecimalPlace, Count As Integer
+        Dim Place(9) As String
+        Place(2) = " Thousand "
+        Place(3) = " Million "
+        Place(4) = " Billion "
+        Place(5) = " Trillion "
+        ' String representation of amount.
+        MyNumber = Trim(Str(MyNumber))
+        ' Position of decimal place 0 if none.
+        DecimalPlace = InStr(MyNumber, ".")
+
+        ' Take the cents and set MyNumber to Dollar Amount.
+        If DecimalPlace > 0 Then
+            ' Pads with "00" and keeps the first two digits, so ".5" becomes "50". Digits past the
+            ' second are dropped, not rounded.
+            Cents = Microsoft.VisualBasic.Left(Mid(MyNumber, DecimalPlace + 1) & "00", 2)
+            MyNumber = Trim(Microsoft.VisualBasic.Left(MyNumber, DecimalPlace - 1))
+        End If
+
+        Count = 1
+        ' Takes three digits at a time from the right, each group one power of a thousand higher.
+        ' For 1234.5 the cents are "50", then "234" gives "Two Hundred Thirty Four", then "1"
+        ' gives "One Thousand". The result is "One Thousand Two Hundred Thirty Four and 50/100
+        ' Pesos".
+        Do While MyNumber <> ""
+            Temp = GetHundreds(Microsoft.VisualBasic.Right(MyNumber, 3))
+            ' An all-zero group returns "" from GetHundreds, so its place word is skipped. 1000000
+            ' reads "One Million" with no "Thousand".
+            If Temp <> "" Then Dollars = Temp & Place(Count) & Dollars
+            If Len(MyNumber) > 3 Then
+                MyNumber = Microsoft.VisualBasic.Left(MyNumber, Len(MyNumber) - 3)
+            Else
+                MyNumber = ""
+            End If
+            Count = Count + 1
+        Loop
+
+        Select Case Dollars
+            Case ""
+                Dollars = "No"
+            Case "One"
+                Dollars = "One"
+            Case Else
+        End Select
+
+        ' With no decimal point Cents is never set, and Nothing compares equal to "" here. A whole
+        ' amount ends in " Pesos Only", and zero gives "No Pesos Only".
+        Select Case Cents
+            Case ""
+                Cents = " Pesos Only"
+            Case "One"
+                Cents = " and One Cent Pesos"
+            Case Else
+                Cents = " and " & Cents & "/100 Pesos"
+        End Select
+
+        SpellNumber = Dollars & Cents
+
+    End Function
+
+End Class

@@ -1,0 +1,132 @@
+Imports MySql.Data.MySqlClient
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the program's own forms as a user would: a background watcher answers the message
+''' boxes the code shows (Yes/OK, text kept in Messages) and the dialogs a test registers.
+''' </summary>
+Public Module TestSupport
+    Public ReadOnly Server As String = If(Environment.GetEnvironmentVariable("PRIRIBEX_DB_SERVER"), "127.0.0.1")
+    Public Const RootPassword As String = "<root-password>"
+    Public Messages As New List(Of String)
+    Public MessageAnswer As DialogResult = DialogResult.Yes
+    Private ReadOnly handlers As New Dictionary(Of Type, Action(Of Form))
+    Private watcher As Threading.Thread
+
+    ''' <summary>The next time a form of type T is shown, act on it (on its own thread).</summary>
+    Public Sub OnDialog(Of T As Form)(ByVal act As Action(Of T))
+        SyncLock handlers
+            handlers(GetType(T)) = Sub(f) act(CType(f, T))
+        End SyncLock
+        StartWatcher()
+    End Sub
+
+    Public Sub StartWatcher()
+        If watcher IsNot Nothing Then Return
+        watcher = New Threading.Thread(AddressOf Watch) With {.IsBackground = True}
+        watcher.Start()
+    End Sub
+
+    Private Sub Watch()
+        Do
+            Threading.Thread.Sleep(50)
+            Dim forms As Form()
+            Try
+                forms = Application.OpenForms.Cast(Of Form)().ToArray()
+            Catch
+                Continue Do
+            End Try
+            For Each f As Form In forms
+                If Not f.Visible OrElse "done".Equals(f.Tag) OrElse Not f.IsHandleCreated Then Continue For
+                Dim h As Action(Of Form) = Nothing
+                If f.GetType().Name = "MessageBoxForm" Then
+                    f.Tag = "done"
+                    Dim box As Form = f
+                    box.BeginInvoke(Sub()
+                                        SyncLock Messages
+                                            Messages.Add(String.Join(" ", box.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                        End SyncLock
+                                        box.DialogResult = MessageAnswer
+                                        box.Close()
+                                    End Sub)
+                Else
+                    SyncLock handlers
+                        If handlers.TryGetValue(f.GetType(), h) Then handlers.Remove(f.GetType())
+                    End SyncLock
+                    If h IsNot Nothing Then
+                        f.Tag = "done"
+                        Dim dialog As Form = f
+                        dialog.BeginInvoke(Sub() h(dialog))
+                    End If
+                End If
+            Next
+        Loop
+    End Sub
+
+    Public Function MessagesText() As String
+        SyncLock Messages
+            Return String.Join(vbLf, Messages)
+        End SyncLock
+    End Function
+
+    ''' <summary>Logs in through frmLogin's own OK button and returns the dialog's result.</summary>
+    Public Function LoginAs(ByVal user As String, ByVal password As String) As DialogResult
+        StartWatcher()
+        Using f As New frmLogin
+            f.txtServer.Text = Server
+            f.TextBoxPortNumber.Text = "3306"
+            f.UsernameTextBox.Text = user
+            f.PasswordTextBox.Text = password
+            f.OK.PerformClick()
+            Return f.DialogResult
+        End Using
+    End Function
+
+    Public Function RootQuery(ByVal sql As String) As DataTable
+        Dim dt As New DataTable
+        Using c As New MySqlConnection("server=" & Server & ";User Id=root;password=" & RootPassword)
+            c.Open()
+            Using a As New MySqlDataAdapter(sql, c)
+                a.Fill(dt)
+            End Using
+        End Using
+        Return dt
+    End Function
+
+    ''' <summary>A database made by the program's own root login, and admin logged in.</summary>
+    Public Sub EnsureAdmin()
+        If RootQuery("SHOW DATABASES LIKE 'pellebexdb'").Rows.Count = 0 Then
+            LoginAs("root", RootPassword)
+        End If
+        If myConn.State <> ConnectionState.Open OrElse gsUserLogin <> "admin" Then
+            myConn.Close()
+            Assert.Equal(DialogResult.OK, LoginAs("admin", "admin"))
+        End If
+    End Sub
+
+    ''' <summary>Runs SQL as the logged-in user and returns the first value.</summary>
+    Public Function Scalar(ByVal sql As String, ParamArray args() As Object) As Object
+        Using cmd As New MySqlCommand(sql, myConn)
+            For i As Integer = 0 To args.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, args(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Public Sub Exec(ByVal sql As String, ParamArray args() As Object)
+        Using cmd As New MySqlCommand(sql, myConn)
+            For i As Integer = 0 To args.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, args(i))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Calls a form's own (private) event handler by name, as its control would.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+        target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public) _
+            .Invoke(target, New Object() {target, If(e, EventArgs.Empty)})
+    End Sub
+End Module
