@@ -8,6 +8,25 @@ Imports Microsoft.Reporting.WinForms
 Module ModReportData
 
     ''' <summary>
+    ''' Posted entries with their level 1 to 4 accounts (td, t, g, g3, g2, g1, dt, d).
+    ''' </summary>
+    Public Const ReportGLJoin As String = " FROM trandet td LEFT JOIN tran t ON td.idtran=t.idtran" &
+        " LEFT JOIN gl4 g ON td.idgl4=g.idgl4 LEFT JOIN gl3 g3 ON g.idgl3=g3.idgl3" &
+        " LEFT JOIN gl2 g2 ON g3.idgl2=g2.idgl2 LEFT JOIN gl1 g1 ON g2.idgl1=g1.idgl1" &
+        " LEFT JOIN doc_type dt ON t.iddoc_type=dt.iddoc_type LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num "
+    ''' <summary>
+    ''' Only posted, uncancelled transactions count; @idproject '0' means all projects.
+    ''' </summary>
+    Public Const ReportPosted As String = " t.posted='1' AND t.cancelled='0' AND (@idproject='0' OR t.idproject=@idproject) "
+
+    Public Const ReportSqlProjects As String = "SELECT idproject AS id, project_name AS name FROM project ORDER BY idproject"
+    Public Const ReportSqlCollectors As String = "SELECT idcollector AS id, collector_name AS name FROM collector ORDER BY collector_name"
+    Public Const ReportSqlUsers As String = "SELECT idusers AS id, user_name AS name FROM users ORDER BY user_name"
+    Public Const ReportSqlAccounts As String = "SELECT idgl4 AS id, CONCAT(gl4_code, ' - ', gl4_name) AS name FROM gl4 ORDER BY gl4_code"
+    Public Const ReportSqlLoanTypes As String = "SELECT DISTINCT g.idgl4 AS id, CONCAT(g.gl4_code, ' - ', g.gl4_name) AS name FROM loan l JOIN gl4 g ON l.idgl4=g.idgl4 ORDER BY 2"
+    Public Const ReportSqlAccountTypes As String = "SELECT DISTINCT g.idgl4 AS id, CONCAT(g.gl4_code, ' - ', g.gl4_name) AS name FROM account_register a JOIN gl4 g ON a.idgl4=g.idgl4 ORDER BY 2"
+
+    ''' <summary>
     ''' Runs sql on myConn with the given name/value pairs ("@name", value, ...) and adds the rows
     ''' to table. Columns are matched by name, so the SELECT aliases are the typed table's columns.
     ''' </summary>

@@ -1920,4 +1920,298 @@ Module Module1
         Return bReturn
     End Function
 
+    ' ----------------------------------------------------------------------------------------
+    ' Shared look-ups that many forms call (documents, menus, printing, accounts, collectors).
+    ' ----------------------------------------------------------------------------------------
+
+    ''' <summary>
+    ''' The document date a new or edited document may carry. The system date (sys_variable
+    ''' system_date, set through Set Date) is the working date; a later date is kept only when
+    ''' future dates are allowed and an earlier one only when past-period dates are allowed,
+    ''' otherwise the system date is given back. Without a system date the date stays as it is.
+    ''' </summary>
+    Function DateValidation(ByVal doc_date As Date) As Date
+        Try
+            Get_SystemDate()
+            If gsSystemDate = Nothing Then Return doc_date
+            If doc_date.Date > gsSystemDate.Date AndAlso Not bAllowFutureDate Then Return gsSystemDate.Date
+            If doc_date.Date < gsSystemDate.Date AndAlso Not bAllowPastPeriodDate Then Return gsSystemDate.Date
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        End Try
+        Return doc_date
+    End Function
+
+    ''' <summary>
+    ''' True when the menu option (menu_options.menu_name) is switched on (accessibility 1).
+    ''' </summary>
+    Function Check_MenuOptions(ByVal menu_name As String) As Boolean
+        Dim ret As Boolean = False
+        Dim dt As New DataTable
+        Dim da As New MySqlDataAdapter
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT accessibility FROM menu_options WHERE menu_name=@menu_name"
+            cmd.Parameters.AddWithValue("@menu_name", menu_name & "")
+            da.SelectCommand = cmd
+            da.Fill(dt)
+            For Each row As DataRow In dt.Rows
+                If Module2.ToBool(row("accessibility")) Then ret = True
+            Next
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            dt.Dispose()
+            da.Dispose()
+            cmd.Dispose()
+        End Try
+        Return ret
+    End Function
+
+    ''' <summary>
+    ''' The printing layout of a document (printerset row with that description): font, lines
+    ''' of the passbook pages, margins and design. Fields stay Nothing when no row matches.
+    ''' </summary>
+    Function GetPrintingParameters(ByVal description As String) As PRINTING_PARAMETERS
+        Dim pp As New PRINTING_PARAMETERS
+        Dim dt As New DataTable
+        Dim da As New MySqlDataAdapter
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT font, font_size, page1, page2, centerfold, starting_line, top_margin, left_margin, " & _
+                              "bottom_margin, right_margin, design FROM printerset WHERE description=@description ORDER BY idprinterset LIMIT 1"
+            cmd.Parameters.AddWithValue("@description", description & "")
+            da.SelectCommand = cmd
+            da.Fill(dt)
+            If dt.Rows.Count > 0 Then
+                With dt.Rows(0)
+                    pp.printing_font = TextOrNothing(.Item("font"))
+                    pp.printing_font_size = TextOrNothing(.Item("font_size"))
+                    pp.page_1 = TextOrNothing(.Item("page1"))
+                    pp.page_2 = TextOrNothing(.Item("page2"))
+                    pp.center_fold = TextOrNothing(.Item("centerfold"))
+                    pp.starting_line = TextOrNothing(.Item("starting_line"))
+                    pp.top_margin = TextOrNothing(.Item("top_margin"))
+                    pp.left_margin = TextOrNothing(.Item("left_margin"))
+                    pp.bottom_margin = TextOrNothing(.Item("bottom_margin"))
+                    pp.right_margin = TextOrNothing(.Item("right_margin"))
+                    pp.design = TextOrNothing(.Item("design"))
+                End With
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            dt.Dispose()
+            da.Dispose()
+            cmd.Dispose()
+        End Try
+        Return pp
+    End Function
+
+    Private Function TextOrNothing(ByVal value As Object) As String
+        If value Is Nothing OrElse IsDBNull(value) Then Return Nothing
+        Return value.ToString
+    End Function
+
+    ''' <summary>
+    ''' The client's open account (account_register) under the given account (gl4) in the
+    ''' current project, with its document number. idaccount_register is Nothing when the client
+    ''' has none.
+    ''' </summary>
+    Function Get_AccountRegister(ByVal idclient As String, ByVal idgl4 As String) As ACCOUNT_REGISTER_ITEMS
+        Dim ar As New ACCOUNT_REGISTER_ITEMS
+        Dim dt As New DataTable
+        Dim da As New MySqlDataAdapter
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT a.idaccount_register, d.doc_num FROM account_register a LEFT JOIN doc_num d ON a.iddoc_num=d.iddoc_num " & _
+                              "WHERE a.idclient=@idclient AND a.idgl4=@idgl4 AND a.idproject=@idproject AND a.closed='0' " & _
+                              "ORDER BY a.idaccount_register LIMIT 1"
+            cmd.Parameters.AddWithValue("@idclient", idclient & "")
+            cmd.Parameters.AddWithValue("@idgl4", idgl4 & "")
+            cmd.Parameters.AddWithValue("@idproject", ProjectID)
+            da.SelectCommand = cmd
+            da.Fill(dt)
+            If dt.Rows.Count > 0 Then
+                ar.idaccount_register = dt.Rows(0)("idaccount_register").ToString
+                ar.doc_num = dt.Rows(0)("doc_num").ToString
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            dt.Dispose()
+            da.Dispose()
+            cmd.Dispose()
+        End Try
+        Return ar
+    End Function
+
+    ''' <summary>
+    ''' Privacy accounts: True when the client has a posted transaction line on the privacy
+    ''' account (gl4) whose debit or credit reaches the privacy amount, so that a user without
+    ''' the privacy right does not see that client. An unset account (Nothing, "" or 0) hides
+    ''' nobody.
+    ''' </summary>
+    Function PrivacyCheckClientTransaction(ByVal idgl4 As String, ByVal idclient As String, ByVal amount As Double) As Boolean
+        Dim ret As Boolean = False
+        Dim cmd As New MySqlCommand
+        Try
+            If idgl4 = Nothing OrElse idgl4 = "0" Then Return False
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT count(*) FROM trandet td JOIN tran t ON td.idtran=t.idtran " & _
+                              "WHERE td.idclient=@idclient AND td.idgl4=@idgl4 AND t.posted='1' AND t.cancelled='0' " & _
+                              "AND (td.debit>=@amount OR td.credit>=@amount)"
+            cmd.Parameters.AddWithValue("@idclient", idclient & "")
+            cmd.Parameters.AddWithValue("@idgl4", idgl4)
+            cmd.Parameters.AddWithValue("@amount", amount)
+            ret = CInt(cmd.ExecuteScalar()) > 0
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return ret
+    End Function
+
+    ''' <summary>
+    ''' The collector set for the current user (users.idcollector); idcollector "0" and an
+    ''' empty name when none is set.
+    ''' </summary>
+    Function Get_Collector() As COLLECTOR_INFO
+        Dim info As New COLLECTOR_INFO
+        info.idcollector = "0"
+        info.collector_name = ""
+        Dim dt As New DataTable
+        Dim da As New MySqlDataAdapter
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT u.idcollector, concat(c.firstname,' ',c.surname) AS collector_name FROM users u " & _
+                              "LEFT JOIN collector c ON u.idcollector=c.idcollector WHERE u.idusers=@idusers"
+            cmd.Parameters.AddWithValue("@idusers", gsUserID & "")
+            da.SelectCommand = cmd
+            da.Fill(dt)
+            If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)("idcollector")) Then
+                info.idcollector = dt.Rows(0)("idcollector").ToString
+                info.collector_name = dt.Rows(0)("collector_name").ToString
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            dt.Dispose()
+            da.Dispose()
+            cmd.Dispose()
+        End Try
+        Return info
+    End Function
+
+    ''' <summary>
+    ''' True when the current user may change the collector of a collection (users.collector_change).
+    ''' </summary>
+    Function Get_CollectorChange() As Boolean
+        Dim ret As Boolean = False
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT collector_change FROM users WHERE idusers=@idusers"
+            cmd.Parameters.AddWithValue("@idusers", gsUserID & "")
+            ret = Module2.ToBool(cmd.ExecuteScalar())
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return ret
+    End Function
+
+    ''' <summary>
+    ''' True when the client is closed (client.closed).
+    ''' </summary>
+    Function Get_Client_Closed(ByVal idclient As String) As Boolean
+        Dim ret As Boolean = False
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT closed FROM client WHERE idclient=@idclient"
+            cmd.Parameters.AddWithValue("@idclient", idclient & "")
+            ret = Module2.ToBool(cmd.ExecuteScalar())
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return ret
+    End Function
+
+    ''' <summary>
+    ''' The amount that an account type keeps back from withdrawals (gl4.hold_out_amount).
+    ''' </summary>
+    Function Get_HoldOutAmount(ByVal idgl4 As String) As Double
+        Dim ret As Double = 0
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT ifnull(hold_out_amount,0) FROM gl4 WHERE idgl4=@idgl4"
+            cmd.Parameters.AddWithValue("@idgl4", idgl4 & "")
+            Dim o As Object = cmd.ExecuteScalar()
+            If o IsNot Nothing AndAlso Not IsDBNull(o) Then ret = CDbl(o)
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return ret
+    End Function
+
+    ''' <summary>
+    ''' Before posting: False (with a message) when a line of the document would take a client's
+    ''' account (account register, credit-side) or loan below zero, counting the posted
+    ''' transactions and the lines of this document.
+    ''' </summary>
+    Function CheckNegativeBalance(ByVal dsTranDet As DataSet) As Boolean
+        Try
+            If dsTranDet Is Nothing OrElse dsTranDet.Tables.Count = 0 Then Return True
+            Dim tbl As DataTable = dsTranDet.Tables(0)
+            Dim accounts As New Dictionary(Of String, Double)
+            Dim loans As New Dictionary(Of String, Double)
+            For Each row As DataRow In tbl.Rows
+                If row.RowState = DataRowState.Deleted Then Continue For
+                Dim amount As Double = Val(row("debit") & "") - Val(row("credit") & "")
+                If tbl.Columns.Contains("idaccount_register") AndAlso Not IsDBNull(row("idaccount_register")) AndAlso row("idaccount_register").ToString <> "" Then
+                    Dim key As String = row("idaccount_register").ToString
+                    If Not accounts.ContainsKey(key) Then accounts(key) = 0
+                    accounts(key) += amount
+                ElseIf tbl.Columns.Contains("idloan") AndAlso Not IsDBNull(row("idloan")) AndAlso row("idloan").ToString <> "" Then
+                    Dim key As String = row("idloan").ToString & "|" & row("idgl4").ToString
+                    If Not loans.ContainsKey(key) Then loans(key) = 0
+                    loans(key) += amount
+                End If
+            Next
+            For Each k As KeyValuePair(Of String, Double) In accounts
+                ' Accounts (savings, shares) carry credit balances: a debit line draws them down.
+                Dim balance As Double = Get_Client_Account_Balance(k.Key)
+                If Math.Round(balance - k.Value, 2) < 0 Then
+                    MsgBox("Negative balance on account register #" & k.Key & ": " & FormatNumber(balance - k.Value, 2), MsgBoxStyle.Exclamation, "Negative Balance")
+                    Return False
+                End If
+            Next
+            For Each k As KeyValuePair(Of String, Double) In loans
+                ' Loans carry debit balances: a credit line (payment) draws them down.
+                Dim parts() As String = k.Key.Split("|"c)
+                Dim balance As Double = Get_ClientLoanBalance_Principal(parts(0), parts(1), Date.MaxValue.Date)
+                If Math.Round(balance + k.Value, 2) < 0 Then
+                    MsgBox("Negative balance on loan #" & parts(0) & ": " & FormatNumber(balance + k.Value, 2), MsgBoxStyle.Exclamation, "Negative Balance")
+                    Return False
+                End If
+            Next
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+            Return False
+        End Try
+        Return True
+    End Function
+
 End Module

@@ -1,20 +1,8 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
-''' Text for the message boxes that the forms show when a Try block fails.
+''' Text for the message boxes that the forms show when a Try block fails. (ErrorMessage, which
+''' takes the exception itself, is in ModuleDatagridview, where its callers look for it.)
 ''' </summary>
 Public Module ModuleError
-
-    ''' <summary>
-    ''' The message of an exception; a database error also names its MySQL error number.
-    ''' </summary>
-    Public Function ErrorMessage(ByVal ex As Exception) As String
-        If ex Is Nothing Then Return ""
-        If TypeOf ex Is MySqlException Then
-            Return ErrorDisplay(ex.Message) & vbNewLine & "(MySQL error " & CType(ex, MySqlException).Number & ")"
-        End If
-        Return ErrorDisplay(ex.Message)
-    End Function
 
     ''' <summary>
     ''' An error text as the user reads it: the text itself, or a note when it is empty.

@@ -148,4 +148,11 @@ Module ModuleTools
             MsgBox(ErrorDisplay(ex.Message), MsgBoxStyle.Exclamation, "Error Message")
         End Try
     End Function
+
+    ''' <summary>
+    ''' The last day of the month of pDate (same as Get_LastDayOfMonth).
+    ''' </summary>
+    Public Function LastDayOfMonth(ByVal pDate As Date) As Date
+        Return Get_LastDayOfMonth(pDate)
+    End Function
 End Module

@@ -63,9 +63,10 @@ Public Class frmBackupData
         Dim strMysqlPath As String = ""
         Dim strbackupPath As String = ""
 
-        ' The mysqldump and zip executables are looked up in the backup location folder.
-        strMysqlPath = Trim(gsBackupLocation) & "\"
-        strbackupPath = TextBoxBackupLocation.Text & "\"
+        ' The mysqldump and zip executables are looked up in the backup location folder, else on
+        ' the PATH (FindDatabaseTool).
+        strMysqlPath = Trim(gsBackupLocation)
+        strbackupPath = TextBoxBackupLocation.Text
 
         ' DefaultButton2 makes No the default answer.
         If MsgBox("Do you want to continue Data Backup?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
@@ -101,20 +102,21 @@ Public Class frmBackupData
 
                 Else
 
-                    dumpArguments.AddRange(New String() {"-h", sserver, "-uroot", "-pYOUR_DB_PASSWORD", gsDatabase, "-v", "-R"})
+                    dumpArguments.AddRange(New String() {"-h", sserver, "-uroot", "-p<root-password>", _
+                        "-P" & My.Settings.PortNumber.Trim, gsDatabase, "-v", "-R"})
 
                 End If
 
                 Dim zipArguments As New List(Of String)(New String() {"-P", gsPWBk})
 
                 ' Each argument is quoted separately so values with spaces stay single arguments.
-                Dim dumpInfo As New ProcessStartInfo(strMysqlPath & "mysqldump", String.Join(" ", dumpArguments.ConvertAll(AddressOf QuoteArgument)))
+                Dim dumpInfo As New ProcessStartInfo(FindDatabaseTool(strMysqlPath, "mysqldump"), String.Join(" ", dumpArguments.ConvertAll(AddressOf QuoteArgument)))
                 dumpInfo.UseShellExecute = False
                 dumpInfo.CreateNoWindow = True
                 dumpInfo.RedirectStandardOutput = True
                 dumpInfo.RedirectStandardError = True
 
-                Dim zipInfo As New ProcessStartInfo(strMysqlPath & "zip", String.Join(" ", zipArguments.ConvertAll(AddressOf QuoteArgument)))
+                Dim zipInfo As New ProcessStartInfo(FindDatabaseTool(strMysqlPath, "zip"), String.Join(" ", zipArguments.ConvertAll(AddressOf QuoteArgument)))
                 zipInfo.UseShellExecute = False
                 zipInfo.CreateNoWindow = True
                 zipInfo.RedirectStandardInput = True
@@ -122,7 +124,8 @@ Public Class frmBackupData
                 zipInfo.RedirectStandardError = True
 
                 ' FileMode.Create overwrites a file of the same name.
-                Using output As New FileStream(strbackupPath & sbackupname, FileMode.Create, FileAccess.Write)
+                Directory.CreateDirectory(strbackupPath)
+                Using output As New FileStream(Path.Combine(strbackupPath, sbackupname), FileMode.Create, FileAccess.Write)
                     ' Zip is started before the dump so its input is ready when dump output
                     ' begins.
                     Using zipProcess As Process = process.Start(zipInfo)

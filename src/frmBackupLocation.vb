@@ -60,8 +60,9 @@ Public Class frmBackupLocation
                 ' Lets the cursor and status repaint before the blocking copies.
                 System.Windows.Forms.Application.DoEvents()
 
-                ' Drive names end in a backslash, so "C:\" gives "C:\BACKUP_CITRUS".
-                Dim sBackupLoc As String = ListBox1.SelectedItem & "BACKUP_CITRUS"
+                ' Drive names end in a backslash, so "C:\" gives "C:\BACKUP_CITRUS" ("/" gives
+                ' "/BACKUP_CITRUS").
+                Dim sBackupLoc As String = Path.Combine(ListBox1.SelectedItem, "BACKUP_CITRUS")
                 Directory.CreateDirectory(sBackupLoc)
 
                 'Copy backup utilities
@@ -70,11 +71,15 @@ Public Class frmBackupLocation
 
                 swin1 = Application.StartupPath & "\BACKUP"
                 swin2 = sBackupLoc
-                ' Overwrite is on, so saving the same drive again succeeds.
-                File.Copy(swin1 & "\MYSQL.EXE", swin2 & "\MYSQL.EXE", True)
-                File.Copy(swin1 & "\MYSQLDUMP.EXE", swin2 & "\MYSQLDUMP.EXE", True)
-                File.Copy(swin1 & "\ZIP.EXE", swin2 & "\ZIP.EXE", True)
-                File.Copy(swin1 & "\UNZIP.EXE", swin2 & "\UNZIP.EXE", True)
+                ' Overwrite is on, so saving the same drive again succeeds. Where the program ships
+                ' no utilities (Debian's MariaDB client, zip and unzip are on the PATH), none are
+                ' copied.
+                If File.Exists(swin1 & "\MYSQL.EXE") Then
+                    File.Copy(swin1 & "\MYSQL.EXE", swin2 & "\MYSQL.EXE", True)
+                    File.Copy(swin1 & "\MYSQLDUMP.EXE", swin2 & "\MYSQLDUMP.EXE", True)
+                    File.Copy(swin1 & "\ZIP.EXE", swin2 & "\ZIP.EXE", True)
+                    File.Copy(swin1 & "\UNZIP.EXE", swin2 & "\UNZIP.EXE", True)
+                End If
 
 
                 myCommand.Connection = myConn

@@ -584,7 +584,7 @@ Partial Public Class frmClientVerification3
 
     End Sub
 
-    Private Sub DataGridViewLoans_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+    Private Sub DataGridViewLoans_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DataGridViewLoans.CellFormatting
         Dim col_name As String
         col_name = DataGridViewLoans.Columns(e.ColumnIndex).Name
 

@@ -123,7 +123,7 @@ Partial Public Class frmClientVerification5
         End If
     End Sub
 
-    Private Sub DataGridViewLoans_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub DataGridViewLoans_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DataGridViewLoans.CellFormatting
 
         Dim column As String = Me.DataGridViewLoans.Columns(e.ColumnIndex).Name
         If column = "maturity" Then

@@ -449,7 +449,7 @@ Partial Public Class frmClientVerification6
                     Dim credit_loan As Double = 0
 
 
-                    For x = 1 To .Rows.Count - 1
+                    For x As Integer = 1 To .Rows.Count - 1
                         If Not IsDBNull(.Rows.Item(x).Cells("principal_loan").Value) Then
                             credit_loan = .Rows.Item(x).Cells("principal_loan").Value
                         End If

@@ -20,10 +20,9 @@ Partial Public Class frmComputerRegistration3
     Private myDataSet As DataSet
     Private myBindingSource As BindingSource
     ''' <summary>
-    ''' This holds a frmCustomerRegistration3 instance owned by this form. It stays Nothing until
-    ''' some code in the class assigns it.
+    ''' This holds the frmCustomerRegistration3 instance owned by this form (View Customer Info).
     ''' </summary>
-    Private fCustomerRegistration3 As frmCustomerRegistration3
+    Private fCustomerRegistration3 As New frmCustomerRegistration3
 #End Region
 
     'Form overrides dispose to clean up the component list.

@@ -37,9 +37,8 @@ Partial Class frmComputerRegistration4
     Dim myDataSet As DataSet
     Dim myBindingSource As BindingSource
     ''' <summary>
-    ''' This holds a reference to a frmCustomerRegistration3 instance. It is Nothing until assigned,
-    ''' so check it before calling any member on it.
+    ''' This holds the frmCustomerRegistration3 instance of View Customer Info.
     ''' </summary>
-    Dim fCustomerRegistration3 As frmCustomerRegistration3
+    Dim fCustomerRegistration3 As New frmCustomerRegistration3
 
 End Class

@@ -148,34 +148,34 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             Case "DAILY" : firstPaymentDate = firstPaymentDate.AddDays(1)
                             Case "MONTHLY"
                                 firstPaymentDate = firstPaymentDate.AddMonths(1)
-                                strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
+                                strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
                                 If Not IsDate(strdatefpe) Then
-                                    strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
+                                    strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
                                     fpeDate = CDate(strdatefpe)
                                     fpeDate = fpeDate.AddMonths(1)
                                     fpeDate = fpeDate.AddDays(-1)
                                     firstPaymentDate = fpeDate
                                 Else
-                                    strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
+                                    strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
                                     firstPaymentDate = CDate(strdatefpe)
                                 End If
                             Case "WEEKLY" : firstPaymentDate = firstPaymentDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If delFirstPayBy Then
-                                    strdatefpb = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpb & "-" & Year(firstPaymentDate).ToString
+                                    strdatefpb = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpb & "-" & Year(firstPaymentDate).ToString
                                     fpbDate = CDate(strdatefpb)
                                     fpbDate = fpbDate.AddMonths(1)
                                     firstPaymentDate = fpbDate
                                 Else
-                                    strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
+                                    strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
                                     If Not IsDate(strdatefpe) Then
-                                        strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
+                                        strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
                                         fpeDate = CDate(strdatefpe)
                                         fpeDate = fpeDate.AddMonths(1)
                                         fpeDate = fpeDate.AddDays(-1)
                                         firstPaymentDate = fpeDate
                                     Else
-                                        strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
+                                        strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
                                         fpeDate = CDate(strdatefpe)
                                         firstPaymentDate = fpeDate
                                     End If
@@ -247,18 +247,18 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             ' current culture. pay_day is reapplied every month, so a day clipped
                             ' in a short month comes back later: pay_day 31 gives Apr 30, then May
                             ' 31.
-                            strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
+                            strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
                             If Not IsDate(strdatefpe) Then
                                 ' When the day does not exist in that month, take the 1st, add a
                                 ' month and step back a day to reach the month end, e.g. 04-01
                                 ' becomes 04-30.
-                                strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
+                                strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
                                 fpeDate = CDate(strdatefpe)
                                 fpeDate = fpeDate.AddMonths(1)
                                 fpeDate = fpeDate.AddDays(-1)
                                 firstPaymentDate = fpeDate
                             Else
-                                strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
+                                strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
                                 firstPaymentDate = CDate(strdatefpe)
                             End If
                         Case "WEEKLY" : firstPaymentDate = firstPaymentDate.AddDays(7)
@@ -267,7 +267,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             ' day of Jan 10 gives Jan 15, Jan 31, Feb 15, then Feb 28 or 29. A pay
                             ' day of 20 starts at Jan 31, then Feb 15.
                             If delFirstPayBy Then
-                                strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpb & "-" & Year(firstPaymentDate).ToString
+                                strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpb & "-" & Year(firstPaymentDate).ToString
                                 fpeDate = CDate(strdatefpe)
                                 ' The month is advanced only on 15th rows after the first, because
                                 ' the month-end row before them is already in the same month.
@@ -276,15 +276,15 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 End If
                                 firstPaymentDate = fpeDate
                             Else
-                                strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
+                                strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
                                 If Not IsDate(strdatefpe) Then
-                                    strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
+                                    strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
                                     fpeDate = CDate(strdatefpe)
                                     fpeDate = fpeDate.AddMonths(1)
                                     fpeDate = fpeDate.AddDays(-1)
                                     firstPaymentDate = fpeDate
                                 Else
-                                    strdatefpe = Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
+                                    strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
                                     fpeDate = CDate(strdatefpe)
                                     firstPaymentDate = fpeDate
                                 End If

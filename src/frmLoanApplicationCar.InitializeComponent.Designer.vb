@@ -3211,7 +3211,6 @@ Partial Class frmLoanApplicationCar
         Me.DataGridViewTextBoxColumn28.HeaderText = "idpdc"
         Me.DataGridViewTextBoxColumn28.Name = "DataGridViewTextBoxColumn28"
         Me.DataGridViewTextBoxColumn28.Visible = False
-        Me.Controls.Add(Me.TableLayoutPanel1)
         '
         'frmLoanApplicationCar
         '

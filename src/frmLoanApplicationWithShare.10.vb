@@ -192,7 +192,7 @@ Partial Public Class frmLoanApplicationWithShare
                 drCheck("idclient") = dgvTranDet.Rows(0).Cells("idclient").Value
                 drCheck("payee") = dgvTranDet.Rows(0).Cells("account_name").Value
                 ' Maker is cut to the first 30 characters of the company name.
-                drCheck("maker") = Left(gsCompanyName, 30)
+                drCheck("maker") = Microsoft.VisualBasic.Left(gsCompanyName, 30)
                 drCheck("deposited") = False
                 drCheck("cleared") = False
                 drCheck("cancelled") = False

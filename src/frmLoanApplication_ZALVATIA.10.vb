@@ -95,7 +95,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                         Dim loan_amount As Double = 0
                         terms = myDataSetLoan.Tables(0).Rows(0)("terms")
                         loan_amount = myDataSetLoan.Tables(0).Rows(0)("loan_amount")
-                        For x = 0 To mytable.Rows.Count - 1
+                        For x As Integer = 0 To mytable.Rows.Count - 1
                             Dim amount As Double = 0
                             Dim percent2 As Decimal = 0
                             Dim debit_bool As Boolean = False

@@ -216,6 +216,7 @@ Partial Public Class frmReportIncomeSheet2
             month = DateAndTime.Month(DateTimePicker1.Value)
             end_month_day = System.DateTime.DaysInMonth(year, month).ToString
             start_date = CDate(year.ToString + "-" + month.ToString + "-" + end_month_day)
+            Me.LastYearMonthDate_Report = start_date
 
             end_month_date = start_date.AddMonths(-1)
             year = DateAndTime.Year(end_month_date)

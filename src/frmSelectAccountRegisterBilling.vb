@@ -101,11 +101,11 @@ Public Class frmSelectAccountRegisterBilling
 
     Private Function CreateAdapterCommands_AccountSelect_Billing() As MySqlDataAdapter
         Dim adapter As New MySqlDataAdapter
-        adapter.SelectCommand = New MySqlCommand("SELECT a.idaccount_register, a.doc_num, a.sched_payment, a.idgl4, g.gl4_code, g.gl4_name, " & _
+        adapter.SelectCommand = New MySqlCommand("SELECT a.idaccount_register, d.doc_num, a.sched_payment, a.idgl4, g.gl4_code, g.gl4_name, " & _
             "a.idclient, c.client_code, c.account_name FROM account_register a " & _
-            "LEFT JOIN gl4 g ON a.idgl4=g.idgl4 LEFT JOIN client c ON a.idclient=c.idclient " & _
+            "LEFT JOIN gl4 g ON a.idgl4=g.idgl4 LEFT JOIN client c ON a.idclient=c.idclient LEFT JOIN doc_num d ON a.iddoc_num=d.iddoc_num " & _
             "WHERE a.idproject=@idproject AND a.idclient=@idclient AND a.posted='1' AND IFNULL(a.closed,0)=0 " & _
-            "AND g.gl4_name LIKE @search ORDER BY g.gl4_name, a.doc_num", myConn)
+            "AND g.gl4_name LIKE @search ORDER BY g.gl4_name, d.doc_num", myConn)
         adapter.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int32)
         adapter.SelectCommand.Parameters.Add("@idclient", MySqlDbType.Int32)
         adapter.SelectCommand.Parameters.Add("@search", MySqlDbType.VarChar)

@@ -58,6 +58,8 @@ Public Class frmSelectLoanPostedReleaseBillingEdit
         InitializeComponent()
         ModuleDatagridview2.Set_DataGridview_Properties5(DataGridView)
         ' Only the three amounts are edited here.
+        DataGridView.ReadOnly = False
+        DataGridView.SelectionMode = DataGridViewSelectionMode.CellSelect
         principal1.ReadOnly = False
         interest1.ReadOnly = False
         service_fee1.ReadOnly = False
@@ -73,8 +75,8 @@ Public Class frmSelectLoanPostedReleaseBillingEdit
     Private Sub frmSelectLoanPostedReleaseBillingEdit_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Try
             Application.DoEvents()
-            myAdapter.SelectCommand = New MySqlCommand("SELECT l.idloan, l.doc_num, l.idgl4, g.gl4_name, l.principal, l.interest, l.service_fee, l.diminishing " & _
-                "FROM loan l LEFT JOIN gl4 g ON l.idgl4=g.idgl4 WHERE l.idloan=@idloan", myConn)
+            myAdapter.SelectCommand = New MySqlCommand("SELECT l.idloan, d.doc_num, l.idgl4, g.gl4_name, l.principal, l.interest, l.service_fee, l.diminishing " & _
+                "FROM loan l LEFT JOIN gl4 g ON l.idgl4=g.idgl4 LEFT JOIN doc_num d ON l.iddoc_num=d.iddoc_num WHERE l.idloan=@idloan", myConn)
             myAdapter.SelectCommand.Parameters.AddWithValue("@idloan", pass_idloan)
             myDataSet.Tables.Clear()
             myAdapter.Fill(myDataSet, "loan")

@@ -174,7 +174,7 @@ Partial Public Class frmTranCashCollection
                 If CheckBoxCancelled.Checked = True Then
                     With Me.dgvTranDet
                         If .RowCount > 0 Then
-                            For x = 0 To .RowCount - 1
+                            For x As Integer = 0 To .RowCount - 1
                                 .Rows(x).Cells("debit").Value = 0
                                 .Rows(x).Cells("credit").Value = 0
                             Next

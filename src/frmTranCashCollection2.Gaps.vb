@@ -3,9 +3,6 @@ Imports System.ComponentModel
 
 Partial Public Class frmTranCashCollection2
 
-    Dim Reprint_Status As Boolean = False
-    Dim LimitString As String = " LIMIT 20"
-
     ' (as in frmTranCashCollection3)
     Private Sub ButtonCOHDebit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCOHDebit.Click
         ' Only admins can open this dialog.
@@ -42,76 +39,67 @@ Partial Public Class frmTranCashCollection2
         End Try
     End Sub
 
-    ' (as in frmTranCashCollectionReprint)
-    Private Sub ButtonCustomPrint_Click(sender As Object, e As EventArgs) Handles ButtonCustomPrint.Click
-        ' A non-empty LimitString blocks printing, and so does plan "B".
-        If LimitString <> "" Then
-            MsgBox("Not Activated.", MsgBoxStyle.Information, "Activation")
-            Exit Sub
-        End If
-
+    ' (as in frmTranCashCollection)
+    Private Sub ButtonCustomPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCustomPrint.Click
+        ' The custom receipt is blocked on plan "B" before any rights check is made.
         If gsSubscription_Plan = "B" Then
-            MsgBox("Not Available for Free Plan." & vbNewLine & "Please subscribe.", MsgBoxStyle.Information, Me.Text)
+            MsgBox("Not Available for Free Plan." & vbCrLf & "Please subscribe.", MsgBoxStyle.Information, Text)
             Exit Sub
         End If
 
-        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If gbAdminStatus = False And AddRight = False Then
+            Exit Sub
+        End If
+
+        Dim account_name As String
+        Dim cash As Double
+        Dim check As Double
+        Dim total_amount As Double
+        Dim total_amount_in_words As String
+        Dim bank_name As String
+        Dim bank_branch As String
+        Dim check_number As String
+        Dim check_date As String
+
         If dgvTranDet.Rows.Count <= 0 Then Exit Sub
 
         fPrintingCustomOR.doc_num_pass = TextBoxDocNum.Text
         fPrintingCustomOR.doc_date_pass = DateTimePickerDocDate.Text
-        ' The client and account name printed on the receipt come from the first detail row only.
-        Dim acct As String = dgvTranDet.Rows(0).Cells("account_name").Value & ""
+        ' The receipt takes its client from the first detail line only.
+        account_name = dgvTranDet.Rows(0).Cells("account_name").Value
         fPrintingCustomOR.client_code_pass = dgvTranDet.Rows(0).Cells("client_code").Value
-        fPrintingCustomOR.account_name_pass = acct
+        fPrintingCustomOR.account_name_pass = account_name
 
-        Dim spell_num As String
-        Dim cashamount, checkamount, totalamount As Double
-
-        ' CDbl needs both total text boxes to hold numbers. Example: 1200 + 34.50 = 1234.5, which
-        ' is spelled as "One Thousand Two Hundred Thirty Four and 50/100 Pesos".
-        cashamount = CDbl(TextBoxTotalCash.Text)
-        checkamount = CDbl(TextBoxTotalCheck.Text)
-
-        totalamount = cashamount + checkamount
-
-        spell_num = SpellNumber(CStr(totalamount))
-
-        fPrintingCustomOR.total_amount_pass = FormatNumber(totalamount, 2, TriState.True, TriState.True, TriState.UseDefault)
+        ' The totals are converted straight from the text boxes, so they must hold numbers.
+        cash = TextBoxTotalCash.Text
+        check = TextBoxTotalCheck.Text
+        total_amount = cash + check
+        total_amount_in_words = SpellNumber(total_amount)
+        ' Two decimals with thousands grouping, e.g. 1234.5 shows as "1,234.50". Negative amounts
+        ' appear in parentheses.
+        fPrintingCustomOR.total_amount_pass = FormatNumber(total_amount, 2, True, True)
         fPrintingCustomOR.total_cash_pass = TextBoxTotalCash.Text
         fPrintingCustomOR.total_check_pass = TextBoxTotalCheck.Text
-        fPrintingCustomOR.amount_in_words_pass = spell_num
+        fPrintingCustomOR.amount_in_words_pass = total_amount_in_words
         fPrintingCustomOR.explanation_pass = TextBoxExplanation.Text
         fPrintingCustomOR.idtran_pass = IDTran
 
-        ' Only the first check row is printed.
+        'check
         If dgvCheck.Rows.Count > 0 Then
-            Dim bank_name As String = dgvCheck.Rows(0).Cells("bankname").Value & ""
-            Dim bank_branch As String = dgvCheck.Rows(0).Cells("branch").Value & ""
-            Dim check_number As String = dgvCheck.Rows(0).Cells("check_number").Value & ""
-            Dim check_date As String = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy")
-
+            ' Only the first check is printed. Appending "" turns DBNull cells into empty strings.
+            bank_name = dgvCheck.Rows(0).Cells("bankname").Value & ""
+            bank_branch = dgvCheck.Rows(0).Cells("branch").Value & ""
+            check_number = dgvCheck.Rows(0).Cells("check_number").Value & ""
+            check_date = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy")
             fPrintingCustomOR.bank_name_pass = bank_name
             fPrintingCustomOR.bank_branch_pass = bank_branch
             fPrintingCustomOR.check_number_pass = check_number
             fPrintingCustomOR.check_date_pass = check_date
-        End If
 
+        End If
         fPrintingCustomOR.dgvTrandet_pass = dgvTranDet
-        fPrintingCustomOR.Reprint_Status_pass = Reprint_Status
-        If fPrintingCustomOR.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' The reprint flag is saved on the current transaction row once, after the first
-            ' confirmed print. Later prints pass Reprint_Status as True.
-            If Reprint_Status = False Then
-                If fPrintingCustomOR.Reprint_Return_Return Then
-                    myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("reprint") = True
-                    myBindingSourceTran.EndEdit()
-                    myAdapterTran.Update(myDataSetTran.Tables(0))
 
-                    Reprint_Status = True
-                End If
-            End If
-        End If
+        fPrintingCustomOR.ShowDialog()
 
         btnAdd.Focus()
     End Sub
@@ -215,15 +203,18 @@ Partial Public Class frmTranCashCollection2
         ExplanationColor_LostFocus(TextBoxExplanation)
     End Sub
 
-    ' (as in frmTranCashCollectionReprint)
-    Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
-        Dim searchtext As String = Trim(TextBoxSearch.Text.ToString)
-        ' Doubling apostrophes keeps a typed quote from ending the string literal in the filter
-        ' expression.
-        searchtext = searchtext.Replace("'", "''")
-        ' Client code and account name match anywhere in the text. The loan reference matches only
-        ' as a prefix.
-        Me.myBindingSourceTranDet.Filter = "client_code LIKE '%" & searchtext & "%' or account_name LIKE '%" & searchtext & "%' or doc_num_loan LIKE '" & searchtext & "%' "
+    ' (as in frmTranCashCollection)
+    'search data
+    Private Sub TextBoxSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
+
+        ' Single quotes are doubled so the text stays one literal in the DataView filter, e.g.
+        ' O'Neil becomes O''Neil.
+        Dim search As String = Trim(TextBoxSearch.Text.ToString).Replace("'", "''")
+
+        ' Client code and name match anywhere in the field. The loan document number matches only
+        ' from its start.
+        myBindingSourceTranDet.Filter = "client_code LIKE '%" & search & "%' or account_name LIKE '%" & search & "%' or doc_num_loan LIKE '" & search & "%' "
+
     End Sub
 
     ' (as in frmTranCashCollection3)
@@ -231,15 +222,62 @@ Partial Public Class frmTranCashCollection2
         UpdateClient()
     End Sub
 
-    ' (as in frmTranCashCollectionReprint)
-    Private Sub ToolStripButtonF1Help_Click(sender As Object, e As EventArgs) Handles ToolStripButtonF1Help.Click
+    ' (as in frmTranCashCollection)
+    Private Sub ToolStripButtonF1Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonF1Help.Click
         F1Help()
     End Sub
 
-    ' (as in frmTranCashCollectionReprint)
-    Private Sub ToolStripButtonHotKeys_Click(sender As Object, e As EventArgs) Handles ToolStripButtonHotKeys.Click
+    ' (as in frmTranCashCollection)
+    Private Sub ToolStripButtonHotKeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonHotKeys.Click
         ShortCutKeys()
     End Sub
+
+    ' (as in frmTranCashCollection3)
+    ''' <summary>
+    ''' This returns the sum of credits on posted, non-cancelled documents for the current collector
+    ''' dated on the server's current date. It returns 0 when no collector is set, when nothing
+    ''' matches, or after an error.
+    ''' </summary>
+    Private Function TotalCollection() As Double
+        Dim total_collect_amount As Double = 0
+        Dim cmd As New MySqlCommand
+        Dim da As New MySqlDataAdapter
+        Dim dt As New DataTable
+        Dim sdate As String = Nothing
+
+
+        Try
+            If CollectorID <= 0 Then Exit Try
+
+            ' The date is sent as yyyy-MM-dd text and compared with doc_date.
+            sdate = Format(GetServerDate, "yyyy-MM-dd")
+
+            cmd.Connection = myConn
+
+            ' The WHERE conditions on t and tc drop rows with no match, so both LEFT JOINs act as
+            ' inner joins.
+            cmd.CommandText = "SELECT sum(td.credit) as total_collection FROM trandet td LEFT JOIN tran t on td.idtran=t.idtran LEFT JOIN tran_collector tc on t.idtran=tc.idtran WHERE tc.idcollector=@idcollector AND t.doc_date=@doc_date AND t.posted='1' AND t.cancelled='0' "
+            cmd.Parameters.AddWithValue("@idcollector", CStr(CollectorID))
+            cmd.Parameters.AddWithValue("@doc_date", sdate)
+            da.SelectCommand = cmd
+            da.Fill(dt)
+
+
+            If dt.Rows.Count > 0 Then
+                If Not IsDBNull(dt.Rows(0).Item("total_collection")) Then
+                    total_collect_amount = dt.Rows(0).Item("total_collection").ToString
+                End If
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            cmd.Dispose()
+            da.Dispose()
+            dt.Dispose()
+        End Try
+        Return total_collect_amount
+    End Function
 
     ' (as in frmTranCashCollection3)
     Private Sub StartingNumber()
@@ -302,7 +340,7 @@ Partial Public Class frmTranCashCollection2
                 rowCheck("idclient") = dgvTranDet.CurrentRow.Cells("idclient").Value
                 rowCheck("account_name") = dgvTranDet.CurrentRow.Cells("account_name").Value
                 ' The payee is kept to at most 30 characters.
-                rowCheck("payee") = Left(gsCompanyName, 30)
+                rowCheck("payee") = Strings.Left(gsCompanyName, 30)
                 rowCheck("deposited") = False
 
                 myDataSetCheck.Tables(0).Rows.Add(rowCheck)
@@ -314,6 +352,205 @@ Partial Public Class frmTranCashCollection2
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection3)
+    Private Sub UpdateReadOnlyStatus()
+        Try
+
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Green
+                dgvTranDet.Columns.Item("debit").ReadOnly = True
+                dgvTranDet.Columns.Item("credit").ReadOnly = True
+                dgvTranDet.Columns.Item("check_in").ReadOnly = True
+                dgvCheck.Columns.Item("check_number").ReadOnly = True
+                dgvCheck.Columns.Item("check_date").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                DateTimePickerDocDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.DimGray
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns.Item("debit").ReadOnly = True
+                    dgvTranDet.Columns.Item("credit").ReadOnly = True
+                    dgvCheck.Columns.Item("check_number").ReadOnly = True
+                    dgvCheck.Columns.Item("check_date").ReadOnly = True
+                Else
+                    dgvTranDet.Columns.Item("debit").ReadOnly = False
+                    dgvTranDet.Columns.Item("credit").ReadOnly = False
+                    dgvCheck.Columns.Item("check_number").ReadOnly = False
+                    dgvCheck.Columns.Item("check_date").ReadOnly = False
+                End If
+
+                ' The explanation is editable on an unposted document only when it already has
+                ' text.
+                If TextBoxExplanation.Text <> "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True 'textbox is Empty
+                End If
+
+                DateTimePickerDocDate.Enabled = True
+            End If
+
+            If CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Red
+            Else
+                CheckBoxCancelled.ForeColor = Color.DimGray
+            End If
+
+            ' This runs last, so initial mode alone decides whether the date picker is enabled,
+            ' whatever the posted branch above set.
+            If gbInitial_Mode = False Then
+                DateTimePickerDocDate.Enabled = False
+            Else
+                DateTimePickerDocDate.Enabled = True
+            End If
+
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection3)
+    'Save: Master Data and Detail
+    Private Function SaveDataTable() As Boolean
+        Dim Success As Boolean = False
+        ' No transaction wraps these updates. Tables saved before a failing Update stay saved, and
+        ' the function still returns False.
+        Try
+            Cursor = Cursors.WaitCursor
+            Application.DoEvents()
+            ' Validate and the EndEdit calls commit any cell edits still open in the grids.
+            ' Without them, HasChanges misses those edits and they are not saved.
+            Validate()
+
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+            myBindingSourceCheck.EndEdit()
+            myBindingSourceExp.EndEdit()
+
+            'Save Master Data
+            If myDataSetTran.HasChanges Then
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+            End If
+
+            'Save Detail Data
+            If dgvTranDet.Rows.Count > 0 Then
+                If myDataSetTranDet.HasChanges Then
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                    Dim rowIdx As Integer
+                    ' Only the first row whose idtrandet is still empty is found. After the first
+                    ' Update that row holds no id in the grid, so it gets the last generated id.
+                    ' Setting the id marks the row as modified, so the second Update sends it as a
+                    ' change, not as a new insert.
+                    rowIdx = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
+                    If rowIdx >= 0 Then
+                        Dim newLastID As String = GetLastID()
+                        dgvTranDet.Rows(rowIdx).Cells("idtrandet").Value = newLastID
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    End If
+                End If
+            End If
+
+            'Save Check
+            If myDataSetCheck.HasChanges Then
+                myAdapterCheck.Update(myDataSetCheck.Tables(0))
+            End If
+
+            'Save Expenses
+            If myDataSetExp.HasChanges Then
+                myAdapterExp.Update(myDataSetExp.Tables(0))
+            End If
+
+            Success = True
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+        Finally
+            Cursor = Cursors.Default
+        End Try
+        Return Success
+    End Function
+
+    ' (as in frmTranCashCollection)
+    Private Sub UpdateClient()
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' Lines that carry an AR or loan reference cannot have their client changed here. The
+            ' save must already exist (IDTran not 0) and must not be posted.
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
+
+            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    'if update client trandet was handled by pawnshop, delete trandet_loan
+                    If Not IsDBNull(.Cells("doc_num_loan").Value) Then
+                        TrandetLoanDelete(.Cells("idtrandet").Value)
+                        .Cells("doc_num_loan") = Nothing
+                    End If
+
+
+                    If Not IsDBNull(.Cells("doc_num_ar").Value) Then
+                        TrandetAccountDelete(.Cells("idtrandet").Value)
+                        .Cells("doc_num_loan") = Nothing
+                    End If
+
+                    .Cells("idclient").Value = fSelectClient.Idclient_return
+                    .Cells("client_code").Value = fSelectClient.client_code_return
+                    .Cells("account_name").Value = fSelectClient.client_name_return
+                End With
+                dgvTranDet.CurrentCell = dgvTranDet.Item("gl4_code", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection)
+    Private Sub FillData_OtherCash()
+        Dim mycommand As New MySqlCommand
+        Dim mydataset As New DataSet
+        Dim myadapter As New MySqlDataAdapter
+        Try
+            mycommand.Connection = myConn
+            myDataSetOtherCash.Tables.Clear()
+            ' Only bank accounts of the current project are listed. The short name is shown when
+            ' it is filled in, otherwise the full GL name.
+            mycommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,short_name) as gl_name FROM gl4 WHERE idproject=@idproject AND bank='1' ORDER BY gl4_code"
+            mycommand.Parameters.AddWithValue("@idproject", ProjectID)
+
+            myDataSetOtherCash.Tables.Clear()
+            myAdapterOtherCash.SelectCommand = mycommand
+
+            myAdapterOtherCash.Fill(myDataSetOtherCash, "othercash")
+            ' With no bank accounts, the combo box is not rebound.
+            If myDataSetOtherCash.Tables(0).Rows.Count > 0 Then
+                ComboBoxOtherCash.DataSource = myDataSetOtherCash.Tables(0)
+                ComboBoxOtherCash.DisplayMember = "gl_name"
+                ComboBoxOtherCash.ValueMember = "idgl4"
+                ComboBoxOtherCash.SelectedIndex = 0
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            mycommand.Dispose()
+            mydataset.Dispose()
+            myadapter.Dispose()
         End Try
     End Sub
 
@@ -411,210 +648,60 @@ Partial Public Class frmTranCashCollection2
 
     End Sub
 
-    ' (as in frmTranCashCollectionReprint)
-    Private Sub FillData_OtherCash()
-        Dim mycommand As New MySqlCommand
-        Dim mydataset As New DataSet
-        Dim myadapter As New MySqlDataAdapter
-        Try
-            mycommand.Connection = myConn
+    ' (as in frmTranCashCollection)
+    'item explanation 
+    Private Sub Item_Explanation()
+        ' With no rows there is no CurrentRow to read.
+        If dgvTranDet.RowCount = 0 Then Exit Sub
 
-            myDataSetOtherCash.Tables.Clear()
+        With dgvTranDet.CurrentRow
 
-            ' Lists the project's bank accounts (bank='1'). The short name is shown, falling back
-            ' to gl4_name when it is empty or null.
-            mycommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,short_name) as gl_name FROM gl4 WHERE idproject=@idproject AND bank='1' ORDER BY gl4_code"
-            mycommand.Parameters.AddWithValue("@idproject", ProjectID)
-            myDataSetOtherCash.Tables.Clear()
-            myAdapterOtherCash.SelectCommand = mycommand
-            myAdapterOtherCash.Fill(myDataSetOtherCash, "othercash")
 
-            ' The first account is preselected only when at least one exists.
-            If myDataSetOtherCash.Tables(0).Rows.Count > 0 Then
-                ComboBoxOtherCash.DataSource = myDataSetOtherCash.Tables(0)
-                ComboBoxOtherCash.DisplayMember = "gl_name"
-                ComboBoxOtherCash.ValueMember = "idgl4"
-                ComboBoxOtherCash.SelectedIndex = 0
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            mycommand.Dispose()
-            mydataset.Dispose()
-            myadapter.Dispose()
-        End Try
+            ' The item number passed is the zero-based grid row index.
+            fItemExplanation.item_number_pass = .Index
+            fItemExplanation.loan_ref_pass = .Cells("doc_num_loan").Value & ""
+            fItemExplanation.account_ref_pass = .Cells("doc_num_ar").Value & ""
+            fItemExplanation.client_code_pass = .Cells("client_code").Value & ""
+            fItemExplanation.client_name_pass = .Cells("account_name").Value & ""
+
+            fItemExplanation.gl4_code_pass = .Cells("gl4_code").Value & ""
+            fItemExplanation.gl4_name_pass = .Cells("gl4_name").Value & ""
+            fItemExplanation.debit_pass = .Cells("debit").Value & ""
+            fItemExplanation.credit_pass = .Cells("credit").Value & ""
+            fItemExplanation.idtrandet_pass = .Cells("idtrandet").Value
+
+            fItemExplanation.ShowDialog()
+
+        End With
     End Sub
 
-    ' (as in frmTranCashCollection3)
-    ''' <summary>
-    ''' This returns the sum of credits on posted, non-cancelled documents for the current collector
-    ''' dated on the server's current date. It returns 0 when no collector is set, when nothing
-    ''' matches, or after an error.
-    ''' </summary>
-    Private Function TotalCollection() As Double
-        Dim total_collect_amount As Double = 0
-        Dim cmd As New MySqlCommand
-        Dim da As New MySqlDataAdapter
-        Dim dt As New DataTable
-        Dim sdate As String = Nothing
-
-
-        Try
-            If CollectorID <= 0 Then Exit Try
-
-            ' The date is sent as yyyy-MM-dd text and compared with doc_date.
-            sdate = Format(GetServerDate, "yyyy-MM-dd")
-
-            cmd.Connection = myConn
-
-            ' The WHERE conditions on t and tc drop rows with no match, so both LEFT JOINs act as
-            ' inner joins.
-            cmd.CommandText = "SELECT sum(td.credit) as total_collection FROM trandet td LEFT JOIN tran t on td.idtran=t.idtran LEFT JOIN tran_collector tc on t.idtran=tc.idtran WHERE tc.idcollector=@idcollector AND t.doc_date=@doc_date AND t.posted='1' AND t.cancelled='0' "
-            cmd.Parameters.AddWithValue("@idcollector", CStr(CollectorID))
-            cmd.Parameters.AddWithValue("@doc_date", sdate)
-            da.SelectCommand = cmd
-            da.Fill(dt)
-
-
-            If dt.Rows.Count > 0 Then
-                If Not IsDBNull(dt.Rows(0).Item("total_collection")) Then
-                    total_collect_amount = dt.Rows(0).Item("total_collection").ToString
-                End If
-            End If
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            cmd.Dispose()
-            da.Dispose()
-            dt.Dispose()
-        End Try
-        Return total_collect_amount
-    End Function
-
-    ' (as in frmTranCashCollectionReprint)
-    Private Sub UpdateClient()
-        Try
-            'ADMIN STATUS CHECKING
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked Then Exit Sub
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) Then Exit Sub
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) Then Exit Sub
-
-            If fSelectClient.ShowDialog = DialogResult.OK Then
-                With dgvTranDet.CurrentRow
-                    If Not IsDBNull(.Cells("doc_num_loan").Value) Then
-                        TrandetLoanDelete(.Cells("idtrandet").Value)
-                        .Cells("doc_num_loan") = Nothing
-                    End If
-
-                    If Not IsDBNull(.Cells("doc_num_ar").Value) Then
-                        TrandetAccountDelete(.Cells("idtrandet").Value)
-                        .Cells("doc_num_loan") = Nothing
-                    End If
-
-                    .Cells("idclient").Value = fSelectClient.Idclient_return
-                    .Cells("client_code").Value = fSelectClient.client_code_return
-                    .Cells("account_name").Value = fSelectClient.client_name_return
-                End With
-                ' Focus moves to the account column so the next entry continues on the same row.
-                dgvTranDet.CurrentCell = dgvTranDet("gl4_code", dgvTranDet.CurrentRow.Index)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranCashCollectionReprint)
+    ' (as in frmTranCashCollection)
     Private Sub F1Help()
         Try
-            Dim f As Form
-
-            For Each f In MDIParent1.MdiChildren
-                If f.Text = "Help - Cash Collection" Then
-                    f.BringToFront()
+            For Each ChildForm As Form In MDIParent1.MdiChildren
+                If ChildForm.Text = "Help - Cash Collection" Then
+                    ChildForm.BringToFront()
                     Exit Sub
                 End If
             Next
+            Dim f2 As New frmHelp
+            f2.url_wp = Application.StartupPath & "\PelleBex Reference Manual\Cash Collection.html"
+            f2.Text = "Help - Cash Collection"
+            f2.MdiParent = MDIParent1
+            f2.Show()
+            f2.Focus()
 
-            Dim fHelp As New frmHelp
-            fHelp.url_wp = Application.StartupPath + "\PelleBex Reference Manual\Cash Collection.html"
-            fHelp.Text = "Help - Cash Collection"
-            fHelp.MdiParent = MDIParent1
-            fHelp.Show()
-            fHelp.Focus()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-
-        ' This runs only when the help window was newly opened or an error occurred. An open
-        ' hot-keys window is then brought in front of it.
-        For Each f As Form In MDIParent1.MdiChildren
-            If f.Text = "Collection Hot Keys" Then
-                f.BringToFront()
+        ' This is reached only when a new help window was opened or opening failed. An already
+        ' open hot-keys window is then brought above it.
+        For Each ChildForm As Form In MDIParent1.MdiChildren
+            If ChildForm.Text = "Collection Hot Keys" Then
+                ChildForm.BringToFront()
                 Exit Sub
             End If
         Next
-    End Sub
-
-    ' (as in frmTranCashCollection3)
-    Private Sub UpdateReadOnlyStatus()
-        Try
-
-            If CheckBoxPosted.Checked = True Then
-                CheckBoxPosted.ForeColor = Color.Green
-                dgvTranDet.Columns.Item("debit").ReadOnly = True
-                dgvTranDet.Columns.Item("credit").ReadOnly = True
-                dgvTranDet.Columns.Item("check_in").ReadOnly = True
-                dgvCheck.Columns.Item("check_number").ReadOnly = True
-                dgvCheck.Columns.Item("check_date").ReadOnly = True
-                TextBoxExplanation.ReadOnly = True
-                DateTimePickerDocDate.Enabled = False
-            Else
-                CheckBoxPosted.ForeColor = Color.DimGray
-                If gbAdminStatus = False And AddRight = False Then
-                    dgvTranDet.Columns.Item("debit").ReadOnly = True
-                    dgvTranDet.Columns.Item("credit").ReadOnly = True
-                    dgvCheck.Columns.Item("check_number").ReadOnly = True
-                    dgvCheck.Columns.Item("check_date").ReadOnly = True
-                Else
-                    dgvTranDet.Columns.Item("debit").ReadOnly = False
-                    dgvTranDet.Columns.Item("credit").ReadOnly = False
-                    dgvCheck.Columns.Item("check_number").ReadOnly = False
-                    dgvCheck.Columns.Item("check_date").ReadOnly = False
-                End If
-
-                ' The explanation is editable on an unposted document only when it already has
-                ' text.
-                If TextBoxExplanation.Text <> "" Then
-                    TextBoxExplanation.ReadOnly = False
-                Else
-                    TextBoxExplanation.ReadOnly = True 'textbox is Empty
-                End If
-
-                DateTimePickerDocDate.Enabled = True
-            End If
-
-            If CheckBoxCancelled.Checked = True Then
-                CheckBoxCancelled.ForeColor = Color.Red
-            Else
-                CheckBoxCancelled.ForeColor = Color.DimGray
-            End If
-
-            ' This runs last, so initial mode alone decides whether the date picker is enabled,
-            ' whatever the posted branch above set.
-            If gbInitial_Mode = False Then
-                DateTimePickerDocDate.Enabled = False
-            Else
-                DateTimePickerDocDate.Enabled = True
-            End If
-
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
     End Sub
 
     ' (as in frmTranCashCollection3)
@@ -665,93 +752,6 @@ Partial Public Class frmTranCashCollection2
             Me.Cursor = Cursors.Default
         End Try
     End Sub
-
-    ' (as in frmTranCashCollectionReprint)
-    Private Sub Item_Explanation()
-        If dgvTranDet.RowCount = 0 Then
-            Exit Sub
-        End If
-
-        With dgvTranDet.CurrentRow
-            fItemExplanation.item_number_pass = .Index
-            ' Appending "" turns DBNull cells into empty strings. idtrandet is passed as it
-            ' stands.
-            fItemExplanation.loan_ref_pass = .Cells("doc_num_loan").Value & ""
-            fItemExplanation.account_ref_pass = .Cells("doc_num_ar").Value & ""
-            fItemExplanation.client_code_pass = .Cells("client_code").Value & ""
-            fItemExplanation.client_name_pass = .Cells("account_name").Value & ""
-            fItemExplanation.gl4_code_pass = .Cells("gl4_code").Value & ""
-            fItemExplanation.gl4_name_pass = .Cells("gl4_name").Value & ""
-            fItemExplanation.debit_pass = .Cells("debit").Value & ""
-            fItemExplanation.credit_pass = .Cells("credit").Value & ""
-            fItemExplanation.idtrandet_pass = .Cells("idtrandet").Value
-            fItemExplanation.ShowDialog()
-        End With
-    End Sub
-
-    ' (as in frmTranCashCollection3)
-    'Save: Master Data and Detail
-    Private Function SaveDataTable() As Boolean
-        Dim Success As Boolean = False
-        ' No transaction wraps these updates. Tables saved before a failing Update stay saved, and
-        ' the function still returns False.
-        Try
-            Cursor = Cursors.WaitCursor
-            Application.DoEvents()
-            ' Validate and the EndEdit calls commit any cell edits still open in the grids.
-            ' Without them, HasChanges misses those edits and they are not saved.
-            Validate()
-
-            myBindingSourceTran.EndEdit()
-            myBindingSourceTranDet.EndEdit()
-            myBindingSourceCheck.EndEdit()
-            myBindingSourceExp.EndEdit()
-
-            'Save Master Data
-            If myDataSetTran.HasChanges Then
-                myAdapterTran.Update(myDataSetTran.Tables(0))
-            End If
-
-            'Save Detail Data
-            If dgvTranDet.Rows.Count > 0 Then
-                If myDataSetTranDet.HasChanges Then
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                    Dim rowIdx As Integer
-                    ' Only the first row whose idtrandet is still empty is found. After the first
-                    ' Update that row holds no id in the grid, so it gets the last generated id.
-                    ' Setting the id marks the row as modified, so the second Update sends it as a
-                    ' change, not as a new insert.
-                    rowIdx = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
-                    If rowIdx >= 0 Then
-                        Dim newLastID As String = GetLastID()
-                        dgvTranDet.Rows(rowIdx).Cells("idtrandet").Value = newLastID
-
-                        myBindingSourceTranDet.EndEdit()
-                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    End If
-                End If
-            End If
-
-            'Save Check
-            If myDataSetCheck.HasChanges Then
-                myAdapterCheck.Update(myDataSetCheck.Tables(0))
-            End If
-
-            'Save Expenses
-            If myDataSetExp.HasChanges Then
-                myAdapterExp.Update(myDataSetExp.Tables(0))
-            End If
-
-            Success = True
-
-        Catch ex As Exception
-            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-        Finally
-            Cursor = Cursors.Default
-        End Try
-        Return Success
-    End Function
 
     ' (as in frmTranCashCollection3)
     Private Sub PostTran()
@@ -1098,6 +1098,78 @@ Partial Public Class frmTranCashCollection2
         SpellNumber = Dollars + Cents
         Return SpellNumber
 
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetHundreds(ByVal MyNumber As String) As String
+        Dim Result As String = ""
+        ' A zero group returns empty, so the caller skips its scale word.
+        If Val(MyNumber) = 0 Then Return ""
+        ' Left-pads to three digits, so "5" is read as "005".
+        MyNumber = Microsoft.VisualBasic.Right("000" & MyNumber, 3)
+        ' Convert the hundreds place.
+        If Mid(MyNumber, 1, 1) <> "0" Then
+            Result = GetDigit(Mid(MyNumber, 1, 1)) & " Hundred "
+        End If
+
+        ' Convert the tens and ones place.
+        If Mid(MyNumber, 2, 1) <> "0" Then
+            Result = Result & GetTens(Mid(MyNumber, 2))
+        Else
+            Result = Result & GetDigit(Mid(MyNumber, 3))
+        End If
+        GetHundreds = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetTens(ByVal TensText As String) As String
+        Dim Result As String = "" ' Null out the temporary function value.
+        ' A leading 1 means 10 to 19, which is read as a single word. Any other tens digit gives a
+        ' tens word followed by the ones digit.
+        If Val(Microsoft.VisualBasic.Left(TensText, 1)) = 1 Then
+
+            Select Case Val(TensText)
+                Case 10 : Result = "Ten"
+                Case 11 : Result = "Eleven"
+                Case 12 : Result = "Twelve"
+                Case 13 : Result = "Thirteen"
+                Case 14 : Result = "Fourteen"
+                Case 15 : Result = "Fifteen"
+                Case 16 : Result = "Sixteen"
+                Case 17 : Result = "Seventeen"
+                Case 18 : Result = "Eighteen"
+                Case 19 : Result = "Nineteen"
+            End Select
+        Else ' If the value is between 20 and 99...
+            Select Case Val(Microsoft.VisualBasic.Left(TensText, 1))
+                Case 2 : Result = "Twenty "
+                Case 3 : Result = "Thirty "
+                Case 4 : Result = "Forty "
+                Case 5 : Result = "Fifty "
+                Case 6 : Result = "Sixty "
+                Case 7 : Result = "Seventy "
+                Case 8 : Result = "Eighty "
+                Case 9 : Result = "Ninety "
+            End Select
+            Result = Result & GetDigit(Microsoft.VisualBasic.Right(TensText, 1))
+        End If
+        GetTens = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetDigit(ByVal Digit As String) As String
+        Select Case Val(Digit)
+            Case 1 : GetDigit = "One"
+            Case 2 : GetDigit = "Two"
+            Case 3 : GetDigit = "Three"
+            Case 4 : GetDigit = "Four"
+            Case 5 : GetDigit = "Five"
+            Case 6 : GetDigit = "Six"
+            Case 7 : GetDigit = "Seven"
+            Case 8 : GetDigit = "Eight"
+            Case 9 : GetDigit = "Nine"
+            Case Else : GetDigit = ""
+        End Select
     End Function
 
 End Class

@@ -47,7 +47,7 @@ Partial Public Class frmTranCashCollection3
                 rowCheck("idclient") = dgvTranDet.CurrentRow.Cells("idclient").Value
                 rowCheck("account_name") = dgvTranDet.CurrentRow.Cells("account_name").Value
                 ' The payee is kept to at most 30 characters.
-                rowCheck("payee") = Left(gsCompanyName, 30)
+                rowCheck("payee") = Strings.Left(gsCompanyName, 30)
                 rowCheck("deposited") = False
 
                 myDataSetCheck.Tables(0).Rows.Add(rowCheck)

@@ -38,6 +38,53 @@ Partial Public Class frmTranCashCollectionReprint
     End Sub
 
     ' (as in frmTranCashCollection)
+    Private Function TotalCollection() As Double
+        Dim result As Double = 0
+        Dim myCommand As New MySqlCommand
+        Dim myAdapter As New MySqlDataAdapter
+        Dim myTable As New DataTable
+        Dim doc_date_today As String = Nothing
+
+        Try
+            ' With no collector chosen, the total is 0.
+            If CollectorID > 0 Then
+                doc_date_today = Format(GetServerDate(), "yyyy-MMM-dd")
+
+                myCommand.Connection = myConn
+                ' Only posted, non-cancelled documents of this collector dated on the server's
+                ' current date are summed. The WHERE on tc drops rows that have no collector link.
+                myCommand.CommandText = "SELECT sum(td.credit) as total_collection " & _
+                                        "FROM trandet td " & _
+                                        "LEFT JOIN tran t on td.idtran=t.idtran " & _
+                                        "LEFT JOIN tran_collector tc on t.idtran=tc.idtran " & _
+                                        "WHERE tc.idcollector=@idcollector AND t.doc_date=@doc_date AND t.posted='1' AND t.cancelled='0' "
+                myCommand.Parameters.AddWithValue("@idcollector", CollectorID)
+                myCommand.Parameters.AddWithValue("@doc_date", doc_date_today)
+
+                myAdapter.SelectCommand = myCommand
+                myAdapter.Fill(myTable)
+
+                If myTable.Rows.Count > 0 Then
+                    ' A SUM over no rows returns NULL, which is treated as 0.
+                    If Not IsDBNull(myTable.Rows(0)("total_collection")) Then
+                        result = myTable.Rows(0)("total_collection").ToString
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+            ' On error, the message is shown and 0 is returned.
+            MsgBox(ex.Message)
+        Finally
+            myCommand.Dispose()
+            myAdapter.Dispose()
+            myTable.Dispose()
+        End Try
+
+        Return result
+
+    End Function
+
+    ' (as in frmTranCashCollection)
     Private Sub StartingNumber()
         Try
             If Not gbAdminStatus Then
@@ -108,7 +155,7 @@ Partial Public Class frmTranCashCollectionReprint
                 rowCheck("idclient") = dgvTranDet.CurrentRow.Cells("idclient").Value
                 rowCheck("account_name") = dgvTranDet.CurrentRow.Cells("account_name").Value
                 ' The payee is kept to at most 30 characters.
-                rowCheck("payee") = Left(gsCompanyName, 30)
+                rowCheck("payee") = Strings.Left(gsCompanyName, 30)
                 rowCheck("deposited") = False
 
                 myDataSetCheck.Tables(0).Rows.Add(rowCheck)
@@ -120,6 +167,349 @@ Partial Public Class frmTranCashCollectionReprint
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection3)
+    ''' <summary>
+    ''' Fills the current blank voucher line from the loan chosen in fSelectLoanPostedRelease, then
+    ''' adds an interest line and a service fee line for the same loan. Each line is saved at once
+    ''' so that its detail id can be linked to the loan.
+    ''' </summary>
+    Private Sub UpdateLoanReference()
+        Dim MyTable As New DataTable
+        Dim MyAdapter As New MySqlDataAdapter
+        Dim MyCommand As New MySqlCommand
+
+        Try
+            ' Changes need admin status or the add right, a voucher (IDTran not zero) and an
+            ' unposted voucher.
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' Only a blank line can take a loan. A line that already holds a check, an account
+            ' reference, a loan or a GL account is left alone.
+            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) Then Exit Sub
+            If fSelectLoanPostedRelease.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Application.DoEvents()
+
+                ' Taken before any row is added, so later steps can tell whether the edited line
+                ' was the last one in the grid.
+                Dim LastRow As Integer = dgvTranDet.Rows.Count - 1
+
+                Dim Add_on As Boolean = False
+                Add_on = fSelectLoanPostedRelease.Add_on_return
+                Dim Service_Add_on As Boolean = False
+                Service_Add_on = fSelectLoanPostedRelease.Service_Add_on_return
+
+                Dim diminishing_return As Boolean = False
+                diminishing_return = fSelectLoanPostedRelease.diminishing_return
+                Dim Debit_date As Date
+                Dim Interest_rate As Decimal = 0
+                Interest_rate = fSelectLoanPostedRelease.Interest_rate_return
+                Dim Principal As Double = 0
+                Principal = fSelectLoanPostedRelease.Amort_return
+
+                Dim Balance As Double = 0
+                Dim Accrued_interest As Double = 0
+                Dim Deduction_Difference_Co_Maker As Double = 0
+
+                Dim idgl4 As String = ""
+                Dim idloan As String = ""
+
+                If diminishing_return = True Then
+                    ' The balance is read as of the document date, so changing the date before
+                    ' picking the loan changes the interest.
+                    Debit_date = DateTimePickerDocDate.Value
+                    idgl4 = fSelectLoanPostedRelease.Idgl4_return
+                    idloan = fSelectLoanPostedRelease.Idloan_return
+                    Balance = Get_ClientLoanBalance_Principal(idloan, idgl4, Debit_date)
+                    ' The annual rate is in percent, so it is turned into a monthly rate, applied
+                    ' to the balance and rounded to cents. For example, a 10,000.00 balance at 12
+                    ' gives 10,000 × 0.01 = 100.00.
+                    Accrued_interest = System.Math.Round(Balance * (Interest_rate / 100 / 12), 2)
+                    ' The fixed amortization is split, and what is left after interest goes to
+                    ' principal. For example, 1,500.00 − 100.00 = 1,400.00.
+                    Deduction_Difference_Co_Maker = System.Math.Round(Principal - Accrued_interest, 2)
+                End If
+
+                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                    ' With no loan returned, the line stays as it was and no interest or fee lines
+                    ' are added.
+                    If fSelectLoanPostedRelease.Idloan_return <> Nothing Then
+                        Client_INFO.idclient = fSelectLoanPostedRelease.Idclient_return
+                        Client_INFO.client_code = fSelectLoanPostedRelease.client_code_return
+                        Client_INFO.client_name = fSelectLoanPostedRelease.client_name_return
+                    Else
+                        Exit Sub
+                    End If
+
+
+                    .Item("idtran") = IDTran
+                    .Item("idloan") = fSelectLoanPostedRelease.Idloan_return
+                    .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                    .Item("idgl4") = fSelectLoanPostedRelease.Idgl4_return
+                    .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                    .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                    .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+
+                    .Item("gl4_code") = fSelectLoanPostedRelease.gl4_code_return
+                    .Item("gl4_name") = fSelectLoanPostedRelease.gl4_name_return
+                    .Item("debit") = 0
+
+                    ' Under diminishing balance the principal credit is the amortization less
+                    ' accrued interest. Otherwise it is the principal the dialog gives.
+                    If diminishing_return = True Then
+                        .Item("credit") = Deduction_Difference_Co_Maker
+                    Else
+                        .Item("credit") = fSelectLoanPostedRelease.Principal_return
+                    End If
+
+
+                    myBindingSourceTranDet.EndEdit()
+                    ' The line must be saved before GetLastID so that the database has assigned
+                    ' the id that is read back.
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    Dim lastid As String = GetLastID()
+                    ' The loan link is written only when an id came back.
+                    If lastid <> 0 Then
+                        TrandetLoanAdd(lastid, fSelectLoanPostedRelease.Idloan_return)
+                    End If
+
+
+                    ' The id is stored back only when the edited line was the last grid row. An
+                    ' earlier row keeps the idtrandet it already has.
+                    If LastRow = myBindingSourceTranDet.Position Then
+                        .Item("idtrandet") = lastid
+                    End If
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End With
+
+                Dim idgl4_st As String = ""
+
+                idgl4_st = fSelectLoanPostedRelease.Idgl4_return
+                Dim val As LOAN_PAYMENTS_ITEMS
+                val = GetLoanInterest_ServiceFee(idgl4_st)
+
+                ' An interest line is added when either the normal or the diminishing interest
+                ' account exists for the loan's GL account.
+                If val.Interest_code <> "" Or val.Interest_code_dim <> "" Then
+
+                    Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
+
+                    newrowInterest.Item("idtran") = IDTran
+                    newrowInterest.Item("idloan") = fSelectLoanPostedRelease.Idloan_return
+                    newrowInterest.Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+
+                    ' Diminishing-balance loans post interest to the _dim accounts. All other
+                    ' loans use the normal accounts.
+                    If diminishing_return = True Then
+                        newrowInterest.Item("idgl4") = val.Interest_id_dim
+                        newrowInterest.Item("gl4_code") = val.Interest_code_dim
+                        newrowInterest.Item("gl4_name") = val.Interest_name_dim
+                    Else
+                        newrowInterest.Item("idgl4") = val.Interest_id
+                        newrowInterest.Item("gl4_code") = val.Interest_code
+                        newrowInterest.Item("gl4_name") = val.Interest_name
+                    End If
+
+
+                    newrowInterest.Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                    newrowInterest.Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                    newrowInterest.Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                    newrowInterest.Item("debit") = 0
+
+                    ' The diminishing interest credit is the accrued interest computed above, so
+                    ' principal plus interest equals the amortization.
+                    If diminishing_return = True Then
+                        newrowInterest.Item("credit") = Accrued_interest
+                    Else
+                        newrowInterest.Item("credit") = fSelectLoanPostedRelease.Interest_return
+                    End If
+
+
+                    myDataSetTranDet.Tables(0).Rows.Add(newrowInterest)
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    ' The saved row is the newest one, so moving to the end makes the With block
+                    ' below work on it.
+                    myBindingSourceTranDet.MoveLast()
+
+                    ' Same save, read id, link and save-again steps as the principal line, now for
+                    ' the interest line.
+                    With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                        Dim lastid As String = GetLastID()
+                        myBindingSourceTranDet.MoveLast()
+                        If lastid <> 0 Then
+                            TrandetLoanAdd(lastid, fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                        .Item("idtrandet") = lastid
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    End With
+                End If
+
+                'If add on = true then there is no data
+                If val.Service_Fee_code <> "" Or val.Service_Fee_code_dim <> "" Then
+                    Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
+                    newrowInterest = myDataSetTranDet.Tables(0).NewRow()
+                    newrowInterest.Item("idtran") = IDTran
+                    newrowInterest.Item("idloan") = fSelectLoanPostedRelease.Idloan_return
+                    newrowInterest.Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+
+                    If diminishing_return = True Then
+                        newrowInterest.Item("idgl4") = val.Service_Fee_id_dim
+                        newrowInterest.Item("gl4_code") = val.Service_Fee_code_dim
+                        newrowInterest.Item("gl4_name") = val.Service_Fee_name_dim
+                    Else
+                        newrowInterest.Item("idgl4") = val.Service_Fee_id
+                        newrowInterest.Item("gl4_code") = val.Service_Fee_code
+                        newrowInterest.Item("gl4_name") = val.Service_Fee_name
+                    End If
+
+                    newrowInterest.Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                    newrowInterest.Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                    newrowInterest.Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                    newrowInterest.Item("debit") = 0
+                    newrowInterest.Item("credit") = fSelectLoanPostedRelease.Service_fee_return
+
+
+                    myDataSetTranDet.Tables(0).Rows.Add(newrowInterest)
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myBindingSourceTranDet.MoveLast()
+
+                    ' Same save, read id, link and save-again steps, now for the service fee line.
+                    With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                        Dim lastid As String = GetLastID()
+                        myBindingSourceTranDet.MoveLast()
+                        If lastid <> 0 Then
+                            TrandetLoanAdd(lastid, fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                        .Item("idtrandet") = lastid
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    End With
+                End If
+
+                ' Totals are recomputed only after every line for the loan has been saved.
+                RefreshTotals()
+
+                ' Focus moves to the credit cell of the first row.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", 0)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+        Finally
+            MyTable.Dispose()
+            MyAdapter.Dispose()
+            MyCommand.Dispose()
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection)
+    Private Sub UpdateReadOnlyStatus()
+        Try
+            If CheckBoxPosted.Checked Then
+                CheckBoxPosted.ForeColor = Color.Green
+
+                ' A posted document locks the amount and check columns and the explanation, and
+                ' disables the date button.
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+
+                dgvTranDet.Columns("check_in").ReadOnly = True
+
+                dgvCheck.Columns("check_number").ReadOnly = True
+                dgvCheck.Columns("check_date").ReadOnly = True
+
+                Me.TextBoxExplanation.ReadOnly = True
+
+                Me.ButtonSetDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.Black
+
+                ' On an unposted document, amounts and checks can be edited only by an
+                ' administrator or a user with AddRight.
+                If Not (gbAdminStatus Or AddRight) Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+
+                    dgvCheck.Columns("check_number").ReadOnly = True
+                    dgvCheck.Columns("check_date").ReadOnly = True
+                Else
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                    dgvTranDet.Columns("credit").ReadOnly = False
+
+                    dgvCheck.Columns("check_number").ReadOnly = False
+                    dgvCheck.Columns("check_date").ReadOnly = False
+                End If
+
+                ' The explanation can be edited only when it already has text. An empty
+                ' explanation stays read-only.
+                If Not TextBoxExplanation.Text = "" Then
+                    Me.TextBoxExplanation.ReadOnly = False
+                Else
+                    Me.TextBoxExplanation.ReadOnly = True
+                End If
+
+                Me.ButtonSetDate.Enabled = True
+            End If
+
+            If Me.CheckBoxCancelled.Checked Then
+                CheckBoxCancelled.ForeColor = Color.Red
+            Else
+                CheckBoxCancelled.ForeColor = Color.Black
+            End If
+
+            If CheckBoxSummary.Checked Then
+                Me.CheckBoxSummary.ForeColor = Color.Green
+            Else
+                Me.CheckBoxSummary.ForeColor = Color.Black
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection3)
+    ''' <summary>
+    ''' Appends one empty voucher line, ready for a loan or GL account to be chosen.
+    ''' </summary>
+    Private Sub AddTrandetItem()
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' Only one unfinished line is allowed. If the last line has no GL account yet, no new
+            ' line is added, though the selection has already moved to that last line.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) Then Exit Sub
+            End If
+
+            Dim newrowTranDet As DataRow = myDataSetTranDet.Tables(0).NewRow()
+            newrowTranDet.Item("idtran") = IDTran
+            ' Amounts start at zero rather than null.
+            newrowTranDet.Item("debit") = "0"
+            newrowTranDet.Item("credit") = "0"
+            ' The row is only added to the local table here. It reaches the database when a later
+            ' step calls Update on the table.
+            myDataSetTranDet.Tables(0).Rows.Add(newrowTranDet)
+
+            myBindingSourceTranDet.MoveLast()
+            ' Focus goes to the loan cell, where staff pick a loan for the new line.
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
@@ -218,419 +608,6 @@ Partial Public Class frmTranCashCollectionReprint
         End Try
     End Sub
 
-    ' (as in frmTranCashCollection2)
-    Private Sub UpdateLoanReference()
-        Dim DTInstallmentSchedPayments As New DataTable
-        Dim MyAdapter As New MySqlDataAdapter
-        Dim MyCommand As New MySqlCommand
-
-        Try
-            ' Admins skip the AddRight check; everyone else needs AddRight to edit lines.
-            If gbAdminStatus = False Then
-                If AddRight = False Then
-                    Exit Sub
-                End If
-            End If
-            If IDTran = 0 Then
-                Exit Sub
-            End If
-            ' A posted transaction's lines are left unchanged.
-            If CheckBoxPosted.Checked Then
-                Exit Sub
-            End If
-
-            ' Also ensures a row 0 exists for the focus move at the end.
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-                Exit Sub
-            End If
-
-            ' Lines that carry an idcheck are never relinked here.
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) = False Then
-                Exit Sub
-            End If
-
-            'check reference not tagged
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then
-                Exit Sub
-            End If
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then
-                Exit Sub
-            End If
-
-            ' A line that already has an account cannot be turned into a loan payment; UpdateGL
-            ' does not make this check, so an account can be replaced on a line.
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then
-                Exit Sub
-            End If
-
-            If fSelectLoanPostedRelease.ShowDialog() = Windows.Forms.DialogResult.OK Then
-
-                ' Processes pending window messages after the dialog closes, before the rows are
-                ' changed.
-                Application.DoEvents()
-
-                ' Index of the last grid row, taken before any rows are added for interest or
-                ' service fee.
-                Dim p_current_row_index As Integer = dgvTranDet.Rows.Count - 1
-
-
-                Dim mAdd_on As Boolean = False
-                mAdd_on = fSelectLoanPostedRelease.Add_on_return
-
-                Dim mServiceAdd_on As Boolean = False
-                mServiceAdd_on = fSelectLoanPostedRelease.Service_Add_on_return
-
-
-                Dim mDim As Boolean = False
-                mDim = fSelectLoanPostedRelease.diminishing_return
-
-
-                Dim mInterestRate As Decimal = 0.0
-                mInterestRate = fSelectLoanPostedRelease.Interest_rate_return
-
-                Dim mLoan_Principal As Double = 0.0
-                mLoan_Principal = fSelectLoanPostedRelease.Amort_return
-
-                Dim mbalance As Double = 0.0
-
-                Dim mInterest_Current As Double = 0.0
-
-                Dim mInterest_Dim As Double = 0.0
-
-                Dim mTranDate As Date
-                Dim mIdGl4 As String = "" 'gl_loan_principal
-                Dim mIdloan As String = ""
-                If mDim Then
-                    mTranDate = DateTimePickerDocDate.Value
-                    mIdGl4 = fSelectLoanPostedRelease.Idgl4_return
-                    mIdloan = fSelectLoanPostedRelease.Idloan_return
-                    ' The balance is read as of the document date on the form, so changing that
-                    ' date before linking changes the interest.
-                    mbalance = Get_ClientLoanBalance_Principal(mIdloan, mIdGl4, mTranDate)
-                    ' Monthly interest on the declining balance is the annual percent rate divided
-                    ' by 100 and by 12, times the principal balance at the document date, rounded
-                    ' to 2 places. Math.Round rounds half to even by default. Example: a balance
-                    ' of 12000 at 12 gives 12000 * 0.01 = 120.00.
-                    mInterest_Current = Math.Round(mbalance * CDbl(CDec(mInterestRate / 100) / 12), 2)
-                    ' The principal credit is the amortization minus that month's interest, so
-                    ' principal and interest lines together credit the full amortization. Example:
-                    ' an amortization of 1500 with 120.00 interest gives a principal credit of
-                    ' 1380.00.
-                    mInterest_Dim = Math.Round(mLoan_Principal - mInterest_Current, 2)
-                End If
-
-
-                ' Rows are indexed by the binding position. This only finds the right row while
-                ' the binding source is neither sorted nor filtered, and its Position matches the
-                ' grid's CurrentRow checked above.
-                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-
-
-                    ' Exits before any row is changed when the dialog returns no loan. The Finally
-                    ' block still disposes the locals.
-                    If fSelectLoanPostedRelease.Idloan_return = Nothing Then
-                        Exit Sub
-                    End If
-
-                    Client_INFO.idclient = fSelectLoanPostedRelease.Idclient_return
-                    Client_INFO.client_code = fSelectLoanPostedRelease.client_code_return
-                    Client_INFO.client_name = fSelectLoanPostedRelease.client_name_return
-
-
-                    .Item("idtran") = IDTran
-                    .Item("idloan") = fSelectLoanPostedRelease.Idloan_return
-                    .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
-                    .Item("idgl4") = fSelectLoanPostedRelease.Idgl4_return
-                    .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
-                    .Item("client_code") = fSelectLoanPostedRelease.client_code_return
-                    .Item("account_name") = fSelectLoanPostedRelease.client_name_return
-                    .Item("gl4_code") = fSelectLoanPostedRelease.gl4_code_return
-                    .Item("gl4_name") = fSelectLoanPostedRelease.gl4_name_return
-                    .Item("debit") = 0
-                    If mDim Then
-                        .Item("credit") = mInterest_Dim
-                    Else
-                        .Item("credit") = fSelectLoanPostedRelease.Principal_return
-                    End If
-
-
-                    myBindingSourceTranDet.EndEdit()
-                    ' The first Update writes the row before GetLastID is read. The second Update
-                    ' below saves the idtrandet assigned in between.
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                    Dim mTrandetID As String = GetLastID()
-                    ' mTrandetID is a String, so this compares it as a Double. A zero id skips
-                    ' TrandetLoanAdd, and a non-numeric value throws into the Catch.
-                    If mTrandetID <> 0.0 Then
-                        TrandetLoanAdd(mTrandetID, fSelectLoanPostedRelease.Idloan_return)
-                    End If
-                    ' idtrandet is only written back when the edited row is the last grid row, the
-                    ' row captured before the dialog opened.
-                    If p_current_row_index = myBindingSourceTranDet.Position Then
-                        .Item("idtrandet") = mTrandetID
-                    End If
-                    myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                End With
-
-
-                Dim mIdGl As String = ""
-
-                mIdGl = fSelectLoanPostedRelease.Idgl4_return
-
-                'get from newly entry
-                Dim orow As LOAN_PAYMENTS_ITEMS
-                ' The interest and service-fee accounts are looked up from the principal account
-                ' picked in the dialog, not from the loan id.
-                orow = GetLoanInterest_ServiceFee(mIdGl)
-
-                ' An interest line is added when either the regular or the declining interest code
-                ' is set.
-                If (orow.Interest_code <> "") = True Or (orow.Interest_code_dim <> "") = True Then
-
-                    Dim myrow As DataRow
-                    myrow = myDataSetTranDet.Tables(0).NewRow
-
-                    With myrow
-                        .Item("idtran") = IDTran
-                        .Item("idloan") = fSelectLoanPostedRelease.Idloan_return
-                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
-                        ' With the declining method, the interest line uses the *_dim interest
-                        ' account and credits the computed interest. Otherwise it uses the regular
-                        ' account and the interest amount returned by the dialog.
-                        If mDim Then
-                            .Item("idgl4") = orow.Interest_id_dim
-                            .Item("gl4_code") = orow.Interest_code_dim
-                            .Item("gl4_name") = orow.Interest_name_dim
-                        Else
-                            .Item("idgl4") = orow.Interest_id
-                            .Item("gl4_code") = orow.Interest_code
-                            .Item("gl4_name") = orow.Interest_name
-                        End If
-
-                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
-                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
-                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
-                        .Item("debit") = 0
-                        If mDim Then
-                            .Item("credit") = mInterest_Current
-                        Else
-                            .Item("credit") = fSelectLoanPostedRelease.Interest_return
-                        End If
-
-                    End With
-
-                    myDataSetTranDet.Tables(0).Rows.Add(myrow)
-
-                    myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-
-                    'update ctr no
-                    myBindingSourceTranDet.MoveLast()
-                    ' After Rows.Add and Update, MoveLast points at the new row only if new rows
-                    ' stay last in binding order. The interest and service-fee lines rely on that
-                    ' to write their idtrandet back.
-                    Dim mpos As Integer = myBindingSourceTranDet.Position
-                    With myDataSetTranDet.Tables(0).Rows(mpos)
-                        Dim mTrandetID As String = GetLastID()
-                        myBindingSourceTranDet.MoveLast()
-                        If mTrandetID <> 0.0 Then
-                            TrandetLoanAdd(mTrandetID, fSelectLoanPostedRelease.Idloan_return)
-                        End If
-                        .Item("idtrandet") = mTrandetID
-                        myBindingSourceTranDet.EndEdit()
-                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    End With
-
-                End If
-
-
-
-                If (orow.Service_Fee_code <> "") = True Or (orow.Service_Fee_code <> "") = True Then
-
-                    Dim myrow As DataRow
-                    myrow = myDataSetTranDet.Tables(0).NewRow
-
-                    myrow = myDataSetTranDet.Tables(0).NewRow
-
-                    With myrow
-                        .Item("idtran") = IDTran
-                        .Item("idloan") = fSelectLoanPostedRelease.Idloan_return
-                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
-                        If mDim Then
-                            .Item("idgl4") = orow.Service_Fee_id_dim
-                            .Item("gl4_code") = orow.Service_Fee_code_dim
-                            .Item("gl4_name") = orow.Service_Fee_name_dim
-                        Else
-                            .Item("idgl4") = orow.Service_Fee_id
-                            .Item("gl4_code") = orow.Service_Fee_code
-                            .Item("gl4_name") = orow.Service_Fee_name
-                        End If
-
-                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
-                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
-                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
-                        .Item("debit") = 0
-                        ' The service-fee credit is the dialog's amount with either method; only
-                        ' the account chosen depends on the declining flag.
-                        .Item("credit") = fSelectLoanPostedRelease.Service_fee_return
-
-                    End With
-
-                    myDataSetTranDet.Tables(0).Rows.Add(myrow)
-
-                    myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-
-                    'update ctr no
-                    myBindingSourceTranDet.MoveLast()
-                    Dim mpos As Integer = myBindingSourceTranDet.Position
-                    With myDataSetTranDet.Tables(0).Rows(mpos)
-                        Dim mTrandetID As String = GetLastID()
-                        myBindingSourceTranDet.MoveLast()
-                        If mTrandetID <> 0.0 Then
-                            TrandetLoanAdd(mTrandetID, fSelectLoanPostedRelease.Idloan_return)
-                        End If
-                        .Item("idtrandet") = mTrandetID
-                        myBindingSourceTranDet.EndEdit()
-                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    End With
-
-                End If
-
-                RefreshTotals()
-                ' Moves focus to the credit cell of the first grid row after the totals are
-                ' recomputed.
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", 0)
-
-            End If
-
-        Catch ex As Exception
-            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-
-        Finally
-            DTInstallmentSchedPayments.Dispose()
-            MyAdapter.Dispose()
-            MyCommand.Dispose()
-        End Try
-    End Sub
-
-    ' (as in frmTranCashCollection)
-    Private Function TotalCollection() As Double
-        Dim result As Double = 0
-        Dim myCommand As New MySqlCommand
-        Dim myAdapter As New MySqlDataAdapter
-        Dim myTable As New DataTable
-        Dim doc_date_today As String = Nothing
-
-        Try
-            ' With no collector chosen, the total is 0.
-            If CollectorID > 0 Then
-                doc_date_today = Format(GetServerDate(), "yyyy-MMM-dd")
-
-                myCommand.Connection = myConn
-                ' Only posted, non-cancelled documents of this collector dated on the server's
-                ' current date are summed. The WHERE on tc drops rows that have no collector link.
-                myCommand.CommandText = "SELECT sum(td.credit) as total_collection " & _
-                                        "FROM trandet td " & _
-                                        "LEFT JOIN tran t on td.idtran=t.idtran " & _
-                                        "LEFT JOIN tran_collector tc on t.idtran=tc.idtran " & _
-                                        "WHERE tc.idcollector=@idcollector AND t.doc_date=@doc_date AND t.posted='1' AND t.cancelled='0' "
-                myCommand.Parameters.AddWithValue("@idcollector", CollectorID)
-                myCommand.Parameters.AddWithValue("@doc_date", doc_date_today)
-
-                myAdapter.SelectCommand = myCommand
-                myAdapter.Fill(myTable)
-
-                If myTable.Rows.Count > 0 Then
-                    ' A SUM over no rows returns NULL, which is treated as 0.
-                    If Not IsDBNull(myTable.Rows(0)("total_collection")) Then
-                        result = myTable.Rows(0)("total_collection").ToString
-                    End If
-                End If
-            End If
-        Catch ex As Exception
-            ' On error, the message is shown and 0 is returned.
-            MsgBox(ex.Message)
-        Finally
-            myCommand.Dispose()
-            myAdapter.Dispose()
-            myTable.Dispose()
-        End Try
-
-        Return result
-
-    End Function
-
-    ' (as in frmTranCashCollection)
-    Private Sub UpdateReadOnlyStatus()
-        Try
-            If CheckBoxPosted.Checked Then
-                CheckBoxPosted.ForeColor = Color.Green
-
-                ' A posted document locks the amount and check columns and the explanation, and
-                ' disables the date button.
-                dgvTranDet.Columns("debit").ReadOnly = True
-                dgvTranDet.Columns("credit").ReadOnly = True
-
-                dgvTranDet.Columns("check_in").ReadOnly = True
-
-                dgvCheck.Columns("check_number").ReadOnly = True
-                dgvCheck.Columns("check_date").ReadOnly = True
-
-                Me.TextBoxExplanation.ReadOnly = True
-
-                Me.ButtonSetDate.Enabled = False
-            Else
-                CheckBoxPosted.ForeColor = Color.Black
-
-                ' On an unposted document, amounts and checks can be edited only by an
-                ' administrator or a user with AddRight.
-                If Not (gbAdminStatus Or AddRight) Then
-                    dgvTranDet.Columns("debit").ReadOnly = True
-                    dgvTranDet.Columns("credit").ReadOnly = True
-
-                    dgvCheck.Columns("check_number").ReadOnly = True
-                    dgvCheck.Columns("check_date").ReadOnly = True
-                Else
-                    dgvTranDet.Columns("debit").ReadOnly = False
-                    dgvTranDet.Columns("credit").ReadOnly = False
-
-                    dgvCheck.Columns("check_number").ReadOnly = False
-                    dgvCheck.Columns("check_date").ReadOnly = False
-                End If
-
-                ' The explanation can be edited only when it already has text. An empty
-                ' explanation stays read-only.
-                If Not TextBoxExplanation.Text = "" Then
-                    Me.TextBoxExplanation.ReadOnly = False
-                Else
-                    Me.TextBoxExplanation.ReadOnly = True
-                End If
-
-                Me.ButtonSetDate.Enabled = True
-            End If
-
-            If Me.CheckBoxCancelled.Checked Then
-                CheckBoxCancelled.ForeColor = Color.Red
-            Else
-                CheckBoxCancelled.ForeColor = Color.Black
-            End If
-
-            If CheckBoxSummary.Checked Then
-                Me.CheckBoxSummary.ForeColor = Color.Green
-            Else
-                Me.CheckBoxSummary.ForeColor = Color.Black
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
     ' (as in frmTranCashCollection)
     Private Sub CancelTran()
         ' The date check runs before the administrator check, so a non-administrator on a locked
@@ -703,59 +680,6 @@ UpdateReadOnlyStatus()
             MsgBox(ex.Message)
         Finally
             Me.Cursor = Cursors.Default
-        End Try
-    End Sub
-
-    ' (as in frmTranCashCollection2)
-    Private Sub AddTrandetItem()
-
-        Try
-            If gbAdminStatus = False Then
-                If AddRight = False Then
-                    Exit Sub
-                End If
-            End If
-            If IDTran = 0 Then
-                Exit Sub
-            End If
-            If CheckBoxPosted.Checked Then
-                Exit Sub
-            End If
-
-            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-                myBindingSourceTranDet.MoveLast()
-                ' No new line is added while the last line still has no account. This keeps at
-                ' most one blank line at the end.
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idgl4")) Then
-                    Exit Sub
-                End If
-            End If
-
-            Dim myrow As DataRow
-            ' The new line is only added to the DataTable. It reaches the database when it is
-            ' linked through UpdateLoanReference or UpdateGL.
-            myrow = myDataSetTranDet.Tables(0).NewRow
-
-            With myrow
-                .Item("idtran") = IDTran
-                ' Debit and credit start at zero, so the totals can sum a line that has no amount
-                ' yet.
-                .Item("debit") = "0"
-                .Item("credit") = "0"
-            End With
-
-            myDataSetTranDet.Tables(0).Rows.Add(myrow)
-
-            myBindingSourceTranDet.MoveLast()
-
-            ' Focus goes to the loan reference cell of the new line, where a loan or account is
-            ' picked next.
-            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-
-        Finally
         End Try
     End Sub
 
@@ -931,7 +855,7 @@ UpdateReadOnlyStatus()
                 If CheckBoxCancelled.Checked = True Then
                     With Me.dgvTranDet
                         If .RowCount > 0 Then
-                            For x = 0 To .RowCount - 1
+                            For x As Integer = 0 To .RowCount - 1
                                 .Rows(x).Cells("debit").Value = 0
                                 .Rows(x).Cells("credit").Value = 0
                             Next

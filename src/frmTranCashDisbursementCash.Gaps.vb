@@ -1,14 +1,14 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports PririBex.ModuleCommands
+Imports Microsoft.Reporting.WinForms
 
 Partial Public Class frmTranCashDisbursementCash
-
-    Friend WithEvents ButtonCustomPrint As Button
 
     ' (as in frmTranCashCollection)
     Private Sub ButtonPost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPost.Click
         PostTran()
-        ButtonCustomPrint.Focus()
+        ButtonPrintDocCustom.Focus()
     End Sub
 
     ' (as in frmTranCashCollection)
@@ -215,7 +215,7 @@ Partial Public Class frmTranCashDisbursementCash
                 rowCheck("idclient") = dgvTranDet.CurrentRow.Cells("idclient").Value
                 rowCheck("account_name") = dgvTranDet.CurrentRow.Cells("account_name").Value
                 ' The payee is kept to at most 30 characters.
-                rowCheck("payee") = Left(gsCompanyName, 30)
+                rowCheck("payee") = Strings.Left(gsCompanyName, 30)
                 rowCheck("deposited") = False
 
                 myDataSetCheck.Tables(0).Rows.Add(rowCheck)
@@ -227,6 +227,181 @@ Partial Public Class frmTranCashDisbursementCash
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashDisbursementCheck)
+    Private Sub UpdateReadOnlyStatus()
+        Try
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Gold
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+                dgvTranDet.Columns("check_in").ReadOnly = True
+                dgvCheck.Columns("date_calendar").ReadOnly = True
+                dgvCheck.Columns("check_amount").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                DateTimePickerDocDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.White
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+                    dgvCheck.Columns("date_calendar").ReadOnly = True
+                    dgvCheck.Columns("check_amount").ReadOnly = True
+                Else
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                    dgvTranDet.Columns("credit").ReadOnly = False
+                    dgvCheck.Columns("date_calendar").ReadOnly = False
+                    dgvCheck.Columns("check_amount").ReadOnly = False
+                End If
+
+                ' While unposted, the explanation stays editable only if it already has text.
+                If TextBoxExplanation.Text <> "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True
+                End If
+
+                DateTimePickerDocDate.Enabled = True
+            End If
+
+            If CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Gold
+            Else
+                CheckBoxCancelled.ForeColor = Color.White
+            End If
+
+            If CheckBoxSummary.Checked = True Then
+                CheckBoxSummary.ForeColor = Color.Gold
+            Else
+                CheckBoxSummary.ForeColor = Color.White
+            End If
+
+            ' This runs last and overrides both branches above, so the date picker is enabled only
+            ' in initial mode, whether or not the document is posted.
+            If gbInitial_Mode = False Then
+                DateTimePickerDocDate.Enabled = False
+            Else
+                DateTimePickerDocDate.Enabled = True
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddTrandetItem()
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' A new line is refused while the last line still has no GL account, so at most one
+            ' unlinked line is pending at a time.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
+                    Exit Sub
+                End If
+            End If
+
+            'add item
+            Dim myRow As DataRow
+            myRow = myDataSetTranDet.Tables(0).NewRow
+            myRow("idtran") = IDTran
+            ' New lines start at zero on both sides. Any line still zero at posting time is
+            ' deleted.
+            myRow("debit") = "0"
+            myRow("credit") = "0"
+            myDataSetTranDet.Tables(0).Rows.Add(myRow)
+            myBindingSourceTranDet.MoveLast()
+
+            ' The cursor moves to the first column of the new line for entry.
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranCashCollection)
+    Private Sub UpdateClient()
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' Lines that carry an AR or loan reference cannot have their client changed here. The
+            ' save must already exist (IDTran not 0) and must not be posted.
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
+
+            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    'if update client trandet was handled by pawnshop, delete trandet_loan
+                    If Not IsDBNull(.Cells("doc_num_loan").Value) Then
+                        TrandetLoanDelete(.Cells("idtrandet").Value)
+                        .Cells("doc_num_loan") = Nothing
+                    End If
+
+
+                    If Not IsDBNull(.Cells("doc_num_ar").Value) Then
+                        TrandetAccountDelete(.Cells("idtrandet").Value)
+                        .Cells("doc_num_loan") = Nothing
+                    End If
+
+                    .Cells("idclient").Value = fSelectClient.Idclient_return
+                    .Cells("client_code").Value = fSelectClient.client_code_return
+                    .Cells("account_name").Value = fSelectClient.client_name_return
+                End With
+                dgvTranDet.CurrentCell = dgvTranDet.Item("gl4_code", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection)
+    Private Sub FillData_OtherCash()
+        Dim mycommand As New MySqlCommand
+        Dim mydataset As New DataSet
+        Dim myadapter As New MySqlDataAdapter
+        Try
+            mycommand.Connection = myConn
+            myDataSetOtherCash.Tables.Clear()
+            ' Only bank accounts of the current project are listed. The short name is shown when
+            ' it is filled in, otherwise the full GL name.
+            mycommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,short_name) as gl_name FROM gl4 WHERE idproject=@idproject AND bank='1' ORDER BY gl4_code"
+            mycommand.Parameters.AddWithValue("@idproject", ProjectID)
+
+            myDataSetOtherCash.Tables.Clear()
+            myAdapterOtherCash.SelectCommand = mycommand
+
+            myAdapterOtherCash.Fill(myDataSetOtherCash, "othercash")
+            ' With no bank accounts, the combo box is not rebound.
+            If myDataSetOtherCash.Tables(0).Rows.Count > 0 Then
+                ComboBoxOtherCash.DataSource = myDataSetOtherCash.Tables(0)
+                ComboBoxOtherCash.DisplayMember = "gl_name"
+                ComboBoxOtherCash.ValueMember = "idgl4"
+                ComboBoxOtherCash.SelectedIndex = 0
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            mycommand.Dispose()
+            mydataset.Dispose()
+            myadapter.Dispose()
         End Try
     End Sub
 
@@ -311,6 +486,33 @@ Partial Public Class frmTranCashDisbursementCash
         Finally
             Me.Cursor = Cursors.Default
         End Try
+    End Sub
+
+    ' (as in frmTranCashCollection)
+    'item explanation 
+    Private Sub Item_Explanation()
+        ' With no rows there is no CurrentRow to read.
+        If dgvTranDet.RowCount = 0 Then Exit Sub
+
+        With dgvTranDet.CurrentRow
+
+
+            ' The item number passed is the zero-based grid row index.
+            fItemExplanation.item_number_pass = .Index
+            fItemExplanation.loan_ref_pass = .Cells("doc_num_loan").Value & ""
+            fItemExplanation.account_ref_pass = .Cells("doc_num_ar").Value & ""
+            fItemExplanation.client_code_pass = .Cells("client_code").Value & ""
+            fItemExplanation.client_name_pass = .Cells("account_name").Value & ""
+
+            fItemExplanation.gl4_code_pass = .Cells("gl4_code").Value & ""
+            fItemExplanation.gl4_name_pass = .Cells("gl4_name").Value & ""
+            fItemExplanation.debit_pass = .Cells("debit").Value & ""
+            fItemExplanation.credit_pass = .Cells("credit").Value & ""
+            fItemExplanation.idtrandet_pass = .Cells("idtrandet").Value
+
+            fItemExplanation.ShowDialog()
+
+        End With
     End Sub
 
     ' (as in frmTranSavingsInterest)
@@ -473,40 +675,6 @@ Partial Public Class frmTranCashDisbursementCash
         End Try
     End Sub
 
-    ' (as in frmTranCashCollection)
-    Private Sub FillData_OtherCash()
-        Dim mycommand As New MySqlCommand
-        Dim mydataset As New DataSet
-        Dim myadapter As New MySqlDataAdapter
-        Try
-            mycommand.Connection = myConn
-            myDataSetOtherCash.Tables.Clear()
-            ' Only bank accounts of the current project are listed. The short name is shown when
-            ' it is filled in, otherwise the full GL name.
-            mycommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,short_name) as gl_name FROM gl4 WHERE idproject=@idproject AND bank='1' ORDER BY gl4_code"
-            mycommand.Parameters.AddWithValue("@idproject", ProjectID)
-
-            myDataSetOtherCash.Tables.Clear()
-            myAdapterOtherCash.SelectCommand = mycommand
-
-            myAdapterOtherCash.Fill(myDataSetOtherCash, "othercash")
-            ' With no bank accounts, the combo box is not rebound.
-            If myDataSetOtherCash.Tables(0).Rows.Count > 0 Then
-                ComboBoxOtherCash.DataSource = myDataSetOtherCash.Tables(0)
-                ComboBoxOtherCash.DisplayMember = "gl_name"
-                ComboBoxOtherCash.ValueMember = "idgl4"
-                ComboBoxOtherCash.SelectedIndex = 0
-            End If
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            mycommand.Dispose()
-            mydataset.Dispose()
-            myadapter.Dispose()
-        End Try
-    End Sub
-
     ' (as in frmTranCashDisbursementCheck)
     Private Sub SelectPayee()
         Try
@@ -528,49 +696,6 @@ Partial Public Class frmTranCashDisbursementCash
                         .Rows(myBindingSourceCheck.Position)("idcheck_out") = GetLastID()
                     End If
                 End With
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranCashCollection)
-    Private Sub UpdateClient()
-        Try
-
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked = True Then Exit Sub
-
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            ' Lines that carry an AR or loan reference cannot have their client changed here. The
-            ' save must already exist (IDTran not 0) and must not be posted.
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
-
-            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
-                With dgvTranDet.CurrentRow
-                    'if update client trandet was handled by pawnshop, delete trandet_loan
-                    If Not IsDBNull(.Cells("doc_num_loan").Value) Then
-                        TrandetLoanDelete(.Cells("idtrandet").Value)
-                        .Cells("doc_num_loan") = Nothing
-                    End If
-
-
-                    If Not IsDBNull(.Cells("doc_num_ar").Value) Then
-                        TrandetAccountDelete(.Cells("idtrandet").Value)
-                        .Cells("doc_num_loan") = Nothing
-                    End If
-
-                    .Cells("idclient").Value = fSelectClient.Idclient_return
-                    .Cells("client_code").Value = fSelectClient.client_code_return
-                    .Cells("account_name").Value = fSelectClient.client_name_return
-                End With
-                dgvTranDet.CurrentCell = dgvTranDet.Item("gl4_code", dgvTranDet.CurrentRow.Index)
-
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -602,67 +727,6 @@ Partial Public Class frmTranCashDisbursementCash
                 myAdapterExp.Update(myDataSetExp.Tables(0))
 
                 MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
-            End If
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranCashDisbursementCheck)
-    Private Sub UpdateReadOnlyStatus()
-        Try
-            If CheckBoxPosted.Checked = True Then
-                CheckBoxPosted.ForeColor = Color.Gold
-                dgvTranDet.Columns("debit").ReadOnly = True
-                dgvTranDet.Columns("credit").ReadOnly = True
-                dgvTranDet.Columns("check_in").ReadOnly = True
-                dgvCheck.Columns("date_calendar").ReadOnly = True
-                dgvCheck.Columns("check_amount").ReadOnly = True
-                TextBoxExplanation.ReadOnly = True
-                DateTimePickerDocDate.Enabled = False
-            Else
-                CheckBoxPosted.ForeColor = Color.White
-                If gbAdminStatus = False And AddRight = False Then
-                    dgvTranDet.Columns("debit").ReadOnly = True
-                    dgvTranDet.Columns("credit").ReadOnly = True
-                    dgvCheck.Columns("date_calendar").ReadOnly = True
-                    dgvCheck.Columns("check_amount").ReadOnly = True
-                Else
-                    dgvTranDet.Columns("debit").ReadOnly = False
-                    dgvTranDet.Columns("credit").ReadOnly = False
-                    dgvCheck.Columns("date_calendar").ReadOnly = False
-                    dgvCheck.Columns("check_amount").ReadOnly = False
-                End If
-
-                ' While unposted, the explanation stays editable only if it already has text.
-                If TextBoxExplanation.Text <> "" Then
-                    TextBoxExplanation.ReadOnly = False
-                Else
-                    TextBoxExplanation.ReadOnly = True
-                End If
-
-                DateTimePickerDocDate.Enabled = True
-            End If
-
-            If CheckBoxCancelled.Checked = True Then
-                CheckBoxCancelled.ForeColor = Color.Gold
-            Else
-                CheckBoxCancelled.ForeColor = Color.White
-            End If
-
-            If CheckBoxSummary.Checked = True Then
-                CheckBoxSummary.ForeColor = Color.Gold
-            Else
-                CheckBoxSummary.ForeColor = Color.White
-            End If
-
-            ' This runs last and overrides both branches above, so the date picker is enabled only
-            ' in initial mode, whether or not the document is posted.
-            If gbInitial_Mode = False Then
-                DateTimePickerDocDate.Enabled = False
-            Else
-                DateTimePickerDocDate.Enabled = True
             End If
 
         Catch ex As Exception
@@ -735,70 +799,6 @@ Partial Public Class frmTranCashDisbursementCash
         Finally
             Me.Cursor = Cursors.Default
         End Try
-    End Sub
-
-    ' (as in frmTranCashCollection)
-    'item explanation 
-    Private Sub Item_Explanation()
-        ' With no rows there is no CurrentRow to read.
-        If dgvTranDet.RowCount = 0 Then Exit Sub
-
-        With dgvTranDet.CurrentRow
-
-
-            ' The item number passed is the zero-based grid row index.
-            fItemExplanation.item_number_pass = .Index
-            fItemExplanation.loan_ref_pass = .Cells("doc_num_loan").Value & ""
-            fItemExplanation.account_ref_pass = .Cells("doc_num_ar").Value & ""
-            fItemExplanation.client_code_pass = .Cells("client_code").Value & ""
-            fItemExplanation.client_name_pass = .Cells("account_name").Value & ""
-
-            fItemExplanation.gl4_code_pass = .Cells("gl4_code").Value & ""
-            fItemExplanation.gl4_name_pass = .Cells("gl4_name").Value & ""
-            fItemExplanation.debit_pass = .Cells("debit").Value & ""
-            fItemExplanation.credit_pass = .Cells("credit").Value & ""
-            fItemExplanation.idtrandet_pass = .Cells("idtrandet").Value
-
-            fItemExplanation.ShowDialog()
-
-        End With
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub AddTrandetItem()
-
-        Try
-
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked = True Then Exit Sub
-
-            ' A new line is refused while the last line still has no GL account, so at most one
-            ' unlinked line is pending at a time.
-            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-                myBindingSourceTranDet.MoveLast()
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
-                    Exit Sub
-                End If
-            End If
-
-            'add item
-            Dim myRow As DataRow
-            myRow = myDataSetTranDet.Tables(0).NewRow
-            myRow("idtran") = IDTran
-            ' New lines start at zero on both sides. Any line still zero at posting time is
-            ' deleted.
-            myRow("debit") = "0"
-            myRow("credit") = "0"
-            myDataSetTranDet.Tables(0).Rows.Add(myRow)
-            myBindingSourceTranDet.MoveLast()
-
-            ' The cursor moves to the first column of the new line for entry.
-            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)

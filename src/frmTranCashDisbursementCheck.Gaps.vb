@@ -1,5 +1,8 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports System.Drawing.Printing
+Imports System.Data.OleDb
+Imports Microsoft.Reporting.WinForms
 
 Partial Public Class frmTranCashDisbursementCheck
 
@@ -117,7 +120,7 @@ Partial Public Class frmTranCashDisbursementCheck
                 rowCheck("idclient") = dgvTranDet.CurrentRow.Cells("idclient").Value
                 rowCheck("account_name") = dgvTranDet.CurrentRow.Cells("account_name").Value
                 ' The payee is kept to at most 30 characters.
-                rowCheck("payee") = Left(gsCompanyName, 30)
+                rowCheck("payee") = Strings.Left(gsCompanyName, 30)
                 rowCheck("deposited") = False
 
                 myDataSetCheck.Tables(0).Rows.Add(rowCheck)
@@ -130,6 +133,121 @@ Partial Public Class frmTranCashDisbursementCheck
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddTrandetItem()
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' A new line is refused while the last line still has no GL account, so at most one
+            ' unlinked line is pending at a time.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
+                    Exit Sub
+                End If
+            End If
+
+            'add item
+            Dim myRow As DataRow
+            myRow = myDataSetTranDet.Tables(0).NewRow
+            myRow("idtran") = IDTran
+            ' New lines start at zero on both sides. Any line still zero at posting time is
+            ' deleted.
+            myRow("debit") = "0"
+            myRow("credit") = "0"
+            myDataSetTranDet.Tables(0).Rows.Add(myRow)
+            myBindingSourceTranDet.MoveLast()
+
+            ' The cursor moves to the first column of the new line for entry.
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranSavingsInterest)
+    Private Sub UpdateClient()
+        Try
+            'Only admin and user who have edit right  can update
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub
+
+            'Require transaction header to be saved
+            If IDTran = 0 Then Exit Sub
+
+            'Cannot update if posted
+            'use current value becase there is no old data to copy
+            If CheckBoxPosted.Checked Then Exit Sub
+
+            'Cannot update if transaction has no detail
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            'Do not update if created by Account Register
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
+
+            'Do not update if created by Loans Made
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
+
+            'Select Client to update
+            If fSelectClient.ShowDialog() = DialogResult.OK Then
+                'When updating client, remove the account register and loan links if any because they are mapped to client
+
+                Dim drv As DataGridViewRow
+                ' The new client is set only on the grid cells. Nothing in this method calls the
+                ' adapter to save it.
+                drv = dgvTranDet.CurrentRow
+
+                'If this was created by a loan then delete the related entries in trandet_loan
+                If Not IsDBNull(drv.Cells("doc_num_loan").Value) Then
+                    TrandetLoanDelete(drv.Cells("idtrandet").Value)
+                    drv.Cells("doc_num_loan") = Nothing
+                End If
+
+                If Not IsDBNull(drv.Cells("doc_num_ar").Value) Then
+                    TrandetAccountDelete(drv.Cells("idtrandet").Value)
+                    drv.Cells("doc_num_loan") = Nothing
+                End If
+
+                'Update current row with new selection
+                'System updates happen automatically, user update must handle manually here, namely GL and Client
+                drv.Cells("idclient").Value = fSelectClient.Idclient_return
+                drv.Cells("client_code").Value = fSelectClient.client_code_return
+                drv.Cells("account_name").Value = fSelectClient.client_name_return
+                drv = Nothing
+                'Move cell to GL column
+                dgvTranDet.CurrentCell = dgvTranDet("gl4_code", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    Private Sub Item_Explanation()
+        If dgvTranDet.RowCount = 0 Then Exit Sub
+        Dim row_active As DataGridViewRow
+        row_active = dgvTranDet.CurrentRow
+        ' This is the zero-based position of the row in the grid.
+        fItemExplanation.item_number_pass = row_active.Index
+        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
+        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
+        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
+        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
+        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
+        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
+        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
+        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
+        ' Passed without appending "", unlike the cells above, so a null id reaches the
+        ' explanation form as is.
+        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
+        fItemExplanation.ShowDialog()
+        row_active = Nothing
     End Sub
 
     ' (as in frmTranSavingsInterest)
@@ -292,62 +410,6 @@ Partial Public Class frmTranCashDisbursementCheck
         End Try
     End Sub
 
-    ' (as in frmTranSavingsInterest)
-    Private Sub UpdateClient()
-        Try
-            'Only admin and user who have edit right  can update
-            If Not (gbAdminStatus Or AddRight) Then Exit Sub
-
-            'Require transaction header to be saved
-            If IDTran = 0 Then Exit Sub
-
-            'Cannot update if posted
-            'use current value becase there is no old data to copy
-            If CheckBoxPosted.Checked Then Exit Sub
-
-            'Cannot update if transaction has no detail
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-
-            'Do not update if created by Account Register
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
-
-            'Do not update if created by Loans Made
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
-
-            'Select Client to update
-            If fSelectClient.ShowDialog() = DialogResult.OK Then
-                'When updating client, remove the account register and loan links if any because they are mapped to client
-
-                Dim drv As DataGridViewRow
-                ' The new client is set only on the grid cells. Nothing in this method calls the
-                ' adapter to save it.
-                drv = dgvTranDet.CurrentRow
-
-                'If this was created by a loan then delete the related entries in trandet_loan
-                If Not IsDBNull(drv.Cells("doc_num_loan").Value) Then
-                    TrandetLoanDelete(drv.Cells("idtrandet").Value)
-                    drv.Cells("doc_num_loan") = Nothing
-                End If
-
-                If Not IsDBNull(drv.Cells("doc_num_ar").Value) Then
-                    TrandetAccountDelete(drv.Cells("idtrandet").Value)
-                    drv.Cells("doc_num_loan") = Nothing
-                End If
-
-                'Update current row with new selection
-                'System updates happen automatically, user update must handle manually here, namely GL and Client
-                drv.Cells("idclient").Value = fSelectClient.Idclient_return
-                drv.Cells("client_code").Value = fSelectClient.client_code_return
-                drv.Cells("account_name").Value = fSelectClient.client_name_return
-                drv = Nothing
-                'Move cell to GL column
-                dgvTranDet.CurrentCell = dgvTranDet("gl4_code", dgvTranDet.CurrentRow.Index)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
     ' (as in frmTranZALVATIA)
     ''' <summary>
     ''' An open help window is found by its caption and brought forward rather than opened twice, so
@@ -380,65 +442,6 @@ Partial Public Class frmTranCashDisbursementCheck
                 Exit Sub
             End If
         Next
-    End Sub
-
-    ' (as in frmTranSalesJournal)
-    Private Sub Item_Explanation()
-        If dgvTranDet.RowCount = 0 Then Exit Sub
-        Dim row_active As DataGridViewRow
-        row_active = dgvTranDet.CurrentRow
-        ' This is the zero-based position of the row in the grid.
-        fItemExplanation.item_number_pass = row_active.Index
-        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
-        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
-        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
-        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
-        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
-        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
-        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
-        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
-        ' Passed without appending "", unlike the cells above, so a null id reaches the
-        ' explanation form as is.
-        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
-        fItemExplanation.ShowDialog()
-        row_active = Nothing
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub AddTrandetItem()
-
-        Try
-
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked = True Then Exit Sub
-
-            ' A new line is refused while the last line still has no GL account, so at most one
-            ' unlinked line is pending at a time.
-            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-                myBindingSourceTranDet.MoveLast()
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
-                    Exit Sub
-                End If
-            End If
-
-            'add item
-            Dim myRow As DataRow
-            myRow = myDataSetTranDet.Tables(0).NewRow
-            myRow("idtran") = IDTran
-            ' New lines start at zero on both sides. Any line still zero at posting time is
-            ' deleted.
-            myRow("debit") = "0"
-            myRow("credit") = "0"
-            myDataSetTranDet.Tables(0).Rows.Add(myRow)
-            myBindingSourceTranDet.MoveLast()
-
-            ' The cursor moves to the first column of the new line for entry.
-            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-
     End Sub
 
     ' (as in frmTranSavingsInterest)

@@ -4,7 +4,6 @@ Imports System.ComponentModel
 Partial Public Class frmTranCashDisbursementCheck_View
 
     Private fPrintingCustomJV As New frmPrintingCustomZALVATIA
-    Friend WithEvents CheckBoxSummary As System.Windows.Forms.CheckBox
 
     ' (as in frmTranJournalVoucher_View)
     Private Sub ButtonPrintDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintDoc.Click
@@ -94,21 +93,6 @@ Partial Public Class frmTranCashDisbursementCheck_View
         End Try
     End Sub
 
-    ' (as in frmTranCashDisbursementCheck)
-    Private Sub Notes()
-        Try
-            Dim objfrmHelp As New frmHelp
-
-            objfrmHelp.url_wp = Application.StartupPath & "\Notes\Citrus4_CashDisbursement.htm"
-            objfrmHelp.Text = "Cash Disbursement Notes"
-
-            objfrmHelp.MdiParent = MDIParent1
-            objfrmHelp.Show()
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
     ' (as in frmTranCashCollection3)
     Private Sub AddCheckItem()
 
@@ -154,7 +138,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
                 rowCheck("idclient") = dgvTranDet.CurrentRow.Cells("idclient").Value
                 rowCheck("account_name") = dgvTranDet.CurrentRow.Cells("account_name").Value
                 ' The payee is kept to at most 30 characters.
-                rowCheck("payee") = Left(gsCompanyName, 30)
+                rowCheck("payee") = Strings.Left(gsCompanyName, 30)
                 rowCheck("deposited") = False
 
                 myDataSetCheck.Tables(0).Rows.Add(rowCheck)
@@ -170,29 +154,141 @@ Partial Public Class frmTranCashDisbursementCheck_View
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
-    ''' <summary>
-    ''' Recomputes the amount of the check whose idcheck_in matches, after a linked detail line has
-    ''' changed. An empty id does nothing.
-    ''' </summary>
-    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
-        If idcheck_in = Nothing Then Exit Sub
-        Dim ii As Integer
-        Dim amount As Double
-        Dim atstart As Boolean = myDataSetCheck.Tables(0).Rows.Count > 0
-        ii = myBindingSourceCheck.Find("idcheck_in", idcheck_in)
-        If ii >= 0 Then
-            myBindingSourceCheck.Position = ii
-            With myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position)
-                If idcheck_in <> Nothing Then
-                    amount = 0
-                    ' Compute returns DBNull when no detail line carries this check id. In that
-                    ' case the amount stays 0.
-                    If IsDBNull(myDataSetTranDet.Tables(0).Compute("sum(credit)", "idcheck=" & idcheck_in.ToString)) = False Then amount = myDataSetTranDet.Tables(0).Compute("sum(credit)", "idcheck=" & idcheck_in)
-                    .Item("check_amount") = amount
+    Private Sub UpdateReadOnlyStatus()
+        Try
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Gold
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+                dgvTranDet.Columns("check_in").ReadOnly = True
+                dgvCheck.Columns("date_calendar").ReadOnly = True
+                dgvCheck.Columns("check_amount").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                DateTimePickerDocDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.White
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+                    dgvCheck.Columns("date_calendar").ReadOnly = True
+                    dgvCheck.Columns("check_amount").ReadOnly = True
+                Else
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                    dgvTranDet.Columns("credit").ReadOnly = False
+                    dgvCheck.Columns("date_calendar").ReadOnly = False
+                    dgvCheck.Columns("check_amount").ReadOnly = False
                 End If
-            End With
-        End If
-        RefreshTotals()
+
+                ' While unposted, the explanation stays editable only if it already has text.
+                If TextBoxExplanation.Text <> "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True
+                End If
+
+                DateTimePickerDocDate.Enabled = True
+            End If
+
+            If CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Gold
+            Else
+                CheckBoxCancelled.ForeColor = Color.White
+            End If
+
+            ' This runs last and overrides both branches above, so the date picker is enabled only
+            ' in initial mode, whether or not the document is posted.
+            If gbInitial_Mode = False Then
+                DateTimePickerDocDate.Enabled = False
+            Else
+                DateTimePickerDocDate.Enabled = True
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranZALVATIA_View)
+    Private Sub AddTrandetItem()
+        Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+            If IDTran = Nothing Then
+                Exit Sub
+            End If
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            ' Only one unfilled line is allowed at a time. MoveLast comes first so that Position
+            ' points at the last row before its idgl4 is tested.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                'goto last row
+                myBindingSourceTranDet.MoveLast()
+                'last row idgl4 is null . cant add another row
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idgl4")) = True Then
+                    Exit Sub
+                End If
+            End If
+
+            Dim myRow As DataRow
+            myRow = myDataSetTranDet.Tables(0).NewRow
+            myRow("idtran") = IDTran
+            ' Both amounts start at zero, so a line that is never filled in matches the "debit=0
+            ' and credit=0" filter and is dropped when posting.
+            myRow("debit") = "0"
+            myRow("credit") = "0"
+
+            ' The row is added only in memory. It reaches the database on the next adapter Update.
+            myDataSetTranDet.Tables(0).Rows.Add(myRow)
+            myBindingSourceTranDet.MoveLast()
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub UpdateClient()
+        Try
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' A client can only be attached once the line has a GL account. The user is told why
+            ' rather than the call silently doing nothing.
+            If IsDBNull(dgvTranDet.CurrentRow.Cells.Item("idgl4").Value) Then
+                MsgBox("Please enter a GL Account", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
+
+            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    If Not IsDBNull(.Cells.Item("doc_num_loan").Value) Then
+                        TrandetLoanDelete(.Cells.Item("idtrandet").Value)
+                        .Cells.Item("doc_num_loan") = Nothing
+                    End If
+                    If Not IsDBNull(.Cells.Item("doc_num_ar").Value) Then
+                        TrandetAccountDelete(.Cells.Item("idtrandet").Value)
+                        .Cells.Item("doc_num_loan") = Nothing
+                    End If
+
+                    .Cells.Item("idclient").Value = fSelectClient.Idclient_return
+                    .Cells.Item("client_code").Value = fSelectClient.client_code_return
+                    .Cells.Item("account_name").Value = fSelectClient.client_name_return
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End With
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
@@ -415,6 +511,145 @@ Partial Public Class frmTranCashDisbursementCheck_View
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
+    Private Sub Notes()
+        Try
+            Dim objfrmHelp As New frmHelp
+
+            objfrmHelp.url_wp = Application.StartupPath & "\Notes\Citrus4_CashDisbursement.htm"
+            objfrmHelp.Text = "Cash Disbursement Notes"
+
+            objfrmHelp.MdiParent = MDIParent1
+            objfrmHelp.Show()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub F1Help()
+        Try
+            ' Help windows are found by title, so the text searched here must match the title set
+            ' below. An open one is brought forward instead of opening a second.
+            For Each mdichild As Form In MDIParent1.MdiChildren
+                If mdichild.Text = "How to Receive Collection" Then
+                    mdichild.BringToFront()
+                    Return
+                End If
+            Next
+
+            Dim fhelp As New frmHelp
+            ' The page is read from a folder under the application's startup path.
+            fhelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\HowtoReceiveCollection.html"
+            fhelp.Text = "How to Receive Collection"
+            fhelp.MdiParent = MDIParent1
+            fhelp.Show()
+            fhelp.Focus()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+        For Each mdichild As Form In MDIParent1.MdiChildren
+            If mdichild.Text = "Collection Hot Keys" Then
+                mdichild.BringToFront()
+                Return
+            End If
+        Next
+
+    End Sub
+
+    ' (as in frmTranCashDisbursementCheck)
+    Private Sub UpdateAccountReference()
+        Dim xrow As Integer
+        Dim lastID As String
+        '
+        Try
+            'Check Rights
+            If gbAdminStatus = False Then
+                If AddRight = False Then Exit Sub
+            End If
+            '
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            '
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' Only a blank detail line gets an account reference. A line already tied to a check,
+            ' an AR document, a loan document or a GL code is left as it is.
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
+            If fSelectAccountRegister.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                xrow = dgvTranDet.Rows.Count - 1
+                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                    .Item("idtran") = IDTran
+                    .Item("doc_num_ar") = fSelectAccountRegister.doc_num_return
+                    .Item("idgl4") = fSelectAccountRegister.Idgl4_return
+                    .Item("idclient") = fSelectAccountRegister.idclient_return
+                    .Item("client_code") = fSelectAccountRegister.client_code_return
+                    .Item("account_name") = fSelectAccountRegister.client_name_return
+                    .Item("gl4_code") = fSelectAccountRegister.gl4_code_return
+                    .Item("gl4_name") = fSelectAccountRegister.gl4_name_return
+                    'just renew
+                    .Item("idcheck") = Nothing
+                    .Item("doc_num_loan") = Nothing
+                    myBindingSourceTranDet.EndEdit()
+                    'must:
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    lastID = GetLastID() 'IDENTITY row inserted
+                    '
+                    If lastID <> 0 Then
+                        ' A zero id means nothing was inserted, so no account register link is
+                        ' made.
+                        TrandetAccountAdd(lastID, fSelectAccountRegister.idaccount_register_return)
+                    End If
+                    .Item("idtrandet") = lastID
+                    myBindingSourceTranDet.EndEdit()
+                    'must:
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End With
+                ' Moves the cursor to the debit cell so the amount can be typed next.
+                dgvTranDet.CurrentCell = dgvTranDet("debit", dgvTranDet.CurrentRow.Index)
+                RefreshTotals()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashDisbursementCheck)
+    Private Sub SaveDocument()
+        Try
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            ' Nothing is saved when there are no detail rows, even if the header changed.
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            ' EndEdit comes first so pending grid edits are included in the HasChanges test.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+            myBindingSourceCheck.EndEdit()
+            myBindingSourceExp.EndEdit()
+
+            If myDataSetExp.HasChanges = True Or _
+                myDataSetTran.HasChanges = True Or _
+                myDataSetTranDet.HasChanges = True Or _
+                myDataSetCheck.HasChanges = True Then
+
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterCheck.Update(myDataSetCheck.Tables(0))
+                myAdapterExp.Update(myDataSetExp.Tables(0))
+
+                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashDisbursementCheck)
     Private Sub SelectPayee()
         Try
             If CheckBoxPosted.Checked = True Then Exit Sub
@@ -439,47 +674,6 @@ Partial Public Class frmTranCashDisbursementCheck_View
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher_View)
-    Private Sub UpdateClient()
-        Try
-            If Not (gbAdminStatus Or AddRight) Then Exit Sub
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked Then Exit Sub
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            ' A client can only be attached once the line has a GL account. The user is told why
-            ' rather than the call silently doing nothing.
-            If IsDBNull(dgvTranDet.CurrentRow.Cells.Item("idgl4").Value) Then
-                MsgBox("Please enter a GL Account", MsgBoxStyle.Information, Me.Text)
-                Exit Sub
-            End If
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
-
-            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
-                With dgvTranDet.CurrentRow
-                    If Not IsDBNull(.Cells.Item("doc_num_loan").Value) Then
-                        TrandetLoanDelete(.Cells.Item("idtrandet").Value)
-                        .Cells.Item("doc_num_loan") = Nothing
-                    End If
-                    If Not IsDBNull(.Cells.Item("doc_num_ar").Value) Then
-                        TrandetAccountDelete(.Cells.Item("idtrandet").Value)
-                        .Cells.Item("doc_num_loan") = Nothing
-                    End If
-
-                    .Cells.Item("idclient").Value = fSelectClient.Idclient_return
-                    .Cells.Item("client_code").Value = fSelectClient.client_code_return
-                    .Cells.Item("account_name").Value = fSelectClient.client_name_return
-                    myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                End With
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
@@ -595,230 +789,29 @@ Partial Public Class frmTranCashDisbursementCheck_View
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
-    Private Sub SaveDocument()
-        Try
-            If CheckBoxPosted.Checked = True Then Exit Sub
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            ' Nothing is saved when there are no detail rows, even if the header changed.
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-
-            ' EndEdit comes first so pending grid edits are included in the HasChanges test.
-            myBindingSourceTran.EndEdit()
-            myBindingSourceTranDet.EndEdit()
-            myBindingSourceCheck.EndEdit()
-            myBindingSourceExp.EndEdit()
-
-            If myDataSetExp.HasChanges = True Or _
-                myDataSetTran.HasChanges = True Or _
-                myDataSetTranDet.HasChanges = True Or _
-                myDataSetCheck.HasChanges = True Then
-
-                myAdapterTran.Update(myDataSetTran.Tables(0))
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                myAdapterCheck.Update(myDataSetCheck.Tables(0))
-                myAdapterExp.Update(myDataSetExp.Tables(0))
-
-                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
-            End If
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher_View)
-    Private Sub F1Help()
-        Try
-            ' Help windows are found by title, so the text searched here must match the title set
-            ' below. An open one is brought forward instead of opening a second.
-            For Each mdichild As Form In MDIParent1.MdiChildren
-                If mdichild.Text = "How to Receive Collection" Then
-                    mdichild.BringToFront()
-                    Return
+    ''' <summary>
+    ''' Recomputes the amount of the check whose idcheck_in matches, after a linked detail line has
+    ''' changed. An empty id does nothing.
+    ''' </summary>
+    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
+        If idcheck_in = Nothing Then Exit Sub
+        Dim ii As Integer
+        Dim amount As Double
+        Dim atstart As Boolean = myDataSetCheck.Tables(0).Rows.Count > 0
+        ii = myBindingSourceCheck.Find("idcheck_in", idcheck_in)
+        If ii >= 0 Then
+            myBindingSourceCheck.Position = ii
+            With myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position)
+                If idcheck_in <> Nothing Then
+                    amount = 0
+                    ' Compute returns DBNull when no detail line carries this check id. In that
+                    ' case the amount stays 0.
+                    If IsDBNull(myDataSetTranDet.Tables(0).Compute("sum(credit)", "idcheck=" & idcheck_in.ToString)) = False Then amount = myDataSetTranDet.Tables(0).Compute("sum(credit)", "idcheck=" & idcheck_in)
+                    .Item("check_amount") = amount
                 End If
-            Next
-
-            Dim fhelp As New frmHelp
-            ' The page is read from a folder under the application's startup path.
-            fhelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\HowtoReceiveCollection.html"
-            fhelp.Text = "How to Receive Collection"
-            fhelp.MdiParent = MDIParent1
-            fhelp.Show()
-            fhelp.Focus()
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-
-        For Each mdichild As Form In MDIParent1.MdiChildren
-            If mdichild.Text = "Collection Hot Keys" Then
-                mdichild.BringToFront()
-                Return
-            End If
-        Next
-
-    End Sub
-
-    ' (as in frmTranCashDisbursementCheck)
-    Private Sub UpdateAccountReference()
-        Dim xrow As Integer
-        Dim lastID As String
-        '
-        Try
-            'Check Rights
-            If gbAdminStatus = False Then
-                If AddRight = False Then Exit Sub
-            End If
-            '
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked = True Then Exit Sub
-            '
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            ' Only a blank detail line gets an account reference. A line already tied to a check,
-            ' an AR document, a loan document or a GL code is left as it is.
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) = False Then Exit Sub
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
-            If fSelectAccountRegister.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                xrow = dgvTranDet.Rows.Count - 1
-                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-                    .Item("idtran") = IDTran
-                    .Item("doc_num_ar") = fSelectAccountRegister.doc_num_return
-                    .Item("idgl4") = fSelectAccountRegister.Idgl4_return
-                    .Item("idclient") = fSelectAccountRegister.idclient_return
-                    .Item("client_code") = fSelectAccountRegister.client_code_return
-                    .Item("account_name") = fSelectAccountRegister.client_name_return
-                    .Item("gl4_code") = fSelectAccountRegister.gl4_code_return
-                    .Item("gl4_name") = fSelectAccountRegister.gl4_name_return
-                    'just renew
-                    .Item("idcheck") = Nothing
-                    .Item("doc_num_loan") = Nothing
-                    myBindingSourceTranDet.EndEdit()
-                    'must:
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    lastID = GetLastID() 'IDENTITY row inserted
-                    '
-                    If lastID <> 0 Then
-                        ' A zero id means nothing was inserted, so no account register link is
-                        ' made.
-                        TrandetAccountAdd(lastID, fSelectAccountRegister.idaccount_register_return)
-                    End If
-                    .Item("idtrandet") = lastID
-                    myBindingSourceTranDet.EndEdit()
-                    'must:
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                End With
-                ' Moves the cursor to the debit cell so the amount can be typed next.
-                dgvTranDet.CurrentCell = dgvTranDet("debit", dgvTranDet.CurrentRow.Index)
-                RefreshTotals()
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranCashDisbursementCheck)
-    Private Sub UpdateReadOnlyStatus()
-        Try
-            If CheckBoxPosted.Checked = True Then
-                CheckBoxPosted.ForeColor = Color.Gold
-                dgvTranDet.Columns("debit").ReadOnly = True
-                dgvTranDet.Columns("credit").ReadOnly = True
-                dgvTranDet.Columns("check_in").ReadOnly = True
-                dgvCheck.Columns("date_calendar").ReadOnly = True
-                dgvCheck.Columns("check_amount").ReadOnly = True
-                TextBoxExplanation.ReadOnly = True
-                DateTimePickerDocDate.Enabled = False
-            Else
-                CheckBoxPosted.ForeColor = Color.White
-                If gbAdminStatus = False And AddRight = False Then
-                    dgvTranDet.Columns("debit").ReadOnly = True
-                    dgvTranDet.Columns("credit").ReadOnly = True
-                    dgvCheck.Columns("date_calendar").ReadOnly = True
-                    dgvCheck.Columns("check_amount").ReadOnly = True
-                Else
-                    dgvTranDet.Columns("debit").ReadOnly = False
-                    dgvTranDet.Columns("credit").ReadOnly = False
-                    dgvCheck.Columns("date_calendar").ReadOnly = False
-                    dgvCheck.Columns("check_amount").ReadOnly = False
-                End If
-
-                ' While unposted, the explanation stays editable only if it already has text.
-                If TextBoxExplanation.Text <> "" Then
-                    TextBoxExplanation.ReadOnly = False
-                Else
-                    TextBoxExplanation.ReadOnly = True
-                End If
-
-                DateTimePickerDocDate.Enabled = True
-            End If
-
-            If CheckBoxCancelled.Checked = True Then
-                CheckBoxCancelled.ForeColor = Color.Gold
-            Else
-                CheckBoxCancelled.ForeColor = Color.White
-            End If
-
-            If CheckBoxSummary.Checked = True Then
-                CheckBoxSummary.ForeColor = Color.Gold
-            Else
-                CheckBoxSummary.ForeColor = Color.White
-            End If
-
-            ' This runs last and overrides both branches above, so the date picker is enabled only
-            ' in initial mode, whether or not the document is posted.
-            If gbInitial_Mode = False Then
-                DateTimePickerDocDate.Enabled = False
-            Else
-                DateTimePickerDocDate.Enabled = True
-            End If
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranZALVATIA_View)
-    Private Sub AddTrandetItem()
-        Try
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-            If IDTran = Nothing Then
-                Exit Sub
-            End If
-            If CheckBoxPosted.Checked = True Then
-                Exit Sub
-            End If
-
-            ' Only one unfilled line is allowed at a time. MoveLast comes first so that Position
-            ' points at the last row before its idgl4 is tested.
-            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-                'goto last row
-                myBindingSourceTranDet.MoveLast()
-                'last row idgl4 is null . cant add another row
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idgl4")) = True Then
-                    Exit Sub
-                End If
-            End If
-
-            Dim myRow As DataRow
-            myRow = myDataSetTranDet.Tables(0).NewRow
-            myRow("idtran") = IDTran
-            ' Both amounts start at zero, so a line that is never filled in matches the "debit=0
-            ' and credit=0" filter and is dropped when posting.
-            myRow("debit") = "0"
-            myRow("credit") = "0"
-
-            ' The row is added only in memory. It reaches the database on the next adapter Update.
-            myDataSetTranDet.Tables(0).Rows.Add(myRow)
-            myBindingSourceTranDet.MoveLast()
-            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+            End With
+        End If
+        RefreshTotals()
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
@@ -1061,26 +1054,71 @@ Partial Public Class frmTranCashDisbursementCheck_View
         End Try
     End Sub
 
-    ' (as in frmTranJournalVoucher_View)
-    Private Sub HotKeys()
-        ' This uses the same title lookup as the F1 help, so this string must equal the title
-        ' given at creation.
-        For Each mdichild As Form In MDIParent1.MdiChildren
-            If mdichild.Text = "Collection Hot Keys" Then
-                mdichild.BringToFront()
-                Return
+    ' (as in frmTranCashDisbursementCheck)
+    Private Sub CancelTran()
+        If gbAdminStatus = False Then Exit Sub
+        ' Only admins may cancel or un-cancel, and only a saved, unposted document.
+        If CheckBoxPosted.Checked = True Then Exit Sub
+        If IDTran = 0 Then Exit Sub
+
+        Try
+            If CheckBoxCancelled.Checked = True Then
+                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                    CheckBoxCancelled.Checked = False
+
+                    myBindingSourceTran.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+
+                    'UDF
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "UN-CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+                    Add_Audit_Trail(audit_activity, "CV", audit_str)
+                End If
+            Else
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                    Me.Cursor = Cursors.WaitCursor
+                    Application.DoEvents()
+
+                    ' Cancelling also marks the document posted, and CancelTran exits on posted
+                    ' documents, so it cannot be un-cancelled until an admin unposts it.
+                    CheckBoxCancelled.Checked = True
+                    CheckBoxPosted.Checked = True
+
+                    myBindingSourceTran.EndEdit()
+                    myBindingSourceTranDet.EndEdit()
+                    myBindingSourceCheck.EndEdit()
+                    myBindingSourceExp.EndEdit()
+
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterCheck.Update(myDataSetCheck.Tables(0))
+                    myAdapterExp.Update(myDataSetExp.Tables(0))
+
+                    'UDF
+                    RefreshTotals()
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+                    Add_Audit_Trail(audit_activity, "CV", audit_str)
+
+                    MsgBox("Document was CANCELLED.", MsgBoxStyle.Information, Me.Text)
+                End If
             End If
-        Next
 
-        Dim fhelp As New frmHelp
-        fhelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
-        fhelp.Text = "Collection Hot Keys"
-        fhelp.MdiParent = MDIParent1
-        fhelp.Show()
-        fhelp.Focus()
-        ' Focus moves to the browser control after Show so the page takes keyboard input.
-        fhelp.WebBrowser1.Focus()
 
+            Exit Sub
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     ' (as in frmTranSalesJournal)
@@ -1150,71 +1188,101 @@ Partial Public Class frmTranCashDisbursementCheck_View
 
     End Function
 
-    ' (as in frmTranCashDisbursementCheck)
-    Private Sub CancelTran()
-        If gbAdminStatus = False Then Exit Sub
-        ' Only admins may cancel or un-cancel, and only a saved, unposted document.
-        If CheckBoxPosted.Checked = True Then Exit Sub
-        If IDTran = 0 Then Exit Sub
-
-        Try
-            If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
-                    CheckBoxCancelled.Checked = False
-
-                    myBindingSourceTran.EndEdit()
-                    myAdapterTran.Update(myDataSetTran.Tables(0))
-
-                    'UDF
-                    UpdateReadOnlyStatus()
-
-                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MM-dd")
-                    audit_reference = "#" & TextBoxDocNum.Text
-                    audit_activity = "UN-CANCEL"
-                    audit_str = audit_reference & " / " & audit_doc_date
-                    Add_Audit_Trail(audit_activity, "CV", audit_str)
-                End If
-            Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
-                    Me.Cursor = Cursors.WaitCursor
-                    Application.DoEvents()
-
-                    ' Cancelling also marks the document posted, and CancelTran exits on posted
-                    ' documents, so it cannot be un-cancelled until an admin unposts it.
-                    CheckBoxCancelled.Checked = True
-                    CheckBoxPosted.Checked = True
-
-                    myBindingSourceTran.EndEdit()
-                    myBindingSourceTranDet.EndEdit()
-                    myBindingSourceCheck.EndEdit()
-                    myBindingSourceExp.EndEdit()
-
-                    myAdapterTran.Update(myDataSetTran.Tables(0))
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    myAdapterCheck.Update(myDataSetCheck.Tables(0))
-                    myAdapterExp.Update(myDataSetExp.Tables(0))
-
-                    'UDF
-                    RefreshTotals()
-                    UpdateReadOnlyStatus()
-
-                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MM-dd")
-                    audit_reference = "#" & TextBoxDocNum.Text
-                    audit_activity = "CANCEL"
-                    audit_str = audit_reference & " / " & audit_doc_date
-                    Add_Audit_Trail(audit_activity, "CV", audit_str)
-
-                    MsgBox("Document was CANCELLED.", MsgBoxStyle.Information, Me.Text)
-                End If
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub HotKeys()
+        ' This uses the same title lookup as the F1 help, so this string must equal the title
+        ' given at creation.
+        For Each mdichild As Form In MDIParent1.MdiChildren
+            If mdichild.Text = "Collection Hot Keys" Then
+                mdichild.BringToFront()
+                Return
             End If
+        Next
 
+        Dim fhelp As New frmHelp
+        fhelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
+        fhelp.Text = "Collection Hot Keys"
+        fhelp.MdiParent = MDIParent1
+        fhelp.Show()
+        fhelp.Focus()
+        ' Focus moves to the browser control after Show so the page takes keyboard input.
+        fhelp.WebBrowser1.Focus()
 
-            Exit Sub
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            Me.Cursor = Cursors.Default
-        End Try
     End Sub
+
+    ' (as in frmTranSalesJournal)
+    ' Converts a number from 100-999 into text 
+    Public Function GetHundreds(ByVal MyNumber As String) As String
+        Dim Result As String
+        ' Returns "" for "000" so that empty groups add no words.
+        If Val(MyNumber) = 0 Then Return ""
+        MyNumber = Microsoft.VisualBasic.Right("000" & MyNumber, 3)
+
+        ' Convert the hundreds place.
+        If Mid(MyNumber, 1, 1) <> "0" Then
+            Result = GetDigit(Mid(MyNumber, 1, 1)) & " Hundred "
+        End If
+
+        ' Convert the tens and ones place.
+        If Mid(MyNumber, 2, 1) <> "0" Then
+            Result = Result & GetTens(Mid(MyNumber, 2))
+        Else
+            Result = Result & GetDigit(Mid(MyNumber, 3))
+        End If
+
+        GetHundreds = Result
+    End Function
+
+    ' (as in frmTranSalesJournal)
+    ' Converts a number from 10 to 99 into text. 
+    Public Function GetTens(ByVal TensText As String) As String
+        Dim Result As String
+        Result = "" ' Null out the temporary function value.
+        If Val(Microsoft.VisualBasic.Left(TensText, 1)) = 1 Then ' If value between 10-19...
+            Select Case Val(TensText)
+                Case 10 : Result = "Ten"
+                Case 11 : Result = "Eleven"
+                Case 12 : Result = "Twelve"
+                Case 13 : Result = "Thirteen"
+                Case 14 : Result = "Fourteen"
+                Case 15 : Result = "Fifteen"
+                Case 16 : Result = "Sixteen"
+                Case 17 : Result = "Seventeen"
+                Case 18 : Result = "Eighteen"
+                Case 19 : Result = "Nineteen"
+                Case Else
+            End Select
+        Else ' If value between 20-99...
+            Select Case Val(Microsoft.VisualBasic.Left(TensText, 1))
+                Case 2 : Result = "Twenty "
+                Case 3 : Result = "Thirty "
+                Case 4 : Result = "Forty "
+                Case 5 : Result = "Fifty "
+                Case 6 : Result = "Sixty "
+                Case 7 : Result = "Seventy "
+                Case 8 : Result = "Eighty "
+                Case 9 : Result = "Ninety "
+                Case Else
+            End Select
+            Result = Result & GetDigit(Microsoft.VisualBasic.Right(TensText, 1)) ' Retrieve ones place.
+        End If
+        GetTens = Result
+    End Function
+
+    ' (as in frmTranSalesJournal)
+    Public Function GetDigit(ByVal Digit As String) As String
+        Select Case Val(Digit)
+            Case 1 : GetDigit = "One"
+            Case 2 : GetDigit = "Two"
+            Case 3 : GetDigit = "Three"
+            Case 4 : GetDigit = "Four"
+            Case 5 : GetDigit = "Five"
+            Case 6 : GetDigit = "Six"
+            Case 7 : GetDigit = "Seven"
+            Case 8 : GetDigit = "Eight"
+            Case 9 : GetDigit = "Nine"
+            Case Else : GetDigit = ""
+        End Select
+    End Function
 
 End Class

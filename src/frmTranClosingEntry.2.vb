@@ -15,7 +15,7 @@ Partial Public Class frmTranClosingEntry
     ''' set e.Cancel through it. Any check for unsaved changes here runs while the window is already
     ''' closing.
     ''' </summary>
-    Private Sub frmTranCashCollection_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmTranCashCollection_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         'check if there are changes that need to be saved
         CheckforChanges()
 

@@ -1,5 +1,8 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports Microsoft.Reporting.WinForms
+Imports System.Drawing.Printing
+Imports System.Data.OleDb
 
 Partial Public Class frmTranClosingEntry
 
@@ -555,89 +558,6 @@ Partial Public Class frmTranClosingEntry
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub StartingNumber()
-        Try
-
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            fSelectStartingNumber.iddoc_type_pass = DocType_ID
-
-            If fSelectStartingNumber.ShowDialog = Windows.Forms.DialogResult.OK Then
-                TextBoxStartingNumber.Text = fSelectStartingNumber.doc_num_return
-                StartingNumber_iddoc_num = fSelectStartingNumber.iddoc_num_return
-                ' Choosing a starting number also starts a new document from it right away.
-                AddNewDocument_Auto(StartingNumber_iddoc_num, TextBoxStartingNumber.Text)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub FillData_Tran()
-        Try
-            Dim iddoc_num As String = Nothing
-            If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
-                If myBindingSourceDocNumUsed.Position >= 0 Then
-                    ' Position indexes the binding source's view, used here as a row index into
-                    ' the table. That holds only while myBindingSourceDocNumUsed has no sort or
-                    ' filter. With no rows, iddoc_num stays Nothing.
-                    iddoc_num = myDataSetDocNumUsed.Tables(0).Rows(myBindingSourceDocNumUsed.Position)("iddoc_num")
-                End If
-            End If
-
-            ' Fill creates a new "tran" table, so the binding source is pointed at it again below.
-            ' Controls bound to myBindingSourceTran follow without rebinding.
-            myDataSetTran.Tables.Clear()
-
-            ' CInt on an empty DocType_ID throws, and the Catch shows the message. Shown sets
-            ' DocType_ID before the first fill.
-            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
-            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
-            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
-            myAdapterTran.Fill(myDataSetTran, "tran")
-
-            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            Cursor = Cursors.Default
-
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub RefreshData()
-        Try
-            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
-            Cursor = Cursors.WaitCursor
-            Application.DoEvents()
-
-            FillData_Users()
-            FillData_Tran()
-            IDTran = 0
-            If myDataSetTran.Tables(0).Rows.Count > 0 Then
-                ' Reads idtran at the current position of the tran binding source. IDTran stays 0
-                ' when nothing is found, and the detail and explanation fills then run for id 0.
-                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
-            End If
-            FillData_TranDet(IDTran)
-            FillData_Explanation(IDTran)
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            MDIParent1.StatusInitial.Text = "Ready."
-            Cursor = Cursors.Default
-
-            dgvTranDet.Focus()
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
     Private Sub SearchDocument()
         Try
             fSelectDocumentUsed.iddoc_type_pass = DocType_ID
@@ -684,81 +604,54 @@ Partial Public Class frmTranClosingEntry
 
     ' (as in frmTranJournalVoucher)
     ''' <summary>
-    ''' Opens the collection hot keys page as an MDI child. An existing window is found by the same
-    ''' title that is set below.
+    ''' A posted document locks amounts, check_in, the explanation and the date button. When
+    ''' unposted, amounts are editable only for an admin or a user with AddRight. The explanation is
+    ''' editable only when it already has text.
     ''' </summary>
-    Private Sub HotKeys()
-
-
-        Dim frmChild As Form
-        For Each frmChild In MDIParent1.MdiChildren
-            If frmChild.Text = "Collection Hot Keys" Then
-                frmChild.BringToFront()
-                Exit Sub
-            End If
-        Next frmChild
-
-        Dim frmH As New frmHelp
-        frmH.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
-
-        frmH.Text = "Collection Hot Keys"
-        frmH.MdiParent = MDIParent1
-        frmH.Show()
-        frmH.Focus()
-        ' Moves focus into the browser control so the page receives the keyboard.
-        frmH.WebBrowser1.Focus()
-
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    ''' <summary>
-    ''' Totals are reset to 0.00 first, so an empty voucher shows zeros. A positive difference means
-    ''' debits exceed credits; for example, 1,500.00 debit less 1,200.50 credit shows 299.50.
-    ''' </summary>
-    Private Sub RefreshTotals()
-        TextBoxDifference.Text = FormatNumber(0, 2, True, True)
-        TextBoxTotalDebit.Text = FormatNumber(0, 2, True, True)
-        TextBoxTotalCredit.Text = FormatNumber(0, 2, True, True)
-        If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-            Dim TotalDebit As Double
-            Dim TotalCredit As Double
-            TotalDebit = myDataSetTranDet.Tables(0).Compute("sum(debit)", "")
-            TotalCredit = myDataSetTranDet.Tables(0).Compute("sum(credit)", "")
-            TextBoxTotalDebit.Text = FormatNumber(TotalDebit, 2, True, True)
-            TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2, True, True)
-            TextBoxDifference.Text = FormatNumber(TotalDebit - TotalCredit, 2, True, True)
-        End If
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    ''' <summary>
-    ''' Reuses an open help window found by its title. The title must match the text set below, or a
-    ''' second copy opens.
-    ''' </summary>
-    Private Sub F1Help()
+    Private Sub UpdateReadOnlyStatus()
         Try
-            Dim frmChild As Form
-            For Each frmChild In MDIParent1.MdiChildren
-                If frmChild.Text = "Help - Journal Voucher" Then
-                    frmChild.BringToFront()
-                    Exit Sub
+
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Green
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+                dgvTranDet.Columns("check_in").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                ButtonSetDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.Black
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+                Else
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                    dgvTranDet.Columns("credit").ReadOnly = False
                 End If
-            Next frmChild
 
+                If Not TextBoxExplanation.Text = "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True
+                End If
 
-            Dim frmH As New frmHelp
-            ' The page is read from a folder under the program's start folder.
-            frmH.url_wp = Application.StartupPath & "\PelleBex Reference Manual\Journal Voucher.html"
+                ButtonSetDate.Enabled = True
+            End If
 
-            frmH.Text = "Help - Journal Voucher"
-            frmH.MdiParent = MDIParent1
-            frmH.Show()
-            frmH.Focus()
+            If CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Red
+            Else
+                CheckBoxCancelled.ForeColor = Color.Black
+            End If
+
+            If CheckBoxSummary.Checked = True Then
+                CheckBoxSummary.ForeColor = Color.Green
+            Else
+                CheckBoxSummary.ForeColor = Color.Black
+            End If
 
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-
     End Sub
 
     ' (as in frmTranJournalVoucher)
@@ -827,176 +720,23 @@ Partial Public Class frmTranClosingEntry
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub AddNewDocument()
-
-        Dim iddoc_num As String = Nothing
-        Dim doc_num As String = Nothing
-
-        ' The row is created before the Try so the Catch can remove it. Otherwise a failed header
-        ' would stay pending and be inserted again by a later Update.
-        Dim r = myDataSetTran.Tables(0).NewRow
-
-        Try
-
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            ' The starting number seeds the search for unused document numbers, so a new document
-            ' cannot be made without it.
-            If Trim(TextBoxStartingNumber.Text) = "" Then
-                MsgBox("Please enter Starting number.", MsgBoxStyle.Information, Me.Text)
-                ButtonStartingNumber.Focus()
-                Exit Sub
-            End If
-
-            'REFRESH DOC DATE
-            DateTimePickerDocDate.Value = gsSystemDate
-
-            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
-            fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
-
-            If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
-
-                iddoc_num = fSelectDocumentUnused.iddoc_num_return
-                doc_num = fSelectDocumentUnused.doc_num_return
-
-                r("idproject") = ProjectID
-                r("iddoc_num") = iddoc_num
-                r("idusers") = gsUserID
-                r("iddoc_type") = DocType_ID
-                r("doc_date") = DateTimePickerDocDate.Value
-                r("cancelled") = False
-                r("posted") = False
-                r("date_created") = GetServerDate()
-                r("update_tag") = False
-
-                r("summary") = False
-                r("reprint") = False
-
-                myDataSetTran.Tables(0).Rows.Add(r)
-                myBindingSourceTran.EndEdit()
-                myAdapterTran.Update(myDataSetTran.Tables(0))
-
-                Dim newIdTran As String = GetLastID()
-
-                'ADD USED
-                Dim ur = myDataSetDocNumUsed.Tables(0).NewRow
-
-                ur("iddoc_num") = iddoc_num
-                ur("doc_num") = doc_num
-                ur("idproject") = ProjectID
-                ur("iddoc_type") = DocType_ID
-                ur("used") = True
-                myDataSetDocNumUsed.Tables(0).Rows.Add(ur)
-
-                ' MoveLast selects the number just added, which is the new document.
-                myBindingSourceDocNumUsed.MoveLast()
-
-                dgvTranDet.Focus()
-
-                ' A first detail line is opened at once, because saving exits when there are no
-                ' detail lines.
-                AddTrandetItem()
-
-            End If
-
-        Catch ex As Exception
-            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            myDataSetTran.Tables(0).Rows.Remove(r)
-        Finally
-            Cursor = Cursors.Default
-        End Try
-
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub UpdateChecks()
-
-        If gbAdminStatus = False And AddRight = False Then Exit Sub
-        If IDTran = 0 Then Exit Sub 'if no transaction then exit
-        If CheckBoxPosted.Checked = True Then Exit Sub
-
-        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-            MsgBox("No items found.", vbInformation, Me.Text)
-            Exit Sub
+    ''' <summary>
+    ''' Totals are reset to 0.00 first, so an empty voucher shows zeros. A positive difference means
+    ''' debits exceed credits; for example, 1,500.00 debit less 1,200.50 credit shows 299.50.
+    ''' </summary>
+    Private Sub RefreshTotals()
+        TextBoxDifference.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalDebit.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalCredit.Text = FormatNumber(0, 2, True, True)
+        If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+            Dim TotalDebit As Double
+            Dim TotalCredit As Double
+            TotalDebit = myDataSetTranDet.Tables(0).Compute("sum(debit)", "")
+            TotalCredit = myDataSetTranDet.Tables(0).Compute("sum(credit)", "")
+            TextBoxTotalDebit.Text = FormatNumber(TotalDebit, 2, True, True)
+            TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2, True, True)
+            TextBoxDifference.Text = FormatNumber(TotalDebit - TotalCredit, 2, True, True)
         End If
-
-        ' The current line must carry a positive credit amount.
-        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
-            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
-            Exit Sub
-        End If
-
-        Dim idclient As String = Nothing
-        Dim account_name As String = Nothing
-        Dim amount As Double = 0
-        Dim check_in As String = Nothing
-        Dim idcheck As String = Nothing
-        Dim doc_num_loan As String = Nothing
-
-        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-            ' The current line must have a client.
-            If IsDBNull(.Item("idclient")) = True Then
-                MsgBox("No client found.", vbInformation, Me.Text)
-                Exit Sub
-            End If
-            If idclient = Nothing Then
-                idclient = .Item("idclient")
-            ElseIf Not idclient = .Item("idclient") Then
-                MsgBox("Client is not the same.", vbInformation, Me.Text)
-                Exit Sub
-            End If
-
-            account_name = .Item("account_name")
-
-            .Item("check_in") = check_in
-        End With
-
-        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-            .Item("idcheck") = idcheck
-        End With
-
-        RefreshTotals()
-
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub SaveDocument()
-        Try
-
-            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
-            If CheckBoxPosted.Checked = True Then
-                Exit Sub
-            End If
-
-            'CHECK RIGHTS
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            'EXIT IF NO DATA IN DATAGRIDVIEW
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-                Exit Sub
-            End If
-
-            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
-            ' can miss them.
-            myBindingSourceTran.EndEdit()
-            myBindingSourceTranDet.EndEdit()
-
-            myBindingSourceExp.EndEdit()
-
-            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
-                ' The header is updated before its lines, and the lines before the Exp table.
-                myAdapterTran.Update(myDataSetTran.Tables(0))
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                myAdapterExp.Update(myDataSetExp.Tables(0))
-                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
     End Sub
 
     ' (as in frmTranJournalVoucher)
@@ -1066,26 +806,105 @@ Partial Public Class frmTranClosingEntry
 
     End Sub
 
-    ' (as in frmTranSalesJournal)
-    Private Sub Item_Explanation()
-        If dgvTranDet.RowCount = 0 Then Exit Sub
-        Dim row_active As DataGridViewRow
-        row_active = dgvTranDet.CurrentRow
-        ' This is the zero-based position of the row in the grid.
-        fItemExplanation.item_number_pass = row_active.Index
-        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
-        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
-        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
-        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
-        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
-        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
-        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
-        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
-        ' Passed without appending "", unlike the cells above, so a null id reaches the
-        ' explanation form as is.
-        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
-        fItemExplanation.ShowDialog()
-        row_active = Nothing
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Reuses an open help window found by its title. The title must match the text set below, or a
+    ''' second copy opens.
+    ''' </summary>
+    Private Sub F1Help()
+        Try
+            Dim frmChild As Form
+            For Each frmChild In MDIParent1.MdiChildren
+                If frmChild.Text = "Help - Journal Voucher" Then
+                    frmChild.BringToFront()
+                    Exit Sub
+                End If
+            Next frmChild
+
+
+            Dim frmH As New frmHelp
+            ' The page is read from a folder under the program's start folder.
+            frmH.url_wp = Application.StartupPath & "\PelleBex Reference Manual\Journal Voucher.html"
+
+            frmH.Text = "Help - Journal Voucher"
+            frmH.MdiParent = MDIParent1
+            frmH.Show()
+            frmH.Focus()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Before any change, the date check runs ahead of the admin check. A document can be cancelled
+    ''' only once it is loaded.
+    ''' </summary>
+    Private Sub CancelTran()
+        If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
+            MsgBox("Modification Not Allowed", vbExclamation, "Cancel Transaction")
+            Exit Sub
+        End If
+
+        If gbAdminStatus = False Then Exit Sub
+
+        If IDTran = 0 Then Exit Sub
+
+        Try
+            If CheckBoxCancelled.Checked = True Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    ' Un-cancelling clears only the cancelled flag; the document stays posted.
+                    CheckBoxCancelled.Checked = False
+                    myBindingSourceTran.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "UN-CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+                End If
+            Else
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    Me.Cursor = Cursors.WaitCursor
+                    Application.DoEvents()
+
+                    CheckBoxCancelled.Checked = True
+                    ' Cancelling also marks the document posted, which makes it read-only.
+                    CheckBoxPosted.Checked = True
+                    'save
+                    myBindingSourceTran.EndEdit()
+                    myBindingSourceTranDet.EndEdit()
+                    myBindingSourceExp.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterExp.Update(myDataSetExp.Tables(0))
+
+                    RefreshTotals()
+
+                    'posted
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+
+                    MsgBox("Document was CANCELLED.", vbInformation, Me.Text)
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     ' (as in frmTranJournalVoucher)
@@ -1258,67 +1077,203 @@ Partial Public Class frmTranClosingEntry
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub FillData_Explanation(ByVal id As Integer)
+    Private Sub AddTrandetItem()
+
         Try
-            myDataSetExp.Tables.Clear()
 
-            myAdapterExp.SelectCommand.Parameters("@idtran").Value = id
-            myAdapterExp.Fill(myDataSetExp, "explanation")
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
 
-            myBindingSourceExp.DataSource = myDataSetExp.Tables(0)
+            ' A new line is refused while the last line still has no GL account, so at most one
+            ' unlinked line is pending at a time.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
+                    Exit Sub
+                End If
+            End If
 
+            'add item
+            Dim myRow As DataRow
+            myRow = myDataSetTranDet.Tables(0).NewRow
+            myRow("idtran") = IDTran
+            ' New lines start at zero on both sides. Any line still zero at posting time is
+            ' deleted.
+            myRow("debit") = "0"
+            myRow("credit") = "0"
+            myDataSetTranDet.Tables(0).Rows.Add(myRow)
+            myBindingSourceTranDet.MoveLast()
+
+            ' The cursor moves to the first column of the new line for entry.
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub RefreshData()
+        Try
+            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
+            Cursor = Cursors.WaitCursor
+            Application.DoEvents()
+
+            FillData_Users()
+            FillData_Tran()
+            IDTran = 0
+            If myDataSetTran.Tables(0).Rows.Count > 0 Then
+                ' Reads idtran at the current position of the tran binding source. IDTran stays 0
+                ' when nothing is found, and the detail and explanation fills then run for id 0.
+                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
+            End If
+            FillData_TranDet(IDTran)
+            FillData_Explanation(IDTran)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready."
+            Cursor = Cursors.Default
+
+            dgvTranDet.Focus()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecks()
+
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If IDTran = 0 Then Exit Sub 'if no transaction then exit
+        If CheckBoxPosted.Checked = True Then Exit Sub
+
+        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+            MsgBox("No items found.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        ' The current line must carry a positive credit amount.
+        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
+            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        Dim idclient As String = Nothing
+        Dim account_name As String = Nothing
+        Dim amount As Double = 0
+        Dim check_in As String = Nothing
+        Dim idcheck As String = Nothing
+        Dim doc_num_loan As String = Nothing
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            ' The current line must have a client.
+            If IsDBNull(.Item("idclient")) = True Then
+                MsgBox("No client found.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+            If idclient = Nothing Then
+                idclient = .Item("idclient")
+            ElseIf Not idclient = .Item("idclient") Then
+                MsgBox("Client is not the same.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+
+            account_name = .Item("account_name")
+
+            .Item("check_in") = check_in
+        End With
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            .Item("idcheck") = idcheck
+        End With
+
+        RefreshTotals()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Opens the collection hot keys page as an MDI child. An existing window is found by the same
+    ''' title that is set below.
+    ''' </summary>
+    Private Sub HotKeys()
+
+
+        Dim frmChild As Form
+        For Each frmChild In MDIParent1.MdiChildren
+            If frmChild.Text = "Collection Hot Keys" Then
+                frmChild.BringToFront()
+                Exit Sub
+            End If
+        Next frmChild
+
+        Dim frmH As New frmHelp
+        frmH.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
+
+        frmH.Text = "Collection Hot Keys"
+        frmH.MdiParent = MDIParent1
+        frmH.Show()
+        frmH.Focus()
+        ' Moves focus into the browser control so the page receives the keyboard.
+        frmH.WebBrowser1.Focus()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub SaveDocument()
+        Try
+
+            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'CHECK RIGHTS
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            'EXIT IF NO DATA IN DATAGRIDVIEW
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
+            ' can miss them.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+
+            myBindingSourceExp.EndEdit()
+
+            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
+                ' The header is updated before its lines, and the lines before the Exp table.
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterExp.Update(myDataSetExp.Tables(0))
+                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    ''' <summary>
-    ''' A posted document locks amounts, check_in, the explanation and the date button. When
-    ''' unposted, amounts are editable only for an admin or a user with AddRight. The explanation is
-    ''' editable only when it already has text.
-    ''' </summary>
-    Private Sub UpdateReadOnlyStatus()
+    Private Sub StartingNumber()
         Try
 
-            If CheckBoxPosted.Checked = True Then
-                CheckBoxPosted.ForeColor = Color.Green
-                dgvTranDet.Columns("debit").ReadOnly = True
-                dgvTranDet.Columns("credit").ReadOnly = True
-                dgvTranDet.Columns("check_in").ReadOnly = True
-                TextBoxExplanation.ReadOnly = True
-                ButtonSetDate.Enabled = False
-            Else
-                CheckBoxPosted.ForeColor = Color.Black
-                If gbAdminStatus = False And AddRight = False Then
-                    dgvTranDet.Columns("debit").ReadOnly = True
-                    dgvTranDet.Columns("credit").ReadOnly = True
-                Else
-                    dgvTranDet.Columns("debit").ReadOnly = False
-                    dgvTranDet.Columns("credit").ReadOnly = False
-                End If
-
-                If Not TextBoxExplanation.Text = "" Then
-                    TextBoxExplanation.ReadOnly = False
-                Else
-                    TextBoxExplanation.ReadOnly = True
-                End If
-
-                ButtonSetDate.Enabled = True
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
             End If
 
-            If CheckBoxCancelled.Checked = True Then
-                CheckBoxCancelled.ForeColor = Color.Red
-            Else
-                CheckBoxCancelled.ForeColor = Color.Black
-            End If
+            fSelectStartingNumber.iddoc_type_pass = DocType_ID
 
-            If CheckBoxSummary.Checked = True Then
-                CheckBoxSummary.ForeColor = Color.Green
-            Else
-                CheckBoxSummary.ForeColor = Color.Black
+            If fSelectStartingNumber.ShowDialog = Windows.Forms.DialogResult.OK Then
+                TextBoxStartingNumber.Text = fSelectStartingNumber.doc_num_return
+                StartingNumber_iddoc_num = fSelectStartingNumber.iddoc_num_return
+                ' Choosing a starting number also starts a new document from it right away.
+                AddNewDocument_Auto(StartingNumber_iddoc_num, TextBoxStartingNumber.Text)
             End If
-
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -1490,6 +1445,90 @@ Partial Public Class frmTranClosingEntry
     End Sub
 
     ' (as in frmTranJournalVoucher)
+    Private Sub AddNewDocument()
+
+        Dim iddoc_num As String = Nothing
+        Dim doc_num As String = Nothing
+
+        ' The row is created before the Try so the Catch can remove it. Otherwise a failed header
+        ' would stay pending and be inserted again by a later Update.
+        Dim r = myDataSetTran.Tables(0).NewRow
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            ' The starting number seeds the search for unused document numbers, so a new document
+            ' cannot be made without it.
+            If Trim(TextBoxStartingNumber.Text) = "" Then
+                MsgBox("Please enter Starting number.", MsgBoxStyle.Information, Me.Text)
+                ButtonStartingNumber.Focus()
+                Exit Sub
+            End If
+
+            'REFRESH DOC DATE
+            DateTimePickerDocDate.Value = gsSystemDate
+
+            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
+            fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
+
+            If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                iddoc_num = fSelectDocumentUnused.iddoc_num_return
+                doc_num = fSelectDocumentUnused.doc_num_return
+
+                r("idproject") = ProjectID
+                r("iddoc_num") = iddoc_num
+                r("idusers") = gsUserID
+                r("iddoc_type") = DocType_ID
+                r("doc_date") = DateTimePickerDocDate.Value
+                r("cancelled") = False
+                r("posted") = False
+                r("date_created") = GetServerDate()
+                r("update_tag") = False
+
+                r("summary") = False
+                r("reprint") = False
+
+                myDataSetTran.Tables(0).Rows.Add(r)
+                myBindingSourceTran.EndEdit()
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+
+                Dim newIdTran As String = GetLastID()
+
+                'ADD USED
+                Dim ur = myDataSetDocNumUsed.Tables(0).NewRow
+
+                ur("iddoc_num") = iddoc_num
+                ur("doc_num") = doc_num
+                ur("idproject") = ProjectID
+                ur("iddoc_type") = DocType_ID
+                ur("used") = True
+                myDataSetDocNumUsed.Tables(0).Rows.Add(ur)
+
+                ' MoveLast selects the number just added, which is the new document.
+                myBindingSourceDocNumUsed.MoveLast()
+
+                dgvTranDet.Focus()
+
+                ' A first detail line is opened at once, because saving exits when there are no
+                ' detail lines.
+                AddTrandetItem()
+
+            End If
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+            myDataSetTran.Tables(0).Rows.Remove(r)
+        Finally
+            Cursor = Cursors.Default
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
     ''' <summary>
     ''' Each fill makes a new table, so the grid and navigator are rebound every time.
     ''' </summary>
@@ -1509,6 +1548,77 @@ Partial Public Class frmTranClosingEntry
         End Try
     End Sub
 
+    ' (as in frmTranSalesJournal)
+    Private Sub Item_Explanation()
+        If dgvTranDet.RowCount = 0 Then Exit Sub
+        Dim row_active As DataGridViewRow
+        row_active = dgvTranDet.CurrentRow
+        ' This is the zero-based position of the row in the grid.
+        fItemExplanation.item_number_pass = row_active.Index
+        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
+        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
+        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
+        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
+        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
+        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
+        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
+        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
+        ' Passed without appending "", unlike the cells above, so a null id reaches the
+        ' explanation form as is.
+        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
+        fItemExplanation.ShowDialog()
+        row_active = Nothing
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Explanation(ByVal id As Integer)
+        Try
+            myDataSetExp.Tables.Clear()
+
+            myAdapterExp.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterExp.Fill(myDataSetExp, "explanation")
+
+            myBindingSourceExp.DataSource = myDataSetExp.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Tran()
+        Try
+            Dim iddoc_num As String = Nothing
+            If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                If myBindingSourceDocNumUsed.Position >= 0 Then
+                    ' Position indexes the binding source's view, used here as a row index into
+                    ' the table. That holds only while myBindingSourceDocNumUsed has no sort or
+                    ' filter. With no rows, iddoc_num stays Nothing.
+                    iddoc_num = myDataSetDocNumUsed.Tables(0).Rows(myBindingSourceDocNumUsed.Position)("iddoc_num")
+                End If
+            End If
+
+            ' Fill creates a new "tran" table, so the binding source is pointed at it again below.
+            ' Controls bound to myBindingSourceTran follow without rebinding.
+            myDataSetTran.Tables.Clear()
+
+            ' CInt on an empty DocType_ID throws, and the Catch shows the message. Shown sets
+            ' DocType_ID before the first fill.
+            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
+            myAdapterTran.Fill(myDataSetTran, "tran")
+
+            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Cursor = Cursors.Default
+
+        End Try
+    End Sub
+
     ' (as in frmTranJournalVoucher)
     Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
 
@@ -1521,109 +1631,226 @@ Partial Public Class frmTranClosingEntry
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub AddTrandetItem()
-
+    Private Sub FillData_Users()
         Try
+            myDataSetUsers.Tables.Clear()
 
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked = True Then Exit Sub
+            myAdapterUsers.Fill(myDataSetUsers, "Users")
 
-            ' A new line is refused while the last line still has no GL account, so at most one
-            ' unlinked line is pending at a time.
-            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-                myBindingSourceTranDet.MoveLast()
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
-                    Exit Sub
-                End If
-            End If
-
-            'add item
-            Dim myRow As DataRow
-            myRow = myDataSetTranDet.Tables(0).NewRow
-            myRow("idtran") = IDTran
-            ' New lines start at zero on both sides. Any line still zero at posting time is
-            ' deleted.
-            myRow("debit") = "0"
-            myRow("credit") = "0"
-            myDataSetTranDet.Tables(0).Rows.Add(myRow)
-            myBindingSourceTranDet.MoveLast()
-
-            ' The cursor moves to the first column of the new line for entry.
-            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+            myBindingSourceUsers.DataSource = myDataSetUsers.Tables(0)
         Catch ex As Exception
             MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranForwardBalance)
+    ''' <summary>
+    ''' Creates the transaction header, records the document number as used, then adds a detail
+    ''' item. If an exception occurs, the header row is removed from the local table.
+    ''' </summary>
+    Private Sub AddNewDocument_Auto(ByVal iddoc_num_pass As String, ByVal doc_num_pass As String)
+        Dim drTran As DataRow = myDataSetTran.Tables(0).NewRow
+        Dim drDocnumUsed As DataRow
+
+        Try
+            If gbAdminStatus = True Or AddRight Then
+            Else
+                Exit Sub
+            End If
+            ' The starting number is checked before anything is saved, so an empty value writes
+            ' nothing.
+            If Trim(TextBoxStartingNumber.Text) = "" Then
+                MsgBox("Please enter Starting number.", MsgBoxStyle.Information, Me.Text)
+                ButtonStartingNumber.Focus()
+                Exit Sub
+            End If
+
+            Dim docnum As String
+            Dim iddocnum As String
+
+            iddocnum = iddoc_num_pass
+            docnum = doc_num_pass
+
+            'Fill the necessary Fields:
+            drTran("idproject") = ProjectID
+            drTran("iddoc_num") = iddocnum
+            drTran("idusers") = gsUserID
+            drTran("iddoc_type") = DocType_ID
+            ' The header date comes from GetForwardDate, not from the date picker used to select
+            ' loans.
+            drTran("doc_date") = GetForwardDate()
+            drTran("cancelled") = False
+            drTran("posted") = False
+            drTran("date_created") = GetServerDate()
+            drTran("update_tag") = False
+            drTran("summary") = False
+            drTran("reprint") = False
+
+            ' The header is saved before the document number is marked used, so its id is already
+            ' assigned when the detail item is added.
+            myDataSetTran.Tables(0).Rows.Add(drTran)
+            myBindingSourceTran.EndEdit()
+            myAdapterTran.Update(myDataSetTran.Tables(0))
+
+            Dim newIdTran As String
+
+            newIdTran = GetLastID()
+
+            'Update DocNumberUsed 
+            drDocnumUsed = myDataSetDocNumUsed.Tables(0).NewRow
+
+            drDocnumUsed("iddoc_num") = iddocnum
+            drDocnumUsed("doc_num") = docnum
+            drDocnumUsed("idproject") = ProjectID
+            drDocnumUsed("iddoc_type") = DocType_ID
+            drDocnumUsed("used") = True
+
+            ' The used document number row is only added to the local table here.
+            myDataSetDocNumUsed.Tables(0).Rows.Add(drDocnumUsed)
+            myBindingSourceDocNumUsed.MoveLast()
+
+            DocumentUsed(iddocnum)
+
+            AddTrandetItem()
+
+            dgvTranDet.Focus()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            myDataSetTran.Tables(0).Rows.Remove(drTran)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
 
     ' (as in frmTranJournalVoucher)
     ''' <summary>
-    ''' Before any change, the date check runs ahead of the admin check. A document can be cancelled
-    ''' only once it is loaded.
+    ''' These keys reach this handler from a focused child control only when the form's KeyPreview
+    ''' is on.
     ''' </summary>
-    Private Sub CancelTran()
-        If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
-            MsgBox("Modification Not Allowed", vbExclamation, "Cancel Transaction")
-            Exit Sub
+    Private Sub frmTranCashCollection_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Add
+                ' A String compared with Nothing is also true for "". A starting number is asked
+                ' for before the first new document.
+                If TextBoxStartingNumber.Text = Nothing Then
+                    StartingNumber()
+                    AddNewDocument()
+                Else
+                    AddNewDocument() 'auto add new document
+                End If
+            Case Keys.F1 'Helps
+                F1Help()
+            Case Keys.F3 'Explanation
+                Item_Explanation()
+            Case Keys.F5 'Save Posted
+                PostTran()
+            Case Keys.F6 'Cancelled Save
+                CancelTran()
+            Case Keys.F8 'Print Check 
+                ButtonPrintDocCustom.PerformClick()
+            Case Keys.F9
+                UpdateLoanNewRelease()
+            Case Keys.Divide
+                ButtonSearch.PerformClick()
+            Case Keys.Tab
+                If dgvTranDet.Focused = True Then
+                    btnAddExp.Focus()
+                ElseIf btnAddExp.Focused = True Then
+                    dgvTranDet.Focus()
+                End If
+                ' Stops the default Tab handling, so focus only toggles between the grid and
+                ' btnAddExp.
+                e.SuppressKeyPress = True 'Optional to kill the sound
+            Case Keys.F12 'additem
+                AddTrandetItem()
+                dgvTranDet.Focus()
+            Case Keys.F2 'Starting Number
+                ButtonStartingNumber.PerformClick()
+            Case Keys.F7 '7- Set Date
+                ButtonSetDate.PerformClick()
+        End Select
+
+        ' Modifiers must equal Control exactly, so Ctrl+Shift+S does not save.
+        If e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
+            btnSave.PerformClick()
         End If
+        If e.KeyCode = Keys.T AndAlso e.Modifiers = Keys.Control Then
+            dgvTranDet.Focus()
+        End If
+    End Sub 'KEYBOARD SHORTCUTS
 
-        If gbAdminStatus = False Then Exit Sub
+    ' (as in frmTranJournalVoucher)
+    Private Sub frmTranCashCollection_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' The add right is read once per opening of the form. Every edit handler checks it with
+        ' gbAdminStatus.
+        AddRight = GetAddRight(gsUserID, "TRANSACTION-JOURNAL VOUCHER")
+    End Sub
 
-        If IDTran = 0 Then Exit Sub
-
+    ' (as in frmTranJournalVoucher)
+    Private Sub frmTranCashCollection_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Try
-            If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
-                    ' Un-cancelling clears only the cancelled flag; the document stays posted.
-                    CheckBoxCancelled.Checked = False
-                    myBindingSourceTran.EndEdit()
-                    myAdapterTran.Update(myDataSetTran.Tables(0))
-                    UpdateReadOnlyStatus()
+            ' Lets the form paint before the slow loads below block the UI thread.
+            Application.DoEvents()
+            DocType_ID = GetDocTypeID("CLOSING ENTRY")
 
-                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
-                    audit_reference = "#" & TextBoxDocNum.Text
-                    audit_activity = "UN-CANCEL"
-                    audit_str = audit_reference & " / " & audit_doc_date
+            myAdapterTran = CreateAdapterCommands_Tran()
+            myAdapterTranDet = CreateAdapterCommands_TranDet()
+            ' 600 seconds, that is ten minutes, for the voucher and detail selects.
+            myAdapterTran.SelectCommand.CommandTimeout = 600
+            myAdapterTranDet.SelectCommand.CommandTimeout = 600
+            myAdapterExp = CreateAdapterCommands_Explanation()
+            myAdapterUsers = CreateAdapterCommands_Users()
+            myAdapterDocNumUsed = CreateAdapterCommands_DocNum()
 
-                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
-                End If
-            Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
-                    Me.Cursor = Cursors.WaitCursor
-                    Application.DoEvents()
+            FillData_DocNumUsed()
+            RefreshData()
 
-                    CheckBoxCancelled.Checked = True
-                    ' Cancelling also marks the document posted, which makes it read-only.
-                    CheckBoxPosted.Checked = True
-                    'save
-                    myBindingSourceTran.EndEdit()
-                    myBindingSourceTranDet.EndEdit()
-                    myBindingSourceExp.EndEdit()
-                    myAdapterTran.Update(myDataSetTran.Tables(0))
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    myAdapterExp.Update(myDataSetExp.Tables(0))
+            DateTimePickerDocDate.Value = gsSystemDate
 
-                    RefreshTotals()
+            ' Bindings are added only after the first fill and RefreshData, so the DataSets they
+            ' point at already hold tables.
+            TextBoxDocNumID.DataBindings.Add("Text", myBindingSourceDocNumUsed, "iddoc_num")
+            TextBoxDocNum.DataBindings.Add("Text", myBindingSourceTran, "doc_num")
+            TextBoxDocType.DataBindings.Add("Text", myBindingSourceTran, "doc_type")
+            DateTimePickerDocDate.DataBindings.Add("Text", myBindingSourceTran, "doc_date")
+            CheckBoxPosted.DataBindings.Add("Checked", myBindingSourceTran, "posted")
+            CheckBoxCancelled.DataBindings.Add("Checked", myBindingSourceTran, "cancelled")
+            CheckBoxSummary.DataBindings.Add("Checked", myBindingSourceTran, "summary")
+            TextBoxUser.DataBindings.Add("Text", myBindingSourceTran, "user_name")
+            TextBoxExplanation.DataBindings.Add("Text", myBindingSourceExp, "explanation")
+            TextBoxDateCreated.DataBindings.Add("Text", myBindingSourceTran, "date_created")
+            TextBoxLastUpdate.DataBindings.Add("Text", myBindingSourceTran, "last_update")
 
-                    'posted
-                    UpdateReadOnlyStatus()
-
-                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
-                    audit_reference = "#" & TextBoxDocNum.Text
-                    audit_activity = "CANCEL"
-                    audit_str = audit_reference & " / " & audit_doc_date
-
-                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
-
-
-                    MsgBox("Document was CANCELLED.", vbInformation, Me.Text)
-                End If
-            End If
+            UpdateReadOnlyStatus()
+            ButtonStartingNumber.Focus()
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
-            Me.Cursor = Cursors.Default
+            Cursor = Cursors.Default
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_DocNumUsed()
+        Try
+            myDataSetDocNumUsed.Tables.Clear()
+
+            myAdapterDocNumUsed.SelectCommand.Parameters("@idproject").Value = ProjectID
+            ' Unlike FillData_Tran, no document type is passed here, while @used is True.
+            myAdapterDocNumUsed.SelectCommand.Parameters("@iddoc_type").Value = DBNull.Value
+            myAdapterDocNumUsed.SelectCommand.Parameters("@used").Value = True
+
+            myAdapterDocNumUsed.Fill(myDataSetDocNumUsed, "doc_num")
+
+            myBindingSourceDocNumUsed.DataSource = myDataSetDocNumUsed.Tables(0)
+            BindingNavigator_Tran.BindingSource = myBindingSourceDocNumUsed
+            ' Opens on the last number in the list.
+            myBindingSourceDocNumUsed.MoveLast()
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -1,5 +1,7 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports System.Drawing.Printing
+Imports System.Data.OleDb
 
 Partial Public Class frmTranJournalVoucher
 
@@ -65,6 +67,28 @@ Partial Public Class frmTranJournalVoucher
     ' (as in frmTranCashCollectionReprint)
     Private Sub ToolStripButtonItemExplanation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonItemExplanation.Click
         Item_Explanation()
+    End Sub
+
+    ' (as in frmTranSalesJournal)
+    Private Sub Item_Explanation()
+        If dgvTranDet.RowCount = 0 Then Exit Sub
+        Dim row_active As DataGridViewRow
+        row_active = dgvTranDet.CurrentRow
+        ' This is the zero-based position of the row in the grid.
+        fItemExplanation.item_number_pass = row_active.Index
+        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
+        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
+        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
+        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
+        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
+        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
+        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
+        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
+        ' Passed without appending "", unlike the cells above, so a null id reaches the
+        ' explanation form as is.
+        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
+        fItemExplanation.ShowDialog()
+        row_active = Nothing
     End Sub
 
     ' (as in frmTranForwardBalance)
@@ -146,28 +170,6 @@ Partial Public Class frmTranJournalVoucher
             Me.Cursor = Cursors.Default
         End Try
 
-    End Sub
-
-    ' (as in frmTranSalesJournal)
-    Private Sub Item_Explanation()
-        If dgvTranDet.RowCount = 0 Then Exit Sub
-        Dim row_active As DataGridViewRow
-        row_active = dgvTranDet.CurrentRow
-        ' This is the zero-based position of the row in the grid.
-        fItemExplanation.item_number_pass = row_active.Index
-        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
-        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
-        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
-        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
-        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
-        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
-        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
-        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
-        ' Passed without appending "", unlike the cells above, so a null id reaches the
-        ' explanation form as is.
-        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
-        fItemExplanation.ShowDialog()
-        row_active = Nothing
     End Sub
 
 End Class

@@ -93,4 +93,56 @@ Partial Public Class frmTranJournalVoucher_View
         GetHundreds = Result
     End Function
 
+    ' (as in frmTranSalesJournal)
+    Public Function GetDigit(ByVal Digit As String) As String
+        Select Case Val(Digit)
+            Case 1 : GetDigit = "One"
+            Case 2 : GetDigit = "Two"
+            Case 3 : GetDigit = "Three"
+            Case 4 : GetDigit = "Four"
+            Case 5 : GetDigit = "Five"
+            Case 6 : GetDigit = "Six"
+            Case 7 : GetDigit = "Seven"
+            Case 8 : GetDigit = "Eight"
+            Case 9 : GetDigit = "Nine"
+            Case Else : GetDigit = ""
+        End Select
+    End Function
+
+    ' (as in frmTranSalesJournal)
+    ' Converts a number from 10 to 99 into text. 
+    Public Function GetTens(ByVal TensText As String) As String
+        Dim Result As String
+        Result = "" ' Null out the temporary function value.
+        If Val(Microsoft.VisualBasic.Left(TensText, 1)) = 1 Then ' If value between 10-19...
+            Select Case Val(TensText)
+                Case 10 : Result = "Ten"
+                Case 11 : Result = "Eleven"
+                Case 12 : Result = "Twelve"
+                Case 13 : Result = "Thirteen"
+                Case 14 : Result = "Fourteen"
+                Case 15 : Result = "Fifteen"
+                Case 16 : Result = "Sixteen"
+                Case 17 : Result = "Seventeen"
+                Case 18 : Result = "Eighteen"
+                Case 19 : Result = "Nineteen"
+                Case Else
+            End Select
+        Else ' If value between 20-99...
+            Select Case Val(Microsoft.VisualBasic.Left(TensText, 1))
+                Case 2 : Result = "Twenty "
+                Case 3 : Result = "Thirty "
+                Case 4 : Result = "Forty "
+                Case 5 : Result = "Fifty "
+                Case 6 : Result = "Sixty "
+                Case 7 : Result = "Seventy "
+                Case 8 : Result = "Eighty "
+                Case 9 : Result = "Ninety "
+                Case Else
+            End Select
+            Result = Result & GetDigit(Microsoft.VisualBasic.Right(TensText, 1)) ' Retrieve ones place.
+        End If
+        GetTens = Result
+    End Function
+
 End Class

@@ -276,10 +276,10 @@ Partial Public Class frmTranSalesJournal
             End If
         End Try
     End Sub
-    Private Sub ButtonSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSearch.Click
         SearchDocument()
     End Sub
-    Private Sub ToolStripButtonClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonClient.Click
         UpdateClient()
     End Sub
     ''' <summary>

@@ -325,7 +325,7 @@ Partial Public Class frmTranSalesJournal
         End Try
     End Sub
 
-    Private Sub ToolStripButtonLoanReleased_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonLoanReleased_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLoanReleased.Click
         UpdateLoanNewRelease()
     End Sub
 
@@ -372,11 +372,11 @@ Partial Public Class frmTranSalesJournal
     End Sub
 
 
-    Private Sub ToolStripButtonF1Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonF1Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonF1Help.Click
         F1Help()
     End Sub
 
-    Private Sub ToolStripButtonHotKeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonHotKeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonHotKeys.Click
         HotKeys()
     End Sub
 

@@ -6,7 +6,7 @@ Partial Public Class frmTranSalesJournal
     'datasets
     'bind source
 
-    Private Sub ButtonPrintDocCustom_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonPrintDocCustom_Click(sender As Object, e As EventArgs) Handles ButtonPrintDocCustom.Click
         ' Printing requires administrator status or AddRight.
         If Not (gbAdminStatus Or AddRight) Then
             Exit Sub
@@ -176,7 +176,7 @@ Partial Public Class frmTranSalesJournal
             Case Else : GetDigit = ""
         End Select
     End Function
-    Private Sub ToolStripButtonItemExplanation_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonItemExplanation_Click(sender As Object, e As EventArgs) Handles ToolStripButtonItemExplanation.Click
         Item_Explanation()
     End Sub
     Private Sub Item_Explanation()
@@ -199,7 +199,7 @@ Partial Public Class frmTranSalesJournal
         fItemExplanation.ShowDialog()
         row_active = Nothing
     End Sub
-    Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
         Dim SearchString As String
         ' Doubling single quotes keeps the text inside the quoted literals of the filter
         ' expression.
@@ -210,7 +210,7 @@ Partial Public Class frmTranSalesJournal
         myBindingSourceTranDet.Filter = "client_code LIKE '%" & SearchString & "%' or account_name LIKE '%" & SearchString & "%' or doc_num_loan LIKE '" & SearchString & "%' "
     End Sub
 
-    Private Sub CheckBoxSummary_Click(sender As Object, e As EventArgs)
+    Private Sub CheckBoxSummary_Click(sender As Object, e As EventArgs) Handles CheckBoxSummary.Click
         ' Only an administrator may change this, only on an unposted document, and only once the
         ' document has an IDTran other than 0.
         If Not gbAdminStatus Then Exit Sub

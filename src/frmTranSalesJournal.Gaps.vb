@@ -1,9 +1,8 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports Microsoft.Reporting.WinForms
 
 Partial Public Class frmTranSalesJournal
-
-    Friend WithEvents ButtonSetDate As System.Windows.Forms.Button
 
     ' (as in frmTranJournalVoucher)
     Private Sub CheckBoxCancelled_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxCancelled.Click
@@ -403,7 +402,6 @@ Partial Public Class frmTranSalesJournal
                 dgvTranDet.Columns("credit").ReadOnly = True
                 dgvTranDet.Columns("check_in").ReadOnly = True
                 TextBoxExplanation.ReadOnly = True
-                ButtonSetDate.Enabled = False
             Else
                 CheckBoxPosted.ForeColor = Color.Black
                 If gbAdminStatus = False And AddRight = False Then
@@ -419,8 +417,6 @@ Partial Public Class frmTranSalesJournal
                 Else
                     TextBoxExplanation.ReadOnly = True
                 End If
-
-                ButtonSetDate.Enabled = True
             End If
 
             If CheckBoxCancelled.Checked = True Then
@@ -478,203 +474,6 @@ Partial Public Class frmTranSalesJournal
             TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2, True, True)
             TextBoxDifference.Text = FormatNumber(TotalDebit - TotalCredit, 2, True, True)
         End If
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub FillData_Tran()
-        Try
-            Dim iddoc_num As String = Nothing
-            If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
-                If myBindingSourceDocNumUsed.Position >= 0 Then
-                    ' Position indexes the binding source's view, used here as a row index into
-                    ' the table. That holds only while myBindingSourceDocNumUsed has no sort or
-                    ' filter. With no rows, iddoc_num stays Nothing.
-                    iddoc_num = myDataSetDocNumUsed.Tables(0).Rows(myBindingSourceDocNumUsed.Position)("iddoc_num")
-                End If
-            End If
-
-            ' Fill creates a new "tran" table, so the binding source is pointed at it again below.
-            ' Controls bound to myBindingSourceTran follow without rebinding.
-            myDataSetTran.Tables.Clear()
-
-            ' CInt on an empty DocType_ID throws, and the Catch shows the message. Shown sets
-            ' DocType_ID before the first fill.
-            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
-            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
-            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
-            myAdapterTran.Fill(myDataSetTran, "tran")
-
-            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            Cursor = Cursors.Default
-
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub RefreshData()
-        Try
-            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
-            Cursor = Cursors.WaitCursor
-            Application.DoEvents()
-
-            FillData_Users()
-            FillData_Tran()
-            IDTran = 0
-            If myDataSetTran.Tables(0).Rows.Count > 0 Then
-                ' Reads idtran at the current position of the tran binding source. IDTran stays 0
-                ' when nothing is found, and the detail and explanation fills then run for id 0.
-                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
-            End If
-            FillData_TranDet(IDTran)
-            FillData_Explanation(IDTran)
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        Finally
-            MDIParent1.StatusInitial.Text = "Ready."
-            Cursor = Cursors.Default
-
-            dgvTranDet.Focus()
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub AddNewDocument()
-
-        Dim iddoc_num As String = Nothing
-        Dim doc_num As String = Nothing
-
-        ' The row is created before the Try so the Catch can remove it. Otherwise a failed header
-        ' would stay pending and be inserted again by a later Update.
-        Dim r = myDataSetTran.Tables(0).NewRow
-
-        Try
-
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            ' The starting number seeds the search for unused document numbers, so a new document
-            ' cannot be made without it.
-            If Trim(TextBoxStartingNumber.Text) = "" Then
-                MsgBox("Please enter Starting number.", MsgBoxStyle.Information, Me.Text)
-                ButtonStartingNumber.Focus()
-                Exit Sub
-            End If
-
-            'REFRESH DOC DATE
-            DateTimePickerDocDate.Value = gsSystemDate
-
-            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
-            fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
-
-            If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
-
-                iddoc_num = fSelectDocumentUnused.iddoc_num_return
-                doc_num = fSelectDocumentUnused.doc_num_return
-
-                r("idproject") = ProjectID
-                r("iddoc_num") = iddoc_num
-                r("idusers") = gsUserID
-                r("iddoc_type") = DocType_ID
-                r("doc_date") = DateTimePickerDocDate.Value
-                r("cancelled") = False
-                r("posted") = False
-                r("date_created") = GetServerDate()
-                r("update_tag") = False
-
-                r("summary") = False
-                r("reprint") = False
-
-                myDataSetTran.Tables(0).Rows.Add(r)
-                myBindingSourceTran.EndEdit()
-                myAdapterTran.Update(myDataSetTran.Tables(0))
-
-                Dim newIdTran As String = GetLastID()
-
-                'ADD USED
-                Dim ur = myDataSetDocNumUsed.Tables(0).NewRow
-
-                ur("iddoc_num") = iddoc_num
-                ur("doc_num") = doc_num
-                ur("idproject") = ProjectID
-                ur("iddoc_type") = DocType_ID
-                ur("used") = True
-                myDataSetDocNumUsed.Tables(0).Rows.Add(ur)
-
-                ' MoveLast selects the number just added, which is the new document.
-                myBindingSourceDocNumUsed.MoveLast()
-
-                dgvTranDet.Focus()
-
-                ' A first detail line is opened at once, because saving exits when there are no
-                ' detail lines.
-                AddTrandetItem()
-
-            End If
-
-        Catch ex As Exception
-            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            myDataSetTran.Tables(0).Rows.Remove(r)
-        Finally
-            Cursor = Cursors.Default
-        End Try
-
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub UpdateChecks()
-
-        If gbAdminStatus = False And AddRight = False Then Exit Sub
-        If IDTran = 0 Then Exit Sub 'if no transaction then exit
-        If CheckBoxPosted.Checked = True Then Exit Sub
-
-        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-            MsgBox("No items found.", vbInformation, Me.Text)
-            Exit Sub
-        End If
-
-        ' The current line must carry a positive credit amount.
-        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
-            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
-            Exit Sub
-        End If
-
-        Dim idclient As String = Nothing
-        Dim account_name As String = Nothing
-        Dim amount As Double = 0
-        Dim check_in As String = Nothing
-        Dim idcheck As String = Nothing
-        Dim doc_num_loan As String = Nothing
-
-        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-            ' The current line must have a client.
-            If IsDBNull(.Item("idclient")) = True Then
-                MsgBox("No client found.", vbInformation, Me.Text)
-                Exit Sub
-            End If
-            If idclient = Nothing Then
-                idclient = .Item("idclient")
-            ElseIf Not idclient = .Item("idclient") Then
-                MsgBox("Client is not the same.", vbInformation, Me.Text)
-                Exit Sub
-            End If
-
-            account_name = .Item("account_name")
-
-            .Item("check_in") = check_in
-        End With
-
-        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-            .Item("idcheck") = idcheck
-        End With
-
-        RefreshTotals()
-
     End Sub
 
     ' (as in frmTranJournalVoucher)
@@ -743,66 +542,72 @@ Partial Public Class frmTranSalesJournal
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub CheckforChanges()
+    ''' <summary>
+    ''' Before any change, the date check runs ahead of the admin check. A document can be cancelled
+    ''' only once it is loaded.
+    ''' </summary>
+    Private Sub CancelTran()
+        If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
+            MsgBox("Modification Not Allowed", vbExclamation, "Cancel Transaction")
+            Exit Sub
+        End If
+
+        If gbAdminStatus = False Then Exit Sub
+
+        If IDTran = 0 Then Exit Sub
+
         Try
-            ' Users without rights and posted vouchers get no save prompt, so their pending edits
-            ' are dropped on navigation.
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
+            If CheckBoxCancelled.Checked = True Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    ' Un-cancelling clears only the cancelled flag; the document stays posted.
+                    CheckBoxCancelled.Checked = False
+                    myBindingSourceTran.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    UpdateReadOnlyStatus()
 
-            If CheckBoxPosted.Checked = True Then Exit Sub
-            ' EndEdit pushes values still pending in bound controls into the DataSets. Without it
-            ' HasChanges would miss an edit the user has not left yet.
-            myBindingSourceTran.EndEdit()
-            myBindingSourceTranDet.EndEdit()
-            myBindingSourceExp.EndEdit()
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "UN-CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
 
-            If myDataSetExp.HasChanges Or myDataSetTran.HasChanges Or myDataSetTranDet.HasChanges Then
-                If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Me.Text) = MsgBoxResult.Yes Then
-                    SaveDocument()
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+                End If
+            Else
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    Me.Cursor = Cursors.WaitCursor
+                    Application.DoEvents()
+
+                    CheckBoxCancelled.Checked = True
+                    ' Cancelling also marks the document posted, which makes it read-only.
+                    CheckBoxPosted.Checked = True
+                    'save
+                    myBindingSourceTran.EndEdit()
+                    myBindingSourceTranDet.EndEdit()
+                    myBindingSourceExp.EndEdit()
+                    myAdapterTran.Update(myDataSetTran.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterExp.Update(myDataSetExp.Tables(0))
+
+                    RefreshTotals()
+
+                    'posted
+                    UpdateReadOnlyStatus()
+
+                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                    audit_reference = "#" & TextBoxDocNum.Text
+                    audit_activity = "CANCEL"
+                    audit_str = audit_reference & " / " & audit_doc_date
+
+                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+
+
+                    MsgBox("Document was CANCELLED.", vbInformation, Me.Text)
                 End If
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub SaveDocument()
-        Try
-
-            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
-            If CheckBoxPosted.Checked = True Then
-                Exit Sub
-            End If
-
-            'CHECK RIGHTS
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            'EXIT IF NO DATA IN DATAGRIDVIEW
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-                Exit Sub
-            End If
-
-            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
-            ' can miss them.
-            myBindingSourceTran.EndEdit()
-            myBindingSourceTranDet.EndEdit()
-
-            myBindingSourceExp.EndEdit()
-
-            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
-                ' The header is updated before its lines, and the lines before the Exp table.
-                myAdapterTran.Update(myDataSetTran.Tables(0))
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                myAdapterExp.Update(myDataSetExp.Tables(0))
-                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -976,32 +781,6 @@ Partial Public Class frmTranSalesJournal
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub FillData_Explanation(ByVal id As Integer)
-        Try
-            myDataSetExp.Tables.Clear()
-
-            myAdapterExp.SelectCommand.Parameters("@idtran").Value = id
-            myAdapterExp.Fill(myDataSetExp, "explanation")
-
-            myBindingSourceExp.DataSource = myDataSetExp.Tables(0)
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
-
-        ' Comparing a String to Nothing with = is also true for an empty string, so both skip the
-        ' refresh.
-        If idcheck_in = Nothing Then Exit Sub
-
-        RefreshTotals()
-
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
     Private Sub AddTrandetItem()
 
         Try
@@ -1039,72 +818,431 @@ Partial Public Class frmTranSalesJournal
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    ''' <summary>
-    ''' Before any change, the date check runs ahead of the admin check. A document can be cancelled
-    ''' only once it is loaded.
-    ''' </summary>
-    Private Sub CancelTran()
-        If Not Compare_SystemDate_DocDate(DateTimePickerDocDate.Value) Then
-            MsgBox("Modification Not Allowed", vbExclamation, "Cancel Transaction")
+    Private Sub RefreshData()
+        Try
+            MDIParent1.StatusInitial.Text = "Loading. Please wait..."
+            Cursor = Cursors.WaitCursor
+            Application.DoEvents()
+
+            FillData_Users()
+            FillData_Tran()
+            IDTran = 0
+            If myDataSetTran.Tables(0).Rows.Count > 0 Then
+                ' Reads idtran at the current position of the tran binding source. IDTran stays 0
+                ' when nothing is found, and the detail and explanation fills then run for id 0.
+                IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
+            End If
+            FillData_TranDet(IDTran)
+            FillData_Explanation(IDTran)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            MDIParent1.StatusInitial.Text = "Ready."
+            Cursor = Cursors.Default
+
+            dgvTranDet.Focus()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecks()
+
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If IDTran = 0 Then Exit Sub 'if no transaction then exit
+        If CheckBoxPosted.Checked = True Then Exit Sub
+
+        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+            MsgBox("No items found.", vbInformation, Me.Text)
             Exit Sub
         End If
 
-        If gbAdminStatus = False Then Exit Sub
+        ' The current line must carry a positive credit amount.
+        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
+            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
+            Exit Sub
+        End If
 
-        If IDTran = 0 Then Exit Sub
+        Dim idclient As String = Nothing
+        Dim account_name As String = Nothing
+        Dim amount As Double = 0
+        Dim check_in As String = Nothing
+        Dim idcheck As String = Nothing
+        Dim doc_num_loan As String = Nothing
 
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            ' The current line must have a client.
+            If IsDBNull(.Item("idclient")) = True Then
+                MsgBox("No client found.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+            If idclient = Nothing Then
+                idclient = .Item("idclient")
+            ElseIf Not idclient = .Item("idclient") Then
+                MsgBox("Client is not the same.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+
+            account_name = .Item("account_name")
+
+            .Item("check_in") = check_in
+        End With
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            .Item("idcheck") = idcheck
+        End With
+
+        RefreshTotals()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub SaveDocument()
         Try
-            If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
-                    ' Un-cancelling clears only the cancelled flag; the document stays posted.
-                    CheckBoxCancelled.Checked = False
-                    myBindingSourceTran.EndEdit()
-                    myAdapterTran.Update(myDataSetTran.Tables(0))
-                    UpdateReadOnlyStatus()
 
-                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
-                    audit_reference = "#" & TextBoxDocNum.Text
-                    audit_activity = "UN-CANCEL"
-                    audit_str = audit_reference & " / " & audit_doc_date
+            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
 
-                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
-                End If
-            Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
-                    Me.Cursor = Cursors.WaitCursor
-                    Application.DoEvents()
+            'CHECK RIGHTS
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
 
-                    CheckBoxCancelled.Checked = True
-                    ' Cancelling also marks the document posted, which makes it read-only.
-                    CheckBoxPosted.Checked = True
-                    'save
-                    myBindingSourceTran.EndEdit()
-                    myBindingSourceTranDet.EndEdit()
-                    myBindingSourceExp.EndEdit()
-                    myAdapterTran.Update(myDataSetTran.Tables(0))
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    myAdapterExp.Update(myDataSetExp.Tables(0))
+            'EXIT IF NO DATA IN DATAGRIDVIEW
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
 
-                    RefreshTotals()
+            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
+            ' can miss them.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
 
-                    'posted
-                    UpdateReadOnlyStatus()
+            myBindingSourceExp.EndEdit()
 
-                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
-                    audit_reference = "#" & TextBoxDocNum.Text
-                    audit_activity = "CANCEL"
-                    audit_str = audit_reference & " / " & audit_doc_date
+            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
+                ' The header is updated before its lines, and the lines before the Exp table.
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterExp.Update(myDataSetExp.Tables(0))
+                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
 
-                    Call Add_Audit_Trail(audit_activity, "JV", audit_str)
+    ' (as in frmTranJournalVoucher)
+    Private Sub CheckforChanges()
+        Try
+            ' Users without rights and posted vouchers get no save prompt, so their pending edits
+            ' are dropped on navigation.
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
 
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            ' EndEdit pushes values still pending in bound controls into the DataSets. Without it
+            ' HasChanges would miss an edit the user has not left yet.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+            myBindingSourceExp.EndEdit()
 
-                    MsgBox("Document was CANCELLED.", vbInformation, Me.Text)
+            If myDataSetExp.HasChanges Or myDataSetTran.HasChanges Or myDataSetTranDet.HasChanges Then
+                If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Me.Text) = MsgBoxResult.Yes Then
+                    SaveDocument()
                 End If
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddNewDocument()
+
+        Dim iddoc_num As String = Nothing
+        Dim doc_num As String = Nothing
+
+        ' The row is created before the Try so the Catch can remove it. Otherwise a failed header
+        ' would stay pending and be inserted again by a later Update.
+        Dim r = myDataSetTran.Tables(0).NewRow
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            ' The starting number seeds the search for unused document numbers, so a new document
+            ' cannot be made without it.
+            If Trim(TextBoxStartingNumber.Text) = "" Then
+                MsgBox("Please enter Starting number.", MsgBoxStyle.Information, Me.Text)
+                ButtonStartingNumber.Focus()
+                Exit Sub
+            End If
+
+            'REFRESH DOC DATE
+            DateTimePickerDocDate.Value = gsSystemDate
+
+            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
+            fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
+
+            If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                iddoc_num = fSelectDocumentUnused.iddoc_num_return
+                doc_num = fSelectDocumentUnused.doc_num_return
+
+                r("idproject") = ProjectID
+                r("iddoc_num") = iddoc_num
+                r("idusers") = gsUserID
+                r("iddoc_type") = DocType_ID
+                r("doc_date") = DateTimePickerDocDate.Value
+                r("cancelled") = False
+                r("posted") = False
+                r("date_created") = GetServerDate()
+                r("update_tag") = False
+
+                r("summary") = False
+                r("reprint") = False
+
+                myDataSetTran.Tables(0).Rows.Add(r)
+                myBindingSourceTran.EndEdit()
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+
+                Dim newIdTran As String = GetLastID()
+
+                'ADD USED
+                Dim ur = myDataSetDocNumUsed.Tables(0).NewRow
+
+                ur("iddoc_num") = iddoc_num
+                ur("doc_num") = doc_num
+                ur("idproject") = ProjectID
+                ur("iddoc_type") = DocType_ID
+                ur("used") = True
+                myDataSetDocNumUsed.Tables(0).Rows.Add(ur)
+
+                ' MoveLast selects the number just added, which is the new document.
+                myBindingSourceDocNumUsed.MoveLast()
+
+                dgvTranDet.Focus()
+
+                ' A first detail line is opened at once, because saving exits when there are no
+                ' detail lines.
+                AddTrandetItem()
+
+            End If
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+            myDataSetTran.Tables(0).Rows.Remove(r)
         Finally
-            Me.Cursor = Cursors.Default
+            Cursor = Cursors.Default
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Explanation(ByVal id As Integer)
+        Try
+            myDataSetExp.Tables.Clear()
+
+            myAdapterExp.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterExp.Fill(myDataSetExp, "explanation")
+
+            myBindingSourceExp.DataSource = myDataSetExp.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Tran()
+        Try
+            Dim iddoc_num As String = Nothing
+            If myDataSetDocNumUsed.Tables(0).Rows.Count > 0 Then
+                If myBindingSourceDocNumUsed.Position >= 0 Then
+                    ' Position indexes the binding source's view, used here as a row index into
+                    ' the table. That holds only while myBindingSourceDocNumUsed has no sort or
+                    ' filter. With no rows, iddoc_num stays Nothing.
+                    iddoc_num = myDataSetDocNumUsed.Tables(0).Rows(myBindingSourceDocNumUsed.Position)("iddoc_num")
+                End If
+            End If
+
+            ' Fill creates a new "tran" table, so the binding source is pointed at it again below.
+            ' Controls bound to myBindingSourceTran follow without rebinding.
+            myDataSetTran.Tables.Clear()
+
+            ' CInt on an empty DocType_ID throws, and the Catch shows the message. Shown sets
+            ' DocType_ID before the first fill.
+            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
+            myAdapterTran.Fill(myDataSetTran, "tran")
+
+            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Cursor = Cursors.Default
+
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
+
+        ' Comparing a String to Nothing with = is also true for an empty string, so both skip the
+        ' refresh.
+        If idcheck_in = Nothing Then Exit Sub
+
+        RefreshTotals()
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_Users()
+        Try
+            myDataSetUsers.Tables.Clear()
+
+            myAdapterUsers.Fill(myDataSetUsers, "Users")
+
+            myBindingSourceUsers.DataSource = myDataSetUsers.Tables(0)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' These keys reach this handler from a focused child control only when the form's KeyPreview
+    ''' is on.
+    ''' </summary>
+    Private Sub frmTranCashCollection_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Add
+                ' A String compared with Nothing is also true for "". A starting number is asked
+                ' for before the first new document.
+                If TextBoxStartingNumber.Text = Nothing Then
+                    StartingNumber()
+                    AddNewDocument()
+                Else
+                    AddNewDocument() 'auto add new document
+                End If
+            Case Keys.F1 'Helps
+                F1Help()
+            Case Keys.F3 'Explanation
+                Item_Explanation()
+            Case Keys.F5 'Save Posted
+                PostTran()
+            Case Keys.F6 'Cancelled Save
+                CancelTran()
+            Case Keys.F8 'Print Check 
+                ButtonPrintDocCustom.PerformClick()
+            Case Keys.F9
+                UpdateLoanNewRelease()
+            Case Keys.Divide
+                ButtonSearch.PerformClick()
+            Case Keys.Tab
+                If dgvTranDet.Focused = True Then
+                    btnAddExp.Focus()
+                ElseIf btnAddExp.Focused = True Then
+                    dgvTranDet.Focus()
+                End If
+                ' Stops the default Tab handling, so focus only toggles between the grid and
+                ' btnAddExp.
+                e.SuppressKeyPress = True 'Optional to kill the sound
+            Case Keys.F12 'additem
+                AddTrandetItem()
+                dgvTranDet.Focus()
+            Case Keys.F2 'Starting Number
+                ButtonStartingNumber.PerformClick()
+            Case Keys.F7 '7- Set Date
+        End Select
+
+        ' Modifiers must equal Control exactly, so Ctrl+Shift+S does not save.
+        If e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
+            btnSave.PerformClick()
+        End If
+        If e.KeyCode = Keys.T AndAlso e.Modifiers = Keys.Control Then
+            dgvTranDet.Focus()
+        End If
+    End Sub 'KEYBOARD SHORTCUTS
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub frmTranCashCollection_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' The add right is read once per opening of the form. Every edit handler checks it with
+        ' gbAdminStatus.
+        AddRight = GetAddRight(gsUserID, "TRANSACTION-SALES JOURNAL")
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub frmTranCashCollection_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Try
+            ' Lets the form paint before the slow loads below block the UI thread.
+            Application.DoEvents()
+            DocType_ID = GetDocTypeID("SALES JOURNAL")
+
+            myAdapterTran = CreateAdapterCommands_Tran()
+            myAdapterTranDet = CreateAdapterCommands_TranDet()
+            ' 600 seconds, that is ten minutes, for the voucher and detail selects.
+            myAdapterTran.SelectCommand.CommandTimeout = 600
+            myAdapterTranDet.SelectCommand.CommandTimeout = 600
+            myAdapterExp = CreateAdapterCommands_Explanation()
+            myAdapterUsers = CreateAdapterCommands_Users()
+            myAdapterDocNumUsed = CreateAdapterCommands_DocNum()
+
+            FillData_DocNumUsed()
+            RefreshData()
+
+            DateTimePickerDocDate.Value = gsSystemDate
+
+            ' Bindings are added only after the first fill and RefreshData, so the DataSets they
+            ' point at already hold tables.
+            TextBoxDocNumID.DataBindings.Add("Text", myBindingSourceDocNumUsed, "iddoc_num")
+            TextBoxDocNum.DataBindings.Add("Text", myBindingSourceTran, "doc_num")
+            TextBoxDocType.DataBindings.Add("Text", myBindingSourceTran, "doc_type")
+            DateTimePickerDocDate.DataBindings.Add("Text", myBindingSourceTran, "doc_date")
+            CheckBoxPosted.DataBindings.Add("Checked", myBindingSourceTran, "posted")
+            CheckBoxCancelled.DataBindings.Add("Checked", myBindingSourceTran, "cancelled")
+            CheckBoxSummary.DataBindings.Add("Checked", myBindingSourceTran, "summary")
+            TextBoxUser.DataBindings.Add("Text", myBindingSourceTran, "user_name")
+            TextBoxExplanation.DataBindings.Add("Text", myBindingSourceExp, "explanation")
+            TextBoxDateCreated.DataBindings.Add("Text", myBindingSourceTran, "date_created")
+            TextBoxLastUpdate.DataBindings.Add("Text", myBindingSourceTran, "last_update")
+
+            UpdateReadOnlyStatus()
+            ButtonStartingNumber.Focus()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Cursor = Cursors.Default
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub FillData_DocNumUsed()
+        Try
+            myDataSetDocNumUsed.Tables.Clear()
+
+            myAdapterDocNumUsed.SelectCommand.Parameters("@idproject").Value = ProjectID
+            ' Unlike FillData_Tran, no document type is passed here, while @used is True.
+            myAdapterDocNumUsed.SelectCommand.Parameters("@iddoc_type").Value = DBNull.Value
+            myAdapterDocNumUsed.SelectCommand.Parameters("@used").Value = True
+
+            myAdapterDocNumUsed.Fill(myDataSetDocNumUsed, "doc_num")
+
+            myBindingSourceDocNumUsed.DataSource = myDataSetDocNumUsed.Tables(0)
+            BindingNavigator_Tran.BindingSource = myBindingSourceDocNumUsed
+            ' Opens on the last number in the list.
+            myBindingSourceDocNumUsed.MoveLast()
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 

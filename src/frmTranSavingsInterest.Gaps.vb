@@ -1,5 +1,8 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports Microsoft.Reporting.WinForms
+Imports System.Drawing.Printing
+Imports System.Data.OleDb
 
 Partial Public Class frmTranSavingsInterest
 
@@ -74,13 +77,91 @@ Partial Public Class frmTranSavingsInterest
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
+    ''' <summary>
+    ''' A posted document locks amounts, check_in, the explanation and the date button. When
+    ''' unposted, amounts are editable only for an admin or a user with AddRight. The explanation is
+    ''' editable only when it already has text.
+    ''' </summary>
+    Private Sub UpdateReadOnlyStatus()
+        Try
 
-        ' Comparing a String to Nothing with = is also true for an empty string, so both skip the
-        ' refresh.
-        If idcheck_in = Nothing Then Exit Sub
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Green
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+                dgvTranDet.Columns("check_in").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                ButtonSetDate.Enabled = False
+            Else
+                CheckBoxPosted.ForeColor = Color.Black
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+                Else
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                    dgvTranDet.Columns("credit").ReadOnly = False
+                End If
 
-        RefreshTotals()
+                If Not TextBoxExplanation.Text = "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True
+                End If
+
+                ButtonSetDate.Enabled = True
+            End If
+
+            If CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Red
+            Else
+                CheckBoxCancelled.ForeColor = Color.Black
+            End If
+
+            If CheckBoxSummary.Checked = True Then
+                CheckBoxSummary.ForeColor = Color.Green
+            Else
+                CheckBoxSummary.ForeColor = Color.Black
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub AddTrandetItem()
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            ' A new line is refused while the last line still has no GL account, so at most one
+            ' unlinked line is pending at a time.
+            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+                myBindingSourceTranDet.MoveLast()
+                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
+                    Exit Sub
+                End If
+            End If
+
+            'add item
+            Dim myRow As DataRow
+            myRow = myDataSetTranDet.Tables(0).NewRow
+            myRow("idtran") = IDTran
+            ' New lines start at zero on both sides. Any line still zero at posting time is
+            ' deleted.
+            myRow("debit") = "0"
+            myRow("credit") = "0"
+            myDataSetTranDet.Tables(0).Rows.Add(myRow)
+            myBindingSourceTranDet.MoveLast()
+
+            ' The cursor moves to the first column of the new line for entry.
+            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
 
@@ -168,230 +249,26 @@ Partial Public Class frmTranSavingsInterest
 
     End Sub
 
-    ' (as in frmTranJournalVoucher)
-    Private Sub UpdateChecks()
-
-        If gbAdminStatus = False And AddRight = False Then Exit Sub
-        If IDTran = 0 Then Exit Sub 'if no transaction then exit
-        If CheckBoxPosted.Checked = True Then Exit Sub
-
-        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-            MsgBox("No items found.", vbInformation, Me.Text)
-            Exit Sub
-        End If
-
-        ' The current line must carry a positive credit amount.
-        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
-            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
-            Exit Sub
-        End If
-
-        Dim idclient As String = Nothing
-        Dim account_name As String = Nothing
-        Dim amount As Double = 0
-        Dim check_in As String = Nothing
-        Dim idcheck As String = Nothing
-        Dim doc_num_loan As String = Nothing
-
-        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-            ' The current line must have a client.
-            If IsDBNull(.Item("idclient")) = True Then
-                MsgBox("No client found.", vbInformation, Me.Text)
-                Exit Sub
-            End If
-            If idclient = Nothing Then
-                idclient = .Item("idclient")
-            ElseIf Not idclient = .Item("idclient") Then
-                MsgBox("Client is not the same.", vbInformation, Me.Text)
-                Exit Sub
-            End If
-
-            account_name = .Item("account_name")
-
-            .Item("check_in") = check_in
-        End With
-
-        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
-            .Item("idcheck") = idcheck
-        End With
-
-        RefreshTotals()
-
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub SaveDocument()
-        Try
-
-            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
-            If CheckBoxPosted.Checked = True Then
-                Exit Sub
-            End If
-
-            'CHECK RIGHTS
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            'EXIT IF NO DATA IN DATAGRIDVIEW
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-                Exit Sub
-            End If
-
-            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
-            ' can miss them.
-            myBindingSourceTran.EndEdit()
-            myBindingSourceTranDet.EndEdit()
-
-            myBindingSourceExp.EndEdit()
-
-            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
-                ' The header is updated before its lines, and the lines before the Exp table.
-                myAdapterTran.Update(myDataSetTran.Tables(0))
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                myAdapterExp.Update(myDataSetExp.Tables(0))
-                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    ''' <summary>
-    ''' Totals are reset to 0.00 first, so an empty voucher shows zeros. A positive difference means
-    ''' debits exceed credits; for example, 1,500.00 debit less 1,200.50 credit shows 299.50.
-    ''' </summary>
-    Private Sub RefreshTotals()
-        TextBoxDifference.Text = FormatNumber(0, 2, True, True)
-        TextBoxTotalDebit.Text = FormatNumber(0, 2, True, True)
-        TextBoxTotalCredit.Text = FormatNumber(0, 2, True, True)
-        If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-            Dim TotalDebit As Double
-            Dim TotalCredit As Double
-            TotalDebit = myDataSetTranDet.Tables(0).Compute("sum(debit)", "")
-            TotalCredit = myDataSetTranDet.Tables(0).Compute("sum(credit)", "")
-            TextBoxTotalDebit.Text = FormatNumber(TotalDebit, 2, True, True)
-            TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2, True, True)
-            TextBoxDifference.Text = FormatNumber(TotalDebit - TotalCredit, 2, True, True)
-        End If
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    Private Sub UpdateAccountReference()
-        Dim myReturnStr As String
-        Dim ex As Exception
-
-        Try
-
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            If IDTran = 0 Then Exit Sub 'if no transaction then exit
-            If CheckBoxPosted.Checked = True Then Exit Sub
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-
-            ' A line is linked only once. Any line that already carries a check, register, loan or
-            ' GL account is left alone.
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub
-
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
-
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
-
-            If Me.fSelectAccountRegister.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                With dgvTranDet.CurrentRow
-                    .Cells("idtran1").Value = IDTran
-
-                    .Cells("doc_num_ar").Value = fSelectAccountRegister.doc_num_return
-                    .Cells("idgl4").Value = fSelectAccountRegister.Idgl4_return
-                    .Cells("idclient").Value = fSelectAccountRegister.idclient_return
-
-                    .Cells("client_code").Value = fSelectAccountRegister.client_code_return
-                    .Cells("account_name").Value = fSelectAccountRegister.client_name_return
-
-                    .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
-                    .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
-
-                    .Cells("idcheck").Value = Nothing
-                    .Cells("doc_num_loan").Value = Nothing
-
-                    ' The first save inserts the line so the database assigns its id. GetLastID
-                    ' reads that id back, and only then can the account register link be written.
-                    myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    myReturnStr = GetLastID()
-                    ' A zero id means no insert id came back, so no link row is written.
-                    If Not myReturnStr = 0 Then
-                        'TRANDETACC ADD
-                        Call TrandetAccountAdd(myReturnStr, CStr(fSelectAccountRegister.idaccount_register_return))
-                    End If
-                    ' Storing the new id also keeps the line from being dropped when focus leaves
-                    ' the grid.
-                    .Cells("idtrandet").Value = myReturnStr
-
-                    myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                End With
-                ' The cursor moves to the credit cell so the amount can be typed right after
-                ' linking.
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
-            End If
-        Catch ex
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranJournalVoucher)
-    ''' <summary>
-    ''' A posted document locks amounts, check_in, the explanation and the date button. When
-    ''' unposted, amounts are editable only for an admin or a user with AddRight. The explanation is
-    ''' editable only when it already has text.
-    ''' </summary>
-    Private Sub UpdateReadOnlyStatus()
-        Try
-
-            If CheckBoxPosted.Checked = True Then
-                CheckBoxPosted.ForeColor = Color.Green
-                dgvTranDet.Columns("debit").ReadOnly = True
-                dgvTranDet.Columns("credit").ReadOnly = True
-                dgvTranDet.Columns("check_in").ReadOnly = True
-                TextBoxExplanation.ReadOnly = True
-                ButtonSetDate.Enabled = False
-            Else
-                CheckBoxPosted.ForeColor = Color.Black
-                If gbAdminStatus = False And AddRight = False Then
-                    dgvTranDet.Columns("debit").ReadOnly = True
-                    dgvTranDet.Columns("credit").ReadOnly = True
-                Else
-                    dgvTranDet.Columns("debit").ReadOnly = False
-                    dgvTranDet.Columns("credit").ReadOnly = False
-                End If
-
-                If Not TextBoxExplanation.Text = "" Then
-                    TextBoxExplanation.ReadOnly = False
-                Else
-                    TextBoxExplanation.ReadOnly = True
-                End If
-
-                ButtonSetDate.Enabled = True
-            End If
-
-            If CheckBoxCancelled.Checked = True Then
-                CheckBoxCancelled.ForeColor = Color.Red
-            Else
-                CheckBoxCancelled.ForeColor = Color.Black
-            End If
-
-            If CheckBoxSummary.Checked = True Then
-                CheckBoxSummary.ForeColor = Color.Green
-            Else
-                CheckBoxSummary.ForeColor = Color.Black
-            End If
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+    ' (as in frmTranSalesJournal)
+    Private Sub Item_Explanation()
+        If dgvTranDet.RowCount = 0 Then Exit Sub
+        Dim row_active As DataGridViewRow
+        row_active = dgvTranDet.CurrentRow
+        ' This is the zero-based position of the row in the grid.
+        fItemExplanation.item_number_pass = row_active.Index
+        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
+        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
+        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
+        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
+        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
+        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
+        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
+        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
+        ' Passed without appending "", unlike the cells above, so a null id reaches the
+        ' explanation form as is.
+        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
+        fItemExplanation.ShowDialog()
+        row_active = Nothing
     End Sub
 
     ' (as in frmTranForwardBalance)
@@ -476,6 +353,109 @@ Partial Public Class frmTranSavingsInterest
     End Sub
 
     ' (as in frmTranJournalVoucher)
+    Private Sub UpdateAccountReference()
+        Dim myReturnStr As String
+        Dim ex As Exception
+
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub 'if no transaction then exit
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            ' A line is linked only once. Any line that already carries a check, register, loan or
+            ' GL account is left alone.
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub
+
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
+
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
+
+            If Me.fSelectAccountRegister.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    .Cells("idtran1").Value = IDTran
+
+                    .Cells("doc_num_ar").Value = fSelectAccountRegister.doc_num_return
+                    .Cells("idgl4").Value = fSelectAccountRegister.Idgl4_return
+                    .Cells("idclient").Value = fSelectAccountRegister.idclient_return
+
+                    .Cells("client_code").Value = fSelectAccountRegister.client_code_return
+                    .Cells("account_name").Value = fSelectAccountRegister.client_name_return
+
+                    .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
+                    .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
+
+                    .Cells("idcheck").Value = Nothing
+                    .Cells("doc_num_loan").Value = Nothing
+
+                    ' The first save inserts the line so the database assigns its id. GetLastID
+                    ' reads that id back, and only then can the account register link be written.
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myReturnStr = GetLastID()
+                    ' A zero id means no insert id came back, so no link row is written.
+                    If Not myReturnStr = 0 Then
+                        'TRANDETACC ADD
+                        Call TrandetAccountAdd(myReturnStr, CStr(fSelectAccountRegister.idaccount_register_return))
+                    End If
+                    ' Storing the new id also keeps the line from being dropped when focus leaves
+                    ' the grid.
+                    .Cells("idtrandet").Value = myReturnStr
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                End With
+                ' The cursor moves to the credit cell so the amount can be typed right after
+                ' linking.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub SaveDocument()
+        Try
+
+            ' Posted vouchers are read-only here. Only UNPostDoc changes them.
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'CHECK RIGHTS
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            'EXIT IF NO DATA IN DATAGRIDVIEW
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            ' EndEdit pushes pending grid and field edits into the datasets. Without it HasChanges
+            ' can miss them.
+            myBindingSourceTran.EndEdit()
+            myBindingSourceTranDet.EndEdit()
+
+            myBindingSourceExp.EndEdit()
+
+            If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Then
+                ' The header is updated before its lines, and the lines before the Exp table.
+                myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterExp.Update(myDataSetExp.Tables(0))
+                MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
     ''' <summary>
     ''' Before any change, the date check runs ahead of the admin check. A document can be cancelled
     ''' only once it is loaded.
@@ -545,62 +525,65 @@ Partial Public Class frmTranSavingsInterest
         End Try
     End Sub
 
-    ' (as in frmTranSalesJournal)
-    Private Sub Item_Explanation()
-        If dgvTranDet.RowCount = 0 Then Exit Sub
-        Dim row_active As DataGridViewRow
-        row_active = dgvTranDet.CurrentRow
-        ' This is the zero-based position of the row in the grid.
-        fItemExplanation.item_number_pass = row_active.Index
-        fItemExplanation.loan_ref_pass = row_active.Cells("doc_num_loan").Value & ""
-        fItemExplanation.account_ref_pass = row_active.Cells("doc_num_ar").Value & ""
-        fItemExplanation.client_code_pass = row_active.Cells("client_code").Value & ""
-        fItemExplanation.client_name_pass = row_active.Cells("account_name").Value & ""
-        fItemExplanation.gl4_code_pass = row_active.Cells("gl4_code").Value & ""
-        fItemExplanation.gl4_name_pass = row_active.Cells("gl4_name").Value & ""
-        fItemExplanation.debit_pass = row_active.Cells("debit").Value & ""
-        fItemExplanation.credit_pass = row_active.Cells("credit").Value & ""
-        ' Passed without appending "", unlike the cells above, so a null id reaches the
-        ' explanation form as is.
-        fItemExplanation.idtrandet_pass = row_active.Cells("idtrandet").Value
-        fItemExplanation.ShowDialog()
-        row_active = Nothing
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateChecks()
+
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If IDTran = 0 Then Exit Sub 'if no transaction then exit
+        If CheckBoxPosted.Checked = True Then Exit Sub
+
+        If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+            MsgBox("No items found.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        ' The current line must carry a positive credit amount.
+        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("credit") > 0 Then
+            MsgBox("No amount. Fill-up the credit value.", vbInformation, Me.Text)
+            Exit Sub
+        End If
+
+        Dim idclient As String = Nothing
+        Dim account_name As String = Nothing
+        Dim amount As Double = 0
+        Dim check_in As String = Nothing
+        Dim idcheck As String = Nothing
+        Dim doc_num_loan As String = Nothing
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            ' The current line must have a client.
+            If IsDBNull(.Item("idclient")) = True Then
+                MsgBox("No client found.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+            If idclient = Nothing Then
+                idclient = .Item("idclient")
+            ElseIf Not idclient = .Item("idclient") Then
+                MsgBox("Client is not the same.", vbInformation, Me.Text)
+                Exit Sub
+            End If
+
+            account_name = .Item("account_name")
+
+            .Item("check_in") = check_in
+        End With
+
+        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            .Item("idcheck") = idcheck
+        End With
+
+        RefreshTotals()
+
     End Sub
 
     ' (as in frmTranJournalVoucher)
-    Private Sub AddTrandetItem()
+    Private Sub UpdateChecksSearch(ByVal idcheck_in As String)
 
-        Try
+        ' Comparing a String to Nothing with = is also true for an empty string, so both skip the
+        ' refresh.
+        If idcheck_in = Nothing Then Exit Sub
 
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked = True Then Exit Sub
-
-            ' A new line is refused while the last line still has no GL account, so at most one
-            ' unlinked line is pending at a time.
-            If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
-                myBindingSourceTranDet.MoveLast()
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
-                    Exit Sub
-                End If
-            End If
-
-            'add item
-            Dim myRow As DataRow
-            myRow = myDataSetTranDet.Tables(0).NewRow
-            myRow("idtran") = IDTran
-            ' New lines start at zero on both sides. Any line still zero at posting time is
-            ' deleted.
-            myRow("debit") = "0"
-            myRow("credit") = "0"
-            myDataSetTranDet.Tables(0).Rows.Add(myRow)
-            myBindingSourceTranDet.MoveLast()
-
-            ' The cursor moves to the first column of the new line for entry.
-            dgvTranDet.CurrentCell = dgvTranDet.Item("doc_num_loan", dgvTranDet.CurrentRow.Index)
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        RefreshTotals()
 
     End Sub
 
@@ -771,6 +754,26 @@ Partial Public Class frmTranSavingsInterest
             Me.Cursor = Cursors.Default
             dgvTranDet.Focus()
         End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    ''' <summary>
+    ''' Totals are reset to 0.00 first, so an empty voucher shows zeros. A positive difference means
+    ''' debits exceed credits; for example, 1,500.00 debit less 1,200.50 credit shows 299.50.
+    ''' </summary>
+    Private Sub RefreshTotals()
+        TextBoxDifference.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalDebit.Text = FormatNumber(0, 2, True, True)
+        TextBoxTotalCredit.Text = FormatNumber(0, 2, True, True)
+        If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
+            Dim TotalDebit As Double
+            Dim TotalCredit As Double
+            TotalDebit = myDataSetTranDet.Tables(0).Compute("sum(debit)", "")
+            TotalCredit = myDataSetTranDet.Tables(0).Compute("sum(credit)", "")
+            TextBoxTotalDebit.Text = FormatNumber(TotalDebit, 2, True, True)
+            TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2, True, True)
+            TextBoxDifference.Text = FormatNumber(TotalDebit - TotalCredit, 2, True, True)
+        End If
     End Sub
 
 End Class

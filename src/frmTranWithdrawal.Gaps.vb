@@ -1,12 +1,10 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports System.IO
+Imports System.Data.DataTable
 
 Partial Public Class frmTranWithdrawal
 
-    Dim hold_out_amount As Decimal = 0.0
-    Friend WithEvents LabelAvailableBalance As System.Windows.Forms.Label
-    Friend WithEvents ButtonSetDate As System.Windows.Forms.Button
-    Dim available_balance As Decimal = 0.0
 
     ' (as in frmBalanceEdit)
     Private Sub ButtonPrintingSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonPrintingSetup.Click
@@ -105,6 +103,145 @@ Partial Public Class frmTranWithdrawal
     End Sub
 
     ' (as in frmTranWithdrawalHoldOut)
+    Private Sub UpdateReadOnlyStatus()
+        Try
+            If CheckBoxPosted.Checked = True Then
+                CheckBoxPosted.ForeColor = Color.Green
+                ' A posted document locks amounts, the explanation and the date button.
+                dgvTranDet.Columns("debit").ReadOnly = True
+                dgvTranDet.Columns("credit").ReadOnly = True
+                dgvTranDet.Columns("check_in").ReadOnly = True
+                TextBoxExplanation.ReadOnly = True
+                TextBoxExplanation.BackColor = Color.White
+            Else
+                CheckBoxPosted.ForeColor = Color.DimGray
+                ' Without admin status or add rights, debit and credit are locked.
+                If gbAdminStatus = False And AddRight = False Then
+                    dgvTranDet.Columns("debit").ReadOnly = True
+                    dgvTranDet.Columns("credit").ReadOnly = True
+                Else
+                    ' Only debit is unlocked here; credit keeps whatever read-only state it
+                    ' already had.
+                    dgvTranDet.Columns("debit").ReadOnly = False
+                End If
+
+                ' The explanation can be edited only when it already holds text.
+                If TextBoxExplanation.Text <> "" Then
+                    TextBoxExplanation.ReadOnly = False
+                Else
+                    TextBoxExplanation.ReadOnly = True
+                End If
+            End If
+            If Me.CheckBoxCancelled.Checked = True Then
+                CheckBoxCancelled.ForeColor = Color.Red
+            Else
+                CheckBoxCancelled.ForeColor = Color.DimGray
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
+    Private Sub FillDataClientImage()
+        Try
+            ' When Client_ID is unset no query runs, and the pictures keep whatever they showed
+            ' before.
+            If Client_ID = Nothing Then
+                Exit Sub
+            End If
+            '--EMPTY
+            myDataSetClientImage.Tables.Clear()
+
+            '--PASS PARAMETERS
+            myAdapterClientImage.SelectCommand.Parameters("@idclient").Value = Client_ID
+
+
+            myAdapterClientImage.Fill(myDataSetClientImage, "clientimage")
+            '-BIND NOW
+            myBindingSourceClientImage.DataSource = myDataSetClientImage.Tables(0)
+
+            LoadPicture()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
+    Private Sub UpdateClient()
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            ' A client can only be set on a line that already has a GL account. Because UpdateGL
+            ' clears the client, the order is GL first, then client.
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("idgl4").Value) Then
+                MsgBox("Please enter a GL Account", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+
+
+            If fSelectClient.ShowDialog() = Windows.Forms.DialogResult.OK Then
+
+                '--DELETE LOAN RELATED TRANSACTION
+                '-- ALSO DELETE THE TRAN-DETAILS in ACCOUNT MODULE
+                '--CHANGING CLIENT WILL DELETE THE RELATED LOAN AND ACCOUNT TRANSACTIONS
+
+                Dim selectedRow As DataGridViewRow = dgvTranDet.CurrentRow
+
+                ' Linked loan and account entries are removed before the new client is written, so
+                ' none stay tied to the old client.
+                If Not IsDBNull(selectedRow.Cells("doc_num_loan").Value) Then
+                    '--DELETE ITS RELATED DETAILS OF TRANSACTION IN LOAN MODULE
+                    TrandetLoanDelete(selectedRow.Cells("idtrandet").Value)
+
+                    selectedRow.Cells("doc_num_loan").Value = Nothing
+                End If
+
+
+
+
+                If Not IsDBNull(selectedRow.Cells("doc_num_ar").Value) Then
+                    '--ALSO DELETE ITS RELATED TRANSACTIONS IN ACCOUNT MODULE
+                    TrandetAccountDelete(selectedRow.Cells("idtrandet").Value)
+
+                    selectedRow.Cells("doc_num_loan").Value = Nothing
+                End If
+
+                selectedRow.Cells("idclient").Value = fSelectClient.Idclient_return
+                selectedRow.Cells("client_code").Value = fSelectClient.client_code_return
+                selectedRow.Cells("account_name").Value = fSelectClient.client_name_return
+
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                selectedRow = Nothing
+
+                dgvTranDet.CurrentCell = dgvTranDet("credit", dgvTranDet.CurrentRow.Index)
+
+
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
     Private Sub AddNewDocument()
 
 
@@ -199,76 +336,33 @@ Partial Public Class frmTranWithdrawal
     End Sub
 
     ' (as in frmTranWithdrawalHoldOut)
-    Private Sub UpdateClient()
+    Private Sub F1Help()
         Try
-
-            If gbAdminStatus = False And AddRight = False Then
-                Exit Sub
-            End If
-
-            If IDTran = 0 Then
-                Exit Sub
-            End If
-
-            If CheckBoxPosted.Checked = True Then Exit Sub
-
-
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
-                Exit Sub
-            End If
-
-            ' A client can only be set on a line that already has a GL account. Because UpdateGL
-            ' clears the client, the order is GL first, then client.
-            If IsDBNull(dgvTranDet.CurrentRow.Cells("idgl4").Value) Then
-                MsgBox("Please enter a GL Account", MsgBoxStyle.Information, Me.Text)
-                Exit Sub
-            End If
-
-
-            If fSelectClient.ShowDialog() = Windows.Forms.DialogResult.OK Then
-
-                '--DELETE LOAN RELATED TRANSACTION
-                '-- ALSO DELETE THE TRAN-DETAILS in ACCOUNT MODULE
-                '--CHANGING CLIENT WILL DELETE THE RELATED LOAN AND ACCOUNT TRANSACTIONS
-
-                Dim selectedRow As DataGridViewRow = dgvTranDet.CurrentRow
-
-                ' Linked loan and account entries are removed before the new client is written, so
-                ' none stay tied to the old client.
-                If Not IsDBNull(selectedRow.Cells("doc_num_loan").Value) Then
-                    '--DELETE ITS RELATED DETAILS OF TRANSACTION IN LOAN MODULE
-                    TrandetLoanDelete(selectedRow.Cells("idtrandet").Value)
-
-                    selectedRow.Cells("doc_num_loan").Value = Nothing
+            ' An open help window with the same title is brought forward instead of opening a
+            ' second one.
+            For Each f As Form In MDIParent1.MdiChildren
+                If f.Text = "How to Receive Collection" Then
+                    f.BringToFront()
+                    Exit Sub
                 End If
+            Next
 
-
-
-
-                If Not IsDBNull(selectedRow.Cells("doc_num_ar").Value) Then
-                    '--ALSO DELETE ITS RELATED TRANSACTIONS IN ACCOUNT MODULE
-                    TrandetAccountDelete(selectedRow.Cells("idtrandet").Value)
-
-                    selectedRow.Cells("doc_num_loan").Value = Nothing
-                End If
-
-                selectedRow.Cells("idclient").Value = fSelectClient.Idclient_return
-                selectedRow.Cells("client_code").Value = fSelectClient.client_code_return
-                selectedRow.Cells("account_name").Value = fSelectClient.client_name_return
-
-                myBindingSourceTranDet.EndEdit()
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                selectedRow = Nothing
-
-                dgvTranDet.CurrentCell = dgvTranDet("credit", dgvTranDet.CurrentRow.Index)
-
-
-            End If
-
+            Dim fHelp As New frmHelp
+            fHelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\HowtoReceiveCollection.html"
+            fHelp.Text = "How to Receive Collection"
+            fHelp.MdiParent = MDIParent1
+            fHelp.Show()
+            fHelp.Focus()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+
+        For Each f As Form In MDIParent1.MdiChildren
+            If f.Text = "Collection Hot Keys" Then
+                f.BringToFront()
+                Exit Sub
+            End If
+        Next
     End Sub
 
     ' (as in frmTranWithdrawalHoldOut)
@@ -303,104 +397,6 @@ Partial Public Class frmTranWithdrawal
                 MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
             End If
 
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranWithdrawalHoldOut)
-    Private Sub F1Help()
-        Try
-            ' An open help window with the same title is brought forward instead of opening a
-            ' second one.
-            For Each f As Form In MDIParent1.MdiChildren
-                If f.Text = "How to Receive Collection" Then
-                    f.BringToFront()
-                    Exit Sub
-                End If
-            Next
-
-            Dim fHelp As New frmHelp
-            fHelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\HowtoReceiveCollection.html"
-            fHelp.Text = "How to Receive Collection"
-            fHelp.MdiParent = MDIParent1
-            fHelp.Show()
-            fHelp.Focus()
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-
-        For Each f As Form In MDIParent1.MdiChildren
-            If f.Text = "Collection Hot Keys" Then
-                f.BringToFront()
-                Exit Sub
-            End If
-        Next
-    End Sub
-
-    ' (as in frmTranWithdrawalHoldOut)
-    Private Sub FillDataClientImage()
-        Try
-            ' When Client_ID is unset no query runs, and the pictures keep whatever they showed
-            ' before.
-            If Client_ID = Nothing Then
-                Exit Sub
-            End If
-            '--EMPTY
-            myDataSetClientImage.Tables.Clear()
-
-            '--PASS PARAMETERS
-            myAdapterClientImage.SelectCommand.Parameters("@idclient").Value = Client_ID
-
-
-            myAdapterClientImage.Fill(myDataSetClientImage, "clientimage")
-            '-BIND NOW
-            myBindingSourceClientImage.DataSource = myDataSetClientImage.Tables(0)
-
-            LoadPicture()
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    ' (as in frmTranWithdrawalHoldOut)
-    Private Sub UpdateReadOnlyStatus()
-        Try
-            If CheckBoxPosted.Checked = True Then
-                CheckBoxPosted.ForeColor = Color.Green
-                ' A posted document locks amounts, the explanation and the date button.
-                dgvTranDet.Columns("debit").ReadOnly = True
-                dgvTranDet.Columns("credit").ReadOnly = True
-                dgvTranDet.Columns("check_in").ReadOnly = True
-                TextBoxExplanation.ReadOnly = True
-                TextBoxExplanation.BackColor = Color.White
-                ButtonSetDate.Enabled = False
-            Else
-                CheckBoxPosted.ForeColor = Color.DimGray
-                ' Without admin status or add rights, debit and credit are locked.
-                If gbAdminStatus = False And AddRight = False Then
-                    dgvTranDet.Columns("debit").ReadOnly = True
-                    dgvTranDet.Columns("credit").ReadOnly = True
-                Else
-                    ' Only debit is unlocked here; credit keeps whatever read-only state it
-                    ' already had.
-                    dgvTranDet.Columns("debit").ReadOnly = False
-                End If
-
-                ' The explanation can be edited only when it already holds text.
-                If TextBoxExplanation.Text <> "" Then
-                    TextBoxExplanation.ReadOnly = False
-                Else
-                    TextBoxExplanation.ReadOnly = True
-                End If
-                ButtonSetDate.Enabled = True
-            End If
-            If Me.CheckBoxCancelled.Checked = True Then
-                CheckBoxCancelled.ForeColor = Color.Red
-            Else
-                CheckBoxCancelled.ForeColor = Color.DimGray
-            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -617,11 +613,6 @@ Partial Public Class frmTranWithdrawal
                             balance = Get_Client_Account_Balance(fSelectAccountRegister.idaccount_register_return)
                             LabelBalance.Text = FormatNumber(balance, 2)
 
-                            ' Here only the account-type hold-out is subtracted, using the account
-                            ' chosen last on this form.
-                            available_balance = Math.Round(balance - hold_out_amount, 2)
-                            LabelAvailableBalance.Text = FormatNumber(available_balance, 2)
-
                             audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
                             audit_reference = "#" & TextBoxDocNum.Text
                             audit_activity = "POSTED"
@@ -792,6 +783,48 @@ Partial Public Class frmTranWithdrawal
         Finally
             Cursor = Cursors.Default
         End Try
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
+    Private Function GetImageFromByteArray(ByVal picData() As Byte) As Image
+        ' A null array returns Nothing. An empty array throws on the next check, before the Try,
+        ' and the caller's handler shows the message.
+        If picData Is Nothing Then
+            Return Nothing
+        End If
+        Dim nOff As Integer = 0
+        ' When the first two bytes match these values, the image is read starting after the first
+        ' 78 bytes. Otherwise the whole array is read.
+        If (picData(0) = &H15 AndAlso picData(1) = &H1C) Then
+            nOff = 1
+        End If
+
+        Dim nBytesBeforeBitmapInOleObjData As Integer = IIf(nOff = 1, 78, 0)
+        Dim img As Image = Nothing
+
+        Try
+            ' For example, a 1000-byte array with that header gives a stream of 922 bytes starting
+            ' at offset 78.
+            Dim ms As MemoryStream = New MemoryStream(picData, nBytesBeforeBitmapInOleObjData, (picData.Length - nBytesBeforeBitmapInOleObjData))
+            ' If the bytes cannot be read as an image, the empty Catch leaves img as Nothing and
+            ' the picture box stays blank.
+            img = Image.FromStream(ms)
+        Catch
+        End Try
+
+        'RETURN
+        Return img
+    End Function
+
+    ''' <summary>
+    ''' A new document starts with no client: the header client, balance and pictures are cleared.
+    ''' </summary>
+    Private Sub Clear_Header()
+        TextBoxClientCodeHead.Text = ""
+        TextBoxClientNameHead.Text = ""
+        LabelBalance.Text = "0.00"
+        PictureBoxClient.Image = Nothing
+        PictureBoxSignature.Image = Nothing
     End Sub
 
 End Class

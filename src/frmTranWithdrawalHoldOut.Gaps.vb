@@ -1,5 +1,6 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports System.IO
 
 Partial Public Class frmTranWithdrawalHoldOut
 
@@ -63,6 +64,18 @@ Partial Public Class frmTranWithdrawalHoldOut
             dsetdate.Dispose()
             myDialog.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A new document starts with no client: the header client, balance and pictures are cleared.
+    ''' </summary>
+    Private Sub Clear_Header()
+        TextBoxClientCodeHead.Text = ""
+        TextBoxClientNameHead.Text = ""
+        LabelBalance.Text = "0.00"
+        LabelAvailableBalance.Text = "0.00"
+        PictureBoxClient.Image = Nothing
+        PictureBoxSignature.Image = Nothing
     End Sub
 
 End Class

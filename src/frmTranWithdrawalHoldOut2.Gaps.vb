@@ -1,34 +1,8 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
+Imports System.IO
 
 Partial Public Class frmTranWithdrawalHoldOut2
-
-    Dim LimitString As String = " LIMIT 20"
-
-    ' (as in frmTransactionCheckUnPosted)
-    Private Sub ButtonActivation_Click(sender As Object, e As System.EventArgs) Handles ButtonActivation.Click
-        Dim Valid As Boolean = False
-
-        ' An already valid key skips the dialog. Any dialog result other than OK counts as a
-        ' failed activation.
-        If Check_License_Key_UnpostedTransaction() = False Then
-            Dim frm As New frmLicensekeyUnpostedTransaction
-            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Valid = True
-            Else
-                MsgBox("Invalid License Key.", MsgBoxStyle.Exclamation)
-            End If
-            ' A form shown with ShowDialog is not disposed when it closes.
-            frm.Dispose()
-        Else
-            Valid = True
-        End If
-
-        If Valid = True Then
-            LimitString = ""
-            MsgBox("Successfully Activated. Thank you.", MsgBoxStyle.Information)
-        End If
-    End Sub
 
     ' (as in frmTranForwardBalance)
     ''' <summary>
@@ -93,6 +67,32 @@ Partial Public Class frmTranWithdrawalHoldOut2
     End Sub
 
     ' (as in frmTranWithdrawalHoldOut)
+    Private Sub FillDataClientImage()
+        Try
+            ' When Client_ID is unset no query runs, and the pictures keep whatever they showed
+            ' before.
+            If Client_ID = Nothing Then
+                Exit Sub
+            End If
+            '--EMPTY
+            myDataSetClientImage.Tables.Clear()
+
+            '--PASS PARAMETERS
+            myAdapterClientImage.SelectCommand.Parameters("@idclient").Value = Client_ID
+
+
+            myAdapterClientImage.Fill(myDataSetClientImage, "clientimage")
+            '-BIND NOW
+            myBindingSourceClientImage.DataSource = myDataSetClientImage.Tables(0)
+
+            LoadPicture()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
     Private Sub F1Help()
         Try
             ' An open help window with the same title is brought forward instead of opening a
@@ -120,32 +120,6 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 Exit Sub
             End If
         Next
-    End Sub
-
-    ' (as in frmTranWithdrawalHoldOut)
-    Private Sub FillDataClientImage()
-        Try
-            ' When Client_ID is unset no query runs, and the pictures keep whatever they showed
-            ' before.
-            If Client_ID = Nothing Then
-                Exit Sub
-            End If
-            '--EMPTY
-            myDataSetClientImage.Tables.Clear()
-
-            '--PASS PARAMETERS
-            myAdapterClientImage.SelectCommand.Parameters("@idclient").Value = Client_ID
-
-
-            myAdapterClientImage.Fill(myDataSetClientImage, "clientimage")
-            '-BIND NOW
-            myBindingSourceClientImage.DataSource = myDataSetClientImage.Tables(0)
-
-            LoadPicture()
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
     End Sub
 
     ' (as in frmTranWithdrawalHoldOut)
@@ -177,6 +151,49 @@ Partial Public Class frmTranWithdrawalHoldOut2
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
+    Private Function GetImageFromByteArray(ByVal picData() As Byte) As Image
+        ' A null array returns Nothing. An empty array throws on the next check, before the Try,
+        ' and the caller's handler shows the message.
+        If picData Is Nothing Then
+            Return Nothing
+        End If
+        Dim nOff As Integer = 0
+        ' When the first two bytes match these values, the image is read starting after the first
+        ' 78 bytes. Otherwise the whole array is read.
+        If (picData(0) = &H15 AndAlso picData(1) = &H1C) Then
+            nOff = 1
+        End If
+
+        Dim nBytesBeforeBitmapInOleObjData As Integer = IIf(nOff = 1, 78, 0)
+        Dim img As Image = Nothing
+
+        Try
+            ' For example, a 1000-byte array with that header gives a stream of 922 bytes starting
+            ' at offset 78.
+            Dim ms As MemoryStream = New MemoryStream(picData, nBytesBeforeBitmapInOleObjData, (picData.Length - nBytesBeforeBitmapInOleObjData))
+            ' If the bytes cannot be read as an image, the empty Catch leaves img as Nothing and
+            ' the picture box stays blank.
+            img = Image.FromStream(ms)
+        Catch
+        End Try
+
+        'RETURN
+        Return img
+    End Function
+
+    ''' <summary>
+    ''' A new document starts with no client: the header client, balance and pictures are cleared.
+    ''' </summary>
+    Private Sub Clear_Header()
+        TextBoxClientCodeHead.Text = ""
+        TextBoxClientNameHead.Text = ""
+        LabelBalance.Text = "0.00"
+        LabelAvailableBalance.Text = "0.00"
+        PictureBoxClient.Image = Nothing
+        PictureBoxSignature.Image = Nothing
     End Sub
 
 End Class

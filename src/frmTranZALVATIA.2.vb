@@ -9,11 +9,7 @@ Partial Public Class frmTranZALVATIA
         Me.Close()
     End Sub
 
-    ''' <summary>
-    ''' This has no Handles clause, so it runs on FormClosing only where it is attached with
-    ''' AddHandler.
-    ''' </summary>
-    Private Sub frmTranCashCollection_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmTranCashCollection_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
     End Sub
 

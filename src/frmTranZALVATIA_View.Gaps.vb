@@ -89,6 +89,47 @@ Partial Public Class frmTranZALVATIA_View
     End Sub
 
     ' (as in frmTranJournalVoucher_View)
+    Private Sub UpdateClient()
+        Try
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' A client can only be attached once the line has a GL account. The user is told why
+            ' rather than the call silently doing nothing.
+            If IsDBNull(dgvTranDet.CurrentRow.Cells.Item("idgl4").Value) Then
+                MsgBox("Please enter a GL Account", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
+
+            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
+                With dgvTranDet.CurrentRow
+                    If Not IsDBNull(.Cells.Item("doc_num_loan").Value) Then
+                        TrandetLoanDelete(.Cells.Item("idtrandet").Value)
+                        .Cells.Item("doc_num_loan") = Nothing
+                    End If
+                    If Not IsDBNull(.Cells.Item("doc_num_ar").Value) Then
+                        TrandetAccountDelete(.Cells.Item("idtrandet").Value)
+                        .Cells.Item("doc_num_loan") = Nothing
+                    End If
+
+                    .Cells.Item("idclient").Value = fSelectClient.Idclient_return
+                    .Cells.Item("client_code").Value = fSelectClient.client_code_return
+                    .Cells.Item("account_name").Value = fSelectClient.client_name_return
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End With
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
     Private Sub UpdateLoanNewRelease()
         Dim dtLoan As New DataTable
         Dim adtLoan As New MySqlDataAdapter
@@ -225,47 +266,6 @@ Partial Public Class frmTranZALVATIA_View
     End Sub
 
     ' (as in frmTranJournalVoucher_View)
-    Private Sub UpdateClient()
-        Try
-            If Not (gbAdminStatus Or AddRight) Then Exit Sub
-            If IDTran = 0 Then Exit Sub
-            If CheckBoxPosted.Checked Then Exit Sub
-            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            ' A client can only be attached once the line has a GL account. The user is told why
-            ' rather than the call silently doing nothing.
-            If IsDBNull(dgvTranDet.CurrentRow.Cells.Item("idgl4").Value) Then
-                MsgBox("Please enter a GL Account", MsgBoxStyle.Information, Me.Text)
-                Exit Sub
-            End If
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
-            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
-
-            If fSelectClient.ShowDialog = Windows.Forms.DialogResult.OK Then
-                With dgvTranDet.CurrentRow
-                    If Not IsDBNull(.Cells.Item("doc_num_loan").Value) Then
-                        TrandetLoanDelete(.Cells.Item("idtrandet").Value)
-                        .Cells.Item("doc_num_loan") = Nothing
-                    End If
-                    If Not IsDBNull(.Cells.Item("doc_num_ar").Value) Then
-                        TrandetAccountDelete(.Cells.Item("idtrandet").Value)
-                        .Cells.Item("doc_num_loan") = Nothing
-                    End If
-
-                    .Cells.Item("idclient").Value = fSelectClient.Idclient_return
-                    .Cells.Item("client_code").Value = fSelectClient.client_code_return
-                    .Cells.Item("account_name").Value = fSelectClient.client_name_return
-                    myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                End With
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-
-    End Sub
-
-    ' (as in frmTranJournalVoucher_View)
     Private Sub F1Help()
         Try
             ' Help windows are found by title, so the text searched here must match the title set
@@ -385,6 +385,81 @@ Partial Public Class frmTranZALVATIA_View
 
         SpellNumber = Dollars & Cents
 
+    End Function
+
+    ' (as in frmTranSalesJournal)
+    ' Converts a number from 100-999 into text 
+    Public Function GetHundreds(ByVal MyNumber As String) As String
+        Dim Result As String
+        ' Returns "" for "000" so that empty groups add no words.
+        If Val(MyNumber) = 0 Then Return ""
+        MyNumber = Microsoft.VisualBasic.Right("000" & MyNumber, 3)
+
+        ' Convert the hundreds place.
+        If Mid(MyNumber, 1, 1) <> "0" Then
+            Result = GetDigit(Mid(MyNumber, 1, 1)) & " Hundred "
+        End If
+
+        ' Convert the tens and ones place.
+        If Mid(MyNumber, 2, 1) <> "0" Then
+            Result = Result & GetTens(Mid(MyNumber, 2))
+        Else
+            Result = Result & GetDigit(Mid(MyNumber, 3))
+        End If
+
+        GetHundreds = Result
+    End Function
+
+    ' (as in frmTranSalesJournal)
+    ' Converts a number from 10 to 99 into text. 
+    Public Function GetTens(ByVal TensText As String) As String
+        Dim Result As String
+        Result = "" ' Null out the temporary function value.
+        If Val(Microsoft.VisualBasic.Left(TensText, 1)) = 1 Then ' If value between 10-19...
+            Select Case Val(TensText)
+                Case 10 : Result = "Ten"
+                Case 11 : Result = "Eleven"
+                Case 12 : Result = "Twelve"
+                Case 13 : Result = "Thirteen"
+                Case 14 : Result = "Fourteen"
+                Case 15 : Result = "Fifteen"
+                Case 16 : Result = "Sixteen"
+                Case 17 : Result = "Seventeen"
+                Case 18 : Result = "Eighteen"
+                Case 19 : Result = "Nineteen"
+                Case Else
+            End Select
+        Else ' If value between 20-99...
+            Select Case Val(Microsoft.VisualBasic.Left(TensText, 1))
+                Case 2 : Result = "Twenty "
+                Case 3 : Result = "Thirty "
+                Case 4 : Result = "Forty "
+                Case 5 : Result = "Fifty "
+                Case 6 : Result = "Sixty "
+                Case 7 : Result = "Seventy "
+                Case 8 : Result = "Eighty "
+                Case 9 : Result = "Ninety "
+                Case Else
+            End Select
+            Result = Result & GetDigit(Microsoft.VisualBasic.Right(TensText, 1)) ' Retrieve ones place.
+        End If
+        GetTens = Result
+    End Function
+
+    ' (as in frmTranSalesJournal)
+    Public Function GetDigit(ByVal Digit As String) As String
+        Select Case Val(Digit)
+            Case 1 : GetDigit = "One"
+            Case 2 : GetDigit = "Two"
+            Case 3 : GetDigit = "Three"
+            Case 4 : GetDigit = "Four"
+            Case 5 : GetDigit = "Five"
+            Case 6 : GetDigit = "Six"
+            Case 7 : GetDigit = "Seven"
+            Case 8 : GetDigit = "Eight"
+            Case 9 : GetDigit = "Nine"
+            Case Else : GetDigit = ""
+        End Select
     End Function
 
 End Class

@@ -220,7 +220,11 @@ Namespace Global.Microsoft.Reporting.WinForms
                 If list Is Nothing Then Continue For
                 sb.AppendLine(String.Join(",", props.Cast(Of PropertyDescriptor)().Select(Function(pd) Csv(pd.Name))))
                 For Each row As Object In list
-                    sb.AppendLine(String.Join(",", props.Cast(Of PropertyDescriptor)().Select(Function(pd) Csv(pd.GetValue(row)))))
+                    If props.Count = 0 Then
+                        sb.AppendLine(Csv(row))
+                    Else
+                        sb.AppendLine(String.Join(",", props.Cast(Of PropertyDescriptor)().Select(Function(pd) Csv(pd.GetValue(row)))))
+                    End If
                 Next
             Next
             Return sb.ToString()
@@ -251,13 +255,21 @@ Namespace Global.Microsoft.Reporting.WinForms
                         Return
                     End If
                 End If
-            ElseIf value IsNot Nothing AndAlso Not TypeOf value Is IList AndAlso Not TypeOf value Is IListSource AndAlso TypeOf value Is IEnumerable Then
+                value = dset.Tables(member)
+            End If
+            If TypeOf value Is IListSource Then value = DirectCast(value, IListSource).GetList()
+            If value IsNot Nothing AndAlso Not TypeOf value Is IList AndAlso TypeOf value Is IEnumerable Then
                 value = DirectCast(value, IEnumerable).Cast(Of Object)().ToList()
             End If
-            If value Is Nothing Then Return
-            list = TryCast(ListBindingHelper.GetList(value, member), IList)
+            list = TryCast(value, IList)
             If list Is Nothing Then Return
-            props = ListBindingHelper.GetListItemProperties(value, member, Nothing)
+            If TypeOf list Is ITypedList Then
+                props = DirectCast(list, ITypedList).GetItemProperties(Nothing)
+            ElseIf list.Count > 0 AndAlso list(0) IsNot Nothing Then
+                props = TypeDescriptor.GetProperties(list(0))
+            Else
+                props = New PropertyDescriptorCollection(Nothing)
+            End If
         End Sub
     End Class
 

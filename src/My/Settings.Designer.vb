@@ -5,7 +5,10 @@ Namespace My
 
     ''' <summary>
     ''' The program's settings (Settings.settings): user-scoped ones the program writes back with Save
-    ''' (server, port, default project, CSV folder), application-scoped ones it only reads.
+    ''' (server, port, default project, CSV folder, interest computation choices, loan ledger IDs,
+    ''' amortization import columns), application-scoped ones it only reads. PrintOutputFolder is the
+    ''' folder the printer stand-in (stubs/PrinterOutput.vb) writes printed documents to; empty means a
+    ''' "printer" folder under the user's temp folder.
     ''' </summary>
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(), _
      Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "16.10.0.0"), _
@@ -70,58 +73,76 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("ADB")> _
-        Public ReadOnly Property TypeComputation() As String
+        Public Property TypeComputation() As String
             Get
                 Return CType(Me("TypeComputation"), String)
             End Get
+            Set(ByVal value As String)
+                Me("TypeComputation") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("0")> _
-        Public ReadOnly Property InterestPerAnnum() As String
+        Public Property InterestPerAnnum() As String
             Get
                 Return CType(Me("InterestPerAnnum"), String)
             End Get
+            Set(ByVal value As String)
+                Me("InterestPerAnnum") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("0")> _
-        Public ReadOnly Property MinimumBalance() As String
+        Public Property MinimumBalance() As String
             Get
                 Return CType(Me("MinimumBalance"), String)
             End Get
+            Set(ByVal value As String)
+                Me("MinimumBalance") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("False")> _
-        Public ReadOnly Property ComputeDormant() As Boolean
+        Public Property ComputeDormant() As Boolean
             Get
                 Return CType(Me("ComputeDormant"), Boolean)
             End Get
+            Set(ByVal value As Boolean)
+                Me("ComputeDormant") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("0")> _
-        Public ReadOnly Property SavingsDeposit() As Integer
+        Public Property SavingsDeposit() As Integer
             Get
                 Return CType(Me("SavingsDeposit"), Integer)
             End Get
+            Set(ByVal value As Integer)
+                Me("SavingsDeposit") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("0")> _
-        Public ReadOnly Property InterestExpense() As Integer
+        Public Property InterestExpense() As Integer
             Get
                 Return CType(Me("InterestExpense"), Integer)
             End Get
+            Set(ByVal value As Integer)
+                Me("InterestExpense") = value
+            End Set
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
@@ -133,22 +154,124 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("")> _
-        Public ReadOnly Property Car_Loan_Code() As String
+        Public Property Car_Loan_Code() As String
             Get
                 Return CType(Me("Car_Loan_Code"), String)
             End Get
+            Set(ByVal value As String)
+                Me("Car_Loan_Code") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("")> _
-        Public ReadOnly Property Car_Loan_Insurance() As String
+        Public Property Car_Loan_Insurance() As String
             Get
                 Return CType(Me("Car_Loan_Insurance"), String)
             End Get
+            Set(ByVal value As String)
+                Me("Car_Loan_Insurance") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Housing_Loan_Code() As String
+            Get
+                Return CType(Me("Housing_Loan_Code"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("Housing_Loan_Code") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Housing_Loan_Insurance() As String
+            Get
+                Return CType(Me("Housing_Loan_Insurance"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("Housing_Loan_Insurance") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property Amort_Amortization() As Integer
+            Get
+                Return CType(Me("Amort_Amortization"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Amort_Amortization") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property Amort_Balance() As Integer
+            Get
+                Return CType(Me("Amort_Balance"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Amort_Balance") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property Amort_Date_Payment() As Integer
+            Get
+                Return CType(Me("Amort_Date_Payment"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Amort_Date_Payment") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property Amort_Interest() As Integer
+            Get
+                Return CType(Me("Amort_Interest"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Amort_Interest") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property Amort_Principal() As Integer
+            Get
+                Return CType(Me("Amort_Principal"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Amort_Principal") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property Amort_Service_fee() As Integer
+            Get
+                Return CType(Me("Amort_Service_fee"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Amort_Service_fee") = value
+            End Set
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _

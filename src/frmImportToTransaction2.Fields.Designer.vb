@@ -1,0 +1,49 @@
+Partial Class frmImportToTransaction2
+    ' Controls that InitializeComponent sets up and no piece declares.
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ButtonAccountSetup As System.Windows.Forms.Button
+    Friend WithEvents cboAccountRegister As System.Windows.Forms.ComboBox
+    Friend WithEvents cboInterestExpense As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxCreateAccount As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents dtPostingDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btnSelectDocument As System.Windows.Forms.Button
+    Friend WithEvents lblDocNumber As System.Windows.Forms.Label
+    Friend WithEvents btnPostInterest As System.Windows.Forms.Button
+    Friend WithEvents lblMode As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxNotFoundOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBoxMultiAccountEntry As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxTotalAmountEntry As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBoxRequireAccountReference As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBoxDocType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageImportedClients As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents client_code As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents account_name1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents amount As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents reference As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents not_found As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idaccount_register As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idclient As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TabPageNewClients As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TextBoxSearch As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TabPageNewUpdates As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents account_name_newupdates As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TextBoxTotalAmount As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,1074 @@
+Imports MySql.Data.MySqlClient
+
+' Members and event handlers this form calls or raises that its pieces do not hold. Those marked
+' 'as in' are taken from the sibling loan application named (same controls, adapters and tables);
+' the others are written from their callers.
+Partial Public Class frmLoanApplicationHousing
+
+    ' ButtonAddCheck.Click: as in frmLoanApplicationStraight_CMDM
+  Private Sub ButtonAddCheck_Click(sender As System.Object, e As System.EventArgs) Handles ButtonAddCheck.Click
+    If (Not gbAdminStatus And Not AddRight) Then Exit Sub
+    If Loan_ID <= 0 Then
+      MsgBox("Please create loan first.", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If CheckBoxPosted.Checked Then Exit Sub
+    If myDataSetAmortization.Tables(0).Rows.Count <= 0 Then
+      MsgBox("No Amortization. Please calculate it first.", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If TextBoxCheckNumberPDC.Text = "" Or TextBoxBankAccount.Text = "" Or TextBoxBankName.Text = "" Then
+      MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If CDbl(TextBoxNumberCheckToIssue.Text) = 0 Or TextBoxNumberCheckToIssue.Text = "" Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+
+    Try
+      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+        Exit Sub
+      End If
+      Dim count_existing_checks As Integer = 0
+      With myDataSetPDC.Tables(0)
+        ' The number of checks already in the grid sets where the new ones start in the
+        ' amortization schedule, so the grid must be loaded before this button is used.
+        count_existing_checks = .Rows.Count
+      End With
+
+      With myDataSetAmortization.Tables(0)
+        If .Rows.Count > 0 Then
+          Dim bank_account As String = Trim(TextBoxBankAccount.Text)
+          Dim check_number As Integer = CInt(Trim(TextBoxCheckNumberPDC.Text))
+          Dim idbank As String = IDBankPDC
+
+          Dim number_check_to_issue As Integer = 0
+          number_check_to_issue = CInt(CDbl(TextBoxNumberCheckToIssue.Text))
+
+          Dim loan_number_of_check As Integer = 0
+          loan_number_of_check = count_existing_checks + number_check_to_issue
+
+          ' The new checks follow on from the existing ones. With 4 existing checks and 3 to
+          ' issue, counter runs 5 to 7.
+          For counter As Integer = count_existing_checks + 1 To loan_number_of_check
+            Dim pay_no As String = ""
+            Dim check_date As String = ""
+            Dim check_amount As Double = 0
+            Dim check_amount_pricipal As Double = 0
+            Dim check_amount_interest As Double = 0
+
+            pay_no = .Rows(counter).Item("pay_order")
+            check_date = .Rows(counter).Item("date_payment")
+            check_amount = .Rows(counter).Item("amount")
+            check_amount_pricipal = .Rows(counter).Item("principal")
+            check_amount_interest = .Rows(counter).Item("interest")
+
+            With myDataSetPDC.Tables(0)
+              Dim myDataRow As DataRow = .NewRow
+              myDataRow("pay_no") = pay_no
+              myDataRow("idbank") = idbank
+              myDataRow("bank_account") = bank_account
+              myDataRow("check_date") = check_date
+              myDataRow("check_number") = check_number
+              myDataRow("check_amount") = check_amount
+              myDataRow("principal") = check_amount_pricipal
+              myDataRow("interest") = check_amount_interest
+              myDataRow("service_fee") = "0.00"
+              myDataRow("idloan") = Loan_ID
+              .Rows.Add(myDataRow)
+            End With
+            check_number = check_number + 1
+          Next
+          Validate()
+          myBindingSourcePDC.EndEdit()
+          myAdapterPDC.Update(myDataSetPDC.Tables(0))
+          FillData_PDC()
+          RefreshTotals()
+        End If
+      End With
+    Catch ex As Exception
+      MsgBox(ex.Message)
+    End Try
+  End Sub
+
+
+    Private Sub ButtonCalculateAmort_Click(sender As Object, e As EventArgs) Handles ButtonCalculateAmort.Click, ButtonCalculateAmort2.Click
+        ' The schedule is built for a saved, unposted loan with amount, terms and payments set.
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If Loan_ID <= 0 Then
+            MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        If CheckBoxPosted.Checked Then Exit Sub
+        If Not IsNumeric(TextBoxLoanAmount.Text) OrElse CDbl(TextBoxLoanAmount.Text) <= 0 Then
+            MsgBox("Please enter the loan amount.", MsgBoxStyle.Information, Me.Text)
+            TextBoxLoanAmount.Focus()
+            Exit Sub
+        End If
+        If Not IsNumeric(TextBoxNumberPayment.Text) OrElse CDbl(TextBoxNumberPayment.Text) <= 0 Then
+            MsgBox("Please enter the terms and mode of payment.", MsgBoxStyle.Information, Me.Text)
+            TextBoxTerms.Focus()
+            Exit Sub
+        End If
+        CalculateAmortization()
+        FillData_Amortization()
+        RefreshTotals_Amortization()
+    End Sub
+
+
+    Private Sub ButtonDeleteAll_Click(sender As Object, e As EventArgs) Handles ButtonDeleteAll.Click
+        ' Removes every Net Proceeds line of this (unposted) loan, so they can be computed again.
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables.Count = 0 OrElse myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+            If MsgBox("Delete all the items?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            For Each row As DataRow In myDataSetTranDet.Tables(0).Rows
+                If row.RowState <> DataRowState.Deleted Then row.Delete()
+            Next
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            RefreshTotals()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' ButtonSave.Click: as in frmLoanApplicationCar
+   Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
+      Try
+         ' Users without add rights who are not admins leave here silently.
+         If AddRight = False And gbAdminStatus = False Then Exit Sub
+
+         ' Posted loans are never saved from this form, and no message is shown.
+         If CheckBoxPosted.Checked = True Then Exit Sub
+
+         If SaveDataTable() = True Then
+            MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+         End If
+      Catch ex As Exception
+         MsgBox(ex.Message)
+      End Try
+   End Sub
+
+    ' Me.Shown: as in frmLoanApplicationCar
+   Private Sub BasicForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+      Try
+         ' Pending window messages are processed so the form draws before the queries block the UI
+         ' thread.
+         System.Windows.Forms.Application.DoEvents()
+
+         'Loan Application
+         DocType_ID = GetDocTypeID("LOAN APPLICATION")
+
+         myAdapterLoan = CreateAdapterCommands_Loan()
+         FillDataLoan()
+
+         myAdapterAmortization = CreateAdapterCommands_Amortization()
+         FillData_Amortization()
+
+         myAdapterComaker = CreateAdapterCommands_Comaker()
+         FillData_Comaker()
+
+         FillData_LoanType()
+         FillData_ModePayment()
+
+         myAdapterTranDet = CreateAdapterCommands_TranDet_NetProceeds()
+         ' This is called after FillDataLoan, so Loan_ID is the id the loan was loaded with.
+         FillData_TranDet(Loan_ID)
+
+         myAdapterTran = CreateAdapterCommands_Tran()
+         FillData_Tran()
+
+         myAdapterTranDetCV = CreateAdapterCommands_TranDet()
+         FillData_TranDetCV(0)
+
+         myAdapterCheck = CreateAdapterCommands_Check_Out()
+         FillData_Check(0)
+
+         myAdapterPDC = CreateAdapterCommands_PDC()
+         FillData_PDC()
+
+         Set_Proc_Check_Tran_Exist()
+
+         ' FillDataLoan clears the tables, and a failed fill leaves none. In that case no control
+         ' is bound.
+         If myDataSetLoan.Tables.Count > 0 Then
+            DateTimePickerDocDate.DataBindings.Add("Text", myBindingSourceLoan, "doc_date")
+            TextBoxLoanNumber.DataBindings.Add("Text", myBindingSourceLoan, "doc_num")
+            TextBoxTotalLoanAmount.DataBindings.Add("Text", myBindingSourceLoan, "total_loan_amount")
+            TextBoxClientCode.DataBindings.Add("Text", myBindingSourceLoan, "client_code")
+            TextBoxClientName.DataBindings.Add("Text", myBindingSourceLoan, "account_name")
+            ' These repeat bindings from above, so both controls follow the same loan row.
+            TextBoxLoanNumber2.DataBindings.Add("Text", myBindingSourceLoan, "doc_num")
+            TextBoxClientCode2.DataBindings.Add("Text", myBindingSourceLoan, "client_code")
+            TextBoxClientName2.DataBindings.Add("Text", myBindingSourceLoan, "account_name")
+
+            ' SelectedValue bindings rely on the combo lists filled at 26 and 27.
+            ComboBoxLoanType.DataBindings.Add("SelectedValue", myBindingSourceLoan, "idgl4")
+            TextBoxLoanAmount.DataBindings.Add("Text", myBindingSourceLoan, "loan_amount")
+            TextBoxTerms.DataBindings.Add("Text", myBindingSourceLoan, "Terms")
+            ComboBoxModePayment.DataBindings.Add("SelectedValue", myBindingSourceLoan, "idmodepayment")
+            TextBoxNumberPayment.DataBindings.Add("Text", myBindingSourceLoan, "numberpayment")
+            TextBoxInterestRate.DataBindings.Add("Text", myBindingSourceLoan, "interest_rate")
+
+            TextBoxServiceFeeRate.DataBindings.Add("Text", myBindingSourceLoan, "service_rate")
+            CheckBoxServiceFeeAmortize.DataBindings.Add("checked", myBindingSourceLoan, "service_amortize")
+            CheckBoxServiceFeeAddOn.DataBindings.Add("checked", myBindingSourceLoan, "service_add_on")
+
+            CheckBoxReleased.DataBindings.Add("checked", myBindingSourceLoan, "released")
+            CheckBoxPosted.DataBindings.Add("checked", myBindingSourceLoan, "posted")
+            CheckBoxClosed.DataBindings.Add("checked", myBindingSourceLoan, "closed")
+            CheckBoxCancelled.DataBindings.Add("checked", myBindingSourceLoan, "cancelled")
+
+            DateTimePickerDateGranted.DataBindings.Add("Text", myBindingSourceLoan, "date_granted")
+            DateTimePickerFirstPayment.DataBindings.Add("Text", myBindingSourceLoan, "first_paydate")
+            DateTimePickerMaturityDate.DataBindings.Add("Text", myBindingSourceLoan, "maturity")
+
+            TextBoxAmortization.DataBindings.Add("Text", myBindingSourceLoan, "amortization")
+            TextBoxPrincipal.DataBindings.Add("Text", myBindingSourceLoan, "principal")
+            TextBoxInterest.DataBindings.Add("Text", myBindingSourceLoan, "interest")
+            TextBoxServiceFee.DataBindings.Add("Text", myBindingSourceLoan, "service_fee")
+
+            TextBoxServiceFeeFixAmt.DataBindings.Add("Text", myBindingSourceLoan, "service_amount")
+            ' This is bound before its list exists. The list is filled at 102 from the loan type
+            ' now on the form.
+            ComboBoxChargesType1.DataBindings.Add("SelectedValue", myBindingSourceLoan, "idloan_charges_type")
+            RadioButtonDiminishing.DataBindings.Add("checked", myBindingSourceLoan, "diminishing")
+            CheckBoxDeclining.DataBindings.Add("checked", myBindingSourceLoan, "declining")
+            RadioButtonAddOn1.DataBindings.Add("checked", myBindingSourceLoan, "addon")
+            RadioButtonDeductedInAdvance1.DataBindings.Add("checked", myBindingSourceLoan, "deducted")
+
+            CheckBoxLitigation.DataBindings.Add("checked", myBindingSourceLoan, "litigation")
+            CheckBoxRestructured.DataBindings.Add("checked", myBindingSourceLoan, "restructured")
+            TextBoxNotes.DataBindings.Add("Text", myBindingSourceLoan, "notes")
+
+            DateTimePickerDateCreated.DataBindings.Add("Text", myBindingSourceLoan, "date_created")
+            DateTimePickerLastUpdate.DataBindings.Add("Text", myBindingSourceLoan, "last_update")
+            TextBoxCreatedBy.DataBindings.Add("Text", myBindingSourceLoan, "user_name")
+
+            RadioButtonPayroll.DataBindings.Add("checked", myBindingSourceLoan, "payroll")
+            TextBoxSalary.DataBindings.Add("Text", myBindingSourceLoan, "salary")
+            TextBoxPaySlipdeduction.DataBindings.Add("Text", myBindingSourceLoan, "payslip_deduction")
+            TextBoxPrincipalForward.DataBindings.Add("Text", myBindingSourceLoan, "loan_balance")
+            TextBoxInterestForward.DataBindings.Add("Text", myBindingSourceLoan, "interest_forward")
+
+            ' & "" turns a Nothing SelectedValue into an empty string.
+            FillData_LoanCharges(ComboBoxLoanType.SelectedValue & "")
+
+            TableLayout_Disable()
+            ButtonSearch.Enabled = True
+
+            If ComboBoxLoanType.Items.Count > 0 Then
+               ComboBoxLoanType.SelectedIndex = ComboBoxLoanType.Items.Count - 1
+            End If
+         End If
+
+         ' & "" turns a missing setting into an empty string. These Housing_ fields hold the
+         ' car-loan settings.
+         Housing_Loan_Code_ID = My.Settings.Car_Loan_Code & ""
+         Housing_Loan_Insurance_ID = My.Settings.Car_Loan_Insurance & ""
+
+         Dim dataGL As GL_INFO = GetGLCodeName(Housing_Loan_Code_ID)
+         LabelHousingLoanCode.Text = dataGL.gl4_code & " " & dataGL.gl4_name
+
+         dataGL = GetGLCodeName(Housing_Loan_Insurance_ID)
+         LabelInsurancePayable.Text = dataGL.gl4_code & " " & dataGL.gl4_name
+
+         With ComboBoxLoanType
+            If .Items.Count > 0 Then
+               Dim strText As String
+               ' Each item is selected in turn until its value equals the configured car-loan GL
+               ' id. With no match the loop ends on the last item, as set at 108.
+               For iLoop As System.Int32 = 0 To .Items.Count - 1
+                  .SelectedIndex = iLoop
+                  strText = .SelectedValue 'Checks the stored Value.
+                  If strText = Housing_Loan_Code_ID Then Exit For
+               Next
+            End If
+         End With
+
+      Catch ex As Exception
+         MsgBox(ex.Message)
+      Finally
+         ' This is set even when loading failed part way.
+         loaded_data = True
+      End Try
+   End Sub
+
+
+    Private Sub RadioButtonDiminishing_Click(sender As Object, e As EventArgs) Handles RadioButtonDiminishing.Click
+        ' Diminishing interest is paid on the balance, so neither add-on nor deducted applies.
+        RadioButtonStraight.Checked = False
+        RadioButtonAddOn1.Checked = False
+        RadioButtonDeductedInAdvance1.Checked = False
+        CheckBoxDeclining.Enabled = True
+    End Sub
+
+
+    Private Sub RadioButtonStraight_Click(sender As Object, e As EventArgs) Handles RadioButtonStraight.Click
+        ' Straight interest: add-on by default, and no declining schedule.
+        RadioButtonDiminishing.Checked = False
+        CheckBoxDeclining.Checked = False
+        CheckBoxDeclining.Enabled = False
+        If Not RadioButtonDeductedInAdvance1.Checked Then RadioButtonAddOn1.Checked = True
+    End Sub
+
+
+    Private Sub TextBoxInterestForward_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxInterestForward.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxInterestForward.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+    ' TextBoxInterestRate.LostFocus: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
+    TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+  End Sub
+
+    ' TextBoxInterestRate.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxInterestRate_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.TextChanged
+    Try
+      If Len(TextBoxInterestRate.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 4
+          ' With four places, "1" becomes "1.0000", length 6, and the caret goes to 6 - 5 = 1,
+          ' before the point.
+          TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          TextBoxInterestRate.SelectionStart = TextBoxInterestRate.Text.Length - (intPosition + 1)
+          TextBoxInterestRate.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxInterestRate.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxInterestRate_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxInterestRate.Validating
+    ' An empty interest rate keeps the focus in the box.
+    If TextBoxInterestRate.Text = "" Then
+      e.Cancel = True
+    End If
+  End Sub
+
+    ' TextBoxLoanAmount.LostFocus: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxLoanAmount_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.LostFocus
+    TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+  End Sub
+
+    ' TextBoxLoanAmount.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxLoanAmount_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.TextChanged
+    Try
+      If Len(TextBoxLoanAmount.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 2
+          TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          ' Puts the caret just before the decimal point so the next digit goes into the whole
+          ' part. "1234" becomes "1,234.00", length 8, so the caret lands at 8 - 3 = 5.
+          TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - (intPosition + 1)
+          TextBoxLoanAmount.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxLoanAmount.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxLoanAmount_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxLoanAmount.Validating
+    If TextBoxLoanAmount.Text = "" Then
+      ' An empty loan amount keeps the focus in the box.
+      e.Cancel = True
+    End If
+  End Sub
+
+
+    Private Sub TextBoxPaySlipdeduction_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxPaySlipdeduction.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxPaySlipdeduction.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxPaySlipdeduction_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxPaySlipdeduction.Validating
+        ' An amount: empty means zero, anything else must be a number; shown with 2 decimals.
+        If Trim(TextBoxPaySlipdeduction.Text) = "" Then TextBoxPaySlipdeduction.Text = "0"
+        If Not IsNumeric(TextBoxPaySlipdeduction.Text) Then
+            MsgBox("Please enter a number.", MsgBoxStyle.Information, Me.Text)
+            e.Cancel = True
+            Exit Sub
+        End If
+        TextBoxPaySlipdeduction.Text = FormatNumber(CDbl(TextBoxPaySlipdeduction.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End Sub
+
+
+    Private Sub TextBoxPrincipalForward_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxPrincipalForward.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxPrincipalForward.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxSalary_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxSalary.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxSalary.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxSalary_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxSalary.Validating
+        ' An amount: empty means zero, anything else must be a number; shown with 2 decimals.
+        If Trim(TextBoxSalary.Text) = "" Then TextBoxSalary.Text = "0"
+        If Not IsNumeric(TextBoxSalary.Text) Then
+            MsgBox("Please enter a number.", MsgBoxStyle.Information, Me.Text)
+            e.Cancel = True
+            Exit Sub
+        End If
+        TextBoxSalary.Text = FormatNumber(CDbl(TextBoxSalary.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End Sub
+
+    ' TextBoxServiceFeeFixAmt.KeyPress: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxServiceFeeFixAmt.KeyPress
+    Try
+      ' Allows only digits, backspace (8) and the decimal point (46). A second point is rejected
+      ' below.
+      If (Not (Char.IsNumber(e.KeyChar))) And (Not (Asc(e.KeyChar) = 8)) And (Not (Asc(e.KeyChar) = 46)) Then
+        e.KeyChar = ChrW(0)
+      End If
+      If Asc(e.KeyChar) = 46 Then
+        'allow only 1 decimal point
+        If InStr(TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text) <> 0 Then
+          e.KeyChar = ChrW(0)
+        End If
+
+        'must supply the following decimal number
+        Dim max_float As Integer = 2
+        'do not accept decimal point when already format
+        'has a decimal point and must have a max of numbers
+        'if it already is
+        If TextBoxServiceFeeFixAmt.Text.Length > max_float Then
+          ' Selects the last two characters so the next keys overwrite the decimal digits instead
+          ' of adding more.
+          TextBoxServiceFeeFixAmt.SelectionStart = TextBoxServiceFeeFixAmt.Text.Length - max_float
+          TextBoxServiceFeeFixAmt.SelectionLength = max_float
+        End If
+      End If
+
+      Dim index, position As Integer
+      ' InStr is 1-based and returns 0 when there is no point. With "150.00" the index is 4, and a
+      ' caret at 5 sets the flag to True.
+      index = InStr(TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text)
+      position = TextBoxServiceFeeFixAmt.SelectionStart
+      ' When the caret is before the point, TextChanged reformats the whole number. When it is at
+      ' or after the point, the text is left as typed.
+      If position < index Then
+        decimal_point = False
+      Else
+        decimal_point = True
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxServiceFeeFixAmt.LostFocus: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
+    TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+  End Sub
+
+    ' TextBoxServiceFeeFixAmt.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.TextChanged
+    Try
+      If Len(TextBoxServiceFeeFixAmt.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 2
+          TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          TextBoxServiceFeeFixAmt.SelectionStart = TextBoxServiceFeeFixAmt.Text.Length - (intPosition + 1)
+          TextBoxServiceFeeFixAmt.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxServiceFeeFixAmt.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxServiceFeeFixAmt.Validating
+    ' An empty fixed fee keeps the focus in the box.
+    If TextBoxServiceFeeFixAmt.Text = "" Then
+      e.Cancel = True
+    End If
+  End Sub
+
+    ' TextBoxServiceFeeRate.LostFocus: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
+    ' Rates keep four decimal places and amounts keep two, matching the TextChanged handlers.
+    TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+  End Sub
+
+    ' TextBoxServiceFeeRate.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeRate_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.TextChanged
+    'Formats the TextBox while you type
+    Try
+      If Len(TextBoxServiceFeeRate.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 4
+          TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          TextBoxServiceFeeRate.SelectionStart = TextBoxServiceFeeRate.Text.Length - (intPosition + 1)
+          TextBoxServiceFeeRate.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxServiceFeeRate.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeRate_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxServiceFeeRate.Validating
+    Try
+      Dim amount As Double
+      Dim total_amount As Double = 0
+      Dim total_interest_rate As Double = 0
+      ' The rate is a percentage. 1.5000 on a loan of 10,000.00 gives 10000 × 0.015 = 150.00 as
+      ' the fixed fee.
+      total_interest_rate = CDbl(TextBoxServiceFeeRate.Text) / 100
+      amount = CDbl(TextBoxLoanAmount.Text)
+      total_amount = Math.Round(amount * total_interest_rate, 2)
+      ' This overwrites any fixed fee typed by hand whenever the rate box is validated.
+      TextBoxServiceFeeFixAmt.Text = FormatNumber(total_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
+    Catch ex As Exception
+      MsgBox(ex.Message)
+    End Try
+  End Sub
+
+
+    ''' <summary>
+    ''' The amount debited to the loan account on the Net Proceeds tab: the loan amount, plus the
+    ''' add-on interest when interest is added on (the interest charge is then credited, so the
+    ''' client still receives the loan amount less the other charges).
+    ''' </summary>
+    Private Function ComputePrincipalAmount() As Double
+        Dim principal As Double = 0
+        If myDataSetLoan.Tables.Count > 0 AndAlso myDataSetLoan.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(myDataSetLoan.Tables(0).Rows(0)("loan_amount")) Then
+            principal = CDbl(myDataSetLoan.Tables(0).Rows(0)("loan_amount"))
+        ElseIf IsNumeric(TextBoxLoanAmount.Text) Then
+            principal = CDbl(TextBoxLoanAmount.Text)
+        End If
+        If RadioButtonAddOn1.Checked AndAlso Not RadioButtonDiminishing.Checked Then
+            principal += Compute_TotalInterest()
+        End If
+        Return Math.Round(principal, 2)
+    End Function
+
+
+    ''' <summary>
+    ''' Totals of the Net Proceeds lines: debit (the principal and debit charges) less credit (the
+    ''' charges taken from the loan) is the net proceeds released to the client.
+    ''' </summary>
+    Private Sub RefreshTotals()
+        Dim Total_Debit As Double = 0
+        Dim Total_Credit As Double = 0
+        If myDataSetTranDet.Tables.Count > 0 Then
+            For Each row As DataRow In myDataSetTranDet.Tables(0).Rows
+                If row.RowState = DataRowState.Deleted Then Continue For
+                If Not IsDBNull(row("debit")) Then Total_Debit += CDbl(row("debit"))
+                If Not IsDBNull(row("credit")) Then Total_Credit += CDbl(row("credit"))
+            Next
+        End If
+        Total_Debit = Math.Round(Total_Debit, 2)
+        Total_Credit = Math.Round(Total_Credit, 2)
+        TextBoxTotalDebit.Text = FormatNumber(Total_Debit, 2)
+        TextBoxTotalCredit.Text = FormatNumber(Total_Credit, 2)
+        TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
+    End Sub
+
+    ' CheckforChanges: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub CheckforChanges()
+      Try
+         Me.Validate()
+         myBindingSourceLoanSelect.EndEdit()
+
+         If myDataSetLoanSelect.HasChanges Then
+            Dim response As MsgBoxResult
+
+            response = MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Me.Text)
+
+            If response = MsgBoxResult.Yes Then
+               myAdapterLoanSelect.Update(myDataSetLoanSelect.Tables(0))
+               MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            End If
+         End If
+
+      Catch ex As Exception
+         ' The kind of error is judged only by words in the message text. Any message containing
+         ' "Column" gets the empty-column prompt.
+         If ex.Message Like "*Column*" Then
+            MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
+         ElseIf ex.Message Like "*Duplicate*" Then
+            MsgBox("Duplicate entry. Try again.", MsgBoxStyle.Exclamation, Me.Text)
+         Else
+            MsgBox(ex.Message)
+         End If
+
+      End Try
+   End Sub
+
+
+    ''' <summary>
+    ''' Shows the totals of the schedule on the Amortization tab: principal, interest, service fee
+    ''' and amount of all rows (the opening row, pay_order 0, carries zeros).
+    ''' </summary>
+    Private Sub RefreshTotals_Amortization()
+        Dim Total_Principal As Double = 0
+        Dim Total_Interest As Double = 0
+        Dim Total_Service As Double = 0
+        Dim Total_Amort As Double = 0
+        If myDataSetAmortization.Tables.Count > 0 Then
+            For Each row As DataRow In myDataSetAmortization.Tables(0).Rows
+                If row.RowState = DataRowState.Deleted Then Continue For
+                If row.Table.Columns.Contains("principal") AndAlso Not IsDBNull(row("principal")) Then Total_Principal += CDbl(row("principal"))
+                If row.Table.Columns.Contains("interest") AndAlso Not IsDBNull(row("interest")) Then Total_Interest += CDbl(row("interest"))
+                If row.Table.Columns.Contains("service") AndAlso Not IsDBNull(row("service")) Then Total_Service += CDbl(row("service"))
+                If row.Table.Columns.Contains("amount") AndAlso Not IsDBNull(row("amount")) Then Total_Amort += CDbl(row("amount"))
+            Next
+        End If
+        TextBoxTotalPrincipal.Text = FormatNumber(Math.Round(Total_Principal, 2), 2)
+        TextBoxTotalInterest.Text = FormatNumber(Math.Round(Total_Interest, 2), 2)
+        TextBoxTotalService.Text = FormatNumber(Math.Round(Total_Service, 2), 2)
+        TextBoxTotalAmort.Text = FormatNumber(Math.Round(Total_Amort, 2), 2)
+    End Sub
+
+
+    ''' <summary>
+    ''' Add-on interest of the whole loan: amount x rate x term. The rate is per year when the loan
+    ''' type's interest is "YEAR" (MONTH terms count as years rounded to two places, DAY terms over a
+    ''' 360-day year, as in the amortization routines), else per term unit.
+    ''' </summary>
+    Private Function Compute_TotalInterest() As Double
+        Dim loan As Double = 0
+        Dim rate As Double = 0
+        Dim terms As Double = 0
+        If IsNumeric(TextBoxLoanAmount.Text) Then loan = CDbl(TextBoxLoanAmount.Text)
+        If IsNumeric(TextBoxInterestRate.Text) Then rate = CDbl(TextBoxInterestRate.Text) / 100
+        If IsNumeric(TextBoxTerms.Text) Then terms = CDbl(TextBoxTerms.Text)
+        If interest_type = "YEAR" Then
+            Select Case terms_type
+                Case "MONTH"
+                    terms = Math.Round(terms / 12, 2)
+                Case "DAY"
+                    terms = terms / 360
+            End Select
+        End If
+        Return Math.Round(loan * rate * terms, 2)
+    End Function
+
+    ' FillData_Amortization: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub FillData_Amortization()
+      Try
+         myDataSetAmortization.Tables.Clear()
+         myAdapterAmortization.SelectCommand.Parameters("@idloan").Value = Loan_ID
+         myAdapterAmortization.Fill(myDataSetAmortization, "amort")
+         myBindingSourceAmortization.DataSource = myDataSetAmortization.Tables(0)
+         DataGridViewAmortization.DataSource = myBindingSourceAmortization
+
+         With DataGridViewAmortization
+            ' Every named column must exist in the query result. A missing one throws, and the
+            ' remaining columns keep their order.
+            .Columns("pay_order").DisplayIndex = 0
+            .Columns("date_payment").DisplayIndex = 1
+            .Columns("principal").DisplayIndex = 2
+            .Columns("interest").DisplayIndex = 3
+            .Columns("service").DisplayIndex = 4
+            .Columns("amount").DisplayIndex = 5
+            .Columns("balance").DisplayIndex = 6
+         End With
+
+      Catch ex As Exception
+         MsgBox(ex.Message)
+      End Try
+   End Sub
+
+
+    ''' <summary>True when the loan already has a schedule (rows in amort).</summary>
+    Private Function Check_AmortizationExist() As Boolean
+        Dim cmd As New MySqlCommand("SELECT COUNT(*) FROM amort WHERE idloan=@idloan AND pay_order > 0", myConn)
+        cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+        Return CInt(cmd.ExecuteScalar()) > 0
+    End Function
+
+    ' SaveDataTable: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Function SaveDataTable() As Boolean
+      SaveDataTable = False
+      Try
+         Me.Cursor = Cursors.WaitCursor
+         System.Windows.Forms.Application.DoEvents()
+         Me.Validate()
+
+         myBindingSourceLoan.EndEdit()
+         myBindingSourceComaker.EndEdit()
+         myBindingSourceTranDet.EndEdit()
+         myBindingSourcePDC.EndEdit()
+         ' Or evaluates every HasChanges call. If any one of the four sets changed, all four
+         ' adapters run Update, loan first, then co-makers, transaction details and PDC.
+         If myDataSetLoan.HasChanges() Or myDataSetComaker.HasChanges Or myDataSetTranDet.HasChanges Or myDataSetPDC.HasChanges Then
+            myAdapterLoan.Update(myDataSetLoan.Tables(0))
+            myAdapterComaker.Update(myDataSetComaker.Tables(0))
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            myAdapterPDC.Update(myDataSetPDC.Tables(0))
+
+            ' Rows(0) is the loan being edited. A DBNull idloan means it was inserted by the
+            ' update above, so the id from GetLastID is put into Loan_ID and into the row. This
+            ' runs only after all four tables are updated.
+            If IsDBNull(myDataSetLoan.Tables(0).Rows(0)("idloan")) Then ' get the new included id 
+               Loan_ID = GetLastID()
+               myDataSetLoan.Tables(0).Rows(0)("idloan") = Loan_ID
+            End If
+
+            Format_TextBox() ' if the form is modified rest of data will be format 
+         End If 'has changes
+
+         ' The buttons are re-enabled after any successful pass, even when there was nothing to
+         ' save.
+         ButtonDelete.Enabled = True
+         ButtonStartingNumber.Enabled = True
+         ButtonAdd.Enabled = True
+         ButtonSearch.Enabled = True
+         btnClose.Text = "Close"
+
+         ' True is returned whether or not anything was written.
+         Return True
+      Catch ex As Exception
+         ' The same message-text matching is used here, plus the "Out of range" case.
+         If ex.Message Like "*Column*" Then
+            MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
+         ElseIf ex.Message Like "*Duplicate*" Then
+            MsgBox("Duplicate entry. Try again.", MsgBoxStyle.Exclamation, Me.Text)
+         ElseIf ex.Message Like "*Out of range*" Then
+            MsgBox("Out of range. Try again.", MsgBoxStyle.Exclamation, Me.Text)
+         Else
+            MsgBox(ex.Message)
+         End If
+
+      Finally
+         ' The wait cursor is restored on success and on failure.
+         Me.Cursor = Cursors.Default
+      End Try
+   End Function
+
+    ' FillData_LoanCharges: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub FillData_LoanCharges(ByVal idgl4 As String)
+      Dim dt As New DataTable
+      Dim da As New MySqlDataAdapter
+      Dim cmd As New MySqlCommand
+
+      Try
+         cmd.Connection = myConn
+         cmd.CommandText = "SELECT idloan_charges_type, loan_charges_type FROM loan_charges_type WHERE idgl4=@idgl4"
+         cmd.Parameters.AddWithValue("@idgl4", idgl4)
+         ' Clearing first keeps Tables(0) as this query's result for the chosen loan type.
+         myDataSetLoanCharges.Tables.Clear()
+         da.SelectCommand = cmd
+         da.Fill(myDataSetLoanCharges, "loan_charges")
+         'Fill the Combo box 
+         If myDataSetLoanCharges.Tables(0).Rows.Count > 0 Then
+            ComboBoxChargesType1.DataSource = myDataSetLoanCharges.Tables(0)
+            ComboBoxChargesType1.DisplayMember = "loan_charges_type"
+            ComboBoxChargesType1.ValueMember = "idloan_charges_type"
+
+            ' The rates and terms of the first charge type in the list are applied at once.
+            Enter_InterestRate(ComboBoxChargesType1.SelectedValue)
+         Else
+            ' With no charge types, the empty table is still bound so the previous list is
+            ' replaced and no text remains.
+            ComboBoxChargesType1.Text = ""
+            ComboBoxChargesType1.DataSource = myDataSetLoanCharges.Tables(0)
+            ComboBoxChargesType1.DisplayMember = "loan_charges_type"
+            ComboBoxChargesType1.ValueMember = "idloan_charges_type"
+         End If
+
+      Catch ex As Exception
+         MsgBox(ex.Message)
+      Finally
+         dt.Dispose()
+         da.Dispose()
+         cmd.Dispose()
+      End Try
+   End Sub
+
+
+    ''' <summary>Deletes the schedule of this loan, so it is computed again.</summary>
+    Private Sub Remove_Amortization()
+        Dim cmd As New MySqlCommand("DELETE FROM amort WHERE idloan=@idloan", myConn)
+        cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    ' FillDataLoan: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub FillDataLoan()
+      Try
+         ' A non-positive Loan_ID is sent as DBNull instead of the number. Exit Sub keeps the
+         ' second fill from running.
+         If Loan_ID <= 0 Then
+            myDataSetLoan.Tables.Clear()
+            myAdapterLoan.SelectCommand.Parameters("@idloan").Value = DBNull.Value
+            myAdapterLoan.Fill(myDataSetLoan, "loan")
+            myBindingSourceLoan.DataSource = myDataSetLoan.Tables(0)
+
+            Exit Sub
+         End If
+
+         myDataSetLoan.Tables.Clear()
+         myAdapterLoan.SelectCommand.Parameters("@idloan").Value = Loan_ID
+         myAdapterLoan.Fill(myDataSetLoan, "loan")
+         myBindingSourceLoan.DataSource = myDataSetLoan.Tables(0)
+
+      Catch ex As Exception
+         MsgBox(ex.Message)
+      End Try
+   End Sub
+
+    ' FillData_Comaker: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub FillData_Comaker()
+      Try
+         myDataSetComaker.Tables.Clear()
+         myAdapterComaker.SelectCommand.Parameters("@idloan").Value = Loan_ID
+         myAdapterComaker.Fill(myDataSetComaker, "comaker")
+         myBindingSourceComaker.DataSource = myDataSetComaker.Tables(0)
+         DataGridViewCoMaker.DataSource = myBindingSourceComaker
+         BindingNavigatorComaker.BindingSource = myBindingSourceComaker
+
+         With DataGridViewCoMaker
+            .Columns("doc_num").DisplayIndex = 0
+            .Columns("client_code").DisplayIndex = 1
+            .Columns("account_name").DisplayIndex = 2
+            .Columns("gl4_name").DisplayIndex = 3
+            .Columns("amount").DisplayIndex = 4
+
+            ' The id columns are placed after the visible data columns.
+            .Columns("idcomaker").DisplayIndex = 5
+            .Columns("idloan").DisplayIndex = 6
+            .Columns("idaccount_register").DisplayIndex = 7
+            .Columns("idclient").DisplayIndex = 8
+            .Columns("idgl4").DisplayIndex = 9
+
+         End With
+      Catch ex As Exception
+         MsgBox(ex.Message)
+      End Try
+   End Sub
+
+
+    ''' <summary>
+    ''' The bank-wide (diminishing balance) amortization shown beside the loan: the level payment
+    ''' that pays off the loan at the periodic rate over the number of payments.
+    ''' </summary>
+    Private Sub CalculateBankWide()
+        Try
+            Dim loan As Double = 0
+            Dim rate As Double = 0
+            Dim n As Double = 0
+            If IsNumeric(TextBoxLoanAmount.Text) Then loan = CDbl(TextBoxLoanAmount.Text)
+            If IsNumeric(TextBoxInterestRate.Text) Then rate = CDbl(TextBoxInterestRate.Text) / 100
+            If IsNumeric(TextBoxNumberPayment.Text) Then n = CDbl(TextBoxNumberPayment.Text)
+            If interest_type = "YEAR" And terms_type = "MONTH" Then rate = rate / 12
+            Dim payment As Double = 0
+            If n > 0 Then
+                If rate = 0 Then
+                    payment = loan / n
+                Else
+                    payment = Pmt(rate, n, -loan)
+                End If
+            End If
+            TextBoxBankWide.Text = FormatNumber(Math.Round(payment, 2), 2)
+        Catch ex As Exception
+            TextBoxBankWide.Text = FormatNumber(0, 2)
+        End Try
+    End Sub
+
+    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub FillData_Tran()
+        Try
+            Dim iddoc_num As String = Nothing
+
+            ' Clearing first makes Fill create a fresh table, so Tables(0) is the new result
+            ' rather than rows merged into the old one.
+            myDataSetTran.Tables.Clear()
+            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
+            myAdapterTran.Fill(myDataSetTran, "tran")
+
+            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+        Finally
+            ' Resets the cursor on success and on error alike.
+            Cursor = Cursors.Default
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Builds the schedule the loan asks for: straight (add-on or deducted interest), or
+    ''' diminishing, where the Declining box picks the declining-balance schedule.
+    ''' </summary>
+    Private Sub CalculateAmortization()
+        If RadioButtonDiminishing.Checked Then
+            CalculateAmort_Declining()
+        Else
+            CalculateAmort_Straight()
+        End If
+    End Sub
+
+    ' FillData_LoanType: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub FillData_LoanType()
+      Dim dt As New DataTable
+      Dim da As New MySqlDataAdapter
+      Dim cmd As New MySqlCommand
+
+      With dt
+         Try
+            cmd.Connection = myConn
+            ' short_name is shown when present, otherwise gl4_name. Only subsidiary debit accounts
+            ' of the current project are listed.
+            cmd.CommandText = "SELECT idgl4, if(isnull(short_name),gl4_name,short_name) as gl4_name FROM gl4 WHERE idproject=@idproject AND subsidiary='1' AND debit='1' ORDER BY gl4_name"
+            cmd.Parameters.AddWithValue("@idproject", ProjectID & "")
+            .Clear()
+            da.SelectCommand = cmd
+            ' The dataset is not cleared first, so repeated calls add to the table already in
+            ' Tables(0).
+            da.Fill(myDataSetLoanType, "gl4")
+            'Fill the Combo box 
+            If myDataSetLoanType.Tables(0).Rows.Count > 0 Then
+               ComboBoxLoanType.DataSource = myDataSetLoanType.Tables(0)
+               ComboBoxLoanType.DisplayMember = "gl4_name"
+               ComboBoxLoanType.ValueMember = "idgl4"
+            End If
+
+         Catch ex As Exception
+            MsgBox(ex.Message)
+         Finally
+            dt.Dispose()
+            da.Dispose()
+            cmd.Dispose()
+         End Try
+      End With ' existance dt
+   End Sub
+
+    ' FillData_ModePayment: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub FillData_ModePayment()
+      Dim dt As New DataTable
+      Dim da As New MySqlDataAdapter
+      Dim cmd As New MySqlCommand
+
+      Try
+         cmd.Connection = myConn
+         cmd.CommandText = "SELECT idmodepayment, modepayment FROM modepayment "
+         dt.Clear()
+         da.SelectCommand = cmd
+         ' The dataset is not cleared first, so Tables(0) is the first table filled into it.
+         da.Fill(myDataSetModePayment, "mode")
+
+         If myDataSetModePayment.Tables(0).Rows.Count > 0 Then
+            ComboBoxModePayment.DataSource = myDataSetModePayment.Tables(0)
+            ComboBoxModePayment.DisplayMember = "modepayment"
+            ComboBoxModePayment.ValueMember = "idmodepayment"
+            ' This assumes at least four payment modes. With fewer rows this throws and the catch
+            ' shows the message.
+            ComboBoxModePayment.SelectedIndex = 3
+         End If
+
+      Catch ex As Exception
+         MsgBox(ex.Message)
+      Finally
+         dt.Dispose()
+         da.Dispose()
+         cmd.Dispose()
+      End Try
+   End Sub
+
+    ' Enter_InterestRate: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+   Private Sub Enter_InterestRate(ByVal idloan_charges_type As String)
+      Dim dt As New DataTable
+      Dim da As New MySqlDataAdapter
+      Dim cmd As New MySqlCommand
+
+      With dt
+         Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT interest_rate, interest_type, terms, terms_type, service_rate, interest_add_on, service_add_on, service_amount " & _
+                            "FROM loan_charges_type WHERE idloan_charges_type=@idloan_charges_type "
+            cmd.Parameters.AddWithValue("@idloan_charges_type", idloan_charges_type)
+            .Clear()
+            da.SelectCommand = cmd
+            da.Fill(dt)
+
+            'Populate the form TextBox interest with dt.Rows(0)("interest_rate")
+            Dim MyTable As DataTable = dt
+            If dt.Rows.Count > 0 Then
+               Dim interest_rate As Decimal = 0
+               Dim terms As Decimal = 0
+               Dim service_rate As Decimal = 0
+               Dim interest_add_on As Boolean = False
+               Dim service_add_on As Boolean = False
+               Dim service_amount As Decimal = 0
+
+               ' The nullable numeric columns fall back to 0 when NULL.
+               If Not IsDBNull(MyTable.Rows(0)("interest_rate")) Then interest_rate = MyTable.Rows(0)("interest_rate")
+               ' interest_type, terms_type, interest_add_on and service_add_on are read without a
+               ' DBNull check, so these columns must not be NULL. A NULL there raises, and the
+               ' catch shows the message before the textboxes are filled.
+               interest_type = MyTable.Rows(0)("interest_type")
+               If Not IsDBNull(MyTable.Rows(0)("terms")) Then terms = MyTable.Rows(0)("terms")
+               terms_type = MyTable.Rows(0)("terms_type")
+               If Not IsDBNull(MyTable.Rows(0)("service_rate")) Then service_rate = MyTable.Rows(0)("service_rate")
+               interest_add_on = MyTable.Rows(0)("interest_add_on")
+               service_add_on = MyTable.Rows(0)("service_add_on")
+               If Not IsDBNull(MyTable.Rows(0)("service_amount")) Then service_amount = MyTable.Rows(0)("service_amount")
+               TextBoxInterestRate.Text = interest_rate
+               LabelInterestType.Text = "Interest Rate / " & interest_type & " %"
+               TextBoxTerms.Text = terms
+               LabelTerms.Text = "Terms / " & terms_type
+               TextBoxServiceFeeRate.Text = service_rate
+               ' Two decimals with grouping, a leading zero and parentheses for negatives, e.g.
+               ' 1500 becomes "1,500.00", 0.5 becomes "0.50" and -25 becomes "(25.00)".
+               TextBoxServiceFeeFixAmt.Text = FormatNumber(service_amount, 2, True, True)
+               ' When the charge is not add-on, the deducted-in-advance option is selected
+               ' instead.
+               If interest_add_on Then RadioButtonAddOn1.Checked = interest_add_on Else RadioButtonDeductedInAdvance1.Checked = True
+               If service_add_on Then CheckBoxServiceFeeAddOn.Checked = service_add_on Else CheckBoxServiceFeeAddOn.Checked = False
+               ' DAY terms force the first payment mode before the number of payments is computed,
+               ' so Calculate_NumberPayment sees the new mode.
+               If terms_type = "DAY" Then ComboBoxModePayment.SelectedIndex = 0 ' changed mode of payment compute daily
+               Calculate_NumberPayment()
+
+            End If ' If dt.Rows.Count > 0 
+         Catch ex As Exception
+            MsgBox(ex.Message)
+         Finally
+            dt.Dispose()
+            da.Dispose()
+            cmd.Dispose()
+         End Try
+      End With ' existance dt
+   End Sub
+
+End Class

@@ -1,0 +1,2394 @@
+Imports MySql.Data.MySqlClient
+
+' Members and event handlers this form calls or raises that its pieces do not hold. Those marked
+' 'as in' are taken from the sibling loan application named (same controls, adapters and tables);
+' the others are written from their callers.
+Partial Public Class frmLoanApplicationStraight2
+
+    ' ButtonAddCheck.Click: as in frmLoanApplicationStraight_CMDM
+  Private Sub ButtonAddCheck_Click(sender As System.Object, e As System.EventArgs) Handles ButtonAddCheck.Click
+    If (Not gbAdminStatus And Not AddRight) Then Exit Sub
+    If Loan_ID <= 0 Then
+      MsgBox("Please create loan first.", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If CheckBoxPosted.Checked Then Exit Sub
+    If myDataSetAmortization.Tables(0).Rows.Count <= 0 Then
+      MsgBox("No Amortization. Please calculate it first.", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If TextBoxCheckNumberPDC.Text = "" Or TextBoxBankAccount.Text = "" Or TextBoxBankName.Text = "" Then
+      MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    If CDbl(TextBoxNumberCheckToIssue.Text) = 0 Or TextBoxNumberCheckToIssue.Text = "" Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+
+    Try
+      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+        Exit Sub
+      End If
+      Dim count_existing_checks As Integer = 0
+      With myDataSetPDC.Tables(0)
+        ' The number of checks already in the grid sets where the new ones start in the
+        ' amortization schedule, so the grid must be loaded before this button is used.
+        count_existing_checks = .Rows.Count
+      End With
+
+      With myDataSetAmortization.Tables(0)
+        If .Rows.Count > 0 Then
+          Dim bank_account As String = Trim(TextBoxBankAccount.Text)
+          Dim check_number As Integer = CInt(Trim(TextBoxCheckNumberPDC.Text))
+          Dim idbank As String = IDBankPDC
+
+          Dim number_check_to_issue As Integer = 0
+          number_check_to_issue = CInt(CDbl(TextBoxNumberCheckToIssue.Text))
+
+          Dim loan_number_of_check As Integer = 0
+          loan_number_of_check = count_existing_checks + number_check_to_issue
+
+          ' The new checks follow on from the existing ones. With 4 existing checks and 3 to
+          ' issue, counter runs 5 to 7.
+          For counter As Integer = count_existing_checks + 1 To loan_number_of_check
+            Dim pay_no As String = ""
+            Dim check_date As String = ""
+            Dim check_amount As Double = 0
+            Dim check_amount_pricipal As Double = 0
+            Dim check_amount_interest As Double = 0
+
+            pay_no = .Rows(counter).Item("pay_order")
+            check_date = .Rows(counter).Item("date_payment")
+            check_amount = .Rows(counter).Item("amount")
+            check_amount_pricipal = .Rows(counter).Item("principal")
+            check_amount_interest = .Rows(counter).Item("interest")
+
+            With myDataSetPDC.Tables(0)
+              Dim myDataRow As DataRow = .NewRow
+              myDataRow("pay_no") = pay_no
+              myDataRow("idbank") = idbank
+              myDataRow("bank_account") = bank_account
+              myDataRow("check_date") = check_date
+              myDataRow("check_number") = check_number
+              myDataRow("check_amount") = check_amount
+              myDataRow("principal") = check_amount_pricipal
+              myDataRow("interest") = check_amount_interest
+              myDataRow("service_fee") = "0.00"
+              myDataRow("idloan") = Loan_ID
+              .Rows.Add(myDataRow)
+            End With
+            check_number = check_number + 1
+          Next
+          Validate()
+          myBindingSourcePDC.EndEdit()
+          myAdapterPDC.Update(myDataSetPDC.Tables(0))
+          FillData_PDC()
+          RefreshTotals()
+        End If
+      End With
+    Catch ex As Exception
+      MsgBox(ex.Message)
+    End Try
+  End Sub
+
+    ' ButtonBank.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonBank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBank.Click
+        SelectBank_Our()
+    End Sub
+
+
+    Private Sub ButtonCalculateAmort_Click(sender As Object, e As EventArgs) Handles ButtonCalculateAmort.Click, ButtonCalculateAmort2.Click
+        ' The schedule is built for a saved, unposted loan with amount, terms and payments set.
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If Loan_ID <= 0 Then
+            MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        If CheckBoxPosted.Checked Then Exit Sub
+        If Not IsNumeric(TextBoxLoanAmount.Text) OrElse CDbl(TextBoxLoanAmount.Text) <= 0 Then
+            MsgBox("Please enter the loan amount.", MsgBoxStyle.Information, Me.Text)
+            TextBoxLoanAmount.Focus()
+            Exit Sub
+        End If
+        If Not IsNumeric(TextBoxNumberPayment.Text) OrElse CDbl(TextBoxNumberPayment.Text) <= 0 Then
+            MsgBox("Please enter the terms and mode of payment.", MsgBoxStyle.Information, Me.Text)
+            TextBoxTerms.Focus()
+            Exit Sub
+        End If
+        CalculateAmortization()
+        FillData_Amortization()
+        RefreshTotals_Amortization()
+    End Sub
+
+    ' ButtonCheckNumber.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonCheckNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCheckNumber.Click
+        ' With "no check" ticked, no check number can be picked.
+        If CheckBoxNocheck.Checked = True Then
+            Exit Sub
+        End If
+        SelectCheckNumber()
+    End Sub
+
+    ' ButtonCompute.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonCompute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCompute.Click
+        ComputeNetProceed()
+    End Sub
+
+    ' ButtonCreatePDC.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonCreatePDC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCreatePDC.Click
+
+        ' Only an admin or a user with the add right can create PDCs.
+        If gbAdminStatus = False And AddRight = False Then
+            Exit Sub
+        End If
+
+        If Loan_ID <= 0 Then
+            MsgBox("Please create loan first.", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        If CheckBoxPosted.Checked = True Then
+            Exit Sub
+        End If
+
+        If myDataSetAmortization.Tables(0).Rows.Count <= 0 Then
+            MsgBox("No Amortization. Please calculate it first.", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        If TextBoxCheckNumberPDC.Text = "" Or TextBoxBankAccount.Text = "" Or TextBoxBankName.Text = "" Then
+            MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        ' The text is compared with the row count as a number, so this check runs before the empty
+        ' and zero checks below.
+        If myDataSetAmortization.Tables(0).Rows.Count < TextBoxNumberCheckToIssue.Text Then
+            MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        If TextBoxNumberCheckToIssue.Text = 0 Or TextBoxNumberCheckToIssue.Text = "" Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        Try
+            If MsgBox("Create PDC. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+                Exit Sub
+            End If
+
+            ' Existing PDCs for the loan are deleted and committed before the new rows are saved.
+            ' No transaction spans both steps, so if the save below fails, the loan is left with
+            ' no PDCs.
+            Dim myCommandPDCdelete As New MySqlCommand
+            myCommandPDCdelete.Connection = myConn
+            myCommandPDCdelete.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
+            myCommandPDCdelete.Parameters.AddWithValue("@idloan", Loan_ID)
+            myCommandPDCdelete.ExecuteNonQuery()
+            myCommandPDCdelete.Dispose()
+
+            With myDataSetAmortization.Tables(0)
+                If .Rows.Count > 0 Then
+                    myDataSetPDC.Tables(0).Clear()
+                    Dim bank_accountX As String = Trim(TextBoxBankAccount.Text)
+                    ' Check numbers run in sequence from the starting number, one per check. For
+                    ' example, starting at 1001 with 3 checks to issue gives 1001, 1002 and 1003.
+                    Dim check_numberX As Integer = CInt(Trim(TextBoxCheckNumberPDC.Text))
+                    Dim idbankX As String = IDBankPDC
+                    Dim ctr As Integer = 0
+                    ' CDbl first lets text such as "3.0" through. CInt then rounds half to even,
+                    ' so "2.5" becomes 2.
+                    ctr = CInt(CDbl(TextBoxNumberCheckToIssue.Text))
+
+                    For i = 1 To ctr
+                        Dim pay_noX As String = ""
+                        Dim check_dateX As String = ""
+                        Dim check_amountX As Double = 0
+                        Dim principalX, interestX As Double
+                        principalX = 0
+                        interestX = 0
+
+                        pay_noX = .Rows(i)("pay_order")
+                        check_dateX = .Rows(i)("date_payment")
+                        check_amountX = .Rows(i)("amount")
+                        principalX = .Rows(i)("principal")
+                        interestX = .Rows(i)("interest")
+                        With myDataSetPDC.Tables(0)
+                            Dim NewRowCheck As DataRow = .NewRow
+                            NewRowCheck("pay_no") = pay_noX
+                            NewRowCheck("idbank") = idbankX
+                            NewRowCheck("bank_account") = bank_accountX
+                            NewRowCheck("check_date") = check_dateX
+                            NewRowCheck("check_number") = check_numberX
+                            NewRowCheck("check_amount") = check_amountX
+                            NewRowCheck("principal") = principalX
+                            NewRowCheck("interest") = interestX
+                            ' New checks start with no service fee, so each check amount equals
+                            ' the schedule's amount until the row is edited in the grid.
+                            NewRowCheck("service_fee") = "0.00"
+                            NewRowCheck("idloan") = Loan_ID
+                            .Rows.Add(NewRowCheck)
+                        End With
+
+                        check_numberX += 1
+                    Next
+                    ' Validate commits any cell still being edited before the binding source and
+                    ' adapter save the table.
+                    Me.Validate()
+                    myBindingSourcePDC.EndEdit()
+                    myAdapterPDC.Update(myDataSetPDC.Tables(0))
+
+                    ' Reloads from the database so the grid shows the rows as stored rather than
+                    ' the rows built in memory.
+                    FillData_PDC()
+                    RefreshTotals()
+                End If
+            End With
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' ButtonCreditAccount.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonCreditAccount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCreditAccount.Click
+        Add_CreditAccount_NetProceed()
+    End Sub
+
+
+    Private Sub ButtonDeleteAll_Click(sender As Object, e As EventArgs) Handles ButtonDeleteAll.Click
+        ' Removes every Net Proceeds line of this (unposted) loan, so they can be computed again.
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables.Count = 0 OrElse myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+            If MsgBox("Delete all the items?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            For Each row As DataRow In myDataSetTranDet.Tables(0).Rows
+                If row.RowState <> DataRowState.Deleted Then row.Delete()
+            Next
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            RefreshTotals()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' ButtonDeleteItem.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonDeleteItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDeleteItem.Click
+        Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            ' The delete does nothing when there are no lines.
+            If myDataSetTranDet.Tables(0).Rows.Count = 0 Then
+                Exit Sub
+            End If
+
+            Dim msg As MsgBoxResult
+            ' DefaultButton2 makes No the default, so pressing Enter does not delete.
+            msg = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text)
+            If msg = MsgBoxResult.Yes Then
+                ' Removes the selected row and writes the delete to the database at once, with no
+                ' undo.
+                myBindingSourceTranDet.RemoveCurrent()
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                RefreshTotals()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' ButtonDeleteItemCheck.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonDeleteItemCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDeleteItemCheck.Click
+        DeleteItemCheck()
+    End Sub
+
+    ' ButtonDeleteVoucher.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonDeleteVoucher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDeleteVoucher.Click
+        Delete_CV()
+    End Sub
+
+    ' ButtonPrintLoan.Click: as in frmLoanApplicationStraight2New
+    Private Sub ButtonPrintLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLoan.Click
+        ' Only administrators or users with add rights can print. Other users get no message.
+        If Not (gbAdminStatus Or AddRight) Then Exit Sub
+
+        fPrintingLoanApplication.idloan_pass = Loan_ID
+        fPrintingLoanApplication.idclient_pass = Client_ID
+        ' The document date comes from the server rather than the local clock.
+        fPrintingLoanApplication.doc_date_pass = GetServerDate()
+        fPrintingLoanApplication.ShowDialog()
+    End Sub
+
+    ' ButtonRefresh.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click
+
+        ' Zero means no loan is loaded, so there is nothing to reload.
+        If Loan_ID = 0 Then Exit Sub
+        RefreshLoan()
+        MsgBox("Refresh successful.", MsgBoxStyle.Information)
+
+    End Sub
+
+    ' ButtonSelectBank.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonSelectBank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSelectBank.Click
+        Try
+            If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Application.DoEvents()
+                IDBankPDC = fSelectBankPDC.Idbank_return
+                TextBoxBankName.Text = fSelectBankPDC.bankname_return
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' ButtonViewVoucher.Click: as in frmLoanApplication_ZALVATIA2
+    Private Sub ButtonViewVoucher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonViewVoucher.Click
+
+        If CV_iddoc_num <> "" Then
+            Dim fSelectVoucher As New frmTranZALVATIA_View
+            fSelectVoucher.iddoc_num_pass = CV_iddoc_num
+            fSelectVoucher.ShowDialog()
+            fSelectVoucher.Dispose()
+
+            ' Re-reads the loan after the voucher dialog closes.
+            RefreshLoan()
+        Else
+            MsgBox("DM/CM not yet created", MsgBoxStyle.Information, Text)
+        End If
+    End Sub
+
+    ' CheckBoxDeleteMultiSelect.CheckedChanged: as in frmLoanApplication_ZALVATIA2
+    Private Sub CheckBoxDeleteMultiSelect_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxDeleteMultiSelect.CheckedChanged
+        ' Full-row selection lets whole rows be selected, so SelectedRows has entries in
+        ' multi-delete; in cell selection it is usually empty.
+        If CheckBoxDeleteMultiSelect.Checked = True Then
+            With DataGridViewPDC
+                .SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            End With
+        Else
+            With DataGridViewPDC
+                .SelectionMode = DataGridViewSelectionMode.CellSelect
+            End With
+        End If
+    End Sub
+
+    ' DataGridViewPDC.CellEndEdit: as in frmLoanApplication_ZALVATIA2
+    Private Sub DataGridViewPDC_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPDC.CellEndEdit
+        With Me.DataGridViewPDC
+            Dim interest_sum As Double = 0
+            Dim principal As Double = 0
+            Dim interest As Double = 0
+            Dim service_fee As Double = 0
+
+            ' Each part is rounded to 2 places before summing. For example, 1000.004 + 85.5 + 10
+            ' gives a check amount of 1095.5.
+            principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
+            interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
+            service_fee = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+
+            interest_sum = Math.Round(interest_sum + service_fee, 2)
+
+            .CurrentRow.Cells("check_amount").Value = CDbl(principal + interest + service_fee)
+
+        End With
+    End Sub
+
+    ' DataGridViewPDC.DoubleClick: as in frmLoanApplication_ZALVATIA2
+    Private Sub DataGridViewPDC_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridViewPDC.DoubleClick
+        If CheckBoxPosted.Checked = True Then
+            Exit Sub
+        End If
+        With Me.DataGridViewPDC
+            Dim drv As DataGridViewRow = .CurrentRow
+            If drv.Cells("bankname").Selected = True Then
+                If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    Application.DoEvents()
+
+                    With myDataSetPDC.Tables(0)
+                        ' The row is found by the binding source position. That index matches the
+                        ' DataTable row only while the grid is neither sorted nor filtered.
+                        .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
+                        .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                    End With
+
+                    Me.Validate()
+                    myBindingSourcePDC.EndEdit()
+                    myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                End If
+            End If
+        End With
+    End Sub
+
+    ' DataGridViewPDC.EditingControlShowing: as in frmLoanApplication_ZALVATIA2
+    Private Sub DataGridViewPDC_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridViewPDC.EditingControlShowing
+        If TypeOf e.Control Is TextBox Then
+            With Me.DataGridViewPDC
+                Dim tb As TextBox = CType(e.Control, TextBox)
+                If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
+                    AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
+                End If
+            End With
+        End If
+    End Sub
+
+    ' DataGridViewPDC.KeyDown: as in frmLoanApplication_ZALVATIA2
+    Private Sub DataGridViewPDC_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridViewPDC.KeyDown
+        If CheckBoxPosted.Checked = True Then
+            Exit Sub
+        End If
+        Select Case e.KeyCode
+            Case Keys.Enter
+                With Me.DataGridViewPDC
+                    Dim drv As DataGridViewRow = .CurrentRow
+                    If drv.Cells("bankname").Selected = True Then
+                        If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
+                            Application.DoEvents()
+
+                            With myDataSetPDC.Tables(0)
+                                ' The row is found by the binding source position. That index
+                                ' matches the DataTable row only while the grid is neither sorted
+                                ' nor filtered.
+                                .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
+                                .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                            End With
+
+                            Me.Validate()
+                            myBindingSourcePDC.EndEdit()
+                            myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                        End If
+                    End If
+                End With
+                ' Enter is always swallowed here, whichever cell is selected. This stops the grid
+                ' from moving to the next row.
+                e.SuppressKeyPress = True
+
+        End Select
+    End Sub
+
+    ' RadioButtonDiminishing.CheckedChanged: as in frmLoanApplicationStraight2New
+    Private Sub RadioButtonDiminishing_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonDiminishing.CheckedChanged
+        If RadioButtonDiminishing.Checked = True Then
+            RadioButtonAddOn1.Checked = False
+            RadioButtonDeductedInAdvance1.Checked = False
+            CheckBoxDeclining.Checked = False
+            CheckBoxDeclining.Enabled = True
+            RadioButtonStraight.Checked = False
+        Else
+            RadioButtonAddOn1.Checked = True
+            RadioButtonDeductedInAdvance1.Checked = False
+            RadioButtonStraight.Checked = True
+            CheckBoxDeclining.Checked = False
+            CheckBoxDeclining.Enabled = False
+        End If
+    End Sub
+
+
+    Private Sub RadioButtonDiminishing_Click(sender As Object, e As EventArgs) Handles RadioButtonDiminishing.Click
+        ' Diminishing interest is paid on the balance, so neither add-on nor deducted applies.
+        RadioButtonStraight.Checked = False
+        RadioButtonAddOn1.Checked = False
+        RadioButtonDeductedInAdvance1.Checked = False
+        CheckBoxDeclining.Enabled = True
+    End Sub
+
+
+    Private Sub RadioButtonStraight_Click(sender As Object, e As EventArgs) Handles RadioButtonStraight.Click
+        ' Straight interest: add-on by default, and no declining schedule.
+        RadioButtonDiminishing.Checked = False
+        CheckBoxDeclining.Checked = False
+        CheckBoxDeclining.Enabled = False
+        If Not RadioButtonDeductedInAdvance1.Checked Then RadioButtonAddOn1.Checked = True
+    End Sub
+
+    ' TextBox1stHalf.KeyPress: as in frmLoanApplication_ZALVATIA2
+    Private Sub TextBox1stHalf_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1stHalf.KeyPress
+        ' Only digits and Backspace get through; any other key is dropped.
+        If Char.IsNumber(e.KeyChar) = False And Asc(e.KeyChar) <> Keys.Back Then
+            e.KeyChar = ""
+        End If
+        If Asc(e.KeyChar) = 46 Then
+            If InStr(TextBox1stHalf.Text, ".", CompareMethod.Text) <> 0 Then
+                e.KeyChar = ""
+            End If
+        End If
+
+        If TextBox1stHalf.Text <> "" Then
+            TextBox1stHalf.Text = FormatNumber(CDbl(TextBox1stHalf.Text), 0, TriState.True, TriState.True, TriState.UseDefault)
+        End If
+    End Sub
+
+    ' TextBox1stHalf.Validating: as in frmLoanApplication_ZALVATIA2
+    Private Sub TextBox1stHalf_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBox1stHalf.Validating
+        If TextBox1stHalf.Text Is Nothing OrElse Not IsNumeric(TextBox1stHalf.Text) Then
+            e.Cancel = True
+            Exit Sub
+        End If
+
+        Dim sdsd As Integer = 0
+        sdsd = CInt(TextBox1stHalf.Text)
+        If Not (sdsd >= 1 And sdsd <= 28) Then e.Cancel = True
+
+    End Sub
+
+    ' TextBox2ndHalf.KeyPress: as in frmLoanApplication_ZALVATIA2
+    Private Sub TextBox2ndHalf_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2ndHalf.KeyPress
+        If Char.IsNumber(e.KeyChar) = False And Asc(e.KeyChar) <> Keys.Back Then
+            e.KeyChar = ""
+        End If
+        If Asc(e.KeyChar) = 46 Then
+            If InStr(TextBox2ndHalf.Text, ".", CompareMethod.Text) <> 0 Then
+                e.KeyChar = ""
+            End If
+        End If
+
+        If TextBox2ndHalf.Text <> "" Then
+            TextBox2ndHalf.Text = FormatNumber(CDbl(TextBox2ndHalf.Text), 0, TriState.True, TriState.True, TriState.UseDefault)
+        End If
+    End Sub
+
+    ' TextBox2ndHalf.Validating: as in frmLoanApplication_ZALVATIA2
+    Private Sub TextBox2ndHalf_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBox2ndHalf.Validating
+        If TextBox2ndHalf.Text Is Nothing OrElse Not IsNumeric(TextBox2ndHalf.Text) Then
+            e.Cancel = True
+            Exit Sub
+        End If
+
+        Dim sdsd As Integer = 0
+        sdsd = CInt(TextBox2ndHalf.Text)
+        If Not (sdsd >= 1 And sdsd <= 31) Then e.Cancel = True
+    End Sub
+
+    ' TextBoxCheckNumberPDC.KeyPress: as in frmLoanApplication_ZALVATIA2
+    Private Sub TextBoxCheckNumberPDC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxCheckNumberPDC.KeyPress
+        If CheckBoxPosted.Checked = True Then
+            Exit Sub
+        End If
+        ' Only digits, backspace (8) and the dot (46) are let through; any other key is blanked
+        ' out.
+        If Not Char.IsNumber(e.KeyChar) And Not Asc(e.KeyChar) = 8 And Not Asc(e.KeyChar) = 46 Then
+
+            e.KeyChar = ""
+        End If
+        If Asc(e.KeyChar) = 46 Then
+            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+
+                e.KeyChar = ""
+
+            End If
+        End If
+    End Sub
+
+
+    Private Sub TextBoxInterestForward_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxInterestForward.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxInterestForward.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+    ' TextBoxInterestRate.KeyPress: as in frmLoanApplicationStraight2New
+    Private Sub TextBoxInterestRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxInterestRate.KeyPress
+        Dim bux As Integer
+        Dim maxLen As Integer
+
+        Try
+            ' Only digits, backspace (8) and the period (46) get through; any other key is blanked
+            ' out.
+            If Char.IsNumber(e.KeyChar) = False And Asc(e.KeyChar) <> 8 And Asc(e.KeyChar) <> 46 Then
+                e.KeyChar = ""
+            End If
+            ' A second period is dropped. When a period is typed into text longer than 6
+            ' characters, the last 6 characters are selected.
+            If Asc(e.KeyChar) = 46 Then
+                If InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) Then
+                    e.KeyChar = ""
+                End If
+                maxLen = 6
+                If TextBoxInterestRate.Text.Length > maxLen Then
+                    TextBoxInterestRate.SelectionStart = TextBoxInterestRate.Text.Length - maxLen
+                    TextBoxInterestRate.SelectionLength = maxLen
+                End If
+            End If
+
+            ' KeyPress runs before the key reaches the text. InStr is 1-based and returns 0 when
+            ' there is no period, so decimal_point is False only while the caret sits before the
+            ' period. With no period it is True.
+            bux = InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text)
+            If TextBoxInterestRate.SelectionStart < bux Then
+                decimal_point = False
+            Else
+                decimal_point = True
+            End If
+        Catch ex As Exception
+            MsgBox(ModuleDatagridview.ErrorMessage(ex), 48, Text)
+        End Try
+    End Sub
+
+    ' TextBoxInterestRate.LostFocus: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
+    TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+  End Sub
+
+    ' TextBoxInterestRate.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxInterestRate_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.TextChanged
+    Try
+      If Len(TextBoxInterestRate.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 4
+          ' With four places, "1" becomes "1.0000", length 6, and the caret goes to 6 - 5 = 1,
+          ' before the point.
+          TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          TextBoxInterestRate.SelectionStart = TextBoxInterestRate.Text.Length - (intPosition + 1)
+          TextBoxInterestRate.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxInterestRate.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxInterestRate_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxInterestRate.Validating
+    ' An empty interest rate keeps the focus in the box.
+    If TextBoxInterestRate.Text = "" Then
+      e.Cancel = True
+    End If
+  End Sub
+
+    ' TextBoxLoanAmount.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxLoanAmount_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.TextChanged
+    Try
+      If Len(TextBoxLoanAmount.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 2
+          TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          ' Puts the caret just before the decimal point so the next digit goes into the whole
+          ' part. "1234" becomes "1,234.00", length 8, so the caret lands at 8 - 3 = 5.
+          TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - (intPosition + 1)
+          TextBoxLoanAmount.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxLoanAmount.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxLoanAmount_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxLoanAmount.Validating
+    If TextBoxLoanAmount.Text = "" Then
+      ' An empty loan amount keeps the focus in the box.
+      e.Cancel = True
+    End If
+  End Sub
+
+    ' TextBoxNumberCheckToIssue.KeyPress: as in frmLoanApplication_ZALVATIA2
+    Private Sub TextBoxNumberCheckToIssue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxNumberCheckToIssue.KeyPress
+        If CheckBoxPosted.Checked = True Then
+            Exit Sub
+        End If
+        ' Only digits, backspace (8) and the dot (46) are let through; any other key is blanked
+        ' out.
+        If Not Char.IsNumber(e.KeyChar) And Not Asc(e.KeyChar) = 8 And Not Asc(e.KeyChar) = 46 Then
+
+            e.KeyChar = ""
+        End If
+        If Asc(e.KeyChar) = 46 Then
+            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+
+                e.KeyChar = ""
+
+            End If
+        End If
+    End Sub
+
+    ' TextBoxNumberCheckToIssue.Validating: as in frmLoanApplication_ZALVATIA2
+    Private Sub TextBoxNumberCheckToIssue_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxNumberCheckToIssue.Validating
+        ' Cancelling keeps focus in the box while it is empty.
+        If TextBoxNumberCheckToIssue.Text = "" Then
+            e.Cancel = True
+        End If
+    End Sub
+
+
+    Private Sub TextBoxPaySlipdeduction_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxPaySlipdeduction.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxPaySlipdeduction.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxPaySlipdeduction_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxPaySlipdeduction.Validating
+        ' An amount: empty means zero, anything else must be a number; shown with 2 decimals.
+        If Trim(TextBoxPaySlipdeduction.Text) = "" Then TextBoxPaySlipdeduction.Text = "0"
+        If Not IsNumeric(TextBoxPaySlipdeduction.Text) Then
+            MsgBox("Please enter a number.", MsgBoxStyle.Information, Me.Text)
+            e.Cancel = True
+            Exit Sub
+        End If
+        TextBoxPaySlipdeduction.Text = FormatNumber(CDbl(TextBoxPaySlipdeduction.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End Sub
+
+
+    Private Sub TextBoxPrincipalForward_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxPrincipalForward.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxPrincipalForward.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxSalary_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxSalary.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxSalary.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxSalary_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxSalary.Validating
+        ' An amount: empty means zero, anything else must be a number; shown with 2 decimals.
+        If Trim(TextBoxSalary.Text) = "" Then TextBoxSalary.Text = "0"
+        If Not IsNumeric(TextBoxSalary.Text) Then
+            MsgBox("Please enter a number.", MsgBoxStyle.Information, Me.Text)
+            e.Cancel = True
+            Exit Sub
+        End If
+        TextBoxSalary.Text = FormatNumber(CDbl(TextBoxSalary.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End Sub
+
+    ' TextBoxServiceFeeFixAmt.KeyPress: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxServiceFeeFixAmt.KeyPress
+    Try
+      ' Allows only digits, backspace (8) and the decimal point (46). A second point is rejected
+      ' below.
+      If (Not (Char.IsNumber(e.KeyChar))) And (Not (Asc(e.KeyChar) = 8)) And (Not (Asc(e.KeyChar) = 46)) Then
+        e.KeyChar = ChrW(0)
+      End If
+      If Asc(e.KeyChar) = 46 Then
+        'allow only 1 decimal point
+        If InStr(TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text) <> 0 Then
+          e.KeyChar = ChrW(0)
+        End If
+
+        'must supply the following decimal number
+        Dim max_float As Integer = 2
+        'do not accept decimal point when already format
+        'has a decimal point and must have a max of numbers
+        'if it already is
+        If TextBoxServiceFeeFixAmt.Text.Length > max_float Then
+          ' Selects the last two characters so the next keys overwrite the decimal digits instead
+          ' of adding more.
+          TextBoxServiceFeeFixAmt.SelectionStart = TextBoxServiceFeeFixAmt.Text.Length - max_float
+          TextBoxServiceFeeFixAmt.SelectionLength = max_float
+        End If
+      End If
+
+      Dim index, position As Integer
+      ' InStr is 1-based and returns 0 when there is no point. With "150.00" the index is 4, and a
+      ' caret at 5 sets the flag to True.
+      index = InStr(TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text)
+      position = TextBoxServiceFeeFixAmt.SelectionStart
+      ' When the caret is before the point, TextChanged reformats the whole number. When it is at
+      ' or after the point, the text is left as typed.
+      If position < index Then
+        decimal_point = False
+      Else
+        decimal_point = True
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxServiceFeeFixAmt.LostFocus: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
+    TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+  End Sub
+
+    ' TextBoxServiceFeeFixAmt.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.TextChanged
+    Try
+      If Len(TextBoxServiceFeeFixAmt.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 2
+          TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          TextBoxServiceFeeFixAmt.SelectionStart = TextBoxServiceFeeFixAmt.Text.Length - (intPosition + 1)
+          TextBoxServiceFeeFixAmt.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxServiceFeeFixAmt.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeFixAmt_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxServiceFeeFixAmt.Validating
+    ' An empty fixed fee keeps the focus in the box.
+    If TextBoxServiceFeeFixAmt.Text = "" Then
+      e.Cancel = True
+    End If
+  End Sub
+
+    ' TextBoxServiceFeeRate.LostFocus: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
+    ' Rates keep four decimal places and amounts keep two, matching the TextChanged handlers.
+    TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+  End Sub
+
+    ' TextBoxServiceFeeRate.TextChanged: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeRate_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.TextChanged
+    'Formats the TextBox while you type
+    Try
+      If Len(TextBoxServiceFeeRate.Text) > 0 Then
+        If Not decimal_point Then
+          Dim intPosition As Integer
+
+          intPosition = 4
+          TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), intPosition, TriState.True, TriState.True, TriState.UseDefault)
+          TextBoxServiceFeeRate.SelectionStart = TextBoxServiceFeeRate.Text.Length - (intPosition + 1)
+          TextBoxServiceFeeRate.SelectionLength = 0
+        End If
+      End If
+    Catch ex As Exception
+      MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+    End Try
+  End Sub
+
+    ' TextBoxServiceFeeRate.Validating: as in frmLoanApplicationStraight_CMDM
+  Private Sub TextBoxServiceFeeRate_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxServiceFeeRate.Validating
+    Try
+      Dim amount As Double
+      Dim total_amount As Double = 0
+      Dim total_interest_rate As Double = 0
+      ' The rate is a percentage. 1.5000 on a loan of 10,000.00 gives 10000 × 0.015 = 150.00 as
+      ' the fixed fee.
+      total_interest_rate = CDbl(TextBoxServiceFeeRate.Text) / 100
+      amount = CDbl(TextBoxLoanAmount.Text)
+      total_amount = Math.Round(amount * total_interest_rate, 2)
+      ' This overwrites any fixed fee typed by hand whenever the rate box is validated.
+      TextBoxServiceFeeFixAmt.Text = FormatNumber(total_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
+    Catch ex As Exception
+      MsgBox(ex.Message)
+    End Try
+  End Sub
+
+    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.7.vb)
+    Private Sub FillData_TranDet(id As Integer)
+        Try
+            ' Tables are cleared first, so Tables(0) is the newly filled table rather than an
+            ' older one with rows merged in.
+            myDataSetTranDet.Tables.Clear()
+
+            myAdapterTranDet.SelectCommand.Parameters("@idloan").Value = id
+            myAdapterTranDet.Fill(myDataSetTranDet, "trandet")
+            myBindingSourceTranDet.DataSource = myDataSetTranDet.Tables(0)
+
+            dgvTranDet.DataSource = myBindingSourceTranDet
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub FillData_Tran()
+        Try
+            Dim iddoc_num As String = Nothing
+
+            ' Clearing first makes Fill create a fresh table, so Tables(0) is the new result
+            ' rather than rows merged into the old one.
+            myDataSetTran.Tables.Clear()
+            myAdapterTran.SelectCommand.Parameters("@idproject").Value = CInt(ProjectID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_type").Value = CInt(DocType_ID)
+            myAdapterTran.SelectCommand.Parameters("@iddoc_num").Value = iddoc_num
+            myAdapterTran.Fill(myDataSetTran, "tran")
+
+            myBindingSourceTran.DataSource = myDataSetTran.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+        Finally
+            ' Resets the cursor on success and on error alike.
+            Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' FillData_TranDetCV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub FillData_TranDetCV(ByVal id As Integer)
+        Try
+            ' Clearing makes Tables(0) the newly filled table rather than a merge with the
+            ' previous one.
+            myDataSetTranDetCV.Tables.Clear()
+            myAdapterTranDetCV.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterTranDetCV.Fill(myDataSetTranDetCV, "trandet")
+            myBindingSourceTranDetCV.DataSource = myDataSetTranDetCV.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' FillData_Check: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub FillData_Check(ByVal id As Integer)
+        Try
+            myDataSetCheck.Tables.Clear()
+            myAdapterCheck.SelectCommand.Parameters("@idtran").Value = id
+            myAdapterCheck.Fill(myDataSetCheck, "check")
+            myBindingSourceCheck.DataSource = myDataSetCheck.Tables(0)
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' FillData_PDC: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub FillData_PDC()
+        Try
+            'CHECK
+            myDataSetPDC.Tables.Clear()
+            myAdapterPDC.SelectCommand.Parameters("@idloan").Value = Loan_ID
+            myAdapterPDC.Fill(myDataSetPDC, "pdc")
+            myBindingSourcePDC.DataSource = myDataSetPDC.Tables(0)
+            DataGridViewPDC.DataSource = myBindingSourcePDC
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub Set_Proc_Check_Tran_Exist()
+        Try
+            myCommandTranExist.Connection = myConn
+            myCommandTranExist.CommandText = "proc_check_tran_exist"
+            myCommandTranExist.CommandType = CommandType.StoredProcedure
+            myCommandTranExist.Parameters.AddWithValue("@_iddoc_num", "")
+            myCommandTranExist.Parameters("@_iddoc_num").Direction = ParameterDirection.Input
+            myCommandTranExist.Parameters.AddWithValue("@_tran_exist", MySqlDbType.Bit)
+            myCommandTranExist.Parameters("@_tran_exist").Direction = ParameterDirection.Output
+
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Shows the totals of the schedule on the Amortization tab: principal, interest, service fee
+    ''' and amount of all rows (the opening row, pay_order 0, carries zeros).
+    ''' </summary>
+    Private Sub RefreshTotals_Amortization()
+        Dim Total_Principal As Double = 0
+        Dim Total_Interest As Double = 0
+        Dim Total_Service As Double = 0
+        Dim Total_Amort As Double = 0
+        If myDataSetAmortization.Tables.Count > 0 Then
+            For Each row As DataRow In myDataSetAmortization.Tables(0).Rows
+                If row.RowState = DataRowState.Deleted Then Continue For
+                If row.Table.Columns.Contains("principal") AndAlso Not IsDBNull(row("principal")) Then Total_Principal += CDbl(row("principal"))
+                If row.Table.Columns.Contains("interest") AndAlso Not IsDBNull(row("interest")) Then Total_Interest += CDbl(row("interest"))
+                If row.Table.Columns.Contains("service") AndAlso Not IsDBNull(row("service")) Then Total_Service += CDbl(row("service"))
+                If row.Table.Columns.Contains("amount") AndAlso Not IsDBNull(row("amount")) Then Total_Amort += CDbl(row("amount"))
+            Next
+        End If
+        TextBoxTotalPrincipal.Text = FormatNumber(Math.Round(Total_Principal, 2), 2)
+        TextBoxTotalInterest.Text = FormatNumber(Math.Round(Total_Interest, 2), 2)
+        TextBoxTotalService.Text = FormatNumber(Math.Round(Total_Service, 2), 2)
+        TextBoxTotalAmort.Text = FormatNumber(Math.Round(Total_Amort, 2), 2)
+    End Sub
+
+
+    ''' <summary>
+    ''' Totals of the Net Proceeds lines: debit (the principal and debit charges) less credit (the
+    ''' charges taken from the loan) is the net proceeds released to the client.
+    ''' </summary>
+    Private Sub RefreshTotals()
+        Dim Total_Debit As Double = 0
+        Dim Total_Credit As Double = 0
+        If myDataSetTranDet.Tables.Count > 0 Then
+            For Each row As DataRow In myDataSetTranDet.Tables(0).Rows
+                If row.RowState = DataRowState.Deleted Then Continue For
+                If Not IsDBNull(row("debit")) Then Total_Debit += CDbl(row("debit"))
+                If Not IsDBNull(row("credit")) Then Total_Credit += CDbl(row("credit"))
+            Next
+        End If
+        Total_Debit = Math.Round(Total_Debit, 2)
+        Total_Credit = Math.Round(Total_Credit, 2)
+        TextBoxTotalDebit.Text = FormatNumber(Total_Debit, 2)
+        TextBoxTotalCredit.Text = FormatNumber(Total_Credit, 2)
+        TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
+    End Sub
+
+
+    ''' <summary>True when the loan already has a schedule (rows in amort).</summary>
+    Private Function Check_AmortizationExist() As Boolean
+        Dim cmd As New MySqlCommand("SELECT COUNT(*) FROM amort WHERE idloan=@idloan AND pay_order > 0", myConn)
+        cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+        Return CInt(cmd.ExecuteScalar()) > 0
+    End Function
+
+
+    ''' <summary>
+    ''' Posts the check voucher that releases the loan (the tran numbered iddoc_num): its lines must
+    ''' balance, debit against credit; then the voucher is marked posted. False (with a message)
+    ''' when there is no voucher or it does not balance.
+    ''' </summary>
+    Private Function LoanVoucher_Post(ByVal iddoc_num As String) As Boolean
+        If iddoc_num = "" Or IDTran <= 0 Then
+            MsgBox("No voucher. Please create the check voucher first.", MsgBoxStyle.Information, Me.Text)
+            Return False
+        End If
+        Dim cmd As New MySqlCommand("SELECT IFNULL(SUM(debit),0) AS debit, IFNULL(SUM(credit),0) AS credit, COUNT(*) AS lines FROM trandet WHERE idtran=@idtran", myConn)
+        cmd.Parameters.AddWithValue("@idtran", IDTran)
+        Dim total_debit As Double = 0
+        Dim total_credit As Double = 0
+        Dim lines As Integer = 0
+        Using rd As MySqlDataReader = cmd.ExecuteReader()
+            If rd.Read() Then
+                total_debit = Math.Round(CDbl(rd("debit")), 2)
+                total_credit = Math.Round(CDbl(rd("credit")), 2)
+                lines = CInt(rd("lines"))
+            End If
+        End Using
+        If lines = 0 Then
+            MsgBox("No voucher items. Nothing to post.", MsgBoxStyle.Information, Me.Text)
+            Return False
+        End If
+        If total_debit <> total_credit Then
+            MsgBox("Voucher not balanced.", MsgBoxStyle.Critical, Me.Text)
+            Return False
+        End If
+        cmd = New MySqlCommand("UPDATE tran SET posted='1' WHERE idtran=@idtran AND iddoc_num=@iddoc_num", myConn)
+        cmd.Parameters.AddWithValue("@idtran", IDTran)
+        cmd.Parameters.AddWithValue("@iddoc_num", iddoc_num)
+        Return cmd.ExecuteNonQuery() > 0
+    End Function
+
+
+    ''' <summary>
+    ''' The bank-wide (diminishing balance) amortization shown beside the loan: the level payment
+    ''' that pays off the loan at the periodic rate over the number of payments.
+    ''' </summary>
+    Private Sub CalculateBankWide()
+        Try
+            Dim loan As Double = 0
+            Dim rate As Double = 0
+            Dim n As Double = 0
+            If IsNumeric(TextBoxLoanAmount.Text) Then loan = CDbl(TextBoxLoanAmount.Text)
+            If IsNumeric(TextBoxInterestRate.Text) Then rate = CDbl(TextBoxInterestRate.Text) / 100
+            If IsNumeric(TextBoxNumberPayment.Text) Then n = CDbl(TextBoxNumberPayment.Text)
+            If interest_type = "YEAR" And terms_type = "MONTH" Then rate = rate / 12
+            Dim payment As Double = 0
+            If n > 0 Then
+                If rate = 0 Then
+                    payment = loan / n
+                Else
+                    payment = Pmt(rate, n, -loan)
+                End If
+            End If
+            TextBoxBankWide.Text = FormatNumber(Math.Round(payment, 2), 2)
+        Catch ex As Exception
+            TextBoxBankWide.Text = FormatNumber(0, 2)
+        End Try
+    End Sub
+
+    ' SelectBank_Our: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub SelectBank_Our()
+        Try
+            ' Once the loan is posted, the bank can no longer be changed.
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+            If Me.dgvTranDet.RowCount <= 0 Then
+                Exit Sub
+            End If
+
+            If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' Lets the form repaint after the dialog closes, before the fields are updated.
+                Application.DoEvents()
+                ' Picking a bank GL here clears IDBank. SelectCheckNumber refuses to run while
+                ' IDBank is 0.
+                IDBank = 0
+                IDBankGL = CInt(fSelectGL.Idgl4_return)
+                TextBoxBank.Text = fSelectGL.gl4_name_return
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Builds the schedule the loan asks for: straight (add-on or deducted interest), or
+    ''' diminishing, where the Declining box picks the declining-balance schedule.
+    ''' </summary>
+    Private Sub CalculateAmortization()
+        If RadioButtonDiminishing.Checked Then
+            CalculateAmort_Straight()
+        Else
+            CalculateAmort_Straight_ORIG2()
+        End If
+    End Sub
+
+    ' SelectCheckNumber: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub SelectCheckNumber()
+        Try
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+            If Me.dgvTranDet.RowCount <= 0 Then
+                Exit Sub
+            End If
+
+            If IDBank = 0 Then
+                MsgBox("Please select a bank", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+
+            fSelectCheckNumber.idbank_our_pass = IDBank
+
+            If fSelectCheckNumber.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Application.DoEvents()
+                IDCheck = CInt(fSelectCheckNumber.idcheck_num_return)
+                TextBoxCheckNumber.Text = fSelectCheckNumber.check_num_return
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' ComputeNetProceed: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.7.vb)
+    Private Sub ComputeNetProceed()
+        Dim dt As New DataTable
+        Dim da As New MySqlDataAdapter
+        Dim cmd As New MySqlCommand
+        Try
+            ' Needs admin status or add right. Without either, the method returns silently.
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            ' Lines of a posted loan are never changed here.
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            ' Nothing is computed until a loan id is set.
+            If Loan_ID > 0 Then
+                Me.Cursor = Cursors.WaitCursor
+                ' Lets the wait cursor appear before the queries and saves block the UI thread.
+                Application.DoEvents()
+
+                Dim principal_amount As Double = 0.0
+                principal_amount = ComputePrincipalAmount()
+
+                'debit Loan Principal Receivable 
+                Dim row3 As DataRow
+                row3 = myDataSetTranDet.Tables(0).NewRow
+
+                row3 = myDataSetTranDet.Tables(0).NewRow
+                row3("idloan") = Loan_ID
+                row3("idloan_previous") = Loan_ID
+                ' Assumes the loan row is loaded. An empty loan table throws here, and the catch
+                ' shows the error.
+                row3("doc_num_loan") = myDataSetLoan.Tables(0).Rows(0)("doc_num")
+                row3("doc_num_ar") = Nothing
+                row3("idgl4") = myDataSetLoan.Tables(0).Rows(0)("idgl4")
+                row3("idclient") = myDataSetLoan.Tables(0).Rows(0)("idclient")
+                row3("client_code") = myDataSetLoan.Tables(0).Rows(0)("client_code")
+                row3("account_name") = myDataSetLoan.Tables(0).Rows(0)("account_name")
+                row3("gl4_code") = myDataSetLoan.Tables(0).Rows(0)("gl4_code")
+                row3("gl4_name") = myDataSetLoan.Tables(0).Rows(0)("gl4_name")
+                ' The principal is recorded as a debit in both column pairs.
+                row3("debit") = principal_amount
+                row3("debit2") = principal_amount
+                row3("credit") = 0
+                row3("credit2") = 0
+                myDataSetTranDet.Tables(0).Rows.Add(row3)
+
+                'get interest code
+                Dim info1 As New GL_INFO
+                info1 = GetGLCodeName(myDataSetLoan.Tables(0).Rows(0)("idgl4"))
+                ' Copied out before the loop, because info1 is overwritten at 129 with each
+                ' charge's own account info. The interest and service checks below rely on these
+                ' staying the loan account's codes.
+                Dim interest_code As String = info1.interest_code
+                Dim service_code As String = info1.service_code
+
+                'retrieve charges setup
+                Dim charges_type_id As String
+                charges_type_id = myDataSetLoan.Tables(0).Rows(0)("idloan_charges_type")
+
+                cmd.Connection = myConn
+                cmd.CommandText = "SELECT lc.idgl4, lc.percentage, lc.percent, lc.amount, lc.debit, lc.interest_rate, lc.net_proceed, lc.days_divisor, g.gl4_name FROM loan_charges lc " &
+                                  "LEFT JOIN gl4 g ON lc.idgl4=g.idgl4 " &
+                                  "WHERE lc.idloan_charges_type=@idloan_charges_type AND lc.closed='0' "
+                cmd.Parameters.AddWithValue("@idloan_charges_type", charges_type_id)
+                dt.Clear()
+                da.SelectCommand = cmd
+                da.Fill(dt)
+
+                With dt
+                    If .Rows.Count > 0 Then
+                        Dim terms As Decimal = 0.0
+                        Dim loan_amount As Double = 0.0
+                        terms = myDataSetLoan.Tables(0).Rows(0)("terms")
+                        loan_amount = myDataSetLoan.Tables(0).Rows(0)("loan_amount")
+
+                        For i As Integer = 0 To .Rows.Count - 1
+                            Dim charge_amount As Double = 0.0
+                            Dim percent As Decimal = 0.0
+
+                            Dim debit As Boolean = False
+                            Dim idgl4 As String = ""
+                            Dim gl4_name As String = ""
+                            Dim interest_rate As Boolean = False
+                            Dim net_proceed As Boolean = False
+
+                            debit = .Rows(i)("debit")
+                            idgl4 = .Rows(i)("idgl4")
+                            ' The query uses a LEFT JOIN. A charge whose idgl4 has no gl4 row
+                            ' gives a NULL gl4_name, and this assignment then throws.
+                            gl4_name = .Rows(i)("gl4_name")
+
+                            ' Stored percent becomes a fraction rounded to 4 places. For example,
+                            ' 1.5 gives 0.015, and 1.23456 gives 0.0123, so any precision beyond
+                            ' two decimals of the percent is lost.
+                            percent = Math.Round(CDec(.Rows(i)("percent")) / 100, 4)
+                            If CBool(.Rows(i)("percentage")) = True Then
+                                ' This is the default amount. Any later Select Case whose
+                                ' terms_type is not DAY, MONTH or YEAR leaves this value
+                                ' unchanged. Math.Round rounds halves to even, so 0.125 becomes
+                                ' 0.12.
+                                charge_amount = Math.Round(loan_amount * percent, 2)
+                            Else
+                                charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                            End If
+
+                            info1 = GetGLCodeName(idgl4)
+
+                            If IsDBNull(.Rows(i)("interest_rate")) = False Then
+                                interest_rate = .Rows(i)("interest_rate")
+                            End If
+
+                            If IsDBNull(.Rows(i)("net_proceed")) = False Then
+                                net_proceed = .Rows(i)("net_proceed")
+                            End If
+
+                            ' Reset for each charge. When the column is NULL it stays 0, and a
+                            ' DAY-term interest charge at 197 then throws on division by zero. The
+                            ' catch shows the message, but lines already saved by earlier
+                            ' iterations stay in the table.
+                            days_divisor = 0
+                            If IsDBNull(.Rows(i)("days_divisor")) = False Then
+                                days_divisor = CInt(.Rows(i)("days_divisor"))
+                            End If
+
+                            ' This tests the debit flag of the charge's GL account (from
+                            ' GetGLCodeName). The charge's own debit column, tested at 211, only
+                            ' decides which side the amount goes on.
+                            If CBool(info1.debit) = True Then
+                                'insert new row
+                                Dim row2 As DataRow
+                                row2 = myDataSetTranDet.Tables(0).NewRow
+                                row2 = myDataSetTranDet.Tables(0).NewRow
+                                row2("idloan") = Loan_ID
+                                row2("doc_num_ar") = Nothing
+                                row2("idgl4") = .Rows(i)("idgl4")
+                                row2("idclient") = myDataSetLoan.Tables(0).Rows(0)("idclient")
+                                row2("client_code") = myDataSetLoan.Tables(0).Rows(0)("client_code")
+                                row2("account_name") = myDataSetLoan.Tables(0).Rows(0)("account_name")
+                                row2("gl4_code") = info1.gl4_code
+                                row2("gl4_name") = info1.gl4_name
+
+                                ' Interest and service charge lines also carry the loan id and
+                                ' document number, linking them back to this loan. Other charge
+                                ' lines leave these unset.
+                                If (interest_code <> "" Or service_code <> "") Then
+                                    If idgl4 = interest_code Or idgl4 = service_code Then
+                                        row2("idloan_previous") = Loan_ID
+                                        row2("doc_num_loan") = myDataSetLoan.Tables(0).Rows(0)("doc_num")
+
+                                        'compute again
+                                        If CBool(.Rows(i)("percentage")) = True Then
+                                            Select Case terms_type
+                                                Case "DAY"
+                                                    ' Uses a 360-day year. Example: loan 10000, 2% and
+                                                    ' 90 days gives 10000 * 0.02 * 90/360 = 50.00. At
+                                                    ' MONTH with 6 terms it gives 10000 * 0.02 * 6/12 =
+                                                    ' 100.00.
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / 360), 2)
+                                                Case "MONTH"
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
+                                                Case "YEAR"
+                                                    charge_amount = Math.Round(loan_amount * percent * terms, 2)
+                                            End Select
+                                        Else
+                                            charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                        End If
+
+                                    Else
+
+                                        If CBool(.Rows(i)("percentage")) = True Then
+                                            Select Case terms_type
+                                                Case "DAY"
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / 360), 2)
+                                                Case "MONTH"
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
+                                                Case "YEAR"
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms), 2)
+                                            End Select
+                                        Else
+                                            charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                        End If
+                                    End If
+                                Else
+                                    If interest_rate = True Then
+                                        If CBool(.Rows(i)("percentage")) = True Then
+                                            Select Case terms_type
+                                                Case "DAY"
+                                                    ' Unlike the 360 used above, this DAY case divides
+                                                    ' by the charge's own days_divisor.
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                Case "MONTH"
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
+                                                Case "YEAR"
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms), 2)
+                                            End Select
+                                        Else
+                                            charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                        End If
+                                    Else
+                                        charge_amount = Math.Round(loan_amount * percent, 2)
+                                    End If
+                                End If
+
+                                If CBool(.Rows(i)("debit")) = True Then
+                                    ' Without net_proceed, the amount goes only into
+                                    ' debit2/credit2, so the charge is left out of the
+                                    ' debit/credit columns. The principal line always fills both
+                                    ' pairs.
+                                    If net_proceed = False Then
+                                        row2("debit") = 0
+                                        row2("credit") = 0
+                                        row2("debit2") = charge_amount
+                                        row2("credit2") = 0
+                                    Else
+                                        row2("debit") = charge_amount
+                                        row2("credit") = 0
+                                        row2("debit2") = charge_amount
+                                        row2("credit2") = 0
+                                    End If
+                                Else
+                                    If net_proceed = False Then
+                                        row2("debit") = 0
+                                        row2("credit") = 0
+                                        row2("debit2") = 0
+                                        row2("credit2") = charge_amount
+                                    Else
+                                        row2("debit") = 0
+                                        row2("credit") = charge_amount
+                                        row2("debit2") = 0
+                                        row2("credit2") = charge_amount
+                                    End If
+                                End If
+
+                                ' Each charge line is saved as soon as it is built. If a later
+                                ' charge fails, the lines saved before it remain in the database.
+                                myDataSetTranDet.Tables(0).Rows.Add(row2)
+                                myBindingSourceTranDet.EndEdit()
+                                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                            Else
+                                Dim account_register_info As New ACCOUNT_REGISTER_ITEMS
+                                ' The account register is only looked up for GL accounts flagged
+                                ' as account. Otherwise the default ACCOUNT_REGISTER_ITEMS is
+                                ' used, and the Else branch at 255 runs.
+                                If CBool(info1.account) = True Then
+                                    account_register_info = Get_AccountRegister(myDataSetLoan.Tables(0).Rows(0)("idclient"), .Rows(i)("idgl4"))
+                                End If
+
+                                'insert new row
+                                Dim row2 As DataRow
+                                row2 = myDataSetTranDet.Tables(0).NewRow
+                                row2 = myDataSetTranDet.Tables(0).NewRow
+                                row2("idloan") = Loan_ID
+                                ' When a register entry exists, the line links to it instead of to
+                                ' the loan. charge_amount then keeps its value from 124/126, with
+                                ' no term scaling.
+                                If account_register_info.doc_num <> Nothing Then
+                                    row2("idaccount_register") = account_register_info.idaccount_register
+                                    row2("doc_num_ar") = account_register_info.doc_num
+                                Else
+                                    If (interest_code <> "" Or service_code <> "") Then
+                                        ' The interest charge is scaled by the term like the
+                                        ' interest at 167, using a 360-day year.
+                                        If idgl4 = interest_code Then
+                                            row2("idloan_previous") = Loan_ID
+                                            row2("doc_num_loan") = myDataSetLoan.Tables(0).Rows(0)("doc_num")
+
+                                            'compute again
+                                            If CBool(.Rows(i)("percentage")) = True Then
+                                                Select Case terms_type
+                                                    Case "DAY"
+                                                        charge_amount = Math.Round(loan_amount * percent * (terms / 360), 2)
+                                                    Case "MONTH"
+                                                        charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
+                                                    Case "YEAR"
+                                                        charge_amount = Math.Round(loan_amount * percent * terms, 2)
+                                                End Select
+                                            Else
+                                                charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                            End If
+
+                                        ElseIf idgl4 = service_code Then
+                                            row2("idloan_previous") = Loan_ID
+                                            row2("doc_num_loan") = myDataSetLoan.Tables(0).Rows(0)("doc_num")
+
+                                            'compute again
+                                            If CBool(.Rows(i)("percentage")) = True Then
+                                                Select Case terms_type
+                                                    Case "DAY"
+                                                        charge_amount = Math.Round(loan_amount * percent, 2)
+                                                    Case "MONTH"
+                                                        charge_amount = Math.Round(loan_amount * percent, 2)
+                                                    Case "YEAR"
+                                                        charge_amount = Math.Round(loan_amount * percent, 2)
+                                                End Select
+                                            Else
+                                                charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                            End If
+
+                                        ElseIf CBool(.Rows(i)("percentage")) = True Then
+                                            charge_amount = Math.Round(loan_amount * percent, 2)
+                                        Else
+                                            charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                        End If
+                                    ElseIf CBool(.Rows(i)("percentage")) = True Then
+                                        charge_amount = Math.Round(loan_amount * percent, 2)
+                                    Else
+                                        charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                    End If
+                                End If
+
+                                row2("idgl4") = .Rows(i)("idgl4")
+                                row2("idclient") = myDataSetLoan.Tables(0).Rows(0)("idclient")
+                                row2("client_code") = myDataSetLoan.Tables(0).Rows(0)("client_code")
+                                row2("account_name") = myDataSetLoan.Tables(0).Rows(0)("account_name")
+                                row2("gl4_code") = info1.gl4_code
+                                row2("gl4_name") = info1.gl4_name
+
+                                If CBool(.Rows(i)("debit")) = True Then
+                                    row2("debit") = charge_amount
+                                    row2("credit") = 0
+                                    row2("debit2") = charge_amount
+                                    row2("credit2") = 0
+                                Else
+                                    row2("debit") = 0
+                                    row2("credit") = charge_amount
+                                    row2("debit2") = 0
+                                    row2("credit2") = charge_amount
+                                End If
+
+                                myDataSetTranDet.Tables(0).Rows.Add(row2)
+                                myBindingSourceTranDet.EndEdit()
+                                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                            End If
+
+                        Next
+                    End If
+
+                    ' Also saves the principal line when the charges query returned no rows, since
+                    ' no save ran inside the loop.
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    ' Selects the last line added to the grid.
+                    myBindingSourceTranDet.MoveLast()
+                End With
+
+                RefreshTotals()
+                RefreshLoan()
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            dt.Dispose()
+            da.Dispose()
+            cmd.Dispose()
+            ' Runs in Finally, so the cursor is restored even after an error.
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' DeleteItemCheck: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    Private Sub DeleteItemCheck()
+        Try
+            ' Only administrators or users with the add right may delete cheques, and never once
+            ' the loan is posted.
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetPDC.Tables(0).Rows.Count = 0 Then Exit Sub
+            ' DefaultButton2 makes No the default answer, so pressing Enter does not delete.
+            If MsgBox("Do you want to DELETE this item(s)?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+                Me.Cursor = Cursors.WaitCursor
+                ' Lets the wait cursor show before the database work starts.
+                Application.DoEvents()
+                If Me.CheckBoxDeleteMultiSelect.Checked Then
+                    If Me.DataGridViewPDC.SelectedRows.Count > 0 Then
+                        ' Each selected row is made current by its grid index and removed through
+                        ' the binding source, so its DataRow is marked deleted and the single
+                        ' Update afterwards sends every delete at once.
+                        For Each row As DataGridViewRow In DataGridViewPDC.SelectedRows
+                            myBindingSourcePDC.Position = row.Index
+                            myBindingSourcePDC.RemoveCurrent()
+                        Next
+                        myBindingSourcePDC.EndEdit()
+                        myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                    End If
+                Else
+                    myBindingSourcePDC.RemoveCurrent()
+                    myBindingSourcePDC.EndEdit()
+                    myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+        Finally
+            ' Restores the cursor whether the delete ran, was declined or failed.
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' Delete_CV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    Private Sub Delete_CV()
+        If CheckBoxPosted.Checked = True Then
+            Exit Sub
+        End If
+
+        ' Each step below commits on its own: the voucher, the document number, the loan link and
+        ' the check number. If a later step throws, the earlier ones are not undone.
+        Dim myCommandTran As New MySqlCommand
+        Try
+            If CV_iddoc_num <> "" Then
+                If MsgBox("Do you want to DELETE VOUCHER?", MsgBoxStyle.YesNo, Text) = MsgBoxResult.Yes Then
+
+                    myCommandTran.Connection = myConn
+                    myCommandTran.CommandText = "DELETE FROM tran WHERE idtran=@idtran"
+                    myCommandTran.Parameters.AddWithValue("@idtran", IDTran)
+                    myCommandTran.ExecuteNonQuery()
+
+                    ' Marks the voucher's document number as unused once its tran row is gone.
+                    DocumentUnUsed(CV_iddoc_num)
+
+                    myDataSetLoan.Tables(0).Rows(0)("idtran") = DBNull.Value
+                    myBindingSourceLoan.EndEdit()
+                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+
+                    ' Releases the check number held by the deleted voucher.
+                    ReSet_CheckUsed(IDCheck)
+
+                    ' Assigning Nothing to these Integers sets them to 0. IDTran 0 then makes
+                    ' AddCheckItem exit until a new voucher exists.
+                    IDTran = Nothing
+                    IDBank = Nothing
+                    IDBankGL = Nothing
+                    IDCheck = Nothing
+                    ' An empty number is what the view and delete buttons treat as "no voucher".
+                    CV_iddoc_num = ""
+
+                    TextBoxBank.Text = ""
+                    TextBoxCheckNumber.Text = ""
+                    TextBoxCVDocNum.Text = ""
+
+                    MsgBox("Delete successful.", MsgBoxStyle.Information, "Delete")
+                End If
+            Else
+                MsgBox("No voucher to delete.", MsgBoxStyle.Information, "Delete")
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            myCommandTran.Dispose()
+        End Try
+    End Sub
+
+
+    ' The GL account picker the bank (GL) button opens, as in frmLoanApplicationStraight_CMDM.
+    Dim fSelectGL As New frmSelectGL
+
+    ' CalculateAmort_Straight: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.5.vb)
+    Private Sub CalculateAmort_Straight()
+        Dim cmd As New MySqlCommand
+        Dim vPaymentAmount As Double = 0
+        Dim ils_day_payment As Integer = 0
+        Try
+            Dim vMonthly As Boolean
+            Dim vIsAddOn, vIsDeducted As String
+            Dim vDateTimePickerDueDate, vDateTimePickerDateGranted As Date
+            Dim vLastDayOfMonth, vMonth As String
+            Dim vsemi_monthly As Boolean
+            Dim vDateTimePickerSecondPayment As Date
+            Dim vLoanAmount, vTotal_TotalLoanAmount, vAmortization, vInterestAmount, vTotalInterest As Double
+            Dim vServiceFeeAmortize As Boolean
+            Dim vTotalLoanAmount, vPrinciple, vServiceFee, vTermLoan, vNumberPayment As Double
+            Dim vTotalServiceFee As Double
+            Dim vServiceFeeRate, vInterestRate As Double
+            Dim vInterestAmountDuplicate, vPrincipleDuplicate, vServiceFeeDuplicate As Double
+            Dim vNextDate As Date
+            Dim vFirstOfMonth As String
+            Cursor = Cursors.WaitCursor
+            vDateTimePickerDateGranted = Me.DateTimePickerDateGranted.Value
+            vDateTimePickerDueDate = Me.DateTimePickerFirstPayment.Value
+            ' Day of the first payment. It is the target day for every MONTHLY due date and
+            ' decides which SEMI-MONTHLY slot comes next.
+            ils_day_payment = vDateTimePickerDueDate.Day
+            cmd.Connection = myConn
+            'Delete amort records if it is existing
+            cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+            cmd.Parameters.AddWithValue("@idproject", ProjectID)
+            cmd.ExecuteNonQuery()
+
+            vTotalLoanAmount = TextBoxLoanAmount.Text
+            vTotal_TotalLoanAmount = 0
+            vTotalInterest = 0
+            vInterestAmount = 0
+            ' Rate is entered as a percentage and kept to four decimals, e.g. 2.5 gives 0.025 and
+            ' 1.23456 gives 0.0123.
+            vInterestRate = Math.Round(TextBoxInterestRate.Text / 100, 4)
+            vPrinciple = 0
+            vIsAddOn = ""
+            vIsDeducted = ""
+            vServiceFeeRate = TextBoxServiceFeeRate.Text / 100
+            vServiceFee = 0
+            vTotalServiceFee = 0
+
+            vLoanAmount = TextBoxLoanAmount.Text
+            vTermLoan = TextBoxTerms.Text
+            vNumberPayment = TextBoxNumberPayment.Text
+            vServiceFeeAmortize = CheckBoxServiceFeeAmortize.Checked
+            vPrinciple = 0
+            vServiceFee = 0
+            vInterestAmount = 0
+            vAmortization = 0
+            If RadioButtonAddOn1.Checked = True Then
+                vIsAddOn = "1"
+                vIsDeducted = "0"
+            Else
+                vIsAddOn = "0"
+                vIsDeducted = "1"
+            End If
+            ' Regular principal per payment, e.g. 10,000 over 3 payments gives 3,333.33.
+            vPrinciple = Math.Round(vLoanAmount / vNumberPayment, 2)
+            vTotalInterest = Compute_TotalInterest()
+            vInterestAmount = Math.Round(vTotalInterest / vNumberPayment, 2)
+            vTotal_TotalLoanAmount = vLoanAmount
+            ' Add-on: total interest is added to the amount owed and collected in each row.
+            ' Deducted: rows carry no interest and the total excludes it.
+            If RadioButtonAddOn1.Checked Then
+                vTotal_TotalLoanAmount = vLoanAmount + vTotalInterest
+            Else
+                vInterestAmount = 0
+            End If
+            ' An amortized service fee is spread over the rows and added to the total; otherwise
+            ' rows carry no fee. Example: 10,000 at 2% over 4 payments gives 50.00 per row and
+            ' 200.00 in total.
+            If (CheckBoxServiceFeeAmortize.Checked = True) Then
+                vServiceFee = Math.Round(vLoanAmount * vServiceFeeRate / vNumberPayment, 2)
+                vTotalServiceFee = Math.Round(vLoanAmount * vServiceFeeRate, 2)
+                vTotal_TotalLoanAmount = vTotal_TotalLoanAmount + vTotalServiceFee
+            Else
+                vServiceFee = 0
+            End If
+            vTotalLoanAmount = vTotal_TotalLoanAmount
+            ' Regular payment per row, e.g. principal 3,333.33, interest 250.00 and fee 50.00 give
+            ' 3,633.33.
+            vAmortization = Math.Round(vPrinciple + vInterestAmount + vServiceFee, 2)
+            ' Keep the regular per-payment amounts. The last row overwrites vPrinciple, but the
+            ' loan record and the text boxes must show the regular figures, not the adjusted last
+            ' one.
+            vPrincipleDuplicate = vPrinciple
+            vInterestAmountDuplicate = vInterestAmount
+            vServiceFeeDuplicate = vServiceFee
+            ' Row 0 records the opening balance on the date granted, with zero amounts. The
+            ' payment rows count down from this balance.
+            cmd.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, " &
+                    "principal, balance) values(@idproject, @idloan, '0', @date_payment, '0', '0', '0', @balance)"
+            cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@idproject", ProjectID)
+            cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+            cmd.Parameters.AddWithValue("@date_payment", Format(Me.DateTimePickerDateGranted.Value, "yyyy-MM-dd"))
+            cmd.Parameters.AddWithValue("@balance", vTotal_TotalLoanAmount)
+            cmd.ExecuteNonQuery()
+
+            vMonthly = False
+            ' True when the first payment falls on day 15 or earlier. It flips after each row, so
+            ' SEMI-MONTHLY due dates alternate between the mid-month day vMonth and the month-end
+            ' day vLastDayOfMonth.
+            If ils_day_payment <= 15 Then
+                vMonthly = True
+            End If
+
+            vMonth = "15"
+            vLastDayOfMonth = "31"
+
+            ' True only while the first row is written. It is already False whenever a date is
+            ' advanced, so the SEMI-MONTHLY branches always apply their month step.
+            vsemi_monthly = True
+            If Me.CheckBoxVariableDates.Checked Then
+                vMonth = Me.TextBox1stHalf.Text
+                vLastDayOfMonth = Me.TextBox2ndHalf.Text
+            End If
+
+            Dim ctr As Integer
+            ' Row 1 keeps the chosen first payment date; dates advance only from row 2 onward.
+            ' With one payment, the single row is also the last row and keeps the first payment
+            ' date.
+            For ctr = 1 To vNumberPayment
+                ' The last row advances the date, closes the balance to zero and updates the loan
+                ' record. It then leaves the loop before the generic insert below.
+                If ctr = vNumberPayment Then
+                    If vNumberPayment > 1 Then
+                        Select Case ComboBoxModePayment.Text
+                            Case "DAILY"
+                                vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(1)
+                            Case "MONTHLY"
+                                vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(1)
+                                ' Same due-date rules as for the regular rows below.
+                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                    vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
+                                    vNextDate = CDate(vFirstOfMonth)
+                                    vNextDate = vNextDate.AddMonths(1)
+                                    vNextDate = vNextDate.AddDays(-1)
+                                    vDateTimePickerDueDate = vNextDate
+                                Else
+                                    vDateTimePickerDueDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
+                                End If
+                            Case "WEEKLY"
+                                vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(7)
+                            Case "SEMI-MONTHLY"
+                                If vMonthly Then
+                                    vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    If Not vsemi_monthly Then
+                                        vNextDate = vNextDate.AddMonths(1)
+                                    End If
+                                    vDateTimePickerDueDate = vNextDate
+                                Else
+                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                        vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
+                                        vNextDate = CDate(vFirstOfMonth)
+                                        If Not vsemi_monthly Then
+                                            vNextDate = vNextDate.AddMonths(1)
+                                        End If
+                                        vNextDate = vNextDate.AddDays(-1)
+                                        vDateTimePickerDueDate = vNextDate
+                                    Else
+                                        vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                        vDateTimePickerDueDate = vNextDate
+                                    End If
+                                End If
+                            Case "QUARTERLY"
+                                vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(3)
+                            Case "SEMI-ANNUAL"
+                                vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(6)
+                            Case "ANNUAL"
+                                vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(12)
+                            Case "LUMPSUM"
+                                vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(vTermLoan)
+                        End Select
+                    End If
+                    If vServiceFeeAmortize Then
+                        ' Last row absorbs the rounding remainder. Principal becomes the remaining
+                        ' balance minus interest and fee, so the balance lands on exactly 0.
+                        ' Example: 10,000 over 3 payments with no interest or fee gives 3,333.33
+                        ' twice, leaving 3,333.34 as the last principal.
+                        vPrinciple = Math.Round(vPrinciple - (vPrinciple + vInterestAmount + vServiceFee - vTotalLoanAmount), 2)
+                        vTotalLoanAmount = Math.Round(vTotalLoanAmount - vPrinciple - vInterestAmount - vServiceFee, 2)
+                        vPaymentAmount = Math.Round(vPrinciple + vInterestAmount + vServiceFee, 2)
+                    Else
+                        vPrinciple = Math.Round(vPrinciple - (vPrinciple + vInterestAmount - vTotalLoanAmount), 2)
+                        vTotalLoanAmount = Math.Round(vTotalLoanAmount - vPrinciple - vInterestAmount, 2)
+                        vPaymentAmount = Math.Round(vPrinciple + vInterestAmount, 2)
+                    End If
+
+                    cmd.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount,service, interest, " &
+                        "principal, balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
+                    cmd.Parameters.Clear()
+                    cmd.Parameters.AddWithValue("@idproject", ProjectID)
+                    cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+                    cmd.Parameters.AddWithValue("@pay_order", ctr)
+                    cmd.Parameters.AddWithValue("@date_payment", Format(vDateTimePickerDueDate, "yyyy-MM-dd"))
+                    cmd.Parameters.AddWithValue("@amount", vPaymentAmount)
+                    cmd.Parameters.AddWithValue("@service", vServiceFee)
+                    cmd.Parameters.AddWithValue("@interest", vInterestAmount)
+                    cmd.Parameters.AddWithValue("@principal", vPrinciple)
+                    cmd.Parameters.AddWithValue("@balance", vTotalLoanAmount)
+                    cmd.ExecuteNonQuery()
+                    ' Maturity is the last row's due date.
+                    vDateTimePickerSecondPayment = vDateTimePickerDueDate
+                    'Update  important information in loan
+                    cmd.CommandText = "UPDATE loan l SET l.total_loan_amount=@total_loan_amount, l.amortization=@amortization, " &
+                            "l.principal=@principal, l.interest=@interest, l.service_fee=@service_fee, " &
+                            "l.maturity=@maturity, l.addon=@addon, l.deducted=@deducted " &
+                            "WHERE l.idloan=@idloan"
+                    cmd.Parameters.Clear()
+                    ' The loan keeps the regular per-payment amounts (the Duplicate values), not
+                    ' the adjusted last-row principal.
+                    cmd.Parameters.AddWithValue("@total_loan_amount", vTotal_TotalLoanAmount)
+                    cmd.Parameters.AddWithValue("@amortization", vAmortization)
+                    cmd.Parameters.AddWithValue("@principal", vPrincipleDuplicate)
+                    cmd.Parameters.AddWithValue("@interest", vInterestAmountDuplicate)
+                    cmd.Parameters.AddWithValue("@service_fee", vServiceFeeDuplicate)
+                    cmd.Parameters.AddWithValue("@maturity", Format(vDateTimePickerSecondPayment, "yyyy-MM-dd"))
+                    cmd.Parameters.AddWithValue("@addon", vIsAddOn)
+                    cmd.Parameters.AddWithValue("@deducted", vIsDeducted)
+                    cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+                    cmd.ExecuteNonQuery()
+                    Me.DialogResult = DialogResult.OK
+                    Exit For
+                End If
+                If ctr > 1 Then
+                    Select Case ComboBoxModePayment.Text
+                        Case "DAILY"
+                            vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(1)
+                        Case "MONTHLY"
+                            vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(1)
+                            ' AddMonths clamps to the month's end, so day 31 becomes 30 or 28. The
+                            ' payment day is rebuilt from ils_day_payment each month to stop it
+                            ' drifting. When that day does not exist in the target month, IsDate
+                            ' fails and the due date falls to the month's last day: first of month
+                            ' plus one month minus one day.
+                            If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
+                                vNextDate = CDate(vFirstOfMonth)
+                                vNextDate = vNextDate.AddMonths(1)
+                                vNextDate = vNextDate.AddDays(-1)
+                                vDateTimePickerDueDate = vNextDate
+                            Else
+                                vDateTimePickerDueDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
+                            End If
+                        Case "WEEKLY"
+                            vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(7)
+                        Case "SEMI-MONTHLY"
+                            ' Mid-month slot: day vMonth, one month after the previous due date's
+                            ' month. After a month-end row, the next due date is the 15th of the
+                            ' following month.
+                            If vMonthly Then
+                                vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                If Not vsemi_monthly Then
+                                    vNextDate = vNextDate.AddMonths(1)
+                                End If
+                                vDateTimePickerDueDate = vNextDate
+                            Else
+                                ' Month-end slot: day vLastDayOfMonth in the same month as the
+                                ' previous mid-month row. If that day does not exist, such as 31
+                                ' in a 30-day month, the month's last day is used.
+                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                    vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
+                                    vNextDate = CDate(vFirstOfMonth)
+                                    If Not vsemi_monthly Then
+                                        vNextDate = vNextDate.AddMonths(1)
+                                    End If
+                                    vNextDate = vNextDate.AddDays(-1)
+                                    vDateTimePickerDueDate = vNextDate
+                                Else
+                                    vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    vDateTimePickerDueDate = vNextDate
+                                End If
+                            End If
+                        Case "QUARTERLY"
+                            vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(3)
+                        Case "SEMI-ANNUAL"
+                            vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(6)
+                        Case "ANNUAL"
+                            vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(12)
+                        ' LUMPSUM steps by the term, taken as a number of days.
+                        Case "LUMPSUM"
+                            vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(vTermLoan)
+                    End Select
+                End If
+                vPaymentAmount = Math.Round(vPrinciple + vInterestAmount + vServiceFee, 2)
+                ' Every regular row uses the same rounded amounts, so any rounding remainder is
+                ' carried to the last row.
+                vTotalLoanAmount = Math.Round(vTotalLoanAmount - vPrinciple - vInterestAmount - vServiceFee, 2)
+
+                cmd.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, " &
+                "principal, balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@idproject", ProjectID)
+                cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+                cmd.Parameters.AddWithValue("@pay_order", ctr)
+                cmd.Parameters.AddWithValue("@date_payment", Format(vDateTimePickerDueDate, "yyyy-MM-dd"))
+                cmd.Parameters.AddWithValue("@amount", vPaymentAmount)
+                cmd.Parameters.AddWithValue("@service", vServiceFee)
+                cmd.Parameters.AddWithValue("@interest", vInterestAmount)
+                cmd.Parameters.AddWithValue("@principal", vPrinciple)
+                cmd.Parameters.AddWithValue("@balance", vTotalLoanAmount)
+                cmd.ExecuteNonQuery()
+                ' Flip the semi-monthly slot for the next row.
+                If vMonthly Then
+                    vMonthly = False
+                Else
+                    vMonthly = True
+                End If
+                If vsemi_monthly Then
+                    vsemi_monthly = False
+                End If
+            Next
+
+            cmd.CommandText = "COMMIT"
+            cmd.Parameters.Clear()
+            cmd.ExecuteNonQuery()
+            FillData_Amortization()
+            Me.TextBoxAmortization.Text = FormatNumber(vAmortization, 2, TriState.True, TriState.True, TriState.UseDefault)
+            Me.TextBoxPrincipal.Text = FormatNumber(vPrincipleDuplicate, 2, TriState.True, TriState.True, TriState.UseDefault)
+            Me.TextBoxInterest.Text = FormatNumber(vInterestAmountDuplicate, 2, TriState.True, TriState.True, TriState.UseDefault)
+            Me.TextBoxServiceFee.Text = FormatNumber(vServiceFeeDuplicate, 2, TriState.True, TriState.True, TriState.UseDefault)
+            Me.TextBoxTotalLoanAmount.Text = FormatNumber(vTotal_TotalLoanAmount, 2, TriState.True, TriState.True, TriState.UseDefault)
+            ' Matches the maturity saved to the loan.
+            Me.DateTimePickerMaturityDate.Value = vDateTimePickerDueDate
+            MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            cmd.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ' CalculateAmort_Straight_ORIG2: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.5.vb)
+    Private Sub CalculateAmort_Straight_ORIG2()
+        ' One command object runs every statement, so its parameters are cleared before each new
+        ' CommandText.
+        Dim c As MySqlCommand = New MySqlCommand
+        Dim amortization As Double = 0.00
+        Dim first_day_month As Integer = 0
+        Try
+
+            Cursor = Cursors.WaitCursor
+            Dim dategranted As Date = DateTimePickerDateGranted.Value
+            Dim firstpayment As Date = DateTimePickerFirstPayment.Value
+            first_day_month = firstpayment.Day
+
+            c.Connection = myConn
+
+
+            ' Clearing the old rows first means running this again replaces the schedule instead
+            ' of adding a second set of pay_order rows.
+            c.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            c.Parameters.Clear()
+            c.Parameters.AddWithValue("@idloan", Loan_ID)
+            c.Parameters.AddWithValue("@idproject", ProjectID)
+            c.ExecuteNonQuery()
+            ' Blank or non-numeric text makes these implicit conversions throw, which lands in the
+            ' Catch below.
+            Dim total_loan_amount As Double = TextBoxLoanAmount.Text
+            Dim total_loan As Double = 0.00
+            Dim interest_rate As Double = 0.00
+            ' The rate is entered as a percent and kept as a fraction, e.g. 2.5 becomes 0.025.
+            Dim addon_int As Double = Math.Round(CDbl(TextBoxInterestRate.Text) / 100, 4)
+            Dim deducted_int As Double = 0.00
+            Dim addon As String = ""
+            Dim deducted As String = ""
+            Dim total_service_fee As Double = 0.00
+            Dim amortzero As Double = CDbl(TextBoxServiceFeeRate.Text) / 100
+
+
+            Dim principal_amount As Double = 0.00
+
+            Dim loanamount As Double = TextBoxLoanAmount.Text
+
+            Dim a_terms As Double = TextBoxTerms.Text
+            Dim a_no_payment As Double = TextBoxNumberPayment.Text
+            Dim a_sf_added As Boolean = CheckBoxServiceFeeAmortize.Checked
+
+            Dim my_amortization As Double = 0.00
+            Dim my_principal As Double = 0.00
+            Dim my_interest As Double = 0.00
+            Dim my_sf_amount As Double = 0.00
+
+            If RadioButtonDeductedInAdvance1.Checked = True Then
+                Select Case ComboBoxModePayment.Text
+                    Case "DAILY"
+                        ' The rate is applied as a monthly rate over terms counted in days on a
+                        ' 360-day year, e.g. 10000 at 0.02 for 90 days gives 10000*0.02*12*0.25 =
+                        ' 600.
+                        deducted_int = loanamount * addon_int * 12 * (a_terms / 360)   'total deducted int
+                    Case "MONTHLY"
+                        ' Terms are counted in months here, e.g. 10000 at 0.02 for 6 gives 1200.
+                        deducted_int = loanamount * addon_int * a_terms   'total deducted int
+                    Case "WEEKLY"
+                        deducted_int = loanamount * addon_int * a_terms   'total deducted int
+                    Case "SEMI-MONTHLY"
+                        deducted_int = loanamount * addon_int * a_terms   'total deducted int
+                    Case "QUARTERLY"
+                        ' Terms are counted in years here, e.g. 10000 at 0.02 for 1 gives 2400.
+                        deducted_int = loanamount * addon_int * a_terms * 12  'total deducted int
+                    Case "SEMI-ANNUAL"
+                        deducted_int = loanamount * addon_int * a_terms * 12  'total deducted int
+                    Case "ANNUAL"
+                        deducted_int = loanamount * addon_int * a_terms * 12  'total deducted int
+                    Case "LUMPSUM"
+                        deducted_int = loanamount * addon_int * 12 * (a_terms / 360)   'total deducted int
+                End Select
+
+                ' With deducted interest the rows carry no interest. The total only goes to the
+                ' loan header through my_interest.
+                interest_rate = 0.00                   'rate per payment
+                principal_amount = Math.Round(loanamount / CDbl(TextBoxNumberPayment.Text), 2)  'principal amount
+                amortization = Math.Round(principal_amount + interest_rate, 2)  'amortization
+                addon = "0"
+                deducted = "1"
+
+                my_amortization = amortization
+                my_principal = principal_amount
+                my_interest = Math.Round((deducted_int / a_no_payment), 2)
+                my_sf_amount = Math.Round(((loanamount * amortzero) / a_no_payment), 2)
+                total_service_fee = my_sf_amount
+
+                ' my_sf_amount is zeroed so the rows and the header show no service fee when it is
+                ' not amortized.
+                If a_sf_added = False Then my_sf_amount = 0
+            Else
+
+                ' Only the MONTH and DAY term types compute interest here. Any other combination
+                ' leaves deducted_int at 0.
+                If interest_type = "YEAR" Then
+                    Select Case terms_type
+                        Case "YEAR"
+
+                        Case "MONTH"
+                            ' a_terms is overwritten with years, e.g. 7 months becomes 0.58. The
+                            ' LUMPSUM date step below adds this converted value as days.
+                            a_terms = Math.Round(a_terms / 12, 2)
+                            deducted_int = Math.Round(loanamount * addon_int * a_terms, 2)
+                        Case "DAY"
+                            a_terms = Math.Round(a_terms, 0)
+                            deducted_int = Math.Round(loanamount * addon_int * (a_terms / 360), 2)
+                    End Select
+
+                End If
+
+                interest_rate = Math.Round(deducted_int / a_no_payment, 2)           'rate per payment
+                principal_amount = Math.Round(loanamount / a_no_payment, 2)  'principal amount
+                my_sf_amount = Math.Round(((loanamount * amortzero) / a_no_payment), 2)
+                total_service_fee = my_sf_amount
+                If a_sf_added = True Then
+                    amortization = Math.Round(principal_amount + interest_rate + my_sf_amount, 2)  'amortization
+                    ' The opening balance includes the interest and the whole service fee, e.g.
+                    ' 10000 + 1200 = 11200. Each row then takes off a full payment.
+                    total_loan_amount = Math.Round(loanamount + deducted_int + (loanamount * amortzero), 2)
+                Else
+                    amortization = Math.Round(principal_amount + interest_rate, 2)  'amortization
+                    total_loan_amount = Math.Round(loanamount + deducted_int, 2)
+                End If
+                addon = "1"
+                deducted = "0"
+                my_amortization = amortization
+                my_principal = principal_amount
+                my_interest = interest_rate
+                If a_sf_added = False Then my_sf_amount = 0
+            End If
+
+
+            ' Keeps the starting total for the header before the loop reduces total_loan_amount
+            ' row by row.
+            total_loan = total_loan_amount
+
+
+            ' Row 0 holds the grant date and the opening balance, with zero amounts.
+            c.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, principal, balance) values(@idproject, @idloan, '0', @date_payment, '0', '0', '0', @balance)"
+            c.Parameters.Clear()
+            c.Parameters.AddWithValue("@idproject", ProjectID)
+            c.Parameters.AddWithValue("@idloan", Loan_ID)
+            c.Parameters.AddWithValue("@date_payment", Format(DateTimePickerDateGranted.Value, "yyyy-MM-dd"))
+            c.Parameters.AddWithValue("@balance", total_loan_amount)
+            c.ExecuteNonQuery()
+
+            Dim bFirst_15th_payment As Boolean = False
+            ' A first payment on day 15 or earlier makes the first semi-monthly date the 15th. A
+            ' later day makes it the month end.
+            If first_day_month <= 15 Then bFirst_15th_payment = True
+
+            Dim full_30th As String = "15"
+            Dim full_last As String = "31"
+            ' Stays True only until the first row is written, so the first semi-monthly step does
+            ' not move to the next month.
+            Dim full_15th As Boolean = True
+
+            ' Every row, including the first, moves the date one period on before it is written.
+            ' The row for i equal to the number of payments is the last one and also updates the
+            ' header.
+            For i As Integer = 1 To a_no_payment
+                If i = a_no_payment Then
+                    If a_no_payment > 1 Then
+                        Select Case ComboBoxModePayment.Text
+                            Case "DAILY"
+                                firstpayment = firstpayment.AddDays(1)
+                            Case "MONTHLY"
+                                firstpayment = firstpayment.AddMonths(1)
+                                ' Tries the original first-payment day in the new month. If that
+                                ' day does not exist, it uses the month's last day. E.g. Jan 31
+                                ' gives Feb 29 2024, then Mar 31, so the day does not stay at 29.
+                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
+                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                    tempDateFP = tempDateFP.AddMonths(1)
+                                    tempDateFP = tempDateFP.AddDays(-1)
+                                    firstpayment = tempDateFP
+                                Else
+                                    firstpayment = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString
+                                End If
+
+                            Case "WEEKLY"
+                                firstpayment = firstpayment.AddDays(7)
+                            Case "SEMI-MONTHLY"
+                                If bFirst_15th_payment Then
+                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString
+                                    If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
+                                    firstpayment = tempDateFP
+                                Else
+                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
+                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                        If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
+                                        tempDateFP = tempDateFP.AddDays(-1)
+                                        firstpayment = tempDateFP
+                                    Else
+                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString
+                                        firstpayment = tempDateFP
+                                    End If
+                                End If
+
+                            Case "QUARTERLY"
+                                firstpayment = firstpayment.AddMonths(3)
+                            Case "SEMI-ANNUAL"
+                                firstpayment = firstpayment.AddMonths(6)
+                            Case "ANNUAL"
+                                firstpayment = firstpayment.AddMonths(12)
+                            Case "LUMPSUM"
+                                firstpayment = firstpayment.AddDays(a_terms)
+                        End Select
+                    End If
+
+
+                    If a_sf_added = True Then
+                        ' The last principal is set so that the balance ends at 0 and takes up the
+                        ' rounding, e.g. 3333.33 - (3733.33 - 3733.34) = 3333.34, which gives an
+                        ' amount of 3733.34.
+                        principal_amount = Math.Round(principal_amount - ((principal_amount + interest_rate + my_sf_amount) - total_loan_amount), 2)
+                        total_loan_amount = Math.Round((total_loan_amount - principal_amount - interest_rate - my_sf_amount), 2)
+                        amortization = Math.Round(principal_amount + interest_rate + my_sf_amount, 2)
+                    Else
+                        principal_amount = Math.Round(principal_amount - ((principal_amount + interest_rate) - total_loan_amount), 2)
+                        total_loan_amount = Math.Round((total_loan_amount - principal_amount - interest_rate), 2)
+                        amortization = Math.Round(principal_amount + interest_rate, 2)
+                    End If
+
+                    c.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount,service, interest, principal, balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
+                    c.Parameters.Clear()
+                    c.Parameters.AddWithValue("@idproject", ProjectID)
+                    c.Parameters.AddWithValue("@idloan", Loan_ID)
+                    c.Parameters.AddWithValue("@pay_order", i)
+                    c.Parameters.AddWithValue("@date_payment", Format(firstpayment, "yyyy-MM-dd"))
+                    c.Parameters.AddWithValue("@amount", amortization)
+                    c.Parameters.AddWithValue("@service", my_sf_amount)
+                    c.Parameters.AddWithValue("@interest", interest_rate)
+                    c.Parameters.AddWithValue("@principal", principal_amount)
+                    c.Parameters.AddWithValue("@balance", total_loan_amount)
+                    c.ExecuteNonQuery()
+
+                    ' The maturity date is the date of the last row.
+                    Dim maturity As Date = firstpayment
+
+                    c.CommandText = "UPDATE loan l SET l.total_loan_amount=@total_loan_amount, l.amortization=@amortization, l.principal=@principal, l.interest=@interest, l.service_fee=@service_fee, l.maturity=@maturity, l.addon=@addon, l.deducted=@deducted WHERE l.idloan= @idloan"
+                    c.Parameters.Clear()
+                    ' The header gets the starting total and the regular per-row values, not the
+                    ' adjusted last row.
+                    c.Parameters.AddWithValue("@total_loan_amount", total_loan)
+                    c.Parameters.AddWithValue("@amortization", CDbl(my_amortization))
+                    c.Parameters.AddWithValue("@principal", CDbl(my_principal))
+                    c.Parameters.AddWithValue("@interest", CDbl(my_interest))
+                    c.Parameters.AddWithValue("@service_fee", my_sf_amount)
+                    c.Parameters.AddWithValue("@maturity", Format(maturity, "yyyy-MM-dd"))
+                    c.Parameters.AddWithValue("@addon", addon)
+                    c.Parameters.AddWithValue("@deducted", deducted)
+                    c.Parameters.AddWithValue("@idloan", Loan_ID)
+                    c.ExecuteNonQuery()
+                    Me.DialogResult = Windows.Forms.DialogResult.OK
+                    Exit For
+                Else
+                    If i >= 1 Then
+                        Select Case ComboBoxModePayment.Text
+                            Case "DAILY"
+                                firstpayment = firstpayment.AddDays(1)
+                            Case "MONTHLY"
+                                firstpayment = firstpayment.AddMonths(1)
+
+                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
+                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                    tempDateFP = tempDateFP.AddMonths(1)
+                                    tempDateFP = tempDateFP.AddDays(-1)
+                                    firstpayment = tempDateFP
+                                Else
+                                    firstpayment = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString
+                                End If
+                            Case "WEEKLY"
+                                firstpayment = firstpayment.AddDays(7)
+                            Case "SEMI-MONTHLY"
+                                If bFirst_15th_payment Then
+                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString
+                                    If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
+                                    firstpayment = tempDateFP
+                                Else
+                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
+                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                        If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
+                                        tempDateFP = tempDateFP.AddDays(-1)
+                                        firstpayment = tempDateFP
+                                    Else
+                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString
+                                        firstpayment = tempDateFP
+                                    End If
+                                End If
+                            Case "QUARTERLY"
+                                firstpayment = firstpayment.AddMonths(3)
+                            Case "SEMI-ANNUAL"
+                                firstpayment = firstpayment.AddMonths(6)
+                            Case "ANNUAL"
+                                firstpayment = firstpayment.AddMonths(12)
+                            Case "LUMPSUM"
+                                firstpayment = firstpayment.AddDays(a_terms)
+                        End Select
+                    End If
+
+                    ' The regular amount includes the service fee share, which is 0 when it is not
+                    ' amortized.
+                    amortization = Math.Round(principal_amount + interest_rate + my_sf_amount, 2)
+                    total_loan_amount = Math.Round(total_loan_amount - principal_amount - interest_rate - my_sf_amount, 2)
+                    c.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
+                    c.Parameters.Clear()
+                    c.Parameters.AddWithValue("@idproject", ProjectID)
+                    c.Parameters.AddWithValue("@idloan", Loan_ID)
+                    c.Parameters.AddWithValue("@pay_order", i)
+                    c.Parameters.AddWithValue("@date_payment", Format(firstpayment, "yyyy-MM-dd"))
+                    c.Parameters.AddWithValue("@amount", amortization)
+                    c.Parameters.AddWithValue("@service", my_sf_amount)
+                    c.Parameters.AddWithValue("@interest", interest_rate)
+                    c.Parameters.AddWithValue("@principal", principal_amount)
+                    c.Parameters.AddWithValue("@balance", total_loan_amount)
+                    c.ExecuteNonQuery()
+
+                    ' Flipping the flag makes semi-monthly dates alternate between the 15th and
+                    ' the month end. E.g. a first payment of Jan 10 gives Jan 15, Jan 31, Feb 15,
+                    ' Feb 28.
+                    If bFirst_15th_payment Then
+                        bFirst_15th_payment = False
+                    Else
+                        bFirst_15th_payment = True
+                    End If
+                    If full_15th Then full_15th = False
+                End If
+            Next
+
+            ' Sent as plain SQL on the shared connection. No transaction object is opened in this
+            ' method.
+            c.CommandText = "COMMIT"
+            c.Parameters.Clear()
+            c.ExecuteNonQuery()
+
+            FillData_Amortization()
+
+            ' amortization holds the last row's amount here, while the other boxes show the
+            ' regular per-row values.
+            TextBoxAmortization.Text = FormatNumber(amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
+            TextBoxPrincipal.Text = FormatNumber(my_principal, 2, TriState.True, TriState.True, TriState.UseDefault)
+            TextBoxInterest.Text = FormatNumber(my_interest, 2, TriState.True, TriState.True, TriState.UseDefault)
+            TextBoxServiceFee.Text = FormatNumber(my_sf_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
+            TextBoxTotalLoanAmount.Text = FormatNumber(total_loan, 2, TriState.True, TriState.True, TriState.UseDefault)
+
+            ' After the loop, firstpayment holds the last row's date, which is the same as the
+            ' stored maturity.
+            DateTimePickerMaturityDate.Value = firstpayment
+
+
+            MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            c.Dispose()
+            Cursor = Cursors.Default
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' The amount debited to the loan account on the Net Proceeds tab: the loan amount, plus the
+    ''' add-on interest when interest is added on (the interest charge is then credited, so the
+    ''' client still receives the loan amount less the other charges).
+    ''' </summary>
+    Private Function ComputePrincipalAmount() As Double
+        Dim principal As Double = 0
+        If myDataSetLoan.Tables.Count > 0 AndAlso myDataSetLoan.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(myDataSetLoan.Tables(0).Rows(0)("loan_amount")) Then
+            principal = CDbl(myDataSetLoan.Tables(0).Rows(0)("loan_amount"))
+        ElseIf IsNumeric(TextBoxLoanAmount.Text) Then
+            principal = CDbl(TextBoxLoanAmount.Text)
+        End If
+        If RadioButtonAddOn1.Checked AndAlso Not RadioButtonDiminishing.Checked Then
+            principal += Compute_TotalInterest()
+        End If
+        Return Math.Round(principal, 2)
+    End Function
+
+
+    ''' <summary>
+    ''' Add-on interest of the whole loan: amount x rate x term. The rate is per year when the loan
+    ''' type's interest is "YEAR" (MONTH terms count as years rounded to two places, DAY terms over a
+    ''' 360-day year, as in the amortization routines), else per term unit.
+    ''' </summary>
+    Private Function Compute_TotalInterest() As Double
+        Dim loan As Double = 0
+        Dim rate As Double = 0
+        Dim terms As Double = 0
+        If IsNumeric(TextBoxLoanAmount.Text) Then loan = CDbl(TextBoxLoanAmount.Text)
+        If IsNumeric(TextBoxInterestRate.Text) Then rate = CDbl(TextBoxInterestRate.Text) / 100
+        If IsNumeric(TextBoxTerms.Text) Then terms = CDbl(TextBoxTerms.Text)
+        If interest_type = "YEAR" Then
+            Select Case terms_type
+                Case "MONTH"
+                    terms = Math.Round(terms / 12, 2)
+                Case "DAY"
+                    terms = terms / 360
+            End Select
+        End If
+        Return Math.Round(loan * rate * terms, 2)
+    End Function
+
+End Class

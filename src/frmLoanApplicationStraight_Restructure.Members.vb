@@ -1,0 +1,292 @@
+Imports MySql.Data.MySqlClient
+
+' Members and event handlers this form calls or raises that its pieces do not hold. Those marked
+' 'as in' are taken from the sibling loan application named (same controls, adapters and tables);
+' the others are written from their callers.
+Partial Public Class frmLoanApplicationStraight_Restructure
+
+
+    Private Sub ButtonCalculateAmort_Click(sender As Object, e As EventArgs) Handles ButtonCalculateAmort.Click
+        ' The schedule is built for a saved, unposted loan with amount, terms and payments set.
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If Loan_ID <= 0 Then
+            MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        If CheckBoxPosted.Checked Then Exit Sub
+        If Not IsNumeric(TextBoxLoanAmount.Text) OrElse CDbl(TextBoxLoanAmount.Text) <= 0 Then
+            MsgBox("Please enter the loan amount.", MsgBoxStyle.Information, Me.Text)
+            TextBoxLoanAmount.Focus()
+            Exit Sub
+        End If
+        If Not IsNumeric(TextBoxNumberPayment.Text) OrElse CDbl(TextBoxNumberPayment.Text) <= 0 Then
+            MsgBox("Please enter the terms and mode of payment.", MsgBoxStyle.Information, Me.Text)
+            TextBoxTerms.Focus()
+            Exit Sub
+        End If
+        CalculateAmortization()
+        FillData_Amortization()
+        RefreshTotals_Amortization()
+    End Sub
+
+    ' ButtonCompute.Click: as in frmLoanApplication_Restructure
+    Private Sub ButtonCompute_Click(sender As Object, e As EventArgs) Handles ButtonCompute.Click
+        ComputeNetProceed()
+    End Sub
+
+
+    Private Sub ButtonDeleteAll_Click(sender As Object, e As EventArgs) Handles ButtonDeleteAll.Click
+        ' Removes every Net Proceeds line of this (unposted) loan, so they can be computed again.
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables.Count = 0 OrElse myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+            If MsgBox("Delete all the items?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            For Each row As DataRow In myDataSetTranDet.Tables(0).Rows
+                If row.RowState <> DataRowState.Deleted Then row.Delete()
+            Next
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            RefreshTotals()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' ButtonDeleteItem.Click: as in frmLoanApplication_Restructure
+    Private Sub ButtonDeleteItem_Click(sender As Object, e As EventArgs) Handles ButtonDeleteItem.Click
+        Try
+
+            ' Same permission and posted checks as the compute step, so users without rights
+            ' cannot delete lines, and posted lines cannot be deleted.
+            If gbAdminStatus = False Then
+                If AddRight = False Then
+                    Exit Sub
+                End If
+            End If
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+
+            ' DefaultButton2 makes No the default answer.
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+
+                ' Removing through the binding source marks the current row deleted, and Update
+                ' then sends the delete to the database.
+                myBindingSourceTranDet.RemoveCurrent()
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                RefreshTotals()
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+
+    Private Sub TextBoxInterestForward_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxInterestForward.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxInterestForward.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxPaySlipdeduction_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxPaySlipdeduction.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxPaySlipdeduction.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxPaySlipdeduction_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxPaySlipdeduction.Validating
+        ' An amount: empty means zero, anything else must be a number; shown with 2 decimals.
+        If Trim(TextBoxPaySlipdeduction.Text) = "" Then TextBoxPaySlipdeduction.Text = "0"
+        If Not IsNumeric(TextBoxPaySlipdeduction.Text) Then
+            MsgBox("Please enter a number.", MsgBoxStyle.Information, Me.Text)
+            e.Cancel = True
+            Exit Sub
+        End If
+        TextBoxPaySlipdeduction.Text = FormatNumber(CDbl(TextBoxPaySlipdeduction.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End Sub
+
+
+    Private Sub TextBoxPrincipalForward_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxPrincipalForward.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxPrincipalForward.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxSalary_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxSalary.KeyPress
+        ' Amounts only: digits, one decimal point and editing keys.
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not TextBoxSalary.Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
+
+    Private Sub TextBoxSalary_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxSalary.Validating
+        ' An amount: empty means zero, anything else must be a number; shown with 2 decimals.
+        If Trim(TextBoxSalary.Text) = "" Then TextBoxSalary.Text = "0"
+        If Not IsNumeric(TextBoxSalary.Text) Then
+            MsgBox("Please enter a number.", MsgBoxStyle.Information, Me.Text)
+            e.Cancel = True
+            Exit Sub
+        End If
+        TextBoxSalary.Text = FormatNumber(CDbl(TextBoxSalary.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End Sub
+
+    ' FillData_TranDet: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.11.vb)
+    Private Sub FillData_TranDet(ByVal id As Integer)
+        Try
+
+            ' Clearing first makes Tables(0) always the freshly filled "trandet" table, which the
+            ' other methods index by position.
+            myDataSetTranDet.Tables.Clear()
+            ' The select command must already define @idloan; only its value is set here.
+            myAdapterTranDet.SelectCommand.Parameters("@idloan").Value = id
+            myAdapterTranDet.Fill(myDataSetTranDet, "trandet")
+
+            myBindingSourceTranDet.DataSource = myDataSetTranDet.Tables(0)
+            dgvTranDet.DataSource = myBindingSourceTranDet
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Totals of the Net Proceeds lines: debit (the principal and debit charges) less credit (the
+    ''' charges taken from the loan) is the net proceeds released to the client.
+    ''' </summary>
+    Private Sub RefreshTotals()
+        Dim Total_Debit As Double = 0
+        Dim Total_Credit As Double = 0
+        If myDataSetTranDet.Tables.Count > 0 Then
+            For Each row As DataRow In myDataSetTranDet.Tables(0).Rows
+                If row.RowState = DataRowState.Deleted Then Continue For
+                If Not IsDBNull(row("debit")) Then Total_Debit += CDbl(row("debit"))
+                If Not IsDBNull(row("credit")) Then Total_Credit += CDbl(row("credit"))
+            Next
+        End If
+        Total_Debit = Math.Round(Total_Debit, 2)
+        Total_Credit = Math.Round(Total_Credit, 2)
+        TextBoxTotalDebit.Text = FormatNumber(Total_Debit, 2)
+        TextBoxTotalCredit.Text = FormatNumber(Total_Credit, 2)
+        TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
+    End Sub
+
+
+    ''' <summary>
+    ''' Shows the totals of the schedule on the Amortization tab: principal, interest, service fee
+    ''' and amount of all rows (the opening row, pay_order 0, carries zeros).
+    ''' </summary>
+    Private Sub RefreshTotals_Amortization()
+        Dim Total_Principal As Double = 0
+        Dim Total_Interest As Double = 0
+        Dim Total_Service As Double = 0
+        Dim Total_Amort As Double = 0
+        If myDataSetAmortization.Tables.Count > 0 Then
+            For Each row As DataRow In myDataSetAmortization.Tables(0).Rows
+                If row.RowState = DataRowState.Deleted Then Continue For
+                If row.Table.Columns.Contains("principal") AndAlso Not IsDBNull(row("principal")) Then Total_Principal += CDbl(row("principal"))
+                If row.Table.Columns.Contains("interest") AndAlso Not IsDBNull(row("interest")) Then Total_Interest += CDbl(row("interest"))
+                If row.Table.Columns.Contains("service") AndAlso Not IsDBNull(row("service")) Then Total_Service += CDbl(row("service"))
+                If row.Table.Columns.Contains("amount") AndAlso Not IsDBNull(row("amount")) Then Total_Amort += CDbl(row("amount"))
+            Next
+        End If
+        TextBoxTotalPrincipal.Text = FormatNumber(Math.Round(Total_Principal, 2), 2)
+        TextBoxTotalInterest.Text = FormatNumber(Math.Round(Total_Interest, 2), 2)
+        TextBoxTotalService.Text = FormatNumber(Math.Round(Total_Service, 2), 2)
+        TextBoxTotalAmort.Text = FormatNumber(Math.Round(Total_Amort, 2), 2)
+    End Sub
+
+
+    ''' <summary>
+    ''' The bank-wide (diminishing balance) amortization shown beside the loan: the level payment
+    ''' that pays off the loan at the periodic rate over the number of payments.
+    ''' </summary>
+    Private Sub CalculateBankWide()
+        Try
+            Dim loan As Double = 0
+            Dim rate As Double = 0
+            Dim n As Double = 0
+            If IsNumeric(TextBoxLoanAmount.Text) Then loan = CDbl(TextBoxLoanAmount.Text)
+            If IsNumeric(TextBoxInterestRate.Text) Then rate = CDbl(TextBoxInterestRate.Text) / 100
+            If IsNumeric(TextBoxNumberPayment.Text) Then n = CDbl(TextBoxNumberPayment.Text)
+            If interest_type = "YEAR" And terms_type = "MONTH" Then rate = rate / 12
+            Dim payment As Double = 0
+            If n > 0 Then
+                If rate = 0 Then
+                    payment = loan / n
+                Else
+                    payment = Pmt(rate, n, -loan)
+                End If
+            End If
+            TextBoxBankWide.Text = FormatNumber(Math.Round(payment, 2), 2)
+        Catch ex As Exception
+            TextBoxBankWide.Text = FormatNumber(0, 2)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' The amount debited to the loan account on the Net Proceeds tab: the loan amount, plus the
+    ''' add-on interest when interest is added on (the interest charge is then credited, so the
+    ''' client still receives the loan amount less the other charges).
+    ''' </summary>
+    Private Function ComputePrincipalAmount() As Double
+        Dim principal As Double = 0
+        If myDataSetLoan.Tables.Count > 0 AndAlso myDataSetLoan.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(myDataSetLoan.Tables(0).Rows(0)("loan_amount")) Then
+            principal = CDbl(myDataSetLoan.Tables(0).Rows(0)("loan_amount"))
+        ElseIf IsNumeric(TextBoxLoanAmount.Text) Then
+            principal = CDbl(TextBoxLoanAmount.Text)
+        End If
+        If RadioButtonAddOn1.Checked AndAlso Not RadioButtonDiminishing.Checked Then
+            principal += Compute_TotalInterest()
+        End If
+        Return Math.Round(principal, 2)
+    End Function
+
+
+    ''' <summary>
+    ''' Builds the schedule the loan asks for: straight (add-on or deducted interest), or
+    ''' diminishing, where the Declining box picks the declining-balance schedule.
+    ''' </summary>
+    Private Sub CalculateAmortization()
+        If RadioButtonDiminishing.Checked Then
+            CalculateAmort_Declining()
+        Else
+            CalculateAmort_Straight()
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' Add-on interest of the whole loan: amount x rate x term. The rate is per year when the loan
+    ''' type's interest is "YEAR" (MONTH terms count as years rounded to two places, DAY terms over a
+    ''' 360-day year, as in the amortization routines), else per term unit.
+    ''' </summary>
+    Private Function Compute_TotalInterest() As Double
+        Dim loan As Double = 0
+        Dim rate As Double = 0
+        Dim terms As Double = 0
+        If IsNumeric(TextBoxLoanAmount.Text) Then loan = CDbl(TextBoxLoanAmount.Text)
+        If IsNumeric(TextBoxInterestRate.Text) Then rate = CDbl(TextBoxInterestRate.Text) / 100
+        If IsNumeric(TextBoxTerms.Text) Then terms = CDbl(TextBoxTerms.Text)
+        If interest_type = "YEAR" Then
+            Select Case terms_type
+                Case "MONTH"
+                    terms = Math.Round(terms / 12, 2)
+                Case "DAY"
+                    terms = terms / 360
+            End Select
+        End If
+        Return Math.Round(loan * rate * terms, 2)
+    End Function
+
+End Class

@@ -1,0 +1,205 @@
+''' <summary>
+''' Shared dialogs (client, GL, events), master files and setups, events and registration.
+''' Each test makes its own rows (codes with a unique suffix) in the database the program made.
+''' </summary>
+Public Class MasterTests
+
+    Private Shared Function Unique(ByVal prefix As String) As String
+        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
+    End Function
+
+    Private Shared Function NewClient(ByVal closed As Boolean) As String
+        Dim code As String = Unique("T")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,@p3)", ProjectID, code, "TEST " & code, closed)
+        Return code
+    End Function
+
+    <Fact>
+    Public Sub ClientDialogHandsBackTheChosenClient()
+        EnsureAdmin()
+        Dim code As String = NewClient(True)
+        Dim id As Object = Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
+        Using f As New frmSelectClient
+            OnDialog(Of frmSelectClient)(Sub(d)
+                                              d.TextBoxSearch.Text = "TEST " & code
+                                              d.ButtonSelect.PerformClick()
+                                          End Sub)
+            Assert.Equal(DialogResult.OK, f.ShowDialog())
+            Assert.Equal(CStr(id), CStr(f.Idclient_return))
+            Assert.Equal(code, CStr(f.client_code_return))
+            Assert.Equal("TEST " & code, CStr(f.client_name_return))
+            Assert.True(f.closed_account_return)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClientDialogWithoutClosedFindsNothingForAClosedClient()
+        EnsureAdmin()
+        Dim open_code As String = NewClient(False)
+        Dim closed_code As String = NewClient(True)
+        Dim rows As Integer = -1
+        Using f As New frmSelectClientNoClosed
+            OnDialog(Of frmSelectClientNoClosed)(Sub(d)
+                                                      d.TextBoxSearch.Text = closed_code
+                                                      rows = d.DataGridView.RowCount
+                                                      d.btnClose.PerformClick()
+                                                  End Sub)
+            Assert.Equal(DialogResult.Cancel, f.ShowDialog())
+            Assert.Equal(0, rows)
+            Assert.Null(f.Idclient_return)
+        End Using
+        Using f As New frmSelectClientNoClosed
+            OnDialog(Of frmSelectClientNoClosed)(Sub(d)
+                                                      d.TextBoxSearch.Text = open_code
+                                                      d.ButtonSelect.PerformClick()
+                                                  End Sub)
+            Assert.Equal(DialogResult.OK, f.ShowDialog())
+            Assert.Equal(open_code, CStr(f.client_code_return))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GLDialogsListTheAccountsTheirCallersExpect()
+        EnsureAdmin()
+        Dim code As String = Unique("9")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p2,0,0,0)", ProjectID, code, "TEST GL " & code)
+        Dim id As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Using f As New frmSelectGL_All
+            OnDialog(Of frmSelectGL_All)(Sub(d)
+                                              d.TextBoxSearch.Text = code
+                                              d.ButtonSelect.PerformClick()
+                                          End Sub)
+            Assert.Equal(DialogResult.OK, f.ShowDialog())
+            Assert.Equal(CStr(id), CStr(f.Idgl4_return))
+            Assert.Equal("TEST GL " & code, CStr(f.gl4_name_return))
+        End Using
+        ' Not yet a client account: the savings/share setups' dialog does not list it.
+        Dim rows As Integer = -1
+        Using f As New frmSelectGL_Account
+            OnDialog(Of frmSelectGL_Account)(Sub(d)
+                                                  d.TextBoxSearch.Text = code
+                                                  rows = d.DataGridView.RowCount
+                                                  d.btnClose.PerformClick()
+                                              End Sub)
+            Assert.Equal(DialogResult.Cancel, f.ShowDialog())
+            Assert.Equal(0, rows)
+        End Using
+    End Sub
+
+    <Fact>
+    public Sub ElectionWinnersCountTheVotes()
+        EnsureAdmin()
+        Dim title As String = Unique("ELECTION ")
+        Exec("INSERT INTO events (events_desc, events_date) VALUES (@p0, CURDATE())", title)
+        Dim idevents As Object = Scalar("SELECT idevents FROM events WHERE events_desc=@p0", title)
+        Exec("INSERT INTO events_candidate_position (candidate_position) VALUES (@p0)", title)
+        Dim idposition As Object = Scalar("SELECT idevents_candidate_position FROM events_candidate_position WHERE candidate_position=@p0", title)
+        Dim a As String = NewClient(False)
+        Dim b As String = NewClient(False)
+        For Each code As String In New String() {a, b}
+            Exec("INSERT INTO events_election_candidates (idevents, idclient, idevents_candidate_position) SELECT @p0, idclient, @p1 FROM client WHERE client_code=@p2", idevents, idposition, code)
+            Exec("INSERT INTO events_attendance (idevents, idclient) SELECT @p0, idclient FROM client WHERE client_code=@p1", idevents, code)
+        Next
+        ' Two ballots for a, one for b.
+        For Each voted As String In New String() {a, a, b}
+            Exec("INSERT INTO events_ballot (idevents, idevents_attendance, iddoc_num) SELECT @p0, MIN(idevents_attendance), 0 FROM events_attendance WHERE idevents=@p0", idevents)
+            Dim idballot As Object = Scalar("SELECT MAX(idevents_ballot) FROM events_ballot")
+            Exec("INSERT INTO events_ballot_details (idevents_ballot, idevents_election_candidates, vote) SELECT @p0, ec.idevents_election_candidates, c.client_code=@p1 " & _
+                 "FROM events_election_candidates ec JOIN client c ON ec.idclient=c.idclient WHERE ec.idevents=@p2", idballot, voted, idevents)
+        Next
+        Using f As New frmSelectEvents
+            OnDialog(Of frmSelectEvents)(Sub(d)
+                                              d.TextBoxSearch.Text = title
+                                              d.ButtonSelect.PerformClick()
+                                          End Sub)
+            Assert.Equal(DialogResult.OK, f.ShowDialog())
+            Assert.Equal(CStr(idevents), CStr(f.idevents_return))
+        End Using
+        Dim result As DataTable = frmEventsElectionWinners.CountVotes(idevents)
+        Assert.Equal(2, result.Rows.Count)
+        Assert.Equal(a, CStr(result.Rows(0)("client_code")))
+        Assert.Equal(2L, CLng(result.Rows(0)("votes")))
+        Assert.Equal("WINNER", CStr(result.Rows(0)("winner")))
+        Assert.Equal(1L, CLng(result.Rows(1)("votes")))
+        Assert.Equal("", CStr(result.Rows(1)("winner")))
+    End Sub
+
+    <Fact>
+    Public Sub ChartOfAccountsListFillsItsReportData()
+        EnsureAdmin()
+        Dim code As String = Unique("8")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p2)", ProjectID, code, "LIST " & code)
+        Using f As New frmReportNewChartOfAccounts
+            Assert.Equal(CInt(Scalar("SELECT COUNT(*) FROM gl4 WHERE idproject=@p0", ProjectID)), f.FillChartOfAccounts())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SignatoriesAreSavedPerDocument()
+        EnsureAdmin()
+        Dim name As String = Unique("TREASURER ")
+        Using f As New frmSignatories
+            f.document_pass = "FINANCIAL CONDITION"
+            OnDialog(Of frmSignatories)(Sub(d)
+                                             d.TextBoxHeading1.Text = "Prepared by:"
+                                             d.TextBoxName1.Text = name
+                                             d.TextBoxPosition1.Text = "Treasurer"
+                                             d.ButtonSave.PerformClick()
+                                         End Sub)
+            Assert.Equal(DialogResult.OK, f.ShowDialog())
+        End Using
+        Assert.Equal(name, GetSignatoriesValues("FINANCIAL CONDITION").signature_name1)
+    End Sub
+
+    <Fact>
+    Public Sub WrongLicenceKeyIsRefusedAndNothingIsKept()
+        EnsureAdmin()
+        Dim before As String = GetVariableValues("licensekey_withdrawalholdout")
+        Using f As New frmLicensekeyWithdrawalHoldOut
+            OnDialog(Of frmLicensekeyWithdrawalHoldOut)(Sub(d)
+                                                             d.TextBoxLicenseKey.Text = "0123456789ABCDEF"
+                                                             d.ButtonActivate.PerformClick()
+                                                             d.btnClose.PerformClick()
+                                                         End Sub)
+            Assert.NotEqual(DialogResult.OK, f.ShowDialog())
+        End Using
+        Assert.Contains("Invalid License Key", MessagesText())
+        Assert.False(Check_License_Key_WithdrawalHoldOut())
+        Assert.Equal(If(before, ""), If(GetVariableValues("licensekey_withdrawalholdout"), ""))
+    End Sub
+
+    <Fact>
+    Public Sub RefusedRegistrationReplyDoesNotActivate()
+        EnsureAdmin()
+        Exec("INSERT INTO installation (computerid, computer_name, product_code, date_created) VALUES ('TESTPC','TESTPC',@p0,CURDATE())", gsProductCode)
+        Dim id As Object = Scalar("SELECT MAX(idinstallation) FROM installation WHERE computerid='TESTPC'")
+        Assert.False(Save_Activation(CStr(id), "TESTPC", "TESTPC", gsProductCode, "refused"))
+        Assert.True(IsDBNull(Scalar("SELECT activation FROM installation WHERE idinstallation=@p0", id)))
+        Assert.Contains("Activation refused", MessagesText())
+    End Sub
+
+    <Fact>
+    Public Sub MenuItemsOpenTheirScreens()
+        EnsureAdmin()
+        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim items As New Dictionary(Of String, String) From {
+            {"ChartOfAccountsToolStripMenuItem_Click", "Chart of Accounts"}, {"UsersToolStripMenuItem_Click", "Users File"},
+            {"EventsRecordToolStripMenuItem_Click", "Events Record"}, {"ElectionWinnersToolStripMenuItem_Click", "Election Winners"},
+            {"ConsolidatedSetupToolStripMenuItem_Click", "Consolidated Setup"}, {"DueFromToToolStripMenuItem_Click", "Due From/To"},
+            {"OtherAssetsSetupToolStripMenuItem_Click", "Other Assets Setup"}}
+        Try
+            For Each item As KeyValuePair(Of String, String) In items
+                Raise(main, item.Key)
+                Assert.Contains(main.MdiChildren, Function(c) c.Text = item.Value)
+            Next
+            ' A second click brings the open screen back instead of opening another.
+            Raise(main, "ChartOfAccountsToolStripMenuItem_Click")
+            Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Chart of Accounts"))
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
+End Class
