@@ -1668,7 +1668,8 @@ INSERT INTO `access` (`access`) VALUES
   ('TRANSACTION-ACCOUNT REGISTER'),('TRANSACTION-BILLING'),('TRANSACTION-CASH COLLECTION'),
   ('TRANSACTION-CASH DISBURSEMENT'),('TRANSACTION-FORWARD BALANCE'),('TRANSACTION-JOURNAL VOUCHER'),
   ('TRANSACTION-LOAN APPLICATION'),('TRANSACTION-PURCHASE JOURNAL'),('TRANSACTION-SAVINGS WITHDRAWAL'),
-  ('VERIFIER-CLIENT VERIFICATION'),('EVENTS'),('PRIVACY ACCOUNT');
+  ('VERIFIER-CLIENT VERIFICATION'),('EVENTS'),('PRIVACY ACCOUNT'),
+  ('TRANSACTION-SALES JOURNAL'),('DOCUMENT ISSUANCE'),('CHECK ISSUANCE'),('ADJUSTMENT GENERATOR'),('LOAN BALANCE');
 
 -- The administrator: login admin (its MariaDB account is granted by the root login of frmLogin).
 INSERT INTO `users` (`idusers`,`user_login`,`user_name`,`initial`,`position`,`admin`,`closed`,`blocked`,`collector_change`,`date_created`,`last_update`) VALUES
@@ -1704,7 +1705,8 @@ INSERT INTO `menu_options` (`menu_name`,`description`,`accessibility`) VALUES
   ('Billing List - 2','Billing list - 2.',1),
   ('Batch PDC Payment','Batch payment of post-dated checks.',1),
   ('Events','Events, attendance and election.',1),
-  ('Financial Statements','Consolidated Financial Statements.\r\n',0);
+  ('Financial Statements','Consolidated Financial Statements.\r\n',0),
+  ('Financial Statements/Reports','Financial Statements and Reports created for QuaneBex Provident Fund.',0);
 
 -- Every setting the code reads or writes by name, blank as on a fresh install.
 INSERT INTO `sys_variable` (`variable_name`,`variable_values`) VALUES

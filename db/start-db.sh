@@ -54,6 +54,14 @@ running=no
 if [ -f "$PIDF" ] && kill -0 "$(cat "$PIDF" 2>/dev/null)" 2>/dev/null; then running=yes; fi
 
 if [ "$running" = no ]; then
+    # On a bare machine, installing mariadb-server may have started Debian's own service on
+    # 127.0.0.1:3306 (root by unix_socket only). If it holds the address, stop it first.
+    if ! tcp_ok && [ -f /run/mysqld/mysqld.pid ] && kill -0 "$(cat /run/mysqld/mysqld.pid)" 2>/dev/null \
+       && mariadb --no-defaults -h"$ADDRESS" -P"$PORT" -uroot -e "SELECT 1" 2>&1 | grep -q "Access denied"; then
+        echo "Stopping Debian's MariaDB service, which holds $ADDRESS:$PORT ..."
+        service mariadb stop >/dev/null 2>&1 || mariadb-admin --socket=/run/mysqld/mysqld.sock shutdown >/dev/null 2>&1 || true
+        sleep 2
+    fi
     if [ ! -d "$DATADIR/mysql" ]; then
         echo "Initialising $DATADIR ..."
         mariadb-install-db --no-defaults --user="$RUNUSER" --datadir="$DATADIR" \

@@ -271,7 +271,7 @@ Public Class BasicFormProcessing2
                             ' Older loans missing from the chosen statement are dropped from the
                             ' report.
                             If FindBilling(idloan) Then
-                                lastbilling_payment = Get_ClientLoanBalance2(idloan, idgl4, PeriodValue)
+                                lastbilling_payment = Get_ClientLoanBalance_Principal(idloan, idgl4, PeriodValue)
                             Else
                                 GoTo SkipRecord
                             End If

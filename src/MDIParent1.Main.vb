@@ -107,6 +107,34 @@ Partial Public Class MDIParent1
         AboutBox1.ShowDialog(Me)
     End Sub
 
+    Private Sub ChangeLogToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChangeLogToolStripMenuItem.Click
+        ' The About box carries the release notes, newest first.
+        AboutBox1.ShowDialog(Me)
+    End Sub
+
+    Private Sub CitrusGuideToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CitrusGuideToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Reference Guide" Then
+                ChildForm.BringToFront()
+                Exit Sub
+            End If
+        Next
+        Dim fm As New frmHelp
+        fm.url_wp = Application.StartupPath & "\PririBex Reference Guide\index.html"
+        fm.Text = "Reference Guide"
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click, CheckForLatestUpdatesToolStripMenuItem.Click, DownloadLatestVersionToolStripMenuItem.Click
+        Try
+            Process.Start("http://product.example/")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+        End Try
+    End Sub
+
     Private Sub CascadeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CascadeToolStripMenuItem.Click
         Me.LayoutMdi(MdiLayout.Cascade)
     End Sub

@@ -84,6 +84,13 @@ Partial Public Class MDIParent1
         ShowToolsChild(Of frmClientUpdateField)("Client Type Update")
     End Sub
 
+    ''' <summary>
+    ''' Edit Report: paper and margins of a report definition (ReportEditor).
+    ''' </summary>
+    Private Sub EditReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditReportToolStripMenuItem.Click
+        ShowToolsChild(Of frmEditReport)("Edit Report")
+    End Sub
+
     Private Sub Report1ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Report1ToolStripMenuItem.Click
         ShowToolsChild(Of frmLoanReport1)("Loan Report 1")
     End Sub
@@ -235,6 +242,158 @@ Partial Public Class MDIParent1
     Private Sub Version5000ClientPasswordModifiedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version5000ClientPasswordModifiedToolStripMenuItem.Click
         DB_Update_Version5000_ClientPasswordModified()
     End Sub
+    Private Sub Version4204ServiceAmountSetupToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4204ServiceAmountSetupToolStripMenuItem.Click
+        DB_Update_Version4204_ServiceAmountSetup()
+    End Sub
+
+    Private Sub Version4211PDCToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4211PDCToolStripMenuItem.Click
+        DB_Update_Version4211_PDC()
+    End Sub
+
+    Private Sub Version4203MenuOptionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4203MenuOptionToolStripMenuItem.Click
+        DB_Update_Version4213_MenuOptions()
+    End Sub
+
+    Private Sub Version4224MenuOptionCollection2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4224MenuOptionCollection2ToolStripMenuItem.Click
+        DB_Update_Version4224_MenuOptionCollection2()
+    End Sub
+
+    Private Sub Version4228LoanMigrationGroupToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4228LoanMigrationGroupToolStripMenuItem.Click
+        DB_Update_Version4228_LoanMigrationGroup()
+    End Sub
+
+    Private Sub Version4230NewDocZALVATIAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4230NewDocZALVATIAToolStripMenuItem.Click
+        DB_Update_Version4230_NewDocDMCM()
+    End Sub
+
+    Private Sub Version4234PDCAddServiceFeeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4234PDCAddServiceFeeToolStripMenuItem.Click
+        DB_Update_Version4234_PDCServiceFee()
+    End Sub
+
+    Private Sub Version4239InitialSetupModeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4239InitialSetupModeToolStripMenuItem.Click
+        DB_Update_Version4239_InitialSetupMode()
+    End Sub
+
+    Private Sub Version4241MenuOptionCollection3ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4241MenuOptionCollection3ToolStripMenuItem.Click
+        DB_Update_Version4241_MenuOptionCollection3()
+    End Sub
+
+    Private Sub Version4243SubscribedCapitalToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4243SubscribedCapitalToolStripMenuItem.Click
+        DB_Update_Version4243_SubscribedCapital()
+    End Sub
+
+    Private Sub Version4244InterestDiminishingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4244InterestDiminishingToolStripMenuItem.Click
+        DB_Update_Version4244_InterestDiminishing()
+    End Sub
+
+    Private Sub Version4246SavingsInterest3ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4246SavingsInterest3ToolStripMenuItem.Click
+        DB_Update_Version4246_SavingsInterest3()
+    End Sub
+
+    Private Sub Version4248ImportForBillingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4248ImportForBillingToolStripMenuItem.Click
+        DB_Update_Version4248_ImportForBilling()
+    End Sub
+
+    Private Sub Version4254MenuOptionBatchPDCPaymentToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4254MenuOptionBatchPDCPaymentToolStripMenuItem.Click
+        DB_Update_Version4254_MenuOptionBatchPDCPayment()
+    End Sub
+
+    Private Sub Version4291ProjectDescriptionExpandedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4291ProjectDescriptionExpandedToolStripMenuItem.Click
+        DB_Update_Version4291_ProjectDescriptionExpanded()
+    End Sub
+
+    Private Sub Version4316LoanWithBenefitsDeductionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4316LoanWithBenefitsDeductionToolStripMenuItem.Click
+        DB_Update_Version4316_LoanWithBenefitsDeduction()
+    End Sub
+
+    Private Sub Version4319AuditTrailToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4319AuditTrailToolStripMenuItem.Click
+        DB_Update_Version4319_AuditTrail()
+    End Sub
+
+    Private Sub Version4319BankReconToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4319BankReconToolStripMenuItem.Click
+        DB_Update_Version4319_BankRecon()
+    End Sub
+
+    Private Sub Version4320TranSummaryFieldToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4320TranSummaryFieldToolStripMenuItem.Click
+        DB_Update_Version4320_TranSummaryField()
+    End Sub
+
+    Private Sub Version4320VariableValueAdjustedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4320VariableValueAdjustedToolStripMenuItem.Click
+        DB_Update_Version4320_VariableValueAdjusted()
+    End Sub
+
+    Private Sub Version4327SavingsInterestDocAddedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4327SavingsInterestDocAddedToolStripMenuItem.Click
+        DB_Update_Version4327_SavingsInterestDoc()
+    End Sub
+
+    Private Sub Version4328PettyCashFundTableToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4328PettyCashFundTableToolStripMenuItem.Click
+        DB_Update_Version4328_PettyCashFundTable()
+    End Sub
+
+    Private Sub Version4329AddedAccountVerificatio3MenuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4329AddedAccountVerificatio3MenuToolStripMenuItem.Click
+        DB_Update_Version4329_AccountVerification3Menu()
+    End Sub
+
+    Private Sub Version4340AddedPasswordFieldToClientToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4340AddedPasswordFieldToClientToolStripMenuItem.Click
+        DB_Update_Version4340_ClientPassword()
+    End Sub
+
+    Private Sub Version4340AddNewUserAccessDocumentCheckIssuanceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4340AddNewUserAccessDocumentCheckIssuanceToolStripMenuItem.Click
+        DB_Update_Version4340_UserAccessDocumentCheckIssuance()
+    End Sub
+
+    Private Sub Version4344PurchaseJournalTransactionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4344PurchaseJournalTransactionToolStripMenuItem.Click
+        DB_Update_Version4344_PurchaseJournal()
+    End Sub
+
+    Private Sub Version4347SalesJournalTransactionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4347SalesJournalTransactionToolStripMenuItem.Click
+        DB_Update_Version4347_SalesJournal()
+    End Sub
+
+    Private Sub Version4350AddUserAccessAdjustmentGeneratorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4350AddUserAccessAdjustmentGeneratorToolStripMenuItem.Click
+        DB_Update_Version4350_UserAccessAdjustmentGenerator()
+    End Sub
+
+    Private Sub Version4350CollectionListParametersToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4350CollectionListParametersToolStripMenuItem.Click
+        DB_Update_Version4350_CollectionListParameters()
+    End Sub
+
+    Private Sub Version4374AddedCollectorToClientToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4374AddedCollectorToClientToolStripMenuItem.Click
+        DB_Update_Version4374_CollectorToClient()
+    End Sub
+
+    Private Sub Version4375LedgerPrintingTagToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Version4375LedgerPrintingTagToolStripMenuItem.Click
+        DB_Update_Version4375_LedgerPrintingTag()
+    End Sub
+
+    Private Sub UpdateDecliningLoanToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateDecliningLoanToolStripMenuItem.Click
+        DB_Update_Version4380_DecliningLoan()
+    End Sub
+
+    Private Sub AddNewUserAccessLoanBalanceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddNewUserAccessLoanBalanceToolStripMenuItem.Click
+        DB_Update_Version4390_UserAccessLoanBalance()
+    End Sub
+
+    Private Sub ORPrintingReprintStatusToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ORPrintingReprintStatusToolStripMenuItem.Click
+        DB_Update_Version4390_ORReprintStatus()
+    End Sub
+
+    Private Sub HoldOutAmountWithdrawalToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HoldOutAmountWithdrawalToolStripMenuItem.Click
+        DB_Update_Version4390_HoldOutAmount()
+    End Sub
+
+    Private Sub HealthCareFieldOnClientToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HealthCareFieldOnClientToolStripMenuItem.Click
+        DB_Update_Version4390_HealthCare()
+    End Sub
+
+    Private Sub CancelledCheckToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelledCheckToolStripMenuItem.Click
+        DB_Update_Version4390_CancelledCheck()
+    End Sub
+
+    Private Sub Add2DigitsToDocumentToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Add2DigitsToDocumentToolStripMenuItem.Click
+        DB_Update_Version4391_DocumentTwoDigits()
+    End Sub
+
 #End Region
 
 End Class

@@ -5,7 +5,7 @@ Imports Microsoft.Reporting.WinForms
 ''' Data and viewer steps that the report forms of the Report menu share: a parameterized fill of a
 ''' (typed) DataTable from myConn, the filter combo boxes and the hand-over to the report viewer.
 ''' </summary>
-Module ModReportData
+Public Module ModReportData
 
     ''' <summary>
     ''' Posted entries with their level 1 to 4 accounts (td, t, g, g3, g2, g1, dt, d).
@@ -18,9 +18,14 @@ Module ModReportData
     ''' Only posted, uncancelled transactions count; @idproject '0' means all projects.
     ''' </summary>
     Public Const ReportPosted As String = " t.posted='1' AND t.cancelled='0' AND (@idproject='0' OR t.idproject=@idproject) "
+    ''' <summary>
+    ''' Ledger reports leave out the subsidiary forward balances (document types 5 FL and 6 FB), as
+    ''' the financial statements of the first commit do.
+    ''' </summary>
+    Public Const ReportLedgerPosted As String = ReportPosted & " AND t.iddoc_type <> '5' AND t.iddoc_type <> '6' "
 
     Public Const ReportSqlProjects As String = "SELECT idproject AS id, project_name AS name FROM project ORDER BY idproject"
-    Public Const ReportSqlCollectors As String = "SELECT idcollector AS id, collector_name AS name FROM collector ORDER BY collector_name"
+    Public Const ReportSqlCollectors As String = "SELECT idcollector AS id, CONCAT(firstname, ' ', surname) AS name FROM collector ORDER BY surname, firstname"
     Public Const ReportSqlUsers As String = "SELECT idusers AS id, user_name AS name FROM users ORDER BY user_name"
     Public Const ReportSqlAccounts As String = "SELECT idgl4 AS id, CONCAT(gl4_code, ' - ', gl4_name) AS name FROM gl4 ORDER BY gl4_code"
     Public Const ReportSqlLoanTypes As String = "SELECT DISTINCT g.idgl4 AS id, CONCAT(g.gl4_code, ' - ', g.gl4_name) AS name FROM loan l JOIN gl4 g ON l.idgl4=g.idgl4 ORDER BY 2"

@@ -2214,4 +2214,68 @@ Module Module1
         Return True
     End Function
 
+    ''' <summary>
+    ''' The balance (credits less debits) of a client's account as of a date (yyyy-MM-dd),
+    ''' counting posted, not cancelled transactions; as Get_Client_Account_Balance.
+    ''' </summary>
+    Function Get_Client_Account_Balance_PerDate(ByVal idaccount_register As String, ByVal as_of_date As String) As Double
+        Dim dblBalance As Double = 0
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT ifnull(sum(td.credit),0)-ifnull(sum(td.debit),0) FROM trandet td LEFT JOIN tran t ON td.idtran=t.idtran " & _
+                              "LEFT JOIN trandet_account ta ON td.idtrandet=ta.idtrandet " & _
+                              "WHERE ta.idaccount_register=@idaccount_register AND t.posted='1' AND t.cancelled='0' AND t.doc_date<=@doc_date"
+            cmd.Parameters.AddWithValue("@idaccount_register", idaccount_register & "")
+            cmd.Parameters.AddWithValue("@doc_date", as_of_date & "")
+            dblBalance = CDbl(cmd.ExecuteScalar())
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return dblBalance
+    End Function
+
+    ''' <summary>
+    ''' The category (client.idclient_category) of a client; "" when none.
+    ''' </summary>
+    Function Get_ClientCategory(ByVal idclient As String) As String
+        Dim ret As String = ""
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT idclient_category FROM client WHERE idclient=@idclient"
+            cmd.Parameters.AddWithValue("@idclient", idclient & "")
+            Dim o As Object = cmd.ExecuteScalar()
+            If o IsNot Nothing AndAlso Not IsDBNull(o) Then ret = o.ToString
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return ret
+    End Function
+
+    ''' <summary>
+    ''' The dividend (or patronage refund) computation (dividend.iddividend) of a document
+    ''' number; "" when none.
+    ''' </summary>
+    Function Get_DIV_iddividend(ByVal iddoc_num As String) As String
+        Dim ret As String = ""
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT iddividend FROM dividend WHERE iddoc_num=@iddoc_num ORDER BY iddividend DESC LIMIT 1"
+            cmd.Parameters.AddWithValue("@iddoc_num", iddoc_num & "")
+            Dim o As Object = cmd.ExecuteScalar()
+            If o IsNot Nothing AndAlso Not IsDBNull(o) Then ret = o.ToString
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return ret
+    End Function
+
 End Module

@@ -285,4 +285,363 @@ Partial Module ModuleDatabaseUpdates
             End Sub)
     End Sub
 
+#Region "Blank schema: tables and columns as the shipped pellebexdb.sql defines them"
+
+    ''' <summary>
+    ''' The CREATE TABLE statement of table_name in the blank database shipped with the program
+    ''' (pellebexdb.sql), or "" when the file or the table is not there.
+    ''' </summary>
+    Function BlankTableDefinition(ByVal table_name As String) As String
+        Dim sFile As String = BlankDatabasePath()
+        If Not System.IO.File.Exists(sFile) Then Return ""
+        Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match( _
+            System.IO.File.ReadAllText(sFile), _
+            "CREATE TABLE `" & System.Text.RegularExpressions.Regex.Escape(table_name) & "` \(.*?\n\)[^;]*;", _
+            System.Text.RegularExpressions.RegexOptions.Singleline)
+        If m.Success Then Return m.Value.TrimEnd(";"c)
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Creates table_name as the blank database defines it, when the table is missing.
+    ''' </summary>
+    Private Sub EnsureTable(ByVal table_name As String)
+        If CheckIfExists_Table(table_name) Then Exit Sub
+        Dim sDefinition As String = BlankTableDefinition(table_name)
+        If sDefinition = "" Then Throw New ApplicationException("No definition of table " & table_name & " in " & BlankDatabaseFile & ".")
+        ExecuteUpdateSQL("SET FOREIGN_KEY_CHECKS=0")
+        Try
+            ExecuteUpdateSQL(sDefinition.Replace("CREATE TABLE `", "CREATE TABLE IF NOT EXISTS `" & gsDatabase & "`.`"))
+        Finally
+            ExecuteUpdateSQL("SET FOREIGN_KEY_CHECKS=1")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds table_name.column_name with the definition of the blank database when it is missing
+    ''' (and creates the whole table when that is missing).
+    ''' </summary>
+    Private Sub EnsureColumn(ByVal table_name As String, ByVal column_name As String)
+        If Not CheckIfExists_Table(table_name) Then
+            EnsureTable(table_name)
+            Exit Sub
+        End If
+        If CheckIfExists_Column(table_name, column_name) Then Exit Sub
+        Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match( _
+            BlankTableDefinition(table_name), "^\s*`" & column_name & "` (.*?),?\s*$", _
+            System.Text.RegularExpressions.RegexOptions.Multiline)
+        If Not m.Success Then Throw New ApplicationException("No definition of column " & table_name & "." & column_name & " in " & BlankDatabaseFile & ".")
+        AddColumnIfMissing(table_name, column_name, m.Groups(1).Value)
+    End Sub
+
+    ''' <summary>
+    ''' Adds a menu option (by name) when it is not there yet.
+    ''' </summary>
+    Private Sub EnsureMenuOption(ByVal menu_name As String, ByVal description As String, ByVal accessibility As Boolean)
+        Dim cmd As New MySqlCommand("INSERT INTO `" & gsDatabase & "`.`menu_options` (menu_name, description, accessibility) " & _
+                                    "SELECT @menu_name, @description, @accessibility FROM DUAL " & _
+                                    "WHERE NOT EXISTS (SELECT 1 FROM `" & gsDatabase & "`.`menu_options` WHERE menu_name=@menu_name)", myConn)
+        Try
+            cmd.Parameters.AddWithValue("@menu_name", menu_name)
+            cmd.Parameters.AddWithValue("@description", description)
+            cmd.Parameters.AddWithValue("@accessibility", If(accessibility, 1, 0))
+            cmd.ExecuteNonQuery()
+        Finally
+            cmd.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds a user access right (by name) when it is not there yet.
+    ''' </summary>
+    Private Sub EnsureAccess(ByVal access As String)
+        Dim cmd As New MySqlCommand("INSERT INTO `" & gsDatabase & "`.`access` (access) SELECT @access FROM DUAL " & _
+                                    "WHERE NOT EXISTS (SELECT 1 FROM `" & gsDatabase & "`.`access` WHERE access=@access)", myConn)
+        Try
+            cmd.Parameters.AddWithValue("@access", access)
+            cmd.ExecuteNonQuery()
+        Finally
+            cmd.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds a document type (by description, which GetDocTypeID looks up) when it is not there.
+    ''' </summary>
+    Private Sub EnsureDocType(ByVal doc_type As String, ByVal description As String)
+        Dim cmd As New MySqlCommand("INSERT INTO `" & gsDatabase & "`.`doc_type` (doc_type, description) SELECT @doc_type, @description FROM DUAL " & _
+                                    "WHERE NOT EXISTS (SELECT 1 FROM `" & gsDatabase & "`.`doc_type` WHERE description=@description)", myConn)
+        Try
+            cmd.Parameters.AddWithValue("@doc_type", doc_type)
+            cmd.Parameters.AddWithValue("@description", description)
+            cmd.ExecuteNonQuery()
+        Finally
+            cmd.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Changes table_name.column_name to the definition of the blank database when its data type
+    ''' differs from data_type (a second run changes nothing).
+    ''' </summary>
+    Private Sub EnsureColumnType(ByVal table_name As String, ByVal column_name As String, ByVal data_type As String)
+        EnsureColumn(table_name, column_name)
+        Dim cmd As New MySqlCommand("SELECT DATA_TYPE FROM information_schema.COLUMNS WHERE TABLE_SCHEMA=@schema AND TABLE_NAME=@table_name AND COLUMN_NAME=@column_name", myConn)
+        Dim sType As String = ""
+        Try
+            cmd.Parameters.AddWithValue("@schema", gsDatabase)
+            cmd.Parameters.AddWithValue("@table_name", table_name)
+            cmd.Parameters.AddWithValue("@column_name", column_name)
+            sType = cmd.ExecuteScalar() & ""
+        Finally
+            cmd.Dispose()
+        End Try
+        If sType.ToLower = data_type.ToLower Then Exit Sub
+        Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match( _
+            BlankTableDefinition(table_name), "^\s*`" & column_name & "` (.*?),?\s*$", _
+            System.Text.RegularExpressions.RegexOptions.Multiline)
+        If m.Success Then
+            ExecuteUpdateSQL("ALTER TABLE `" & gsDatabase & "`.`" & table_name & "` MODIFY COLUMN `" & column_name & "` " & m.Groups(1).Value)
+        End If
+    End Sub
+
+#End Region
+
+#Region "Database Update items that had no routine"
+
+    ''' <summary>4.2.0.4: the fixed service amount of a loan product.</summary>
+    Public Sub DB_Update_Version4204_ServiceAmountSetup()
+        RunDatabaseUpdate("Version 4.2.0.4 Service Amount Setup.", Sub() EnsureColumn("loan_charges_type", "service_amount"))
+    End Sub
+
+    ''' <summary>4.2.1.2: post-dated checks of a loan.</summary>
+    Public Sub DB_Update_Version4211_PDC()
+        RunDatabaseUpdate("Version 4.2.1.2 PDC.", Sub() EnsureTable("pdc"))
+    End Sub
+
+    ''' <summary>4.2.1.3: the menu options table.</summary>
+    Public Sub DB_Update_Version4213_MenuOptions()
+        RunDatabaseUpdate("Version 4.2.1.3 Menu Options.", Sub() EnsureTable("menu_options"))
+    End Sub
+
+    ''' <summary>4.2.2.4: menu option Cash Collection - 2.</summary>
+    Public Sub DB_Update_Version4224_MenuOptionCollection2()
+        RunDatabaseUpdate("Version 4.2.2.4 Menu Option Collection 2.", Sub() EnsureMenuOption("Cash Collection - 2", "Cash collection - 2.", True))
+    End Sub
+
+    ''' <summary>4.2.2.8: the group of a migrated client (group, cluster and rank).</summary>
+    Public Sub DB_Update_Version4228_LoanMigrationGroup()
+        RunDatabaseUpdate("Version 4.2.2.8 Loan Migration Group.", _
+            Sub()
+                EnsureTable("group_area")
+                EnsureTable("cluster")
+                EnsureTable("rank")
+                EnsureColumn("client", "idgroup_area")
+                EnsureColumn("client", "idcluster")
+                EnsureColumn("client", "idrank")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.2.3.0: the DM/CM document.</summary>
+    Public Sub DB_Update_Version4230_NewDocDMCM()
+        RunDatabaseUpdate("Version 4.2.3.0 New Document DM/CM.", Sub() EnsureDocType("DM", "DM/CM"))
+    End Sub
+
+    ''' <summary>4.2.3.4: the service fee of a post-dated check.</summary>
+    Public Sub DB_Update_Version4234_PDCServiceFee()
+        RunDatabaseUpdate("Version 4.2.3.4 PDC add service fee.", Sub() EnsureColumn("pdc", "service_fee"))
+    End Sub
+
+    ''' <summary>4.2.3.9: the initial setup mode of a project.</summary>
+    Public Sub DB_Update_Version4239_InitialSetupMode()
+        RunDatabaseUpdate("Version 4.2.3.9 Initial Setup Mode.", Sub() EnsureColumn("project", "initial_mode"))
+    End Sub
+
+    ''' <summary>4.2.4.1: menu option Cash Collection - 3.</summary>
+    Public Sub DB_Update_Version4241_MenuOptionCollection3()
+        RunDatabaseUpdate("Version 4.2.4.1 Menu Option Collection 3.", Sub() EnsureMenuOption("Cash Collection - 3", "Cash collection - 3.", True))
+    End Sub
+
+    ''' <summary>4.2.4.3: the subscribed capital of a client.</summary>
+    Public Sub DB_Update_Version4243_SubscribedCapital()
+        RunDatabaseUpdate("Version 4.2.4.3 Subscribed Capital.", Sub() EnsureColumn("client", "subscribed_capital"))
+    End Sub
+
+    ''' <summary>4.2.4.4: the diminishing interest and service tags of a loan account.</summary>
+    Public Sub DB_Update_Version4244_InterestDiminishing()
+        RunDatabaseUpdate("Version 4.2.4.4 Interest Diminishing.", _
+            Sub()
+                EnsureColumn("gl4", "interest_dim")
+                EnsureColumn("gl4", "service_dim")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.2.4.6: menu option Savings Interest - 3.</summary>
+    Public Sub DB_Update_Version4246_SavingsInterest3()
+        RunDatabaseUpdate("Version 4.2.4.6 Savings Interest - 3.", Sub() EnsureMenuOption("Savings Interest - 3", "Savings interest computation - 3.", True))
+    End Sub
+
+    ''' <summary>4.2.4.8: billing import: transaction codes and the imported bank billing.</summary>
+    Public Sub DB_Update_Version4248_ImportForBilling()
+        RunDatabaseUpdate("Version 4.2.4.8 Import for Billing.", _
+            Sub()
+                EnsureTable("billing_interface")
+                EnsureTable("trandet_billing_adb")
+                EnsureTable("trandet_not_found")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.2.5.4: menu option Batch PDC Payment.</summary>
+    Public Sub DB_Update_Version4254_MenuOptionBatchPDCPayment()
+        RunDatabaseUpdate("Version 4.2.5.4 Menu Option - Batch PDC Payment.", Sub() EnsureMenuOption("Batch PDC Payment", "Batch payment of post-dated checks.", True))
+    End Sub
+
+    ''' <summary>4.2.9.1: longer project names.</summary>
+    Public Sub DB_Update_Version4291_ProjectDescriptionExpanded()
+        RunDatabaseUpdate("Version 4.2.9.1 Project Description expanded.", Sub() WidenColumn("project", "project_name", "VARCHAR(100) NOT NULL DEFAULT ''", 0, 100))
+    End Sub
+
+    ''' <summary>4.3.1.6: menu option Loan Application - With Benefits Deduction.</summary>
+    Public Sub DB_Update_Version4316_LoanWithBenefitsDeduction()
+        RunDatabaseUpdate("Version 4.3.1.6 Loan with Benefits Deduction.", Sub() EnsureMenuOption("Loan Application - With Benefits Deduction", "Loan application with benefits deduction.", True))
+    End Sub
+
+    ''' <summary>4.3.1.9: the audit trail.</summary>
+    Public Sub DB_Update_Version4319_AuditTrail()
+        RunDatabaseUpdate("Version 4.3.1.9 Audit Trail.", Sub() EnsureTable("audit_trail"))
+    End Sub
+
+    ''' <summary>4.3.1.9: bank reconciliation of issued checks.</summary>
+    Public Sub DB_Update_Version4319_BankRecon()
+        RunDatabaseUpdate("Version 4.3.1.9 Bank Recon.", _
+            Sub()
+                EnsureColumn("check_out", "inbank")
+                EnsureColumn("check_out", "bank_amount")
+                EnsureColumn("check_out", "difference")
+                EnsureColumn("check_out", "page_number")
+                EnsureTable("tran_bankrecon")
+                EnsureTable("trandet_bankrecon")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.3.2.0: the summary tag of a transaction.</summary>
+    Public Sub DB_Update_Version4320_TranSummaryField()
+        RunDatabaseUpdate("Version 4.3.2.0 Tran Summary field.", Sub() EnsureColumn("tran", "summary"))
+    End Sub
+
+    ''' <summary>4.3.2.0: variable values of any length.</summary>
+    Public Sub DB_Update_Version4320_VariableValueAdjusted()
+        RunDatabaseUpdate("Version 4.3.2.0 Variable Value adjusted.", Sub() EnsureColumnType("sys_variable", "variable_values", "text"))
+    End Sub
+
+    ''' <summary>4.3.2.7: the savings interest document.</summary>
+    Public Sub DB_Update_Version4327_SavingsInterestDoc()
+        RunDatabaseUpdate("Version 4.3.2.7 Savings Interest Document.", Sub() EnsureDocType("SI", "SAVINGS INTEREST"))
+    End Sub
+
+    ''' <summary>4.3.2.8: petty cash fund replenishments.</summary>
+    Public Sub DB_Update_Version4328_PettyCashFundTable()
+        RunDatabaseUpdate("Version 4.3.2.8 Petty Cash Fund table.", Sub() EnsureTable("pettycash"))
+    End Sub
+
+    ''' <summary>4.3.2.9: menu option Account Verification - 3.</summary>
+    Public Sub DB_Update_Version4329_AccountVerification3Menu()
+        RunDatabaseUpdate("Version 4.3.2.9 Account Verification 3 menu.", Sub() EnsureMenuOption("Account Verification - 3", "Account Verification - 3.", True))
+    End Sub
+
+    ''' <summary>4.3.4.0: the password of a client.</summary>
+    Public Sub DB_Update_Version4340_ClientPassword()
+        RunDatabaseUpdate("Version 4.3.4.0 Password field on Client.", Sub() EnsureColumn("client", "password"))
+    End Sub
+
+    ''' <summary>4.3.4.0: user access rights of Document and Check Issuance.</summary>
+    Public Sub DB_Update_Version4340_UserAccessDocumentCheckIssuance()
+        RunDatabaseUpdate("Version 4.3.4.0 User access Document/Check Issuance.", _
+            Sub()
+                EnsureAccess("DOCUMENT ISSUANCE")
+                EnsureAccess("CHECK ISSUANCE")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.3.4.4: the purchase journal (document and its delivery and order numbers).</summary>
+    Public Sub DB_Update_Version4344_PurchaseJournal()
+        RunDatabaseUpdate("Version 4.3.4.4 Purchase Journal Transaction.", _
+            Sub()
+                EnsureDocType("PJ", "PURCHASE JOURNAL")
+                EnsureTable("trandet_delivery")
+                EnsureAccess("TRANSACTION-PURCHASE JOURNAL")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.3.4.7: the sales journal (document and its invoice and charge numbers).</summary>
+    Public Sub DB_Update_Version4347_SalesJournal()
+        RunDatabaseUpdate("Version 4.3.4.7 Sales Journal Transaction.", _
+            Sub()
+                EnsureDocType("SJ", "SALES JOURNAL")
+                EnsureTable("trandet_sales")
+                EnsureAccess("TRANSACTION-SALES JOURNAL")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.3.5.0: user access right of the Adjustment Generator.</summary>
+    Public Sub DB_Update_Version4350_UserAccessAdjustmentGenerator()
+        RunDatabaseUpdate("Version 4.3.5.0 User access Adjustment Generator.", Sub() EnsureAccess("ADJUSTMENT GENERATOR"))
+    End Sub
+
+    ''' <summary>4.3.5.0: the parameters of a collection (billing) list.</summary>
+    Public Sub DB_Update_Version4350_CollectionListParameters()
+        RunDatabaseUpdate("Version 4.3.5.0 Collection List Parameters.", Sub() EnsureTable("tran_billing_para"))
+    End Sub
+
+    ''' <summary>4.3.7.4: the collector of a client.</summary>
+    Public Sub DB_Update_Version4374_CollectorToClient()
+        RunDatabaseUpdate("Version 4.3.7.4 Collector on Client.", Sub() EnsureColumn("client", "idcollector"))
+    End Sub
+
+    ''' <summary>4.3.7.5: the ledger printing tag of an account.</summary>
+    Public Sub DB_Update_Version4375_LedgerPrintingTag()
+        RunDatabaseUpdate("Version 4.3.7.5 Ledger Printing Tag.", Sub() EnsureColumn("gl4", "print_ledger"))
+    End Sub
+
+    ''' <summary>4.3.8.0: the declining tag of a loan.</summary>
+    Public Sub DB_Update_Version4380_DecliningLoan()
+        RunDatabaseUpdate("Version 4.3.8.0 Update Declining Loan.", Sub() EnsureColumn("loan", "declining"))
+    End Sub
+
+    ''' <summary>4.3.9.0: user access right of the loan balance report.</summary>
+    Public Sub DB_Update_Version4390_UserAccessLoanBalance()
+        RunDatabaseUpdate("Version 4.3.9.0 User access Loan Balance.", Sub() EnsureAccess("LOAN BALANCE"))
+    End Sub
+
+    ''' <summary>4.3.9.0: the reprint status of an OR.</summary>
+    Public Sub DB_Update_Version4390_ORReprintStatus()
+        RunDatabaseUpdate("Version 4.3.9.0 OR Printing Reprint Status.", Sub() EnsureColumn("tran", "reprint"))
+    End Sub
+
+    ''' <summary>4.3.9.0: the hold-out amount of a withdrawal account.</summary>
+    Public Sub DB_Update_Version4390_HoldOutAmount()
+        RunDatabaseUpdate("Version 4.3.9.0 Hold-Out Amount for Withdrawal.", Sub() EnsureColumn("gl4", "hold_out_amount"))
+    End Sub
+
+    ''' <summary>4.3.9.0: the health care field of a client.</summary>
+    Public Sub DB_Update_Version4390_HealthCare()
+        RunDatabaseUpdate("Version 4.3.9.0 Health Care field on Client.", Sub() EnsureColumn("client", "health_care"))
+    End Sub
+
+    ''' <summary>4.3.9.0: cancelled checks.</summary>
+    Public Sub DB_Update_Version4390_CancelledCheck()
+        RunDatabaseUpdate("Version 4.3.9.0 Cancelled Check.", _
+            Sub()
+                EnsureColumn("check_num", "cancelled")
+                EnsureColumn("check_out", "cancelled")
+            End Sub)
+    End Sub
+
+    ''' <summary>4.3.9.1: document numbers two digits longer.</summary>
+    Public Sub DB_Update_Version4391_DocumentTwoDigits()
+        RunDatabaseUpdate("Version 4.3.9.1 Add 2 digits to Document.", Sub() WidenColumn("doc_num", "doc_num", "VARCHAR(20) NOT NULL DEFAULT ''", 0, 20))
+    End Sub
+
+#End Region
+
 End Module

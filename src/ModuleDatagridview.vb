@@ -42,7 +42,6 @@ Public Module ModuleDatagridview
             .AllowUserToAddRows = False
             .AllowUserToDeleteRows = False
             .AllowUserToResizeRows = False
-            .AutoGenerateColumns = False
             .MultiSelect = False
             .SelectionMode = DataGridViewSelectionMode.CellSelect
             .EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
@@ -61,15 +60,12 @@ Public Module ModuleDatagridview
     End Sub
 
     ''' <summary>
-    ''' Settings of the read-only lists (events): whole rows are selected.
+    ''' Settings of the event lists (attendance, candidates, ballots): whole rows are selected.
     ''' </summary>
     Public Sub Set_DataGridview_Properties2(ByVal dgv As DataGridView, ByVal HeaderHeight As Integer,
                                             ByVal isColumnHeadersVisible As Boolean, ByVal isRowHeadersVisible As Boolean)
         Set_DataGridview_Properties(dgv, HeaderHeight, isColumnHeadersVisible, isRowHeadersVisible)
-        With dgv
-            .SelectionMode = DataGridViewSelectionMode.FullRowSelect
-            .ReadOnly = True
-        End With
+        dgv.SelectionMode = DataGridViewSelectionMode.FullRowSelect
     End Sub
 
     ''' <summary>

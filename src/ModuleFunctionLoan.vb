@@ -193,4 +193,59 @@ Public Module ModuleFunctionLoan
         Return item
     End Function
 
+    ''' <summary>
+    ''' The notes kept on a loan (loan.notes).
+    ''' </summary>
+    Public Function Check_Loan_INFO(ByVal idloan As String) As LOAN_INFO
+        Dim info As New LOAN_INFO
+        Dim cmd As New MySqlCommand
+        Try
+            cmd.Connection = myConn
+            cmd.CommandText = "SELECT notes FROM loan WHERE idloan=@idloan"
+            cmd.Parameters.AddWithValue("@idloan", idloan & "")
+            Dim o As Object = cmd.ExecuteScalar()
+            If o IsNot Nothing AndAlso Not IsDBNull(o) Then info.loan_notes = o.ToString
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+        Return info
+    End Function
+
+    ''' <summary>
+    ''' After a document is posted: each loan that its lines pay and whose principal balance on
+    ''' the loan's own account has reached zero is marked closed (closed, date_closed), as the
+    ''' Loan Closing Status screen does by hand.
+    ''' </summary>
+    Public Sub LoanAppClosing(ByVal dsTranDet As DataSet)
+        Dim cmd As New MySqlCommand
+        Try
+            If dsTranDet Is Nothing OrElse dsTranDet.Tables.Count = 0 Then Exit Sub
+            Dim tbl As DataTable = dsTranDet.Tables(0)
+            If Not tbl.Columns.Contains("idloan") Then Exit Sub
+            Dim done As New List(Of String)
+            cmd.Connection = myConn
+            For Each row As DataRow In tbl.Rows
+                If row.RowState = DataRowState.Deleted OrElse IsDBNull(row("idloan")) Then Continue For
+                Dim idloan As String = row("idloan").ToString
+                If idloan = "" OrElse done.Contains(idloan) Then Continue For
+                done.Add(idloan)
+                cmd.Parameters.Clear()
+                cmd.CommandText = "SELECT idgl4 FROM loan WHERE idloan=@idloan AND closed='0'"
+                cmd.Parameters.AddWithValue("@idloan", idloan)
+                Dim idgl4 As Object = cmd.ExecuteScalar()
+                If idgl4 Is Nothing OrElse IsDBNull(idgl4) Then Continue For
+                If Math.Round(Get_ClientLoanBalance_Principal(idloan, idgl4.ToString, Date.MaxValue.Date), 2) <= 0 Then
+                    cmd.CommandText = "UPDATE loan SET closed='1', date_closed=CURDATE() WHERE idloan=@idloan"
+                    cmd.ExecuteNonQuery()
+                End If
+            Next
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
+        Finally
+            cmd.Dispose()
+        End Try
+    End Sub
+
 End Module

@@ -5,7 +5,7 @@ Partial Public Class frmAdjustmentGenerator
 
     'interest
 
-    Private Sub frmAging_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmAging_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With Me
             myCommand.Connection = myConn
             Me.rbAverageDailyBalance.Checked = True

@@ -97,7 +97,7 @@ Partial Public Class frmAdjustmentGenerator2
             End If
         End With
     End Sub
-    Private Sub frmAging_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmAging_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         With Me
             myCommand.Connection = myConn

@@ -14,6 +14,7 @@ Public Class frmConsolidatedSetup
     Private myBindingSourceTitle As New BindingSource
     Private myBindingSourceDetail As New BindingSource
     Private fSelectGL_All As New frmSelectGL_All
+    Private levels As New DataTable
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
@@ -41,7 +42,7 @@ Public Class frmConsolidatedSetup
         myAdapterDetail.Fill(myDataSetDetail, "consolidated_detail")
         myBindingSourceDetail.DataSource = myDataSetDetail.Tables(0)
 
-        Dim levels As New DataTable
+        levels = New DataTable
         Using adapter As New MySqlDataAdapter("SELECT idconsolidated_level1, gl1_name FROM consolidated_level1 ORDER BY idconsolidated_level1", myConn)
             adapter.Fill(levels)
         End Using
@@ -72,7 +73,8 @@ Public Class frmConsolidatedSetup
     Private Sub ButtonAddTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAddTitle.Click
         If gbAdminStatus = False Then Exit Sub
         Dim row As DataRow = myDataSetTitle.Tables(0).NewRow
-        row("idconsolidated_level1") = 1
+        ' The first level (ASSETS), with the type the Level list holds.
+        If levels.Rows.Count > 0 Then row("idconsolidated_level1") = levels.Rows(0)("idconsolidated_level1")
         row("consolidated_title") = ""
         row("title_order") = myDataSetTitle.Tables(0).Rows.Count + 1
         myDataSetTitle.Tables(0).Rows.Add(row)

@@ -408,7 +408,7 @@ Partial Public Class frmDividendPatRef_Distribute2
 
 #Region "BUTTONS AND MENUS CLICKED"
 
-    Private Sub frmAging_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub frmAging_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         With Me
             myCommand.Connection = myConn
             .dtMonthEndDate.CustomFormat = "MMMM yyyy"

@@ -102,7 +102,7 @@ Partial Public Class frmDividendPatRef_Distribute2
     Private iddoc_num_dividend As String
     Private iddoc_num_patref As String
 
-    Private fPrintingCustomOR As frmPrintingCustomORDividend
+    Private fPrintingCustomOR As New frmPrintingCustomORDividend
     ' Note: if you are going back to this form to update something, during this 2nd running of form. Just do all alterations here.
     Private IdUser As String
 

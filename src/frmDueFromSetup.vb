@@ -62,9 +62,11 @@ Public Class frmDueFromSetup
             Exit Sub
         End If
         fSelectGL_All.Text = "Select Due From Account"
+        fSelectGL_All.LabelTitle.Text = fSelectGL_All.Text
         If fSelectGL_All.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         fSelectGL_PerProject.project_id_pass = ComboBoxProjectTo.SelectedValue
         fSelectGL_PerProject.Text = "Select Due To Account"
+        fSelectGL_PerProject.LabelTitle.Text = fSelectGL_PerProject.Text
         If fSelectGL_PerProject.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         If CStr(fSelectGL_All.Idgl4_return) = CStr(fSelectGL_PerProject.Idgl4_return) Then
             MsgBox("Due From and Due To cannot be the same account.", MsgBoxStyle.Exclamation, Me.Text)

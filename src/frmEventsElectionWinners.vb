@@ -34,6 +34,13 @@ Public Class frmEventsElectionWinners
         Try
             Me.Cursor = Cursors.WaitCursor
             DataGridView1.DataSource = CountVotes(EventID)
+            With DataGridView1
+                .Columns("candidate_position").HeaderText = "Position"
+                .Columns("client_code").HeaderText = "Code"
+                .Columns("account_name").HeaderText = "Candidate"
+                .Columns("votes").HeaderText = "Votes"
+                .Columns("winner").HeaderText = "Winner"
+            End With
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         Finally

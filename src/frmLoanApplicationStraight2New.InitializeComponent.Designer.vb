@@ -458,7 +458,7 @@ Partial Class frmLoanApplicationStraight2New
         Me.LabelTitle.Name = "LabelTitle"
         Me.LabelTitle.Size = New System.Drawing.Size(884, 25)
         Me.LabelTitle.TabIndex = 1
-        Me.LabelTitle.Text = "Loan Application - Housing"
+        Me.LabelTitle.Text = "Loan Application New"
         Me.LabelTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'TabControlLoanApplication

@@ -363,7 +363,7 @@ Partial Class frmLoanApplicationStraight3
         Me.LabelTitle.Name = "LabelTitle"
         Me.LabelTitle.Size = New System.Drawing.Size(884, 25)
         Me.LabelTitle.TabIndex = 1
-        Me.LabelTitle.Text = "Loan Application - Housing"
+        Me.LabelTitle.Text = "Loan Application - 2"
         Me.LabelTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'TabControlLoanApplication
@@ -1387,7 +1387,7 @@ Partial Class frmLoanApplicationStraight3
         Me.ButtonCalculateAmort.Name = "ButtonCalculateAmort"
         Me.ButtonCalculateAmort.Size = New System.Drawing.Size(120, 23)
         Me.ButtonCalculateAmort.TabIndex = 0
-        Me.ButtonCalculateAmort.Text = "Import Amortization"
+        Me.ButtonCalculateAmort.Text = "Create Amortization"
         Me.ButtonCalculateAmort.UseVisualStyleBackColor = True
         '
         'TabPageOtherDetails

@@ -81,6 +81,44 @@ Partial Public Class frmLoanApplicationStraight3
         End Try
     End Sub
 
+
+    Private Sub ButtonOutstandingLoan_Click(sender As Object, e As EventArgs) Handles ButtonOutstandingLoan.Click
+        ' Pays a released loan of the client out of these proceeds: the principal it still owes is
+        ' credited to that loan on the Net Proceeds tab.
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If Loan_ID <= 0 Then
+                MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            fSelectLoanPostedRelease.idclient_pass = Client_ID
+            If fSelectLoanPostedRelease.ShowDialog() = DialogResult.OK Then
+                Dim amount As Double = Math.Round(CDbl(fSelectLoanPostedRelease.Principal_return), 2)
+                Dim row As DataRow = myDataSetTranDet.Tables(0).NewRow
+                row("idloan") = Loan_ID
+                row("idloan_previous") = fSelectLoanPostedRelease.Idloan_return
+                row("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                row("idgl4") = fSelectLoanPostedRelease.Idgl4_return
+                row("gl4_code") = fSelectLoanPostedRelease.gl4_code_return
+                row("gl4_name") = fSelectLoanPostedRelease.gl4_name_return
+                row("idclient") = fSelectLoanPostedRelease.Idclient_return
+                row("client_code") = fSelectLoanPostedRelease.client_code_return
+                row("account_name") = fSelectLoanPostedRelease.client_name_return
+                row("debit") = 0
+                row("credit") = amount
+                row("debit2") = 0
+                row("credit2") = amount
+                myDataSetTranDet.Tables(0).Rows.Add(row)
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                RefreshTotals()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
     ' ButtonPrintLoan.Click: as in frmLoanApplicationStraight_Restructure
     Private Sub ButtonPrintLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLoan.Click
 
@@ -109,6 +147,15 @@ Partial Public Class frmLoanApplicationStraight3
 
     End Sub
 
+
+    Private Sub ComboBoxChargesType1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxChargesType1.SelectedIndexChanged
+        ' A charge type the user picks brings its interest rate, terms and service rate; while the
+        ' list is being bound (not focused) the loading code calls Enter_InterestRate itself.
+        If Not ComboBoxChargesType1.Focused Then Exit Sub
+        If ComboBoxChargesType1.SelectedValue Is Nothing OrElse TypeOf ComboBoxChargesType1.SelectedValue Is DataRowView Then Exit Sub
+        Enter_InterestRate(ComboBoxChargesType1.SelectedValue.ToString)
+    End Sub
+
     ' RadioButtonDiminishing.CheckedChanged: as in frmLoanApplicationStraight_Restructure
     Private Sub RadioButtonDiminishing_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButtonDiminishing.CheckedChanged
         If RadioButtonDiminishing.Checked = True Then
@@ -124,6 +171,12 @@ Partial Public Class frmLoanApplicationStraight3
             CheckBoxDeclining.Checked = False
             CheckBoxDeclining.Enabled = False
         End If
+    End Sub
+
+
+    Private Sub RadioButtonPayroll_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonPayroll.CheckedChanged
+        ' Payroll deduction or post-dated checks: the PDC tab is only for loans paid by PDC.
+        TabPagePDC.Enabled = Not RadioButtonPayroll.Checked
     End Sub
 
 
@@ -180,6 +233,24 @@ Partial Public Class frmLoanApplicationStraight3
             Exit Sub
         End If
         TextBoxSalary.Text = FormatNumber(CDbl(TextBoxSalary.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End Sub
+
+
+    Private Sub dgvTranDet_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgvTranDet.CellEndEdit
+        ' An amount typed on a Net Proceeds line is saved at once and the totals shown again.
+        Try
+            If CheckBoxPosted.Checked Then Exit Sub
+            Dim col As String = dgvTranDet.Columns(e.ColumnIndex).Name
+            If col <> "debit" And col <> "credit" Then Exit Sub
+            If IsDBNull(dgvTranDet.Rows(e.RowIndex).Cells(col).Value) OrElse dgvTranDet.Rows(e.RowIndex).Cells(col).Value Is Nothing Then
+                dgvTranDet.Rows(e.RowIndex).Cells(col).Value = 0
+            End If
+            myBindingSourceTranDet.EndEdit()
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            RefreshTotals()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     ' FillData_TranDet: as in frmLoanApplicationBenefitsDeduction (frmLoanApplicationBenefitsDeduction.12.vb)

@@ -416,7 +416,7 @@ Partial Class frmLoanApplicationStraight_Restructure
         Me.LabelTitle.Name = "LabelTitle"
         Me.LabelTitle.Size = New System.Drawing.Size(884, 25)
         Me.LabelTitle.TabIndex = 1
-        Me.LabelTitle.Text = "Loan Application - Housing"
+        Me.LabelTitle.Text = "Loan Application - Restructure Straight"
         Me.LabelTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'TabControlLoanApplication
@@ -1440,7 +1440,7 @@ Partial Class frmLoanApplicationStraight_Restructure
         Me.ButtonCalculateAmort.Name = "ButtonCalculateAmort"
         Me.ButtonCalculateAmort.Size = New System.Drawing.Size(120, 23)
         Me.ButtonCalculateAmort.TabIndex = 0
-        Me.ButtonCalculateAmort.Text = "Import Amortization"
+        Me.ButtonCalculateAmort.Text = "Create Amortization"
         Me.ButtonCalculateAmort.UseVisualStyleBackColor = True
         '
         'TabPageOtherDetails

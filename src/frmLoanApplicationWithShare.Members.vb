@@ -97,7 +97,37 @@ Partial Public Class frmLoanApplicationWithShare
   End Sub
 
 
-    Private Sub ButtonCalculateAmort_Click(sender As Object, e As EventArgs) Handles ButtonCalculateAmort.Click, ButtonCalculateAmort2.Click
+    Private Sub ButtonCalculateAmort_Click(sender As Object, e As EventArgs) Handles ButtonCalculateAmort.Click
+        ' Import Amortization: the amounts of the schedule created for this loan are replaced by
+        ' those of a text file (one tab-separated line per payment), then saved.
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If Loan_ID <= 0 Then
+                MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            If myDataSetAmortization.Tables.Count = 0 OrElse myDataSetAmortization.Tables(0).Rows.Count = 0 Then
+                MsgBox("No Amortization. Please create it first.", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            fImportAmortization.myDataSetAmortization_pass = myDataSetAmortization
+            If fImportAmortization.ShowDialog() = DialogResult.OK Then
+                myBindingSourceAmortization.EndEdit()
+                myAdapterAmortization.Update(myDataSetAmortization.Tables(0))
+                TextBoxAmortization.Text = FormatNumber(fImportAmortization.amort_amount_return, 2)
+                TextBoxPrincipal.Text = FormatNumber(fImportAmortization.amort_principal_return, 2)
+                TextBoxInterest.Text = FormatNumber(fImportAmortization.amort_interest_return, 2)
+                TextBoxTotalLoanAmount.Text = FormatNumber(fImportAmortization.total_loan_amount_return, 2)
+                RefreshTotals_Amortization()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+
+    Private Sub ButtonCalculateAmort2_Click(sender As Object, e As EventArgs) Handles ButtonCalculateAmort2.Click
         ' The schedule is built for a saved, unposted loan with amount, terms and payments set.
         If gbAdminStatus = False And AddRight = False Then Exit Sub
         If Loan_ID <= 0 Then
@@ -118,6 +148,28 @@ Partial Public Class frmLoanApplicationWithShare
         CalculateAmortization()
         FillData_Amortization()
         RefreshTotals_Amortization()
+    End Sub
+
+
+    Private Sub ButtonCheckVoucher_Click(sender As Object, e As EventArgs) Handles ButtonCheckVoucher.Click
+        ' Creates the voucher that releases the loan from its Net Proceeds lines (once per loan).
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If CheckBoxPosted.Checked Then Exit Sub
+        If Loan_ID <= 0 Then
+            MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        If IDTran > 0 Then
+            MsgBox("The voucher is already created.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        If myDataSetTranDet.Tables(0).Rows.Count = 0 Then
+            MsgBox("No net proceeds. Please compute them first.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        AddNewCheckVoucher()
+        FillData_TranDetCV(IDTran)
     End Sub
 
     ' ButtonCreditAccount.Click: as in frmLoanApplication_ZALVATIA2
@@ -148,6 +200,48 @@ Partial Public Class frmLoanApplicationWithShare
         DeleteItemCheck()
     End Sub
 
+
+    Private Sub ButtonHelp_Click(sender As Object, e As EventArgs) Handles ButtonHelp.Click
+        F1Help()
+    End Sub
+
+
+    Private Sub ButtonOutstandingLoan_Click(sender As Object, e As EventArgs) Handles ButtonOutstandingLoan.Click
+        ' Pays a released loan of the client out of these proceeds: the principal it still owes is
+        ' credited to that loan on the Net Proceeds tab.
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If Loan_ID <= 0 Then
+                MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            If fSelectLoanPostedRelease.ShowDialog() = DialogResult.OK Then
+                Dim amount As Double = Math.Round(CDbl(fSelectLoanPostedRelease.Principal_return), 2)
+                Dim row As DataRow = myDataSetTranDet.Tables(0).NewRow
+                row("idloan") = Loan_ID
+                row("idloan_previous") = fSelectLoanPostedRelease.Idloan_return
+                row("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                row("idgl4") = fSelectLoanPostedRelease.Idgl4_return
+                row("gl4_code") = fSelectLoanPostedRelease.gl4_code_return
+                row("gl4_name") = fSelectLoanPostedRelease.gl4_name_return
+                row("idclient") = fSelectLoanPostedRelease.Idclient_return
+                row("client_code") = fSelectLoanPostedRelease.client_code_return
+                row("account_name") = fSelectLoanPostedRelease.client_name_return
+                row("debit") = 0
+                row("credit") = amount
+                row("debit2") = 0
+                row("credit2") = amount
+                myDataSetTranDet.Tables(0).Rows.Add(row)
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                RefreshTotals()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
     ' ButtonPrintLoan.Click: as in frmLoanApplicationStraight2New
     Private Sub ButtonPrintLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLoan.Click
         ' Only administrators or users with add rights can print. Other users get no message.
@@ -158,6 +252,35 @@ Partial Public Class frmLoanApplicationWithShare
         ' The document date comes from the server rather than the local clock.
         fPrintingLoanApplication.doc_date_pass = GetServerDate()
         fPrintingLoanApplication.ShowDialog()
+    End Sub
+
+
+    Private Sub ButtonPrintStatement_Click(sender As Object, e As EventArgs) Handles ButtonPrintStatement.Click
+        ' The statement of account of the loan's client.
+        If Client_ID <= 0 Then
+            MsgBox("Please select the client first.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        If fReportClientStatement Is Nothing OrElse fReportClientStatement.IsDisposed Then fReportClientStatement = New frmReportClientStatement2
+        fReportClientStatement.idclient_pass = Client_ID
+        fReportClientStatement.client_code_pass = TextBoxClientCode.Text
+        fReportClientStatement.account_name_pass = TextBoxClientName.Text
+        fReportClientStatement.ShowDialog()
+    End Sub
+
+
+    Private Sub ButtonPromissory_Click(sender As Object, e As EventArgs) Handles ButtonPromissory.Click
+        ' The promissory note of the saved loan, as the loan application is printed.
+        If gbAdminStatus Or AddRight = True Then
+            If Loan_ID <= 0 Then
+                MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
+            fPrintingPromissoryNote.idloan_pass = Loan_ID
+            fPrintingPromissoryNote.idclient_pass = Client_ID
+            fPrintingPromissoryNote.doc_date_pass = GetServerDate()
+            fPrintingPromissoryNote.ShowDialog()
+        End If
     End Sub
 
     ' ButtonRefresh.Click: as in frmLoanApplication_ZALVATIA2
@@ -184,6 +307,32 @@ Partial Public Class frmLoanApplicationWithShare
 
     End Sub
 
+
+    Private Sub ButtonSelectDocNumber_Click(sender As Object, e As EventArgs) Handles ButtonSelectDocNumber.Click
+        ' Gives an unposted loan another unused loan number; the old number is freed.
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetLoan.Tables.Count = 0 OrElse myDataSetLoan.Tables(0).Rows.Count = 0 Then Exit Sub
+            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
+            If fSelectDocumentUnused.ShowDialog() = DialogResult.OK Then
+                Dim old_iddoc_num As String = myDataSetLoan.Tables(0).Rows(0)("iddoc_num") & ""
+                Dim new_iddoc_num As String = fSelectDocumentUnused.iddoc_num_return
+                If new_iddoc_num = "" Or new_iddoc_num = old_iddoc_num Then Exit Sub
+                myDataSetLoan.Tables(0).Rows(0)("iddoc_num") = new_iddoc_num
+                TextBoxLoanNumber.Text = fSelectDocumentUnused.doc_num_return
+                DocumentUsed(new_iddoc_num)
+                If old_iddoc_num <> "" Then DocumentUnUsed(old_iddoc_num)
+                If Loan_ID > 0 Then
+                    myBindingSourceLoan.EndEdit()
+                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
     ' CheckBoxDeleteMultiSelect.CheckedChanged: as in frmLoanApplication_ZALVATIA2
     Private Sub CheckBoxDeleteMultiSelect_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxDeleteMultiSelect.CheckedChanged
         ' Full-row selection lets whole rows be selected, so SelectedRows has entries in
@@ -197,6 +346,15 @@ Partial Public Class frmLoanApplicationWithShare
                 .SelectionMode = DataGridViewSelectionMode.CellSelect
             End With
         End If
+    End Sub
+
+
+    Private Sub ComboBoxChargesType1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxChargesType1.SelectedIndexChanged
+        ' A charge type the user picks brings its interest rate, terms and service rate; while the
+        ' list is being bound (not focused) the loading code calls Enter_InterestRate itself.
+        If Not ComboBoxChargesType1.Focused Then Exit Sub
+        If ComboBoxChargesType1.SelectedValue Is Nothing OrElse TypeOf ComboBoxChargesType1.SelectedValue Is DataRowView Then Exit Sub
+        Enter_InterestRate(ComboBoxChargesType1.SelectedValue.ToString)
     End Sub
 
     ' ComboBoxLoanType.SelectedIndexChanged: as in frmLoanApplicationStraight2New
@@ -292,6 +450,12 @@ Partial Public Class frmLoanApplicationWithShare
         RadioButtonAddOn1.Checked = False
         RadioButtonDeductedInAdvance1.Checked = False
         CheckBoxDeclining.Enabled = True
+    End Sub
+
+
+    Private Sub RadioButtonPayroll_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonPayroll.CheckedChanged
+        ' Payroll deduction or post-dated checks: the PDC tab is only for loans paid by PDC.
+        TabPagePDC.Enabled = Not RadioButtonPayroll.Checked
     End Sub
 
 
@@ -674,6 +838,40 @@ Partial Public Class frmLoanApplicationWithShare
         End Try
     End Sub
 
+
+    Private Sub dgvTranDet_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgvTranDet.CellEndEdit
+        ' An amount typed on a Net Proceeds line is saved at once and the totals shown again.
+        Try
+            If CheckBoxPosted.Checked Then Exit Sub
+            Dim col As String = dgvTranDet.Columns(e.ColumnIndex).Name
+            If col <> "debit" And col <> "credit" Then Exit Sub
+            If IsDBNull(dgvTranDet.Rows(e.RowIndex).Cells(col).Value) OrElse dgvTranDet.Rows(e.RowIndex).Cells(col).Value Is Nothing Then
+                dgvTranDet.Rows(e.RowIndex).Cells(col).Value = 0
+            End If
+            myBindingSourceTranDet.EndEdit()
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            RefreshTotals()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+
+    Private Sub dgvTranDet_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles dgvTranDet.EditingControlShowing
+        ' Debit and credit cells take amounts only.
+        RemoveHandler e.Control.KeyPress, AddressOf dgvTranDet_AmountKeyPress
+        Dim col As String = dgvTranDet.Columns(dgvTranDet.CurrentCell.ColumnIndex).Name
+        If col = "debit" Or col = "credit" Then
+            AddHandler e.Control.KeyPress, AddressOf dgvTranDet_AmountKeyPress
+        End If
+    End Sub
+
+    Private Sub dgvTranDet_AmountKeyPress(sender As Object, e As KeyPressEventArgs)
+        If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Exit Sub
+        If e.KeyChar = "."c AndAlso Not CType(sender, Control).Text.Contains(".") Then Exit Sub
+        e.Handled = True
+    End Sub
+
     ' RefreshLoan: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.6.vb)
     Private Sub RefreshLoan()
 
@@ -911,13 +1109,13 @@ Partial Public Class frmLoanApplicationWithShare
 
         cmd = New MySqlCommand("INSERT INTO amort(idproject, idloan, pay_order, date_payment, principal, interest, service, share_amort, savings_amort, amount, total_amort, balance) VALUES(@idproject, @idloan, @pay_order, @date_payment, @principal, @interest, @service, @share_amort, @savings_amort, @amount, @total_amort, @balance)", myConn)
         For Each c As String In New String() {"idproject", "idloan", "pay_order", "date_payment", "principal", "interest", "service", "share_amort", "savings_amort", "amount", "total_amort", "balance"}
-            cmd.Parameters.Add("@" & c, MySqlDbType.VarChar, 0, c)
+            cmd.Parameters.Add("@" & c, AmortColumnType(c), 0, c)
         Next
         myadapter.InsertCommand = cmd
 
         cmd = New MySqlCommand("UPDATE amort SET date_payment=@date_payment, principal=@principal, interest=@interest, service=@service, share_amort=@share_amort, savings_amort=@savings_amort, amount=@amount, total_amort=@total_amort, balance=@balance WHERE idamort=@idamort", myConn)
         For Each c As String In New String() {"date_payment", "principal", "interest", "service", "share_amort", "savings_amort", "amount", "total_amort", "balance", "idamort"}
-            cmd.Parameters.Add("@" & c, MySqlDbType.VarChar, 0, c)
+            cmd.Parameters.Add("@" & c, AmortColumnType(c), 0, c)
         Next
         myadapter.UpdateCommand = cmd
 
@@ -925,6 +1123,19 @@ Partial Public Class frmLoanApplicationWithShare
         cmd.Parameters.Add("@idamort", MySqlDbType.Int32, 0, "idamort")
         myadapter.DeleteCommand = cmd
         Return myadapter
+    End Function
+
+    ' The parameter type of an amort column: ids and pay order whole numbers, the date a date,
+    ' the amounts decimals.
+    Private Function AmortColumnType(ByVal column As String) As MySqlDbType
+        Select Case column
+            Case "idamort", "idproject", "idloan", "pay_order"
+                Return MySqlDbType.Int32
+            Case "date_payment"
+                Return MySqlDbType.Date
+            Case Else
+                Return MySqlDbType.Decimal
+        End Select
     End Function
 
     ' TableLayout_Disable: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.6.vb)
@@ -1225,6 +1436,171 @@ Partial Public Class frmLoanApplicationWithShare
         Catch ex As Exception
             TextBoxBankWide.Text = FormatNumber(0, 2)
         End Try
+    End Sub
+
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    Private Sub AddNewCheckVoucher() 'new version - transaction and detail
+
+        ' This is declared outside the Try so the Catch can take the unsaved header back out of
+        ' the local table.
+        Dim myrow As DataRow = myDataSetTran.Tables(0).NewRow
+        Dim iddoc_type As String = GetDocTypeID("DM/CM")
+
+        Try
+            ' The action runs only for an admin or a user with AddRight.
+            If Not gbAdminStatus And AddRight = False Then
+                Exit Sub
+            End If
+
+            Dim iddoc_num As String 'iddoc_num
+            Dim doc_num As String 'doc_num
+            Dim stridgl4 As String
+            Dim str_gl4_code As String
+            Dim str_gl4_name As String
+            Dim str_client_code As String
+            Dim str_account_name As String
+            Dim debit As Double
+            Dim credit As Double
+            Dim doc_num_loan As String
+            Dim idloan As String
+            Dim doc_num_ar As String
+            Dim idaccount_register As String
+            Dim idclient As String
+            Dim strid As String
+
+            iddoc_num = Nothing
+            doc_num = Nothing
+            Dim documentnumberitems As New DOCUMENT_NUMBER_ITEMS
+            documentnumberitems = GetAvailableDocNum(iddoc_type)
+            iddoc_num = documentnumberitems.iddoc_num
+            ' In Visual Basic, comparing a string to Nothing also matches an empty string. Either
+            ' way no number was reserved, so nothing is created.
+            If iddoc_num = Nothing Then
+                Exit Sub
+            End If
+            doc_num = documentnumberitems.doc_num
+
+            myrow("idproject") = ProjectID
+            myrow("iddoc_num") = iddoc_num
+            myrow("idusers") = gsUserID
+            myrow("iddoc_type") = iddoc_type
+            ' The document date comes from the server rather than the local clock and is then
+            ' passed through DateValidation before it is stored.
+            DateTimePickerDocDate.Value = GetServerDate()
+
+            DateTimePickerDocDate.Value = DateValidation(DateTimePickerDocDate.Value)
+
+            myrow("doc_date") = DateTimePickerDocDate.Value
+
+            myrow("cancelled") = False
+            myrow("posted") = False
+            myrow("date_created") = GetServerDate()
+            myrow("update_tag") = False
+
+            myDataSetTran.Tables(0).Rows.Add(myrow)
+            myBindingSourceTran.EndEdit()
+            myAdapterTran.Update(myDataSetTran.Tables(0))
+
+            ' This is taken right after the header is saved and before any detail row is saved.
+            ' Every detail row below and the loan row use it as their idtran.
+            IDTran = GetLastID()
+
+            CV_iddoc_num = Get_CV_iddoc_num(IDTran)
+
+            DocumentUsed(iddoc_num)
+
+            TextBoxCVDocNum.Text = doc_num
+
+            Dim TranDT_dt = myDataSetTranDet.Tables(0)
+
+            If TranDT_dt.Rows.Count > 0 Then
+
+                Dim i = 0
+                For i = 0 To TranDT_dt.Rows.Count - 1
+
+                    stridgl4 = TranDT_dt.Rows(i)("idgl4")
+                    str_gl4_code = TranDT_dt.Rows(i)("gl4_code")
+                    str_gl4_name = TranDT_dt.Rows(i)("gl4_name")
+                    idclient = TranDT_dt.Rows(i)("idclient")
+                    str_client_code = TranDT_dt.Rows(i)("client_code")
+                    str_account_name = TranDT_dt.Rows(i)("account_name")
+                    debit = TranDT_dt.Rows(i)("debit2")
+                    credit = TranDT_dt.Rows(i)("credit2")
+
+                    ' Appending "" turns a DBNull into an empty string, so a missing link is
+                    ' skipped below instead of throwing.
+                    idloan = TranDT_dt.Rows(i)("idloan_previous") & ""
+                    doc_num_loan = TranDT_dt.Rows(i)("doc_num_loan") & ""
+                    idaccount_register = TranDT_dt.Rows(i)("idaccount_register") & ""
+                    doc_num_ar = TranDT_dt.Rows(i)("doc_num_ar") & ""
+
+                    Dim myrow_det_cv As DataRow
+                    myrow_det_cv = myDataSetTranDetCV.Tables(0).NewRow
+
+                    myrow_det_cv("idtran") = IDTran
+
+                    If idloan <> "" Then
+                        myrow_det_cv("idloan") = idloan
+                        myrow_det_cv("doc_num_loan") = doc_num_loan
+                    End If
+
+                    If idaccount_register <> "" Then
+                        myrow_det_cv("idaccount_register") = idaccount_register
+                        myrow_det_cv("doc_num_ar") = doc_num_ar
+                    End If
+
+                    myrow_det_cv("idgl4") = stridgl4
+                    myrow_det_cv("gl4_code") = str_gl4_code
+                    myrow_det_cv("gl4_name") = str_gl4_name
+                    myrow_det_cv("idclient") = idclient
+                    myrow_det_cv("client_code") = str_client_code
+                    myrow_det_cv("account_name") = str_account_name
+                    myrow_det_cv("debit") = debit
+                    myrow_det_cv("credit") = credit
+
+                    ' Each detail row is saved on its own so GetLastID returns that row's id,
+                    ' which the loan and account links need.
+                    myDataSetTranDetCV.Tables(0).Rows.Add(myrow_det_cv)
+                    myBindingSourceTranDetCV.EndEdit()
+                    myAdapterTranDetCV.Update(myDataSetTranDetCV.Tables(0))
+
+                    strid = GetLastID()
+
+                    If strid <> 0 Then
+
+                        If idloan <> "" Then
+                            TrandetLoanAdd(strid, idloan)
+                        End If
+                        If idaccount_register <> "" Then
+                            TrandetAccountAdd(strid, idaccount_register)
+                        End If
+
+                    End If
+
+                Next
+
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                ' The loan is linked only when there was at least one detail row. With an empty
+                ' detail table, the header is saved but the loan is not pointed at it.
+                myDataSetLoan.Tables(0).Rows(0)("idtran") = IDTran
+                myBindingSourceLoan.EndEdit()
+                myAdapterLoan.Update(myDataSetLoan.Tables(0))
+
+
+            End If
+
+            TranDT_dt = Nothing
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            myDataSetTran.Tables(0).Rows.Remove(myrow)
+        Finally
+            Me.Cursor = Cursors.Default
+
+        End Try
+
     End Sub
 
 End Class

@@ -449,7 +449,7 @@ Partial Class frmLoanApplication_NORVEVIA
         Me.LabelTitle.Name = "LabelTitle"
         Me.LabelTitle.Size = New System.Drawing.Size(884, 25)
         Me.LabelTitle.TabIndex = 1
-        Me.LabelTitle.Text = "Loan Application - Housing"
+        Me.LabelTitle.Text = "Loan Application - Modified Interest"
         Me.LabelTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'TabControlLoanApplication

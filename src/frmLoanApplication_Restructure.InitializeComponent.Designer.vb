@@ -449,7 +449,7 @@ Partial Class frmLoanApplication_Restructure
         Me.LabelTitle.Name = "LabelTitle"
         Me.LabelTitle.Size = New System.Drawing.Size(884, 25)
         Me.LabelTitle.TabIndex = 1
-        Me.LabelTitle.Text = "Loan Application - Housing"
+        Me.LabelTitle.Text = "Loan Application - Restructure"
         Me.LabelTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'TabControlLoanApplication
@@ -1499,7 +1499,7 @@ Partial Class frmLoanApplication_Restructure
         Me.ButtonCalculateAmort.Name = "ButtonCalculateAmort"
         Me.ButtonCalculateAmort.Size = New System.Drawing.Size(120, 23)
         Me.ButtonCalculateAmort.TabIndex = 0
-        Me.ButtonCalculateAmort.Text = "Import Amortization"
+        Me.ButtonCalculateAmort.Text = "Create Amortization"
         Me.ButtonCalculateAmort.UseVisualStyleBackColor = True
         '
         'TabPageOtherDetails

@@ -22,7 +22,9 @@ Public Class frmPrintingSetupPerReport
         Me.Close()
     End Sub
 
-    Private Sub frmPrintingSetupPerReport_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmPrintingSetupPerReport_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         LabelTitle.Text = "Printing Setup - " & print_description
         Dim data As PRINTING_SETUP_DATA = GetPrintingValues(print_doc_type, print_description)
         ComboBoxFont.Text = data.font_name

@@ -9,6 +9,10 @@ Imports Microsoft.Reporting.WinForms
 Public Class frmReportAccountBalance
 
     Public ReportMode As String = ""
+    ''' <summary>
+    ''' Caption set by the MDIParent1 handler for a menu item that shares a mode with another.
+    ''' </summary>
+    Public ReportCaption As String = ""
     Public myDataSet As New dsAccountBalance
 
     Private Sub frmReportAccountBalance_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -17,6 +21,8 @@ Public Class frmReportAccountBalance
             Case "Debit" : Me.Text = "Debit Account Balance"
             Case "Debit Per Type" : Me.Text = "Debit Account Balance Per Type"
         End Select
+        LabelTitle.Text = Me.Text
+        If ReportCaption <> "" Then Me.Text = ReportCaption
         LabelTitle.Text = Me.Text
         ReportFillCombo(ComboBoxFilter, ReportSqlAccountTypes)
         ReportFillCombo(ComboBoxFilter2, ReportSqlProjects)

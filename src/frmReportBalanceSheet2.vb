@@ -3,8 +3,8 @@ Imports Microsoft.Reporting.WinForms
 ''' <summary>
 ''' Balance sheet as of a day from the posted entries: assets (level 1 id 1) at debit less credit,
 ''' liabilities and equity (ids 2 and 3) at credit less debit, and the net surplus to date (income
-''' less expenses, ids 4 and up) as one more equity line. Closing entries and balance edits
-''' (document types 5 and 6) are left out, as in the consolidated sheets.
+''' less expenses, ids 4 and up) as one more equity line. Forward balances of loans and
+''' accounts (document types 5 FL and 6 FB) are left out, as in the consolidated sheets.
 ''' </summary>
 Public Class frmReportBalanceSheet2
 

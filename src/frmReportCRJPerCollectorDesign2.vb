@@ -7,6 +7,10 @@ Imports Microsoft.Reporting.WinForms
 Public Class frmReportCRJPerCollectorDesign2
 
     Public ReportMode As String = ""
+    ''' <summary>
+    ''' Caption set by the MDIParent1 handler for a menu item that shares a mode with another.
+    ''' </summary>
+    Public ReportCaption As String = ""
     Public myDataSet As New dsCollectionSummary
 
     Private Sub frmReportCRJPerCollectorDesign2_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -18,15 +22,17 @@ Public Class frmReportCRJPerCollectorDesign2
             LabelTitle.Text = Me.Text
             DateTimePickerFrom.Value = New Date(Today.Year, Today.Month, 1)
         End If
+        If ReportCaption <> "" Then Me.Text = ReportCaption
+        LabelTitle.Text = Me.Text
     End Sub
 
     Public Function FillReport(ByVal date_from As Date, ByVal date_to As Date, ByVal idproject As String) As dsCollectionSummary
         myDataSet.CollectionSummary.Clear()
         ReportFill(myDataSet.CollectionSummary,
-            "SELECT IFNULL(co.collector_name, '(No Collector)') AS collector_name, SUM(td.debit) AS total_collection" &
-            ReportGLJoin & " LEFT JOIN collector co ON t.idcollector=co.idcollector" &
+            "SELECT IFNULL(CONCAT(co.firstname, ' ', co.surname), '(No Collector)') AS collector_name, SUM(td.debit) AS total_collection" &
+            ReportGLJoin & " LEFT JOIN tran_collector tc ON tc.idtran=t.idtran LEFT JOIN collector co ON tc.idcollector=co.idcollector" &
             " WHERE " & ReportPosted & " AND dt.doc_type = 'OR' AND t.doc_date BETWEEN @date_from AND @date_to" &
-            " GROUP BY t.idcollector ORDER BY collector_name",
+            " GROUP BY tc.idcollector ORDER BY collector_name",
             "@date_from", date_from.Date, "@date_to", date_to.Date, "@idproject", idproject)
         Return myDataSet
     End Function

@@ -18,11 +18,11 @@ Public Class frmReportCashReceiptJournalPerCollector
     Public Function FillReport(ByVal date_from As Date, ByVal date_to As Date, ByVal idcollector As String, ByVal idproject As String) As dsCollectionPerCollector
         myDataSet.Collection.Clear()
         ReportFill(myDataSet.Collection,
-            "SELECT IFNULL(co.collector_name, '(No Collector)') AS CollectorName," &
+            "SELECT IFNULL(CONCAT(co.firstname, ' ', co.surname), '(No Collector)') AS CollectorName," &
             " GROUP_CONCAT(DISTINCT d.doc_num ORDER BY d.doc_num SEPARATOR ', ') AS ORnumbers, SUM(td.debit) AS Collection_Amount" &
-            ReportGLJoin & " LEFT JOIN collector co ON t.idcollector=co.idcollector" &
+            ReportGLJoin & " LEFT JOIN tran_collector tc ON tc.idtran=t.idtran LEFT JOIN collector co ON tc.idcollector=co.idcollector" &
             " WHERE " & ReportPosted & " AND dt.doc_type = 'OR' AND t.doc_date BETWEEN @date_from AND @date_to" &
-            " AND (@idcollector='0' OR t.idcollector=@idcollector) GROUP BY t.idcollector ORDER BY CollectorName",
+            " AND (@idcollector='0' OR tc.idcollector=@idcollector) GROUP BY tc.idcollector ORDER BY CollectorName",
             "@date_from", date_from.Date, "@date_to", date_to.Date, "@idcollector", idcollector, "@idproject", idproject)
         Return myDataSet
     End Function

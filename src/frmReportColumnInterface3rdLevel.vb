@@ -11,6 +11,10 @@ Public Class frmReportColumnInterface3rdLevel
     ''' the level 4 columns.
     ''' </summary>
     Public ReportMode As String = ""
+    ''' <summary>
+    ''' Caption set by the MDIParent1 handler for a menu item that shares a mode with another.
+    ''' </summary>
+    Public ReportCaption As String = ""
     Public myDataSet As New dsTrialBalanceDaily2
 
     Private Sub frmReportColumnInterface3rdLevel_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -18,6 +22,8 @@ Public Class frmReportColumnInterface3rdLevel
             Me.Text = "Report Column Interface"
             LabelTitle.Text = Me.Text
         End If
+        If ReportCaption <> "" Then Me.Text = ReportCaption
+        LabelTitle.Text = Me.Text
         ReportFillCombo(ComboBoxFilter, ReportSqlProjects)
         DateTimePickerFrom.Value = New Date(Today.Year, Today.Month, 1)
         DateTimePickerTo.Value = Today
@@ -34,7 +40,7 @@ Public Class frmReportColumnInterface3rdLevel
         ReportFill(myDataSet.TrialBalance,
             "SELECT g1.gl1_name, g2.nolevel AS gl2_nolevel, g2.gl2_name, g3.nolevel AS gl3_nolevel, g3.gl3_name, " & code & "," &
             " SUM(td.debit) AS debit, SUM(td.credit) AS credit" &
-            ReportGLJoin & " WHERE " & ReportPosted & " AND t.doc_date BETWEEN @date_from AND @date_to" & group,
+            ReportGLJoin & " WHERE " & ReportLedgerPosted & " AND t.doc_date BETWEEN @date_from AND @date_to" & group,
             "@date_from", date_from.Date, "@date_to", date_to.Date, "@idproject", idproject)
         Return myDataSet
     End Function

@@ -3,7 +3,7 @@ Imports Microsoft.Reporting.WinForms
 ''' <summary>
 ''' Book of one kind of journal from the posted entries: every line of the period's documents of the
 ''' chosen types, and the summary per account (its debits equal its credits). The MDIParent1 handler
-''' sets JournalDocTypes and Text: cash disbursement (CV, the default), purchase (PJ), sales (SJ),
+''' sets JournalDocTypes and Text: cash disbursement (CV and CD, the default), purchase (PJ), sales (SJ),
 ''' general journal (JV), DM/CM.
 ''' </summary>
 Public Class frmReportDisbursementJournalMonthly2
@@ -11,14 +11,20 @@ Public Class frmReportDisbursementJournalMonthly2
     ''' <summary>
     ''' doc_type codes of the documents in the book.
     ''' </summary>
-    Public JournalDocTypes() As String = {"CV"}
+    Public JournalDocTypes() As String = {"CV", "CD"}
     ''' <summary>
     ''' "" (summarized), "Daily" (one day by default), "Detailed", "Sort by Check".
     ''' </summary>
     Public ReportMode As String = ""
+    ''' <summary>
+    ''' Caption set by the MDIParent1 handler for a menu item that shares a mode with another.
+    ''' </summary>
+    Public ReportCaption As String = ""
     Public myDataSet As New dsPurchaseJournal
 
     Private Sub frmReportDisbursementJournalMonthly2_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        LabelTitle.Text = Me.Text
+        If ReportCaption <> "" Then Me.Text = ReportCaption
         LabelTitle.Text = Me.Text
         ReportFillCombo(ComboBoxFilter, ReportSqlProjects)
         DateTimePickerFrom.Value = New Date(Today.Year, Today.Month, 1)

@@ -9,6 +9,10 @@ Imports Microsoft.Reporting.WinForms
 Public Class frmReportGeneralLedger
 
     Public ReportMode As String = ""
+    ''' <summary>
+    ''' Caption set by the MDIParent1 handler for a menu item that shares a mode with another.
+    ''' </summary>
+    Public ReportCaption As String = ""
     Public myDataSet As New dsGeneralLedgerDetailed
 
     Private Sub frmReportGeneralLedger_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -18,6 +22,8 @@ Public Class frmReportGeneralLedger
             Case "Summarized Daily" : Me.Text = "Report General Ledger - Monthly Summarized Daily"
         End Select
         LabelTitle.Text = Me.Text
+        If ReportCaption <> "" Then Me.Text = ReportCaption
+        LabelTitle.Text = Me.Text
         ReportFillCombo(ComboBoxFilter, ReportSqlAccounts)
         ReportFillCombo(ComboBoxFilter2, ReportSqlProjects)
         DateTimePickerFrom.Value = New Date(Today.Year, Today.Month, 1)
@@ -26,7 +32,7 @@ Public Class frmReportGeneralLedger
 
     Public Function FillReport(ByVal date_from As Date, ByVal date_to As Date, ByVal idgl4 As String, ByVal idproject As String) As dsGeneralLedgerDetailed
         myDataSet.GeneralLedgerDetailed.Clear()
-        Dim where As String = " WHERE " & ReportPosted & " AND (@idgl4='0' OR td.idgl4=@idgl4)"
+        Dim where As String = " WHERE " & ReportLedgerPosted & " AND (@idgl4='0' OR td.idgl4=@idgl4)"
 
         'balance brought forward, one line per account
         Dim beg As New DataTable

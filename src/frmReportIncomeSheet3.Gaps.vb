@@ -90,12 +90,12 @@ Partial Public Class frmReportIncomeSheet3
 
     ''' <summary>
     ''' Reads the GRF/Unrealized Gain Setup (frmGRFSetup) for the ten project slots: slot i takes
-    ''' the GRF flag report_consolidated_included_(i+1) and the net unrealized account
+    ''' the GRF account report_consolidated_grf_(i+1) (GRF applies when one is set) and the net unrealized account
     ''' report_consolidated_net_(i+1).
     ''' </summary>
     Private Sub Get_GRF_Values()
         For i As Integer = 0 To 9
-            GRF_Value(i) = (GetVariableValues("report_consolidated_included_" & (i + 1).ToString) & "") = "True"
+            GRF_Value(i) = (GetVariableValues("report_consolidated_grf_" & (i + 1).ToString) & "") <> ""
             Unrealized_Id(i) = GetVariableValues("report_consolidated_net_" & (i + 1).ToString) & ""
         Next
     End Sub

@@ -9,6 +9,10 @@ Imports Microsoft.Reporting.WinForms
 Public Class frmReportLoanForwardBalance
 
     Public ReportMode As String = ""
+    ''' <summary>
+    ''' Caption set by the MDIParent1 handler for a menu item that shares a mode with another.
+    ''' </summary>
+    Public ReportCaption As String = ""
     Public myDataSet As New dsLoanCurrentBalance
 
     Private Sub frmReportLoanForwardBalance_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -20,6 +24,8 @@ Public Class frmReportLoanForwardBalance
             Case "Schedule" : Me.Text = "Schedule of Loans Receivable"
         End Select
         LabelTitle.Text = Me.Text
+        If ReportCaption <> "" Then Me.Text = ReportCaption
+        LabelTitle.Text = Me.Text
         ReportFillCombo(ComboBoxFilter, ReportSqlLoanTypes)
         ReportFillCombo(ComboBoxFilter2, ReportSqlProjects)
         DateTimePickerTo.Value = Today
@@ -30,9 +36,9 @@ Public Class frmReportLoanForwardBalance
         Dim having As String = " HAVING loan_balance <> 0"
         If ReportMode = "Over Payment" Then having = " HAVING loan_balance < 0"
         ReportFill(myDataSet.LoanCurrentBalance,
-            "SELECT c.client_code AS code, c.account_name AS name, g.gl4_code, g.gl4_name, l.total_loan_amount AS loan_amount," &
+            "SELECT c.client_code AS code, c.account_name AS name, g.gl4_code, g.gl4_name, l.loan_amount," &
             " DATE_FORMAT(l.date_granted, '%Y-%m-%d') AS date_granted, DATE_FORMAT(l.maturity, '%Y-%m-%d') AS maturity," &
-            " l.principal, l.interest, l.service_fee, CAST(l.terms AS CHAR) AS terms, dn.doc_num, l.posted, CAST(l.diminishing AS CHAR) AS diminishing," &
+            " CAST(l.interest_rate AS CHAR) AS interest_rate, l.principal, l.interest, l.service_fee, CAST(l.terms AS CHAR) AS terms, dn.doc_num, l.posted, CAST(l.diminishing AS CHAR) AS diminishing," &
             " (SELECT IFNULL(SUM(td.debit - td.credit), 0) FROM trandet td JOIN trandet_loan tl ON td.idtrandet=tl.idtrandet" &
             " JOIN tran t ON td.idtran=t.idtran WHERE tl.idloan=l.idloan AND td.idgl4=l.idgl4 AND t.posted='1' AND t.cancelled='0'" &
             " AND t.doc_date <= @date_to) AS loan_balance" &

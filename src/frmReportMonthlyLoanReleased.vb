@@ -12,6 +12,10 @@ Imports Microsoft.Reporting.WinForms
 Public Class frmReportMonthlyLoanReleased
 
     Public ReportMode As String = ""
+    ''' <summary>
+    ''' Caption set by the MDIParent1 handler for a menu item that shares a mode with another.
+    ''' </summary>
+    Public ReportCaption As String = ""
     Public myDataSet As New dsMonthlyLoanReleased
 
     Private Sub frmReportMonthlyLoanReleased_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -23,6 +27,8 @@ Public Class frmReportMonthlyLoanReleased
             Case "Under Deductions" : Me.Text = "Loans - Under Deductions"
             Case "Over Deductions" : Me.Text = "Loans - Over Deductions"
         End Select
+        LabelTitle.Text = Me.Text
+        If ReportCaption <> "" Then Me.Text = ReportCaption
         LabelTitle.Text = Me.Text
         ReportFillCombo(ComboBoxFilter, ReportSqlLoanTypes)
         ReportFillCombo(ComboBoxFilter2, ReportSqlProjects)
@@ -47,7 +53,7 @@ Public Class frmReportMonthlyLoanReleased
         End Select
         Dim rows As New DataTable
         ReportFill(rows,
-            "SELECT c.client_code AS code, c.account_name AS name, g.gl4_code, g.gl4_name, l.total_loan_amount AS loan_amount," &
+            "SELECT c.client_code AS code, c.account_name AS name, g.gl4_code, g.gl4_name, l.loan_amount," &
             " DATE_FORMAT(l.date_granted, '%Y-%m-%d') AS date_granted, DATE_FORMAT(l.maturity, '%Y-%m-%d') AS maturity, dn.doc_num," &
             " (SELECT IFNULL(SUM(td.debit - td.credit), 0)" & entries & " AND t.doc_date <= @date_to) AS balance," &
             " IFNULL(l.amortization, 0) AS amortization," &

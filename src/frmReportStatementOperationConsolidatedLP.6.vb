@@ -335,7 +335,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
         End Try
     End Sub
     ''' <summary>
-    ''' Same steps as ProcessData4_Last, filling slot 7 from dsProject2_Last.
+    ''' Same steps as ProcessData4_Last, filling slot 7 from dsProject8_Last.
     ''' </summary>
     Private Sub ProcessData8_Last()
         Try
@@ -345,7 +345,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             Annualized_Net_Last(7) = 0
             Dim income_total As Double = 0
             Dim expenses_total As Double = 0
-            With dsProject2_Last.Tables(0)
+            With dsProject8_Last.Tables(0)
                 If .Rows.Count > 0 Then
                     For i As Integer = 0 To .Rows.Count - 1
                         Dim total_debit As Double

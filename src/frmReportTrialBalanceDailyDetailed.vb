@@ -23,7 +23,7 @@ Public Class frmReportTrialBalanceDailyDetailed
             "SELECT g1.gl1_name, g2.nolevel AS gl2_nolevel, g2.gl2_name, g3.nolevel AS gl3_nolevel, g3.gl3_name, g.gl4_code, g.gl4_name," &
             " IF(SUM(td.debit)-SUM(td.credit) > 0, SUM(td.debit)-SUM(td.credit), 0) AS debit," &
             " IF(SUM(td.credit)-SUM(td.debit) > 0, SUM(td.credit)-SUM(td.debit), 0) AS credit" &
-            ReportGLJoin & " WHERE " & ReportPosted & " AND t.doc_date <= @date_to" &
+            ReportGLJoin & " WHERE " & ReportLedgerPosted & " AND t.doc_date <= @date_to" &
             " GROUP BY g.idgl4 HAVING debit <> 0 OR credit <> 0 ORDER BY g.gl4_code",
             "@date_to", date_to.Date, "@idproject", idproject)
         Return myDataSet

@@ -2,7 +2,7 @@ Imports Microsoft.Reporting.WinForms
 
 ''' <summary>
 ''' Trial balance for a period: for each level 4 account the balance before the period, the period's
-''' receipts (OR), disbursements (CV) and other journal entries, and the ending balance, all from the
+''' receipts (OR), disbursements (CV, CD) and other journal entries, and the ending balance, all from the
 ''' posted entries.
 ''' </summary>
 Public Class frmReportTrialBalanceMonthlyDetailed
@@ -26,12 +26,12 @@ Public Class frmReportTrialBalanceMonthlyDetailed
             " SUM(IF(t.doc_date < @date_from, td.debit - td.credit, 0)) AS beg," &
             " SUM(IF(t.doc_date >= @date_from AND dt.doc_type = 'OR', td.debit, 0)) AS debit_or," &
             " SUM(IF(t.doc_date >= @date_from AND dt.doc_type = 'OR', td.credit, 0)) AS credit_or," &
-            " SUM(IF(t.doc_date >= @date_from AND dt.doc_type = 'CV', td.debit, 0)) AS debit_cv," &
-            " SUM(IF(t.doc_date >= @date_from AND dt.doc_type = 'CV', td.credit, 0)) AS credit_cv," &
-            " SUM(IF(t.doc_date >= @date_from AND IFNULL(dt.doc_type, '') NOT IN ('OR', 'CV'), td.debit, 0)) AS debit_jv," &
-            " SUM(IF(t.doc_date >= @date_from AND IFNULL(dt.doc_type, '') NOT IN ('OR', 'CV'), td.credit, 0)) AS credit_jv," &
+            " SUM(IF(t.doc_date >= @date_from AND dt.doc_type IN ('CV', 'CD'), td.debit, 0)) AS debit_cv," &
+            " SUM(IF(t.doc_date >= @date_from AND dt.doc_type IN ('CV', 'CD'), td.credit, 0)) AS credit_cv," &
+            " SUM(IF(t.doc_date >= @date_from AND IFNULL(dt.doc_type, '') NOT IN ('OR', 'CV', 'CD'), td.debit, 0)) AS debit_jv," &
+            " SUM(IF(t.doc_date >= @date_from AND IFNULL(dt.doc_type, '') NOT IN ('OR', 'CV', 'CD'), td.credit, 0)) AS credit_jv," &
             " SUM(td.debit - td.credit) AS endbal" &
-            ReportGLJoin & " WHERE " & ReportPosted & " AND t.doc_date <= @date_to" &
+            ReportGLJoin & " WHERE " & ReportLedgerPosted & " AND t.doc_date <= @date_to" &
             " GROUP BY g.idgl4) x ORDER BY x.gl4_code",
             "@date_from", date_from.Date, "@date_to", date_to.Date, "@idproject", idproject)
         Return myDataSet

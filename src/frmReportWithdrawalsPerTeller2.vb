@@ -1,7 +1,7 @@
 Imports Microsoft.Reporting.WinForms
 
 ''' <summary>
-''' Withdrawals per teller: the period's posted withdrawal slips (WD) of one user (or all), each
+''' Withdrawals per teller: the period's posted withdrawal slips (SW) of one user (or all), each
 ''' with the client account debited and the amount withdrawn.
 ''' </summary>
 Public Class frmReportWithdrawalsPerTeller2
@@ -20,7 +20,7 @@ Public Class frmReportWithdrawalsPerTeller2
         ReportFill(myDataSet.Withdrawal,
             "SELECT d.doc_num AS WDNumber, c.client_code AS Account_Code, c.account_name AS Account_Name, g.gl4_code AS GL_Code, g.gl4_name AS GL_Name," &
             " td.debit AS Amount" & ReportGLJoin & " LEFT JOIN client c ON td.idclient=c.idclient" &
-            " WHERE " & ReportPosted & " AND dt.doc_type = 'WD' AND td.debit > 0 AND t.doc_date BETWEEN @date_from AND @date_to" &
+            " WHERE " & ReportPosted & " AND dt.doc_type = 'SW' AND td.debit > 0 AND t.doc_date BETWEEN @date_from AND @date_to" &
             " AND (@idusers='0' OR t.idusers=@idusers) ORDER BY d.doc_num, td.idtrandet",
             "@date_from", date_from.Date, "@date_to", date_to.Date, "@idusers", idusers, "@idproject", idproject)
         Return myDataSet

@@ -89,7 +89,9 @@ Public Class frmSelectAccountRegisterBilling
         End If
     End Sub
 
-    Private Sub frmSelectAccountRegisterBilling_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectAccountRegisterBilling_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         Try
             Application.DoEvents()
             myAdapter = CreateAdapterCommands_AccountSelect_Billing()

@@ -46,7 +46,9 @@ Public Class frmSelectClientNoClosed
         End If
     End Sub
 
-    Private Sub frmSelectClient_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectClient_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         Try
             Application.DoEvents()
             myAdapter = CreateAdapterCommands_ClientSelect()

@@ -40,7 +40,9 @@ Public Class frmSelectEventsPrecinct
         End If
     End Sub
 
-    Private Sub frmSelectEventsPrecinct_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectEventsPrecinct_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         Try
             Application.DoEvents()
             myAdapter = CreateAdapterCommands_Select()

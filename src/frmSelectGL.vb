@@ -53,7 +53,9 @@ Public Class frmSelectGL
         End If
     End Sub
 
-    Private Sub frmSelectGL_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectGL_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         Try
             Application.DoEvents()
             myAdapter = CreateAdapterCommands_Select()

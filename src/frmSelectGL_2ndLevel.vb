@@ -46,7 +46,9 @@ Public Class frmSelectGL_2ndLevel
         End If
     End Sub
 
-    Private Sub frmSelectGL_2ndLevel_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectGL_2ndLevel_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         Try
             Application.DoEvents()
             myAdapter = CreateAdapterCommands_Select()

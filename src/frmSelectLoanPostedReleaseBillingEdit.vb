@@ -72,7 +72,9 @@ Public Class frmSelectLoanPostedReleaseBillingEdit
         Me.Close()
     End Sub
 
-    Private Sub frmSelectLoanPostedReleaseBillingEdit_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectLoanPostedReleaseBillingEdit_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         Try
             Application.DoEvents()
             myAdapter.SelectCommand = New MySqlCommand("SELECT l.idloan, d.doc_num, l.idgl4, g.gl4_name, l.principal, l.interest, l.service_fee, l.diminishing " & _

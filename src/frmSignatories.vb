@@ -15,7 +15,9 @@ Public Class frmSignatories
         Me.Close()
     End Sub
 
-    Private Sub frmSignatories_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSignatories_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         LabelTitle.Text = "Signatories - " & signatories_document
         Dim data As SIGNATORIES_SETUP_DATA = GetSignatoriesValues(signatories_document)
         TextBoxHeading1.Text = data.signature_head1

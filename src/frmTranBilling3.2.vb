@@ -52,7 +52,7 @@ Partial Public Class frmTranBilling3
     Dim fSelectDocumentUnused As New frmSelectDocumentUnused
     Dim fSelectStartingNumber As New frmSelectStartingNumber
     Dim fSelectDocumentUsed As New frmSelectDocumentUsed
-    Dim fImportBillingColumn As New frmImportBillingColumn
+    Dim fImportBillingColumn As New frmBillingColumnInterface
     Dim fPrintingBillingList As New frmPrintingBillingList
     Dim fSelectLoanNewRelease As New frmSelectLoanNewRelease
     Dim fSelectLoanPostedReleaseEdit As New frmSelectLoanPostedReleaseBillingEdit

@@ -417,7 +417,7 @@ Partial Public Class frmTranCashCollection
         End Try
     End Sub
     'others
-    Private Sub ButtonHotKeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShortCutKeys()
         For Each ChildForm As Form In MDIParent1.MdiChildren
             ' An open help window is found by its caption. That caption must stay the same as the
             ' Text set below, or a second copy opens each time.

@@ -1172,4 +1172,29 @@ Partial Public Class frmTranCashCollection2
         End Select
     End Function
 
+    Private Sub dgvCheck_LostFocus(sender As Object, e As EventArgs) Handles dgvCheck.LostFocus
+        ' The check total (and so the balance against cash) follows the edited checks.
+        RefreshTotals()
+    End Sub
+
+    ' (as in frmTranCashCollection)
+    'others
+    Private Sub ShortCutKeys()
+        For Each ChildForm As Form In MDIParent1.MdiChildren
+            ' An open help window is found by its caption. That caption must stay the same as the
+            ' Text set below, or a second copy opens each time.
+            If ChildForm.Text = "Collection Hot Keys" Then
+                ChildForm.BringToFront()
+                Exit Sub
+            End If
+        Next
+        Dim f2 As New frmHelp
+        f2.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
+        f2.Text = "Collection Hot Keys"
+        f2.MdiParent = MDIParent1
+        f2.Show()
+        f2.Focus()
+        f2.WebBrowser1.Focus()
+    End Sub
+
 End Class

@@ -435,7 +435,7 @@ Partial Public Class frmTranCashCollectionReprint
         End Try
     End Sub
 
-    Private Sub ButtonHotKeys_Click(sender As Object, e As EventArgs)
+    Private Sub ShortCutKeys()
         Dim f As Form
 
         ' An open hot-keys window is reused by its title, so the title here must match the one set

@@ -933,4 +933,115 @@ UpdateReadOnlyStatus()
         Return result
     End Function
 
+    ''' <summary>
+    ''' Ctrl+G / Edit GL: only the account of the current line changes; its client, amounts and
+    ''' loan or account reference stay.
+    ''' </summary>
+    Private Sub UpdateGL_Only()
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            If fSelectGL.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                    .Item("idgl4") = fSelectGL.Idgl4_return
+                    .Item("gl4_code") = fSelectGL.gl4_code_return
+                    .Item("gl4_name") = fSelectGL.gl4_name_return
+                End With
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ' (as in frmTranCashCollection2)
+    Private Sub UpdateGL()
+
+
+        Try
+            If gbAdminStatus = False Then
+                If AddRight = False Then
+                    Exit Sub
+                End If
+            End If
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+            If CheckBoxPosted.Checked Then
+                Exit Sub
+            End If
+
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) = False Then
+                Exit Sub
+            End If
+
+            'check reference not tagged
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then
+                Exit Sub
+            End If
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then
+                Exit Sub
+            End If
+
+
+            If fSelectGL.ShowDialog() = Windows.Forms.DialogResult.OK Then
+
+                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                    ' Before a loan-linked line is switched to a plain account, its loan link is
+                    ' removed by the line's idtrandet.
+                    If IsDBNull(.Item("doc_num_loan")) = False Then
+                        TrandetLoanDelete(.Item("idtrandet"))
+                        .Item("doc_num_loan") = Nothing
+                    End If
+                    ' An account-linked line has its link removed the same way.
+                    If IsDBNull(.Item("doc_num_ar")) = False Then
+                        TrandetAccountDelete(.Item("idtrandet"))
+
+                        .Item("doc_num_loan") = Nothing
+                    End If
+
+
+                    .Item("idtran") = IDTran
+                    ' Both references are cleared unconditionally. Nothing is stored as DBNull, so
+                    ' the IsDBNull guards treat the line as untagged again.
+                    .Item("doc_num_ar") = Nothing
+                    .Item("doc_num_loan") = Nothing
+
+
+                    .Item("idgl4") = fSelectGL.Idgl4_return
+                    .Item("gl4_code") = fSelectGL.gl4_code_return
+                    .Item("gl4_name") = fSelectGL.gl4_name_return
+
+
+                    ' The row is saved with its new account before GetLastID is read.
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                    .Item("idtrandet") = GetLastID()
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                End With
+
+
+                ' Keeps the same row and puts focus on its credit cell, ready for an amount.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+
+        Finally
+        End Try
+    End Sub
+
 End Class

@@ -147,7 +147,7 @@ Partial Public Class frmTranCashDisbursementCash
 
     ' (as in frmTranCashCollection)
     Private Sub ToolStripButtonHotKeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonHotKeys.Click
-        ShortCutKeys()
+        HotKeys()
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
@@ -1076,6 +1076,588 @@ Partial Public Class frmTranCashDisbursementCash
                 MsgBox(ex.Message)
             End If
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Hands the voucher to its printing screen: number, date, the payee and check of the first
+    ''' check line, the client of the first line, the amount (the checks' total, else the total
+    ''' credit) in words, and the lines as the grid shows them.
+    ''' </summary>
+    Private Sub PrintVoucher(ByVal fPrinting As Object)
+        If Not (gbAdminStatus Or AddRight) Then Exit Sub
+        If dgvTranDet.Rows.Count <= 0 Then Exit Sub
+
+        Dim total_amount As Double = 0
+        Dim payee As String = ""
+        Dim check_number As String = ""
+        Dim check_date As String = ""
+        Dim bank_name As String = ""
+        If dgvCheck.Rows.Count > 0 Then
+            For Each r As DataGridViewRow In dgvCheck.Rows
+                If Not r.IsNewRow AndAlso IsNumeric(r.Cells("check_amount").Value) Then total_amount += CDbl(r.Cells("check_amount").Value)
+            Next
+            payee = dgvCheck.Rows(0).Cells("payee").Value & ""
+            check_number = dgvCheck.Rows(0).Cells("check_number").Value & ""
+            If IsDate(dgvCheck.Rows(0).Cells("check_date").Value & "") Then check_date = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value), "MM-dd-yyyy")
+            bank_name = dgvCheck.Rows(0).Cells("bankname").Value & ""
+        End If
+        If total_amount = 0 AndAlso IsNumeric(TextBoxTotalCredit.Text) Then total_amount = CDbl(TextBoxTotalCredit.Text)
+
+        fPrinting.doc_num_pass = TextBoxDocNum.Text
+        fPrinting.doc_date_pass = DateTimePickerDocDate.Text
+        fPrinting.client_code_pass = dgvTranDet.Rows(0).Cells("client_code").Value & ""
+        fPrinting.account_name_pass = dgvTranDet.Rows(0).Cells("account_name").Value & ""
+        fPrinting.payee_pass = payee
+        fPrinting.total_amount_pass = FormatNumber(total_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
+        fPrinting.amount_in_words_pass = SpellNumber(CStr(total_amount))
+        fPrinting.explanation_pass = TextBoxExplanation.Text
+        fPrinting.idtran_pass = IDTran
+        fPrinting.entered_by_pass = Trim(TextBoxUser.Text)
+        fPrinting.dgvTrandet_pass = dgvTranDet
+        fPrinting.ShowDialog()
+    End Sub
+
+    Private Sub ButtonPrintDocCustom_Click(sender As Object, e As EventArgs) Handles ButtonPrintDocCustom.Click
+        PrintVoucher(fPrintingCustomCVCash)
+    End Sub
+
+
+    Private Sub ToolStripButtonF1_Click(sender As Object, e As EventArgs) Handles ToolStripButtonF1.Click
+        F1Help()
+    End Sub
+
+    ''' <summary>
+    ''' Removes the loan or account reference of the current line (the line and its amounts stay),
+    ''' while the document is not posted.
+    ''' </summary>
+    Private Sub ToolStripButtonRemoveRef_Click(sender As Object, e As EventArgs) Handles ToolStripButtonRemoveRef.Click
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If CheckBoxPosted.Checked = True Then Exit Sub
+        If dgvTranDet.CurrentRow Is Nothing Then Exit Sub
+        Try
+            With dgvTranDet.CurrentRow
+                If IsDBNull(.Cells("idtrandet").Value) Then Exit Sub
+                If (.Cells("doc_num_loan").Value & "") = "" And (.Cells("doc_num_ar").Value & "") = "" Then Exit Sub
+                If MsgBox("Remove the reference of this line?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.No Then Exit Sub
+                If (.Cells("doc_num_loan").Value & "") <> "" Then
+                    TrandetLoanDelete(.Cells("idtrandet").Value)
+                    .Cells("doc_num_loan").Value = DBNull.Value
+                End If
+                If (.Cells("doc_num_ar").Value & "") <> "" Then
+                    TrandetAccountDelete(.Cells("idtrandet").Value)
+                    .Cells("doc_num_ar").Value = DBNull.Value
+                End If
+            End With
+            myBindingSourceTranDet.EndEdit()
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+
+    Private Sub CheckBoxSummary_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxSummary.CheckedChanged
+        ' The colour follows the summary flag as UpdateReadOnlyStatus sets it.
+        If CheckBoxSummary.Checked = True Then
+            CheckBoxSummary.ForeColor = Color.Gold
+        Else
+            CheckBoxSummary.ForeColor = Color.White
+        End If
+    End Sub
+
+    Private Sub ToolStripButtonLoanRelease_Click(sender As Object, e As EventArgs) Handles ToolStripButtonLoanRelease.Click
+        UpdateLoanNewRelease()
+    End Sub
+
+    Private Sub DateTimePickerDocDate_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePickerDocDate.ValueChanged
+        ' A date picked for the document goes through the same date rule as a new document.
+        If DateTimePickerDocDate.Focused Then DateTimePickerDocDate.Value = DateValidation(DateTimePickerDocDate.Value)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the petty cash fund of this voucher: the vouchers it replenishes and their summary
+    ''' printout.
+    ''' </summary>
+    Private Sub ButtonPrintFund_Click(sender As Object, e As EventArgs) Handles ButtonPrintFund.Click
+        If Not (gbAdminStatus Or AddRight) Then Exit Sub
+        If IDTran = 0 Then Exit Sub
+        Dim fPettyCashFund As New frmPettyCashFund
+        fPettyCashFund.ID_Tran_pass = IDTran
+        fPettyCashFund.CV_Number_pass = TextBoxDocNum.Text
+        fPettyCashFund.posted_pass = CheckBoxPosted.Checked
+        fPettyCashFund.ShowDialog()
+        fPettyCashFund.Dispose()
+    End Sub
+
+    ' (as in frmTranCashCollection3)
+    Public Function SpellNumber(ByVal MyNumber As String) As String
+        Dim Temp As String = ""
+        Dim Dollars As String = ""
+        Dim Cents As String = ""
+        Dim DecimalPlace As Integer
+        Dim intCount As Integer
+        Dim Place(9) As String
+        Place(2) = " Thousand "
+        Place(3) = " Million "
+        Place(4) = " Billion "
+        Place(5) = " Trillion "
+
+        MyNumber = Trim(Str(MyNumber))
+        DecimalPlace = InStr(MyNumber, ".")
+
+        If DecimalPlace > 0 Then
+            ' One decimal digit is padded, so ".5" becomes "50". Digits past the second are cut
+            ' off, not rounded, so 0.125 gives "12".
+            Cents = Microsoft.VisualBasic.Left(Mid(MyNumber, DecimalPlace + 1) & "00", 2)
+            MyNumber = Trim(Microsoft.VisualBasic.Left(MyNumber, DecimalPlace - 1))
+        End If
+
+        ' The number is read in groups of three digits from the right. Place(1) is empty, so the
+        ' lowest group gets no scale word. Groups past trillions also get no scale word.
+        intCount = 1
+        Do While MyNumber <> ""
+            Temp = GetHundreds(Microsoft.VisualBasic.Right(MyNumber, 3))
+            ' An all-zero group adds nothing, so 1000005 reads "One Million Five" with no
+            ' "Thousand".
+            If Temp <> "" Then Dollars = Temp & Place(intCount) & Dollars
+            If Len(MyNumber) > 3 Then
+                MyNumber = Microsoft.VisualBasic.Left(MyNumber, Len(MyNumber) - 3)
+            Else
+                MyNumber = ""
+            End If
+            intCount = intCount + 1
+        Loop
+
+        ' A zero whole part reads "No", so 0 gives "No Pesos Only".
+        Select Case Dollars
+            Case "" : Dollars = "No"
+            Case "One" : Dollars = "One"
+        End Select
+
+        Select Case Cents
+            ' A number with no decimal point ends in " Pesos Only".
+            Case "" : Cents = " Pesos Only"
+            Case "One" : Cents = " and One Cent Pesos"
+            Case Else : Cents = " and " & Cents & "/100 Pesos"
+        End Select
+
+        ' and concatenate the Dollars and Cents parts.
+
+        SpellNumber = Dollars + Cents
+        Return SpellNumber
+
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetHundreds(ByVal MyNumber As String) As String
+        Dim Result As String = ""
+        ' A zero group returns empty, so the caller skips its scale word.
+        If Val(MyNumber) = 0 Then Return ""
+        ' Left-pads to three digits, so "5" is read as "005".
+        MyNumber = Microsoft.VisualBasic.Right("000" & MyNumber, 3)
+        ' Convert the hundreds place.
+        If Mid(MyNumber, 1, 1) <> "0" Then
+            Result = GetDigit(Mid(MyNumber, 1, 1)) & " Hundred "
+        End If
+
+        ' Convert the tens and ones place.
+        If Mid(MyNumber, 2, 1) <> "0" Then
+            Result = Result & GetTens(Mid(MyNumber, 2))
+        Else
+            Result = Result & GetDigit(Mid(MyNumber, 3))
+        End If
+        GetHundreds = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetTens(ByVal TensText As String) As String
+        Dim Result As String = "" ' Null out the temporary function value.
+        ' A leading 1 means 10 to 19, which is read as a single word. Any other tens digit gives a
+        ' tens word followed by the ones digit.
+        If Val(Microsoft.VisualBasic.Left(TensText, 1)) = 1 Then
+
+            Select Case Val(TensText)
+                Case 10 : Result = "Ten"
+                Case 11 : Result = "Eleven"
+                Case 12 : Result = "Twelve"
+                Case 13 : Result = "Thirteen"
+                Case 14 : Result = "Fourteen"
+                Case 15 : Result = "Fifteen"
+                Case 16 : Result = "Sixteen"
+                Case 17 : Result = "Seventeen"
+                Case 18 : Result = "Eighteen"
+                Case 19 : Result = "Nineteen"
+            End Select
+        Else ' If the value is between 20 and 99...
+            Select Case Val(Microsoft.VisualBasic.Left(TensText, 1))
+                Case 2 : Result = "Twenty "
+                Case 3 : Result = "Thirty "
+                Case 4 : Result = "Forty "
+                Case 5 : Result = "Fifty "
+                Case 6 : Result = "Sixty "
+                Case 7 : Result = "Seventy "
+                Case 8 : Result = "Eighty "
+                Case 9 : Result = "Ninety "
+            End Select
+            Result = Result & GetDigit(Microsoft.VisualBasic.Right(TensText, 1))
+        End If
+        GetTens = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetDigit(ByVal Digit As String) As String
+        Select Case Val(Digit)
+            Case 1 : GetDigit = "One"
+            Case 2 : GetDigit = "Two"
+            Case 3 : GetDigit = "Three"
+            Case 4 : GetDigit = "Four"
+            Case 5 : GetDigit = "Five"
+            Case 6 : GetDigit = "Six"
+            Case 7 : GetDigit = "Seven"
+            Case 8 : GetDigit = "Eight"
+            Case 9 : GetDigit = "Nine"
+            Case Else : GetDigit = ""
+        End Select
+    End Function
+
+    ' (as in frmTranCashDisbursementCheck)
+    ' (as in frmTranZALVATIA)
+    ''' <summary>
+    ''' An open help window is found by its caption and brought forward rather than opened twice, so
+    ''' the caption here must match the Text set below.
+    ''' </summary>
+    Private Sub F1Help()
+        Try
+            For Each CtrlSearch In MDIParent1.MdiChildren
+                If CtrlSearch.Text = "How to Receive Collection" Then
+                    CtrlSearch.BringToFront()
+                    Exit Sub
+                End If
+            Next
+
+            Dim frmHelp As New frmHelp
+            ' The page is loaded from the folder the program runs from.
+            frmHelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\HowtoReceiveCollection.html"
+            frmHelp.Text = "How to Receive Collection"
+            frmHelp.MdiParent = MDIParent1
+            frmHelp.Show()
+            frmHelp.Focus()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+        For Each CtrlSearch In MDIParent1.MdiChildren
+            If CtrlSearch.Text = "Collection Hot Keys" Then
+                CtrlSearch.BringToFront()
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ' (as in frmTranCashDisbursementCheck)
+    ' (as in frmTranZALVATIA)
+    ''' <summary>
+    ''' Finds an open hot keys window by its caption so it is reused. The caption must match the
+    ''' Text set below.
+    ''' </summary>
+    Private Sub HotKeys()
+        For Each CtrlSearch In MDIParent1.MdiChildren
+            If CtrlSearch.Text = "Collection Hot Keys" Then
+                CtrlSearch.BringToFront()
+                Exit Sub
+            End If
+        Next
+
+        Dim frmHelp As New frmHelp
+        frmHelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
+        frmHelp.Text = "Collection Hot Keys"
+        frmHelp.MdiParent = MDIParent1
+        frmHelp.Show()
+        frmHelp.Focus()
+        ' Focus goes to the browser so keys act on the page.
+        frmHelp.WebBrowser1.Focus()
+    End Sub
+
+    ' (as in frmTranWithdrawal's UpdateLoanReference: the line is tagged to a posted loan, with its
+    ' interest and service fee lines)
+    ''' <summary>
+    ''' Points the current line at a released loan and adds one zero-amount line each for the loan's
+    ''' interest and service fee accounts, when it has them. Focus then moves to credit.
+    ''' </summary>
+    Private Sub UpdateLoanPreviousBalance()
+        Dim dt As New DataTable
+        Dim myAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter
+        Dim mycommand As New MySql.Data.MySqlClient.MySqlCommand
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            ' A line tied to a check keeps its reference, and the loan picker is not shown.
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub ' dont update if has check in
+
+            '***********************************************************************
+            '** interest and service fee
+            '***********************************************************************
+            Dim gl4 As String
+            Dim ArrayIntSerItem As LOAN_PAYMENTS_ITEMS
+            Dim lastId As String
+
+            '***********************************************************************
+            '** loan
+            '***********************************************************************
+            If fSelectLoanPostedRelease.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' Index of the last grid row, taken before any lines are added. The new id is
+                ' written back only when the edited line is that last one.
+                Dim rowcount As Integer = dgvTranDet.Rows.Count - 1
+
+                Dim currrow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                '***********************************************************************
+                '** check returned values
+                '***********************************************************************
+                If fSelectLoanPostedRelease.Idloan_return = Nothing Then Exit Sub
+                '***********************************************************************
+
+                With currrow
+                    ' The counterpart of the loan removal in UpdateAccountReference: the account
+                    ' posting for this line is removed before it becomes a loan line.
+                    If IsDBNull(.Item("doc_num_ar")) = False Then
+                        '*************************************************************************************************
+                        '* unpost account register because account will be replaced -->> will be posted again later
+                        '*************************************************************************************************
+                        TrandetAccountDelete(.Item("idtrandet"))
+                        .Item("doc_num_ar") = Nothing
+                    End If
+
+                    .Item("idtran") = IDTran
+                    .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                    .Item("idgl4") = fSelectLoanPostedRelease.Idgl4_return
+                    .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                    .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                    .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                    .Item("gl4_code") = fSelectLoanPostedRelease.gl4_code_return
+                    .Item("gl4_name") = fSelectLoanPostedRelease.gl4_name_return
+                    .Item("debit") = 0
+                    .Item("credit") = 0
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                    ' The line is saved above, before this call, so a new line already has its
+                    ' database id when the loan posting is linked. A nonzero lastId is used;
+                    ' otherwise the line's own idtrandet is used.
+                    lastId = GetLastID()
+                    If lastId <> 0 Then
+                        TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                    Else
+                        TrandetLoanAdd(.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                    End If
+
+                    If rowcount = myBindingSourceTranDet.Position Then .Item("idtrandet") = lastId
+                End With
+                '***********************************************************************
+
+                gl4 = ""
+                gl4 = fSelectLoanPostedRelease.Idgl4_return
+
+                ArrayIntSerItem = New LOAN_PAYMENTS_ITEMS
+
+                ' Interest and service fee accounts are looked up from the loan's GL account. An
+                ' empty code means the loan has no such charge, and no extra line is added.
+                ArrayIntSerItem = GetLoanInterest_ServiceFee(gl4)
+
+                '***********************************************************************
+                '* ADD INTEREST ITEM IF CURRENT LOAN HAS INTEREST
+                '***********************************************************************
+                If ArrayIntSerItem.Interest_code <> "" Then
+                    Dim interestrow As DataRow = myDataSetTranDet.Tables(0).NewRow
+                    With interestrow
+
+                        ' Each extra line carries the same loan document and client with zero
+                        ' amounts, and is linked to the same loan as the main line.
+                        .Item("idtran") = IDTran
+                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                        .Item("idgl4") = ArrayIntSerItem.Interest_id
+                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                        .Item("gl4_code") = ArrayIntSerItem.Interest_code
+                        .Item("gl4_name") = ArrayIntSerItem.Interest_name
+                        .Item("debit") = 0
+                        .Item("credit") = 0
+
+
+                        myDataSetTranDet.Tables(0).Rows.Add(interestrow)
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                        myBindingSourceTranDet.MoveLast()
+                        ' The binding source now points at the row just added, so currrow is
+                        ' switched to it. The id written back below then lands on the interest
+                        ' line, not the loan line.
+                        currrow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                        lastId = GetLastID()
+
+                        myBindingSourceTranDet.MoveLast()
+                        If lastId <> 0 Then
+                            TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                        Else
+                            TrandetLoanAdd(currrow.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                    End With
+                    currrow.Item("idtrandet") = lastId
+                End If
+                '***********************************************************************
+
+                '***********************************************************************
+                '* ADD SERVICE FEE ITEM IF CURRENT LOAN HAS SERVICE FEE
+                '***********************************************************************
+                If ArrayIntSerItem.Service_Fee_code <> "" Then
+                    Dim servicefeerow As DataRow = myDataSetTranDet.Tables(0).NewRow
+                    servicefeerow = myDataSetTranDet.Tables(0).NewRow
+
+                    With servicefeerow
+                        .Item("idtran") = IDTran
+                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                        .Item("idgl4") = ArrayIntSerItem.Service_Fee_id
+                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                        .Item("gl4_code") = ArrayIntSerItem.Service_Fee_code
+                        .Item("gl4_name") = ArrayIntSerItem.Service_Fee_name
+                        .Item("debit") = 0
+                        .Item("credit") = 0
+
+                        myDataSetTranDet.Tables(0).Rows.Add(servicefeerow)
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+
+                        myBindingSourceTranDet.MoveLast()
+                        ' As with interest, currrow moves to the service fee line before its id is
+                        ' written back.
+                        currrow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                        lastId = GetLastID()
+                        myBindingSourceTranDet.MoveLast()
+                        If lastId <> 0 Then
+                            TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                        Else
+                            TrandetLoanAdd(currrow.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                    End With
+                    currrow.Item("idtrandet") = lastId
+                End If
+
+                '***********************************************************************
+
+                dgvTranDet.CurrentCell = dgvTranDet("credit", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            dt.Dispose()
+            myAdapter.Dispose()
+            mycommand.Dispose()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher)
+    Private Sub UpdateGL()
+
+        Try
+
+            'exit if normal user and no add right
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            'EXIT IF NEW DOCUMENT
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+
+            'EXIT IF POSTED
+            If CheckBoxPosted.Checked = True Then
+                Exit Sub
+            End If
+
+            'exit if no data
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            'exit loan release
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then
+                Exit Sub
+            End If
+
+            'exit if account kuhaan
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then
+                Exit Sub
+            End If
+            'exit if account kuhaan
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then
+                Exit Sub
+            End If
+            'exit if gl4 code already set
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then
+                Exit Sub
+            End If
+
+            If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                Dim myCurrentRow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                'DELETE RECORD IN TABLE TRANDET_ACCOUNT AND TRANDET_LOAN IF ANY
+                If IsDBNull(myCurrentRow("doc_num_loan")) = False Then
+                    TrandetLoanDelete(myCurrentRow("idtrandet"))
+                    myCurrentRow("doc_num_loan") = Nothing
+                End If
+                'DELETE RECORD IN TABLE TRANDET_ACCOUNT AND TRANDET_LOAN IF ANY
+                If IsDBNull(myCurrentRow("doc_num_ar")) = False Then
+                    TrandetAccountDelete(myCurrentRow("idtrandet"))
+                    myCurrentRow("doc_num_loan") = Nothing
+                End If
+
+                With myCurrentRow
+                    .Item("idtran") = IDTran
+                    .Item("doc_num_ar") = Nothing
+                    .Item("doc_num_loan") = Nothing
+                    .Item("idgl4") = fSelectGL.Idgl4_return
+                    .Item("gl4_code") = fSelectGL.gl4_code_return
+                    .Item("gl4_name") = fSelectGL.gl4_name_return
+                End With
+
+                ' The first Update inserts the line. GetLastID then supplies the new idtrandet,
+                ' and the second Update writes the row again with that key stored in it.
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                With myCurrentRow
+                    .Item("idtrandet") = GetLastID()
+                End With
+
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                myCurrentRow = Nothing
+
+                ' Focus moves on to debit, following the entry order client, then GL, then
+                ' amounts.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("debit", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
     End Sub
 
 End Class

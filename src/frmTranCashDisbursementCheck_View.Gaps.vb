@@ -3,43 +3,8 @@ Imports System.ComponentModel
 
 Partial Public Class frmTranCashDisbursementCheck_View
 
-    Private fPrintingCustomJV As New frmPrintingCustomZALVATIA
-
-    ' (as in frmTranJournalVoucher_View)
     Private Sub ButtonPrintDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintDoc.Click
-        If Not (gbAdminStatus Or AddRight) Then Exit Sub
-        If dgvTranDet.Rows.Count <= 0 Then Exit Sub
-
-        fPrintingCustomJV.doc_num_pass = TextBoxDocNum.Text
-        fPrintingCustomJV.doc_date_pass = DateTimePickerDocDate.Text
-
-        Dim explanation As String = TextBoxExplanation.Text
-        fPrintingCustomJV.explanation_pass = explanation
-
-        Dim client_code As String
-        ' Client and account shown on the printout come from the first grid line only. Appending
-        ' "" turns a DBNull cell into an empty string.
-        client_code = dgvTranDet.Rows(0).Cells.Item("client_code").Value & ""
-
-        Dim account_name As String
-        account_name = dgvTranDet.Rows(0).Cells.Item("account_name").Value & ""
-
-        fPrintingCustomJV.client_code_pass = client_code
-        fPrintingCustomJV.account_name_pass = account_name
-
-        Dim amount_in_words As String
-        ' The total credit text must parse as a number or this throws. Under a culture with comma
-        ' grouping, "1,250.50" becomes "1250.5" before being spelled out.
-        amount_in_words = SpellNumber(CStr(CDbl(TextBoxTotalCredit.Text)))
-        fPrintingCustomJV.amount_in_words_pass = amount_in_words
-
-        fPrintingCustomJV.idtran_pass = IDTran
-        fPrintingCustomJV.entered_by_pass = Trim(TextBoxUser.Text)
-        ' The grid itself is handed over, so the printout reads the lines as they currently appear
-        ' on screen.
-        fPrintingCustomJV.dgvTrandet_pass = dgvTranDet
-
-        fPrintingCustomJV.ShowDialog()
+        PrintVoucher(fPrintingCustomCV)
     End Sub
 
     ' (as in frmTranCashDisbursementCheck)
@@ -1284,5 +1249,354 @@ Partial Public Class frmTranCashDisbursementCheck_View
             Case Else : GetDigit = ""
         End Select
     End Function
+
+    ''' <summary>
+    ''' Hands the voucher to its printing screen: number, date, the payee and check of the first
+    ''' check line, the client of the first line, the amount (the checks' total, else the total
+    ''' credit) in words, and the lines as the grid shows them.
+    ''' </summary>
+    Private Sub PrintVoucher(ByVal fPrinting As Object)
+        If Not (gbAdminStatus Or AddRight) Then Exit Sub
+        If dgvTranDet.Rows.Count <= 0 Then Exit Sub
+
+        Dim total_amount As Double = 0
+        Dim payee As String = ""
+        Dim check_number As String = ""
+        Dim check_date As String = ""
+        Dim bank_name As String = ""
+        If dgvCheck.Rows.Count > 0 Then
+            For Each r As DataGridViewRow In dgvCheck.Rows
+                If Not r.IsNewRow AndAlso IsNumeric(r.Cells("check_amount").Value) Then total_amount += CDbl(r.Cells("check_amount").Value)
+            Next
+            payee = dgvCheck.Rows(0).Cells("payee").Value & ""
+            check_number = dgvCheck.Rows(0).Cells("check_number").Value & ""
+            If IsDate(dgvCheck.Rows(0).Cells("check_date").Value & "") Then check_date = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value), "MM-dd-yyyy")
+            bank_name = dgvCheck.Rows(0).Cells("bankname").Value & ""
+        End If
+        If total_amount = 0 AndAlso IsNumeric(TextBoxTotalCredit.Text) Then total_amount = CDbl(TextBoxTotalCredit.Text)
+
+        fPrinting.doc_num_pass = TextBoxDocNum.Text
+        fPrinting.doc_date_pass = DateTimePickerDocDate.Text
+        fPrinting.client_code_pass = dgvTranDet.Rows(0).Cells("client_code").Value & ""
+        fPrinting.account_name_pass = dgvTranDet.Rows(0).Cells("account_name").Value & ""
+        fPrinting.payee_pass = payee
+        fPrinting.total_amount_pass = FormatNumber(total_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
+        fPrinting.amount_in_words_pass = SpellNumber(CStr(total_amount))
+        fPrinting.explanation_pass = TextBoxExplanation.Text
+        fPrinting.idtran_pass = IDTran
+        fPrinting.entered_by_pass = Trim(TextBoxUser.Text)
+        fPrinting.bank_name_pass = bank_name
+        fPrinting.check_number_pass = check_number
+        fPrinting.check_date_pass = check_date
+        fPrinting.dgvTrandet_pass = dgvTranDet
+        fPrinting.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Prints the current check line on the bank check: payee (or the client's account name),
+    ''' amount, amount in words, check date and number, and the voucher number.
+    ''' </summary>
+    Private Sub ButtonCheckPrint_Click(sender As Object, e As EventArgs) Handles ButtonCheckPrint.Click
+        If Not (gbAdminStatus Or AddRight) Then Exit Sub
+        If dgvCheck.Rows.Count <= 0 OrElse dgvCheck.CurrentRow Is Nothing Then Exit Sub
+
+        With dgvCheck.CurrentRow
+            Dim check_amount As Double = 0
+            If IsNumeric(.Cells("check_amount").Value) Then check_amount = CDbl(.Cells("check_amount").Value)
+            fPrintingCheck.pay_to_pass = .Cells("payee").Value & ""
+            If dgvTranDet.Rows.Count > 0 Then
+                fPrintingCheck.pay_to_pass2 = dgvTranDet.Rows(0).Cells("account_name").Value & ""
+            Else
+                fPrintingCheck.pay_to_pass2 = .Cells("payee").Value & ""
+            End If
+            fPrintingCheck.check_amount_pass = FormatNumber(check_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
+            fPrintingCheck.amount_in_words_pass = SpellNumber(CStr(check_amount))
+            fPrintingCheck.check_date_pass = .Cells("check_date").Value & ""
+            fPrintingCheck.check_number_pass = .Cells("check_number").Value & ""
+            fPrintingCheck.cv_number_pass = TextBoxDocNum.Text
+        End With
+        fPrintingCheck.ShowDialog()
+    End Sub
+
+
+    Private Sub ToolStripButtonF1_Click(sender As Object, e As EventArgs) Handles ToolStripButtonF1.Click
+        F1Help()
+    End Sub
+
+    ''' <summary>
+    ''' Removes the loan or account reference of the current line (the line and its amounts stay),
+    ''' while the document is not posted.
+    ''' </summary>
+    Private Sub ToolStripButtonRemoveRef_Click(sender As Object, e As EventArgs) Handles ToolStripButtonRemoveRef.Click
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If CheckBoxPosted.Checked = True Then Exit Sub
+        If dgvTranDet.CurrentRow Is Nothing Then Exit Sub
+        Try
+            With dgvTranDet.CurrentRow
+                If IsDBNull(.Cells("idtrandet").Value) Then Exit Sub
+                If (.Cells("doc_num_loan").Value & "") = "" And (.Cells("doc_num_ar").Value & "") = "" Then Exit Sub
+                If MsgBox("Remove the reference of this line?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.No Then Exit Sub
+                If (.Cells("doc_num_loan").Value & "") <> "" Then
+                    TrandetLoanDelete(.Cells("idtrandet").Value)
+                    .Cells("doc_num_loan").Value = DBNull.Value
+                End If
+                If (.Cells("doc_num_ar").Value & "") <> "" Then
+                    TrandetAccountDelete(.Cells("idtrandet").Value)
+                    .Cells("doc_num_ar").Value = DBNull.Value
+                End If
+            End With
+            myBindingSourceTranDet.EndEdit()
+            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub ToolStripButtonLoanRelease_Click(sender As Object, e As EventArgs) Handles ToolStripButtonLoanRelease.Click
+        UpdateLoanNewRelease()
+    End Sub
+
+    ' (as in frmTranWithdrawal's UpdateLoanReference: the line is tagged to a posted loan, with its
+    ' interest and service fee lines)
+    ''' <summary>
+    ''' Points the current line at a released loan and adds one zero-amount line each for the loan's
+    ''' interest and service fee accounts, when it has them. Focus then moves to credit.
+    ''' </summary>
+    Private Sub UpdateLoanPreviousBalance()
+        Dim dt As New DataTable
+        Dim myAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter
+        Dim mycommand As New MySql.Data.MySqlClient.MySqlCommand
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            ' A line tied to a check keeps its reference, and the loan picker is not shown.
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub ' dont update if has check in
+
+            '***********************************************************************
+            '** interest and service fee
+            '***********************************************************************
+            Dim gl4 As String
+            Dim ArrayIntSerItem As LOAN_PAYMENTS_ITEMS
+            Dim lastId As String
+
+            '***********************************************************************
+            '** loan
+            '***********************************************************************
+            If fSelectLoanPostedRelease.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' Index of the last grid row, taken before any lines are added. The new id is
+                ' written back only when the edited line is that last one.
+                Dim rowcount As Integer = dgvTranDet.Rows.Count - 1
+
+                Dim currrow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                '***********************************************************************
+                '** check returned values
+                '***********************************************************************
+                If fSelectLoanPostedRelease.Idloan_return = Nothing Then Exit Sub
+                '***********************************************************************
+
+                With currrow
+                    ' The counterpart of the loan removal in UpdateAccountReference: the account
+                    ' posting for this line is removed before it becomes a loan line.
+                    If IsDBNull(.Item("doc_num_ar")) = False Then
+                        '*************************************************************************************************
+                        '* unpost account register because account will be replaced -->> will be posted again later
+                        '*************************************************************************************************
+                        TrandetAccountDelete(.Item("idtrandet"))
+                        .Item("doc_num_ar") = Nothing
+                    End If
+
+                    .Item("idtran") = IDTran
+                    .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                    .Item("idgl4") = fSelectLoanPostedRelease.Idgl4_return
+                    .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                    .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                    .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                    .Item("gl4_code") = fSelectLoanPostedRelease.gl4_code_return
+                    .Item("gl4_name") = fSelectLoanPostedRelease.gl4_name_return
+                    .Item("debit") = 0
+                    .Item("credit") = 0
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                    ' The line is saved above, before this call, so a new line already has its
+                    ' database id when the loan posting is linked. A nonzero lastId is used;
+                    ' otherwise the line's own idtrandet is used.
+                    lastId = GetLastID()
+                    If lastId <> 0 Then
+                        TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                    Else
+                        TrandetLoanAdd(.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                    End If
+
+                    If rowcount = myBindingSourceTranDet.Position Then .Item("idtrandet") = lastId
+                End With
+                '***********************************************************************
+
+                gl4 = ""
+                gl4 = fSelectLoanPostedRelease.Idgl4_return
+
+                ArrayIntSerItem = New LOAN_PAYMENTS_ITEMS
+
+                ' Interest and service fee accounts are looked up from the loan's GL account. An
+                ' empty code means the loan has no such charge, and no extra line is added.
+                ArrayIntSerItem = GetLoanInterest_ServiceFee(gl4)
+
+                '***********************************************************************
+                '* ADD INTEREST ITEM IF CURRENT LOAN HAS INTEREST
+                '***********************************************************************
+                If ArrayIntSerItem.Interest_code <> "" Then
+                    Dim interestrow As DataRow = myDataSetTranDet.Tables(0).NewRow
+                    With interestrow
+
+                        ' Each extra line carries the same loan document and client with zero
+                        ' amounts, and is linked to the same loan as the main line.
+                        .Item("idtran") = IDTran
+                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                        .Item("idgl4") = ArrayIntSerItem.Interest_id
+                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                        .Item("gl4_code") = ArrayIntSerItem.Interest_code
+                        .Item("gl4_name") = ArrayIntSerItem.Interest_name
+                        .Item("debit") = 0
+                        .Item("credit") = 0
+
+
+                        myDataSetTranDet.Tables(0).Rows.Add(interestrow)
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                        myBindingSourceTranDet.MoveLast()
+                        ' The binding source now points at the row just added, so currrow is
+                        ' switched to it. The id written back below then lands on the interest
+                        ' line, not the loan line.
+                        currrow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                        lastId = GetLastID()
+
+                        myBindingSourceTranDet.MoveLast()
+                        If lastId <> 0 Then
+                            TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                        Else
+                            TrandetLoanAdd(currrow.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                    End With
+                    currrow.Item("idtrandet") = lastId
+                End If
+                '***********************************************************************
+
+                '***********************************************************************
+                '* ADD SERVICE FEE ITEM IF CURRENT LOAN HAS SERVICE FEE
+                '***********************************************************************
+                If ArrayIntSerItem.Service_Fee_code <> "" Then
+                    Dim servicefeerow As DataRow = myDataSetTranDet.Tables(0).NewRow
+                    servicefeerow = myDataSetTranDet.Tables(0).NewRow
+
+                    With servicefeerow
+                        .Item("idtran") = IDTran
+                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                        .Item("idgl4") = ArrayIntSerItem.Service_Fee_id
+                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                        .Item("gl4_code") = ArrayIntSerItem.Service_Fee_code
+                        .Item("gl4_name") = ArrayIntSerItem.Service_Fee_name
+                        .Item("debit") = 0
+                        .Item("credit") = 0
+
+                        myDataSetTranDet.Tables(0).Rows.Add(servicefeerow)
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+
+                        myBindingSourceTranDet.MoveLast()
+                        ' As with interest, currrow moves to the service fee line before its id is
+                        ' written back.
+                        currrow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                        lastId = GetLastID()
+                        myBindingSourceTranDet.MoveLast()
+                        If lastId <> 0 Then
+                            TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                        Else
+                            TrandetLoanAdd(currrow.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                    End With
+                    currrow.Item("idtrandet") = lastId
+                End If
+
+                '***********************************************************************
+
+                dgvTranDet.CurrentCell = dgvTranDet("credit", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            dt.Dispose()
+            myAdapter.Dispose()
+            mycommand.Dispose()
+        End Try
+    End Sub
+
+    ' (as in frmTranJournalVoucher_View)
+    Private Sub UpdateGL()
+        Try
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+            ' A line tied to a check is never reassigned here. Neither is a line already carrying
+            ' an AR or loan document number, or one that already has a GL code, so only blank
+            ' lines get an account.
+            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
+            If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("gl4_code").Value) Then Exit Sub
+            If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
+                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                    If Not IsDBNull(.Item("doc_num_loan")) Then
+                        TrandetLoanDelete(.Item("idtrandet"))
+                        .Item("doc_num_loan") = Nothing
+                    End If
+                    If Not IsDBNull(.Item("doc_num_ar")) Then
+                        TrandetAccountDelete(.Item("idtrandet"))
+                        .Item("doc_num_loan") = Nothing
+                    End If
+
+                    .Item("idtran") = IDTran
+                    .Item("doc_num_ar") = Nothing
+                    .Item("doc_num_loan") = Nothing
+                    .Item("idgl4") = fSelectGL.Idgl4_return
+                    .Item("idclient") = DBNull.Value
+                    .Item("client_code") = Nothing
+                    .Item("account_name") = Nothing
+                    .Item("gl4_code") = fSelectGL.gl4_code_return
+                    .Item("gl4_name") = fSelectGL.gl4_name_return
+                    myBindingSourceTranDet.EndEdit()
+                    ' The first Update inserts the row so the database assigns its key. GetLastID
+                    ' then reads that key, and the second Update stores it on the row. Without it,
+                    ' later edits and link deletions on this row would have no idtrandet.
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                    .Item("idtrandet") = GetLastID()
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                End With
+                ' Moving to the credit cell lets the user type the amount straight after choosing
+                ' the account.
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
 
 End Class

@@ -69,28 +69,27 @@ Partial Class frmTranClosingEntry
 
     ''' <summary>
     ''' Dim at class scope makes these fields Private to this form's partial class, so other forms
-    ''' cannot reach them. Each adapter, DataSet and BindingSource is Nothing until assigned, so
-    ''' code that can run before they are created must check for Nothing.
+    ''' cannot reach them. Each adapter, DataSet and BindingSource is created with the form.
     ''' </summary>
-    Dim myAdapterTran As MySqlDataAdapter
-    Dim myDataSetTran As DataSet
-    Dim myBindingSourceTran As BindingSource
+    Dim myAdapterTran As New MySqlDataAdapter
+    Dim myDataSetTran As New DataSet
+    Dim myBindingSourceTran As New BindingSource
 
-    Dim myAdapterTranDet As MySqlDataAdapter
-    Dim myDataSetTranDet As DataSet
-    Dim myBindingSourceTranDet As BindingSource
+    Dim myAdapterTranDet As New MySqlDataAdapter
+    Dim myDataSetTranDet As New DataSet
+    Dim myBindingSourceTranDet As New BindingSource
 
-    Dim myAdapterExp As MySqlDataAdapter
-    Dim myDataSetExp As DataSet
-    Dim myBindingSourceExp As BindingSource
+    Dim myAdapterExp As New MySqlDataAdapter
+    Dim myDataSetExp As New DataSet
+    Dim myBindingSourceExp As New BindingSource
 
-    Dim myAdapterUsers As MySqlDataAdapter
-    Dim myDataSetUsers As DataSet
-    Dim myBindingSourceUsers As BindingSource
+    Dim myAdapterUsers As New MySqlDataAdapter
+    Dim myDataSetUsers As New DataSet
+    Dim myBindingSourceUsers As New BindingSource
 
-    Dim myAdapterDocNumUsed As MySqlDataAdapter
-    Dim myDataSetDocNumUsed As DataSet
-    Dim myBindingSourceDocNumUsed As BindingSource
+    Dim myAdapterDocNumUsed As New MySqlDataAdapter
+    Dim myDataSetDocNumUsed As New DataSet
+    Dim myBindingSourceDocNumUsed As New BindingSource
 
     ''' <summary>
     ''' Until assigned, CollectorID and IDTran hold 0, and DocType_ID and StartingNumber_iddoc_num
@@ -101,23 +100,22 @@ Partial Class frmTranClosingEntry
     Dim CollectorID As Integer
     Dim IDTran As Integer
     ''' <summary>
-    ''' Each selection form field holds at most one instance and is Nothing until one is created. A
-    ''' disposed form is not set back to Nothing, so check IsDisposed before showing a kept instance
-    ''' again.
+    ''' Each selection form field holds one instance, created with the form and shown again each
+    ''' time it is needed.
     ''' </summary>
-    Dim fSelectLoanPostedRelease As frmSelectLoanPostedRelease
-    Dim fSelectAccountRegister As frmSelectAccountRegister
-    Dim fSelectClient As frmSelectClientNoClosed
-    Dim fSelectGL As frmSelectGL_All
-    Dim fSelectBank As frmSelectBank
-    Dim fSelectBankBranch As frmSelectBankBranch
-    Dim fSelectDocumentUnused As frmSelectDocumentUnused
-    Dim fSelectStartingNumber As frmSelectStartingNumber
+    Dim fSelectLoanPostedRelease As New frmSelectLoanPostedRelease
+    Dim fSelectAccountRegister As New frmSelectAccountRegister
+    Dim fSelectClient As New frmSelectClientNoClosed
+    Dim fSelectGL As New frmSelectGL_All
+    Dim fSelectBank As New frmSelectBank
+    Dim fSelectBankBranch As New frmSelectBankBranch
+    Dim fSelectDocumentUnused As New frmSelectDocumentUnused
+    Dim fSelectStartingNumber As New frmSelectStartingNumber
     Dim StartingNumber_iddoc_num As String
-    Dim fSelectDocumentUsed As frmSelectDocumentUsed
-    Dim fPrintingCustomJV As frmPrintingCustomJV
-    Dim fSelectLoanNewRelease As frmSelectLoanNewRelease
-    Dim fItemExplanation As frmItemExplanation
+    Dim fSelectDocumentUsed As New frmSelectDocumentUsed
+    Dim fPrintingCustomJV As New frmPrintingCustomJV
+    Dim fSelectLoanNewRelease As New frmSelectLoanNewRelease
+    Dim fItemExplanation As New frmItemExplanation
 
     ''' <summary>
     ''' AddRight starts False until assigned. The audit strings start as Nothing, not as empty text:

@@ -86,37 +86,37 @@ Partial Public Class frmTranPurchaseJournal
     Friend WithEvents TextBoxLastUpdate As System.Windows.Forms.TextBox
 
     ' Tran
-    Private myAdapterTran As MySqlDataAdapter
+    Private myAdapterTran As New MySqlDataAdapter
     ''' <summary>
     ''' Each table keeps its own adapter, data set and binding source. A fill or update through one
     ''' set never touches the rows held by another.
     ''' </summary>
-    Private myDataSetTran As DataSet
-    Private myBindingSourceTran As BindingSource
+    Private myDataSetTran As New DataSet
+    Private myBindingSourceTran As New BindingSource
 
     ' TranDet
-    Private myAdapterTranDet As MySqlDataAdapter
+    Private myAdapterTranDet As New MySqlDataAdapter
     ''' <summary>
     ''' Detail rows live in a separate DataSet from the header rows, so no relation ties them.
     ''' Moving the header position does not by itself reload these rows.
     ''' </summary>
-    Private myDataSetTranDet As DataSet
-    Private myBindingSourceTranDet As BindingSource
+    Private myDataSetTranDet As New DataSet
+    Private myBindingSourceTranDet As New BindingSource
 
     ' Explanation
-    Private myAdapterExp As MySqlDataAdapter
-    Private myDataSetExp As DataSet
-    Private myBindingSourceExp As BindingSource
+    Private myAdapterExp As New MySqlDataAdapter
+    Private myDataSetExp As New DataSet
+    Private myBindingSourceExp As New BindingSource
 
     ' Logs
-    Private myAdapterUsers As MySqlDataAdapter
-    Private myDataSetUsers As DataSet
-    Private myBindingSourceUsers As BindingSource
+    Private myAdapterUsers As New MySqlDataAdapter
+    Private myDataSetUsers As New DataSet
+    Private myBindingSourceUsers As New BindingSource
 
     ' Document Number Used
-    Private myAdapterDocNumUsed As MySqlDataAdapter
-    Private myDataSetDocNumUsed As DataSet
-    Private myBindingSourceDocNumUsed As BindingSource
+    Private myAdapterDocNumUsed As New MySqlDataAdapter
+    Private myDataSetDocNumUsed As New DataSet
+    Private myBindingSourceDocNumUsed As New BindingSource
 
     ''' <summary>
     ''' Held as a String, not a number, so comparisons against it are text comparisons.
@@ -134,23 +134,23 @@ Partial Public Class frmTranPurchaseJournal
 
 
     ' For Child Form
-    Private fSelectLoanPostedRelease As frmSelectLoanPostedRelease
-    Private fSelectAccountRegister As frmSelectAccountRegister
-    Private fSelectClient As frmSelectClientNoClosed
-    Private fSelectGL As frmSelectGL_All
-    Private fSelectBank As frmSelectBank
-    Private fSelectBankBranch As frmSelectBankBranch
-    Private fSelectDocumentUnused As frmSelectDocumentUnused
-    Private fSelectStartingNumber As frmSelectStartingNumber
+    Private fSelectLoanPostedRelease As New frmSelectLoanPostedRelease
+    Private fSelectAccountRegister As New frmSelectAccountRegister
+    Private fSelectClient As New frmSelectClientNoClosed
+    Private fSelectGL As New frmSelectGL_All
+    Private fSelectBank As New frmSelectBank
+    Private fSelectBankBranch As New frmSelectBankBranch
+    Private fSelectDocumentUnused As New frmSelectDocumentUnused
+    Private fSelectStartingNumber As New frmSelectStartingNumber
     ''' <summary>
     ''' A String field starting as Nothing, distinct from an empty string, until a starting number
     ''' is picked.
     ''' </summary>
     Private StartingNumber_iddoc_num As String
-    Private fSelectDocumentUsed As frmSelectDocumentUsed
-    Private fPrintingCustomJV As frmPrintingCustomJV
-    Private fSelectLoanNewRelease As frmSelectLoanNewRelease
-    Private fItemExplanation As frmItemExplanation
+    Private fSelectDocumentUsed As New frmSelectDocumentUsed
+    Private fPrintingCustomJV As New frmPrintingCustomJV
+    Private fSelectLoanNewRelease As New frmSelectLoanNewRelease
+    Private fItemExplanation As New frmItemExplanation
 
     ''' <summary>
     ''' A Boolean field starts False, so anything gated on it stays denied until it is set

@@ -1246,4 +1246,194 @@ Partial Public Class frmTranSalesJournal
         End Try
     End Sub
 
+    ' (as in frmTranJournalVoucher)
+    ' (as in frmTranWithdrawal's UpdateLoanReference: the line is tagged to a posted loan, with its
+    ' interest and service fee lines)
+    ''' <summary>
+    ''' Points the current line at a released loan and adds one zero-amount line each for the loan's
+    ''' interest and service fee accounts, when it has them. Focus then moves to credit.
+    ''' </summary>
+    Private Sub UpdateLoanPreviousBalance()
+        Dim dt As New DataTable
+        Dim myAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter
+        Dim mycommand As New MySql.Data.MySqlClient.MySqlCommand
+        Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
+            If IDTran = 0 Then Exit Sub
+            If CheckBoxPosted.Checked = True Then Exit Sub
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
+
+            ' A line tied to a check keeps its reference, and the loan picker is not shown.
+            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub ' dont update if has check in
+
+            '***********************************************************************
+            '** interest and service fee
+            '***********************************************************************
+            Dim gl4 As String
+            Dim ArrayIntSerItem As LOAN_PAYMENTS_ITEMS
+            Dim lastId As String
+
+            '***********************************************************************
+            '** loan
+            '***********************************************************************
+            If fSelectLoanPostedRelease.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' Index of the last grid row, taken before any lines are added. The new id is
+                ' written back only when the edited line is that last one.
+                Dim rowcount As Integer = dgvTranDet.Rows.Count - 1
+
+                Dim currrow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                '***********************************************************************
+                '** check returned values
+                '***********************************************************************
+                If fSelectLoanPostedRelease.Idloan_return = Nothing Then Exit Sub
+                '***********************************************************************
+
+                With currrow
+                    ' The counterpart of the loan removal in UpdateAccountReference: the account
+                    ' posting for this line is removed before it becomes a loan line.
+                    If IsDBNull(.Item("doc_num_ar")) = False Then
+                        '*************************************************************************************************
+                        '* unpost account register because account will be replaced -->> will be posted again later
+                        '*************************************************************************************************
+                        TrandetAccountDelete(.Item("idtrandet"))
+                        .Item("doc_num_ar") = Nothing
+                    End If
+
+                    .Item("idtran") = IDTran
+                    .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                    .Item("idgl4") = fSelectLoanPostedRelease.Idgl4_return
+                    .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                    .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                    .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                    .Item("gl4_code") = fSelectLoanPostedRelease.gl4_code_return
+                    .Item("gl4_name") = fSelectLoanPostedRelease.gl4_name_return
+                    .Item("debit") = 0
+                    .Item("credit") = 0
+
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                    ' The line is saved above, before this call, so a new line already has its
+                    ' database id when the loan posting is linked. A nonzero lastId is used;
+                    ' otherwise the line's own idtrandet is used.
+                    lastId = GetLastID()
+                    If lastId <> 0 Then
+                        TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                    Else
+                        TrandetLoanAdd(.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                    End If
+
+                    If rowcount = myBindingSourceTranDet.Position Then .Item("idtrandet") = lastId
+                End With
+                '***********************************************************************
+
+                gl4 = ""
+                gl4 = fSelectLoanPostedRelease.Idgl4_return
+
+                ArrayIntSerItem = New LOAN_PAYMENTS_ITEMS
+
+                ' Interest and service fee accounts are looked up from the loan's GL account. An
+                ' empty code means the loan has no such charge, and no extra line is added.
+                ArrayIntSerItem = GetLoanInterest_ServiceFee(gl4)
+
+                '***********************************************************************
+                '* ADD INTEREST ITEM IF CURRENT LOAN HAS INTEREST
+                '***********************************************************************
+                If ArrayIntSerItem.Interest_code <> "" Then
+                    Dim interestrow As DataRow = myDataSetTranDet.Tables(0).NewRow
+                    With interestrow
+
+                        ' Each extra line carries the same loan document and client with zero
+                        ' amounts, and is linked to the same loan as the main line.
+                        .Item("idtran") = IDTran
+                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                        .Item("idgl4") = ArrayIntSerItem.Interest_id
+                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                        .Item("gl4_code") = ArrayIntSerItem.Interest_code
+                        .Item("gl4_name") = ArrayIntSerItem.Interest_name
+                        .Item("debit") = 0
+                        .Item("credit") = 0
+
+
+                        myDataSetTranDet.Tables(0).Rows.Add(interestrow)
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                        myBindingSourceTranDet.MoveLast()
+                        ' The binding source now points at the row just added, so currrow is
+                        ' switched to it. The id written back below then lands on the interest
+                        ' line, not the loan line.
+                        currrow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                        lastId = GetLastID()
+
+                        myBindingSourceTranDet.MoveLast()
+                        If lastId <> 0 Then
+                            TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                        Else
+                            TrandetLoanAdd(currrow.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                    End With
+                    currrow.Item("idtrandet") = lastId
+                End If
+                '***********************************************************************
+
+                '***********************************************************************
+                '* ADD SERVICE FEE ITEM IF CURRENT LOAN HAS SERVICE FEE
+                '***********************************************************************
+                If ArrayIntSerItem.Service_Fee_code <> "" Then
+                    Dim servicefeerow As DataRow = myDataSetTranDet.Tables(0).NewRow
+                    servicefeerow = myDataSetTranDet.Tables(0).NewRow
+
+                    With servicefeerow
+                        .Item("idtran") = IDTran
+                        .Item("doc_num_loan") = fSelectLoanPostedRelease.doc_num_return
+                        .Item("idgl4") = ArrayIntSerItem.Service_Fee_id
+                        .Item("idclient") = fSelectLoanPostedRelease.Idclient_return
+                        .Item("client_code") = fSelectLoanPostedRelease.client_code_return
+                        .Item("account_name") = fSelectLoanPostedRelease.client_name_return
+                        .Item("gl4_code") = ArrayIntSerItem.Service_Fee_code
+                        .Item("gl4_name") = ArrayIntSerItem.Service_Fee_name
+                        .Item("debit") = 0
+                        .Item("credit") = 0
+
+                        myDataSetTranDet.Tables(0).Rows.Add(servicefeerow)
+
+                        myBindingSourceTranDet.EndEdit()
+                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+
+                        myBindingSourceTranDet.MoveLast()
+                        ' As with interest, currrow moves to the service fee line before its id is
+                        ' written back.
+                        currrow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                        lastId = GetLastID()
+                        myBindingSourceTranDet.MoveLast()
+                        If lastId <> 0 Then
+                            TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
+                        Else
+                            TrandetLoanAdd(currrow.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
+                        End If
+                    End With
+                    currrow.Item("idtrandet") = lastId
+                End If
+
+                '***********************************************************************
+
+                dgvTranDet.CurrentCell = dgvTranDet("credit", dgvTranDet.CurrentRow.Index)
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            dt.Dispose()
+            myAdapter.Dispose()
+            mycommand.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -99,25 +99,25 @@ Partial Public Class frmTranSalesJournal
     ''' Each data set on the screen uses its own adapter, DataSet and BindingSource. Replacing one
     ''' of the three without the others leaves the grid or navigator bound to stale data.
     ''' </summary>
-    Dim myAdapterTran As MySqlDataAdapter
-    Dim myDataSetTran As DataSet
-    Dim myBindingSourceTran As BindingSource
+    Dim myAdapterTran As New MySqlDataAdapter
+    Dim myDataSetTran As New DataSet
+    Dim myBindingSourceTran As New BindingSource
 
-    Dim myAdapterTranDet As MySqlDataAdapter
-    Dim myDataSetTranDet As DataSet
-    Dim myBindingSourceTranDet As BindingSource
+    Dim myAdapterTranDet As New MySqlDataAdapter
+    Dim myDataSetTranDet As New DataSet
+    Dim myBindingSourceTranDet As New BindingSource
 
-    Dim myAdapterExp As MySqlDataAdapter
-    Dim myDataSetExp As DataSet
-    Dim myBindingSourceExp As BindingSource
+    Dim myAdapterExp As New MySqlDataAdapter
+    Dim myDataSetExp As New DataSet
+    Dim myBindingSourceExp As New BindingSource
 
-    Dim myAdapterUsers As MySqlDataAdapter
-    Dim myDataSetUsers As DataSet
-    Dim myBindingSourceUsers As BindingSource
+    Dim myAdapterUsers As New MySqlDataAdapter
+    Dim myDataSetUsers As New DataSet
+    Dim myBindingSourceUsers As New BindingSource
 
-    Dim myAdapterDocNumUsed As MySqlDataAdapter
-    Dim myDataSetDocNumUsed As DataSet
-    Dim myBindingSourceDocNumUsed As BindingSource
+    Dim myAdapterDocNumUsed As New MySqlDataAdapter
+    Dim myDataSetDocNumUsed As New DataSet
+    Dim myBindingSourceDocNumUsed As New BindingSource
 
     ''' <summary>
     ''' Kept as a String, so it compares as text, not as a number.
@@ -144,26 +144,26 @@ Partial Public Class frmTranSalesJournal
     ''' These child-form references start as Nothing and hold whichever instance was last assigned.
     ''' A closed and disposed form must be created again before it is shown.
     ''' </summary>
-    Dim fSelectLoanPostedRelease As frmSelectLoanPostedRelease
-    Dim fSelectAccountRegister As frmSelectAccountRegister
+    Dim fSelectLoanPostedRelease As New frmSelectLoanPostedRelease
+    Dim fSelectAccountRegister As New frmSelectAccountRegister
 
-    Dim fSelectClient As frmSelectClientNoClosed
-    Dim fSelectGL As frmSelectGL_All
-    Dim fSelectBank As frmSelectBank
-    Dim fSelectBankBranch As frmSelectBankBranch
+    Dim fSelectClient As New frmSelectClientNoClosed
+    Dim fSelectGL As New frmSelectGL_All
+    Dim fSelectBank As New frmSelectBank
+    Dim fSelectBankBranch As New frmSelectBankBranch
 
-    Dim fSelectDocumentUnused As frmSelectDocumentUnused
-    Dim fSelectStartingNumber As frmSelectStartingNumber
+    Dim fSelectDocumentUnused As New frmSelectDocumentUnused
+    Dim fSelectStartingNumber As New frmSelectStartingNumber
     ''' <summary>
     ''' Kept as a String and starts as Nothing until a starting number is picked, so check for
     ''' Nothing before using it in a query or comparison.
     ''' </summary>
     Dim StartingNumber_iddoc_num As String
 
-    Dim fSelectDocumentUsed As frmSelectDocumentUsed
-    Dim fPrintingCustomJV As frmPrintingCustomJV
-    Dim fSelectLoanNewRelease As frmSelectLoanNewRelease
-    Dim fItemExplanation As frmItemExplanation
+    Dim fSelectDocumentUsed As New frmSelectDocumentUsed
+    Dim fPrintingCustomJV As New frmPrintingCustomJV
+    Dim fSelectLoanNewRelease As New frmSelectLoanNewRelease
+    Dim fItemExplanation As New frmItemExplanation
 
 #End Region 'FORMS
 

@@ -18,8 +18,14 @@ Partial Public Class frmTranWithdrawal
         End Try
     End Sub
 
-    ' (as in frmTranWithdrawalHoldOut)
+    ' On this screen ButtonRFCode is the Post button; ButtonRFCode2 opens the fund codes.
     Private Sub ButtonRFCode_Click(sender As Object, e As EventArgs) Handles ButtonRFCode.Click
+        PostTran()
+        btnAdd.Focus()
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
+    Private Sub ButtonRFCode2_Click(sender As Object, e As EventArgs) Handles ButtonRFCode2.Click
         If gbAdminStatus = False Then
             Exit Sub
         End If
@@ -825,6 +831,303 @@ Partial Public Class frmTranWithdrawal
         LabelBalance.Text = "0.00"
         PictureBoxClient.Image = Nothing
         PictureBoxSignature.Image = Nothing
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
+    Private Sub ButtonDirectPrint_Click(sender As Object, e As EventArgs) Handles ButtonDirectPrint.Click
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+
+        If dgvTranDet.Rows.Count <= 0 Then
+            Exit Sub
+        End If
+        If CheckBoxPosted.Checked = False Then
+            MsgBox("Not Posted.", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+
+        fPrintingWD.doc_num_pass = TextBoxDocNum.Text
+        fPrintingWD.doc_date_pass = DateTimePickerDocDate.Text
+        ' The printed account name and savings account are taken from the first grid row only.
+        Dim account_name As String = dgvTranDet.Rows(0).Cells("client_code").Value & " " & dgvTranDet.Rows(0).Cells("account_name").Value
+        fPrintingWD.account_name_pass = account_name
+
+        Dim savings_account As String = ""
+        savings_account = Trim(dgvTranDet.Rows(0).Cells("gl4_code").Value) & "-" & Trim(dgvTranDet.Rows(0).Cells("gl4_name").Value)
+        fPrintingWD.savings_account_pass = savings_account
+
+        fPrintingWD.teller_pass = Trim(gsUserInitial)
+        Dim total_credit As Double = CDbl(TextBoxTotalCredit.Text)
+        ' The total is printed between asterisks with two decimals and digit grouping, e.g. 1234.5
+        ' becomes *1,234.50* under a culture that uses commas for grouping.
+        fPrintingWD.total_amount_pass = "*" & FormatNumber(total_credit, 2, TriState.True, TriState.True, TriState.UseDefault) & "*"
+
+        '--idtran_pass will determine the printing layout.
+        fPrintingWD.idtran_pass = IDTran
+
+        Dim params As PRINTING_PARAMETERS
+        params = New PRINTING_PARAMETERS
+        ' The font and starting line come from the parameters saved for the withdrawal slip.
+        params = GetPrintingParameters("SAVINGS WITHDRAWAL")
+
+        '--passing printing parameters-
+        fPrintingWD.starting_line_pass = params.starting_line
+        '--printing_font_size_pass
+        fPrintingWD.printing_font_size_pass = params.printing_font_size
+        '--printing_font_style
+        fPrintingWD.printing_font_style_pass = params.printing_font
+        fPrintingWD.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Prints the withdrawal slip: number, date, the client and savings account of the first line,
+    ''' the amount withdrawn (total credit) in figures and words, the teller and the lines.
+    ''' </summary>
+    Private Sub ButtonPrintDocCustom_Click(sender As Object, e As EventArgs) Handles ButtonPrintDocCustom.Click
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If dgvTranDet.Rows.Count <= 0 Then Exit Sub
+
+        Dim total_credit As Double = 0
+        If IsNumeric(TextBoxTotalCredit.Text) Then total_credit = CDbl(TextBoxTotalCredit.Text)
+
+        fPrintingCustomWD.doc_num_pass = TextBoxDocNum.Text
+        fPrintingCustomWD.doc_date_pass = DateTimePickerDocDate.Text
+        fPrintingCustomWD.client_code_pass = dgvTranDet.Rows(0).Cells("client_code").Value & ""
+        fPrintingCustomWD.account_name_pass = dgvTranDet.Rows(0).Cells("account_name").Value & ""
+        fPrintingCustomWD.savings_account_pass = Trim(dgvTranDet.Rows(0).Cells("gl4_code").Value & "") & "-" & Trim(dgvTranDet.Rows(0).Cells("gl4_name").Value & "")
+        fPrintingCustomWD.total_amount_pass = FormatNumber(total_credit, 2, TriState.True, TriState.True, TriState.UseDefault)
+        fPrintingCustomWD.amount_in_words_pass = SpellNumber(CStr(total_credit))
+        fPrintingCustomWD.teller_pass = Trim(gsUserInitial)
+        fPrintingCustomWD.explanation_pass = TextBoxExplanation.Text
+        fPrintingCustomWD.idtran_pass = IDTran
+        fPrintingCustomWD.dgvTrandet_pass = dgvTranDet
+        fPrintingCustomWD.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButtonClientImage_Click(sender As Object, e As EventArgs) Handles ToolStripButtonClientImage.Click
+        ' The client's picture and signature, large.
+        If Client_ID = 0 Then Exit Sub
+        fImageLargeDisplay.idclient_pass = Client_ID
+        fImageLargeDisplay.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButtonViewSignature_Click(sender As Object, e As EventArgs) Handles ToolStripButtonViewSignature.Click
+        ' The client's picture and signature, large.
+        If Client_ID = 0 Then Exit Sub
+        fImageLargeDisplay.idclient_pass = Client_ID
+        fImageLargeDisplay.ShowDialog()
+    End Sub
+
+    ' (as in frmTranCashCollection3)
+    Public Function SpellNumber(ByVal MyNumber As String) As String
+        Dim Temp As String = ""
+        Dim Dollars As String = ""
+        Dim Cents As String = ""
+        Dim DecimalPlace As Integer
+        Dim intCount As Integer
+        Dim Place(9) As String
+        Place(2) = " Thousand "
+        Place(3) = " Million "
+        Place(4) = " Billion "
+        Place(5) = " Trillion "
+
+        MyNumber = Trim(Str(MyNumber))
+        DecimalPlace = InStr(MyNumber, ".")
+
+        If DecimalPlace > 0 Then
+            ' One decimal digit is padded, so ".5" becomes "50". Digits past the second are cut
+            ' off, not rounded, so 0.125 gives "12".
+            Cents = Microsoft.VisualBasic.Left(Mid(MyNumber, DecimalPlace + 1) & "00", 2)
+            MyNumber = Trim(Microsoft.VisualBasic.Left(MyNumber, DecimalPlace - 1))
+        End If
+
+        ' The number is read in groups of three digits from the right. Place(1) is empty, so the
+        ' lowest group gets no scale word. Groups past trillions also get no scale word.
+        intCount = 1
+        Do While MyNumber <> ""
+            Temp = GetHundreds(Microsoft.VisualBasic.Right(MyNumber, 3))
+            ' An all-zero group adds nothing, so 1000005 reads "One Million Five" with no
+            ' "Thousand".
+            If Temp <> "" Then Dollars = Temp & Place(intCount) & Dollars
+            If Len(MyNumber) > 3 Then
+                MyNumber = Microsoft.VisualBasic.Left(MyNumber, Len(MyNumber) - 3)
+            Else
+                MyNumber = ""
+            End If
+            intCount = intCount + 1
+        Loop
+
+        ' A zero whole part reads "No", so 0 gives "No Pesos Only".
+        Select Case Dollars
+            Case "" : Dollars = "No"
+            Case "One" : Dollars = "One"
+        End Select
+
+        Select Case Cents
+            ' A number with no decimal point ends in " Pesos Only".
+            Case "" : Cents = " Pesos Only"
+            Case "One" : Cents = " and One Cent Pesos"
+            Case Else : Cents = " and " & Cents & "/100 Pesos"
+        End Select
+
+        ' and concatenate the Dollars and Cents parts.
+
+        SpellNumber = Dollars + Cents
+        Return SpellNumber
+
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetHundreds(ByVal MyNumber As String) As String
+        Dim Result As String = ""
+        ' A zero group returns empty, so the caller skips its scale word.
+        If Val(MyNumber) = 0 Then Return ""
+        ' Left-pads to three digits, so "5" is read as "005".
+        MyNumber = Microsoft.VisualBasic.Right("000" & MyNumber, 3)
+        ' Convert the hundreds place.
+        If Mid(MyNumber, 1, 1) <> "0" Then
+            Result = GetDigit(Mid(MyNumber, 1, 1)) & " Hundred "
+        End If
+
+        ' Convert the tens and ones place.
+        If Mid(MyNumber, 2, 1) <> "0" Then
+            Result = Result & GetTens(Mid(MyNumber, 2))
+        Else
+            Result = Result & GetDigit(Mid(MyNumber, 3))
+        End If
+        GetHundreds = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetTens(ByVal TensText As String) As String
+        Dim Result As String = "" ' Null out the temporary function value.
+        ' A leading 1 means 10 to 19, which is read as a single word. Any other tens digit gives a
+        ' tens word followed by the ones digit.
+        If Val(Microsoft.VisualBasic.Left(TensText, 1)) = 1 Then
+
+            Select Case Val(TensText)
+                Case 10 : Result = "Ten"
+                Case 11 : Result = "Eleven"
+                Case 12 : Result = "Twelve"
+                Case 13 : Result = "Thirteen"
+                Case 14 : Result = "Fourteen"
+                Case 15 : Result = "Fifteen"
+                Case 16 : Result = "Sixteen"
+                Case 17 : Result = "Seventeen"
+                Case 18 : Result = "Eighteen"
+                Case 19 : Result = "Nineteen"
+            End Select
+        Else ' If the value is between 20 and 99...
+            Select Case Val(Microsoft.VisualBasic.Left(TensText, 1))
+                Case 2 : Result = "Twenty "
+                Case 3 : Result = "Thirty "
+                Case 4 : Result = "Forty "
+                Case 5 : Result = "Fifty "
+                Case 6 : Result = "Sixty "
+                Case 7 : Result = "Seventy "
+                Case 8 : Result = "Eighty "
+                Case 9 : Result = "Ninety "
+            End Select
+            Result = Result & GetDigit(Microsoft.VisualBasic.Right(TensText, 1))
+        End If
+        GetTens = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetDigit(ByVal Digit As String) As String
+        Select Case Val(Digit)
+            Case 1 : GetDigit = "One"
+            Case 2 : GetDigit = "Two"
+            Case 3 : GetDigit = "Three"
+            Case 4 : GetDigit = "Four"
+            Case 5 : GetDigit = "Five"
+            Case 6 : GetDigit = "Six"
+            Case 7 : GetDigit = "Seven"
+            Case 8 : GetDigit = "Eight"
+            Case 9 : GetDigit = "Nine"
+            Case Else : GetDigit = ""
+        End Select
+    End Function
+
+    ' (as in frmTranWithdrawalHoldOut)
+    Private Sub UpdateGL()
+        Try
+
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
+
+            If IDTran = 0 Then
+                Exit Sub
+            End If
+
+            If CheckBoxPosted.Checked = True Then Exit Sub
+
+            If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then
+                Exit Sub
+            End If
+
+            ' A line that already has an idcheck keeps its GL account, and the GL dialog is not
+            ' shown for it.
+            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then Exit Sub 'signifies that the GL debit/Credit is already assigned. 
+
+            If fSelectGL.ShowDialog() = Windows.Forms.DialogResult.OK Then
+
+                Dim selectedRow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+
+                '--DELETE LOAN RELATED TRANSACTION
+                '--CHANGING GL AND CLIENT WILL DELETE THE RELATED TRANSACTION IN LOANS MODULE
+                If Not IsDBNull(selectedRow.Item("doc_num_loan")) Then
+
+                    '--DELETE ONLY RELATED TRAN-DETAILS IN CITRUS-LOAN MODULE
+                    TrandetLoanDelete(selectedRow.Item("idtrandet"))
+
+                    selectedRow.Item("doc_num_loan") = Nothing
+                End If
+
+
+                '--ALSO DELETE THE TRAN-DETAILS in ACCOUNTS MODULE
+                If Not IsDBNull(selectedRow.Item("doc_num_ar")) Then
+
+                    TrandetAccountDelete(selectedRow.Item("idtrandet"))
+
+                    selectedRow.Item("doc_num_loan") = Nothing
+                End If
+
+
+                ' Choosing a GL account clears the client and the loan and account document
+                ' numbers, so a client must be picked again after every GL change.
+                selectedRow.Item("idtran") = IDTran
+                selectedRow.Item("doc_num_ar") = Nothing
+                selectedRow.Item("doc_num_loan") = Nothing
+
+                selectedRow.Item("idgl4") = fSelectGL.Idgl4_return
+                selectedRow.Item("idclient") = System.DBNull.Value
+                selectedRow.Item("client_code") = Nothing
+                selectedRow.Item("account_name") = Nothing
+                selectedRow.Item("gl4_code") = fSelectGL.gl4_code_return
+                selectedRow.Item("gl4_name") = fSelectGL.gl4_name_return
+
+
+                myBindingSourceTranDet.EndEdit()
+
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                ' The first Update inserts the line. The id from GetLastID is then written to
+                ' idtrandet and saved again, so later loan and account deletes keyed on idtrandet
+                ' find this line.
+                selectedRow.Item("idtrandet") = GetLastID()
+                myBindingSourceTranDet.EndEdit()
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                selectedRow = Nothing
+
+                dgvTranDet.CurrentCell = dgvTranDet("credit", dgvTranDet.CurrentRow.Index)
+            End If
+
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+
+        End Try
     End Sub
 
 End Class

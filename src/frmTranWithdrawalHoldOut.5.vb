@@ -508,7 +508,7 @@ Partial Public Class frmTranWithdrawalHoldOut
         End Try
     End Sub
 
-    Private Sub ButtonPrintDoc_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonPrintDoc_Click(sender As Object, e As EventArgs) Handles ButtonDirectPrint.Click
         If gbAdminStatus = False And AddRight = False Then Exit Sub
 
         If dgvTranDet.Rows.Count <= 0 Then

@@ -78,4 +78,180 @@ Partial Public Class frmTranWithdrawalHoldOut
         PictureBoxSignature.Image = Nothing
     End Sub
 
+    ''' <summary>
+    ''' Prints the withdrawal slip: number, date, the client and savings account of the first line,
+    ''' the amount withdrawn (total credit) in figures and words, the teller and the lines.
+    ''' </summary>
+    Private Sub ButtonPrintDocCustom_Click(sender As Object, e As EventArgs) Handles ButtonPrintDocCustom.Click
+        If gbAdminStatus = False And AddRight = False Then Exit Sub
+        If dgvTranDet.Rows.Count <= 0 Then Exit Sub
+
+        Dim total_credit As Double = 0
+        If IsNumeric(TextBoxTotalCredit.Text) Then total_credit = CDbl(TextBoxTotalCredit.Text)
+
+        fPrintingCustomWD.doc_num_pass = TextBoxDocNum.Text
+        fPrintingCustomWD.doc_date_pass = DateTimePickerDocDate.Text
+        fPrintingCustomWD.client_code_pass = dgvTranDet.Rows(0).Cells("client_code").Value & ""
+        fPrintingCustomWD.account_name_pass = dgvTranDet.Rows(0).Cells("account_name").Value & ""
+        fPrintingCustomWD.savings_account_pass = Trim(dgvTranDet.Rows(0).Cells("gl4_code").Value & "") & "-" & Trim(dgvTranDet.Rows(0).Cells("gl4_name").Value & "")
+        fPrintingCustomWD.total_amount_pass = FormatNumber(total_credit, 2, TriState.True, TriState.True, TriState.UseDefault)
+        fPrintingCustomWD.amount_in_words_pass = SpellNumber(CStr(total_credit))
+        fPrintingCustomWD.teller_pass = Trim(gsUserInitial)
+        fPrintingCustomWD.explanation_pass = TextBoxExplanation.Text
+        fPrintingCustomWD.idtran_pass = IDTran
+        fPrintingCustomWD.dgvTrandet_pass = dgvTranDet
+        fPrintingCustomWD.ShowDialog()
+    End Sub
+
+    Private Sub ButtonWithdrawalSetup_Click(sender As Object, e As EventArgs) Handles ButtonWithdrawalSetup.Click
+        ' The hold-out amounts per account and client.
+        If gbAdminStatus = False Then Exit Sub
+        fWithdrawalSetup.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButtonShowImages_Click(sender As Object, e As EventArgs) Handles ToolStripButtonShowImages.Click
+        ' The client's picture and signature, large.
+        If Client_ID = 0 Then Exit Sub
+        fImageLargeDisplay.idclient_pass = Client_ID
+        fImageLargeDisplay.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButtonViewSignature_Click(sender As Object, e As EventArgs) Handles ToolStripButtonViewSignature.Click
+        ' The client's picture and signature, large.
+        If Client_ID = 0 Then Exit Sub
+        fImageLargeDisplay.idclient_pass = Client_ID
+        fImageLargeDisplay.ShowDialog()
+    End Sub
+
+    ' (as in frmTranCashCollection3)
+    Public Function SpellNumber(ByVal MyNumber As String) As String
+        Dim Temp As String = ""
+        Dim Dollars As String = ""
+        Dim Cents As String = ""
+        Dim DecimalPlace As Integer
+        Dim intCount As Integer
+        Dim Place(9) As String
+        Place(2) = " Thousand "
+        Place(3) = " Million "
+        Place(4) = " Billion "
+        Place(5) = " Trillion "
+
+        MyNumber = Trim(Str(MyNumber))
+        DecimalPlace = InStr(MyNumber, ".")
+
+        If DecimalPlace > 0 Then
+            ' One decimal digit is padded, so ".5" becomes "50". Digits past the second are cut
+            ' off, not rounded, so 0.125 gives "12".
+            Cents = Microsoft.VisualBasic.Left(Mid(MyNumber, DecimalPlace + 1) & "00", 2)
+            MyNumber = Trim(Microsoft.VisualBasic.Left(MyNumber, DecimalPlace - 1))
+        End If
+
+        ' The number is read in groups of three digits from the right. Place(1) is empty, so the
+        ' lowest group gets no scale word. Groups past trillions also get no scale word.
+        intCount = 1
+        Do While MyNumber <> ""
+            Temp = GetHundreds(Microsoft.VisualBasic.Right(MyNumber, 3))
+            ' An all-zero group adds nothing, so 1000005 reads "One Million Five" with no
+            ' "Thousand".
+            If Temp <> "" Then Dollars = Temp & Place(intCount) & Dollars
+            If Len(MyNumber) > 3 Then
+                MyNumber = Microsoft.VisualBasic.Left(MyNumber, Len(MyNumber) - 3)
+            Else
+                MyNumber = ""
+            End If
+            intCount = intCount + 1
+        Loop
+
+        ' A zero whole part reads "No", so 0 gives "No Pesos Only".
+        Select Case Dollars
+            Case "" : Dollars = "No"
+            Case "One" : Dollars = "One"
+        End Select
+
+        Select Case Cents
+            ' A number with no decimal point ends in " Pesos Only".
+            Case "" : Cents = " Pesos Only"
+            Case "One" : Cents = " and One Cent Pesos"
+            Case Else : Cents = " and " & Cents & "/100 Pesos"
+        End Select
+
+        ' and concatenate the Dollars and Cents parts.
+
+        SpellNumber = Dollars + Cents
+        Return SpellNumber
+
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetHundreds(ByVal MyNumber As String) As String
+        Dim Result As String = ""
+        ' A zero group returns empty, so the caller skips its scale word.
+        If Val(MyNumber) = 0 Then Return ""
+        ' Left-pads to three digits, so "5" is read as "005".
+        MyNumber = Microsoft.VisualBasic.Right("000" & MyNumber, 3)
+        ' Convert the hundreds place.
+        If Mid(MyNumber, 1, 1) <> "0" Then
+            Result = GetDigit(Mid(MyNumber, 1, 1)) & " Hundred "
+        End If
+
+        ' Convert the tens and ones place.
+        If Mid(MyNumber, 2, 1) <> "0" Then
+            Result = Result & GetTens(Mid(MyNumber, 2))
+        Else
+            Result = Result & GetDigit(Mid(MyNumber, 3))
+        End If
+        GetHundreds = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetTens(ByVal TensText As String) As String
+        Dim Result As String = "" ' Null out the temporary function value.
+        ' A leading 1 means 10 to 19, which is read as a single word. Any other tens digit gives a
+        ' tens word followed by the ones digit.
+        If Val(Microsoft.VisualBasic.Left(TensText, 1)) = 1 Then
+
+            Select Case Val(TensText)
+                Case 10 : Result = "Ten"
+                Case 11 : Result = "Eleven"
+                Case 12 : Result = "Twelve"
+                Case 13 : Result = "Thirteen"
+                Case 14 : Result = "Fourteen"
+                Case 15 : Result = "Fifteen"
+                Case 16 : Result = "Sixteen"
+                Case 17 : Result = "Seventeen"
+                Case 18 : Result = "Eighteen"
+                Case 19 : Result = "Nineteen"
+            End Select
+        Else ' If the value is between 20 and 99...
+            Select Case Val(Microsoft.VisualBasic.Left(TensText, 1))
+                Case 2 : Result = "Twenty "
+                Case 3 : Result = "Thirty "
+                Case 4 : Result = "Forty "
+                Case 5 : Result = "Fifty "
+                Case 6 : Result = "Sixty "
+                Case 7 : Result = "Seventy "
+                Case 8 : Result = "Eighty "
+                Case 9 : Result = "Ninety "
+            End Select
+            Result = Result & GetDigit(Microsoft.VisualBasic.Right(TensText, 1))
+        End If
+        GetTens = Result
+    End Function
+
+    ' (as in frmTranCashCollection3)
+    Public Function GetDigit(ByVal Digit As String) As String
+        Select Case Val(Digit)
+            Case 1 : GetDigit = "One"
+            Case 2 : GetDigit = "Two"
+            Case 3 : GetDigit = "Three"
+            Case 4 : GetDigit = "Four"
+            Case 5 : GetDigit = "Five"
+            Case 6 : GetDigit = "Six"
+            Case 7 : GetDigit = "Seven"
+            Case 8 : GetDigit = "Eight"
+            Case 9 : GetDigit = "Nine"
+            Case Else : GetDigit = ""
+        End Select
+    End Function
+
 End Class

@@ -72,16 +72,16 @@ Partial Class frmTranZALVATIA
     ''' database only when the adapter updates from the data set.
     ''' </summary>
     Private myAdapterTran As MySql.Data.MySqlClient.MySqlDataAdapter
-    Private myDataSetTran As DataSet
-    Private myBindingSourceTran As BindingSource
+    Private myDataSetTran As New DataSet
+    Private myBindingSourceTran As New BindingSource
 
     ''' <summary>
     ''' Detail lines follow the same adapter, data set and binding source pattern, shown in
     ''' dgvTranDet and paged by BindingNavigator_TranDet.
     ''' </summary>
     Private myAdapterTranDet As MySql.Data.MySqlClient.MySqlDataAdapter
-    Private myDataSetTranDet As DataSet
-    Private myBindingSourceTranDet As BindingSource
+    Private myDataSetTranDet As New DataSet
+    Private myBindingSourceTranDet As New BindingSource
 
 
     ''' <summary>
@@ -89,20 +89,20 @@ Partial Class frmTranZALVATIA
     ''' leaves the entry data untouched.
     ''' </summary>
     Private myAdapterExp As MySql.Data.MySqlClient.MySqlDataAdapter
-    Private myDataSetExp As DataSet
-    Private myBindingSourceExp As BindingSource
+    Private myDataSetExp As New DataSet
+    Private myBindingSourceExp As New BindingSource
 
     ''' <summary>
     ''' Users and document numbers each have a separate link, so reloading one does not disturb the
     ''' bound header or detail rows.
     ''' </summary>
     Private myAdapterUsers As MySql.Data.MySqlClient.MySqlDataAdapter
-    Private myDataSetUsers As DataSet
-    Private myBindingSourceUsers As BindingSource
+    Private myDataSetUsers As New DataSet
+    Private myBindingSourceUsers As New BindingSource
 
     Private myAdapterDocNumUsed As MySql.Data.MySqlClient.MySqlDataAdapter
-    Private myDataSetDocNumUsed As DataSet
-    Private myBindingSourceDocNumUsed As BindingSource
+    Private myDataSetDocNumUsed As New DataSet
+    Private myBindingSourceDocNumUsed As New BindingSource
 
     ''' <summary>
     ''' DocType_ID is a String while the other two ids are Integers. Code comparing or passing it
@@ -116,24 +116,24 @@ Partial Class frmTranZALVATIA
     ''' Each lookup dialog is kept in a field, so the same instance can be reused while the form
     ''' stays open.
     ''' </summary>
-    Private fSelectLoanPostedRelease As frmSelectLoanPostedRelease
-    Private fSelectAccountRegister As frmSelectAccountRegister
-    Private fSelectClient As frmSelectClientNoClosed
-    Private fSelectGL As frmSelectGL_All
-    Private fSelectBank As frmSelectBank
-    Private fSelectBankBranch As frmSelectBankBranch
-    Private fSelectDocumentUnused As frmSelectDocumentUnused
+    Private fSelectLoanPostedRelease As New frmSelectLoanPostedRelease
+    Private fSelectAccountRegister As New frmSelectAccountRegister
+    Private fSelectClient As New frmSelectClientNoClosed
+    Private fSelectGL As New frmSelectGL_All
+    Private fSelectBank As New frmSelectBank
+    Private fSelectBankBranch As New frmSelectBankBranch
+    Private fSelectDocumentUnused As New frmSelectDocumentUnused
 
     ''' <summary>
     ''' StartingNumber_iddoc_num is a String, matching DocType_ID rather than the Integer ids.
     ''' </summary>
-    Private fSelectStartingNumber As frmSelectStartingNumber
+    Private fSelectStartingNumber As New frmSelectStartingNumber
     Private StartingNumber_iddoc_num As String
-    Private fSelectDocumentUsed As frmSelectDocumentUsed
+    Private fSelectDocumentUsed As New frmSelectDocumentUsed
 
-    Private fPrintingCustomJV As frmPrintingCustomZALVATIA
-    Private fSelectLoanNewRelease As frmSelectLoanNewRelease
-    Private fItemExplanation As frmItemExplanation
+    Private fPrintingCustomJV As New frmPrintingCustomZALVATIA
+    Private fSelectLoanNewRelease As New frmSelectLoanNewRelease
+    Private fItemExplanation As New frmItemExplanation
 
     ''' <summary>
     ''' AddRight is a single flag, so it is either granted or not for the whole form.

@@ -1,0 +1,118 @@
+Partial Public Class MDIParent1
+
+    ' Menu Computation: each item brings an open child with the same caption to the front, else
+    ' opens its screen.
+
+    Private Sub SavingsInterest2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SavingsInterest2ToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Savings Interest - 2" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmSavingsInterest
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub SavingsInterest3ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SavingsInterest3ToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Savings Interest - 3" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmSavingsInterest3
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub PatronageRefundComputationNoReferenceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PatronageRefundComputationNoReferenceToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Patronage Refund Computation-No Reference" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmPatRefComputationNoReference
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub DistributeDividendPatref2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DistributeDividendPatref2ToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Distribute Dividend - PatRef 2" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmDividendPatRef_Distribute2
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub ToolStripMenuAdjustmentGenerator_Click(sender As Object, e As EventArgs) Handles ToolStripMenuAdjustmentGenerator.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Adjustment Generator" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmAdjustmentGenerator
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub AdjustmentGeneratorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AdjustmentGeneratorToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Adjustment Generator 2" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmAdjustmentGenerator2
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub AdjustmentGeneratorHomeownerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AdjustmentGeneratorHomeownerToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Billing Generator - Homeowner" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmAdjustmentGeneratorHome
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+End Class

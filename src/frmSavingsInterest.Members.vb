@@ -1,0 +1,19 @@
+' Members that the adjustment generator forms hold and this form's code calls.
+Partial Public Class frmSavingsInterest
+
+    Private Sub DisableButtons()
+        With Me
+            .GroupBox1.Enabled = False
+            .GroupBox2.Enabled = False
+        End With
+    End Sub
+
+    Private Sub EnableButtons()
+        With Me
+            .GroupBox1.Enabled = True
+            .GroupBox2.Enabled = True
+        End With
+    End Sub
+
+
+End Class

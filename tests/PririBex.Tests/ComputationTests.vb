@@ -1,0 +1,124 @@
+''' <summary>
+''' Computation: savings interest balances, the dividend/patronage refund distribution per member,
+''' the reports they print and the menu items. Each test makes its own client and figures.
+''' </summary>
+Public Class ComputationTests
+
+    Private Shared Function Unique(ByVal prefix As String) As String
+        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
+    End Function
+
+    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    Private Shared Function GetField(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(target)
+    End Function
+
+    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).SetValue(target, value)
+    End Sub
+
+    Private Shared Function NewClient(ByVal damayan As Boolean) As Object
+        Dim code As String = Unique("C")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed, damayan_member) VALUES (@p0,@p1,@p2,0,@p3)", ProjectID, code, "COMP " & code, damayan)
+        Return Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
+    End Function
+
+    <Fact>
+    Public Sub SavingsInterestAveragesTheDailyBalancesOfTheMonth()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient(False)
+        Dim code As String = Unique("S")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        ' 1,000 before January, 300 more on 21 January: 20 days at 1,000 and 11 at 1,300.
+        For Each line As Object() In {New Object() {#12/15/2025#, 1000D}, New Object() {#1/21/2026#, 300D}}
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,0)", ProjectID, line(0))
+            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,@p2)", idgl4, idclient, line(1))
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", idaccount)
+        Next
+
+        Using f As New frmSavingsInterestNew
+            CType(GetField(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+            Assert.Equal(34300.0, CDbl(CallPrivate(f, "GetTotalMonthlyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31")))
+            Assert.Equal(1106.45, CDbl(CallPrivate(f, "GetAverageDailyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DistributionSplitsEachMembersDividendAndRefund()
+        EnsureAdmin()
+        Dim member As Object = NewClient(True)
+        Dim other As Object = NewClient(False)
+        Dim ids As New List(Of Object)
+        For k As Integer = 1 To 2
+            Exec("INSERT INTO dividend (idproject, posted, cancelled) VALUES (@p0,1,0)", ProjectID)
+            ids.Add(Scalar("SELECT MAX(iddividend) FROM dividend"))
+        Next
+        Exec("INSERT INTO div_det (iddividend, idclient, dividend, patref) VALUES (@p0,@p1,100,0),(@p0,@p2,40,0),(@p3,@p1,0,50)", ids(0), member, other, ids(1))
+
+        Using f As New frmDividendPatRef_Distribute2
+            SetField(f, "iddoc_num_dividend", ids(0).ToString())
+            SetField(f, "iddoc_num_patref", ids(1).ToString())
+            f.TextBoxShareRetention.Text = "10"
+            f.TextBoxDamayanAmount.Text = "20"
+            CallPrivate(f, "ProcessDistribution")
+            Dim rows As DataTable = CType(GetField(f, "myData"), DataTable)
+            Dim m As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
+            ' 100 + 50 = 150: retention 15, damayan 20, net 115.
+            Assert.Equal(150.0, CDbl(m("total_distribute")))
+            Assert.Equal(15.0, CDbl(m("retention")))
+            Assert.Equal(20.0, CDbl(m("damayan")))
+            Assert.Equal(115.0, CDbl(m("net_amount")))
+            Dim o As DataRow = rows.Select("idclient='" & other.ToString() & "'")(0)
+            Assert.Equal(0.0, CDbl(o("damayan")))
+            Assert.Equal(36.0, CDbl(o("net_amount")))
+
+            ' The distribution report gets the same rows.
+            Dim report As New dsDistribute_Dividend2
+            Assert.Equal(2, CopyGridToTable(f.dgvData, report.Tables("Distribute_Dividend2")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DistributionNeedsAComputationAndAValidRetention()
+        EnsureAdmin()
+        Using f As New frmDividendPatRef_Distribute2
+            CallPrivate(f, "ProcessDistribution")
+            Assert.Contains("Select the dividend or the patronage refund", MessagesText())
+            SetField(f, "iddoc_num_dividend", "1")
+            f.TextBoxShareRetention.Text = "150"
+            CallPrivate(f, "ProcessDistribution")
+            Assert.Contains("from 0 to 100 percent", MessagesText())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ComputationMenuOpensEachScreenOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim items As New Dictionary(Of String, String) From {
+            {"SavingsInterest2ToolStripMenuItem_Click", "Savings Interest - 2"},
+            {"SavingsInterest3ToolStripMenuItem_Click", "Savings Interest - 3"},
+            {"PatronageRefundComputationNoReferenceToolStripMenuItem_Click", "Patronage Refund Computation-No Reference"},
+            {"DistributeDividendPatref2ToolStripMenuItem_Click", "Distribute Dividend - PatRef 2"},
+            {"ToolStripMenuAdjustmentGenerator_Click", "Adjustment Generator"}}
+        Try
+            For Each item As KeyValuePair(Of String, String) In items
+                Raise(main, item.Key)
+                Assert.Contains(main.MdiChildren, Function(c) c.Text = item.Value)
+            Next
+            Raise(main, "SavingsInterest2ToolStripMenuItem_Click")
+            Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Savings Interest - 2"))
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
+End Class

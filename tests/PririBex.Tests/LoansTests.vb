@@ -1,0 +1,194 @@
+''' <summary>
+''' Transaction > Loans: the loan application screens (amortization, interest, charges, net
+''' proceeds, the voucher that releases the loan), the printed application, Loan Closing Status and
+''' the menu items. Each test makes its own client and loan (codes with a unique suffix).
+''' </summary>
+Public Class LoansTests
+
+    Private Shared Function Unique(ByVal prefix As String) As String
+        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
+    End Function
+
+    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).SetValue(target, value)
+    End Sub
+
+    Private Shared Function GetField(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(target)
+    End Function
+
+    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    ''' <summary>A client and a saved, unposted loan of it; returns idloan.</summary>
+    Private Shared Function NewLoan(ByVal amount As Decimal, Optional ByVal released As Boolean = False, Optional ByVal balance As Decimal = 0) As Integer
+        Dim code As String = Unique("L")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,0)", ProjectID, code, "LOAN " & code)
+        Dim idclient As Object = Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
+        Exec("INSERT INTO loan (idproject, idclient, loan_amount, total_loan_amount, terms, numberpayment, released, posted, loan_balance, date_granted, doc_date) " &
+             "VALUES (@p0,@p1,@p2,@p2,12,12,@p3,@p3,@p4,'2026-01-05','2026-01-05')", ProjectID, idclient, amount, released, balance)
+        Return CInt(Scalar("SELECT MAX(idloan) FROM loan WHERE idclient=@p0", idclient))
+    End Function
+
+    ''' <summary>The Housing screen set up as a user enters a loan: amount, terms, rates.</summary>
+    Private Shared Function HousingForm(ByVal idloan As Integer, ByVal amount As String, ByVal rate As String, ByVal terms As String) As frmLoanApplicationHousing
+        Dim f As New frmLoanApplicationHousing
+        SetField(f, "Loan_ID", idloan)
+        SetField(f, "interest_type", "YEAR")
+        SetField(f, "terms_type", "MONTH")
+        f.TextBoxLoanAmount.Text = amount
+        f.TextBoxInterestRate.Text = rate
+        f.TextBoxTerms.Text = terms
+        f.TextBoxNumberPayment.Text = terms
+        f.TextBoxServiceFeeRate.Text = "2"
+        f.ComboBoxModePayment.DropDownStyle = ComboBoxStyle.DropDown
+        f.ComboBoxModePayment.Text = "MONTHLY"
+        f.DateTimePickerDateGranted.Value = #1/5/2026#
+        f.DateTimePickerFirstPayment.Value = #2/5/2026#
+        f.RadioButtonStraight.Checked = True
+        f.RadioButtonAddOn1.Checked = True
+        f.CheckBoxServiceFeeAmortize.Checked = True
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub StraightAddOnScheduleCarriesPrincipalInterestAndServiceFee()
+        EnsureAdmin()
+        Dim idloan As Integer = NewLoan(12000D)
+        Using f As frmLoanApplicationHousing = HousingForm(idloan, "12000", "12", "12")
+            ' The button on the loan tab creates the schedule.
+            CallPrivate(f, "CalculateAmortization")
+            ' 12,000 at 12% a year for 12 months: 1,440 interest, 2% fee 240; 1,000 + 120 + 20 a month.
+            Assert.Equal(1440.0, CDbl(CallPrivate(f, "Compute_TotalInterest")), 2)
+            Assert.Equal(1140D, CDec(f.TextBoxAmortization.Text))
+            Assert.Equal(13680D, CDec(f.TextBoxTotalLoanAmount.Text))
+        End Using
+        Assert.Equal(13L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0", idloan)))
+        Assert.Equal(12000D, CDec(Scalar("SELECT SUM(principal) FROM amort WHERE idloan=@p0", idloan)))
+        Assert.Equal(1440D, CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)))
+        Assert.Equal(240D, CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)))
+        Assert.Equal(13680D, CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=0", idloan)))
+    End Sub
+
+    <Fact>
+    Public Sub TotalInterestFollowsTheRateAndTermUnits()
+        EnsureAdmin()
+        Using f As frmLoanApplicationHousing = HousingForm(0, "100000", "12", "90")
+            ' A yearly rate over days uses a 360-day year: 100,000 x 12% x 90/360.
+            SetField(f, "terms_type", "DAY")
+            Assert.Equal(3000.0, CDbl(CallPrivate(f, "Compute_TotalInterest")), 2)
+            ' Months count as years rounded to two places: 18 months = 1.5 years.
+            SetField(f, "terms_type", "MONTH")
+            f.TextBoxTerms.Text = "18"
+            Assert.Equal(18000.0, CDbl(CallPrivate(f, "Compute_TotalInterest")), 2)
+            ' A monthly rate applies per month.
+            SetField(f, "interest_type", "MONTH")
+            f.TextBoxInterestRate.Text = "2"
+            f.TextBoxTerms.Text = "6"
+            Assert.Equal(12000.0, CDbl(CallPrivate(f, "Compute_TotalInterest")), 2)
+            ' Nothing entered yet: no interest rather than an error.
+            f.TextBoxLoanAmount.Text = ""
+            Assert.Equal(0.0, CDbl(CallPrivate(f, "Compute_TotalInterest")), 2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NetProceedsAreDebitsLessChargesTakenFromTheLoan()
+        EnsureAdmin()
+        Using f As frmLoanApplicationHousing = HousingForm(0, "12000", "12", "12")
+            Dim ds As DataSet = CType(GetField(f, "myDataSetTranDet"), DataSet)
+            ds.Tables.Clear()
+            Dim t As DataTable = ds.Tables.Add("trandet")
+            t.Columns.Add("debit", GetType(Decimal))
+            t.Columns.Add("credit", GetType(Decimal))
+            t.Rows.Add(13440D, 0D)      ' the loan account, with add-on interest
+            t.Rows.Add(0D, 1440D)       ' interest
+            t.Rows.Add(0D, 240D)        ' service fee
+            t.Rows.Add(0D, 1500.5D)     ' an outstanding loan paid from the proceeds
+            CallPrivate(f, "RefreshTotals")
+            Assert.Equal(13440D, CDec(f.TextBoxTotalDebit.Text))
+            Assert.Equal(3180.5D, CDec(f.TextBoxTotalCredit.Text))
+            Assert.Equal(10259.5D, CDec(f.TextBoxNetProceeds.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReleaseVoucherMustBalanceBeforeItPosts()
+        EnsureAdmin()
+        Dim cv As String = Unique("CV")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,1,@p1,1)", ProjectID, cv)
+        Dim iddoc As String = CStr(Scalar("SELECT iddoc_num FROM doc_num WHERE doc_num=@p0", cv))
+        Exec("INSERT INTO tran (idproject, iddoc_num, doc_date, posted, cancelled) VALUES (@p0,@p1,'2026-01-05',0,0)", ProjectID, iddoc)
+        Dim idtran As Integer = CInt(Scalar("SELECT MAX(idtran) FROM tran"))
+        Exec("INSERT INTO trandet (idtran, idgl4, debit, credit) VALUES (@p0,1,1000,0),(@p0,1,0,900)", idtran)
+        Using f As New frmLoanApplicationStraight2
+            SetField(f, "IDTran", idtran)
+            Assert.False(CBool(CallPrivate(f, "LoanVoucher_Post", iddoc)))
+            Assert.False(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)))
+            Exec("UPDATE trandet SET credit=1000 WHERE idtran=@p0 AND credit=900", idtran)
+            Assert.True(CBool(CallPrivate(f, "LoanVoucher_Post", iddoc)))
+            Assert.True(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)))
+            ' No voucher at all: nothing is posted.
+            Assert.False(CBool(CallPrivate(f, "LoanVoucher_Post", "")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintedApplicationGetsTheLoanAndItsSchedule()
+        EnsureAdmin()
+        Dim idloan As Integer = NewLoan(5000D)
+        Exec("INSERT INTO amort (idproject, idloan, pay_order, date_payment, principal, interest, amount, balance) VALUES " &
+             "(@p0,@p1,0,'2026-01-05',0,0,0,5300),(@p0,@p1,1,'2026-02-05',2500,150,2650,2650),(@p0,@p1,2,'2026-03-05',2500,150,2650,0)", ProjectID, idloan)
+        Using f As New frmReportLoanApplicationWithShare
+            Dim ds As DataSet = f.FillLoanApplication(idloan)
+            Dim loan As DataTable = ds.Tables("LoanApplication")
+            Assert.Equal(1, loan.Rows.Count)
+            Assert.Equal(5000D, CDec(loan.Rows(0)("loan_amount")))
+            Assert.Equal(5300D, CDec(loan.Rows(0)("total_amort")))
+            Assert.Equal(3, ds.Tables("Amortization").Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingStatusClosesOnlyAPaidUpLoan()
+        EnsureAdmin()
+        Dim paid As Integer = NewLoan(1000D, True, 0D)
+        Dim owing As Integer = NewLoan(1000D, True, 250D)
+        Using f As New frmLoanClosingStatus
+            Raise(f, "ButtonRefresh_Click")
+            Dim bs As BindingSource = CType(GetField(f, "myBindingSource"), BindingSource)
+            bs.Position = bs.Find("idloan", owing)
+            Raise(f, "ButtonCloseLoan_Click")
+            Assert.False(CBool(Scalar("SELECT closed FROM loan WHERE idloan=@p0", owing)))
+            bs.Position = bs.Find("idloan", paid)
+            Raise(f, "ButtonCloseLoan_Click")
+            Assert.True(CBool(Scalar("SELECT closed FROM loan WHERE idloan=@p0", paid)))
+            Assert.Equal(-1, bs.Find("idloan", paid))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoansMenuOpensEachScreenOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim items As New Dictionary(Of String, String) From {
+            {"LoanClosingStatusToolStripMenuItem_Click", "Loan Closing Status"},
+            {"LoanReleasedStatusToolStripMenuItem_Click", "For Releasing Monitor"},
+            {"LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing"},
+            {"LoanApplicationCarToolStripMenuItem_Click", "Loan Application - Car"}}
+        Try
+            For Each item As KeyValuePair(Of String, String) In items
+                Raise(main, item.Key)
+                Assert.Contains(main.MdiChildren, Function(c) c.Text = item.Value)
+            Next
+            Raise(main, "LoanClosingStatusToolStripMenuItem_Click")
+            Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Loan Closing Status"))
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,137 @@
+''' <summary>
+''' Verification: the Account Verification screens from the menu, and the client statements and
+''' passbook pages they print, whose figures must follow the posted transactions. Each test makes
+''' its own client, accounts and transactions (codes with a unique suffix).
+''' </summary>
+Public Class VerificationTests
+
+    Private Shared Function Unique(ByVal prefix As String) As String
+        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
+    End Function
+
+    Private Shared Function NewClient() As Object
+        Dim code As String = Unique("V")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed, damayan_member) VALUES (@p0,@p1,@p2,0,1)", ProjectID, code, "VERIF " & code)
+        Return Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
+    End Function
+
+    ''' <summary>A GL account (debit nature or not, with interest/service flags) of the project.</summary>
+    Private Shared Function NewGL(ByVal name As String, ByVal debit As Boolean, Optional ByVal interest As Boolean = False) As Object
+        Dim code As String = Unique("G")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, short_name, debit, interest, service, fines) VALUES (@p0,@p1,@p2,@p2,@p3,@p4,0,0)", ProjectID, code, name & " " & code, debit, interest)
+        Return Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+    End Function
+
+    ''' <summary>A posted (or cancelled) transaction with one line; returns idtrandet.</summary>
+    Private Shared Function NewLine(ByVal doc_date As Date, ByVal idgl4 As Object, ByVal idclient As Object, ByVal debit As Decimal, ByVal credit As Decimal, Optional ByVal cancelled As Boolean = False, Optional ByVal idtran As Object = Nothing) As Object
+        If idtran Is Nothing Then
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,@p2)", ProjectID, doc_date, cancelled)
+            idtran = Scalar("SELECT MAX(idtran) FROM tran")
+        End If
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES (@p0,@p1,@p2,@p3,@p4)", idtran, idgl4, idclient, debit, credit)
+        Return Scalar("SELECT MAX(idtrandet) FROM trandet")
+    End Function
+
+    <Fact>
+    Public Sub AccountStatementCarriesForwardAndRunsTheBalance()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient()
+        Dim savings As Object = NewGL("SAVINGS", False)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, savings, idclient)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        For Each line As Object() In {New Object() {#1/10/2026#, 0D, 1000D, False}, New Object() {#2/5/2026#, 300D, 0D, False}, New Object() {#2/6/2026#, 500D, 0D, True}}
+            Dim idtrandet As Object = NewLine(CDate(line(0)), savings, idclient, CDec(line(1)), CDec(line(2)), CBool(line(3)))
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES (@p0,@p1)", idtrandet, idaccount)
+        Next
+
+        Dim ds As New dsClientLedger
+        Assert.Equal(2, Fill_StatementAccounts(ds.Tables("ClientStatement"), idclient.ToString(), #2/1/2026#, #2/28/2026#, "CREDIT"))
+        Assert.Equal(STATEMENT_FORWARD, ds.Tables("ClientStatement").Rows(0)("doc_type"))
+        Assert.Equal("1000.00", ds.Tables("ClientStatement").Rows(0)("balance"))
+        Assert.Equal("300.00", ds.Tables("ClientStatement").Rows(1)("debit"))
+        Assert.Equal("700.00", ds.Tables("ClientStatement").Rows(1)("balance"))
+        ' A credit-nature account is not on the debit statement.
+        Assert.Equal(0, Fill_StatementAccounts(ds.Tables("ClientStatementDebit"), idclient.ToString(), #2/1/2026#, #2/28/2026#, "DEBIT"))
+    End Sub
+
+    <Fact>
+    Public Sub LoanStatementSplitsPrincipalInterestAndPassbookStartsAtTheChosenLine()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient()
+        Dim principal As Object = NewGL("LOAN", True)
+        Dim interest As Object = NewGL("INTEREST", False, True)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, posted, cancelled, closed, date_granted) VALUES (@p0,@p1,@p2,10000,1,0,0,'2026-01-05')", ProjectID, idclient, principal)
+        Dim idloan As Object = Scalar("SELECT MAX(idloan) FROM loan")
+        Dim release As Object = NewLine(#1/5/2026#, principal, idclient, 10000D, 0D)
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,@p1)", release, idloan)
+        Dim pay As Object = NewLine(#2/5/2026#, principal, idclient, 0D, 1000D)
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,@p1)", pay, idloan)
+        Dim idtran As Object = Scalar("SELECT idtran FROM trandet WHERE idtrandet=@p0", pay)
+        Dim pay_interest As Object = NewLine(#2/5/2026#, interest, idclient, 0D, 100D, False, idtran)
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,@p1)", pay_interest, idloan)
+
+        Dim ds As New dsClientLedger
+        Assert.Equal(2, Fill_StatementLoans(ds.Tables("LoanStatement"), idclient.ToString(), "X", #1/1/2026#, #12/31/2026#))
+        Assert.Equal("10000.00", ds.Tables("LoanStatement").Rows(0)("balance"))
+        Assert.Equal("9000.00", ds.Tables("LoanStatement").Rows(1)("balance"))
+        Assert.Equal(100D, ds.Tables("LoanStatement").Rows(1)("interest_pay"))
+        Assert.Equal(1100D, ds.Tables("LoanStatement").Rows(1)("payment"))
+
+        ' The passbook prints from the payment, on line 5.
+        Dim pb As New dsPassbookLoans
+        Assert.Equal(1, Fill_PassbookLoan(pb.Tables("PassbookLoans"), idloan.ToString(), pay.ToString(), 5))
+        Assert.Equal("5", pb.Tables("PassbookLoans").Rows(0)("line_number"))
+        Assert.Equal("9000.00", pb.Tables("PassbookLoans").Rows(0)("balance"))
+        Assert.Equal("1100.00", pb.Tables("PassbookLoans").Rows(0)("total_pay"))
+    End Sub
+
+    <Fact>
+    Public Sub PassbookNamePageSkipsTheCenterFold()
+        Dim ds As New dsPassbookName
+        Assert.Equal(3, Fill_PassbookName(ds.Tables("PassbookName"), New String() {"BRANCH", "", "JUAN", "ADDRESS"}, 3, 3, 5, True))
+        ' Lines 1-2 blank, BRANCH on 3, fold lines 4-5 blank, JUAN on 6, ADDRESS on 7.
+        Assert.Equal(7, ds.Tables("PassbookName").Rows.Count)
+        Assert.Equal("BRANCH", ds.Tables("PassbookName").Rows(2)("line_print"))
+        Assert.Equal("JUAN", ds.Tables("PassbookName").Rows(5)("line_print"))
+    End Sub
+
+    <Fact>
+    Public Sub StatementRefusesAMissingClientAndAReversedPeriod()
+        EnsureAdmin()
+        Using f As New frmReportClientStatement4
+            Assert.False(f.ShowReport())
+            f.idclient_pass = NewClient()
+            f.DateTimePickerFrom.Value = #3/1/2026#
+            f.DateTimePickerTo.Value = #2/1/2026#
+            Assert.False(f.ShowReport())
+            Assert.Contains("period end is before its start", MessagesText())
+            f.DateTimePickerTo.Value = #3/31/2026#
+            Assert.True(f.ShowReport())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerificationMenuOpensEachScreenOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim items As New Dictionary(Of String, String) From {
+            {"AccountVerification3ToolStripMenuItem_Click", "Account Verification 3"},
+            {"AccountVerification4ToolStripMenuItem_Click", "Account Verification 4"},
+            {"AccountVerification5ToolStripMenuItem_Click", "Account Verification 5"},
+            {"AccountVerification7ToolStripMenuItem_Click", "Account Verification 7"},
+            {"AccountVerification8ToolStripMenuItem_Click", "Account Verification 8"}}
+        Try
+            For Each item As KeyValuePair(Of String, String) In items
+                Raise(main, item.Key)
+                Assert.Contains(main.MdiChildren, Function(c) c.Text = item.Value)
+            Next
+            Raise(main, "AccountVerification4ToolStripMenuItem_Click")
+            Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Account Verification 4"))
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
+End Class
