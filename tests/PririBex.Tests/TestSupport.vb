@@ -45,7 +45,7 @@ Public Module TestSupport
                     Dim box As Form = f
                     box.BeginInvoke(Sub()
                                         SyncLock Messages
-                                            Messages.Add(String.Join(" ", box.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                            Messages.Add(box.Text & ": " & CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(box)))
                                         End SyncLock
                                         box.DialogResult = MessageAnswer
                                         box.Close()
@@ -78,6 +78,7 @@ Public Module TestSupport
             f.TextBoxPortNumber.Text = "3306"
             f.UsernameTextBox.Text = user
             f.PasswordTextBox.Text = password
+            f.Show()
             f.OK.PerformClick()
             Return f.DialogResult
         End Using

@@ -74,8 +74,8 @@ Public Class VerificationTests
         Assert.Equal(2, Fill_StatementLoans(ds.Tables("LoanStatement"), idclient.ToString(), "X", #1/1/2026#, #12/31/2026#))
         Assert.Equal("10000.00", ds.Tables("LoanStatement").Rows(0)("balance"))
         Assert.Equal("9000.00", ds.Tables("LoanStatement").Rows(1)("balance"))
-        Assert.Equal(100D, ds.Tables("LoanStatement").Rows(1)("interest_pay"))
-        Assert.Equal(1100D, ds.Tables("LoanStatement").Rows(1)("payment"))
+        Assert.Equal(100D, CDec(ds.Tables("LoanStatement").Rows(1)("interest_pay")))
+        Assert.Equal(1100D, CDec(ds.Tables("LoanStatement").Rows(1)("payment")))
 
         ' The passbook prints from the payment, on line 5.
         Dim pb As New dsPassbookLoans
