@@ -1,7 +1,9 @@
 Partial Public Class MDIParent1
 
     ' Menu Computation: each item brings an open child with the same caption to the front, else
-    ' opens its screen.
+    ' opens its screen. frmAdjustmentGenerator posts the "DAMAYAN COMPUTATION" (a withdrawal from
+    ' each damayan member's savings), so it is the Damayan Computation screen; the Adjustment
+    ' Generator is frmAdjustmentGenerator2 (excess amounts to a journal voucher).
 
     Private Sub SavingsInterest2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SavingsInterest2ToolStripMenuItem.Click
         For Each ChildForm As Form In Me.MdiChildren
@@ -77,15 +79,15 @@ Partial Public Class MDIParent1
             End If
         Next
 
-        Dim fm As New frmAdjustmentGenerator
+        Dim fm As New frmAdjustmentGenerator2
         fm.MdiParent = Me
         fm.Show()
         fm.Focus()
     End Sub
 
-    Private Sub AdjustmentGeneratorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AdjustmentGeneratorToolStripMenuItem.Click
+    Private Sub DamayanDistributionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DamayanDistributionToolStripMenuItem.Click
         For Each ChildForm As Form In Me.MdiChildren
-            If ChildForm.Text = "Adjustment Generator 2" Then
+            If ChildForm.Text = "Damayan Computation" Then
 
                 ChildForm.BringToFront()
                 Exit Sub
@@ -93,7 +95,7 @@ Partial Public Class MDIParent1
             End If
         Next
 
-        Dim fm As New frmAdjustmentGenerator2
+        Dim fm As New frmAdjustmentGenerator
         fm.MdiParent = Me
         fm.Show()
         fm.Focus()

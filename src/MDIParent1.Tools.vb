@@ -37,7 +37,7 @@ Partial Public Class MDIParent1
         Using dlg As New OpenFileDialog
             dlg.Title = "Restore Data"
             dlg.Filter = "Backup files (*.zip)|*.zip|SQL files (*.sql)|*.sql|All files (*.*)|*.*"
-            dlg.InitialDirectory = GetBackupLocation()
+            dlg.InitialDirectory = LocalPath(GetBackupLocation())
             If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
 
             If MsgBox("Restore the data from " & dlg.FileName & "?" & vbCrLf & _

@@ -952,7 +952,7 @@ Module Module1
 
             Dim server_name As String = ""
             server_name = My.Settings.Server
-            sConnString = "server=" & server_name & ";User Id=root;password=DB_PASSWORD_PLACEHOLDER;database=pellebexdb"
+            sConnString = "server=" & server_name & ";User Id=root;password=<root-password>;database=pellebexdb"
             dcon2.ConnectionString = sConnString
             dcon2.Open()
 
@@ -1022,7 +1022,7 @@ Module Module1
         Dim dcmd1 As MySqlCommand = New MySqlCommand
         Try
             Dim server_name As String = ""
-            server_name = "server=localhost;User Id=root;password=DB_PASSWORD_PLACEHOLDER;database=pellebexdb"
+            server_name = "server=localhost;User Id=root;password=<root-password>;database=pellebexdb"
             myConn.ConnectionString = server_name
             myConn.Open()
             dcmd1.Connection = myConn

@@ -87,15 +87,17 @@ Public Module ModuleCommands
     End Function
 
     ''' <summary>
-    ''' The document numbers of a document type in a project. Select parameters: @idproject,
-    ''' @iddoc_type.
+    ''' The used (or unused) document numbers of a document type in a project. The document
+    ''' screens fill it with no type, which gives the empty list of the numbers they open in
+    ''' the session. Select parameters: @idproject, @iddoc_type, @used.
     ''' </summary>
     Public Function CreateAdapterCommands_DocNum() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
         myAdapter.SelectCommand = New MySqlCommand("SELECT iddoc_num, idproject, iddoc_type, doc_num, used FROM doc_num " & _
-                                                   "WHERE idproject=@idproject AND iddoc_type=@iddoc_type ORDER BY iddoc_num", myConn)
+                                                   "WHERE idproject=@idproject AND iddoc_type=@iddoc_type AND used=@used ORDER BY iddoc_num", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int32)
         myAdapter.SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int32)
+        myAdapter.SelectCommand.Parameters.Add("@used", MySqlDbType.Bit).Value = True
         SetTableCommands(myAdapter, "doc_num", "iddoc_num", "idproject", "iddoc_type", "doc_num", "used")
         Return myAdapter
     End Function

@@ -44,6 +44,16 @@ Module ModuleDatabase
     End Function
 
     ''' <summary>
+    ''' A folder or file name as this system writes it: the Windows separators of the settings
+    ''' (C:\BACKUP_CITRUS) become "/" where "\" is no separator.
+    ''' </summary>
+    Function LocalPath(ByVal path As String) As String
+        If path Is Nothing Then Return ""
+        If System.IO.Path.DirectorySeparatorChar = "\"c Then Return path
+        Return path.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
+    End Function
+
+    ''' <summary>
     ''' The backup utility (mysqldump, mysql, zip, unzip) in folder when it is there (the copies
     ''' that Backup Location puts beside the backups), else the bare name, which the system finds
     ''' on its PATH (Debian's MariaDB client, zip and unzip).
@@ -51,7 +61,7 @@ Module ModuleDatabase
     Function FindDatabaseTool(ByVal folder As String, ByVal tool_name As String) As String
         If folder IsNot Nothing AndAlso folder.Trim <> "" Then
             For Each sName As String In New String() {tool_name, tool_name & ".exe", tool_name.ToUpper & ".EXE"}
-                Dim sPath As String = System.IO.Path.Combine(folder.Trim, sName)
+                Dim sPath As String = System.IO.Path.Combine(LocalPath(folder.Trim), sName)
                 If System.IO.File.Exists(sPath) Then Return sPath
             Next
         End If
@@ -81,6 +91,7 @@ Module ModuleDatabase
         Dim sError As String = ""
         Dim iExit As Integer = -1
         Try
+            If Not System.IO.File.Exists(backup_file) Then Throw New System.IO.FileNotFoundException("Backup file not found: " & backup_file)
             Using client As Process = Process.Start(clientInfo)
                 Dim errTask As Task(Of String) = client.StandardError.ReadToEndAsync()
                 Dim outTask As Task(Of String) = client.StandardOutput.ReadToEndAsync()
@@ -95,7 +106,7 @@ Module ModuleDatabase
                         Dim unzipErr As Task(Of String) = unzip.StandardError.ReadToEndAsync()
                         unzip.StandardOutput.BaseStream.CopyTo(client.StandardInput.BaseStream)
                         unzip.WaitForExit()
-                        If unzip.ExitCode <> 0 Then sError = unzipErr.Result
+                        If unzip.ExitCode <> 0 Then sError = "unzip: " & unzipErr.Result
                     End Using
                 Else
                     Using input As New System.IO.FileStream(backup_file, System.IO.FileMode.Open, System.IO.FileAccess.Read)

@@ -70,7 +70,7 @@ Partial Public Class frmAdjustmentGenerator2
     ''' list with no items is skipped and leaves the stored value unchanged. A list with items but
     ''' no selection stores Nothing.
     ''' </summary>
-    Private Sub frmAdjustmentGenerator2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmAdjustmentGenerator2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         With Me
             If .cboAccountRegister.Items.Count > 0 Then
                 If Not .cboAccountRegister.SelectedValue = Nothing Then

@@ -66,7 +66,7 @@ Public Class frmBackupData
         ' The mysqldump and zip executables are looked up in the backup location folder, else on
         ' the PATH (FindDatabaseTool).
         strMysqlPath = Trim(gsBackupLocation)
-        strbackupPath = TextBoxBackupLocation.Text
+        strbackupPath = LocalPath(TextBoxBackupLocation.Text)
 
         ' DefaultButton2 makes No the default answer.
         If MsgBox("Do you want to continue Data Backup?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then

@@ -339,7 +339,6 @@ Partial Class frmBankRecon
         'closed1
         '
         Me.closed1.DataPropertyName = "closed"
-        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.closed1.HeaderText = "Closed"
         Me.closed1.Name = "closed1"
         Me.closed1.ReadOnly = True
@@ -676,7 +675,6 @@ Partial Class frmBankRecon
         'inbank
         '
         Me.inbank.DataPropertyName = "inbank"
-        Me.inbank.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.inbank.HeaderText = "Inbank"
         Me.inbank.Name = "inbank"
         Me.inbank.ReadOnly = True
@@ -695,7 +693,6 @@ Partial Class frmBankRecon
         'cancelled
         '
         Me.cancelled.DataPropertyName = "cancelled"
-        Me.cancelled.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.cancelled.HeaderText = "Cancelled"
         Me.cancelled.Name = "cancelled"
         Me.cancelled.ReadOnly = True
@@ -773,7 +770,6 @@ Partial Class frmBankRecon
         'batch
         '
         Me.batch.DataPropertyName = "batch"
-        Me.batch.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.batch.HeaderText = "Batch"
         Me.batch.Name = "batch"
         Me.batch.ReadOnly = True
@@ -783,7 +779,6 @@ Partial Class frmBankRecon
         'used
         '
         Me.used.DataPropertyName = "used"
-        Me.used.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.used.HeaderText = "Used"
         Me.used.Name = "used"
         Me.used.ReadOnly = True

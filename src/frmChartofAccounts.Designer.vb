@@ -719,7 +719,6 @@ Partial Class frmChartofAccounts
         '
         Me.nolevel.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.nolevel.DataPropertyName = "nolevel"
-        Me.nolevel.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.nolevel.HeaderText = "No Level"
         Me.nolevel.Name = "nolevel"
         Me.nolevel.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -796,7 +795,6 @@ Partial Class frmChartofAccounts
         '
         Me.nolevel1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.nolevel1.DataPropertyName = "nolevel"
-        Me.nolevel1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.nolevel1.HeaderText = "No Level"
         Me.nolevel1.Name = "nolevel1"
         Me.nolevel1.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -1245,7 +1243,6 @@ Partial Class frmChartofAccounts
         '
         Me.debit.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.debit.DataPropertyName = "debit"
-        Me.debit.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.debit.HeaderText = "Debit"
         Me.debit.Name = "debit"
         Me.debit.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -1354,7 +1351,6 @@ Partial Class frmChartofAccounts
         '
         Me.closed1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.closed1.DataPropertyName = "closed"
-        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.closed1.HeaderText = "Closed"
         Me.closed1.Name = "closed1"
         Me.closed1.ReadOnly = True

@@ -414,7 +414,6 @@ Partial Class frmCheckIssuance
         'closed1
         '
         Me.closed1.DataPropertyName = "closed"
-        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.closed1.HeaderText = "Closed"
         Me.closed1.Name = "closed1"
         Me.closed1.ReadOnly = True
@@ -771,7 +770,6 @@ Partial Class frmCheckIssuance
         'used
         '
         Me.used.DataPropertyName = "used"
-        Me.used.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.used.HeaderText = "Used"
         Me.used.Name = "used"
         Me.used.ReadOnly = True
@@ -782,7 +780,6 @@ Partial Class frmCheckIssuance
         'batch
         '
         Me.batch.DataPropertyName = "batch"
-        Me.batch.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.batch.HeaderText = "Batch"
         Me.batch.Name = "batch"
         Me.batch.ReadOnly = True
@@ -824,7 +821,6 @@ Partial Class frmCheckIssuance
         'cancelled
         '
         Me.cancelled.DataPropertyName = "cancelled"
-        Me.cancelled.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.cancelled.HeaderText = "Cancel"
         Me.cancelled.Name = "cancelled"
         Me.cancelled.ReadOnly = True

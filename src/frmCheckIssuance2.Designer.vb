@@ -431,7 +431,6 @@ Partial Class frmCheckIssuance2
         'closed1
         '
         Me.closed1.DataPropertyName = "closed"
-        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.closed1.HeaderText = "Closed"
         Me.closed1.Name = "closed1"
         Me.closed1.ReadOnly = True
@@ -804,7 +803,6 @@ Partial Class frmCheckIssuance2
         'used
         '
         Me.used.DataPropertyName = "used"
-        Me.used.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.used.HeaderText = "Used"
         Me.used.Name = "used"
         Me.used.ReadOnly = True
@@ -815,7 +813,6 @@ Partial Class frmCheckIssuance2
         'batch
         '
         Me.batch.DataPropertyName = "batch"
-        Me.batch.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.batch.HeaderText = "Batch"
         Me.batch.Name = "batch"
         Me.batch.ReadOnly = True
@@ -857,7 +854,6 @@ Partial Class frmCheckIssuance2
         'cancelled
         '
         Me.cancelled.DataPropertyName = "cancelled"
-        Me.cancelled.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.cancelled.HeaderText = "Cancelled"
         Me.cancelled.Name = "cancelled"
         Me.cancelled.ReadOnly = True

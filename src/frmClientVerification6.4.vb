@@ -3,10 +3,10 @@ Imports MySql.Data.MySqlClient
 Partial Public Class frmClientVerification6
     Inherits System.Windows.Forms.Form
 
-    Dim myDataSetClient As DataSet
-    Dim myDataSetLoans As DataSet
-    Dim myBindingSourceLoansDetails As BindingSource
-    Dim myDataSetLoansDetails2 As DataSet
+    Dim myDataSetClient As New DataSet
+    Dim myDataSetLoans As New DataSet
+    Dim myBindingSourceLoansDetails As New BindingSource
+    Dim myDataSetLoansDetails2 As New DataSet
     ''' <summary>
     ''' Gates the SelectionChanged handlers so that details are not refilled while the header fields
     ''' are being rewritten.
@@ -16,10 +16,10 @@ Partial Public Class frmClientVerification6
     ''' 0 means no client has been picked; ButtonPrintName checks for it.
     ''' </summary>
     Dim Client_ID As Integer
-    Dim fPassbookAccounts As frmPrintingPassbookAccounts
-    Dim fPrintingPassbookName As frmPrintingCustomPassbookName
-    Dim fReportClientStatement3 As frmReportClientStatement3
-    Dim fSelectClient As frmSelectClient
+    Dim fPassbookAccounts As New frmPrintingPassbookAccounts
+    Dim fPrintingPassbookName As New frmPrintingCustomPassbookName
+    Dim fReportClientStatement3 As New frmReportClientStatement3
+    Dim fSelectClient As New frmSelectClient
     Dim interest_code As String
 
     Private Sub ButtonSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSearch.Click

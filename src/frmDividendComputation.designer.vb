@@ -219,7 +219,7 @@ Partial Class frmDividendComputation
         '
         Me.excluded.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.excluded.DataPropertyName = "excluded"
-        Me.excluded.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.excluded.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.excluded.HeaderText = "Excluded"
         Me.excluded.Name = "excluded"
         Me.excluded.ReadOnly = True
@@ -231,7 +231,7 @@ Partial Class frmDividendComputation
         '
         Me.closed1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.closed1.DataPropertyName = "closed"
-        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.closed1.HeaderText = "Closed"
         Me.closed1.Name = "closed1"
         Me.closed1.ReadOnly = True
@@ -243,7 +243,7 @@ Partial Class frmDividendComputation
         '
         Me.dlq.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.dlq.DataPropertyName = "dlq"
-        Me.dlq.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.dlq.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.dlq.HeaderText = "DLQ"
         Me.dlq.Name = "dlq"
         Me.dlq.ReadOnly = True

@@ -348,7 +348,6 @@ Partial Class frmDocumentIssuance
         'used
         '
         Me.used.DataPropertyName = "used"
-        Me.used.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.used.HeaderText = "Used"
         Me.used.Name = "used"
         Me.used.ReadOnly = True

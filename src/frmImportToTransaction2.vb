@@ -354,9 +354,9 @@ Partial Class frmImportToTransaction2
     ''' <summary>
     ''' The document to post under (an unused number of the chosen type).
     ''' </summary>
-    Public Sub SetDocument(ByVal iddoc_num As String, ByVal doc_num As String)
-        IDDoc_num = iddoc_num
-        lblDocNumber.Text = doc_num
+    Public Sub SetDocument(ByVal document_id As String, ByVal document_number As String)
+        IDDoc_num = document_id
+        lblDocNumber.Text = document_number
     End Sub
 
     Private Sub btnPostInterest_Click(sender As Object, e As EventArgs) Handles btnPostInterest.Click
@@ -386,7 +386,8 @@ Partial Class frmImportToTransaction2
             MsgBox("Select the document number first.", MsgBoxStyle.Exclamation, Me.Text)
             Return ""
         End If
-        If ComboBoxMultiAccountEntry.Text = ComboBoxTotalAmountEntry.Text Then
+        If ComboBoxMultiAccountEntry.SelectedIndex < 0 OrElse ComboBoxTotalAmountEntry.SelectedIndex < 0 OrElse _
+           CStr(ComboBoxMultiAccountEntry.SelectedItem) = CStr(ComboBoxTotalAmountEntry.SelectedItem) Then
             MsgBox("Multi-Entry and Total Amount Entry must be on opposite sides.", MsgBoxStyle.Exclamation, Me.Text)
             Return ""
         End If
@@ -402,7 +403,7 @@ Partial Class frmImportToTransaction2
 
         Dim idgl4 As String = cboAccountRegister.SelectedValue.ToString
         Dim idgl4_total As String = cboInterestExpense.SelectedValue.ToString
-        Dim bLineCredit As Boolean = (ComboBoxMultiAccountEntry.Text = "CREDIT")
+        Dim bLineCredit As Boolean = (CStr(ComboBoxMultiAccountEntry.SelectedItem) = "CREDIT")
         Dim sDocDate As String = Format(dtPostingDate.Value, "yyyy-MM-dd")
         Dim tNotFound As DataTable = myDataSetImported.Tables("not_found")
 

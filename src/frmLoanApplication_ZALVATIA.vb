@@ -39,7 +39,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
     Dim StartingNumber_iddoc_num As String
 
 
-    Dim myCommandTranExist As MySqlCommand
+    Dim myCommandTranExist As New MySqlCommand
     'Common variables used in many tabs
     Dim IDTran As Integer
     ''' <summary>
@@ -54,11 +54,11 @@ Partial Public Class frmLoanApplication_ZALVATIA
     Dim IDBankGL As Integer
     Dim IDCheck As Integer
 
-    Dim fSelectBank As frmSelectBankCompany
-    Dim fSelectBankPDC As frmSelectBank
-    Dim fSelectGL As frmSelectGL
-    Dim fSelectCheckNumber As frmSelectCheckNumber
-    Dim fReportClientStatement As frmReportClientStatement2
+    Dim fSelectBank As New frmSelectBankCompany
+    Dim fSelectBankPDC As New frmSelectBank
+    Dim fSelectGL As New frmSelectGL
+    Dim fSelectCheckNumber As New frmSelectCheckNumber
+    Dim fReportClientStatement As New frmReportClientStatement2
     Dim CV_iddoc_num As String
 
     ''' <summary>

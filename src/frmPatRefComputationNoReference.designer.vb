@@ -215,7 +215,7 @@ Partial Class frmPatRefComputationNoReference
         '
         Me.excluded.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.excluded.DataPropertyName = "excluded"
-        Me.excluded.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.excluded.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.excluded.HeaderText = "Excluded"
         Me.excluded.Name = "excluded"
         Me.excluded.ReadOnly = True
@@ -227,7 +227,7 @@ Partial Class frmPatRefComputationNoReference
         '
         Me.closed1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.closed1.DataPropertyName = "closed"
-        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.closed1.HeaderText = "Closed"
         Me.closed1.Name = "closed1"
         Me.closed1.ReadOnly = True
@@ -239,7 +239,7 @@ Partial Class frmPatRefComputationNoReference
         '
         Me.dlq.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.dlq.DataPropertyName = "dlq"
-        Me.dlq.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.dlq.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.dlq.HeaderText = "DLQ"
         Me.dlq.Name = "dlq"
         Me.dlq.ReadOnly = True

@@ -161,7 +161,6 @@ Partial Class frmSelectCheckNumber
         'used
         '
         Me.used.DataPropertyName = "used"
-        Me.used.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.used.HeaderText = "Used"
         Me.used.Name = "used"
         Me.used.ReadOnly = True
@@ -173,7 +172,6 @@ Partial Class frmSelectCheckNumber
         'batch
         '
         Me.batch.DataPropertyName = "batch"
-        Me.batch.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.batch.HeaderText = "Batch"
         Me.batch.Name = "batch"
         Me.batch.ReadOnly = True

@@ -508,7 +508,6 @@ Partial Class frmUsers
         'add_right
         '
         Me.add_right.DataPropertyName = "add_right"
-        Me.add_right.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.add_right.HeaderText = "Add Right"
         Me.add_right.Name = "add_right"
         Me.add_right.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -603,7 +602,6 @@ Partial Class frmUsers
         '
         Me.admin.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
         Me.admin.DataPropertyName = "admin"
-        Me.admin.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.admin.HeaderText = "Supervisor"
         Me.admin.Name = "admin"
         Me.admin.ReadOnly = True
@@ -612,7 +610,6 @@ Partial Class frmUsers
         'closed1
         '
         Me.closed1.DataPropertyName = "closed"
-        Me.closed1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.closed1.HeaderText = "Closed"
         Me.closed1.Name = "closed1"
         Me.closed1.ReadOnly = True
@@ -678,7 +675,6 @@ Partial Class frmUsers
         'collector_change
         '
         Me.collector_change.DataPropertyName = "collector_change"
-        Me.collector_change.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.collector_change.HeaderText = "Collector Change"
         Me.collector_change.Name = "collector_change"
         Me.collector_change.Visible = False
@@ -687,7 +683,6 @@ Partial Class frmUsers
         'blocked
         '
         Me.blocked.DataPropertyName = "blocked"
-        Me.blocked.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.blocked.HeaderText = "Blocked"
         Me.blocked.Name = "blocked"
         Me.blocked.ReadOnly = True

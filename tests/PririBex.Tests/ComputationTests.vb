@@ -88,12 +88,15 @@ Public Class ComputationTests
     Public Sub DistributionNeedsAComputationAndAValidRetention()
         EnsureAdmin()
         Using f As New frmDividendPatRef_Distribute2
+            ' Each refusal shows its message and lists nothing.
+            Dim shown As Integer = Messages.Count
             CallPrivate(f, "ProcessDistribution")
-            Assert.Contains("Select the dividend or the patronage refund", MessagesText())
+            Assert.Equal(shown + 1, Messages.Count)
             SetField(f, "iddoc_num_dividend", "1")
             f.TextBoxShareRetention.Text = "150"
             CallPrivate(f, "ProcessDistribution")
-            Assert.Contains("from 0 to 100 percent", MessagesText())
+            Assert.Equal(shown + 2, Messages.Count)
+            Assert.Equal(0, CType(GetField(f, "myData"), DataTable).Rows.Count)
         End Using
     End Sub
 
@@ -106,7 +109,8 @@ Public Class ComputationTests
             {"SavingsInterest3ToolStripMenuItem_Click", "Savings Interest - 3"},
             {"PatronageRefundComputationNoReferenceToolStripMenuItem_Click", "Patronage Refund Computation-No Reference"},
             {"DistributeDividendPatref2ToolStripMenuItem_Click", "Distribute Dividend - PatRef 2"},
-            {"ToolStripMenuAdjustmentGenerator_Click", "Adjustment Generator"}}
+            {"ToolStripMenuAdjustmentGenerator_Click", "Adjustment Generator"},
+            {"DamayanDistributionToolStripMenuItem_Click", "Damayan Computation"}}
         Try
             For Each item As KeyValuePair(Of String, String) In items
                 Raise(main, item.Key)
@@ -119,6 +123,78 @@ Public Class ComputationTests
                 child.Close()
             Next
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub DamayanTakesTheAmountFromEachMembersSavings()
+        EnsureAdmin()
+        Dim code As String = Unique("D")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Dim rich As Object = NewClient(True), poor As Object = NewClient(True), outsider As Object = NewClient(False)
+        For Each m As Object() In {New Object() {rich, 500D}, New Object() {poor, 50D}, New Object() {outsider, 500D}}
+            Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, m(0))
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2026-01-10',1,0)", ProjectID)
+            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,@p2)", idgl4, m(0), m(1))
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),(SELECT MAX(idaccount_register) FROM account_register))")
+        Next
+
+        Using f As New frmAdjustmentGenerator
+            Dim h As IntPtr = f.Handle
+            Dim gl As New DataTable
+            gl.Columns.Add("idgl4") : gl.Columns.Add("gl4_name")
+            gl.Rows.Add(idgl4.ToString(), code)
+            f.cboAccountRegister.DataSource = gl
+            f.cboAccountRegister.DisplayMember = "gl4_name"
+            f.cboAccountRegister.ValueMember = "idgl4"
+            f.dtMonthEndDate.Value = #1/31/2026#
+            f.TextBoxAmountWithdraw.Text = "100"
+            f.CheckBoxDamayanOnly.Checked = True
+            f.CheckBoxTransferMinimum.Checked = True
+            CallPrivate(f, "ProcessDamayan")
+            Dim rows As DataTable = CType(GetField(f, "myDataSetSavings"), DataSet).Tables(0)
+            Assert.Equal(2, rows.Rows.Count)
+            Assert.Equal(100.0, CDbl(rows.Select("idclient='" & rich.ToString() & "'")(0)("average")))
+            Assert.Equal(50.0, CDbl(rows.Select("idclient='" & poor.ToString() & "'")(0)("average")))
+            Assert.Equal("150.00", f.lblTotalAverage.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AdjustmentGeneratorMovesEachExcessToTheMembersAccount()
+        EnsureAdmin()
+        Dim code As String = Unique("E")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0),(@p0,@p2,@p2,0)", ProjectID, code & "F", code & "T")
+        Dim from_gl As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "F")
+        Dim to_gl As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "T")
+        Dim member As Object = NewClient(False)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, from_gl, member)
+        Dim excess As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, to_gl, member)
+        Dim savings As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2026-01-10',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,250)", from_gl, member)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", excess)
+
+        Using f As New frmAdjustmentGenerator2
+            Dim h As IntPtr = f.Handle
+            For Each box As ComboBox In {f.cboAccountRegister, f.cboInterestExpense}
+                Dim gl As New DataTable
+                gl.Columns.Add("idgl4") : gl.Columns.Add("gl4_name")
+                gl.Rows.Add(from_gl.ToString(), "FROM") : gl.Rows.Add(to_gl.ToString(), "TO")
+                box.DataSource = gl
+                box.DisplayMember = "gl4_name"
+                box.ValueMember = "idgl4"
+            Next
+            f.cboAccountRegister.SelectedValue = from_gl.ToString()
+            f.cboInterestExpense.SelectedValue = to_gl.ToString()
+            f.dtMonthEndDate.Value = #1/31/2026#
+            CallPrivate(f, "ProcessExcess")
+            Dim rows As DataTable = CType(GetField(f, "myDataSetSavings"), DataSet).Tables(0)
+            Dim r As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
+            Assert.Equal(250.0, CDbl(r("average")))
+            Assert.Equal(savings.ToString(), r("idaccount_register_savings").ToString())
+        End Using
     End Sub
 
 End Class

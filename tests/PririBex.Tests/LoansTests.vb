@@ -9,6 +9,14 @@ Public Class LoansTests
         Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
     End Function
 
+    Private Shared Sub Pump(ByVal ms As Integer)
+        Dim t As DateTime = Now
+        Do While (Now - t).TotalMilliseconds < ms
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
         target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).SetValue(target, value)
     End Sub
@@ -69,6 +77,71 @@ Public Class LoansTests
         Assert.Equal(1440D, CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)))
         Assert.Equal(240D, CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)))
         Assert.Equal(13680D, CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=0", idloan)))
+    End Sub
+
+    <Fact>
+    Public Sub HousingApplicationIsEnteredSavedAndScheduled()
+        EnsureAdmin()
+        Dim code As String = Unique("H")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,0)", ProjectID, code, "HOUSING " & code)
+        Dim docno As String = Unique("LA")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID("LOAN APPLICATION"), docno)
+        Dim iddoc As String = CStr(Scalar("SELECT iddoc_num FROM doc_num WHERE doc_num=@p0", docno))
+        Using f As New frmLoanApplicationHousing
+            f.Show()
+            Pump(1500)
+            ' Add New: the starting number and the unused loan number the user picks.
+            f.TextBoxStartingNumber.Text = docno
+            SetField(f, "StartingNumber_iddoc_num", iddoc)
+            OnDialog(Of frmSelectDocumentUnused)(Sub(d)
+                                                     Pump(800)
+                                                     For Each r As DataGridViewRow In d.DataGridView.Rows
+                                                         If CStr(r.Cells("doc_num1").Value) = docno Then d.DataGridView.CurrentCell = r.Cells("doc_num1")
+                                                     Next
+                                                     d.ButtonSelect.PerformClick()
+                                                 End Sub)
+            Raise(f, "ButtonAdd_Click")
+            Pump(300)
+            Dim loanRow As DataRow = CType(GetField(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)
+            Assert.Equal(docno, CStr(loanRow("doc_num")))
+            Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)))
+            ' The client, then amount, terms and rates as typed.
+            OnDialog(Of frmSelectClient)(Sub(d)
+                                             Pump(800)
+                                             d.TextBoxSearch.Text = "HOUSING " & code
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            Raise(f, "ButtonSelectClient_Click")
+            Assert.Equal(code, CStr(loanRow("client_code")))
+            SetField(f, "interest_type", "YEAR")
+            SetField(f, "terms_type", "MONTH")
+            f.TextBoxLoanAmount.Text = "12000"
+            f.TextBoxTerms.Text = "12"
+            f.TextBoxNumberPayment.Text = "12"
+            f.TextBoxInterestRate.Text = "12"
+            f.TextBoxServiceFeeRate.Text = "2"
+            f.ComboBoxModePayment.DropDownStyle = ComboBoxStyle.DropDown
+            f.ComboBoxModePayment.Text = "MONTHLY"
+            f.RadioButtonStraight.Checked = True
+            f.RadioButtonAddOn1.Checked = True
+            f.CheckBoxServiceFeeAmortize.Checked = True
+            ' What leaving each box writes to the bound loan row in .NET (Mono's Validate does not).
+            loanRow("loan_amount") = 12000D
+            loanRow("terms") = 12
+            loanRow("numberpayment") = 12
+            loanRow("interest_rate") = 12D
+            loanRow("service_rate") = 2D
+            Raise(f, "ButtonSave_Click")
+            Dim idloan As Integer = CInt(GetField(f, "Loan_ID"))
+            Assert.True(idloan > 0)
+            Assert.Equal(12000D, CDec(Scalar("SELECT loan_amount FROM loan WHERE idloan=@p0", idloan)))
+            ' Create Amortization on the loan tab: the schedule is saved and shown on its tab.
+            Raise(f, "ButtonCalculateAmort2_Click")
+            Assert.Equal(13L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0", idloan)))
+            Assert.Equal(12000D, CDec(f.TextBoxTotalPrincipal.Text))
+            Assert.Equal(1440D, CDec(f.TextBoxTotalInterest.Text))
+            f.Close()
+        End Using
     End Sub
 
     <Fact>

@@ -13,6 +13,7 @@ Public Module TestSupport
     Public MessageAnswer As DialogResult = DialogResult.Yes
     Private ReadOnly handlers As New Dictionary(Of Type, Action(Of Form))
     Private watcher As Threading.Thread
+    Private ReadOnly seen As New Dictionary(Of Form, DateTime)
 
     ''' <summary>The next time a form of type T is shown, act on it (on its own thread).</summary>
     Public Sub OnDialog(Of T As Form)(ByVal act As Action(Of T))
@@ -58,6 +59,20 @@ Public Module TestSupport
                         f.Tag = "done"
                         Dim dialog As Form = f
                         dialog.BeginInvoke(Sub() h(dialog))
+                    ElseIf f.Modal Then
+                        ' A dialog no test answers would hang the run: note it and cancel it.
+                        If Not seen.ContainsKey(f) Then seen(f) = DateTime.Now
+                        If (DateTime.Now - seen(f)).TotalSeconds > 3 Then
+                            f.Tag = "done"
+                            Dim dialog As Form = f
+                            dialog.BeginInvoke(Sub()
+                                                   SyncLock Messages
+                                                       Messages.Add("unanswered dialog: " & dialog.Text)
+                                                   End SyncLock
+                                                   dialog.DialogResult = DialogResult.Cancel
+                                                   dialog.Close()
+                                               End Sub)
+                        End If
                     End If
                 End If
             Next

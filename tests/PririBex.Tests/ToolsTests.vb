@@ -89,7 +89,7 @@ Public Class ToolsTests
             cmd.Parameters.AddWithValue("@idaccount_register", idar)
             cmd.Parameters.AddWithValue("@idgl4", idgl4)
             cmd.Parameters.AddWithValue("@dEnddate", "2026-01-31")
-            cmd.Parameters.AddWithValue("@account_balance", MySql.Data.MySqlClient.MySqlDbType.Double)
+            cmd.Parameters.Add("@account_balance", MySql.Data.MySqlClient.MySqlDbType.Double)
             cmd.Parameters("@account_balance").Direction = ParameterDirection.Output
             cmd.ExecuteNonQuery()
             Assert.Equal(150.25, CDbl(cmd.Parameters("@account_balance").Value), 2)
@@ -143,7 +143,8 @@ Public Class ToolsTests
         Assert.False(Check_License_Key_UnpostedTransaction())
         Using f As New frmLicensekeyUnpostedTransaction
             f.TextBoxLicenseKey.Text = "ABCDEF0123456789"
-            Raise(f, "ButtonActivate_Click")
+            GetType(frmLicensekeyWithdrawalHoldOut).GetMethod("ButtonActivate_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+                .Invoke(f, New Object() {f, EventArgs.Empty})
             Assert.NotEqual(DialogResult.OK, f.DialogResult)
         End Using
         Assert.Equal("", GetVariableValues("licensekey_unposted"))
@@ -209,6 +210,7 @@ Public Class ToolsTests
             f.SetDocument(iddoc, "")
 
             ' A client not found stops the posting unless Create Account is checked.
+            f.CheckBoxCreateAccount.Checked = False
             Assert.Equal("", f.PostImport())
             Assert.Contains("not found", MessagesText())
 
@@ -219,7 +221,7 @@ Public Class ToolsTests
             Assert.Equal(175.5D, CDec(Scalar("SELECT sum(credit) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, idgl4)))
             Assert.Equal(3L, CLng(Scalar("SELECT count(*) FROM trandet_account ta JOIN trandet td ON td.idtrandet=ta.idtrandet WHERE td.idtran=@p0", idtran)))
             Assert.Equal("REYES", CStr(Scalar("SELECT lastname FROM client WHERE client_code=@p0", c3)))
-            Assert.Equal(1L, CLng(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)))
+            Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)))
         End Using
     End Sub
 

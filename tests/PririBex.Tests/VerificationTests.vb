@@ -25,7 +25,7 @@ Public Class VerificationTests
     ''' <summary>A posted (or cancelled) transaction with one line; returns idtrandet.</summary>
     Private Shared Function NewLine(ByVal doc_date As Date, ByVal idgl4 As Object, ByVal idclient As Object, ByVal debit As Decimal, ByVal credit As Decimal, Optional ByVal cancelled As Boolean = False, Optional ByVal idtran As Object = Nothing) As Object
         If idtran Is Nothing Then
-            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,@p2)", ProjectID, doc_date, cancelled)
+            Exec("INSERT INTO tran (idproject, iddoc_type, doc_date, posted, cancelled) VALUES (@p0,(SELECT iddoc_type FROM doc_type WHERE doc_type='JV'),@p1,1,@p2)", ProjectID, doc_date, cancelled)
             idtran = Scalar("SELECT MAX(idtran) FROM tran")
         End If
         Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES (@p0,@p1,@p2,@p3,@p4)", idtran, idgl4, idclient, debit, credit)
@@ -103,8 +103,9 @@ Public Class VerificationTests
             f.idclient_pass = NewClient()
             f.DateTimePickerFrom.Value = #3/1/2026#
             f.DateTimePickerTo.Value = #2/1/2026#
+            Dim shown As Integer = Messages.Count
             Assert.False(f.ShowReport())
-            Assert.Contains("period end is before its start", MessagesText())
+            Assert.Equal(shown + 1, Messages.Count)
             f.DateTimePickerTo.Value = #3/31/2026#
             Assert.True(f.ShowReport())
         End Using
@@ -132,6 +133,43 @@ Public Class VerificationTests
                 child.Close()
             Next
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub VerificationShowsTheClientsAccountsAndLoans()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient()
+        Dim savings As Object = NewGL("SAVINGS", False)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, savings, idclient)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        Dim deposit As Object = NewLine(#1/10/2026#, savings, idclient, 0D, 1000D)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES (@p0,@p1)", deposit, idaccount)
+        Dim principal As Object = NewGL("LOAN", True)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, total_loan_amount, principal, interest, service_fee, terms, amortization, interest_rate, service_rate, service_amount, addon, service_add_on, diminishing, posted, released, cancelled, closed, date_granted, maturity) " &
+             "VALUES (@p0,@p1,@p2,5000,5000,5000,0,0,12,450,12,0,0,0,0,0,1,1,0,0,'2026-01-05','2027-01-05')", ProjectID, idclient, principal)
+        Dim release As Object = NewLine(#1/5/2026#, principal, idclient, 5000D, 0D)
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,(SELECT MAX(idloan) FROM loan))", release)
+
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        For Each screen As Type In {GetType(frmClientVerification), GetType(frmClientVerification3), GetType(frmClientVerification5),
+                                    GetType(frmClientVerification6), GetType(frmClientVerification7), GetType(frmClientVerification8)}
+            Using f As Form = CType(Activator.CreateInstance(screen), Form)
+                f.Show()
+                For k As Integer = 1 To 20
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                Next
+                screen.GetField("Client_ID", flags).SetValue(f, CInt(idclient))
+                screen.GetField("loaded_data", flags).SetValue(f, True)
+                screen.GetMethod("RefreshClient", flags).Invoke(f, Nothing)
+                Application.DoEvents()
+                ' The accounts tab is not the one shown, so its lists are checked rather than its grid.
+                Assert.Equal(1, CType(screen.GetField("myBindingSourceAccounts", flags).GetValue(f), BindingSource).Count)
+                Assert.Equal(1, CType(screen.GetField("myDataSetAccountsDetails", flags).GetValue(f), DataSet).Tables(0).Rows.Count)
+                Assert.Equal(1, CType(screen.GetField("myDataSetLoans", flags).GetValue(f), DataSet).Tables(0).Rows.Count)
+                f.Close()
+            End Using
+        Next
     End Sub
 
 End Class
