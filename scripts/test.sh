@@ -14,7 +14,7 @@ fi
 export MONO_IOMAP=all PRIRIBEX_DB_SERVER="$server"
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 set +e
-timeout 2400 mono "$runner" tests/PririBex.Tests/bin/Debug/net48/PririBex.Tests.dll -noshadow -xml /tmp/priribex-tests.xml | tee /tmp/priribex-tests.log
+timeout 2400 mono "$runner" tests/PririBex.Tests/bin/Debug/net48/PririBex.Tests.dll -noshadow -noappdomain -xml /tmp/priribex-tests.xml | tee /tmp/priribex-tests.log
 rc=${PIPESTATUS[0]}
 set -e
 total=$(grep -o 'Total: [0-9]*' /tmp/priribex-tests.log | tail -1 | grep -o '[0-9]*' || echo 0)

@@ -1,9 +1,10 @@
 Partial Public Class MDIParent1
 
     ' Menu Computation: each item brings an open child with the same caption to the front, else
-    ' opens its screen. frmAdjustmentGenerator posts the "DAMAYAN COMPUTATION" (a withdrawal from
-    ' each damayan member's savings), so it is the Damayan Computation screen; the Adjustment
-    ' Generator is frmAdjustmentGenerator2 (excess amounts to a journal voucher).
+    ' opens its screen. The Adjustment Generator (frmAdjustmentGenerator) posts the "DAMAYAN
+    ' COMPUTATION" (the amount taken from each damayan member's savings), so Damayan Computation
+    ' opens that same screen; Adjustment Generator 2 is frmAdjustmentGenerator2 (excess amounts to
+    ' a journal voucher).
 
     Private Sub SavingsInterest2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SavingsInterest2ToolStripMenuItem.Click
         For Each ChildForm As Form In Me.MdiChildren
@@ -69,9 +70,27 @@ Partial Public Class MDIParent1
         fm.Focus()
     End Sub
 
+
+
     Private Sub ToolStripMenuAdjustmentGenerator_Click(sender As Object, e As EventArgs) Handles ToolStripMenuAdjustmentGenerator.Click
         For Each ChildForm As Form In Me.MdiChildren
             If ChildForm.Text = "Adjustment Generator" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmAdjustmentGenerator
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
+    Private Sub AdjustmentGeneratorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AdjustmentGeneratorToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Adjustment Generator 2" Then
 
                 ChildForm.BringToFront()
                 Exit Sub
@@ -87,7 +106,7 @@ Partial Public Class MDIParent1
 
     Private Sub DamayanDistributionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DamayanDistributionToolStripMenuItem.Click
         For Each ChildForm As Form In Me.MdiChildren
-            If ChildForm.Text = "Damayan Computation" Then
+            If ChildForm.Text = "Adjustment Generator" Then
 
                 ChildForm.BringToFront()
                 Exit Sub

@@ -401,6 +401,73 @@ Module ModuleClientStatement
         Return written
     End Function
 
+    ''' <summary>
+    ''' The client's share capital and loan passbook (dsCapcon.CapconLoan), one line per date: share
+    ''' capital paid (credits on share GLs) and withdrawn (debits), its running balance, loans
+    ''' released (debits on the loans' principal GL) and paid (credits), and the running loan
+    ''' balance. Only posted, not cancelled transactions count. Returns the number of lines.
+    ''' </summary>
+    Public Function Fill_CapconLoan(ByVal table As DataTable, ByVal idclient As String) As Integer
+        Dim sql As String = "SELECT t.doc_date, " & _
+            "SUM(IF(src = 'S', credit, 0)) AS capcon, SUM(IF(src = 'S', debit, 0)) AS withdrawal, " & _
+            "SUM(IF(src = 'L', debit, 0)) AS loan, SUM(IF(src = 'L', credit, 0)) AS payment FROM (" & _
+            " SELECT 'S' AS src, td.idtran, td.debit, td.credit FROM trandet td " & _
+            " JOIN trandet_account ta ON ta.idtrandet = td.idtrandet JOIN account_register a ON a.idaccount_register = ta.idaccount_register " & _
+            " JOIN gl4 g ON g.idgl4 = td.idgl4 WHERE a.idclient = @idclient AND g.share = 1 " & _
+            " UNION ALL " & _
+            " SELECT 'L', td.idtran, td.debit, td.credit FROM trandet td " & _
+            " JOIN trandet_loan tl ON tl.idtrandet = td.idtrandet JOIN loan l ON l.idloan = tl.idloan " & _
+            " WHERE l.idclient = @idclient AND td.idgl4 = l.idgl4" & _
+            ") x JOIN tran t ON t.idtran = x.idtran WHERE t.posted = '1' AND t.cancelled = '0' " & _
+            "GROUP BY t.doc_date ORDER BY t.doc_date"
+        Return FillRunningBalances(table, sql, idclient, "capcon", "withdrawal", "balance_capcon", "loan", "payment", "balance_loan")
+    End Function
+
+    ''' <summary>
+    ''' The client's savings and time deposit passbook (dsSavingsTime.SavingsTime), one line per
+    ''' date: deposits (credits) and withdrawals (debits) on savings GLs and on time deposit GLs,
+    ''' with their running balances. Returns the number of lines.
+    ''' </summary>
+    Public Function Fill_SavingsTime(ByVal table As DataTable, ByVal idclient As String) As Integer
+        Dim sql As String = "SELECT t.doc_date, " & _
+            "SUM(IF(g.savings = 1, td.credit, 0)) AS savings, SUM(IF(g.savings = 1, td.debit, 0)) AS withdrawal1, " & _
+            "SUM(IF(g.timedep = 1, td.credit, 0)) AS time_dep, SUM(IF(g.timedep = 1, td.debit, 0)) AS withdrawal2 " & _
+            "FROM trandet td JOIN trandet_account ta ON ta.idtrandet = td.idtrandet " & _
+            "JOIN account_register a ON a.idaccount_register = ta.idaccount_register JOIN gl4 g ON g.idgl4 = td.idgl4 " & _
+            "JOIN tran t ON t.idtran = td.idtran " & _
+            "WHERE a.idclient = @idclient AND (g.savings = 1 OR g.timedep = 1) AND t.posted = '1' AND t.cancelled = '0' " & _
+            "GROUP BY t.doc_date ORDER BY t.doc_date"
+        Return FillRunningBalances(table, sql, idclient, "savings", "withdrawal1", "balance_savings", "time_dep", "withdrawal2", "balance_time")
+    End Function
+
+    ' Lines per date with two running balances, each the running sum of its "in" column less its
+    ' "out" column (for loans: released less paid).
+    Private Function FillRunningBalances(ByVal table As DataTable, ByVal sql As String, ByVal idclient As String, ByVal in1 As String, ByVal out1 As String, ByVal bal1 As String, ByVal in2 As String, ByVal out2 As String, ByVal bal2 As String) As Integer
+        Dim dt As New DataTable
+        Using cmd As New MySqlCommand(sql, myConn)
+            cmd.Parameters.AddWithValue("@idclient", idclient)
+            Using da As New MySqlDataAdapter(cmd)
+                da.Fill(dt)
+            End Using
+        End Using
+        table.Clear()
+        Dim b1 As Double = 0, b2 As Double = 0
+        For Each line As DataRow In dt.Rows
+            Dim r As DataRow = table.NewRow()
+            r("doc_date") = CDate(line("doc_date"))
+            For Each c As String In New String() {in1, out1, in2, out2}
+                r(c) = If(IsDBNull(line(c)), 0, Math.Round(CDbl(line(c)), 2))
+            Next
+            b1 = Math.Round(b1 + CDbl(r(in1)) - CDbl(r(out1)), 2)
+            b2 = Math.Round(b2 + CDbl(r(in2)) - CDbl(r(out2)), 2)
+            r(bal1) = b1
+            r(bal2) = b2
+            table.Rows.Add(r)
+        Next
+        dt.Dispose()
+        Return table.Rows.Count
+    End Function
+
     Private Function Flag(ByVal value As Object) As Boolean
         If IsDBNull(value) OrElse value Is Nothing Then Return False
         Dim s As String = value.ToString()

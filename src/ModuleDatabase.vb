@@ -11,7 +11,7 @@ Module ModuleDatabase
     ''' Full path of the blank database script next to the program.
     ''' </summary>
     Function BlankDatabasePath() As String
-        Return System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, BlankDatabaseFile)
+        Return System.IO.Path.Combine(System.IO.Path.GetDirectoryName(GetType(ModuleDatabase).Assembly.Location), BlankDatabaseFile)
     End Function
 
     ''' <summary>

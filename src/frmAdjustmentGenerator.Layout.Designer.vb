@@ -673,7 +673,7 @@ Partial Class frmAdjustmentGenerator
         Me.ClientSize = New System.Drawing.Size(1092, 662)
         Me.Name = "frmAdjustmentGenerator"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Damayan Computation"
+        Me.Text = "Adjustment Generator"
         Me.GroupBox2.ResumeLayout(False)
         Me.GroupBox2.PerformLayout()
         Me.TableLayoutPanel2.ResumeLayout(False)

@@ -651,7 +651,7 @@ Partial Class frmAdjustmentGenerator2
         Me.ClientSize = New System.Drawing.Size(1092, 662)
         Me.Name = "frmAdjustmentGenerator2"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Adjustment Generator"
+        Me.Text = "Adjustment Generator 2"
         Me.GroupBox2.ResumeLayout(False)
         Me.GroupBox2.PerformLayout()
         Me.TableLayoutPanel2.ResumeLayout(False)

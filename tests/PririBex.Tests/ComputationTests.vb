@@ -110,7 +110,10 @@ Public Class ComputationTests
             {"PatronageRefundComputationNoReferenceToolStripMenuItem_Click", "Patronage Refund Computation-No Reference"},
             {"DistributeDividendPatref2ToolStripMenuItem_Click", "Distribute Dividend - PatRef 2"},
             {"ToolStripMenuAdjustmentGenerator_Click", "Adjustment Generator"},
-            {"DamayanDistributionToolStripMenuItem_Click", "Damayan Computation"}}
+            {"AdjustmentGeneratorToolStripMenuItem_Click", "Adjustment Generator 2"},
+            {"DamayanDistributionToolStripMenuItem_Click", "Adjustment Generator"},
+            {"AdjustmentGeneratorHomeownerToolStripMenuItem_Click", "Billing Generator - Homeowner"},
+            {"SavingsInterestToolStripMenuItem_Click", "Savings Interest Computation"}}
         Try
             For Each item As KeyValuePair(Of String, String) In items
                 Raise(main, item.Key)
@@ -194,6 +197,45 @@ Public Class ComputationTests
             Dim r As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
             Assert.Equal(250.0, CDbl(r("average")))
             Assert.Equal(savings.ToString(), r("idaccount_register_savings").ToString())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavingsInterestGivesEachAccountItsMonthsInterest()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient(False)
+        Dim code As String = Unique("I")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2025-12-15',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,12000)", idgl4, idclient)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", idaccount)
+
+        Using f As New frmSavingsInterestNew
+            Dim h As IntPtr = f.Handle
+            CType(GetField(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+            For Each box As ComboBox In {f.ComboBoxSavingsDeposit, f.cboAccountRegister, f.cboInterestExpense}
+                Dim gl As New DataTable
+                gl.Columns.Add("idgl4") : gl.Columns.Add("gl4_name")
+                gl.Rows.Add(idgl4.ToString(), code)
+                box.DataSource = gl
+                box.DisplayMember = "gl4_name"
+                box.ValueMember = "idgl4"
+            Next
+            f.RadioButtonMonthly.Checked = True
+            f.dtMonthEndDate.Value = #1/15/2026#
+            f.txtInterestPerAnnum.Text = "12"
+            f.txtMinimumBalanceToCompute.Text = "100"
+            f.chkComputeDormant.Checked = True
+            CallPrivate(f, "ProcessInterest")
+            Dim rows As DataTable = CType(GetField(f, "myDataSetSavings"), DataSet).Tables(0)
+            Dim r As DataRow = rows.Select("idaccount_register='" & idaccount.ToString() & "'")(0)
+            ' 12,000 all month at 12% a year: 1% for the month.
+            Assert.Equal(12000.0, CDbl(r("average")))
+            Assert.Equal(120.0, CDbl(r("interest_avg")))
+            Assert.Equal(120.0, CDbl(r("interest_lowest")))
         End Using
     End Sub
 

@@ -44,6 +44,7 @@ Public Class TransactionsTests
     Private Shared Function MainWindow() As MDIParent1
         Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
         If Not main.IsHandleCreated Then
+            myConn.Close()
             OnDialog(Of frmLogin)(Sub(f)
                                       f.txtServer.Text = Server
                                       f.UsernameTextBox.Text = "admin"

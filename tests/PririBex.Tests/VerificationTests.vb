@@ -172,4 +172,45 @@ Public Class VerificationTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub AccountVerification2ShowsTheShareLoanAndSavingsPassbooks()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient()
+        Dim share As Object = NewGL("SHARE", False)
+        Dim savings As Object = NewGL("SAVINGS", False)
+        Exec("UPDATE gl4 SET share=1 WHERE idgl4=@p0", share)
+        Exec("UPDATE gl4 SET savings=1 WHERE idgl4=@p0", savings)
+        For Each line As Object() In {New Object() {share, #1/5/2026#, 0D, 500D}, New Object() {savings, #1/5/2026#, 0D, 300D}, New Object() {savings, #2/1/2026#, 100D, 0D}}
+            Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, line(0), idclient)
+            Dim idtrandet As Object = NewLine(CDate(line(1)), line(0), idclient, CDec(line(2)), CDec(line(3)))
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES (@p0,(SELECT MAX(idaccount_register) FROM account_register))", idtrandet)
+        Next
+        Dim principal As Object = NewGL("LOAN", True)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, posted, cancelled, closed, date_granted) VALUES (@p0,@p1,@p2,2000,1,0,0,'2026-01-05')", ProjectID, idclient, principal)
+        Dim release As Object = NewLine(#1/5/2026#, principal, idclient, 2000D, 0D)
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,(SELECT MAX(idloan) FROM loan))", release)
+
+        Using f As New frmClientVerificationDALRENO
+            f.Show()
+            For k As Integer = 1 To 20
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Next
+            Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            f.GetType().GetField("Client_ID", flags).SetValue(f, CInt(idclient))
+            f.GetType().GetField("loaded_data", flags).SetValue(f, True)
+            f.GetType().GetMethod("RefreshClient", flags).Invoke(f, Nothing)
+            Dim capcon As DataTable = CType(f.GetType().GetField("capconloan", flags).GetValue(f), DataSet).Tables("CapconLoan")
+            ' One date: 500 share capital paid and 2,000 loan released.
+            Assert.Equal(1, capcon.Rows.Count)
+            Assert.Equal(500.0, CDbl(capcon.Rows(0)("balance_capcon")))
+            Assert.Equal(2000.0, CDbl(capcon.Rows(0)("balance_loan")))
+            Dim savingsTime As DataTable = CType(f.GetType().GetField("ds_savingstime", flags).GetValue(f), DataSet).Tables("SavingsTime")
+            Assert.Equal(2, savingsTime.Rows.Count)
+            Assert.Equal(200.0, CDbl(savingsTime.Rows(1)("balance_savings")))
+            Assert.Equal(3, CType(f.GetType().GetField("myBindingSourceAccounts", flags).GetValue(f), BindingSource).Count)
+            f.Close()
+        End Using
+    End Sub
+
 End Class
