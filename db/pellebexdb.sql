@@ -562,6 +562,7 @@ CREATE TABLE `collector` (
   `idcollector` int(10) unsigned NOT NULL AUTO_INCREMENT,
   `surname` varchar(45) NOT NULL DEFAULT '',
   `firstname` varchar(45) NOT NULL DEFAULT '',
+  `midname` varchar(45) DEFAULT NULL,
   `user_login` varchar(16) DEFAULT NULL,
   `closed` tinyint(1) NOT NULL DEFAULT '0',
   `date_closed` date DEFAULT NULL,

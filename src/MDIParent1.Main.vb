@@ -41,7 +41,7 @@ Partial Public Class MDIParent1
                 LoginToolStripMenuItem.Visible = False
                 LogoutToolStripMenuItem.Visible = True
             Case System.Windows.Forms.DialogResult.Abort
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Select
         fLogin.Dispose()
     End Sub

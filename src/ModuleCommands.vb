@@ -112,9 +112,14 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_Check_Out() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
+        ' check_out keeps no client, maker, deposit or check type; the voucher screens hold these
+        ' on the check row while they work, so they come back empty (typed as the check_in
+        ' columns of the same name, through a join that never matches) and are not saved.
         myAdapter.SelectCommand = New MySqlCommand("SELECT co.idcheck_out, co.idtran, co.idcheck_num, cn.check_num AS check_number, cn.idbank_our, b.bankname, b.idgl4, " & _
-                                                   "co.check_date, co.check_amount, co.payee, co.cleared, co.date_cleared, co.cancelled " & _
+                                                   "co.check_date, co.check_amount, co.payee, co.cleared, co.date_cleared, co.cancelled, " & _
+                                                   "ci.idclient, cl.account_name, ci.maker, ci.deposited, ci.date_deposited, ci.check_type, ci.idbank_branch, ci.idcheck_in " & _
                                                    "FROM check_out co LEFT JOIN check_num cn ON co.idcheck_num=cn.idcheck_num LEFT JOIN bank_our b ON cn.idbank_our=b.idbank_our " & _
+                                                   "LEFT JOIN check_in ci ON 1=0 LEFT JOIN client cl ON ci.idclient=cl.idclient " & _
                                                    "WHERE co.idtran=@idtran ORDER BY co.idcheck_out", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int32)
         SetTableCommands(myAdapter, "check_out", "idcheck_out", "idtran", "idcheck_num", "check_date", "check_amount", "payee", "cleared", "date_cleared", "cancelled")
@@ -127,9 +132,9 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_Check() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT ci.idcheck_in, ci.idtran, ci.idclient, ci.idbank, b.bankname, ci.idbank_branch, bb.branch, ci.check_number, " & _
+        myAdapter.SelectCommand = New MySqlCommand("SELECT ci.idcheck_in, ci.idtran, ci.idclient, cl.account_name, ci.idbank, b.bankname, ci.idbank_branch, bb.branch, ci.check_number, " & _
                                                    "ci.check_date, ci.check_amount, ci.check_type, ci.payee, ci.maker, ci.deposited, ci.date_deposited, ci.cleared, ci.date_cleared, " & _
-                                                   "ci.date_entered, ci.idusers FROM check_in ci LEFT JOIN bank b ON ci.idbank=b.idbank " & _
+                                                   "ci.date_entered, ci.idusers FROM check_in ci LEFT JOIN bank b ON ci.idbank=b.idbank LEFT JOIN client cl ON ci.idclient=cl.idclient " & _
                                                    "LEFT JOIN bank_branch bb ON ci.idbank_branch=bb.idbank_branch WHERE ci.idtran=@idtran ORDER BY ci.idcheck_in", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int32)
         SetTableCommands(myAdapter, "check_in", "idcheck_in", "idtran", "idclient", "idbank", "idbank_branch", "check_number", "check_date", "check_amount",
@@ -525,13 +530,15 @@ Public Module ModuleCommands
 
     ''' <summary>
     ''' The dividend document header (dividend) by document number. Select parameters:
-    ''' @idproject, @iddoc_type (not stored on dividend; kept for the callers), @iddoc_num.
+    ''' @idproject, @iddoc_type (not stored on dividend; kept for the callers), @iddoc_num; update_tag
+    ''' comes from the posted transaction (tran) of the computation.
     ''' </summary>
     Public Function CreateAdapterCommands_Tran_Dividend() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
         myAdapter.SelectCommand = New MySqlCommand("SELECT v.iddividend, v.idproject, v.idtran, v.iddoc_num, d.doc_num, @iddoc_type AS iddoc_type, v.idgl4, v.doc_date, " & _
                                                    "v.firstmonth, v.number_months, v.allocated_income, v.dividend_factor, v.exclude_closed, v.exclude_dlq, " & _
-                                                   "v.posted, v.cancelled, v.date_created, v.idusers FROM dividend v LEFT JOIN doc_num d ON v.iddoc_num=d.iddoc_num " & _
+                                                   "v.posted, v.cancelled, t.update_tag, v.date_created, v.idusers FROM dividend v LEFT JOIN doc_num d ON v.iddoc_num=d.iddoc_num " & _
+                                                   "LEFT JOIN tran t ON v.idtran=t.idtran " & _
                                                    "WHERE v.idproject=@idproject AND v.iddoc_num=@iddoc_num", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int32)
         myAdapter.SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int32)
@@ -1028,7 +1035,7 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_Collector() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT idcollector, surname, firstname, user_login, closed, date_closed, date_entered, idusers, idproject FROM collector " & _
+        myAdapter.SelectCommand = New MySqlCommand("SELECT idcollector, surname, firstname, CAST(NULL AS CHAR(50)) AS midname, user_login, closed, date_closed, date_entered, idusers, idproject FROM collector " & _
                                                    "WHERE idproject=@idproject ORDER BY surname, firstname", myConn)
         myAdapter.SelectCommand.Parameters.AddWithValue("@idproject", ProjectID)
         SetTableCommands(myAdapter, "collector", "idcollector", "surname", "firstname", "user_login", "closed", "date_closed", "date_entered", "idusers", "idproject")

@@ -83,7 +83,7 @@ Partial Public Class frmDividendComputation
                 myCommandAccountBalance.Parameters("@idgl4").Direction = ParameterDirection.Input
                 myCommandAccountBalance.Parameters.AddWithValue("@dEnddate", "") 'IN
                 myCommandAccountBalance.Parameters("@dEnddate").Direction = ParameterDirection.Input
-                myCommandAccountBalance.Parameters.AddWithValue("@account_balance", MySqlDbType.Double) 'OUT
+                myCommandAccountBalance.Parameters.Add("@account_balance", MySqlDbType.Double) 'OUT
                 ' The output parameter carries the procedure's result back after ExecuteNonQuery.
                 myCommandAccountBalance.Parameters("@account_balance").Direction = ParameterDirection.Output
 
@@ -92,7 +92,7 @@ Partial Public Class frmDividendComputation
                 myCommandClientClosed.CommandType = CommandType.StoredProcedure
                 myCommandClientClosed.Parameters.AddWithValue("@idclient", "") 'IN
                 myCommandClientClosed.Parameters("@idclient").Direction = ParameterDirection.Input
-                myCommandClientClosed.Parameters.AddWithValue("@client_closed", MySqlDbType.Bit) 'OUT
+                myCommandClientClosed.Parameters.Add("@client_closed", MySqlDbType.Bit) 'OUT
                 myCommandClientClosed.Parameters("@client_closed").Direction = ParameterDirection.Output
 
                 myCommand.Connection = myConn

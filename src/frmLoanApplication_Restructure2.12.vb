@@ -40,7 +40,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
             ' Parameters are added, not replaced, so this setup is meant to run once before
             ' Check_Tran_Exist, which only sets the input value.
-            myCommandTranExist.Parameters.AddWithValue("@_tran_exist", MySqlDbType.Bit)
+            myCommandTranExist.Parameters.Add("@_tran_exist", MySqlDbType.Bit)
             myCommandTranExist.Parameters("@_tran_exist").Direction = ParameterDirection.Output
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)

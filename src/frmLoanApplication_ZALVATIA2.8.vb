@@ -36,7 +36,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             myCommandTranExist.CommandType = CommandType.StoredProcedure
             myCommandTranExist.Parameters.AddWithValue("@_iddoc_num", "")
             myCommandTranExist.Parameters("@_iddoc_num").Direction = ParameterDirection.Input
-            myCommandTranExist.Parameters.AddWithValue("@_tran_exist", MySqlDbType.Bit)
+            myCommandTranExist.Parameters.Add("@_tran_exist", MySqlDbType.Bit)
             myCommandTranExist.Parameters("@_tran_exist").Direction = ParameterDirection.Output
 
         Catch ex As Exception

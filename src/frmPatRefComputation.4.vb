@@ -246,7 +246,7 @@ Partial Public Class frmPatRefComputation
             myCommandAccountBalance.Parameters.AddWithValue("@dEnddate", "")
             myCommandAccountBalance.Parameters("@dEnddate").Direction = ParameterDirection.Input
 
-            myCommandAccountBalance.Parameters.AddWithValue("@account_balance", MySqlDbType.Double)
+            myCommandAccountBalance.Parameters.Add("@account_balance", MySqlDbType.Double)
             myCommandAccountBalance.Parameters("@account_balance").Direction = ParameterDirection.Output
 
             myCommandClientClosed.Connection = myConn
@@ -256,7 +256,7 @@ Partial Public Class frmPatRefComputation
             myCommandClientClosed.Parameters.AddWithValue("@idclient", "")
             myCommandClientClosed.Parameters("@idclient").Direction = ParameterDirection.Input
 
-            myCommandClientClosed.Parameters.AddWithValue("@client_closed", MySqlDbType.Bit)
+            myCommandClientClosed.Parameters.Add("@client_closed", MySqlDbType.Bit)
             myCommandClientClosed.Parameters("@client_closed").Direction = ParameterDirection.Output
 
             myCommand.Connection = myConn

@@ -514,7 +514,6 @@ Partial Class frmTranCashDisbursementCash
         '
         'DateTimePickerDocDate
         '
-        Me.DateTimePickerDocDate.CalendarMonthBackground = System.Drawing.Color.Transparent
         Me.DateTimePickerDocDate.CustomFormat = "MMM-dd-yyyy"
         Me.DateTimePickerDocDate.DropDownAlign = System.Windows.Forms.LeftRightAlignment.Right
         Me.DateTimePickerDocDate.Enabled = False

@@ -440,7 +440,6 @@ Partial Class frmTranCashDisbursementCheck_View
         '
         'DateTimePickerDocDate
         '
-        Me.DateTimePickerDocDate.CalendarMonthBackground = System.Drawing.Color.Transparent
         Me.DateTimePickerDocDate.CustomFormat = "MMM-dd-yyyy"
         Me.DateTimePickerDocDate.DropDownAlign = System.Windows.Forms.LeftRightAlignment.Right
         Me.DateTimePickerDocDate.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)

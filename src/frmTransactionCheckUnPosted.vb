@@ -341,6 +341,8 @@ Public Class frmTransactionCheckUnPosted
 
         If Valid = True Then
             LimitString = ""
+            ' The daily query is rebuilt so that the next Refresh reads every document type.
+            myAdapter = CreateAdapterCommands_TransactionCheck_Unposted()
             MsgBox("Successfully Activated. Thank you.", MsgBoxStyle.Information)
         End If
     End Sub

@@ -103,7 +103,7 @@ Public Class ComputationTests
     <Fact>
     Public Sub ComputationMenuOpensEachScreenOnce()
         EnsureAdmin()
-        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim main As MDIParent1 = MainWindow()
         Dim items As New Dictionary(Of String, String) From {
             {"SavingsInterest2ToolStripMenuItem_Click", "Savings Interest - 2"},
             {"SavingsInterest3ToolStripMenuItem_Click", "Savings Interest - 3"},

@@ -244,7 +244,7 @@ Public Class LoansTests
     <Fact>
     Public Sub LoansMenuOpensEachScreenOnce()
         EnsureAdmin()
-        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim main As MDIParent1 = MainWindow()
         Dim items As New Dictionary(Of String, String) From {
             {"LoanClosingStatusToolStripMenuItem_Click", "Loan Closing Status"},
             {"LoanReleasedStatusToolStripMenuItem_Click", "For Releasing Monitor"},

@@ -108,18 +108,23 @@ Public Class MasterTests
         Dim idevents As Object = Scalar("SELECT idevents FROM events WHERE events_desc=@p0", title)
         Exec("INSERT INTO events_candidate_position (candidate_position) VALUES (@p0)", title)
         Dim idposition As Object = Scalar("SELECT idevents_candidate_position FROM events_candidate_position WHERE candidate_position=@p0", title)
+        Dim precinct As String = "P" & (DateTime.Now.Ticks Mod 10000).ToString()
+        Exec("INSERT INTO events_precinct (precinct) VALUES (@p0)", precinct)
+        Dim idprecinct As Object = Scalar("SELECT LAST_INSERT_ID()")
         Dim a As String = NewClient(False)
         Dim b As String = NewClient(False)
         For Each code As String In New String() {a, b}
             Exec("INSERT INTO events_election_candidates (idevents, idclient, idevents_candidate_position) SELECT @p0, idclient, @p1 FROM client WHERE client_code=@p2", idevents, idposition, code)
-            Exec("INSERT INTO events_attendance (idevents, idclient) SELECT @p0, idclient FROM client WHERE client_code=@p1", idevents, code)
         Next
-        ' Two ballots for a, one for b.
-        For Each voted As String In New String() {a, a, b}
-            Exec("INSERT INTO events_ballot (idevents, idevents_attendance, iddoc_num) SELECT @p0, MIN(idevents_attendance), 0 FROM events_attendance WHERE idevents=@p0", idevents)
-            Dim idballot As Object = Scalar("SELECT MAX(idevents_ballot) FROM events_ballot")
+        ' Three members attend and cast one ballot each: two for a, one for b.
+        Dim voters() As String = {a, b, NewClient(False)}
+        Dim votes() As String = {a, a, b}
+        For i As Integer = 0 To 2
+            Exec("INSERT INTO events_attendance (idevents, idevents_precinct, idclient) SELECT @p0, @p1, idclient FROM client WHERE client_code=@p2", idevents, idprecinct, voters(i))
+            Exec("INSERT INTO events_ballot (idevents, idevents_attendance, iddoc_num) VALUES (@p0, LAST_INSERT_ID(), 0)", idevents)
+            Dim idballot As Object = Scalar("SELECT LAST_INSERT_ID()")
             Exec("INSERT INTO events_ballot_details (idevents_ballot, idevents_election_candidates, vote) SELECT @p0, ec.idevents_election_candidates, c.client_code=@p1 " & _
-                 "FROM events_election_candidates ec JOIN client c ON ec.idclient=c.idclient WHERE ec.idevents=@p2", idballot, voted, idevents)
+                 "FROM events_election_candidates ec JOIN client c ON ec.idclient=c.idclient WHERE ec.idevents=@p2", idballot, votes(i), idevents)
         Next
         Using f As New frmSelectEvents
             OnDialog(Of frmSelectEvents)(Sub(d)
@@ -178,6 +183,7 @@ Public Class MasterTests
                                                          End Sub)
             Assert.NotEqual(DialogResult.OK, f.ShowDialog())
         End Using
+        Assert.Contains("Invalid License Key", MessagesText())
         Assert.False(Check_License_Key_WithdrawalHoldOut())
         Assert.Equal(If(before, ""), If(GetVariableValues("licensekey_withdrawalholdout"), ""))
     End Sub
@@ -189,12 +195,13 @@ Public Class MasterTests
         Dim id As Object = Scalar("SELECT MAX(idinstallation) FROM installation WHERE computerid='TESTPC'")
         Assert.False(Save_Activation(CStr(id), "TESTPC", "TESTPC", gsProductCode, "refused"))
         Assert.True(IsDBNull(Scalar("SELECT activation FROM installation WHERE idinstallation=@p0", id)))
+        Assert.Contains("Activation refused", MessagesText())
     End Sub
 
     <Fact>
     Public Sub MenuItemsOpenTheirScreens()
         EnsureAdmin()
-        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim main As MDIParent1 = MainWindow()
         Dim items As New Dictionary(Of String, String) From {
             {"ChartOfAccountsToolStripMenuItem_Click", "Chart of Accounts"}, {"UsersToolStripMenuItem_Click", "Users File"},
             {"EventsRecordToolStripMenuItem_Click", "Events Record"}, {"ElectionWinnersToolStripMenuItem_Click", "Election Winners"},

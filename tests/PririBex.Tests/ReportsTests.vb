@@ -277,7 +277,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub ReportMenuOpensEachScreenOnce()
         EnsureAdmin()
-        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim main As MDIParent1 = MainWindow()
         Dim items As New Dictionary(Of String, String) From {
             {"CRJDailyToolStripMenuItem_Click", "Report Cash Receipt Journal - Daily"},
             {"GJDailyToolStripMenuItem_Click", "General Journal - Daily"},

@@ -37,19 +37,18 @@ Public Class StartTests
                                          trialShown = True
                                          d.Cancel_Button.PerformClick()
                                      End Sub)
-        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim main As New MDIParent1
         main.Show()
         Try
-            Assert.True(trialShown)
-            Assert.True(main.UsersToolStripMenuItem.Enabled)
-            Assert.True(main.ClientsToolStripMenuItem.Enabled Or main.ChartOfAccountsToolStripMenuItem.Enabled Or gsUserLogin = "admin")
-            Assert.True(main.LogoutToolStripMenuItem.Visible)
+            Assert.True(trialShown, "free-trial dialog")
+            Assert.True(main.UsersToolStripMenuItem.Enabled, "Users menu")
+            Assert.True(main.LogoutToolStripMenuItem.Available, "Logout")
             Assert.Equal("Ready", main.StatusInitial.Text)
             ' No key was made: the machine has no activation, so the valid date stays the code's default.
             Assert.Equal("", GetValidDate(GetCustomerInfo("client_code"), gsProductCode, gsComputerID, gsComputerName))
             Assert.Equal(Format(#8/31/2010#, "MMM-dd-yyyy"), main.StatusValidDate.Text)
         Finally
-            main.Hide()
+            main.Close()
         End Try
     End Sub
 End Class

@@ -15,7 +15,7 @@ Public Module TestSupport
     Private watcher As Threading.Thread
     Private ReadOnly seen As New Dictionary(Of Form, DateTime)
 
-    ''' <summary>The next time a form of type T is shown, act on it (on its own thread).</summary>
+    ''' <summary>The next time a form of type T is shown as a dialog, act on it (on its own thread).</summary>
     Public Sub OnDialog(Of T As Form)(ByVal act As Action(Of T))
         SyncLock handlers
             handlers(GetType(T)) = Sub(f) act(CType(f, T))
@@ -38,10 +38,14 @@ Public Module TestSupport
             Catch
                 Continue Do
             End Try
+            For Each gone As Form In seen.Keys.Where(Function(k) Not k.Visible).ToList()
+                seen.Remove(gone)
+            Next
             For Each f As Form In forms
-                If Not f.Visible OrElse "done".Equals(f.Tag) OrElse Not f.IsHandleCreated Then Continue For
+                If Not f.Visible OrElse Not f.IsHandleCreated Then Continue For
                 Dim h As Action(Of Form) = Nothing
                 If f.GetType().Name = "MessageBoxForm" Then
+                    If "done".Equals(f.Tag) Then Continue For
                     f.Tag = "done"
                     Dim box As Form = f
                     box.BeginInvoke(Sub()
@@ -51,28 +55,36 @@ Public Module TestSupport
                                         box.DialogResult = MessageAnswer
                                         box.Close()
                                     End Sub)
-                Else
-                    SyncLock handlers
-                        If handlers.TryGetValue(f.GetType(), h) Then handlers.Remove(f.GetType())
-                    End SyncLock
-                    If h IsNot Nothing Then
-                        f.Tag = "done"
-                        Dim dialog As Form = f
-                        dialog.BeginInvoke(Sub() h(dialog))
-                    ElseIf f.Modal Then
-                        ' A dialog no test answers would hang the run: note it and cancel it.
-                        If Not seen.ContainsKey(f) Then seen(f) = DateTime.Now
-                        If (DateTime.Now - seen(f)).TotalSeconds > 3 Then
-                            f.Tag = "done"
+                ElseIf f.Modal Then
+                    ' A registered dialog is answered at once; any dialog still open 5 s after it was
+                    ' first seen (unanswered, or its answer failed) is cancelled, so no test hangs.
+                    If Not seen.ContainsKey(f) Then
+                        seen(f) = DateTime.Now
+                        SyncLock handlers
+                            If handlers.TryGetValue(f.GetType(), h) Then handlers.Remove(f.GetType())
+                        End SyncLock
+                        If h IsNot Nothing Then
                             Dim dialog As Form = f
                             dialog.BeginInvoke(Sub()
-                                                   SyncLock Messages
-                                                       Messages.Add("unanswered dialog: " & dialog.Text)
-                                                   End SyncLock
-                                                   dialog.DialogResult = DialogResult.Cancel
-                                                   dialog.Close()
+                                                   Try
+                                                       h(dialog)
+                                                   Catch ex As Exception
+                                                       SyncLock Messages
+                                                           Messages.Add("dialog answer failed: " & ex.Message)
+                                                       End SyncLock
+                                                   End Try
                                                End Sub)
                         End If
+                    ElseIf (DateTime.Now - seen(f)).TotalSeconds > 5 Then
+                        seen(f) = DateTime.MaxValue.AddDays(-1)
+                        Dim dialog As Form = f
+                        dialog.BeginInvoke(Sub()
+                                               SyncLock Messages
+                                                   Messages.Add("unanswered dialog: " & dialog.Text)
+                                               End SyncLock
+                                               dialog.DialogResult = DialogResult.Cancel
+                                               dialog.Close()
+                                           End Sub)
                     End If
                 End If
             Next
@@ -120,6 +132,24 @@ Public Module TestSupport
             Assert.Equal(DialogResult.OK, LoginAs("admin", "admin"))
         End If
     End Sub
+
+    ''' <summary>The program's main window (My.Forms' instance), shown and logged in as admin.</summary>
+    Public Function MainWindow() As MDIParent1
+        EnsureAdmin()
+        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        If Not main.Visible Then
+            myConn.Close()
+            OnDialog(Of frmLogin)(Sub(f)
+                                      f.txtServer.Text = Server
+                                      f.UsernameTextBox.Text = "admin"
+                                      f.PasswordTextBox.Text = "admin"
+                                      f.OK.PerformClick()
+                                  End Sub)
+            OnDialog(Of DialogFreeTrial)(Sub(d) d.Cancel_Button.PerformClick())
+            main.Show()
+        End If
+        Return main
+    End Function
 
     ''' <summary>Runs SQL as the logged-in user and returns the first value.</summary>
     Public Function Scalar(ByVal sql As String, ParamArray args() As Object) As Object

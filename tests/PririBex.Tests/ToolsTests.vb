@@ -21,6 +21,25 @@ Public Class ToolsTests
         Return CStr(Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code))
     End Function
 
+    <Theory>
+    <InlineData("BackupDataToolStripMenuItem_Click", "Backup Data")>
+    <InlineData("UnpostedTransactionToolStripMenuItem_Click", "Transaction Check - Unposted")>
+    <InlineData("ImportToTransaction2ToolStripMenuItem_Click", "Import to Transaction 2")>
+    <InlineData("DataAnalysisToolStripMenuItem_Click", "Data Extractor")>
+    <InlineData("RetrieveDataToolStripMenuItem_Click", "Client Migration")>
+    <InlineData("UpdateMembersToolStripMenuItem_Click", "Client Type Update")>
+    <InlineData("EditReportToolStripMenuItem_Click", "Edit Report")>
+    <InlineData("Report1ToolStripMenuItem_Click", "Loan Report 1")>
+    Public Sub ToolsMenuItemOpensItsScreenOnce(ByVal handler As String, ByVal caption As String)
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, handler)
+        Raise(main, handler)
+        Application.DoEvents()
+        Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = caption))
+        main.MdiChildren.First(Function(c) c.Text = caption).Close()
+    End Sub
+
     <Fact>
     Public Sub BlankDatabaseHasWhatTheStartReads()
         EnsureAdmin()
@@ -68,6 +87,10 @@ Public Class ToolsTests
         DB_Update_Version4375_LedgerPrintingTag()
         Assert.True(ModuleDatabaseUpdates.CheckIfExists_Column("gl4", "print_ledger"))
         Assert.Equal("tinyint", CStr(Scalar("SELECT DATA_TYPE FROM information_schema.COLUMNS WHERE TABLE_SCHEMA='pellebexdb' AND TABLE_NAME='gl4' AND COLUMN_NAME='print_ledger'")))
+        Exec("DROP TABLE tran_billing_para")
+        DB_Update_Version4350_CollectionListParameters()
+        Assert.True(ModuleDatabaseUpdates.CheckIfExists_Table("tran_billing_para"))
+        Assert.True(ModuleDatabaseUpdates.CheckIfExists_Index("tran_billing_para", "Index_tran"))
     End Sub
 
     <Fact>

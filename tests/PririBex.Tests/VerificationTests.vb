@@ -114,7 +114,7 @@ Public Class VerificationTests
     <Fact>
     Public Sub VerificationMenuOpensEachScreenOnce()
         EnsureAdmin()
-        Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
+        Dim main As MDIParent1 = MainWindow()
         Dim items As New Dictionary(Of String, String) From {
             {"AccountVerification3ToolStripMenuItem_Click", "Account Verification 3"},
             {"AccountVerification4ToolStripMenuItem_Click", "Account Verification 4"},
