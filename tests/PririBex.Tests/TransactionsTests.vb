@@ -209,11 +209,12 @@ Public Class TransactionsTests
             r.bankname_pass = "TEST BANK"
             Dim rows As Integer = -1
             OnDialog(Of frmReportBankRecon)(Sub(d)
+                                                d.ButtonRefresh.PerformClick()
                                                 rows = CType(d.ReportViewer1.LocalReport.DataSources(0).Value, DataTable).Rows.Count
                                                 d.btnClose.PerformClick()
                                             End Sub)
             r.ShowDialog()
-            Assert.Equal(1, rows)
+            Assert.True(1 = rows, MessagesText())
         End Using
     End Sub
 End Class
