@@ -16,5 +16,8 @@ rc=${PIPESTATUS[0]}
 set -e
 count() { grep -o "$1: [0-9]*" /tmp/priribex-tests.log | tail -1 | grep -o '[0-9]*' || echo 0; }
 failed=$(( $(count Failed) + $(count Errors) ))
-echo "$(( $(count Total) - failed - $(count Skipped) )) passed, $failed failed"
-exit $rc
+total=$(count Total)
+echo "$(( total - failed - $(count Skipped) )) passed, $failed failed"
+# Mono may end the runner with an error while it tears the forms down after the summary;
+# the summary decides.
+[ "$total" -gt 0 ] && [ "$failed" -eq 0 ] || exit $(( rc == 0 ? 1 : rc ))

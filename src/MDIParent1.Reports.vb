@@ -16,6 +16,15 @@ Partial Public Class MDIParent1
         Return False
     End Function
 
+    Private Sub PCFSummaryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PCFSummaryToolStripMenuItem.Click
+        If BringReportChildToFront("PCF Summary") Then Exit Sub
+
+        Dim fm As New frmReportPCFSummary
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
     Private Sub ColumnInterfaceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColumnInterfaceToolStripMenuItem.Click
         If BringReportChildToFront("Report Column Interface") Then Exit Sub
 

@@ -261,7 +261,8 @@ Public Class ReportsTests
         EnsureEntries()
         Dim index As Integer = CInt(Scalar("SELECT COUNT(*) FROM project WHERE idproject < @p0", Project))
         If index > 9 Then Return
-        Exec("INSERT INTO consolidated (idconsolidated_level1, consolidated_title, title_order) VALUES (1,'REPORTS CASH',99)")
+        Dim title As String = Unique("CASH ")
+        Exec("INSERT INTO consolidated (idconsolidated_level1, consolidated_title, title_order) VALUES (1,@p0,99)", title)
         Exec("INSERT INTO consolidated_detail (idconsolidated, idproject, idgl4) VALUES (@p0,@p1,@p2)", NewId(), Project, Loans)
         Using f As New frmReportFCSheet2
             f.Show()
@@ -270,7 +271,7 @@ Public Class ReportsTests
             CType(f.Controls.Find("ButtonRefresh", True)(0), Button).PerformClick()
             Dim ds As DataSet = CType(f.GetType().GetField("myDataSetProcessed", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), DataSet)
             ' the sheet is in millions: loans of 4,500 give 0.0045 in column 1
-            Assert.Contains(ds.Tables("BalanceSheet").Rows.Cast(Of DataRow)(), Function(r) r("gl3_name").ToString = "REPORTS CASH" AndAlso Not IsDBNull(r("project1")) AndAlso CDec(r("project1")) = 0.0045D)
+            Assert.Contains(ds.Tables("BalanceSheet").Rows.Cast(Of DataRow)(), Function(r) r("gl3_name").ToString = title AndAlso Not IsDBNull(r("project1")) AndAlso CDec(r("project1")) = 0.0045D)
         End Using
     End Sub
 
