@@ -102,6 +102,7 @@ Public Class LoansTests
                                                  End Sub)
             Raise(f, "ButtonAdd_Click")
             Pump(300)
+            Assert.True(CType(GetField(f, "myDataSetLoan"), DataSet).Tables(0).Rows.Count > 0, MessagesText())
             Dim loanRow As DataRow = CType(GetField(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)
             Assert.Equal(docno, CStr(loanRow("doc_num")))
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)))
