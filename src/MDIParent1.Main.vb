@@ -71,7 +71,7 @@ Partial Public Class MDIParent1
 
     Private Sub MDIParent1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If myConn.State = ConnectionState.Open Then
-            Add_Audit_Trail("LOGOUT", "", "")
+            If gsUserLogin <> "" Then Add_Audit_Trail("LOGOUT", "", "")
             myConn.Close()
         End If
     End Sub
