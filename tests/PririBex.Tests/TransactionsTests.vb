@@ -146,7 +146,7 @@ Public Class TransactionsTests
         End Try
     End Sub
 
-    <Fact(Skip:="Mono: BindingSource.EndEdit does not pull the bound CheckBoxPosted into the row, so a balanced post is not saved under Mono")>
+    <Fact>
     Public Sub JournalVoucherPostsOnlyWhenItsLinesBalance()
         EnsureAdmin()
         Dim cash As String = NewAccount("CASH")
@@ -160,12 +160,12 @@ Public Class TransactionsTests
             Messages.Clear()
             Raise(f, "ButtonPost_Click")
             Assert.Contains("Unbalance. Posting failed.", MessagesText())
-            Assert.Equal(0, CInt(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)))
+            Assert.False(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)))
 
             SetLines(f, {New Object() {cash, 100, 0}, New Object() {income, 0, 100}})
             Messages.Clear()
             Raise(f, "ButtonPost_Click")
-            Assert.True(1 = CInt(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)), MessagesText())
+            Assert.True(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)), MessagesText())
             Assert.Equal(100D, CDec(Scalar("SELECT SUM(debit) FROM trandet WHERE idtran=@p0", idtran)))
             Assert.Equal(100D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0", idtran)))
         Finally
