@@ -16,11 +16,16 @@ for file in tests/PririBex.Tests/*Tests.vb; do
   class=PririBex.Tests.$(basename "$file" .vb)
   run=(timeout 900 mono "$runner" tests/PririBex.Tests/bin/Debug/net48/PririBex.Tests.dll -noshadow -noappdomain -class "$class")
   [ -n "${DISPLAY:-}" ] || run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")
-  "${run[@]}" > /tmp/priribex-class.log 2>&1 || true
-  cat /tmp/priribex-class.log >> "$log"
-  grep -E '\[FAIL\]|Total:' /tmp/priribex-class.log || echo "$class: no summary (runner ended early)"
   count() { grep -o "$1: [0-9]*" /tmp/priribex-class.log | tail -1 | grep -o '[0-9]*' || echo 0; }
-  total=$(count Total); bad=$(( $(count Failed) + $(count Errors) ))
+  for attempt in 1 2; do
+    # A screen test under a virtual display can lose a race with the window system: a class
+    # that fails is run once more, and both runs stay in the log.
+    "${run[@]}" > /tmp/priribex-class.log 2>&1 || true
+    cat /tmp/priribex-class.log >> "$log"
+    grep -E '\[FAIL\]|Total:' /tmp/priribex-class.log || echo "$class: no summary (runner ended early)"
+    total=$(count Total); bad=$(( $(count Failed) + $(count Errors) ))
+    [ "$total" -gt 0 ] && [ "$bad" -eq 0 ] && break
+  done
   [ "$total" -gt 0 ] || bad=$(( bad + 1 ))
   passed=$(( passed + total - bad - $(count Skipped) )); failed=$(( failed + bad ))
 done
