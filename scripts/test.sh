@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Builds the program and its tests, starts MariaDB (127.0.0.1) and, where there is no display, a
-# virtual one; runs each test class under Mono in a runner of its own (the program keeps its
+# virtual one (Xvfb); runs each test class under Mono in a runner of its own (the program keeps its
 # state in modules and one main window) and prints one closing line "N passed, N failed".
 set -euo pipefail
 cd "$(dirname "$0")/.."
@@ -9,13 +9,22 @@ bash db/start-db.sh "$server" "${PRIRIBEX_DB_DIR:-/tmp/priribex-mysql}"
 dotnet build tests/PririBex.Tests/PririBex.Tests.vbproj -nologo -v q
 export MONO_IOMAP=all PRIRIBEX_DB_SERVER="$server"
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+if [ -z "${DISPLAY:-}" ]; then
+  # One virtual display for the whole run, on the first free display number.
+  n=90
+  while [ -e /tmp/.X$n-lock ] || [ -e /tmp/.X11-unix/X$n ]; do n=$((n + 1)); done
+  Xvfb :$n -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  xvfb_pid=$!
+  trap 'kill $xvfb_pid 2>/dev/null' EXIT
+  export DISPLAY=:$n
+  sleep 2
+fi
 log=/tmp/priribex-tests.log
 : > "$log"
 passed=0 failed=0
 for file in tests/PririBex.Tests/*Tests.vb; do
   class=PririBex.Tests.$(basename "$file" .vb)
   run=(timeout 900 mono "$runner" tests/PririBex.Tests/bin/Debug/net48/PririBex.Tests.dll -noshadow -noappdomain -class "$class")
-  [ -n "${DISPLAY:-}" ] || run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")
   count() { grep -o "$1: [0-9]*" /tmp/priribex-class.log | tail -1 | grep -o '[0-9]*' || echo 0; }
   for attempt in 1 2; do
     # A screen test under a virtual display can lose a race with the window system: a class
