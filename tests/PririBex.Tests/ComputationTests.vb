@@ -4,22 +4,6 @@
 ''' </summary>
 Public Class ComputationTests
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, args)
-    End Function
-
-    Private Shared Function GetField(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(target)
-    End Function
-
-    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
-        target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).SetValue(target, value)
-    End Sub
-
     Private Shared Function NewClient(ByVal damayan As Boolean) As Object
         Dim code As String = Unique("C")
         Exec("INSERT INTO client (idproject, client_code, account_name, closed, damayan_member) VALUES (@p0,@p1,@p2,0,@p3)", ProjectID, code, "COMP " & code, damayan)
@@ -43,7 +27,7 @@ Public Class ComputationTests
         Next
 
         Using f As New frmSavingsInterestNew
-            CType(GetField(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+            CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
             Assert.Equal(34300.0, CDbl(CallPrivate(f, "GetTotalMonthlyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31")))
             Assert.Equal(1106.45, CDbl(CallPrivate(f, "GetAverageDailyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31")))
         End Using
@@ -67,7 +51,7 @@ Public Class ComputationTests
             f.TextBoxShareRetention.Text = "10"
             f.TextBoxDamayanAmount.Text = "20"
             CallPrivate(f, "ProcessDistribution")
-            Dim rows As DataTable = CType(GetField(f, "myData"), DataTable)
+            Dim rows As DataTable = CType(Field(f, "myData"), DataTable)
             Dim m As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
             ' 100 + 50 = 150: retention 15, damayan 20, net 115.
             Assert.Equal(150.0, CDbl(m("total_distribute")))
@@ -96,7 +80,7 @@ Public Class ComputationTests
             f.TextBoxShareRetention.Text = "150"
             CallPrivate(f, "ProcessDistribution")
             Assert.Equal(shown + 2, Messages.Count)
-            Assert.Equal(0, CType(GetField(f, "myData"), DataTable).Rows.Count)
+            Assert.Equal(0, CType(Field(f, "myData"), DataTable).Rows.Count)
         End Using
     End Sub
 
@@ -155,7 +139,7 @@ Public Class ComputationTests
             f.CheckBoxDamayanOnly.Checked = True
             f.CheckBoxTransferMinimum.Checked = True
             CallPrivate(f, "ProcessDamayan")
-            Dim rows As DataTable = CType(GetField(f, "myDataSetSavings"), DataSet).Tables(0)
+            Dim rows As DataTable = CType(Field(f, "myDataSetSavings"), DataSet).Tables(0)
             Assert.Equal(2, rows.Rows.Count)
             Assert.Equal(100.0, CDbl(rows.Select("idclient='" & rich.ToString() & "'")(0)("average")))
             Assert.Equal(50.0, CDbl(rows.Select("idclient='" & poor.ToString() & "'")(0)("average")))
@@ -193,7 +177,7 @@ Public Class ComputationTests
             f.cboInterestExpense.SelectedValue = to_gl.ToString()
             f.dtMonthEndDate.Value = #1/31/2026#
             CallPrivate(f, "ProcessExcess")
-            Dim rows As DataTable = CType(GetField(f, "myDataSetSavings"), DataSet).Tables(0)
+            Dim rows As DataTable = CType(Field(f, "myDataSetSavings"), DataSet).Tables(0)
             Dim r As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
             Assert.Equal(250.0, CDbl(r("average")))
             Assert.Equal(savings.ToString(), r("idaccount_register_savings").ToString())
@@ -215,7 +199,7 @@ Public Class ComputationTests
 
         Using f As New frmSavingsInterestNew
             Dim h As IntPtr = f.Handle
-            CType(GetField(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+            CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
             For Each box As ComboBox In {f.ComboBoxSavingsDeposit, f.cboAccountRegister, f.cboInterestExpense}
                 Dim gl As New DataTable
                 gl.Columns.Add("idgl4") : gl.Columns.Add("gl4_name")
@@ -230,7 +214,7 @@ Public Class ComputationTests
             f.txtMinimumBalanceToCompute.Text = "100"
             f.chkComputeDormant.Checked = True
             CallPrivate(f, "ProcessInterest")
-            Dim rows As DataTable = CType(GetField(f, "myDataSetSavings"), DataSet).Tables(0)
+            Dim rows As DataTable = CType(Field(f, "myDataSetSavings"), DataSet).Tables(0)
             Dim r As DataRow = rows.Select("idaccount_register='" & idaccount.ToString() & "'")(0)
             ' 12,000 all month at 12% a year: 1% for the month.
             Assert.Equal(12000.0, CDbl(r("average")))

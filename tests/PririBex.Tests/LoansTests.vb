@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class LoansTests
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
     Private Shared Sub Pump(ByVal ms As Integer)
         Dim t As DateTime = Now
         Do While (Now - t).TotalMilliseconds < ms
@@ -16,18 +12,6 @@ Public Class LoansTests
             Threading.Thread.Sleep(20)
         Loop
     End Sub
-
-    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
-        target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).SetValue(target, value)
-    End Sub
-
-    Private Shared Function GetField(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(target)
-    End Function
-
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, args)
-    End Function
 
     ''' <summary>A client and a saved, unposted loan of it; returns idloan.</summary>
     Private Shared Function NewLoan(ByVal amount As Decimal, Optional ByVal released As Boolean = False, Optional ByVal balance As Decimal = 0) As Integer
@@ -102,8 +86,8 @@ Public Class LoansTests
                                                  End Sub)
             Raise(f, "ButtonAdd_Click")
             Pump(300)
-            Assert.True(CType(GetField(f, "myDataSetLoan"), DataSet).Tables(0).Rows.Count > 0, MessagesText())
-            Dim loanRow As DataRow = CType(GetField(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)
+            Assert.True(CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows.Count > 0, MessagesText())
+            Dim loanRow As DataRow = CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)
             Assert.Equal(docno, CStr(loanRow("doc_num")))
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)))
             ' The client, then amount, terms and rates as typed.
@@ -133,7 +117,7 @@ Public Class LoansTests
             loanRow("interest_rate") = 12D
             loanRow("service_rate") = 2D
             Raise(f, "ButtonSave_Click")
-            Dim idloan As Integer = CInt(GetField(f, "Loan_ID"))
+            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
             Assert.True(idloan > 0)
             Assert.Equal(12000D, CDec(Scalar("SELECT loan_amount FROM loan WHERE idloan=@p0", idloan)))
             ' Create Amortization on the loan tab: the schedule is saved and shown on its tab.
@@ -171,7 +155,7 @@ Public Class LoansTests
     Public Sub NetProceedsAreDebitsLessChargesTakenFromTheLoan()
         EnsureAdmin()
         Using f As frmLoanApplicationHousing = HousingForm(0, "12000", "12", "12")
-            Dim ds As DataSet = CType(GetField(f, "myDataSetTranDet"), DataSet)
+            Dim ds As DataSet = CType(Field(f, "myDataSetTranDet"), DataSet)
             ds.Tables.Clear()
             Dim t As DataTable = ds.Tables.Add("trandet")
             t.Columns.Add("debit", GetType(Decimal))
@@ -231,7 +215,7 @@ Public Class LoansTests
         Dim owing As Integer = NewLoan(1000D, True, 250D)
         Using f As New frmLoanClosingStatus
             Raise(f, "ButtonRefresh_Click")
-            Dim bs As BindingSource = CType(GetField(f, "myBindingSource"), BindingSource)
+            Dim bs As BindingSource = CType(Field(f, "myBindingSource"), BindingSource)
             bs.Position = bs.Find("idloan", owing)
             Raise(f, "ButtonCloseLoan_Click")
             Assert.False(CBool(Scalar("SELECT closed FROM loan WHERE idloan=@p0", owing)))

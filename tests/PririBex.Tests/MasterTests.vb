@@ -4,10 +4,6 @@
 ''' </summary>
 Public Class MasterTests
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
     ''' <summary>Waits (pumping messages) until the dialog has listed its data.</summary>
     Private Shared Sub Listed(ByVal grid As DataGridView)
         For i As Integer = 1 To 100

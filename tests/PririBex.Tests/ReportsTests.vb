@@ -11,10 +11,6 @@ Public Class ReportsTests
     Private Shared ReadOnly D1 As New Date(2026, 11, 1)
     Private Shared ReadOnly D2 As New Date(2026, 12, 31)
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
     Private Shared Function NewId() As Integer
         Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
     End Function

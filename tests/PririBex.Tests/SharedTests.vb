@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class SharedTests
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
     <Fact>
     Public Sub RightsFollowTheUsersAccessRows()
         EnsureAdmin()

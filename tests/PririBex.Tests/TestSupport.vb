@@ -170,6 +170,27 @@ Public Module TestSupport
         End Using
     End Sub
 
+    ''' <summary>A text no earlier run has used, for codes and names a test makes.</summary>
+    Public Function Unique(ByVal prefix As String) As String
+        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
+    End Function
+
+    ''' <summary>A form's own field, or control (WithEvents controls are properties).</summary>
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim fi As Reflection.FieldInfo = target.GetType().GetField(name, flags)
+        If fi IsNot Nothing Then Return fi.GetValue(target)
+        Return target.GetType().GetProperty(name, flags).GetValue(target, Nothing)
+    End Function
+
+    Public Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).SetValue(target, value)
+    End Sub
+
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, args)
+    End Function
+
     ''' <summary>Calls a form's own (private) event handler by name, as its control would.</summary>
     Public Sub Raise(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
         target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public) _

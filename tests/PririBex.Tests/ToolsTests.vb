@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class ToolsTests
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
     Private Shared Function NewDocNum(ByVal description As String) As String
         Dim doc As String = Unique("D")
         Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) " & _

@@ -7,22 +7,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class TransactionsTests
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
-    Private Shared Function Field(ByVal target As Object, ByVal name As String) As Object
-        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim fi As FieldInfo = target.GetType().GetField(name, flags)
-        If fi IsNot Nothing Then Return fi.GetValue(target)
-        ' Controls (WithEvents) are properties.
-        Return target.GetType().GetProperty(name, flags).GetValue(target, Nothing)
-    End Function
-
-    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
-        target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(target, value)
-    End Sub
-
     Private Shared Sub CallMember(ByVal target As Object, ByVal name As String)
         target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, Type.EmptyTypes, Nothing).Invoke(target, Nothing)
     End Sub

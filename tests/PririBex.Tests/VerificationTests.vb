@@ -5,10 +5,6 @@
 ''' </summary>
 Public Class VerificationTests
 
-    Private Shared Function Unique(ByVal prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 100000000).ToString()
-    End Function
-
     Private Shared Function NewClient() As Object
         Dim code As String = Unique("V")
         Exec("INSERT INTO client (idproject, client_code, account_name, closed, damayan_member) VALUES (@p0,@p1,@p2,0,1)", ProjectID, code, "VERIF " & code)
