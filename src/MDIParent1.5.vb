@@ -526,6 +526,7 @@ Partial Public Class MDIParent1
         Next
 
         Dim fm As New frmReportLoanForwardBalance
+        fm.ReportCaption = "Loan Forward Balances"
         fm.MdiParent = Me
         fm.Show()
         fm.Focus()

@@ -54,7 +54,10 @@ Partial Public Class MDIParent1
         fm.Focus()
     End Sub
 
-    Private Sub DistributeDividendPatref2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DistributeDividendPatref2ToolStripMenuItem.Click
+    ' Distribute Dividend/Patref has no screen of its own: frmDividendPatRef_Distribute2 is the
+    ' only distribution screen (it fills both dsDistribute_Dividend for the OR and
+    ' dsDistribute_Dividend2 for the report), so both items open it.
+    Private Sub DistributeDividendPatref2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DistributeDividendPatref2ToolStripMenuItem.Click, DitributeDividendPatrefToolStripMenuItem.Click
         For Each ChildForm As Form In Me.MdiChildren
             If ChildForm.Text = "Distribute Dividend - PatRef 2" Then
 

@@ -2,7 +2,8 @@ Partial Public Class MDIParent1
 
     ' Menu Transaction > Loans: each item brings an open child with the same caption to the front,
     ' else opens its screen. The menu options (Check_MenuOptions) show or hide the items in
-    ' SetMenu_4380; where a screen has a second version, the option "Loan Application - 2" picks it.
+    ' SetMenu_4380; where an item has other versions of its screen, a menu option named as the
+    ' version's caption picks it (as Cash Collection - 2 and - 3 do), else the item's usual screen.
 
     Private Sub OpenLoanChild(ByVal caption As String, ByVal formType As Type)
         For Each ChildForm As Form In Me.MdiChildren
@@ -21,12 +22,21 @@ Partial Public Class MDIParent1
     End Sub
 
     Private Sub LoanApplicationToolStripMenuItem_Click_Menu(sender As Object, e As EventArgs) Handles LoanApplicationToolStripMenuItem.Click
-        ' The handler of the first commit (MDIParent1.5.vb) opens frmLoanApplicationStraight2.
-        LoanApplicationToolStripMenuItem_Click(sender, e)
+        ' The straight-only screen, or the Loan List that opens "Loan Application New" beside it;
+        ' else the handler of the first commit (MDIParent1.5.vb) opens frmLoanApplicationStraight2.
+        If Check_MenuOptions("Loan Application - Straight") Then
+            OpenLoanChild("Loan Application - Straight", GetType(frmLoanApplicationStraight))
+        ElseIf Check_MenuOptions("Loan Application New") Then
+            OpenLoanChild("Loan List", GetType(frmLoanSelectLoanAll))
+        Else
+            LoanApplicationToolStripMenuItem_Click(sender, e)
+        End If
     End Sub
 
     Private Sub LoanApplicationCMDMToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoanApplicationCMDMToolStripMenuItem.Click
-        If Check_MenuOptions("Loan Application - 2") Then
+        If Check_MenuOptions("Loan Application - DM/CM Straight") Then
+            OpenLoanChild("Loan Application - DM/CM Straight", GetType(frmLoanApplicationStraight_CMDM))
+        ElseIf Check_MenuOptions("Loan Application - ZALVATIA 2") Then
             OpenLoanChild("Loan Application - ZALVATIA 2", GetType(frmLoanApplication_ZALVATIA2))
         Else
             OpenLoanChild("Loan Application - ZALVATIA", GetType(frmLoanApplication_ZALVATIA))
@@ -34,7 +44,9 @@ Partial Public Class MDIParent1
     End Sub
 
     Private Sub LoanApplicationRestructureToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoanApplicationRestructureToolStripMenuItem.Click
-        If Check_MenuOptions("Loan Application - 2") Then
+        If Check_MenuOptions("Loan Application - Restructure Straight") Then
+            OpenLoanChild("Loan Application - Restructure Straight", GetType(frmLoanApplicationStraight_Restructure))
+        ElseIf Check_MenuOptions("Loan Application - Restructure 2") Then
             OpenLoanChild("Loan Application - Restructure 2", GetType(frmLoanApplication_Restructure2))
         Else
             OpenLoanChild("Loan Application - Restructure", GetType(frmLoanApplication_Restructure))

@@ -57,6 +57,16 @@ Partial Public Class MDIParent1
         OpenMasterChild("Due From/To", Function() New frmDueFromSetup)
     End Sub
 
+    ''' <summary>
+    ''' Custom Printing: the custom printing screens (frmPrintingCustom*) read their font, lines,
+    ''' margins and design from printerset (GetPrintingParameters: ACCOUNT PASSBOOK, LOAN PASSBOOK,
+    ''' PASSBOOK COVER, ACCOUNT LEDGER, LOAN LEDGER, CASH DISBURSEMENT), which frmPrintingSetup
+    ''' edits; no other screen sets them.
+    ''' </summary>
+    Private Sub CustomPrintingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CustomPrintingToolStripMenuItem.Click
+        OpenMasterChild("Printing Setup", Function() New frmPrintingSetup)
+    End Sub
+
     Private Sub MenuOptionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MenuOptionsToolStripMenuItem.Click
         OpenMasterChild("Menu Options", Function() New frmMenuOptions)
     End Sub

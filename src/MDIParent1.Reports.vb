@@ -28,9 +28,7 @@ Partial Public Class MDIParent1
     Private Sub ColumnInterfaceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColumnInterfaceToolStripMenuItem.Click
         If BringReportChildToFront("Report Column Interface") Then Exit Sub
 
-        Dim fm As New frmReportColumnInterface3rdLevel
-        fm.ReportMode = "Detailed"
-        fm.ReportCaption = "Report Column Interface"
+        Dim fm As New frmReportColumnInterface
         fm.MdiParent = Me
         fm.Show()
         fm.Focus()
@@ -126,11 +124,10 @@ Partial Public Class MDIParent1
     End Sub
 
     Private Sub CDJDailyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CDJDailyToolStripMenuItem.Click
-        If BringReportChildToFront("Report Cash Disbursement Journal - Daily") Then Exit Sub
+        ' The first commit's one-day journal, with the amount columns set up under Column Interface.
+        If BringReportChildToFront("Cash Disbursement Journal") Then Exit Sub
 
-        Dim fm As New frmReportDisbursementJournalMonthly2
-        fm.ReportMode = "Daily"
-        fm.ReportCaption = "Report Cash Disbursement Journal - Daily"
+        Dim fm As New frmReportCashDisbursementJournal
         fm.MdiParent = Me
         fm.Show()
         fm.Focus()

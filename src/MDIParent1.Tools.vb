@@ -78,10 +78,12 @@ Partial Public Class MDIParent1
     End Sub
 
     ''' <summary>
-    ''' Update Members: member fields updated in bulk (client type).
+    ''' Update Members: member birthdays updated in bulk from a file (frmClientUpdateBirthday, the
+    ''' later copy of the client-type update frmClientUpdateField, made in the same Visual Studio
+    ''' version as this Utility menu; the client-type update has no menu item of its own).
     ''' </summary>
     Private Sub UpdateMembersToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateMembersToolStripMenuItem.Click
-        ShowToolsChild(Of frmClientUpdateField)("Client Type Update")
+        ShowToolsChild(Of frmClientUpdateBirthday)("Client Birthday Update")
     End Sub
 
     ''' <summary>

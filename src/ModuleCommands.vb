@@ -21,11 +21,13 @@ Public Module ModuleCommands
     End Sub
 
     ' INSERT/UPDATE/DELETE of a single table: every given column is written; the key column
-    ' (filled by the server on insert) identifies the row. A column the form left empty (DBNull)
-    ' takes the table's default, so NOT NULL flags and amounts that a screen does not set stay 0.
+    ' (filled by the server on insert, and brought back into the inserted row) identifies the row.
+    ' A column the form left empty (DBNull) takes the table's default, so NOT NULL flags and
+    ' amounts that a screen does not set stay 0.
     Private Sub SetTableCommands(ByVal adapter As MySqlDataAdapter, ByVal table As String, ByVal key As String, ByVal ParamArray columns() As String)
         Dim sets As String = String.Join(", ", Array.ConvertAll(columns, Function(c) c & "=IFNULL(@" & c & ",DEFAULT(" & c & "))"))
-        adapter.InsertCommand = New MySqlCommand("INSERT INTO " & table & " SET " & sets, myConn)
+        adapter.InsertCommand = New MySqlCommand("INSERT INTO " & table & " SET " & sets & "; SELECT LAST_INSERT_ID() AS " & key, myConn)
+        adapter.InsertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord
         AddSourceParameters(adapter.InsertCommand, columns)
         adapter.UpdateCommand = New MySqlCommand("UPDATE " & table & " SET " & sets & " WHERE " & key & "=@" & key, myConn)
         AddSourceParameters(adapter.UpdateCommand, columns)
@@ -1035,10 +1037,10 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_Collector() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT idcollector, surname, firstname, CAST(NULL AS CHAR(50)) AS midname, user_login, closed, date_closed, date_entered, idusers, idproject FROM collector " & _
+        myAdapter.SelectCommand = New MySqlCommand("SELECT idcollector, surname, firstname, CAST(NULL AS CHAR(50)) AS midname, closed, date_closed, date_entered, idusers, idproject FROM collector " & _
                                                    "WHERE idproject=@idproject ORDER BY surname, firstname", myConn)
         myAdapter.SelectCommand.Parameters.AddWithValue("@idproject", ProjectID)
-        SetTableCommands(myAdapter, "collector", "idcollector", "surname", "firstname", "user_login", "closed", "date_closed", "date_entered", "idusers", "idproject")
+        SetTableCommands(myAdapter, "collector", "idcollector", "surname", "firstname", "closed", "date_closed", "date_entered", "idusers", "idproject")
         Return myAdapter
     End Function
 
@@ -1134,7 +1136,7 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_Fiscal_Year() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT idfiscal_year, fiscal_year, closed, date_entered, idusers FROM fiscal_year ORDER BY fiscal_year", myConn)
+        myAdapter.SelectCommand = New MySqlCommand("SELECT idfiscal_year, fiscal_year, closed, date_entered, idusers FROM fiscal_year ORDER BY idfiscal_year", myConn)
         SetTableCommands(myAdapter, "fiscal_year", "idfiscal_year", "fiscal_year", "closed", "date_entered", "idusers")
         Return myAdapter
     End Function

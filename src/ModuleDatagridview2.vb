@@ -1,6 +1,7 @@
 ''' <summary>
-''' Settings of the selection lists and setup grids: read-only, whole rows selected, no rows
-''' added or deleted by the grid itself.
+''' Settings of the selection lists and setup grids: no rows added or deleted by the grid
+''' itself; cells are selected one at a time (the screens ask which cell was double-clicked, and
+''' switch to whole rows only for a multi-row delete).
 ''' </summary>
 Public Module ModuleDatagridview2
 
@@ -10,7 +11,7 @@ Public Module ModuleDatagridview2
             .AllowUserToDeleteRows = False
             .AllowUserToResizeRows = False
             .MultiSelect = False
-            .SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
             .RowHeadersVisible = False
             .EnableHeadersVisualStyles = False
             .ColumnHeadersDefaultCellStyle.BackColor = SystemColors.Control

@@ -544,4 +544,12 @@ SkipTran:
         FillDataDebitAccountsDetails()
     End Sub
 
+    ' The details of the accounts tabs are read from their grid's current row, which a grid on a
+    ' page not shown does not have yet; on showing the page they follow it.
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        If Not loaded_data Then Exit Sub
+        If TabControl1.SelectedTab Is TabPageAccounts Then FillDataAccountsDetails()
+        If TabControl1.SelectedTab Is TabPageDebitAccounts Then FillDataDebitAccountsDetails()
+    End Sub
+
 End Class

@@ -39,7 +39,7 @@ Partial Class frmClientVerificationDALRENO
         End If
     End Sub
 
-    Private Sub ButtonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click, ButtonRefreshLoan.Click
+    Private Sub ButtonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click, ButtonRefreshLoan.Click, Button1.Click
         RefreshClient()
     End Sub
 
@@ -149,6 +149,58 @@ Partial Class frmClientVerificationDALRENO
         fReportClientStatement.client_code_pass = TextBoxClientCodeHead.Text
         fReportClientStatement.account_name_pass = TextBoxClientNameHead.Text
         fReportClientStatement.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Prints the savings passbook: the passbook of the client's savings account, from its first
+    ''' line on the date chosen in the savings and time deposit grid.
+    ''' </summary>
+    Private Sub ButtonPrintPassbookSavings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintPassbookSavings.Click
+        If DataGridViewSavingsTime.CurrentRow Is Nothing Then Exit Sub
+        Dim myCommand As New MySqlCommand("SELECT ta.idaccount_register, td.idtrandet FROM trandet td JOIN trandet_account ta ON ta.idtrandet = td.idtrandet " & _
+            "JOIN account_register a ON a.idaccount_register = ta.idaccount_register JOIN gl4 g ON g.idgl4 = td.idgl4 JOIN tran t ON t.idtran = td.idtran " & _
+            "WHERE a.idclient = @idclient AND g.savings = 1 AND t.posted = '1' AND t.cancelled = '0' AND t.doc_date = @doc_date ORDER BY t.idtran, td.idtrandet LIMIT 1", myConn)
+        myCommand.Parameters.AddWithValue("@idclient", Client_ID)
+        myCommand.Parameters.AddWithValue("@doc_date", CDate(DataGridViewSavingsTime.CurrentRow.Cells("doc_date1").Value))
+        Dim line As New DataTable
+        Using myAdapter As New MySqlDataAdapter(myCommand)
+            myAdapter.Fill(line)
+        End Using
+        myCommand.Dispose()
+        ' A date with only time deposit lines has no savings line to print from.
+        If line.Rows.Count = 0 Then Exit Sub
+        fPassbookAccounts.idaccount_register_pass = line.Rows(0)("idaccount_register")
+        fPassbookAccounts.idtrandet_pass = line.Rows(0)("idtrandet")
+        fPassbookAccounts.line_number_pass = TextBoxLineNumberSavings.Text
+        fPassbookAccounts.ShowDialog()
+    End Sub
+
+    ' The lookup buttons of the General tab open their setup screens, as in the other
+    ' verification screens.
+    Private Sub ButtonType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonType.Click
+        fClientType.ShowDialog()
+    End Sub
+
+    Private Sub ButtonBranch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBranch.Click
+        fClientBranch.ShowDialog()
+    End Sub
+
+    Private Sub ButtonGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGroup.Click
+        fGroupArea.ShowDialog()
+    End Sub
+
+    Private Sub ButtonCluster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCluster.Click
+        fCluster.idgroup_area_pass = ComboBoxGroup_Area.SelectedValue
+        fCluster.ShowDialog()
+    End Sub
+
+    Private Sub ButtonRank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRank.Click
+        fRank.ShowDialog()
+    End Sub
+
+    Private Sub ButtonViewImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonViewImage.Click
+        fImageLargeDisplay.idclient_pass = Client_ID
+        fImageLargeDisplay.ShowDialog()
     End Sub
 
 End Class

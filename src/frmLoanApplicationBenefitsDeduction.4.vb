@@ -276,6 +276,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     Loan_ID = CInt(GetLastID())
                     myDataSetLoan.Tables(0).Rows(0).Item("idloan") = CInt(Me.Loan_ID)
                 End If
+                ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+                Loan_ID = myDataSetLoan.Tables(0).Rows(0).Item("idloan")
 
                 Format_TextBox()
 

@@ -239,6 +239,14 @@ Partial Public Class frmLoanApplicationCar
         End Try
     End Sub
 
+    ' ButtonGLCode_HousingLoan.Click: as in frmLoanApplicationHousing (here the car loan account)
+    Private Sub ButtonGLCode_HousingLoan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonGLCode_HousingLoan.Click
+        If fSelectGL_All.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Housing_Loan_Code_ID = fSelectGL_All.Idgl4_return
+            LabelHousingLoanCode.Text = (fSelectGL_All.gl4_code_return) & " " & fSelectGL_All.gl4_name_return
+        End If
+    End Sub
+
     ' ButtonGLCode_Insurance.Click: as in frmLoanApplicationHousing
     Private Sub ButtonGLCode_Insurance_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonGLCode_Insurance.Click
         ' Cancelling the picker keeps the previously chosen account and its label unchanged.

@@ -910,6 +910,8 @@ Partial Public Class frmLoanApplicationHousing
                Loan_ID = GetLastID()
                myDataSetLoan.Tables(0).Rows(0)("idloan") = Loan_ID
             End If
+            ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+            Loan_ID = myDataSetLoan.Tables(0).Rows(0)("idloan")
 
             Format_TextBox() ' if the form is modified rest of data will be format 
          End If 'has changes

@@ -38,6 +38,8 @@ Partial Public Class frmLoanApplicationStraight2
                     Loan_ID = GetLastID()
                     myDataSetLoan.Tables(0).Rows(0)("idloan") = Loan_ID
                 End If
+                ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+                Loan_ID = myDataSetLoan.Tables(0).Rows(0)("idloan")
 
                 ' Bound values are reformatted after saving.
                 Format_TextBox()

@@ -506,6 +506,8 @@ Partial Public Class frmLoanApplicationStraight2New
                     Loan_ID = GetLastID()
                     myDataSetLoan.Tables(0).Rows(0)("idloan") = Loan_ID
                 End If
+                ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+                Loan_ID = myDataSetLoan.Tables(0).Rows(0)("idloan")
 
                 Format_TextBox()
             End If

@@ -870,4 +870,9 @@ Partial Public Class frmLoanApplicationStraight3
         Return Math.Round(principal, 2)
     End Function
 
+    ' DateTimePickerDateGranted.Validating: as the document dates of the loan forms (DateValidation)
+    Private Sub DateTimePickerDateGranted_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles DateTimePickerDateGranted.Validating
+        DateTimePickerDateGranted.Value = DateValidation(DateTimePickerDateGranted.Value)
+    End Sub
+
 End Class

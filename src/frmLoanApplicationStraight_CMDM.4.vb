@@ -224,6 +224,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                     Loan_ID = CInt(GetLastID())
                     myDataSetLoan.Tables(0).Rows(0)("idloan") = Loan_ID
                 End If
+                ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+                Loan_ID = myDataSetLoan.Tables(0).Rows(0)("idloan")
                 Format_TextBox()
             End If
             ButtonDelete.Enabled = True

@@ -234,6 +234,8 @@ Partial Public Class frmLoanApplicationWithShare
                     Loan_ID = GetLastID()
                     myDataSetLoan.Tables(0).Rows(0)("idloan") = Loan_ID
                 End If
+                ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+                Loan_ID = myDataSetLoan.Tables(0).Rows(0)("idloan")
 
                 Format_TextBox()
             End If

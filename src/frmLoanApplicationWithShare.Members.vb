@@ -1183,6 +1183,21 @@ Partial Public Class frmLoanApplicationWithShare
     End Sub
 
 
+    ''' <summary>
+    ''' A payment edited on the schedule: its total is the amortization (amount) plus the share and
+    ''' savings parts, as the schedule routines write it, and the tab's totals follow.
+    ''' </summary>
+    Private Sub DataGridViewAmortization_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewAmortization.CellEndEdit
+        Dim row As DataGridViewRow = DataGridViewAmortization.Rows(e.RowIndex)
+        Dim amount As Double = 0, share As Double = 0, savings As Double = 0
+        If IsNumeric(row.Cells("amount").Value) Then amount = CDbl(row.Cells("amount").Value)
+        If IsNumeric(row.Cells("share_amort").Value) Then share = CDbl(row.Cells("share_amort").Value)
+        If IsNumeric(row.Cells("savings_amort").Value) Then savings = CDbl(row.Cells("savings_amort").Value)
+        row.Cells("total_amort").Value = Math.Round(amount + share + savings, 2)
+        RefreshTotals_Amortization()
+    End Sub
+
+
     ''' <summary>True when the loan already has a schedule (rows in amort).</summary>
     Private Function Check_AmortizationExist() As Boolean
         Dim cmd As New MySqlCommand("SELECT COUNT(*) FROM amort WHERE idloan=@idloan AND pay_order > 0", myConn)

@@ -466,6 +466,8 @@ Partial Public Class frmLoanApplication_Restructure2
                     Loan_ID = GetLastID()
                     myDataSetLoan.Tables(0).Rows(0).Item("idloan") = Loan_ID
                 End If
+                ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+                Loan_ID = myDataSetLoan.Tables(0).Rows(0).Item("idloan")
                 Format_TextBox()
             End If
 

@@ -328,6 +328,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                     Loan_ID = GetLastID()
                     myDataSetLoan.Tables(0).Rows(0).Item("idloan") = Loan_ID
                 End If
+                ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
+                Loan_ID = myDataSetLoan.Tables(0).Rows(0).Item("idloan")
 
                 Format_TextBox()
             End If

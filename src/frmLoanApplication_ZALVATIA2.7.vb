@@ -361,7 +361,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            MsgBox(ex.ToString)
         Finally
             dt.Dispose()
             da.Dispose()

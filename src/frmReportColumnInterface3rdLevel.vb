@@ -2,7 +2,7 @@ Imports Microsoft.Reporting.WinForms
 
 ''' <summary>
 ''' Column interface: the period's posted debits and credits side by side, per level 3 account
-''' (summarized, the default) or per level 4 account (ReportMode "Detailed", menu Column Interface).
+''' (summarized, the default; menu Column Interface Summarized) or per level 4 account (ReportMode "Detailed").
 ''' </summary>
 Public Class frmReportColumnInterface3rdLevel
 

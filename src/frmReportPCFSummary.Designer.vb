@@ -28,6 +28,9 @@ Partial Class frmReportPCFSummary
         Me.ButtonRefresh = New System.Windows.Forms.Button()
         Me.ButtonPrint = New System.Windows.Forms.Button()
         Me.LabelTitle = New System.Windows.Forms.Label()
+        Me.FlowLayoutPanelFilter = New System.Windows.Forms.FlowLayoutPanel()
+        Me.LabelFilter = New System.Windows.Forms.Label()
+        Me.ComboBoxFilter = New System.Windows.Forms.ComboBox()
         Me.ReportViewer1 = New Microsoft.Reporting.WinForms.ReportViewer()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.TableLayoutPanel2.SuspendLayout()
@@ -62,6 +65,7 @@ Partial Class frmReportPCFSummary
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle)
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle)
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel2.Controls.Add(Me.FlowLayoutPanelFilter, 0, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.btnClose, 3, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.ButtonRefresh, 2, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.ButtonPrint, 1, 1)
@@ -74,6 +78,34 @@ Partial Class frmReportPCFSummary
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 2.0!))
         Me.TableLayoutPanel2.Size = New System.Drawing.Size(928, 45)
         Me.TableLayoutPanel2.TabIndex = 0
+        '
+        'FlowLayoutPanelFilter
+        '
+        Me.FlowLayoutPanelFilter.AutoSize = True
+        Me.FlowLayoutPanelFilter.Controls.Add(Me.LabelFilter)
+        Me.FlowLayoutPanelFilter.Controls.Add(Me.ComboBoxFilter)
+        Me.FlowLayoutPanelFilter.Location = New System.Drawing.Point(3, 5)
+        Me.FlowLayoutPanelFilter.Name = "FlowLayoutPanelFilter"
+        Me.FlowLayoutPanelFilter.Size = New System.Drawing.Size(400, 29)
+        Me.FlowLayoutPanelFilter.TabIndex = 3
+        '
+        'LabelFilter
+        '
+        Me.LabelFilter.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.LabelFilter.AutoSize = True
+        Me.LabelFilter.Location = New System.Drawing.Point(3, 8)
+        Me.LabelFilter.Name = "LabelFilter"
+        Me.LabelFilter.Size = New System.Drawing.Size(78, 13)
+        Me.LabelFilter.TabIndex = 0
+        Me.LabelFilter.Text = "Replenishment"
+        '
+        'ComboBoxFilter
+        '
+        Me.ComboBoxFilter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBoxFilter.Location = New System.Drawing.Point(87, 4)
+        Me.ComboBoxFilter.Name = "ComboBoxFilter"
+        Me.ComboBoxFilter.Size = New System.Drawing.Size(300, 21)
+        Me.ComboBoxFilter.TabIndex = 1
         '
         'btnClose
         '
@@ -155,4 +187,7 @@ Partial Class frmReportPCFSummary
     Friend WithEvents ButtonRefresh As System.Windows.Forms.Button
     Friend WithEvents ReportViewer1 As Microsoft.Reporting.WinForms.ReportViewer
     Friend WithEvents ButtonPrint As System.Windows.Forms.Button
+    Friend WithEvents FlowLayoutPanelFilter As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents LabelFilter As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxFilter As System.Windows.Forms.ComboBox
 End Class

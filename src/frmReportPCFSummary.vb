@@ -49,6 +49,19 @@ Public Class frmReportPCFSummary
         End Try
     End Sub
 
+    ' Opened from the menu, no replenishment is passed: the user chooses one of the disbursements
+    ' that replenish petty cash vouchers.
+    Private Sub frmReportPCFSummary_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ReportFillCombo(ComboBoxFilter, "SELECT DISTINCT p.idtran AS id, CONCAT(d.doc_num, '  ', DATE_FORMAT(t.doc_date, '%m-%d-%Y')) AS name" &
+            " FROM pettycash p JOIN tran t ON p.idtran=t.idtran LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num ORDER BY t.doc_date DESC, d.doc_num")
+    End Sub
+
+    Private Sub ComboBoxFilter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxFilter.SelectedIndexChanged
+        If ReportComboValue(ComboBoxFilter) = "0" Then Exit Sub
+        pidtran_replenishment = ReportComboValue(ComboBoxFilter)
+        Call RefreshReport()
+    End Sub
+
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub

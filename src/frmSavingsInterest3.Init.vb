@@ -65,6 +65,7 @@ Partial Public Class frmSavingsInterest3
             Dim DocNumberDisplay As String = Nothing
             DocType_ID = GetDocTypeID("JOURNAL VOUCHER")
             fSelectDocumentUnused.iddoc_type_pass = DocType_ID
+            fSelectDocumentUnused.iddoc_num_search_pass = "0"
 
             If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
                 DocNumber = fSelectDocumentUnused.iddoc_num_return

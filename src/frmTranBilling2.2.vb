@@ -93,7 +93,7 @@ Partial Public Class frmTranBilling2
             Me.TextBoxDocNumID.DataBindings.Add("Text", myBindingSourceDocNumUsed, "iddoc_num")
             Me.TextBoxDocNum.DataBindings.Add("Text", myBindingSourceTran, "doc_num")
             Me.TextBoxDocType.DataBindings.Add("Text", myBindingSourceTran, "doc_type")
-            Me.DateTimePickerDocDate.DataBindings.Add("Text", myBindingSourceTran, "doc_date")
+            Me.DateTimePickerDocDate.DataBindings.Add("Value", myBindingSourceTran, "doc_date")
             Me.CheckBoxPosted.DataBindings.Add("Checked", myBindingSourceTran, "posted")
             Me.CheckBoxCancelled.DataBindings.Add("Checked", myBindingSourceTran, "cancelled")
             Me.TextBoxUser.DataBindings.Add("Text", myBindingSourceTran, "user_name")

@@ -479,7 +479,7 @@ Partial Public Class frmTranCashCollection
                 row.Item("debit") = 0
                 row.Item("credit") = 0
                 row.Item("doc_num_loan") = Nothing
-                row.Item("idcheck") = Nothing
+                row.Item("idcheck") = DBNull.Value
                 myDataSetTranDet.Tables(0).Rows.Add(row)
                 myBindingSourceTranDet.EndEdit()
                 ' The new line is saved first so the database assigns idtrandet. GetLastID reads

@@ -439,7 +439,7 @@ Partial Public Class frmTranCashCollection2
                 drow.Item("debit") = 0
                 drow.Item("credit") = 0
                 drow.Item("doc_num_loan") = Nothing
-                drow.Item("idcheck") = Nothing
+                drow.Item("idcheck") = DBNull.Value
                 myDataSetTranDet.Tables(0).Rows.Add(drow)
 
                 ' The row is saved first to obtain its database id. That id is then used to link

@@ -150,7 +150,7 @@ Partial Public Class frmTranCashCollection2
             TextBoxDocNumID.DataBindings.Add("Text", myBindingSourceDocNumUsed, "iddoc_num")
             TextBoxDocNum.DataBindings.Add("Text", myBindingSourceTran, "doc_num")
             TextBoxDocType.DataBindings.Add("Text", myBindingSourceTran, "doc_type")
-            DateTimePickerDocDate.DataBindings.Add("Text", myBindingSourceTran, "doc_date")
+            DateTimePickerDocDate.DataBindings.Add("Value", myBindingSourceTran, "doc_date")
             CheckBoxPosted.DataBindings.Add("Checked", myBindingSourceTran, "posted")
             CheckBoxCancelled.DataBindings.Add("Checked", myBindingSourceTran, "cancelled")
             TextBoxCollector.DataBindings.Add("Text", myBindingSourceTran, "col_name")

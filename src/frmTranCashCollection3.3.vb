@@ -595,7 +595,7 @@ Partial Public Class frmTranCashCollection3
                 rowTranDet("debit") = 0
                 rowTranDet("credit") = 0
                 rowTranDet("doc_num_loan") = Nothing
-                rowTranDet("idcheck") = Nothing
+                rowTranDet("idcheck") = DBNull.Value
                 myDataSetTranDet.Tables(0).Rows.Add(rowTranDet)
                 myBindingSourceTranDet.EndEdit()
                 ' The new row is saved first, then the id read from GetLastID is written into

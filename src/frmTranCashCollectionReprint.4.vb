@@ -486,7 +486,7 @@ Partial Public Class frmTranCashCollectionReprint
                 rowItem("debit") = 0
                 rowItem("credit") = 0
                 rowItem("doc_num_loan") = Nothing
-                rowItem("idcheck") = Nothing
+                rowItem("idcheck") = DBNull.Value
                 myDataSetTranDet.Tables(0).Rows.Add(rowItem)
 
                 myBindingSourceTranDet.EndEdit()

@@ -384,7 +384,7 @@ Partial Public Class frmTranCashDisbursementCash
                     .Item("gl4_code") = fSelectAccountRegister.gl4_code_return
                     .Item("gl4_name") = fSelectAccountRegister.gl4_name_return
                     '------------
-                    .Item("idcheck") = Nothing
+                    .Item("idcheck") = DBNull.Value
                     .Item("doc_num_loan") = Nothing 'reset
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))

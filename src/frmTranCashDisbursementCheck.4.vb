@@ -302,7 +302,7 @@ Partial Public Class frmTranCashDisbursementCheck
                     .Item("gl4_code") = fSelectAccountRegister.gl4_code_return
                     .Item("gl4_name") = fSelectAccountRegister.gl4_name_return
                     'just renew
-                    .Item("idcheck") = Nothing
+                    .Item("idcheck") = DBNull.Value
                     .Item("doc_num_loan") = Nothing
                     myBindingSourceTranDet.EndEdit()
                     'must:

@@ -84,11 +84,11 @@ Partial Public Class frmTranCashDisbursementCheck
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
 
-            ' A new check is refused while the last check still has no bank branch, so at most one
-            ' check lacks a branch.
+            ' A new check is refused while the last check still has no bank of ours, so at most one
+            ' check lacks its bank.
             If myDataSetCheck.Tables(0).Rows.Count > 0 Then
                 myBindingSourceCheck.MoveLast()
-                If IsDBNull(myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position).Item("idbank_branch")) Then
+                If IsDBNull(myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position).Item("idbank_our")) Then
                     Exit Sub
                 End If
             End If
@@ -102,8 +102,9 @@ Partial Public Class frmTranCashDisbursementCheck
             End If
 
             ' A non-numeric total makes CType throw, and the Catch below shows the error.
-            Dim total_credit As Double = CType(TextBoxTotalCredit.Text, Double)
-            If total_credit <= 0 Then
+            ' A voucher pays out its debit lines, so the check needs a debit total.
+            Dim total_debit As Double = CType(TextBoxTotalDebit.Text, Double)
+            If total_debit <= 0 Then
                 MsgBox("Must have an amount.", MsgBoxStyle.Information, Me.Text)
                 Exit Sub
             End If

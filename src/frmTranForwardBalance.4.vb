@@ -140,7 +140,7 @@ Partial Public Class frmTranForwardBalance
                 newrow.Cells("account_name").Value = fSelectAccountRegister.client_name_return
                 newrow.Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
                 newrow.Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
-                newrow.Cells("idcheck").Value = Nothing
+                newrow.Cells("idcheck").Value = DBNull.Value
                 newrow.Cells("doc_num_loan").Value = Nothing
                 ' The row is saved before GetLastID is read so that the database has assigned the
                 ' new line's id; the id is then linked to the chosen account register entry and

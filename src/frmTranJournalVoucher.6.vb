@@ -177,7 +177,7 @@ Partial Public Class frmTranJournalVoucher
                                     newRow("debit") = 0
                                     newRow("credit") = credit
                                 End If
-                                newRow("idcheck") = Nothing
+                                newRow("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(newRow)
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
@@ -255,7 +255,7 @@ Partial Public Class frmTranJournalVoucher
                                     newRow("debit") = 0
                                     newRow("credit") = credit
                                 End If
-                                newRow("idcheck") = Nothing
+                                newRow("idcheck") = DBNull.Value
 
                                 myDataSetTranDet.Tables(0).Rows.Add(newRow)
                                 myBindingSourceTranDet.EndEdit()

@@ -37,7 +37,7 @@ Partial Public Class frmTranJournalVoucher_View
                     .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
                     .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
 
-                    .Cells("idcheck").Value = Nothing
+                    .Cells("idcheck").Value = DBNull.Value
                     .Cells("doc_num_loan").Value = Nothing
 
                     ' The line is saved before GetLastID so that the database has assigned its id.

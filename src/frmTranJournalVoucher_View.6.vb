@@ -158,7 +158,7 @@ Partial Public Class frmTranJournalVoucher_View
 
                                 ' New lines carry no check, in keeping with the rule that a line
                                 ' with a check cannot take a loan.
-                                drNewRow.Item("idcheck") = Nothing
+                                drNewRow.Item("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(drNewRow)
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(CType(myDataSetTranDet.Tables(0), DataTable))
@@ -229,7 +229,7 @@ Partial Public Class frmTranJournalVoucher_View
                                     drNewRow.Item("debit") = 0
                                     drNewRow.Item("credit") = amount
                                 End If
-                                drNewRow.Item("idcheck") = Nothing
+                                drNewRow.Item("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(drNewRow)
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(CType(myDataSetTranDet.Tables(0), DataTable))

@@ -188,7 +188,7 @@ Partial Public Class frmTranPurchaseJournal
                                     newRow("credit") = charge_amount
                                 End If
 
-                                newRow("idcheck") = Nothing
+                                newRow("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(newRow)
 
                                 myBindingSourceTranDet.EndEdit()
@@ -268,7 +268,7 @@ Partial Public Class frmTranPurchaseJournal
                                     newRow2("credit") = charge_amount
                                 End If
 
-                                newRow2("idcheck") = Nothing
+                                newRow2("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(newRow2)
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))

@@ -176,7 +176,7 @@ Partial Public Class frmTranSalesJournal
                                     myRowTranDet("credit") = amount
                                 End If
 
-                                myRowTranDet("idcheck") = Nothing
+                                myRowTranDet("idcheck") = DBNull.Value
 
                                 myDataSetTranDet.Tables(0).Rows.Add(myRowTranDet)
 
@@ -248,7 +248,7 @@ Partial Public Class frmTranSalesJournal
                                     myRowTranDet("credit") = amount
                                 End If
 
-                                myRowTranDet("idcheck") = Nothing
+                                myRowTranDet("idcheck") = DBNull.Value
 
                                 myDataSetTranDet.Tables(0).Rows.Add(myRowTranDet)
 

@@ -203,7 +203,7 @@ Partial Public Class frmTranSavingsInterest
                                     row("credit") = AmountCharge
                                 End If
 
-                                row("idcheck") = Nothing
+                                row("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(row)
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
@@ -292,7 +292,7 @@ Partial Public Class frmTranSavingsInterest
                                     row("credit") = AmountCharge
                                 End If
 
-                                row("idcheck") = Nothing
+                                row("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(row)
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))

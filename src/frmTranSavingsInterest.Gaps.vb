@@ -387,7 +387,7 @@ Partial Public Class frmTranSavingsInterest
                     .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
                     .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
 
-                    .Cells("idcheck").Value = Nothing
+                    .Cells("idcheck").Value = DBNull.Value
                     .Cells("doc_num_loan").Value = Nothing
 
                     ' The first save inserts the line so the database assigns its id. GetLastID

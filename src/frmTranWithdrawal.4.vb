@@ -183,7 +183,7 @@ Partial Public Class frmTranWithdrawal
                     .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
                     .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
 
-                    .Cells("idcheck").Value = Nothing
+                    .Cells("idcheck").Value = DBNull.Value
                     .Cells("doc_num_loan").Value = Nothing
                     ' The amount is cleared on every reselection, so the withdrawal is entered
                     ' again against the new account.

@@ -676,6 +676,14 @@ Partial Public Class frmTranWithdrawalHoldOut
         fHelp.WebBrowser1.Focus()
     End Sub
 
+    Private Sub ToolStripButtonF1Help_Click(sender As Object, e As EventArgs) Handles ToolStripButtonF1Help.Click
+        F1Help()
+    End Sub
+
+    Private Sub ToolStripButtonHotKeys_Click(sender As Object, e As EventArgs) Handles ToolStripButtonHotKeys.Click
+        HotKeys()
+    End Sub
+
     Private Sub FillDataClientImage()
         Try
             ' When Client_ID is unset no query runs, and the pictures keep whatever they showed

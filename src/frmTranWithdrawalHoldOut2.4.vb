@@ -182,7 +182,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 iRow.Cells("account_name").Value = fSelectAccountRegister.client_name_return
                 iRow.Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
                 iRow.Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
-                iRow.Cells("idcheck").Value = Nothing
+                iRow.Cells("idcheck").Value = DBNull.Value
                 iRow.Cells("doc_num_loan").Value = Nothing
                 ' For an account line the withdrawal goes in debit, so the cursor moves to debit
                 ' afterwards. Loan lines are filled in credit instead.

@@ -123,6 +123,32 @@ Partial Public Class frmTranWithdrawalHoldOut2
     End Sub
 
     ' (as in frmTranWithdrawalHoldOut)
+    Private Sub HotKeys()
+        ' Hot keys reuse an open window found by its title before creating a new one.
+        For Each f As Form In MDIParent1.MdiChildren
+            If f.Text = "Collection Hot Keys" Then
+                f.BringToFront()
+                Exit Sub
+            End If
+        Next
+        Dim fHelp As New frmHelp
+        fHelp.url_wp = Application.StartupPath & "\PelleBex Quick Reference\files\CollectionHotKeys.html"
+        fHelp.Text = "Collection Hot Keys"
+        fHelp.MdiParent = MDIParent1
+        fHelp.Show()
+        fHelp.Focus()
+        fHelp.WebBrowser1.Focus()
+    End Sub
+
+    Private Sub ToolStripButtonF1Help_Click(sender As Object, e As EventArgs) Handles ToolStripButtonF1Help.Click
+        F1Help()
+    End Sub
+
+    Private Sub ToolStripButtonHotKeys_Click(sender As Object, e As EventArgs) Handles ToolStripButtonHotKeys.Click
+        HotKeys()
+    End Sub
+
+    ' (as in frmTranWithdrawalHoldOut)
     Private Sub LoadPicture()
 
         Try

@@ -198,7 +198,7 @@ Partial Public Class frmTranZALVATIA
                                     newRow1("credit") = DmAmount
                                 End If
 
-                                newRow1("idcheck") = Nothing
+                                newRow1("idcheck") = DBNull.Value
                                 myDataSetTranDet.Tables(0).Rows.Add(newRow1)
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
@@ -280,7 +280,7 @@ Partial Public Class frmTranZALVATIA
                                     newRow("debit") = 0
                                     newRow("credit") = DmAmount
                                 End If
-                                newRow("idcheck") = Nothing
+                                newRow("idcheck") = DBNull.Value
 
                                 myDataSetTranDet.Tables(0).Rows.Add(newRow)
                                 myBindingSourceTranDet.EndEdit()

@@ -58,7 +58,7 @@ Partial Public Class frmTranZALVATIA_View
                     .Cells("account_name").Value = fSelectAccountRegister.client_name_return
                     .Cells("gl4_code").Value = fSelectAccountRegister.gl4_code_return
                     .Cells("gl4_name").Value = fSelectAccountRegister.gl4_name_return
-                    .Cells("idcheck").Value = Nothing
+                    .Cells("idcheck").Value = DBNull.Value
                     .Cells("doc_num_loan").Value = Nothing
 
                     ' The line is written first, before GetLastID is read. The value GetLastID

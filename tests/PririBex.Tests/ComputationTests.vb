@@ -105,6 +105,9 @@ Public Class ComputationTests
             Next
             Raise(main, "SavingsInterest2ToolStripMenuItem_Click")
             Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Savings Interest - 2"))
+            ' Distribute Dividend/Patref opens the one distribution screen.
+            main.DitributeDividendPatrefToolStripMenuItem.PerformClick()
+            Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Distribute Dividend - PatRef 2"))
         Finally
             For Each child As Form In main.MdiChildren
                 child.Close()
@@ -221,6 +224,95 @@ Public Class ComputationTests
             Assert.Equal(120.0, CDbl(r("interest_avg")))
             Assert.Equal(120.0, CDbl(r("interest_lowest")))
         End Using
+    End Sub
+
+    Private Shared Sub ShowAccounts(ByVal idgl4 As Object, ByVal code As String, ByVal ParamArray boxes() As ComboBox)
+        For Each box As ComboBox In boxes
+            Dim gl As New DataTable
+            gl.Columns.Add("idgl4") : gl.Columns.Add("gl4_name")
+            gl.Rows.Add(idgl4.ToString(), code)
+            box.DataSource = gl
+            box.DisplayMember = "gl4_name"
+            box.ValueMember = "idgl4"
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SavingsInterest3PostsEachInterestAgainstTheExpense()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient(False)
+        Dim code As String = Unique("T")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0),(@p0,@p2,@p2,1)", ProjectID, code, code & "X")
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Dim idexp As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "X")
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2025-12-15',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,6000)", idgl4, idclient)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", idaccount)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code)
+
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "SavingsInterest3ToolStripMenuItem_Click")
+        Dim f As frmSavingsInterest3 = main.MdiChildren.OfType(Of frmSavingsInterest3)().First()
+        Try
+            ShowAccounts(idgl4, code, f.ComboBoxSavingsDeposit, f.cboAccountRegister)
+            ShowAccounts(idexp, code & "X", f.cboInterestExpense)
+            f.RadioButtonMonthly.Checked = True
+            f.rbAverageDailyBalance.Checked = True
+            f.dtMonthEndDate.Value = #1/15/2026#
+            f.txtInterestPerAnnum.Text = "12"
+            f.txtMinimumBalanceToCompute.Text = "100"
+            f.chkComputeDormant.Checked = True
+            f.btnProcess.PerformClick()
+            ' 6,000 all month at 12% a year: 60.00 for the month, posted in a journal voucher.
+            OnDialog(Of frmSelectDocumentUnused2)(Sub(d)
+                                                      For i As Integer = 1 To 60
+                                                          If d.DataGridView.RowCount > 0 Then Exit For
+                                                          Application.DoEvents()
+                                                          Threading.Thread.Sleep(50)
+                                                      Next
+                                                      d.ButtonSelect.PerformClick()
+                                                  End Sub)
+            Raise(f, "btnSelectDocument_Click")
+            Dim idtran As String = CStr(Field(f, "id"))
+            Assert.True(idtran <> "", MessagesText())
+            Raise(f, "btnPostInterest_Click")
+            Assert.Equal(60D, CDec(Scalar("SELECT credit FROM trandet WHERE idtran=@p0 AND idclient=@p1", idtran, idclient)))
+            Assert.Equal(CDec(Scalar("SELECT sum(credit) FROM trandet WHERE idtran=@p0", idtran)), CDec(Scalar("SELECT debit FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, idexp)))
+            Assert.True(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DividendReportGetsEachMembersDividend()
+        EnsureAdmin()
+        Dim a As Object = NewClient(False), b As Object = NewClient(False)
+        Dim doc As String = Unique("V")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 1 FROM doc_type WHERE description='DIVIDEND'", ProjectID, doc)
+        Dim iddoc As Object = Scalar("SELECT iddoc_num FROM doc_num WHERE doc_num=@p0", doc)
+        Exec("INSERT INTO dividend (idproject, iddoc_num, posted, cancelled) VALUES (@p0,@p1,0,0)", ProjectID, iddoc)
+        Dim id As Object = Scalar("SELECT MAX(iddividend) FROM dividend")
+        Exec("INSERT INTO div_det (iddividend, idclient, average, dividend, patref) VALUES (@p0,@p1,1000,50,0),(@p0,@p2,2000,100,0)", id, a, b)
+
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "DividendComputationToolStripMenuItem_Click")
+        Dim f As frmDividendComputation = main.MdiChildren.OfType(Of frmDividendComputation)().First()
+        Try
+            SetField(f, "iddoc_num", CInt(iddoc))
+            CallPrivate(f, "RefreshData")
+            f.btnPrint.PerformClick()
+            Application.DoEvents()
+            Dim r As frmReportDividend = main.MdiChildren.OfType(Of frmReportDividend)().First()
+            Dim rows As DataTable = r.Data.Tables("Dividend")
+            Assert.Equal(2, rows.Rows.Count)
+            Assert.Equal(150D, CDec(rows.Compute("sum(dividend)", "")))
+            r.Close()
+        Finally
+            f.Close()
+        End Try
     End Sub
 
 End Class

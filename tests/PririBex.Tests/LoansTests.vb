@@ -89,7 +89,7 @@ Public Class LoansTests
             Assert.True(CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows.Count > 0, MessagesText())
             Dim loanRow As DataRow = CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)
             Assert.Equal(docno, CStr(loanRow("doc_num")))
-            Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)))
+            Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)), "used")
             ' The client, then amount, terms and rates as typed.
             OnDialog(Of frmSelectClient)(Sub(d)
                                              Pump(800)
@@ -118,7 +118,7 @@ Public Class LoansTests
             loanRow("service_rate") = 2D
             Raise(f, "ButtonSave_Click")
             Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
-            Assert.True(idloan > 0)
+            Assert.True(idloan > 0, MessagesText())
             Assert.Equal(12000D, CDec(Scalar("SELECT loan_amount FROM loan WHERE idloan=@p0", idloan)))
             ' Create Amortization on the loan tab: the schedule is saved and shown on its tab.
             Raise(f, "ButtonCalculateAmort2_Click")
@@ -247,6 +247,166 @@ Public Class LoansTests
                 child.Close()
             Next
         End Try
+    End Sub
+
+    ''' <summary>The screen a Transaction > Loans item opens, after its Shown has loaded it.</summary>
+    Private Shared Function OpenLoanScreen(ByVal main As MDIParent1, ByVal handler As String, ByVal caption As String) As Form
+        Raise(main, handler)
+        Pump(1500)
+        Return main.MdiChildren.First(Function(c) c.Text = caption)
+    End Function
+
+    ''' <summary>
+    ''' A loan entered on an opened screen as the user types it (12,000 at 12% a year over 12
+    ''' months, 2% fee amortized), then Create Amortization.
+    ''' </summary>
+    Private Shared Sub CreateSchedule(ByVal f As Form, ByVal idloan As Integer, ByVal diminishing As Boolean, ByVal addOn As Boolean)
+        Dim fi As Reflection.FieldInfo = f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        fi.SetValue(f, Convert.ChangeType(idloan, fi.FieldType))
+        SetField(f, "interest_type", "YEAR")
+        SetField(f, "terms_type", "MONTH")
+        Dim boxes As String() = {"TextBoxLoanAmount", "12000", "TextBoxInterestRate", "12", "TextBoxTerms", "12",
+                                 "TextBoxNumberPayment", "12", "TextBoxServiceFeeRate", "2", "TextBoxServiceFeeFixAmt", "0"}
+        For i As Integer = 0 To boxes.Length - 1 Step 2
+            CType(Field(f, boxes(i)), TextBox).Text = boxes(i + 1)
+        Next
+        Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+        mode.DropDownStyle = ComboBoxStyle.DropDown
+        mode.Text = "MONTHLY"
+        CType(Field(f, "DateTimePickerDateGranted"), DateTimePicker).Value = #1/5/2026#
+        CType(Field(f, "DateTimePickerFirstPayment"), DateTimePicker).Value = #2/5/2026#
+        CType(Field(f, If(diminishing, "RadioButtonDiminishing", "RadioButtonStraight")), RadioButton).Checked = True
+        CType(Field(f, If(addOn, "RadioButtonAddOn1", "RadioButtonDeductedInAdvance1")), RadioButton).Checked = True
+        CType(Field(f, "CheckBoxServiceFeeAmortize"), CheckBox).Checked = True
+        CType(Field(f, "CheckBoxPosted"), CheckBox).Checked = False
+        ' Create Amortization (on some screens one handler serves it and Import Amortization).
+        Raise(f, If(f.GetType().GetMethod("ButtonCalculateAmort2_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) Is Nothing, "ButtonCalculateAmort_Click", "ButtonCalculateAmort2_Click"))
+    End Sub
+
+    Private Shared Sub CloseChildren(ByVal main As MDIParent1)
+        For Each child As Form In main.MdiChildren
+            child.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EachLoanApplicationItemCreatesItsSchedule()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        ' menu item, screen, diminishing, add-on interest, total principal and interest. Diminishing:
+        ' the balance starts at 12,240 (the 2% fee amortized), 1,000 a month, the last payment takes
+        ' the rest; 1% a month on each balance (12,240 + 11,240 + ... + 2,240) = 808.80.
+        Dim jobs As New List(Of Object()) From {
+            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2", True, False, 12240D, 808.8D},
+            New Object() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure 2", False, True, 12000D, 1440D},
+            New Object() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest", True, False, 12240D, 808.8D},
+            New Object() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction", False, True, 12000D, 1440D}}
+        Try
+            For Each job As Object() In jobs
+                Messages.Clear()
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenLoanScreen(main, CStr(job(0)), CStr(job(1)))
+                CreateSchedule(f, idloan, CBool(job(2)), CBool(job(3)))
+                Dim got As String = CStr(job(1)) & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' ',SUM(principal),' ',SUM(interest),' ',SUM(service)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)) & " " & MessagesText()
+                Assert.True(12L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)), got)
+                Assert.True(CDec(job(4)) = CDec(Scalar("SELECT SUM(principal) FROM amort WHERE idloan=@p0", idloan)), got)
+                Assert.True(CDec(job(5)) = CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)), got)
+                Assert.True(240D = CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)), got)
+                ' The schedule is shown again on its tab.
+                Assert.Equal(CDec(job(4)), CDec(CType(Field(f, "TextBoxTotalPrincipal"), TextBox).Text))
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WithShareScheduleAddsShareAndSavingsToEachPayment()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idloan As Integer = NewLoan(12000D)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share")
+            CType(Field(f, "TextBoxShare"), TextBox).Text = "100"
+            CType(Field(f, "TextBoxSavings"), TextBox).Text = "50"
+            CreateSchedule(f, idloan, True, False)
+            Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)))
+            Assert.Equal(1800D, CDec(Scalar("SELECT SUM(share_amort + savings_amort) FROM amort WHERE idloan=@p0", idloan)))
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0 AND total_amort <> amount + 150", idloan)))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReleaseMonitorReleasesOnlyAPostedLoan()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim posted As Integer = NewLoan(1000D)
+        Dim unposted As Integer = NewLoan(1000D)
+        Exec("UPDATE loan SET posted=1 WHERE idloan=@p0", posted)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanReleasedStatusToolStripMenuItem_Click", "For Releasing Monitor")
+            Raise(f, "ButtonRefresh_Click")
+            Dim bs As BindingSource = CType(Field(f, "myBindingSource"), BindingSource)
+            Messages.Clear()
+            bs.Position = bs.Find("idloan", unposted)
+            Raise(f, "ButtonCloseLoan_Click")
+            Assert.Contains("Loan Not Posted.", MessagesText())
+            Assert.False(CBool(Scalar("SELECT released FROM loan WHERE idloan=@p0", unposted)))
+            bs.Position = bs.Find("idloan", posted)
+            Raise(f, "ButtonCloseLoan_Click")
+            Assert.True(CBool(Scalar("SELECT released FROM loan WHERE idloan=@p0", posted)))
+            Assert.Equal(-1, bs.Find("idloan", posted))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MenuOptionsPickTheVersionOfALoanScreen()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim items As New Dictionary(Of String, String) From {
+            {"Loan Application - Straight", "LoanApplicationToolStripMenuItem_Click_Menu"},
+            {"Loan Application - DM/CM Straight", "LoanApplicationCMDMToolStripMenuItem_Click"},
+            {"Loan Application - Restructure Straight", "LoanApplicationRestructureToolStripMenuItem_Click"}}
+        Try
+            For Each item As KeyValuePair(Of String, String) In items
+                Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name=@p0", item.Key)
+                Raise(main, item.Value)
+                Assert.Contains(main.MdiChildren, Function(c) c.Text = item.Key)
+            Next
+            ' Loan Application New is opened by the Loan List, beside it.
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
+            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application New'")
+            Raise(main, "LoanApplicationToolStripMenuItem_Click_Menu")
+            Pump(1500)
+            Assert.Contains(main.MdiChildren, Function(c) c.Text = "Loan List")
+            Assert.Contains(main.MdiChildren, Function(c) c.Text = "Loan Application New")
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - DM/CM Straight','Loan Application - Restructure Straight','Loan Application New')")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TmpRefresh()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim f As Form = OpenLoanScreen(main, "LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2")
+        SetField(f, "Loan_ID", 66)
+        CallPrivate(f, "RefreshLoan")
+        Exec("DELETE FROM trandet_netproceed WHERE idloan=66")
+        Messages.Clear()
+        Dim st As New System.Text.StringBuilder
+        AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, ev)
+                                                                   If TypeOf ev.Exception Is FormatException OrElse TypeOf ev.Exception Is ArgumentOutOfRangeException Then st.AppendLine(ev.Exception.GetType().Name & Environment.StackTrace)
+                                                               End Sub
+        Raise(f, "ButtonCompute_Click")
+        Assert.True(False, MessagesText() & st.ToString())
+        CloseChildren(main)
     End Sub
 
 End Class

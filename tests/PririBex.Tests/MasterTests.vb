@@ -202,7 +202,7 @@ Public Class MasterTests
             {"ChartOfAccountsToolStripMenuItem_Click", "Chart of Accounts"}, {"UsersToolStripMenuItem_Click", "Users File"},
             {"EventsRecordToolStripMenuItem_Click", "Events Record"}, {"ElectionWinnersToolStripMenuItem_Click", "Election Winners"},
             {"ConsolidatedSetupToolStripMenuItem_Click", "Consolidated Setup"}, {"DueFromToToolStripMenuItem_Click", "Due From/To"},
-            {"OtherAssetsSetupToolStripMenuItem_Click", "Other Assets Setup"}}
+            {"OtherAssetsSetupToolStripMenuItem_Click", "Other Assets Setup"}, {"CustomPrintingToolStripMenuItem_Click", "Printing Setup"}}
         Try
             For Each item As KeyValuePair(Of String, String) In items
                 Raise(main, item.Key)
@@ -215,6 +215,86 @@ Public Class MasterTests
             For Each child As Form In main.MdiChildren
                 child.Close()
             Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FiscalYearSavesTheYearAndItsMonthOnceOnly()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "FiscalYearToolStripMenuItem_Click")
+        Dim f As frmFiscalYear = main.MdiChildren.OfType(Of frmFiscalYear)().First()
+        Application.DoEvents()
+        Try
+            Dim year As Integer = CInt(Scalar("SELECT GREATEST(2099, IFNULL(MAX(CAST(fiscal_year AS UNSIGNED)),0))+1 FROM fiscal_year"))
+            f.NumericUpDownYear.Value = year
+            f.ToolStripButtonAddLoanCharges_Type.PerformClick()
+            Dim idyear As Object = Scalar("SELECT idfiscal_year FROM fiscal_year WHERE fiscal_year=@p0", year.ToString())
+            Assert.NotNull(idyear)
+            f.DateTimePickerFiscalMonth.Value = New Date(year, 3, 10)
+            f.ToolStripButtonAddLoanType.PerformClick()
+            f.ButtonSave.PerformClick()
+            Assert.Equal("March", CStr(Scalar("SELECT fiscal_month FROM fiscal_month WHERE idfiscal_year=@p0", idyear)))
+            ' The same year a second time is refused and not kept.
+            f.ToolStripButtonAddLoanCharges_Type.PerformClick()
+            Assert.Contains("Duplicate entry", MessagesText())
+            Assert.Equal(1L, CLng(Scalar("SELECT count(*) FROM fiscal_year WHERE fiscal_year=@p0", year.ToString())))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UsersAdministrationSavesTheUserAndItsLogin()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "UsersToolStripMenuItem_Click")
+        Dim f As frmUsers = main.MdiChildren.OfType(Of frmUsers)().First()
+        Listed(f.dgvUsers)
+        Dim login As String = Unique("u")
+        Try
+            f.btnAdd.PerformClick()
+            Dim grid As DataGridView = f.dgvUsers
+            Dim row As DataGridViewRow = grid.Rows(grid.Rows.Count - 1)
+            grid.CurrentCell = row.Cells("user_name")
+            Dim data As DataRow = CType(row.DataBoundItem, DataRowView).Row
+            data("user_name") = "USER " & login
+            data("user_login") = login
+            data("employee_id") = login
+            data("initial") = "TU"
+            data("position") = "CLERK"
+            ' Under Mono, GetLastRow(None) is -1, so the cell-edit path that grants the login never
+            ' runs: the user is saved with Save and the login made by the same GrantUser.
+            Raise(f, "btnSave_Click")
+            Dim idusers As Object = Scalar("SELECT idusers FROM users WHERE user_login=@p0", login)
+            Assert.True(idusers IsNot Nothing, MessagesText())
+            Assert.Equal(True, CallPrivate(f, "GrantUser", login, False, False))
+            Assert.Equal(1, RootQuery("SELECT user FROM mysql.user WHERE user='" & login & "'").Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoanSetupAddsTheLoanAccountAndSavesItsFinesRate()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("8")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p2,1,0,0)", ProjectID, code, "LOAN " & code)
+        Raise(main, "LoanSetupToolStripMenuItem_Click")
+        Dim f As frmLoanSetup = main.MdiChildren.OfType(Of frmLoanSetup)().First()
+        Try
+            Listed(f.DataGridViewLoan)
+            OnDialog(Of frmSelectGL_All)(Sub(d)
+                                              Listed(d.DataGridView)
+                                              d.TextBoxSearch.Text = code
+                                              d.ButtonSelect.PerformClick()
+                                          End Sub)
+            f.ToolStripButtonAddLoan.PerformClick()
+            Assert.True(CBool(Scalar("SELECT subsidiary FROM gl4 WHERE gl4_code=@p0", code)))
+            Dim row As DataRow = CType(Field(f, "myDataSet"), DataSet).Tables(0).Select("gl4_code='" & code & "'")(0)
+            row("fines_rate") = 3
+            f.ButtonSave.PerformClick()
+            Assert.Equal(3D, CDec(Scalar("SELECT fines_rate FROM gl4 WHERE gl4_code=@p0", code)))
+        Finally
+            f.Close()
         End Try
     End Sub
 

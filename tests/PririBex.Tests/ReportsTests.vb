@@ -40,8 +40,9 @@ Public Class ReportsTests
 
     ''' <summary>
     ''' One project: a 1,000 deposit (OR), a 5,000 loan release (CV), a 600 payment of 500
-    ''' principal and 100 interest (OR), 200 salaries (CV), a 300 withdrawal (SW), 100 savings to
-    ''' share capital (JV), an unposted 999 receipt and a closing entry of the interest (CE).
+    ''' principal and 100 interest (OR), 200 salaries (CV, check of 200), a 300 withdrawal (SW), 100
+    ''' savings to share capital (JV), 7 (PJ), 8 (SJ) and 9 (DM) between savings and share capital, an
+    ''' unposted 999 receipt and a closing entry of the interest (CE).
     ''' </summary>
     Private Shared Sub EnsureEntries()
         EnsureAdmin()
@@ -59,9 +60,14 @@ Public Class ReportsTests
         Post("OR", #11/2/2026#, True, {Cash, 1000D, 0D}, {Savings, 0D, 1000D})
         Post("CV", #11/3/2026#, True, {Loans, 5000D, 0D}, {Cash, 0D, 5000D})
         Post("OR", #12/1/2026#, True, {Cash, 600D, 0D}, {Loans, 0D, 500D}, {Interest, 0D, 100D})
-        Post("CV", #12/5/2026#, True, {Salaries, 200D, 0D}, {Cash, 0D, 200D})
+        Dim cv As Integer = Post("CV", #12/5/2026#, True, {Salaries, 200D, 0D}, {Cash, 0D, 200D})
+        Exec("INSERT INTO check_num (idproject, check_num, used) VALUES (@p0,@p1,1)", Project, Unique("CHK"))
+        Exec("INSERT INTO check_out (idtran, idcheck_num, check_date, check_amount, payee) VALUES (@p0,@p1,'2026-12-05',200,'PAYEE')", cv, NewId())
         Post("SW", #12/6/2026#, True, {Savings, 300D, 0D}, {Cash, 0D, 300D})
         Post("JV", #12/7/2026#, True, {Savings, 100D, 0D}, {Share, 0D, 100D})
+        Post("PJ", #12/10/2026#, True, {Share, 7D, 0D}, {Savings, 0D, 7D})
+        Post("SJ", #12/11/2026#, True, {Savings, 8D, 0D}, {Share, 0D, 8D})
+        Post("DM", #12/12/2026#, True, {Savings, 9D, 0D}, {Share, 0D, 9D})
         Post("OR", #12/8/2026#, False, {Cash, 999D, 0D}, {Savings, 0D, 999D})
         Post("CE", #12/31/2026#, True, {Interest, 100D, 0D}, {Share, 0D, 100D})
     End Sub
@@ -268,6 +274,92 @@ Public Class ReportsTests
             Dim ds As DataSet = CType(f.GetType().GetField("myDataSetProcessed", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), DataSet)
             ' the sheet is in millions: loans of 4,500 give 0.0045 in column 1
             Assert.Contains(ds.Tables("BalanceSheet").Rows.Cast(Of DataRow)(), Function(r) r("gl3_name").ToString = title AndAlso Not IsDBNull(r("project1")) AndAlso CDec(r("project1")) = 0.0045D)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Each menu item as a user runs it: period November-December, the project chosen (the second
+    ''' filter where there are two; the general ledger's first is the cash account), Refresh; the
+    ''' viewer gets the table whose column adds up to what the posted entries give.
+    ''' </summary>
+    <Theory>
+    <InlineData("CRJPerCollectorToolStripMenuItem", "dsCollectionPerCollector_Collection", "Collection_Amount", 1600)>
+    <InlineData("CRJMonthlyToolStripMenuItem", "dsDailyCollection_Summary", "debit", 1600)>
+    <InlineData("CDJMonthlyToolStripMenuItem", "dsPurchaseJournal_Summary", "debit", 5200)>
+    <InlineData("CDJMonthlyDetailedOnePageToolStripMenuItem", "dsPurchaseJournal_PurchaseJournal", "Credit", 5200)>
+    <InlineData("IssuedCheckNumberToolStripMenuItem", "dsIssuedChecks_IssuedChecks", "check_amount", 200)>
+    <InlineData("PurchaseJournalToolStripMenuItem1", "dsPurchaseJournal_PurchaseJournal", "Debit", 7)>
+    <InlineData("SalesJournalBookToolStripMenuItem", "dsPurchaseJournal_PurchaseJournal", "Debit", 8)>
+    <InlineData("GeneralJournalMonthlyToolStripMenuItem1", "dsPurchaseJournal_Summary", "credit", 100)>
+    <InlineData("WithdrawalsPerTellerToolStripMenuItem", "dsDailyCashPosition_Withdrawal", "Amount", 300)>
+    <InlineData("ZALVATIADailyReportToolStripMenuItem", "dsZALVATIADaily_Summary", "debit", 9)>
+    <InlineData("GeneralLedgerMonthlyToolStripMenuItem", "dsGeneralLedgerDetailed_GeneralLedgerDetailed", "debit", 1600)>
+    <InlineData("TrialBalanceDetailedToolStripMenuItem", "dsTrialBalanceDetailed_TrialBalance", "debit_end", 4700)>
+    <InlineData("StatementOfOperationWithRangeToolStripMenuItem", "dsIncomeStatement_Income", "ToDate", 300)>
+    <InlineData("StatementOfOperationFiscalYearToolStripMenuItem", "dsIncomeStatement_Income", "ToDate", 300)>
+    Public Sub MenuReportShowsThePeriodsRows(ByVal item As String, ByVal source As String, ByVal column As String, ByVal total As Integer)
+        EnsureEntries()
+        Dim main As MDIParent1 = MainWindow()
+        Dim before As Form() = main.MdiChildren
+        Raise(main, item & "_Click")
+        Using f As Form = main.MdiChildren.Except(before).Single()
+            Dim find = Function(name As String) f.Controls.Find(name, True).FirstOrDefault()
+            If find("DateTimePickerFrom") IsNot Nothing Then CType(find("DateTimePickerFrom"), DateTimePicker).Value = D1
+            CType(find("DateTimePickerTo"), DateTimePicker).Value = D2
+            CType(If(find("ComboBoxFilter2"), find("ComboBoxFilter")), ComboBox).SelectedValue = Project
+            If TypeOf f Is frmReportGeneralLedger Then CType(find("ComboBoxFilter"), ComboBox).SelectedValue = Cash.ToString
+            CType(find("ButtonRefresh"), Button).PerformClick()
+            Dim viewer As Microsoft.Reporting.WinForms.ReportViewer = CType(find("ReportViewer1"), Microsoft.Reporting.WinForms.ReportViewer)
+            Assert.Equal(CDec(total), ReportSum(CType(viewer.LocalReport.DataSources(source).Value, DataTable), column))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Column Interface sets the cash account as the first column of the one-day Cash Disbursement
+    ''' Journal; the journal of the loan release day puts its
+    ''' cash credit in that column and the loan in the listed lines.
+    ''' </summary>
+    <Fact>
+    Public Sub ColumnInterfaceSetsTheDailyDisbursementJournalColumns()
+        EnsureEntries()
+        Dim main As MDIParent1 = MainWindow()
+        Exec("DELETE FROM column_interface WHERE idjournal_type=1")
+        Raise(main, "ColumnInterfaceToolStripMenuItem_Click")
+        Dim setup As Form = main.MdiChildren.Single(Function(c) c.Text = "Report Column Interface")
+        Dim columns As DataTable = CType(Field(setup, "myTable"), DataTable)
+        columns.Rows.Add()("idgl4") = Cash
+        CType(Field(setup, "ButtonSave"), Button).PerformClick()
+        setup.Close()
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM column_interface WHERE idjournal_type=1 AND idgl4=@p0 AND debit=0", Cash)))
+        Dim saved As String = ProjectID
+        ProjectID = Project
+        Raise(main, "CDJDailyToolStripMenuItem_Click")
+        Using f As Form = main.MdiChildren.Single(Function(c) c.Text = "Cash Disbursement Journal")
+            CType(Field(f, "DateTimePickerDocDate"), DateTimePicker).Value = #11/3/2026#
+            CType(Field(f, "ButtonRefresh"), Button).PerformClick()
+            ProjectID = saved
+            Dim viewer As Microsoft.Reporting.WinForms.ReportViewer = CType(Field(f, "ReportViewer1"), Microsoft.Reporting.WinForms.ReportViewer)
+            Dim t As DataTable = CType(viewer.LocalReport.DataSources("dsCashDisbursementJournal_CashDisbursement").Value, DataTable)
+            Assert.Equal(5000D, ReportSum(t, "col1"))
+            Assert.Equal("LOANS RECEIVABLE", t.Rows(0)("gl4_name").ToString)
+            Assert.Equal(5000D, ReportSum(CType(viewer.LocalReport.DataSources("dsCashDisbursementJournal_Summary").Value, DataTable), "debit"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PCFSummaryFromTheMenuListsTheChosenReplenishment()
+        EnsureEntries()
+        Dim main As MDIParent1 = MainWindow()
+        Dim cv As Integer = Post("CV", #3/2/2027#, True)
+        For Each amount As Decimal In {30D, 45D}
+            Exec("INSERT INTO pettycash (idtran, idtran_pettycash) VALUES (@p0,@p1)", cv, Post("CD", #3/1/2027#, True, {Salaries, amount, 0D}, {Cash, 0D, amount}))
+        Next
+        Raise(main, "PCFSummaryToolStripMenuItem_Click")
+        Using f As Form = main.MdiChildren.Single(Function(c) c.Text = "PCF Summary")
+            CType(Field(f, "ComboBoxFilter"), ComboBox).SelectedValue = cv.ToString
+            Dim viewer As Microsoft.Reporting.WinForms.ReportViewer = CType(Field(f, "ReportViewer1"), Microsoft.Reporting.WinForms.ReportViewer)
+            Assert.Equal(2, CType(viewer.LocalReport.DataSources("Vouchers").Value, DataTable).Rows.Count)
+            Assert.Equal(75D, ReportSum(CType(viewer.LocalReport.DataSources("Summary").Value, DataTable), "debit"))
         End Using
     End Sub
 

@@ -23,7 +23,7 @@ Public Class ToolsTests
     <InlineData("ImportToTransaction2ToolStripMenuItem_Click", "Import to Transaction 2")>
     <InlineData("DataAnalysisToolStripMenuItem_Click", "Data Extractor")>
     <InlineData("RetrieveDataToolStripMenuItem_Click", "Client Migration")>
-    <InlineData("UpdateMembersToolStripMenuItem_Click", "Client Type Update")>
+    <InlineData("UpdateMembersToolStripMenuItem_Click", "Client Birthday Update")>
     <InlineData("EditReportToolStripMenuItem_Click", "Edit Report")>
     <InlineData("Report1ToolStripMenuItem_Click", "Loan Report 1")>
     Public Sub ToolsMenuItemOpensItsScreenOnce(ByVal handler As String, ByVal caption As String)
@@ -266,6 +266,49 @@ Public Class ToolsTests
                 Assert.Equal(1, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
             End If
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserLogListEndsTheChosenSession()
+        Dim main As MDIParent1 = MainWindow()
+        Using other As New MySql.Data.MySqlClient.MySqlConnection("server=" & Server & ";user id=" & gsUserLogin & ";password=" & gsUserPassword & gsPw & ";database=pellebexdb")
+            other.Open()
+            Dim thread As Integer = other.ServerThread
+            Raise(main, "UserLogListToolStripMenuItem_Click")
+            Dim f As frmUserLogList = main.MdiChildren.OfType(Of frmUserLogList)().First()
+            Try
+                For i As Integer = 1 To 100
+                    If f.DataGridView1.Rows.Count > 0 Then Exit For
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                Next
+                Dim row As DataGridViewRow = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells("id").Value) = thread)
+                f.DataGridView1.CurrentCell = row.Cells("id")
+                f.ButtonKill.PerformClick()
+                Assert.Contains("Kill successful", MessagesText())
+                Assert.False(other.Ping())
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClientBirthdayUpdateListsAndResetsTheBirthdays()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("B")
+        Exec("INSERT INTO client (idproject, client_code, account_name, birthdate) VALUES (@p0,@p1,'BIRTH, DAY','1980-05-17')", ProjectID, code)
+        main.UpdateMembersToolStripMenuItem.PerformClick()
+        Dim f As frmClientUpdateBirthday = main.MdiChildren.OfType(Of frmClientUpdateBirthday)().First()
+        Try
+            f.ButtonShow.PerformClick()
+            Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells("client_code").Value & "") = code)
+            f.ButtonResetClientType.PerformClick()
+            Assert.Contains("Reset Client Birthday successful", MessagesText())
+            Assert.True(IsDBNull(Scalar("SELECT birthdate FROM client WHERE client_code=@p0", code)))
+        Finally
+            f.Close()
+        End Try
     End Sub
 
 End Class

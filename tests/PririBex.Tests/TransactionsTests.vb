@@ -42,9 +42,13 @@ Public Class TransactionsTests
         Dim iddoc_num As String = NewDocNumbers(doc_type, 2)
         CType(Field(f, "TextBoxStartingNumber"), TextBox).Text = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
         SetField(f, "StartingNumber_iddoc_num", iddoc_num)
-        OnDialog(Of frmSelectDocumentUnused)(Sub(d) d.BeginInvoke(Sub() d.ButtonSelect.PerformClick()))
+        OnDialog(Of frmSelectDocumentUnused)(Sub(d) d.BeginInvoke(Sub()
+                                                                      Filled(d, d.DataGridView)
+                                                                      d.ButtonSelect.PerformClick()
+                                                                  End Sub))
         Raise(f, "btnAdd_Click")
         Application.DoEvents()
+        Assert.True(CInt(Field(f, "IDTran")) > 0, "no new document: " & MessagesText())
         Return f
     End Function
 
@@ -77,7 +81,59 @@ Public Class TransactionsTests
             rows(i)("idtrandet") = ids.Rows(i)(0)
         Next
         t.AcceptChanges()
+        ' As the grid does after each edited cell.
+        CallPrivate(f, "RefreshTotals")
     End Sub
+
+    ''' <summary>Prints with the screen's custom print button: the lines the print screen hands the viewer.</summary>
+    Private Shared Function PrintedRows(ByVal f As Form) As Integer
+        Dim shown As Integer = -1
+        OnDialog(Of frmPrintingCustomJV)(Sub(p)
+                                             ' Refresh, as the user would, in case the viewer is still being filled.
+                                             p.ButtonRefresh.PerformClick()
+                                             shown = p.ReportViewer1.LocalReport.DataSources(0).Value.Rows.Count
+                                             p.btnClose.PerformClick()
+                                         End Sub)
+        Raise(f, "ButtonPrintDocCustom_Click")
+        Return shown
+    End Function
+
+    ''' <summary>A select dialog's list filled: its Shown handler lets the form paint before it fills, and a test may answer it then.</summary>
+    Private Shared Sub Filled(ByVal d As Form, ByVal grid As DataGridView, Optional ByVal shown As String = "frmSelectLoanRelease_Shown")
+        If grid.RowCount = 0 Then Raise(d, shown)
+    End Sub
+
+    Private Shared Function Posted(ByVal f As Form) As Boolean
+        Return CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", Field(f, "IDTran")))
+    End Function
+
+    ''' <summary>Types a value into the first line's cell and validates it as the grid does on leaving it; True when refused.</summary>
+    Private Shared Function TypeInCell(ByVal f As Form, ByVal column As String, ByVal text As String) As Boolean
+        Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+        g.CurrentCell = g(column, 0)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        Dim e As DataGridViewCellValidatingEventArgs = CType(Activator.CreateInstance(GetType(DataGridViewCellValidatingEventArgs), BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, New Object() {g.CurrentCell.ColumnIndex, 0, text}, Nothing), DataGridViewCellValidatingEventArgs)
+        Raise(f, "dgvTranDet_CellValidating", e)
+        g.CancelEdit()
+        Return e.Cancel
+    End Function
+
+    ''' <summary>A member's savings account (a withdrawable account type) with a posted deposit; returns idaccount_register.</summary>
+    Private Shared Function NewSavings(ByVal deposit As Decimal, ByVal individual_holdout As Decimal, ByRef idgl4 As String, ByRef client_code As String) As String
+        idgl4 = NewAccount("SAVINGS")
+        Exec("UPDATE gl4 SET withdrawal=1, subsidiary=1, account=1 WHERE idgl4=@p0", idgl4)
+        client_code = Unique("M")
+        Exec("INSERT INTO client (idproject, client_code, account_name) VALUES (@p0,@p1,@p2)", ProjectID, client_code, "MEMBER " & client_code)
+        Dim idclient As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Dim iddoc_num As String = NewDocNumbers("ACCOUNT REGISTER", 1)
+        Exec("INSERT INTO account_register (idproject, iddoc_num, idgl4, idclient, holdout, posted) VALUES (@p0,@p1,@p2,@p3,@p4,1)", ProjectID, iddoc_num, idgl4, idclient, individual_holdout)
+        Dim idar As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0, CURDATE(), 1, 0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES (LAST_INSERT_ID(), @p0, @p1, 0, @p2)", idgl4, idclient, deposit)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES (LAST_INSERT_ID(), @p0)", idar)
+        Return idar
+    End Function
 
     <Theory>
     <InlineData("CashCollectionWithReprintToolStripMenuItem_Click", "Cash Collection - With Reprint")>
@@ -166,14 +222,7 @@ Public Class TransactionsTests
         Try
             SetLines(f, {New Object() {expense, 250, 0}, New Object() {cash, 0, 250}})
             Raise(f, "btnSave_Click")
-            Dim shown As Integer = -1
-            OnDialog(Of frmPrintingCustomJV)(Sub(p)
-                                                 Dim viewer = p.ReportViewer1
-                                                 shown = viewer.LocalReport.DataSources(0).Value.Rows.Count
-                                                 p.btnClose.PerformClick()
-                                             End Sub)
-            Raise(f, "ButtonPrintDocCustom_Click")
-            Assert.Equal(2, shown)
+            Assert.Equal(2, PrintedRows(f))
         Finally
             f.Close()
         End Try
@@ -200,5 +249,269 @@ Public Class TransactionsTests
             r.ShowDialog()
             Assert.True(1 = rows, MessagesText())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DisbursementCheckPostsWhenItsCheckCoversTheLinesAndTakesTheCheckNumber()
+        EnsureAdmin()
+        Dim expense As String = NewAccount("EXPENSE")
+        Dim bank_gl As String = NewAccount("BANK")
+        Exec("INSERT INTO bank_our (idproject, bankname, idgl4) VALUES (@p0,@p1,@p2)", ProjectID, "CV BANK " & bank_gl, bank_gl)
+        Dim idbank As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Dim check_num As String = Unique("K")
+        Exec("INSERT INTO check_num (idproject, idbank_our, batch, check_num, used) VALUES (@p0,@p1,0,@p2,0)", ProjectID, idbank, check_num)
+        Dim f As frmTranCashDisbursementCheck = NewVoucher(Of frmTranCashDisbursementCheck)("CASH DISBURSEMENT")
+        Try
+            SetLines(f, {New Object() {expense, 500, 0}})
+            ' A check of our bank for less than the lines, its number picked as the screen does.
+            Dim c As DataRow = CType(Field(f, "myDataSetCheck"), DataSet).Tables(0).NewRow
+            c("idtran") = Field(f, "IDTran") : c("idbank_our") = idbank : c("idgl4") = bank_gl : c("bankname") = "CV BANK"
+            c("check_date") = Today : c("check_amount") = 400 : c("payee") = "SUPPLIER"
+            c.Table.Rows.Add(c)
+            OnDialog(Of frmSelectCheckNumber)(Sub(d)
+                                                  Filled(d, d.DataGridView)
+                                                  d.ButtonSelect.PerformClick()
+                                              End Sub)
+            CallPrivate(f, "SelectCheckNumber")
+            Assert.True(CBool(Scalar("SELECT used FROM check_num WHERE check_num=@p0", check_num)), MessagesText())
+            MessageAnswer = DialogResult.Yes
+            Messages.Clear()
+            Raise(f, "CheckBoxPosted_Click")
+            Assert.Contains("Not Balanced.", MessagesText())
+            Assert.False(Posted(f))
+
+            c("check_amount") = 500
+            Raise(f, "CheckBoxPosted_Click")
+            Assert.True(Posted(f), MessagesText())
+            ' The check is credited to its bank's account.
+            Assert.Equal(500D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", Field(f, "IDTran"), bank_gl)))
+            Assert.Equal(500D, CDec(Scalar("SELECT co.check_amount FROM check_out co JOIN check_num cn ON co.idcheck_num=cn.idcheck_num WHERE cn.check_num=@p0", check_num)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DisbursementCashPostsWithoutACheckOnlyWhenItsLinesBalance()
+        EnsureAdmin()
+        Dim cash As String = NewAccount("CASH")
+        Dim expense As String = NewAccount("EXPENSE")
+        Dim f As frmTranCashDisbursementCash = NewVoucher(Of frmTranCashDisbursementCash)("CASH DISBURSEMENT-CASH")
+        Try
+            SetLines(f, {New Object() {expense, 300, 0}, New Object() {cash, 0, 200}})
+            MessageAnswer = DialogResult.Yes
+            Messages.Clear()
+            Raise(f, "ButtonPost_Click")
+            Assert.Contains("Not Balanced.", MessagesText())
+            Assert.False(Posted(f))
+            SetLines(f, {New Object() {expense, 300, 0}, New Object() {cash, 0, 300}})
+            Raise(f, "ButtonPost_Click")
+            Assert.True(Posted(f), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DMCMIsPostedAndUnpostedByTheAdministrator()
+        EnsureAdmin()
+        Dim loans As String = NewAccount("LOANS")
+        Dim savings As String = NewAccount("SAVINGS")
+        Dim f As frmTranZALVATIA = NewVoucher(Of frmTranZALVATIA)("DM/CM")
+        Try
+            SetLines(f, {New Object() {loans, 75, 0}, New Object() {savings, 0, 75}})
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "ButtonPost_Click")
+            Assert.True(Posted(f), MessagesText())
+            Raise(f, "ButtonPost_Click")
+            Assert.False(Posted(f), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavingsInterestVoucherPostsTheInterestToTheGeneralLedger()
+        EnsureAdmin()
+        Dim expense As String = NewAccount("INTEREST EXPENSE")
+        Dim savings As String = NewAccount("SAVINGS")
+        Dim f As frmTranSavingsInterest = NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST")
+        Try
+            SetLines(f, {New Object() {expense, 12.5D, 0}, New Object() {savings, 0, 12.5D}})
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "ButtonPost_Click")
+            Assert.True(Posted(f), MessagesText())
+            Assert.Equal(GetDocTypeID("SAVINGS INTEREST"), CStr(Scalar("SELECT iddoc_type FROM tran WHERE idtran=@p0", Field(f, "IDTran"))))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingEntryWithOnlyZeroLinesHasNothingToPost()
+        EnsureAdmin()
+        Dim income As String = NewAccount("INCOME")
+        Dim equity As String = NewAccount("UNDIVIDED")
+        Dim f As frmTranClosingEntry = NewVoucher(Of frmTranClosingEntry)("CLOSING ENTRY")
+        Try
+            SetLines(f, {New Object() {income, 0, 0}, New Object() {equity, 0, 0}})
+            MessageAnswer = DialogResult.Yes
+            Messages.Clear()
+            Raise(f, "ButtonPost_Click")
+            Assert.Contains("Nothing to Post", MessagesText())
+            Assert.False(Posted(f))
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", Field(f, "IDTran"))))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseJournalPostsAndPrintsItsLines()
+        EnsureAdmin()
+        Dim purchases As String = NewAccount("PURCHASES")
+        Dim payable As String = NewAccount("PAYABLE")
+        Dim f As frmTranPurchaseJournal = NewVoucher(Of frmTranPurchaseJournal)("PURCHASE JOURNAL")
+        Try
+            SetLines(f, {New Object() {purchases, 900, 0}, New Object() {payable, 0, 900}})
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "CheckBoxPosted_Click")
+            Assert.True(Posted(f), MessagesText())
+            Assert.Equal(2, PrintedRows(f))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SalesJournalLineTakesTheAccountPickedAndPosts()
+        EnsureAdmin()
+        Dim receivable As String = NewAccount("RECEIVABLE")
+        Dim sales As String = NewAccount("SALES")
+        Dim f As frmTranSalesJournal = NewVoucher(Of frmTranSalesJournal)("SALES JOURNAL")
+        Try
+            SetLines(f, {New Object() {DBNull.Value, 250, 0}})
+            Dim code As String = CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", receivable))
+            OnDialog(Of frmSelectGL_All)(Sub(d)
+                                             d.TextBoxSearch.Text = code
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            Raise(f, "ToolStripButtonGL_Click")
+            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", Field(f, "IDTran"), receivable)), MessagesText())
+            SetLines(f, {New Object() {receivable, 250, 0}, New Object() {sales, 0, 250}})
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "CheckBoxPosted_Click")
+            Assert.True(Posted(f), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WithdrawalCannotExceedTheAccountBalance()
+        EnsureAdmin()
+        Dim idgl4 As String = Nothing, client_code As String = Nothing
+        Dim idar As String = NewSavings(1000, 0, idgl4, client_code)
+        Dim f As frmTranWithdrawal = NewVoucher(Of frmTranWithdrawal)("SAVINGS WITHDRAWAL")
+        Try
+            SetLines(f, {New Object() {idgl4, 0, 0}})
+            CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0).Rows(0)("idaccount_register") = idar
+            Messages.Clear()
+            Assert.True(TypeInCell(f, "debit", "1500"))
+            Assert.Contains("Exceeding Balance", MessagesText())
+            Assert.False(TypeInCell(f, "debit", "1000"), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WithdrawalHoldOutKeepsTheHoldOutsBackAndCapsTheHoldOutWithoutAKey()
+        EnsureAdmin()
+        Dim idgl4 As String = Nothing, client_code As String = Nothing
+        NewSavings(1000, 100, idgl4, client_code)
+        Dim f As frmTranWithdrawalHoldOut = NewVoucher(Of frmTranWithdrawalHoldOut)("SAVINGS WITHDRAWAL")
+        Try
+            ' Withdrawal Setup (from the screen): without a licence key a hold-out is capped at 200.
+            OnDialog(Of frmWithdrawalSetup)(Sub(d)
+                                                Dim g As DataGridView = d.DataGridViewAccount
+                                                Filled(d, g, "BasicForm_Shown")
+                                                g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("idgl4").Value) = idgl4).Cells("gl4_code")
+                                                d.TextBoxHoldOutAmount.Text = "500"
+                                                d.ButtonSetHoldOut.PerformClick()
+                                                d.btnClose.PerformClick()
+                                            End Sub)
+            Messages.Clear()
+            Raise(f, "ButtonWithdrawalSetup_Click")
+            Assert.Contains("Maximum amount is limited to 200.00", MessagesText())
+            Assert.Equal(200D, CDec(Scalar("SELECT hold_out_amount FROM gl4 WHERE idgl4=@p0", idgl4)))
+
+            PickSavingsAccount(f, client_code)
+            ' 1000 less the account type's 200 and the member's own 100.
+            Assert.True(TypeInCell(f, "debit", "750"))
+            Assert.False(TypeInCell(f, "debit", "700"), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WithdrawalHoldOut2RefusesActivationWithoutAValidKeyAndKeepsTheHoldOutBack()
+        EnsureAdmin()
+        Dim idgl4 As String = Nothing, client_code As String = Nothing
+        NewSavings(600, 250, idgl4, client_code)
+        Dim f As frmTranWithdrawalHoldOut2 = NewVoucher(Of frmTranWithdrawalHoldOut2)("SAVINGS WITHDRAWAL")
+        Try
+            OnDialog(Of frmLicensekeyWithdrawalHoldOut)(Sub(d)
+                                                            d.TextBoxLicenseKey.Text = "NOT-A-KEY"
+                                                            d.ButtonActivate.PerformClick()
+                                                            d.btnClose.PerformClick()
+                                                        End Sub)
+            Messages.Clear()
+            Raise(f, "ButtonActivation_Click")
+            Assert.Contains("Invalid License Key.", MessagesText())
+            Assert.DoesNotContain("Successfully Activated", MessagesText())
+            Assert.False(Check_License_Key_WithdrawalHoldOut())
+
+            PickSavingsAccount(f, client_code)
+            Assert.True(TypeInCell(f, "debit", "351"))
+            Assert.False(TypeInCell(f, "debit", "350"), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>The first line's account picked in the withdrawal screen's account dialog.</summary>
+    Private Shared Sub PickSavingsAccount(ByVal f As Form, ByVal client_code As String)
+        OnDialog(Of frmSelectAccountRegister_Withdrawal)(Sub(d)
+                                                             d.TextBoxSearch.Text = client_code
+                                                             Raise(d, "frmSelectLoanRelease_Shown")
+                                                             d.ButtonSelect.PerformClick()
+                                                         End Sub)
+        ' The user clicks the line's account cell first.
+        Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+        g.CurrentCell = g("doc_num_ar", 0)
+        CallPrivate(f, "UpdateAccountReference")
+    End Sub
+
+    <Fact>
+    Public Sub ForwardBalanceImportsTheAccountsOpeningBalancesAndPostsThem()
+        EnsureAdmin()
+        Exec("UPDATE project SET forward_balance_date=CURDATE() WHERE idproject=@p0 AND forward_balance_date IS NULL", ProjectID)
+        Dim idgl4 As String = Nothing, client_code As String = Nothing
+        Dim idar As String = NewSavings(0, 0, idgl4, client_code)
+        Exec("UPDATE account_register SET forward_balance=0 WHERE idproject=@p0", ProjectID)
+        Exec("UPDATE account_register SET forward_balance=640 WHERE idaccount_register=@p0", idar)
+        Dim f As frmTranForwardBalance = NewVoucher(Of frmTranForwardBalance)("FORWARD BALANCE LOAN")
+        Try
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "ButtonImportBalance_Click")
+            Raise(f, "ButtonPost_Click")
+            Assert.True(Posted(f), MessagesText())
+            ' A forward balance is one-sided: the account's balance is its opening balance.
+            Assert.Equal(640D, CDec(Get_Client_Account_Balance(idar)))
+        Finally
+            f.Close()
+        End Try
     End Sub
 End Class

@@ -209,4 +209,89 @@ Public Class VerificationTests
         End Using
     End Sub
 
+    ''' <summary>A client with a savings account (savings flag on its GL) and two posted lines.</summary>
+    Private Shared Function NewSaver(ByRef idaccount As Object, ByRef lines As Object()) As Object
+        Dim idclient As Object = NewClient()
+        Dim savings As Object = NewGL("SAVINGS", False)
+        Exec("UPDATE gl4 SET savings=1 WHERE idgl4=@p0", savings)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, savings, idclient)
+        idaccount = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        lines = {NewLine(#1/10/2026#, savings, idclient, 0D, 1000D), NewLine(#2/10/2026#, savings, idclient, 250D, 0D)}
+        For Each idtrandet As Object In lines
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES (@p0,@p1)", idtrandet, idaccount)
+            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,(SELECT iddoc_type FROM doc_type WHERE doc_type='JV'),@p1,1)", ProjectID, Unique(""))
+            Exec("UPDATE tran t JOIN trandet td ON td.idtran=t.idtran SET t.iddoc_num=LAST_INSERT_ID() WHERE td.idtrandet=@p0", idtrandet)
+        Next
+        Return idclient
+    End Function
+
+    <Fact>
+    Public Sub LedgerPrintsTheChosenAccountsLines()
+        Dim idaccount As Object = Nothing, lines As Object() = Nothing
+        Dim idclient As Object = NewSaver(idaccount, lines)
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Raise(main, "AccountVerification3ToolStripMenuItem_Click")
+            Dim f As frmClientVerification = main.MdiChildren.OfType(Of frmClientVerification)().Single()
+            Application.DoEvents()
+            OnDialog(Of frmSelectClient)(Sub(d)
+                                             Threading.Thread.Sleep(300)
+                                             d.TextBoxSearch.Text = CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient))
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            f.ButtonSearch.PerformClick()
+            ' Showing the accounts tab brings up the chosen account's lines.
+            f.TabControl1.SelectedTab = f.TabPageAccounts
+            Application.DoEvents()
+            Assert.Equal(2, f.DataGridViewAccountsDetails.Rows.Count)
+            ' Under subscription plan B (an installation not registered otherwise) the screen prints
+            ' no ledger; the ledger form prints the same grid from the chosen line.
+            Assert.Equal(gsSubscription_Plan <> "B", f.ButtonPrintLedger.Enabled)
+            Using ledger As New frmPrintingLedgerAccounts
+                ledger.idaccount_register_pass = idaccount
+                ledger.idtrandet_pass = lines(0)
+                ledger.line_number_pass = "1"
+                ledger.dgvTrandet_pass = f.DataGridViewAccountsDetails
+                ledger.Show()
+                ' The ledger's lines per page, as Printing Setup keeps them.
+                Exec("INSERT IGNORE INTO printerset (doc_type, description, font, font_size, page1, page2, centerfold, starting_line) VALUES ('ACCOUNT LEDGER','ACCOUNT LEDGER','Courier New',9,20,20,2,0)")
+                Raise(ledger, "ButtonRefresh_Click")
+                Dim printed As New List(Of String)
+                For Each row As DataRow In CType(Field(ledger, "myDataSetProcessed"), DataSet).Tables("PassbookAccounts").Rows
+                    If row("balance") & "" <> "" Then printed.Add(row("line_number") & ":" & row("credit") & "/" & row("debit") & "/" & row("balance"))
+                Next
+                Assert.Equal({"1:1,000.00//1,000.00", "2:/250.00/750.00"}, printed.ToArray())
+            End Using
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AccountVerification2PrintsTheSavingsPassbookFromTheChosenDate()
+        Dim idaccount As Object = Nothing, lines As Object() = Nothing
+        Dim idclient As Object = NewSaver(idaccount, lines)
+        Using f As New frmClientVerificationDALRENO
+            f.Show()
+            Application.DoEvents()
+            SetField(f, "Client_ID", CInt(idclient))
+            SetField(f, "loaded_data", True)
+            CallPrivate(f, "RefreshClient")
+            f.TabControl1.SelectedTab = f.TabPageSavingsTime
+            Application.DoEvents()
+            f.DataGridViewSavingsTime.CurrentCell = f.DataGridViewSavingsTime.Rows(1).Cells("doc_date1")
+            f.TextBoxLineNumberSavings.Text = "4"
+            Dim given As String = ""
+            OnDialog(Of frmPrintingPassbookAccounts)(Sub(d)
+                                                         given = Field(d, "idaccount_register") & "/" & Field(d, "idtrandet") & "/" & Field(d, "line_number")
+                                                         d.Close()
+                                                     End Sub)
+            f.ButtonPrintPassbookSavings.PerformClick()
+            Assert.Equal(idaccount & "/" & lines(1) & "/4", given)
+            f.Close()
+        End Using
+    End Sub
+
 End Class

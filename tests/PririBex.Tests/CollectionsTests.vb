@@ -1,0 +1,232 @@
+''' <summary>
+''' Collections, billing and the account register (menu Transaction): the screens as MDIParent1
+''' opens them, driven through their own buttons and dialogs. Each test makes its own client,
+''' accounts and document numbers (codes with a unique suffix) in the database the program made.
+''' </summary>
+Public Class CollectionsTests
+
+    ''' <summary>Unused document numbers of a document type; returns the first one's id.</summary>
+    Private Shared Function NewDocNumbers(ByVal doc_type As String, ByVal count As Integer) As String
+        Dim iddoc_type As String = GetDocTypeID(doc_type)
+        Dim first As String = Nothing
+        Dim stem As String = Unique("7")
+        For i As Integer = 1 To count
+            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used, cancelled) VALUES (@p0,@p1,@p2,0,0)", ProjectID, iddoc_type, stem & i.ToString("00"))
+            If first Is Nothing Then first = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Next
+        Return first
+    End Function
+
+    Private Shared Function NewGL(ByVal name As String) As String
+        Dim code As String = Unique("C")
+        Exec("INSERT INTO gl4 (idproject, idgl3, gl4_code, gl4_name) VALUES (@p0,0,@p1,@p2)", ProjectID, code, name & " " & code)
+        Return CStr(Scalar("SELECT LAST_INSERT_ID()"))
+    End Function
+
+    ''' <summary>A client with a released loan (balance 1,000.00, amortization 100.00) and a posted
+    ''' savings account; the cash-on-hand account set for the project. Returns the ids.</summary>
+    Private Class Member
+        Public code, idclient, idloan, loan_gl, idaccount, account_gl, coh_gl As String
+    End Class
+
+    Private Shared Function NewMember() As Member
+        Dim m As New Member
+        m.code = Unique("M")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,0)", ProjectID, m.code, "MEMBER " & m.code)
+        m.idclient = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        m.loan_gl = NewGL("LOANS RECEIVABLE")
+        m.account_gl = NewGL("SAVINGS DEPOSIT")
+        m.coh_gl = NewGL("CASH ON HAND")
+        Exec("INSERT INTO project_var (idproject, cash_on_hand) VALUES (@p0,@p1) ON DUPLICATE KEY UPDATE cash_on_hand=@p1", ProjectID, m.coh_gl)
+        Exec("INSERT INTO loan (idproject, iddoc_num, idclient, idgl4, loan_amount, principal, interest, service_fee, amortization, interest_rate, date_granted, doc_date, posted, released, cancelled, closed, diminishing) " &
+             "VALUES (@p0,@p1,@p2,@p3,1000,100,0,0,100,0,CURDATE(),CURDATE(),1,1,0,0,0)", ProjectID, NewDocNumbers("LOAN APPLICATION", 1), m.idclient, m.loan_gl)
+        m.idloan = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        ' The release: a posted document that debits the loan account 1,000.00.
+        Exec("INSERT INTO tran (idproject, iddoc_type, doc_date, posted, cancelled) VALUES (@p0,0,CURDATE(),1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES (LAST_INSERT_ID(),@p0,@p1,1000,0)", m.loan_gl, m.idclient)
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (LAST_INSERT_ID(),@p0)", m.idloan)
+        Exec("INSERT INTO account_register (idproject, iddoc_num, idclient, idgl4, sched_payment, posted, closed) VALUES (@p0,@p1,@p2,@p3,50,1,0)",
+             ProjectID, NewDocNumbers("ACCOUNT REGISTER", 1), m.idclient, m.account_gl)
+        m.idaccount = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Return m
+    End Function
+
+    Private Shared Sub SearchAndSelect(ByVal dialog As Form, ByVal search As String, ByVal fill As String, ByVal button As String)
+        CType(Field(dialog, "TextBoxSearch"), TextBox).Text = search
+        CallPrivate(dialog, fill)
+        CType(Field(dialog, button), Button).PerformClick()
+    End Sub
+
+    ''' <summary>Cash Collection as the menu opens it (the menu options' default: Cash Collection - 3)
+    ''' with a new OR from the given starting number, collector set.</summary>
+    Private Shared Function NewCollection(ByVal main As MDIParent1) As frmTranCashCollection3
+        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
+        Get_SystemDate()
+        Raise(main, "CashCollectionToolStripMenuItem_Click")
+        Application.DoEvents()
+        Dim f As frmTranCashCollection3 = main.MdiChildren.OfType(Of frmTranCashCollection3)().First()
+        Exec("INSERT INTO collector (surname, firstname, closed) VALUES ('COLLECTOR',@p0,0)", Unique("C"))
+        SetField(f, "CollectorID", CInt(Scalar("SELECT LAST_INSERT_ID()")))
+        Dim iddoc_num As String = NewDocNumbers("CASH COLLECTION", 2)
+        f.TextBoxStartingNumber.Text = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
+        SetField(f, "StartingNumber_iddoc_num", iddoc_num)
+        OnDialog(Of frmSelectDocumentUnused)(Sub(d) Later(Sub() d.ButtonSelect.PerformClick()))
+        Raise(f, "btnAdd_Click")
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Lines(ByVal f As Form) As DataTable
+        Return CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0)
+    End Function
+
+    ''' <summary>The user clicks the grid's last line (Mono's grid does not follow its binding's position).</summary>
+    Private Shared Sub ClickLastLine(ByVal grid As DataGridView)
+        grid.CurrentCell = grid.Rows(grid.RowCount - 1).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        Assert.True(grid.CurrentRow IsNot Nothing, "rows " & grid.RowCount & " handle " & grid.IsHandleCreated & " " & MessagesText())
+    End Sub
+
+    Private Shared Sub PayLoanAndAccount(ByVal f As frmTranCashCollection3, ByVal m As Member, ByVal account_payment As Decimal)
+        OnDialog(Of frmSelectLoanPostedRelease)(Sub(d) Later(Sub() SearchAndSelect(d, m.code, "FillData_Loan", "ButtonSelectLoan")))
+        ClickLastLine(f.dgvTranDet)
+        Raise(f, "ToolStripButtonLoan_Click")
+        Raise(f, "ToolStripButtonAddTranDet_Click")
+        ClickLastLine(f.dgvTranDet)
+        OnDialog(Of frmSelectAccountRegister)(Sub(d) Later(Sub() SearchAndSelect(d, m.code, "FillData", "ButtonSelect")))
+        Raise(f, "ToolStripButtonAccount_Click")
+        Dim found As DataRow() = Lines(f).Select("idgl4=" & m.account_gl)
+        Assert.True(found.Length = 1 AndAlso Lines(f).Select("idgl4=" & m.loan_gl).Length = 1, MessagesText())
+        found(0)("credit") = account_payment
+    End Sub
+
+    <Fact>
+    Public Sub CashCollectionPaysALoanAndAnAccountAndPostsTheCash()
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        Dim f As frmTranCashCollection3 = NewCollection(main)
+        Try
+            Dim idtran As Integer = CInt(Field(f, "IDTran"))
+            Assert.True(idtran > 0, MessagesText())
+            ' The OR's number is marked used (DocumentUsed).
+            Assert.True(CBool(Scalar("SELECT used FROM doc_num d JOIN tran t ON t.iddoc_num=d.iddoc_num WHERE t.idtran=@p0", idtran)), "idtran " & idtran)
+            PayLoanAndAccount(f, m, 50)
+            ' Each saved line carries the id the database gave it (GetLastID).
+            For Each r As DataRow In Lines(f).Select("idgl4 IS NOT NULL")
+                Assert.Equal(CInt(Scalar("SELECT COUNT(*) FROM trandet WHERE idtrandet=@p0 AND idtran=@p1", r("idtrandet"), idtran)), 1)
+            Next
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM trandet_loan tl JOIN trandet td USING (idtrandet) WHERE td.idtran=@p0 AND tl.idloan=@p1", idtran, m.idloan)))
+            MessageAnswer = DialogResult.Yes
+            Messages.Clear()
+            Raise(f, "frmTranCashCollection_KeyDown", New KeyEventArgs(Keys.F5))
+            Assert.True(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)), MessagesText())
+            ' Cash on hand takes the whole collection; the loan and the account take their parts.
+            Assert.Equal(150D, CDec(Scalar("SELECT SUM(debit) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, m.coh_gl)))
+            Assert.Equal(900.0, Get_ClientLoanBalance_Principal(m.idloan, m.loan_gl, Date.MaxValue.Date))
+            Assert.Equal(50.0, Get_Client_Account_Balance(m.idaccount))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CashCollectionRefusesAnOverpaidLoanAndANetWithNoCash()
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        ' The account holds 500.00 (a posted deposit), so a debit to it is not itself refused.
+        Exec("INSERT INTO tran (idproject, iddoc_type, doc_date, posted, cancelled) VALUES (@p0,0,CURDATE(),1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES (LAST_INSERT_ID(),@p0,@p1,0,500)", m.account_gl, m.idclient)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES (LAST_INSERT_ID(),@p0)", m.idaccount)
+        Dim f As frmTranCashCollection3 = NewCollection(main)
+        Try
+            Dim idtran As Integer = CInt(Field(f, "IDTran"))
+            PayLoanAndAccount(f, m, 0)
+            Dim loan_line As DataRow = Lines(f).Select("idgl4=" & m.loan_gl)(0)
+            Dim account_line As DataRow = Lines(f).Select("idgl4=" & m.account_gl)(0)
+            MessageAnswer = DialogResult.Yes
+            ' Balances are checked once the project has left its initial (setup) mode.
+            gbInitial_Mode = False
+            ' More than the loan's balance: the loan would go negative.
+            loan_line("credit") = 1500
+            Messages.Clear()
+            Raise(f, "frmTranCashCollection_KeyDown", New KeyEventArgs(Keys.F5))
+            Assert.Contains("Negative balance on loan", MessagesText())
+            ' The payment taken back out of the account: nothing is left for cash on hand.
+            loan_line("credit") = 100
+            account_line("debit") = 100
+            Messages.Clear()
+            Raise(f, "frmTranCashCollection_KeyDown", New KeyEventArgs(Keys.F5))
+            Assert.Contains("No cash payments. Not posted.", MessagesText())
+            Assert.False(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, m.coh_gl)))
+        Finally
+            gbInitial_Mode = Get_Initial_Mode(ProjectID)
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Acts on a dialog once it has finished opening (its own Shown/VisibleChanged work done).</summary>
+    Private Shared Sub Later(ByVal act As Action)
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               t.Dispose()
+                               act()
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>In a picker: search, click the first row found, press its select button.</summary>
+    Private Shared Sub Pick(ByVal dialog As Form, ByVal search As String, ByVal grid As String, ByVal button As String)
+        CType(Field(dialog, "TextBoxSearch"), TextBox).Text = search
+        Application.DoEvents()
+        Dim g As DataGridView = CType(Field(dialog, grid), DataGridView)
+        If g.RowCount > 0 Then g.CurrentCell = g.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        CType(Field(dialog, button), Button).PerformClick()
+    End Sub
+
+    ''' <summary>The user double-clicks a cell of the grid's last line.</summary>
+    Private Shared Sub DoubleClickLast(ByVal f As Form, ByVal grid As DataGridView, ByVal column As String, ByVal handler As String)
+        grid.ClearSelection()
+        grid.CurrentCell = grid.Rows(grid.RowCount - 1).Cells(column)
+        grid.CurrentCell.Selected = True
+        Raise(f, handler, New DataGridViewCellEventArgs(grid.Columns(column).Index, grid.RowCount - 1))
+    End Sub
+
+    <Fact>
+    Public Sub AccountRegisterOpensAnAccountForAClient()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("R")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,0)", ProjectID, code, "REGISTER " & code)
+        Dim idclient As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Dim gl As String = NewGL("SHARE CAPITAL")
+        Exec("UPDATE gl4 SET subsidiary=1, account=1 WHERE idgl4=@p0", gl)
+        Dim gl_code As String = CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", gl))
+        NewDocNumbers("ACCOUNT REGISTER", 1)
+        Raise(main, "AccountRegisterToolStripMenuItem_Click")
+        Application.DoEvents()
+        Dim f As frmAccountRegister_Holdout = main.MdiChildren.OfType(Of frmAccountRegister_Holdout)().First()
+        Try
+            Dim grid As DataGridView = CType(Field(f, "DataGridView1"), DataGridView)
+            Raise(f, "ButtonAdd_Click")
+            ' The account before the client: refused, nothing saved.
+            Messages.Clear()
+            OnDialog(Of frmSelectAccountSubsidiary)(Sub(d) Later(Sub() Pick(d, gl_code, "DataGridView", "ButtonSelect")))
+            DoubleClickLast(f, grid, "gl4_name", "DataGridView1_CellDoubleClick")
+            Assert.Contains("No Client. Please select and try again.", MessagesText())
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM account_register WHERE idgl4=@p0", gl)))
+            ' The client, then the account: the account is registered under a document number.
+            OnDialog(Of frmSelectClientNoClosed)(Sub(d) Later(Sub() Pick(d, code, "DataGridView", "ButtonSelect")))
+            DoubleClickLast(f, grid, "client_code", "DataGridView1_CellDoubleClick")
+            OnDialog(Of frmSelectAccountSubsidiary)(Sub(d) Later(Sub() Pick(d, gl_code, "DataGridView", "ButtonSelect")))
+            DoubleClickLast(f, grid, "gl4_name", "DataGridView1_CellDoubleClick")
+            Dim saved As DataTable = RootQuery("SELECT a.idaccount_register, a.posted, d.used FROM pellebexdb.account_register a JOIN pellebexdb.doc_num d USING (iddoc_num) WHERE a.idclient=" & idclient & " AND a.idgl4=" & gl)
+            Assert.True(1 = saved.Rows.Count, MessagesText())
+            Assert.True(CBool(saved.Rows(0)("posted")))
+            Assert.True(CBool(saved.Rows(0)("used")))
+            ' The new row keeps the id the database gave it.
+            Assert.Equal(CInt(saved.Rows(0)("idaccount_register")), CInt(CType(Field(f, "myDataSet"), DataSet).Tables(0).Select("idclient=" & idclient)(0)("idaccount_register")))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+End Class
