@@ -769,7 +769,7 @@ CREATE TABLE `trandet` (
   `idclient` int(10) unsigned DEFAULT NULL,
   `debit` decimal(15,2) NOT NULL DEFAULT '0.00',
   `credit` decimal(15,2) NOT NULL DEFAULT '0.00',
-  `check_in` tinyint(1) NOT NULL DEFAULT '0',
+  `check_in` varchar(2) DEFAULT NULL,
   `idcheck` int(10) unsigned DEFAULT NULL,
   PRIMARY KEY (`idtrandet`),
   KEY `Index_tran` (`idtran`),
@@ -1618,6 +1618,9 @@ DELIMITER ;
 
 INSERT INTO `project` (`idproject`,`project_name`,`initial_mode`,`forward_lock`,`date_entered`,`idusers`) VALUES
   (1,'MAIN',1,0,NOW(),1);
+
+-- The project's withdrawal and admin-fee accounts (Withdrawal fund and admin fee set-up update it).
+INSERT INTO `project_var` (`idproject`) VALUES (1);
 
 INSERT INTO `gl1` (`idgl1`,`gl1_code`,`gl1_name`) VALUES
   (1,'1','ASSETS'),(2,'2','LIABILITIES'),(3,'3','EQUITY'),(4,'4','INCOME'),(5,'5','EXPENSES');

@@ -361,7 +361,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             End If
 
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            MsgBox(ex.Message)
         Finally
             dt.Dispose()
             da.Dispose()

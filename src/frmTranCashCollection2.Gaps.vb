@@ -648,6 +648,11 @@ Partial Public Class frmTranCashCollection2
 
     End Sub
 
+    ' (as in frmTranCashCollection) the navigator's F3 - Item Explanation button
+    Private Sub ToolStripButtonItemExplanation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonItemExplanation.Click
+        Item_Explanation()
+    End Sub
+
     ' (as in frmTranCashCollection)
     'item explanation 
     Private Sub Item_Explanation()

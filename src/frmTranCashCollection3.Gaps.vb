@@ -180,6 +180,11 @@ Partial Public Class frmTranCashCollection3
         End Try
     End Sub
 
+    ' (as in frmTranCashCollection) the navigator's F3 - Item Explanation button
+    Private Sub ToolStripButtonItemExplanation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonItemExplanation.Click
+        Item_Explanation()
+    End Sub
+
     ' (as in frmTranCashCollection)
     'item explanation 
     Private Sub Item_Explanation()

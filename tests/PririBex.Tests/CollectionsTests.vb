@@ -229,4 +229,149 @@ Public Class CollectionsTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BatchPDCPaymentTurnsTheDaysChecksIntoAnOR()
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        ' A post-dated check of the loan, due on a day of its own.
+        Dim due As Date = Today.AddDays(-1000 - CInt(Scalar("SELECT COUNT(*) FROM pdc")))
+        Exec("INSERT INTO bank (bankname, closed) VALUES (@p0,0)", "PDC BANK " & m.code)
+        Exec("INSERT INTO pdc (idloan, idbank, bank_account, pay_no, check_number, check_date, check_amount, principal, interest, service_fee) VALUES (@p0,LAST_INSERT_ID(),'SA-1',1,@p1,@p2,100,100,0,0)", m.idloan, m.code, due)
+        Dim iddoc_num As String = NewDocNumbers("CASH COLLECTION", 1)
+        Dim doc_num As String = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
+        Raise(main, "BatchPaymentPDCToolStripMenuItem_Click")
+        Application.DoEvents()
+        Dim f As frmBatchPayment = main.MdiChildren.OfType(Of frmBatchPayment)().First()
+        Try
+            f.CheckBoxAllClient_Type.Checked = True
+            f.CheckBoxAllType.Checked = True
+            f.CheckBoxAllBank.Checked = True
+            f.CheckBoxAllDates.Checked = False
+            f.DateTimePickerPDCDate.Value = due
+            f.DateTimePickerPDCDate2.Value = due
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "ButtonShowPDC_Click")
+            Assert.Equal(1, f.DataGridView1.RowCount)
+            ' Posting needs one day, not all of them.
+            f.CheckBoxAllDates.Checked = True
+            Messages.Clear()
+            Raise(f, "ButtonSelectDocNum_Click")
+            Assert.Contains("All Dates selected. Choose one date.", MessagesText())
+            f.CheckBoxAllDates.Checked = False
+            OnDialog(Of frmSelectStartingNumber)(Sub(d) Later(Sub() Pick(d, doc_num, "DataGridView", "ButtonSelect")))
+            Raise(f, "ButtonSelectDocNum_Click")
+            Assert.Equal(doc_num, f.TextBoxORDocNum.Text)
+            Dim idtran As Object = Scalar("SELECT idtran FROM tran WHERE iddoc_num=@p0", iddoc_num)
+            Assert.True(idtran IsNot Nothing, MessagesText())
+            Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc_num)))
+            ' The check's principal is credited to the loan, linked to it.
+            Dim paid As Object = Scalar("SELECT SUM(td.credit) FROM trandet td JOIN trandet_loan tl USING (idtrandet) WHERE td.idtran=@p0 AND tl.idloan=@p1", idtran, m.idloan)
+            Assert.True(Not IsDBNull(paid) AndAlso CDec(paid) = 100D, MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>The user types a file name into the program's open-file dialog and presses Open
+    ''' (Mono's own dialog: its name box and Open button).</summary>
+    Private Shared Sub OpenFile(ByVal dialog As FileDialog, ByVal path As String)
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Later(Sub()
+                  CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
+                  CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CollectionListImportsTheBillingPerClient()
+        Dim main As MDIParent1 = MainWindow()
+        Dim iddoc_num As String = NewDocNumbers("BILLING STATEMENT", 1)
+        Dim doc_num As String = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
+        ' Two billing lines of one member and one of another (tab separated, as the payroll office sends them).
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Unique("billing") & ".txt")
+        IO.File.WriteAllText(file, String.Join(vbCrLf, {
+            String.Join(vbTab, {"123", "ONE MEMBER", "L", "LN-1", "LOAN", "100", "10", "0", "0", "0", "110"}),
+            String.Join(vbTab, {"123", "ONE MEMBER", "S", "SD-1", "SAVINGS", "0", "0", "0", "0", "0", "50"}),
+            String.Join(vbTab, {"456", "TWO MEMBER", "L", "LN-2", "LOAN", "200", "20", "0", "0", "0", "220"})}) & vbCrLf)
+        Raise(main, "CollectionListToolStripMenuItem_Click")
+        Application.DoEvents()
+        Dim f As frmTranBilling2 = main.MdiChildren.OfType(Of frmTranBilling2)().First()
+        Try
+            ' No billing statement yet: nothing to import into.
+            Messages.Clear()
+            Raise(f, "ButtonCreateBillingList_Click")
+            Assert.Contains("No document selected.", MessagesText())
+            OnDialog(Of frmSelectStartingNumber)(Sub(d) Later(Sub() Pick(d, doc_num, "DataGridView", "ButtonSelect")))
+            Raise(f, "ButtonStartingNumber_Click")
+            Assert.True(CInt(Field(f, "IDTran")) > 0, MessagesText())
+            Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc_num)))
+            OpenFile(f.OpenFileDialog1, file)
+            Raise(f, "ButtonCreateBillingList_Click")
+            ' The billing list: one row per member with the member's total bill.
+            Dim list As DataTable = CType(f.dgvTranDet.DataSource, DataTable)
+            Assert.True(list IsNot Nothing AndAlso list.Rows.Count = 2, MessagesText())
+            Assert.Equal(160D, CDec(list.Select("client_code='000123'")(0)("total_bill")))
+            Assert.Equal(220D, CDec(list.Select("client_code='000456'")(0)("total_bill")))
+        Finally
+            f.Close()
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OfficialReceiptOfAPostedCollectionShowsItsLinesInTheViewer()
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        Dim f As frmTranCashCollection3 = NewCollection(main)
+        Try
+            PayLoanAndAccount(f, m, 25)
+            ' An OR is printed only for a posted collection.
+            Messages.Clear()
+            Raise(f, "ButtonPrintDoc_Click")
+            Assert.Contains("Not Posted.", MessagesText())
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "frmTranCashCollection_KeyDown", New KeyEventArgs(Keys.F5))
+            Dim lines As Integer = -1
+            Dim total As String = Nothing
+            OnDialog(Of frmPrintingOR)(Sub(p)
+                                           lines = CType(p.ReportViewer1.LocalReport.DataSources(0).Value, DataTable).Rows.Count
+                                           total = p.ReportViewer1.LocalReport.Parameters.First(Function(x) x.Name = "total_amount").Values(0)
+                                           p.Close()
+                                       End Sub)
+            Raise(f, "ButtonPrintDoc_Click")
+            ' Loan, account and cash-on-hand lines; cash 125.00.
+            Assert.True(3 = lines, MessagesText())
+            Assert.Equal(FormatNumber(125, 2), total)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CashCollectionWithReprintPrintsNothingWithoutItsLicenceKey()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "CashCollectionWithReprintToolStripMenuItem_Click")
+        Application.DoEvents()
+        Dim f As frmTranCashCollectionReprint = main.MdiChildren.OfType(Of frmTranCashCollectionReprint)().First()
+        Try
+            Messages.Clear()
+            Raise(f, "ButtonCustomPrint_Click")
+            Assert.Contains("Not Activated.", MessagesText())
+            ' A made-up key is refused and the screen stays unactivated.
+            OnDialog(Of frmLicensekeyORReprint)(Sub(d)
+                                                    d.TextBoxLicenseKey.Text = "ABCD-1234"
+                                                    d.ButtonActivate.PerformClick()
+                                                    d.btnClose.PerformClick()
+                                                End Sub)
+            Raise(f, "ButtonActivate_Click")
+            Assert.Contains("Invalid License Key.", MessagesText())
+            Assert.DoesNotContain("Successfully Activated", MessagesText())
+            Messages.Clear()
+            Raise(f, "ButtonCustomPrint_Click")
+            Assert.Contains("Not Activated.", MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class

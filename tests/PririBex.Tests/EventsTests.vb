@@ -1,7 +1,8 @@
 ''' <summary>
-''' Events: the screens of the Events menu as MDIParent1 opens them. An event is recorded, given
-''' precincts and attendance, candidates per position and ballots; the count of the winners is in
-''' MasterTests. Each test makes its own rows (names with a unique suffix).
+''' Events and registration: the screens of the Events menu as MDIParent1 opens them. An event is
+''' recorded, given precincts and attendance, candidates per position and ballots (the count of the
+''' winners is in MasterTests); Computer Registration's Get Activation. Each test makes its own rows
+''' (names with a unique suffix).
 ''' </summary>
 Public Class EventsTests
 
@@ -170,6 +171,29 @@ Public Class EventsTests
             Assert.NotNull(idballot)
             Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM events_ballot_details WHERE idevents_ballot=@p0 AND vote=0", idballot)))
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc_num)))
+        Finally
+            CloseAll(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Computer Registration's Get Activation waits for the registration server's page; with the
+    ''' server out of reach the wait ends, the program says so, and nothing is activated.
+    ''' </summary>
+    <Fact>
+    Public Sub GetActivationFromAnUnreachableServerActivatesNothing()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Exec("INSERT INTO installation (computerid, computer_name, product_code, date_created) VALUES ('EVPC','EVPC',@p0,CURDATE())", gsProductCode)
+            Dim id As Object = Scalar("SELECT MAX(idinstallation) FROM installation WHERE computerid='EVPC'")
+            Dim f As frmComputerRegistration3 = Open(Of frmComputerRegistration3)(main, "ComputerRegistrationToolStripMenuItem1_Click")
+            For Each row As DataGridViewRow In f.DataGridViewInstallation.Rows
+                If CStr(row.Cells("idinstallation").Value) = CStr(id) Then f.DataGridViewInstallation.CurrentCell = row.Cells("computer_name")
+            Next
+            Dim shown As Integer = Messages.Count
+            Raise(f, "Button1_Click")
+            Assert.Contains("No internet connection.", String.Join(vbLf, Messages.Skip(shown)))
+            Assert.True(IsDBNull(Scalar("SELECT activation FROM installation WHERE idinstallation=@p0", id)))
         Finally
             CloseAll(main)
         End Try

@@ -78,7 +78,11 @@ Public Class LoansTests
             f.TextBoxStartingNumber.Text = docno
             SetField(f, "StartingNumber_iddoc_num", iddoc)
             OnDialog(Of frmSelectDocumentUnused)(Sub(d)
-                                                     Pump(800)
+                                                     ' The list fills on Shown: wait for the number (at most 4 s).
+                                                     For n As Integer = 1 To 20
+                                                         Pump(200)
+                                                         If d.DataGridView.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("doc_num1").Value) = docno) Then Exit For
+                                                     Next
                                                      For Each r As DataGridViewRow In d.DataGridView.Rows
                                                          If CStr(r.Cells("doc_num1").Value) = docno Then d.DataGridView.CurrentCell = r.Cells("doc_num1")
                                                      Next
@@ -392,21 +396,18 @@ Public Class LoansTests
     End Sub
 
     <Fact>
-    Public Sub TmpRefresh()
+    Public Sub ScheduleIsRefusedForAnUnsavedApplication()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
-        Dim f As Form = OpenLoanScreen(main, "LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2")
-        SetField(f, "Loan_ID", 66)
-        CallPrivate(f, "RefreshLoan")
-        Exec("DELETE FROM trandet_netproceed WHERE idloan=66")
-        Messages.Clear()
-        Dim st As New System.Text.StringBuilder
-        AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, ev)
-                                                                   If TypeOf ev.Exception Is FormatException OrElse TypeOf ev.Exception Is ArgumentOutOfRangeException Then st.AppendLine(ev.Exception.GetType().Name & Environment.StackTrace)
-                                                               End Sub
-        Raise(f, "ButtonCompute_Click")
-        Assert.True(False, MessagesText() & st.ToString())
-        CloseChildren(main)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest")
+            Messages.Clear()
+            CreateSchedule(f, 0, True, False)
+            Assert.Contains("Please save the loan application first.", MessagesText())
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=0")))
+        Finally
+            CloseChildren(main)
+        End Try
     End Sub
 
 End Class

@@ -476,6 +476,22 @@ Public Class TransactionsTests
             PickSavingsAccount(f, client_code)
             Assert.True(TypeInCell(f, "debit", "351"))
             Assert.False(TypeInCell(f, "debit", "350"), MessagesText())
+
+            ' Posted against the withdrawal fund set in the screen's fund interface (admin).
+            Dim cash As String = NewAccount("CASH")
+            OnDialog(Of frmWDInterface)(Sub(d)
+                                            Dim g As DataGridView = d.DataGridView1
+                                            Filled(d, g, "BasicForm_Shown")
+                                            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("idgl4").Value) = cash).Cells("gl4_code")
+                                            d.ButtonSave.PerformClick()
+                                            d.btnClose.PerformClick()
+                                        End Sub)
+            Raise(f, "ButtonRFCode_Click")
+            SetLines(f, {New Object() {idgl4, 350, 0}})
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "ButtonPost_Click")
+            Assert.True(Posted(f), MessagesText())
+            Assert.Equal(350D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", Field(f, "IDTran"), cash)))
         Finally
             f.Close()
         End Try
