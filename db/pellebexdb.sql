@@ -272,7 +272,8 @@ CREATE TABLE `gl3` (
 
 -- Level 4 accounts per project.  The tags (account, subsidiary, share, savings, ...) mark what an
 -- account is used for; withdrawal/share (4.1.5.3), savings/timedep (4.1.5.5), interest_receivable
--- (4.8.0.0) come from the Database Update routines.
+-- (4.8.0.0) come from the Database Update routines.  interest, interest_dim, service, service_dim
+-- and fines hold the idgl4 of a loan account's income accounts (Loan Setup; NULL = none).
 CREATE TABLE `gl4` (
   `idgl4` int(10) unsigned NOT NULL AUTO_INCREMENT,
   `idproject` int(10) unsigned NOT NULL DEFAULT '1',
@@ -289,11 +290,11 @@ CREATE TABLE `gl4` (
   `savings` tinyint(1) NOT NULL DEFAULT '0',
   `timedep` tinyint(1) NOT NULL DEFAULT '0',
   `withdrawal` tinyint(1) NOT NULL DEFAULT '0',
-  `interest` tinyint(1) NOT NULL DEFAULT '0',
-  `interest_dim` tinyint(1) NOT NULL DEFAULT '0',
-  `service` tinyint(1) NOT NULL DEFAULT '0',
-  `service_dim` tinyint(1) NOT NULL DEFAULT '0',
-  `fines` tinyint(1) NOT NULL DEFAULT '0',
+  `interest` int(10) unsigned DEFAULT NULL,
+  `interest_dim` int(10) unsigned DEFAULT NULL,
+  `service` int(10) unsigned DEFAULT NULL,
+  `service_dim` int(10) unsigned DEFAULT NULL,
+  `fines` int(10) unsigned DEFAULT NULL,
   `fines_rate` decimal(8,4) NOT NULL DEFAULT '0.0000',
   `fines_rate_after` decimal(8,4) NOT NULL DEFAULT '0.0000',
   `rebate` tinyint(1) NOT NULL DEFAULT '0',

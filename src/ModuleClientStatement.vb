@@ -116,7 +116,7 @@ Module ModuleClientStatement
     ''' </summary>
     Public Function Fill_StatementLoans(ByVal table As DataTable, ByVal idclient As String, ByVal client_code As String, ByVal date_from As Date, ByVal date_to As Date) As Integer
         Dim sql As String = "SELECT l.idloan, dnl.doc_num AS loan_doc_num, g.gl4_name, t.idtran, t.doc_date, dt.doc_type, dn.doc_num, " & _
-            "td.idgl4, td.debit, td.credit, (td.idgl4 = l.idgl4) AS is_principal, gl.interest AS is_interest, gl.service AS is_service, " & _
+            "td.idgl4, td.debit, td.credit, (td.idgl4 = l.idgl4) AS is_principal, (td.idgl4 IN (g.interest, g.interest_dim)) AS is_interest, (td.idgl4 IN (g.service, g.service_dim)) AS is_service, " & _
             "l.diminishing, l.addon, l.service_add_on, l.interest AS loan_interest, l.service_fee AS loan_service_fee, l.idgl4 AS loan_idgl4 " & _
             "FROM trandet td " & _
             "JOIN trandet_loan tl ON tl.idtrandet = td.idtrandet " & _
@@ -296,13 +296,13 @@ Module ModuleClientStatement
     ''' </summary>
     Public Function Fill_PassbookLoan(ByVal table As DataTable, ByVal idloan As String, ByVal idtrandet As String, ByVal start_line As Integer) As Integer
         Dim sql As String = "SELECT t.idtran, t.doc_date, dn.doc_num, td.idtrandet, td.debit, td.credit, td.check_in, " & _
-            "(td.idgl4 = l.idgl4) AS is_principal, gl.interest AS is_interest, gl.service AS is_service, gl.fines AS is_fines " & _
+            "(td.idgl4 = l.idgl4) AS is_principal, (td.idgl4 IN (gl.interest, gl.interest_dim)) AS is_interest, (td.idgl4 IN (gl.service, gl.service_dim)) AS is_service, (td.idgl4 = gl.fines) AS is_fines " & _
             "FROM trandet td " & _
             "JOIN trandet_loan tl ON tl.idtrandet = td.idtrandet " & _
             "JOIN loan l ON l.idloan = tl.idloan " & _
             "JOIN tran t ON t.idtran = td.idtran " & _
             "LEFT JOIN doc_num dn ON dn.iddoc_num = t.iddoc_num " & _
-            "LEFT JOIN gl4 gl ON gl.idgl4 = td.idgl4 " & _
+            "LEFT JOIN gl4 gl ON gl.idgl4 = l.idgl4 " & _
             "WHERE tl.idloan = @idloan AND t.posted = '1' AND t.cancelled = '0' " & _
             "ORDER BY t.doc_date, t.idtran, td.idtrandet"
         Dim dt_lines As New DataTable

@@ -41,14 +41,17 @@ Public Module ModuleCommands
     '*********************************************************************
 
     ''' <summary>
-    ''' The document header (tran) with its document number. Select parameters: @idproject,
+    ''' The document header (tran) with its document number, and the names the screens show
+    ''' with it: document type, user, collector (col_name). Select parameters: @idproject,
     ''' @iddoc_type, @iddoc_num.
     ''' </summary>
     Public Function CreateAdapterCommands_Tran() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
         myAdapter.SelectCommand = New MySqlCommand("SELECT t.idtran, t.idproject, t.iddoc_type, t.iddoc_num, d.doc_num, t.doc_date, t.posted, t.cancelled, " & _
-                                                   "t.update_tag, t.reprint, t.summary, t.idusers, t.date_created " & _
+                                                   "t.update_tag, t.reprint, t.summary, t.idusers, t.date_created, dt.doc_type, u.user_name, " & _
+                                                   "(SELECT concat(c.firstname,' ',c.surname) FROM tran_collector tc JOIN collector c ON tc.idcollector=c.idcollector WHERE tc.idtran=t.idtran LIMIT 1) AS col_name " & _
                                                    "FROM tran t LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
+                                                   "LEFT JOIN doc_type dt ON t.iddoc_type=dt.iddoc_type LEFT JOIN users u ON t.idusers=u.idusers " & _
                                                    "WHERE t.idproject=@idproject AND t.iddoc_type=@iddoc_type AND t.iddoc_num=@iddoc_num", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int32)
         myAdapter.SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int32)

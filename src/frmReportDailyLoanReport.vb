@@ -29,9 +29,9 @@ Public Class frmReportDailyLoanReport
             " DATE_FORMAT(t.doc_date, '%Y-%m-%d') AS due_dates, mp.modepayment AS mode_pay, l.amortization AS principal_amort, 0 AS interest_amort, 0 AS penalty_due," &
             " d.doc_num," &
             " SUM(IF(td.idgl4 = l.idgl4, td.credit - td.debit, 0)) AS principal_pay," &
-            " SUM(IF(td.idgl4 <> l.idgl4 AND g.interest = 1, td.credit, 0)) AS interest_pay," &
-            " SUM(IF(td.idgl4 <> l.idgl4 AND g.interest <> 1 AND g.fines = 1, td.credit, 0)) AS penalty_pay," &
-            " SUM(IF(td.idgl4 <> l.idgl4 AND g.interest <> 1 AND g.fines <> 1, td.credit, 0)) AS others_pay," &
+            " SUM(IF(td.idgl4 <> l.idgl4 AND (td.idgl4 <=> lg.interest OR td.idgl4 <=> lg.interest_dim), td.credit, 0)) AS interest_pay," &
+            " SUM(IF(td.idgl4 <> l.idgl4 AND NOT (td.idgl4 <=> lg.interest OR td.idgl4 <=> lg.interest_dim) AND td.idgl4 <=> lg.fines, td.credit, 0)) AS penalty_pay," &
+            " SUM(IF(td.idgl4 <> l.idgl4 AND NOT (td.idgl4 <=> lg.interest OR td.idgl4 <=> lg.interest_dim OR td.idgl4 <=> lg.fines), td.credit, 0)) AS others_pay," &
             " (SELECT IFNULL(SUM(td3.debit - td3.credit), 0) FROM trandet td3 JOIN trandet_loan tl3 ON td3.idtrandet=tl3.idtrandet" &
             " JOIN tran t3 ON td3.idtran=t3.idtran WHERE tl3.idloan=l.idloan AND td3.idgl4=l.idgl4 AND t3.posted='1' AND t3.cancelled='0'" &
             " AND (t3.doc_date < t.doc_date OR (t3.doc_date = t.doc_date AND t3.idtran < t.idtran))) AS beg_bal" &

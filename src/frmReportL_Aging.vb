@@ -66,7 +66,7 @@ Public Class frmReportL_Aging
             " (SELECT IFNULL(SUM(td.debit - td.credit), 0)" & entries & " AND td.idgl4=l.idgl4) AS balance," &
             " (SELECT IFNULL(SUM(td.credit), 0)" & entries & " AND td.idgl4=l.idgl4 AND td.credit > 0) AS amount_paid," &
             " (SELECT COUNT(*)" & entries & " AND td.idgl4=l.idgl4 AND td.credit > 0) AS number_paid," &
-            " (SELECT IFNULL(SUM(td.credit), 0)" & entries & " AND td.idgl4 IN (SELECT gi.idgl4 FROM gl4 gi WHERE gi.interest=1 OR gi.interest_dim=1)) AS interest_paid," &
+            " (SELECT IFNULL(SUM(td.credit), 0)" & entries & " AND td.idgl4 IN (g.interest, g.interest_dim)) AS interest_paid," &
             " (SELECT MAX(t.doc_date)" & entries & " AND td.idgl4=l.idgl4 AND td.credit > 0) AS last_payment_date," &
             " (SELECT td.credit" & entries & " AND td.idgl4=l.idgl4 AND td.credit > 0 ORDER BY t.doc_date DESC, td.idtrandet DESC LIMIT 1) AS last_payment_amount" &
             " FROM loan l LEFT JOIN client c ON l.idclient=c.idclient LEFT JOIN gender gd ON c.idgender=gd.idgender" &

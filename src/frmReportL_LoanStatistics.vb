@@ -66,7 +66,7 @@ Public Class frmReportL_LoanStatistics
         Select Case ReportMode
             Case "Other Payables"
                 sql = "SELECT CAST(g.idgl4 AS CHAR) AS idgl4, g.gl4_name, COUNT(*) AS number_avail, IFNULL(SUM(x.loan_amount), 0) AS principal, IFNULL(SUM(x.amount), 0) AS service_fee" &
-                    " FROM (" & String.Format(per_loan, " AND tn.idaccount_register IS NULL AND tn.idloan_previous IS NULL AND ga.debit=0 AND ga.interest=0 AND ga.interest_dim=0 AND ga.service=0 AND ga.service_dim=0") & ") x" &
+                    " FROM (" & String.Format(per_loan, " AND tn.idaccount_register IS NULL AND tn.idloan_previous IS NULL AND ga.debit=0 AND NOT EXISTS (SELECT 1 FROM gl4 lg WHERE lg.idgl4=l.idgl4 AND tn.idgl4 IN (lg.interest, lg.interest_dim, lg.service, lg.service_dim))") & ") x" &
                     " JOIN gl4 g ON x.idgl4=g.idgl4 GROUP BY g.idgl4 HAVING service_fee <> 0 ORDER BY g.gl4_code"
             Case "Premium"
                 sql = "SELECT CAST(g.idgl4 AS CHAR) AS idgl4, g.gl4_name, COUNT(*) AS number_avail, IFNULL(SUM(x.loan_amount), 0) AS principal, IFNULL(SUM(x.amount), 0) AS service_fee" &

@@ -43,13 +43,16 @@ Public Class frmReportPDCList
             Cursor = Cursors.WaitCursor
             Application.DoEvents()
             myDataSetProcessed.PDC.Clear()
-            ' The columns the batch screen and the report share are copied by name.
+            ' The columns the batch screen and the report share are copied by name; four of them
+            ' the batch listing names otherwise (account_name, gl4_name, doc_num, bankname).
+            Dim listed_as As New Dictionary(Of String, String) From {{"client_name", "account_name"}, {"loan_type", "gl4_name"}, {"loan_reference", "doc_num"}, {"bank", "bankname"}}
             If pdsPDC IsNot Nothing AndAlso pdsPDC.Tables.Count > 0 Then
                 For Each r As DataRow In pdsPDC.Tables(0).Rows
                     If r.RowState = DataRowState.Deleted Then Continue For
                     Dim nr As DataRow = myDataSetProcessed.PDC.NewRow
                     For Each c As DataColumn In myDataSetProcessed.PDC.Columns
-                        If pdsPDC.Tables(0).Columns.Contains(c.ColumnName) AndAlso Not IsDBNull(r(c.ColumnName)) Then nr(c.ColumnName) = r(c.ColumnName)
+                        Dim name As String = If(listed_as.ContainsKey(c.ColumnName), listed_as(c.ColumnName), c.ColumnName)
+                        If pdsPDC.Tables(0).Columns.Contains(name) AndAlso Not IsDBNull(r(name)) Then nr(c.ColumnName) = r(name)
                     Next
                     myDataSetProcessed.PDC.Rows.Add(nr)
                 Next

@@ -22,10 +22,17 @@ Public Class BindingSource
     Public Shadows Sub EndEdit()
         ' Mono binds controls through a manager of its own, so the bindings are found on the open
         ' forms' controls.
+        Dim view As DataRowView = TryCast(Current, DataRowView)
+        Dim unchanged As Boolean = view IsNot Nothing AndAlso view.Row.RowState = DataRowState.Unchanged
         For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
             PullBoundValues(f)
         Next
         MyBase.EndEdit()
+        ' .NET pulls only what was edited: a row that only got its own values back stays unchanged.
+        If unchanged AndAlso view.Row.RowState = DataRowState.Modified AndAlso
+           view.Row.Table.Columns.Cast(Of DataColumn)().All(Function(c) Object.Equals(view.Row(c, DataRowVersion.Current), view.Row(c, DataRowVersion.Original))) Then
+            view.Row.RejectChanges()
+        End If
     End Sub
 
     Private Sub PullBoundValues(ByVal parent As System.Windows.Forms.Control)

@@ -313,6 +313,8 @@ Namespace Global.Microsoft.Reporting.WinForms
 
         Public Function SetDisplayMode(ByVal mode As DisplayMode) As Boolean
             DisplayMode = mode
+            ' The print layout is drawn from the report as it stands, as a refresh would.
+            If mode = DisplayMode.PrintLayout Then RefreshReport()
             Return True
         End Function
 

@@ -315,4 +315,49 @@ Public Class ComputationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PatronageRefundNoReferenceSharesTheIncomeByInterestPaid()
+        EnsureAdmin()
+        Dim a As Object = NewClient(False), b As Object = NewClient(False)
+        Dim code As String = Unique("P")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idint As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, interest, interest_dim) VALUES (@p0,@p1,@p1,1,1,@p2,@p2)", ProjectID, code & "L", idint)
+        ' Interest paid in March 2024: a 200, b 100.
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2024-03-10',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,200),((SELECT MAX(idtran) FROM tran),@p0,@p2,0,100)", idint, a, b)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='PATRONAGE REFUND'", ProjectID, code)
+
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "PatronageRefundComputationNoReferenceToolStripMenuItem_Click")
+        Dim f As frmPatRefComputationNoReference = main.MdiChildren.OfType(Of frmPatRefComputationNoReference)().First()
+        Try
+            f.dtMonthEndDate.Value = #3/1/2024#
+            f.NumericUpDownNumberMonths.Value = 1
+            OnDialog(Of frmSelectDocumentUnused)(Sub(d)
+                                                     For i As Integer = 1 To 60
+                                                         If d.DataGridView.RowCount > 0 Then Exit For
+                                                         Application.DoEvents()
+                                                         Threading.Thread.Sleep(50)
+                                                     Next
+                                                     For Each r As DataGridViewRow In d.DataGridView.Rows
+                                                         If CStr(r.Cells("doc_num1").Value) = code Then d.DataGridView.CurrentCell = r.Cells("doc_num1")
+                                                     Next
+                                                     d.ButtonSelect.PerformClick()
+                                                 End Sub)
+            Raise(f, "btnSelectDocument_Click")
+            f.TextBoxAllocatedIncome.Text = "300"
+            Raise(f, "btnProcess_Click")
+            Dim rows As DataTable = CType(Field(f, "myDataSetDividend"), DataSet).Tables(0)
+            Dim ra As DataRow = rows.Select("idclient='" & a.ToString() & "'")(0)
+            Dim rb As DataRow = rows.Select("idclient='" & b.ToString() & "'")(0)
+            Assert.Equal(200.0, CDbl(ra("average")))
+            ' The income is shared by interest paid: a gets twice b's refund.
+            Assert.True(CDbl(rb("patref")) > 0, MessagesText())
+            Assert.InRange(CDbl(ra("patref")) - 2 * CDbl(rb("patref")), -0.011, 0.011)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class

@@ -298,4 +298,26 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub LoanChargesAddsATermForTheChosenLoan()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("7")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p2,1,1,0)", ProjectID, code, "LOAN " & code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Raise(main, "LoanChargesToolStripMenuItem1_Click")
+        Dim f As frmLoanCharges = main.MdiChildren.OfType(Of frmLoanCharges)().First()
+        Try
+            For i As Integer = 1 To 100
+                If CBool(Field(f, "loaded")) Then Exit For
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Next
+            f.ComboBoxLoanType.SelectedValue = idgl4
+            f.ToolStripButtonAddLoanCharges_Type.PerformClick()
+            Assert.Equal("YEAR", CStr(Scalar("SELECT interest_type FROM loan_charges_type WHERE idgl4=@p0", idgl4)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class

@@ -245,6 +245,7 @@ Public Class ReportsTests
         Dim day As New Date(2027, 2, 1)
         Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, amortization, date_granted, maturity, posted, cancelled) VALUES (@p0,@p1,@p2,2000,500,@p3,@p3,1,0)", Project, Client, Loans, day)
         Dim idloan As Integer = NewId()
+        Exec("UPDATE gl4 SET interest=@p0 WHERE idgl4=@p1", Interest, Loans)
         For Each idtran As Integer In {Post("CV", day, True, {Loans, 2000D, 0D}, {Cash, 0D, 2000D}), Post("OR", day.AddDays(1), True, {Cash, 530D, 0D}, {Loans, 0D, 500D}, {Interest, 0D, 30D})}
             Exec("INSERT INTO trandet_loan (idtrandet, idloan) SELECT idtrandet, @p0 FROM trandet WHERE idtran=@p1 AND idgl4<>@p2", idloan, idtran, Cash)
         Next
@@ -252,7 +253,7 @@ Public Class ReportsTests
             Dim t As DataTable = f.FillReport(day.AddDays(1), day.AddDays(1), Loans.ToString, Project).Tables("DailyLoanReport")
             Dim r As DataRow = t.Rows.Cast(Of DataRow)().Single()
             Assert.Equal(500D, CDec(r("principal_pay")))
-            Assert.Equal(30D, CDec(r("interest_pay")) + CDec(r("others_pay")))
+            Assert.Equal({30D, 0D}, {CDec(r("interest_pay")), CDec(r("others_pay"))})
             Assert.Equal(2000D, CDec(r("beg_bal")))
             Assert.Equal(1500D, CDec(r("ending_bal")))
         End Using

@@ -263,11 +263,16 @@ Public Class TransactionsTests
         Dim f As frmTranCashDisbursementCheck = NewVoucher(Of frmTranCashDisbursementCheck)("CASH DISBURSEMENT")
         Try
             SetLines(f, {New Object() {expense, 500, 0}})
-            ' A check of our bank for less than the lines, its number picked as the screen does.
-            Dim c As DataRow = CType(Field(f, "myDataSetCheck"), DataSet).Tables(0).NewRow
-            c("idtran") = Field(f, "IDTran") : c("idbank_our") = idbank : c("idgl4") = bank_gl : c("bankname") = "CV BANK"
-            c("check_date") = Today : c("check_amount") = 400 : c("payee") = "SUPPLIER"
-            c.Table.Rows.Add(c)
+            ' The line's payee (a client), then a check added by the screen, of our bank, for less than the lines.
+            Exec("INSERT INTO client (idproject, client_code, account_name) VALUES (@p0,@p1,'SUPPLIER')", ProjectID, Unique("P"))
+            CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0).Rows(0)("idclient") = Scalar("SELECT LAST_INSERT_ID()")
+            Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            g.CurrentCell = g("debit", 0)
+            Raise(f, "ToolStripButtonAddCheck_Click")
+            Dim checks As DataTable = CType(Field(f, "myDataSetCheck"), DataSet).Tables(0)
+            Assert.True(1 = checks.Rows.Count, MessagesText())
+            Dim c As DataRow = checks.Rows(0)
+            c("idbank_our") = idbank : c("idgl4") = bank_gl : c("bankname") = "CV BANK" : c("check_amount") = 400
             OnDialog(Of frmSelectCheckNumber)(Sub(d)
                                                   Filled(d, d.DataGridView)
                                                   d.ButtonSelect.PerformClick()

@@ -11,10 +11,10 @@ Public Class VerificationTests
         Return Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
     End Function
 
-    ''' <summary>A GL account (debit nature or not, with interest/service flags) of the project.</summary>
-    Private Shared Function NewGL(ByVal name As String, ByVal debit As Boolean, Optional ByVal interest As Boolean = False) As Object
+    ''' <summary>A GL account (debit nature or not; a loan account with the idgl4 of its interest income account) of the project.</summary>
+    Private Shared Function NewGL(ByVal name As String, ByVal debit As Boolean, Optional ByVal interest As Object = Nothing) As Object
         Dim code As String = Unique("G")
-        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, short_name, debit, interest, service, fines) VALUES (@p0,@p1,@p2,@p2,@p3,@p4,0,0)", ProjectID, code, name & " " & code, debit, interest)
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, short_name, debit, interest) VALUES (@p0,@p1,@p2,@p2,@p3,@p4)", ProjectID, code, name & " " & code, debit, If(interest, DBNull.Value))
         Return Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
     End Function
 
@@ -54,8 +54,8 @@ Public Class VerificationTests
     Public Sub LoanStatementSplitsPrincipalInterestAndPassbookStartsAtTheChosenLine()
         EnsureAdmin()
         Dim idclient As Object = NewClient()
-        Dim principal As Object = NewGL("LOAN", True)
-        Dim interest As Object = NewGL("INTEREST", False, True)
+        Dim interest As Object = NewGL("INTEREST", False)
+        Dim principal As Object = NewGL("LOAN", True, interest)
         Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, posted, cancelled, closed, date_granted) VALUES (@p0,@p1,@p2,10000,1,0,0,'2026-01-05')", ProjectID, idclient, principal)
         Dim idloan As Object = Scalar("SELECT MAX(idloan) FROM loan")
         Dim release As Object = NewLine(#1/5/2026#, principal, idclient, 10000D, 0D)
