@@ -1471,7 +1471,7 @@ CREATE TABLE `events_precinct` (
 CREATE TABLE `events_attendance` (
   `idevents_attendance` int(10) unsigned NOT NULL AUTO_INCREMENT,
   `idevents` int(10) unsigned NOT NULL DEFAULT '0',
-  `idevents_precinct` int(10) unsigned NOT NULL DEFAULT '0',
+  `idevents_precinct` int(10) unsigned DEFAULT NULL,
   `idclient` int(10) unsigned NOT NULL DEFAULT '0',
   PRIMARY KEY (`idevents_attendance`),
   UNIQUE KEY `Index_5` (`idevents`,`idclient`),
