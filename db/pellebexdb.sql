@@ -362,8 +362,8 @@ CREATE TABLE `billing_interface` (
 CREATE TABLE `priority_loan` (
   `idpriority_loan` int(10) unsigned NOT NULL AUTO_INCREMENT,
   `idproject` int(10) unsigned NOT NULL DEFAULT '1',
-  `idgl4` int(10) unsigned NOT NULL DEFAULT '0',
-  `value` int(10) NOT NULL DEFAULT '0',
+  `idgl4` int(10) unsigned DEFAULT NULL,
+  `value` varchar(45) NOT NULL DEFAULT '',
   PRIMARY KEY (`idpriority_loan`),
   UNIQUE KEY `Index_gl4` (`idproject`,`idgl4`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;

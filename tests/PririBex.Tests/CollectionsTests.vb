@@ -23,12 +23,12 @@ Public Class CollectionsTests
         Return CStr(Scalar("SELECT LAST_INSERT_ID()"))
     End Function
 
-    ''' <summary>A client with a released loan (balance 1,000.00, amortization 100.00) and a posted
-    ''' savings account; the cash-on-hand account set for the project. Returns the ids.</summary>
     Private Class Member
         Public code, idclient, idloan, loan_gl, idaccount, account_gl, coh_gl As String
     End Class
 
+    ''' <summary>A client with a released loan (balance 1,000.00, amortization 100.00) and a posted
+    ''' savings account; the cash-on-hand account set for the project. Returns the ids.</summary>
     Private Shared Function NewMember() As Member
         Dim m As New Member
         m.code = Unique("M")
@@ -60,15 +60,19 @@ Public Class CollectionsTests
     ''' <summary>Cash Collection as the menu opens it (the menu options' default: Cash Collection - 3)
     ''' with a new OR from the given starting number, collector set.</summary>
     Private Shared Function NewCollection(ByVal main As MDIParent1) As frmTranCashCollection3
+        Return NewCollection(Of frmTranCashCollection3)(main)
+    End Function
+
+    Private Shared Function NewCollection(Of T As Form)(ByVal main As MDIParent1) As T
         If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
         Get_SystemDate()
         Raise(main, "CashCollectionToolStripMenuItem_Click")
         Application.DoEvents()
-        Dim f As frmTranCashCollection3 = main.MdiChildren.OfType(Of frmTranCashCollection3)().First()
+        Dim f As T = main.MdiChildren.OfType(Of T)().First()
         Exec("INSERT INTO collector (surname, firstname, closed) VALUES ('COLLECTOR',@p0,0)", Unique("C"))
         SetField(f, "CollectorID", CInt(Scalar("SELECT LAST_INSERT_ID()")))
         Dim iddoc_num As String = NewDocNumbers("CASH COLLECTION", 2)
-        f.TextBoxStartingNumber.Text = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
+        CType(Field(f, "TextBoxStartingNumber"), TextBox).Text = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
         SetField(f, "StartingNumber_iddoc_num", iddoc_num)
         OnDialog(Of frmSelectDocumentUnused)(Sub(d) Later(Sub() d.ButtonSelect.PerformClick()))
         Raise(f, "btnAdd_Click")
@@ -86,12 +90,13 @@ Public Class CollectionsTests
         Assert.True(grid.CurrentRow IsNot Nothing, "rows " & grid.RowCount & " handle " & grid.IsHandleCreated & " " & MessagesText())
     End Sub
 
-    Private Shared Sub PayLoanAndAccount(ByVal f As frmTranCashCollection3, ByVal m As Member, ByVal account_payment As Decimal)
+    Private Shared Sub PayLoanAndAccount(ByVal f As Form, ByVal m As Member, ByVal account_payment As Decimal)
+        Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
         OnDialog(Of frmSelectLoanPostedRelease)(Sub(d) Later(Sub() SearchAndSelect(d, m.code, "FillData_Loan", "ButtonSelectLoan")))
-        ClickLastLine(f.dgvTranDet)
+        ClickLastLine(grid)
         Raise(f, "ToolStripButtonLoan_Click")
         Raise(f, "ToolStripButtonAddTranDet_Click")
-        ClickLastLine(f.dgvTranDet)
+        ClickLastLine(grid)
         OnDialog(Of frmSelectAccountRegister)(Sub(d) Later(Sub() SearchAndSelect(d, m.code, "FillData", "ButtonSelect")))
         Raise(f, "ToolStripButtonAccount_Click")
         Dim found As DataRow() = Lines(f).Select("idgl4=" & m.account_gl)
@@ -99,17 +104,34 @@ Public Class CollectionsTests
         found(0)("credit") = account_payment
     End Sub
 
-    <Fact>
-    Public Sub CashCollectionPaysALoanAndAnAccountAndPostsTheCash()
+    <Theory>
+    <InlineData(1, 1)>
+    <InlineData(0, 1)>
+    <InlineData(0, 0)>
+    Public Sub CashCollectionPaysALoanAndAnAccountAndPostsTheCash(ByVal collection_3 As Integer, ByVal collection_2 As Integer)
         Dim main As MDIParent1 = MainWindow()
         Dim m As Member = NewMember()
-        Dim f As frmTranCashCollection3 = NewCollection(main)
+        ' The menu options choose Cash Collection - 3, - 2, or the first one.
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
+        Dim f As Form
+        If collection_3 = 1 Then
+            f = NewCollection(Of frmTranCashCollection3)(main)
+        ElseIf collection_2 = 1 Then
+            f = NewCollection(Of frmTranCashCollection2)(main)
+        Else
+            f = NewCollection(Of frmTranCashCollection)(main)
+        End If
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
         Try
             Dim idtran As Integer = CInt(Field(f, "IDTran"))
             Assert.True(idtran > 0, MessagesText())
-            ' The OR's number is marked used (DocumentUsed).
-            Assert.True(CBool(Scalar("SELECT used FROM doc_num d JOIN tran t ON t.iddoc_num=d.iddoc_num WHERE t.idtran=@p0", idtran)), "idtran " & idtran)
+            ' The OR's number is marked used (DocumentUsed; the first version only keeps it off the
+            ' unused list, which leaves out the numbers a document holds).
+            If Not TypeOf f Is frmTranCashCollection Then Assert.True(CBool(Scalar("SELECT used FROM doc_num d JOIN tran t ON t.iddoc_num=d.iddoc_num WHERE t.idtran=@p0", idtran)), "idtran " & idtran)
             PayLoanAndAccount(f, m, 50)
+            ' Cash on hand, not another cash account (Cash Collection - 2 starts with Select Other Cash ticked).
+            CType(Field(f, "CheckBoxSelectOtherCash"), CheckBox).Checked = False
             ' Each saved line carries the id the database gave it (GetLastID).
             For Each r As DataRow In Lines(f).Select("idgl4 IS NOT NULL")
                 Assert.Equal(CInt(Scalar("SELECT COUNT(*) FROM trandet WHERE idtrandet=@p0 AND idtran=@p1", r("idtrandet"), idtran)), 1)
@@ -283,9 +305,13 @@ Public Class CollectionsTests
               End Sub)
     End Sub
 
-    <Fact>
-    Public Sub CollectionListImportsTheBillingPerClient()
+    <Theory>
+    <InlineData(1)>
+    <InlineData(0)>
+    Public Sub CollectionListImportsTheBillingPerClient(ByVal billing_list_2 As Integer)
         Dim main As MDIParent1 = MainWindow()
+        ' The menu option Billing List - 2 chooses frmTranBilling2, else frmTranBilling3.
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Billing List - 2'", billing_list_2)
         Dim iddoc_num As String = NewDocNumbers("BILLING STATEMENT", 1)
         Dim doc_num As String = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
         ' Two billing lines of one member and one of another (tab separated, as the payroll office sends them).
@@ -296,7 +322,8 @@ Public Class CollectionsTests
             String.Join(vbTab, {"456", "TWO MEMBER", "L", "LN-2", "LOAN", "200", "20", "0", "0", "0", "220"})}) & vbCrLf)
         Raise(main, "CollectionListToolStripMenuItem_Click")
         Application.DoEvents()
-        Dim f As frmTranBilling2 = main.MdiChildren.OfType(Of frmTranBilling2)().First()
+        Dim f As Form = main.MdiChildren.First(Function(c) TypeOf c Is frmTranBilling2 OrElse TypeOf c Is frmTranBilling3)
+        Assert.Equal(billing_list_2 = 1, TypeOf f Is frmTranBilling2)
         Try
             ' No billing statement yet: nothing to import into.
             Messages.Clear()
@@ -306,14 +333,15 @@ Public Class CollectionsTests
             Raise(f, "ButtonStartingNumber_Click")
             Assert.True(CInt(Field(f, "IDTran")) > 0, MessagesText())
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc_num)))
-            OpenFile(f.OpenFileDialog1, file)
+            OpenFile(CType(Field(f, "OpenFileDialog1"), OpenFileDialog), file)
             Raise(f, "ButtonCreateBillingList_Click")
             ' The billing list: one row per member with the member's total bill.
-            Dim list As DataTable = CType(f.dgvTranDet.DataSource, DataTable)
+            Dim list As DataTable = CType(CType(Field(f, "dgvTranDet"), DataGridView).DataSource, DataTable)
             Assert.True(list IsNot Nothing AndAlso list.Rows.Count = 2, MessagesText())
             Assert.Equal(160D, CDec(list.Select("client_code='000123'")(0)("total_bill")))
             Assert.Equal(220D, CDec(list.Select("client_code='000456'")(0)("total_bill")))
         Finally
+            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Billing List - 2'")
             f.Close()
             IO.File.Delete(file)
         End Try
