@@ -48,7 +48,7 @@ Public Module ModuleCommands
     Public Function CreateAdapterCommands_Tran() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
         myAdapter.SelectCommand = New MySqlCommand("SELECT t.idtran, t.idproject, t.iddoc_type, t.iddoc_num, d.doc_num, t.doc_date, t.posted, t.cancelled, " & _
-                                                   "t.update_tag, t.reprint, t.summary, t.idusers, t.date_created, dt.doc_type, u.user_name, " & _
+                                                   "t.update_tag, t.reprint, t.summary, t.idusers, t.date_created, t.last_update, dt.doc_type, u.user_name, " & _
                                                    "(SELECT concat(c.firstname,' ',c.surname) FROM tran_collector tc JOIN collector c ON tc.idcollector=c.idcollector WHERE tc.idtran=t.idtran LIMIT 1) AS col_name " & _
                                                    "FROM tran t LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
                                                    "LEFT JOIN doc_type dt ON t.iddoc_type=dt.iddoc_type LEFT JOIN users u ON t.idusers=u.idusers " & _
@@ -180,13 +180,14 @@ Public Module ModuleCommands
     '*********************************************************************
 
     ''' <summary>
-    ''' A loan with its client, document number and loan account. Select parameter: @idloan.
+    ''' A loan with its client, document number, loan account and the user who entered it
+    ''' (user_name, the screens' Created By). Select parameter: @idloan.
     ''' </summary>
     Public Function CreateAdapterCommands_Loan() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT l.*, d.doc_num, c.client_code, c.account_name, g.gl4_code, g.gl4_name " & _
+        myAdapter.SelectCommand = New MySqlCommand("SELECT l.*, d.doc_num, c.client_code, c.account_name, g.gl4_code, g.gl4_name, u.user_name " & _
                                                    "FROM loan l LEFT JOIN doc_num d ON l.iddoc_num=d.iddoc_num LEFT JOIN client c ON l.idclient=c.idclient " & _
-                                                   "LEFT JOIN gl4 g ON l.idgl4=g.idgl4 WHERE l.idloan=@idloan", myConn)
+                                                   "LEFT JOIN gl4 g ON l.idgl4=g.idgl4 LEFT JOIN users u ON l.idusers=u.idusers WHERE l.idloan=@idloan", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int32)
         SetTableCommands(myAdapter, "loan", "idloan", "idproject", "iddoc_num", "doc_date", "idgl4", "idclient", "idusers", "idloan_charges_type", "idmodepayment",
                          "loan_amount", "total_loan_amount", "interest_rate", "service_rate", "amortization", "numberpayment", "principal", "interest",
@@ -468,7 +469,7 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_PriorityTableLoan() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT idpriority_loan, idproject, idgl4, value FROM priority_loan WHERE idproject=@idproject ORDER BY value", myConn)
+        myAdapter.SelectCommand = New MySqlCommand("SELECT idpriority_loan, idproject, idgl4, value FROM priority_loan WHERE idproject=@idproject ORDER BY idpriority_loan", myConn)
         myAdapter.SelectCommand.Parameters.AddWithValue("@idproject", ProjectID)
         Return myAdapter
     End Function

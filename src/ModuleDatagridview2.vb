@@ -20,6 +20,7 @@ Public Module ModuleDatagridview2
             .AlternatingRowsDefaultCellStyle.BackColor = Color.WhiteSmoke
             .BackgroundColor = SystemColors.Window
         End With
+        FitRowsToCellFonts(dgv)
     End Sub
 
 End Module

@@ -360,7 +360,7 @@ Public Class frmUsers
 
                 End If
 
-                Dim LastRow As Integer = .Rows.GetLastRow(DataGridViewElementStates.None)
+                Dim LastRow As Integer = .Rows.Count - 1 ' what .NET's GetLastRow(None) gives; Mono's gives -1
                 ' Ultima fila con datos vacios. Se trata de agregar un nuevo usuario
                 If .CurrentRow.Index = LastRow AndAlso IsDBNull(.CurrentRow.Cells("idusers").Value) Then
 
@@ -419,7 +419,7 @@ Public Class frmUsers
         Try
             If myDataSet.Tables(0).Rows.Count <= 0 Then Exit Sub
             With dgvUsers
-                Dim LastRow As Integer = .Rows.GetLastRow(DataGridViewElementStates.None)
+                Dim LastRow As Integer = .Rows.Count - 1 ' what .NET's GetLastRow(None) gives; Mono's gives -1
                 ' Ultima fila con datos vacios. Se trata de agregar un nuevo usuario
                 If .CurrentRow.Index = LastRow AndAlso IsDBNull(.CurrentRow.Cells("idusers").Value) Then
                     Exit Sub

@@ -3,7 +3,9 @@
 ' ends the row's edit, so a value that code put on a bound control (a voucher's Posted box, a
 ' computed total) never reaches the row that is then saved. The program's "New BindingSource"
 ' resolves to this class (the root namespace comes before the imported ones), which pulls the
-' bound values first and then ends the edit as usual.
+' bound values first and then ends the edit as usual. It also stands in for two more .NET behaviours
+' of bound lists that Mono lacks: a grid's current row follows the first row added to an empty list,
+' and a date column bound to a control's Text is shown and read back as .NET does (see below).
 
 Public Class BindingSource
     Inherits System.Windows.Forms.BindingSource
@@ -29,11 +31,97 @@ Public Class BindingSource
         Next
         MyBase.EndEdit()
         ' .NET pulls only what was edited: a row that only got its own values back stays unchanged.
-        If unchanged AndAlso view.Row.RowState = DataRowState.Modified AndAlso
+        ' Under Mono a form validates every bound control when it closes (.NET only the focused
+        ' one), so the row may already hold its own values back before this EndEdit.
+        If (unchanged OrElse OnMono) AndAlso view IsNot Nothing AndAlso view.Row.RowState = DataRowState.Modified AndAlso
            view.Row.Table.Columns.Cast(Of DataColumn)().All(Function(c) Object.Equals(view.Row(c, DataRowVersion.Current), view.Row(c, DataRowVersion.Original))) Then
             view.Row.RejectChanges()
         End If
     End Sub
+
+    Protected Overrides Sub OnListChanged(ByVal e As System.ComponentModel.ListChangedEventArgs)
+        ' Date bindings made since the last change are set up before this change reaches them (not
+        ' on a row's own change, nor on each row a fill adds: only the first can follow new ones).
+        If OnMono AndAlso e.ListChangedType <> System.ComponentModel.ListChangedType.ItemChanged AndAlso
+           (e.ListChangedType <> System.ComponentModel.ListChangedType.ItemAdded OrElse Count = 1) Then
+            For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                FormatDates(f)
+            Next
+        End If
+        MyBase.OnListChanged(e)
+        ' .NET's grid makes the first row of an empty list its current row when it is added (the
+        ' position goes from -1 to 0); Mono's grid only follows a position change while it already
+        ' has rows, so its CurrentRow stayed Nothing until the user clicked a row.
+        If e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso Count = 1 Then
+            For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                FollowPosition(f)
+            Next
+        End If
+    End Sub
+
+    Private Sub FollowPosition(ByVal parent As System.Windows.Forms.Control)
+        Dim grid As System.Windows.Forms.DataGridView = TryCast(parent, System.Windows.Forms.DataGridView)
+        If grid IsNot Nothing AndAlso grid.DataSource Is Me AndAlso grid.CurrentCell Is Nothing AndAlso
+           Position >= 0 AndAlso Position < grid.Rows.Count Then
+            For Each c As System.Windows.Forms.DataGridViewCell In grid.Rows(Position).Cells
+                If c.Visible Then
+                    grid.CurrentCell = c
+                    Exit For
+                End If
+            Next
+        End If
+        For Each c As System.Windows.Forms.Control In parent.Controls
+            FollowPosition(c)
+        Next
+    End Sub
+
+    ' A date column bound to a control's Text (Mono only). .NET shows DBNull as "" (a date box then
+    ' resets to today), reads a date box's text with DateTime.Parse, and keeps the row's value when
+    ' a text can't be read. Mono's date box reads its Text only in its own display format (so every
+    ' date pushed to it failed and the bindings after it were skipped), and Mono's binding writes an
+    ' empty text back as 01/01/0001.
+    Private ReadOnly datesHooked As New HashSet(Of System.Windows.Forms.Binding)
+
+    Private Sub FormatDates(ByVal parent As System.Windows.Forms.Control)
+        For Each b As System.Windows.Forms.Binding In parent.DataBindings
+            If b.DataSource Is Me AndAlso b.PropertyName = "Text" AndAlso Not datesHooked.Contains(b) Then
+                Dim column As System.ComponentModel.PropertyDescriptor = GetItemProperties(Nothing).Find(b.BindingMemberInfo.BindingField, True)
+                If column IsNot Nothing AndAlso column.PropertyType Is GetType(Date) Then
+                    datesHooked.Add(b)
+                    AddHandler b.Format, AddressOf FormatDate
+                    AddHandler b.Parse, AddressOf ParseDate
+                End If
+            End If
+        Next
+        For Each c As System.Windows.Forms.Control In parent.Controls
+            FormatDates(c)
+        Next
+    End Sub
+
+    Private Sub FormatDate(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
+        Dim box As System.Windows.Forms.DateTimePicker = TryCast(CType(sender, System.Windows.Forms.Binding).Control, System.Windows.Forms.DateTimePicker)
+        If e.Value Is Nothing OrElse IsDBNull(e.Value) Then
+            e.Value = ""
+        ElseIf box IsNot Nothing AndAlso TypeOf e.Value Is Date Then
+            Select Case box.Format
+                Case System.Windows.Forms.DateTimePickerFormat.Custom : e.Value = CDate(e.Value).ToString(box.CustomFormat)
+                Case System.Windows.Forms.DateTimePickerFormat.Long : e.Value = CDate(e.Value).ToString("D")
+                Case System.Windows.Forms.DateTimePickerFormat.Time : e.Value = CDate(e.Value).ToString("T")
+                Case Else : e.Value = CDate(e.Value).ToString("d")
+            End Select
+        End If
+    End Sub
+
+    Private Sub ParseDate(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
+        Dim b As System.Windows.Forms.Binding = CType(sender, System.Windows.Forms.Binding)
+        Dim d As Date
+        If TypeOf e.Value Is String AndAlso Not Date.TryParse(CStr(e.Value), d) Then
+            Dim view As DataRowView = TryCast(b.BindingManagerBase.Current, DataRowView)
+            If view IsNot Nothing Then e.Value = view(b.BindingMemberInfo.BindingField)
+        End If
+    End Sub
+
+    Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
     Private Sub PullBoundValues(ByVal parent As System.Windows.Forms.Control)
         For Each b As System.Windows.Forms.Binding In parent.DataBindings

@@ -244,31 +244,34 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub UsersAdministrationSavesTheUserAndItsLogin()
+    Public Sub UsersAdministrationGrantsTheUserFromTheGridAndAddsAccess()
         Dim main As MDIParent1 = MainWindow()
         Raise(main, "UsersToolStripMenuItem_Click")
         Dim f As frmUsers = main.MdiChildren.OfType(Of frmUsers)().First()
         Listed(f.dgvUsers)
-        Dim login As String = Unique("u")
+        Dim login As String = Unique("g")
         Try
             f.btnAdd.PerformClick()
             Dim grid As DataGridView = f.dgvUsers
-            Dim row As DataGridViewRow = grid.Rows(grid.Rows.Count - 1)
-            grid.CurrentCell = row.Cells("user_name")
-            Dim data As DataRow = CType(row.DataBoundItem, DataRowView).Row
-            data("user_name") = "USER " & login
-            data("user_login") = login
-            data("employee_id") = login
-            data("initial") = "TU"
-            data("position") = "CLERK"
-            ' Under Mono, GetLastRow(None) is -1, so the cell-edit path that grants the login never
-            ' runs: the user is saved with Save and the login made by the same GrantUser.
-            Raise(f, "btnSave_Click")
+            Dim data As DataRow = CType(grid.CurrentRow.DataBoundItem, DataRowView).Row
+            For Each c As String In {"user_name", "user_login", "employee_id", "initial", "position"}
+                data(c) = If(c = "initial", "TG", login)
+            Next
+            ' The last required cell is finished: the grid's own handler asks "SUPERVISOR?" (No),
+            ' grants the login and saves the row.
+            grid.CurrentCell = grid.CurrentRow.Cells("position")
+            MessageAnswer = DialogResult.No
+            Raise(f, "dgvUsers_CellEndEdit", New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, grid.CurrentRow.Index))
             Dim idusers As Object = Scalar("SELECT idusers FROM users WHERE user_login=@p0", login)
             Assert.True(idusers IsNot Nothing, MessagesText())
-            Assert.Equal(True, CallPrivate(f, "GrantUser", login, False, False))
             Assert.Equal(1, RootQuery("SELECT user FROM mysql.user WHERE user='" & login & "'").Rows.Count)
+            For i As Integer = 0 To 1
+                f.ListBoxAccessList.SelectedIndex = i
+                f.btnAddAccess.PerformClick()
+            Next
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM user_access WHERE idusers=@p0", idusers)))
         Finally
+            MessageAnswer = DialogResult.Yes
             f.Close()
         End Try
     End Sub

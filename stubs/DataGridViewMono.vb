@@ -1,0 +1,20 @@
+' A plain stand-in for how the .NET Framework's grid draws a cell whose font is taller than the row:
+' .NET draws the text clipped to the cell, Mono draws no text at all when a whole line doesn't fit
+' (the document-number pickers set a 12 pt font on rows of the default 22 px, and showed blank
+' rows). Under Mono only, the grid's rows are made tall enough for the largest font its cells use.
+
+Public Module DataGridViewMono
+
+    Private ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
+    Public Sub FitRowsToCellFonts(ByVal dgv As System.Windows.Forms.DataGridView)
+        If Not OnMono Then Return
+        Dim tallest As Integer = 0
+        For Each style As System.Windows.Forms.DataGridViewCellStyle In dgv.Columns.Cast(Of System.Windows.Forms.DataGridViewColumn)().Select(Function(c) c.DefaultCellStyle).Concat({dgv.DefaultCellStyle, dgv.RowsDefaultCellStyle, dgv.RowTemplate.DefaultCellStyle})
+            If style IsNot Nothing AndAlso style.Font IsNot Nothing Then tallest = Math.Max(tallest, style.Font.Height)
+        Next
+        ' 5 px: the cell's borders and padding (a 19 px font line needs a 24 px row).
+        If tallest + 5 > dgv.RowTemplate.Height Then dgv.RowTemplate.Height = tallest + 5
+    End Sub
+
+End Module
