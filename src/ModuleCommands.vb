@@ -193,7 +193,8 @@ Public Module ModuleCommands
                          "loan_amount", "total_loan_amount", "interest_rate", "service_rate", "amortization", "numberpayment", "principal", "interest",
                          "service_fee", "service_amortize", "terms", "date_granted", "first_paydate", "maturity", "notes", "loan_status", "released",
                          "restructured", "litigation", "closed", "diminishing", "declining", "addon", "deducted", "payroll", "posted", "cancelled",
-                         "loan_balance", "interest_forward", "service_add_on", "service_amount", "idtran", "share_amort", "savings_amort", "date_created")
+                         "loan_balance", "interest_forward", "service_add_on", "service_amount", "idtran", "share_amort", "savings_amort", "date_created",
+                         "salary", "payslip_deduction")
         Return myAdapter
     End Function
 

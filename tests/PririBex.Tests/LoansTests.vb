@@ -410,4 +410,40 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Net Proceeds > Compute on ZALVATIA 2 books the principal and the 2% fee of the loan's charges
+    ''' type, then reloads the screen (its dates, Created By and Salary boxes) without an error.
+    ''' </summary>
+    <Fact>
+    Public Sub ComputeBooksTheNetProceedsAndReloadsTheLoan()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("N")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code & "S")
+        Dim fee As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "S")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, service) VALUES (@p0,@p1,@p1,1,1,@p2)", ProjectID, code & "L", fee)
+        Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',2)", code, account)
+        Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
+        Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, percent, percentage, debit, net_proceed) VALUES (@p0,@p1,2,1,0,1)", charges, fee)
+        Dim idloan As Integer = NewLoan(12000D)
+        Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=2, service_amount=0, idusers=@p3, " &
+             "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2")
+            SetField(f, "Loan_ID", idloan)
+            CallPrivate(f, "RefreshLoan")
+            Messages.Clear()
+            Raise(f, "ButtonCompute_Click")
+            Assert.Equal("", MessagesText())
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM trandet_netproceed WHERE idloan=@p0", idloan)))
+            ' Straight add-on: the principal line carries the 1,440 interest (12,000 + 1,440).
+            Assert.Equal(13440D, CDec(Scalar("SELECT debit FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, account)))
+            Assert.Equal(CStr(Scalar("SELECT user_name FROM users WHERE idusers=@p0", gsUserID)), CType(Field(f, "TextBoxCreatedBy"), TextBox).Text)
+            Assert.Equal(#2/5/2026#, CType(Field(f, "DateTimePickerFirstPayment"), DateTimePicker).Value.Date)
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
