@@ -49,6 +49,20 @@ Public Class BindingSource
             Next
         End If
         MyBase.OnListChanged(e)
+        ' .NET's bindings show a value that code puts in the current row; Mono's kept showing the
+        ' old one (a client chosen for a new loan stayed blank). Only that column's controls read it,
+        ' so what the user typed elsewhere and Mono has not yet written back stays.
+        If OnMono AndAlso Not reading AndAlso e.ListChangedType = System.ComponentModel.ListChangedType.ItemChanged AndAlso
+           e.NewIndex = Position AndAlso e.PropertyDescriptor IsNot Nothing Then
+            reading = True
+            Try
+                For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                    ReadBoundValues(f, e.PropertyDescriptor.Name)
+                Next
+            Finally
+                reading = False
+            End Try
+        End If
         ' .NET's grid makes the first row of an empty list its current row when it is added (the
         ' position goes from -1 to 0); Mono's grid only follows a position change while it already
         ' has rows, so its CurrentRow stayed Nothing until the user clicked a row.
@@ -57,6 +71,23 @@ Public Class BindingSource
                 FollowPosition(f)
             Next
         End If
+    End Sub
+
+    Private reading As Boolean
+
+    Private Sub ReadBoundValues(ByVal parent As System.Windows.Forms.Control, ByVal column As String)
+        For Each b As System.Windows.Forms.Binding In parent.DataBindings
+            If b.DataSource Is Me AndAlso Not parent.Focused AndAlso String.Equals(b.BindingMemberInfo.BindingField, column, StringComparison.OrdinalIgnoreCase) Then
+                Try
+                    b.ReadValue()
+                Catch ex As Exception
+                    ' A value the control can't show is left as it is, as .NET's binding does.
+                End Try
+            End If
+        Next
+        For Each c As System.Windows.Forms.Control In parent.Controls
+            ReadBoundValues(c, column)
+        Next
     End Sub
 
     Private Sub FollowPosition(ByVal parent As System.Windows.Forms.Control)
@@ -90,6 +121,9 @@ Public Class BindingSource
                     datesHooked.Add(b)
                     AddHandler b.Format, AddressOf FormatDate
                     AddHandler b.Parse, AddressOf ParseDate
+                ElseIf column IsNot Nothing AndAlso Array.IndexOf(Numbers, column.PropertyType) >= 0 Then
+                    datesHooked.Add(b)
+                    AddHandler b.Parse, AddressOf ParseNumber
                 End If
             End If
         Next
@@ -109,6 +143,22 @@ Public Class BindingSource
                 Case System.Windows.Forms.DateTimePickerFormat.Time : e.Value = CDate(e.Value).ToString("T")
                 Case Else : e.Value = CDate(e.Value).ToString("d")
             End Select
+        End If
+    End Sub
+
+    ' .NET reads a number box's text with the type's Parse and NumberStyles.Any ("12,000.00" is
+    ' 12000, "12.00" is 12 for a whole-number column); Mono's converter refused both, so a typed
+    ' amount never reached the row.
+    Private Shared ReadOnly Numbers As Type() = {GetType(Decimal), GetType(Double), GetType(Single), GetType(Integer), GetType(Long), GetType(Short), GetType(UInteger), GetType(ULong), GetType(UShort), GetType(Byte), GetType(SByte)}
+
+    Private Sub ParseNumber(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
+        If TypeOf e.Value Is String AndAlso CStr(e.Value).Trim() <> "" AndAlso Array.IndexOf(Numbers, e.DesiredType) >= 0 Then
+            Try
+                e.Value = e.DesiredType.GetMethod("Parse", New Type() {GetType(String), GetType(Globalization.NumberStyles), GetType(IFormatProvider)}) _
+                    .Invoke(Nothing, New Object() {CStr(e.Value), Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture})
+            Catch ex As Exception
+                ' Not a number: left for the binding to refuse, as before.
+            End Try
         End If
     End Sub
 
