@@ -22,12 +22,14 @@ Public Class BindingSource
     End Sub
 
     Public Shadows Sub EndEdit()
-        ' Mono binds controls through a manager of its own, so the bindings are found on the open
-        ' forms' controls.
         Dim view As DataRowView = TryCast(Current, DataRowView)
         Dim unchanged As Boolean = view IsNot Nothing AndAlso view.Row.RowState = DataRowState.Unchanged
-        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
-            PullBoundValues(f)
+        For Each b As System.Windows.Forms.Binding In OwnBindings()
+            Try
+                b.WriteValue()
+            Catch ex As Exception
+                ' .NET leaves a value that can't be parsed in the control and keeps the row's value.
+            End Try
         Next
         MyBase.EndEdit()
         ' .NET pulls only what was edited: a row that only got its own values back stays unchanged.
@@ -44,9 +46,7 @@ Public Class BindingSource
         ' on a row's own change, nor on each row a fill adds: only the first can follow new ones).
         If OnMono AndAlso e.ListChangedType <> System.ComponentModel.ListChangedType.ItemChanged AndAlso
            (e.ListChangedType <> System.ComponentModel.ListChangedType.ItemAdded OrElse Count = 1) Then
-            For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
-                FormatDates(f)
-            Next
+            FormatBindings()
         End If
         MyBase.OnListChanged(e)
         ' .NET's bindings show a value that code puts in the current row; Mono's kept showing the
@@ -56,8 +56,14 @@ Public Class BindingSource
            e.NewIndex = Position AndAlso e.PropertyDescriptor IsNot Nothing Then
             reading = True
             Try
-                For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
-                    ReadBoundValues(f, e.PropertyDescriptor.Name)
+                For Each b As System.Windows.Forms.Binding In OwnBindings()
+                    If Not b.Control.Focused AndAlso String.Equals(b.BindingMemberInfo.BindingField, e.PropertyDescriptor.Name, StringComparison.OrdinalIgnoreCase) Then
+                        Try
+                            b.ReadValue()
+                        Catch ex As Exception
+                            ' A value the control can't show is left as it is, as .NET's binding does.
+                        End Try
+                    End If
                 Next
             Finally
                 reading = False
@@ -67,32 +73,16 @@ Public Class BindingSource
         ' position goes from -1 to 0); Mono's grid only follows a position change while it already
         ' has rows, so its CurrentRow stayed Nothing until the user clicked a row.
         If e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso Count = 1 Then
-            For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
-                FollowPosition(f)
+            For Each grid As System.Windows.Forms.DataGridView In OpenControls().OfType(Of System.Windows.Forms.DataGridView)()
+                FollowPosition(grid)
             Next
         End If
     End Sub
 
     Private reading As Boolean
 
-    Private Sub ReadBoundValues(ByVal parent As System.Windows.Forms.Control, ByVal column As String)
-        For Each b As System.Windows.Forms.Binding In parent.DataBindings
-            If b.DataSource Is Me AndAlso Not parent.Focused AndAlso String.Equals(b.BindingMemberInfo.BindingField, column, StringComparison.OrdinalIgnoreCase) Then
-                Try
-                    b.ReadValue()
-                Catch ex As Exception
-                    ' A value the control can't show is left as it is, as .NET's binding does.
-                End Try
-            End If
-        Next
-        For Each c As System.Windows.Forms.Control In parent.Controls
-            ReadBoundValues(c, column)
-        Next
-    End Sub
-
-    Private Sub FollowPosition(ByVal parent As System.Windows.Forms.Control)
-        Dim grid As System.Windows.Forms.DataGridView = TryCast(parent, System.Windows.Forms.DataGridView)
-        If grid IsNot Nothing AndAlso grid.DataSource Is Me AndAlso grid.CurrentCell Is Nothing AndAlso
+    Private Sub FollowPosition(ByVal grid As System.Windows.Forms.DataGridView)
+        If grid.DataSource Is Me AndAlso grid.CurrentCell Is Nothing AndAlso
            Position >= 0 AndAlso Position < grid.Rows.Count Then
             For Each c As System.Windows.Forms.DataGridViewCell In grid.Rows(Position).Cells
                 If c.Visible Then
@@ -101,34 +91,51 @@ Public Class BindingSource
                 End If
             Next
         End If
-        For Each c As System.Windows.Forms.Control In parent.Controls
-            FollowPosition(c)
-        Next
     End Sub
+
+    ''' <summary>Every control of the open forms, parents before their children.</summary>
+    Private Shared Function OpenControls() As List(Of System.Windows.Forms.Control)
+        Dim found As New List(Of System.Windows.Forms.Control)
+        Dim add As Action(Of System.Windows.Forms.Control) = Sub(parent)
+                                                                  found.Add(parent)
+                                                                  For Each c As System.Windows.Forms.Control In parent.Controls
+                                                                      add(c)
+                                                                  Next
+                                                              End Sub
+        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+            add(f)
+        Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' The bindings to this list: Mono binds controls through a manager of its own, so they are
+    ''' found on the open forms' controls.
+    ''' </summary>
+    Private Function OwnBindings() As List(Of System.Windows.Forms.Binding)
+        Return OpenControls().SelectMany(Function(c) c.DataBindings.Cast(Of System.Windows.Forms.Binding)()).Where(Function(b) b.DataSource Is Me).ToList()
+    End Function
 
     ' A date column bound to a control's Text (Mono only). .NET shows DBNull as "" (a date box then
     ' resets to today), reads a date box's text with DateTime.Parse, and keeps the row's value when
     ' a text can't be read. Mono's date box reads its Text only in its own display format (so every
     ' date pushed to it failed and the bindings after it were skipped), and Mono's binding writes an
     ' empty text back as 01/01/0001.
-    Private ReadOnly datesHooked As New HashSet(Of System.Windows.Forms.Binding)
+    Private ReadOnly hooked As New HashSet(Of System.Windows.Forms.Binding)
 
-    Private Sub FormatDates(ByVal parent As System.Windows.Forms.Control)
-        For Each b As System.Windows.Forms.Binding In parent.DataBindings
-            If b.DataSource Is Me AndAlso b.PropertyName = "Text" AndAlso Not datesHooked.Contains(b) Then
+    Private Sub FormatBindings()
+        For Each b As System.Windows.Forms.Binding In OwnBindings()
+            If b.PropertyName = "Text" AndAlso Not hooked.Contains(b) Then
                 Dim column As System.ComponentModel.PropertyDescriptor = GetItemProperties(Nothing).Find(b.BindingMemberInfo.BindingField, True)
                 If column IsNot Nothing AndAlso column.PropertyType Is GetType(Date) Then
-                    datesHooked.Add(b)
+                    hooked.Add(b)
                     AddHandler b.Format, AddressOf FormatDate
                     AddHandler b.Parse, AddressOf ParseDate
                 ElseIf column IsNot Nothing AndAlso Array.IndexOf(Numbers, column.PropertyType) >= 0 Then
-                    datesHooked.Add(b)
+                    hooked.Add(b)
                     AddHandler b.Parse, AddressOf ParseNumber
                 End If
             End If
-        Next
-        For Each c As System.Windows.Forms.Control In parent.Controls
-            FormatDates(c)
         Next
     End Sub
 
@@ -172,20 +179,5 @@ Public Class BindingSource
     End Sub
 
     Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
-
-    Private Sub PullBoundValues(ByVal parent As System.Windows.Forms.Control)
-        For Each b As System.Windows.Forms.Binding In parent.DataBindings
-            If b.DataSource Is Me Then
-                Try
-                    b.WriteValue()
-                Catch ex As Exception
-                    ' .NET leaves a value that can't be parsed in the control and keeps the row's value.
-                End Try
-            End If
-        Next
-        For Each c As System.Windows.Forms.Control In parent.Controls
-            PullBoundValues(c)
-        Next
-    End Sub
 
 End Class
