@@ -389,6 +389,18 @@ Public Class LoansTests
             Pump(1500)
             Assert.Contains(main.MdiChildren, Function(c) c.Text = "Loan List")
             Assert.Contains(main.MdiChildren, Function(c) c.Text = "Loan Application New")
+            ' Select in the Loan List hands the chosen loan to Loan Application New.
+            Dim idloan As Integer = NewLoan(7000D, True)
+            Exec("UPDATE loan SET interest_rate=12, service_rate=2, service_amount=0 WHERE idloan=@p0", idloan)
+            Dim list As frmLoanSelectLoanAll = main.MdiChildren.OfType(Of frmLoanSelectLoanAll)().First()
+            list.TextBoxSearch.Text = CStr(Scalar("SELECT c.client_code FROM loan l JOIN client c ON l.idclient=c.idclient WHERE l.idloan=@p0", idloan))
+            CallPrivate(list, "FillData_Loan")
+            list.Activate()
+            Pump(500)
+            list.ButtonSelectLoan.PerformClick()
+            Pump(1500)
+            Dim loanForm As Form = main.MdiChildren.First(Function(c) c.Text = "Loan Application New")
+            Assert.Equal(idloan, CInt(DirectCast(Field(loanForm, "myDataSetLoan"), DataSet).Tables(0).Rows(0)("idloan")))
         Finally
             Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - DM/CM Straight','Loan Application - Restructure Straight','Loan Application New')")
             CloseChildren(main)
