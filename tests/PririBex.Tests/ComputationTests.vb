@@ -10,6 +10,24 @@ Public Class ComputationTests
         Return Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
     End Function
 
+    ''' <summary>
+    ''' The next document picker of type T takes the number code (the first one when Nothing). The
+    ''' picker fills its list in Shown, which Mono on the virtual display at times never raises for
+    ''' a dialog: it is raised here as the window system does when the list was not filled yet.
+    ''' </summary>
+    Private Shared Sub PickDocument(Of T As Form)(ByVal code As String)
+        OnDialog(Of T)(Sub(d)
+                           Dim grid As DataGridView = CType(Field(d, "DataGridView"), DataGridView)
+                           If grid.DataSource Is Nothing Then
+                               GetType(Form).GetMethod("OnShown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, New Object() {EventArgs.Empty})
+                           End If
+                           For Each r As DataGridViewRow In grid.Rows
+                               If code IsNot Nothing AndAlso CStr(r.Cells("doc_num1").Value) = code Then grid.CurrentCell = r.Cells("doc_num1")
+                           Next
+                           CType(Field(d, "ButtonSelect"), Button).PerformClick()
+                       End Sub)
+    End Sub
+
     <Fact>
     Public Sub SavingsInterestAveragesTheDailyBalancesOfTheMonth()
         EnsureAdmin()
@@ -266,14 +284,7 @@ Public Class ComputationTests
             f.chkComputeDormant.Checked = True
             f.btnProcess.PerformClick()
             ' 6,000 all month at 12% a year: 60.00 for the month, posted in a journal voucher.
-            OnDialog(Of frmSelectDocumentUnused2)(Sub(d)
-                                                      For i As Integer = 1 To 60
-                                                          If d.DataGridView.RowCount > 0 Then Exit For
-                                                          Application.DoEvents()
-                                                          Threading.Thread.Sleep(50)
-                                                      Next
-                                                      d.ButtonSelect.PerformClick()
-                                                  End Sub)
+            PickDocument(Of frmSelectDocumentUnused2)(Nothing)
             Raise(f, "btnSelectDocument_Click")
             Dim idtran As String = CStr(Field(f, "id"))
             Assert.True(idtran <> "", MessagesText())
@@ -334,17 +345,7 @@ Public Class ComputationTests
         Try
             f.dtMonthEndDate.Value = #3/1/2024#
             f.NumericUpDownNumberMonths.Value = 1
-            OnDialog(Of frmSelectDocumentUnused)(Sub(d)
-                                                     For i As Integer = 1 To 60
-                                                         If d.DataGridView.RowCount > 0 Then Exit For
-                                                         Application.DoEvents()
-                                                         Threading.Thread.Sleep(50)
-                                                     Next
-                                                     For Each r As DataGridViewRow In d.DataGridView.Rows
-                                                         If CStr(r.Cells("doc_num1").Value) = code Then d.DataGridView.CurrentCell = r.Cells("doc_num1")
-                                                     Next
-                                                     d.ButtonSelect.PerformClick()
-                                                 End Sub)
+            PickDocument(Of frmSelectDocumentUnused)(code)
             Raise(f, "btnSelectDocument_Click")
             f.TextBoxAllocatedIncome.Text = "300"
             Raise(f, "btnProcess_Click")
