@@ -38,6 +38,22 @@ Partial Public Class MDIParent1
         fm.Focus()
     End Sub
 
+    Private Sub SavingsInterestTransferToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SavingsInterestTransferToolStripMenuItem.Click
+        For Each ChildForm As Form In Me.MdiChildren
+            If ChildForm.Text = "Savings Interest - Transfer" Then
+
+                ChildForm.BringToFront()
+                Exit Sub
+
+            End If
+        Next
+
+        Dim fm As New frmSavingsInterestTransfer
+        fm.MdiParent = Me
+        fm.Show()
+        fm.Focus()
+    End Sub
+
     Private Sub PatronageRefundComputationNoReferenceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PatronageRefundComputationNoReferenceToolStripMenuItem.Click
         For Each ChildForm As Form In Me.MdiChildren
             If ChildForm.Text = "Patronage Refund Computation-No Reference" Then

@@ -72,6 +72,8 @@ Partial Public Class frmSavingsInterestNew
                         idclient = .Rows(x).Cells("idclient").Value & ""
                         idgl4 = .Rows(x).Cells("idgl4").Value & ""
                         idaccount_register = .Rows(x).Cells("idaccount_register").Value & ""
+                        ' Savings Interest - Transfer credits the member's account in the credit account.
+                        If .Rows(x).Cells("idaccount_register_savings").Value & "" <> "" Then idaccount_register = .Rows(x).Cells("idaccount_register_savings").Value & ""
 
                         ' Each client row is a credit. The single matching debit goes to the
                         ' interest expense account after the loop.
@@ -188,7 +190,7 @@ Partial Public Class frmSavingsInterestNew
     ''' Sums and counts the savings table into the summary labels. On an empty table every label
     ''' shows 0 and 0.00.
     ''' </summary>
-    Private Sub RefreshTotals()
+    Protected Sub RefreshTotals()
 
         Try
 

@@ -82,7 +82,7 @@ Partial Public Class frmSavingsInterestNew
     ''' reassigns one replaces the instance the others see.
     ''' </summary>
     Dim myAdapterSavings As MySqlDataAdapter
-    Dim myDataSetSavings As dsSavingsInterest
+    Protected myDataSetSavings As dsSavingsInterest
     Dim myBindingSourceSavings As BindingSource
 
     Dim myAdapterTran As MySqlDataAdapter

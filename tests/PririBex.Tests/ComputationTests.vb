@@ -255,6 +255,17 @@ Public Class ComputationTests
         Next
     End Sub
 
+    ''' <summary>Processes a computation screen: January 2026, monthly, average daily balance, 12% a year, minimum 100, dormant accounts too.</summary>
+    Private Shared Sub ProcessMonthAt12(ByVal f As Form)
+        CType(Field(f, "RadioButtonMonthly"), RadioButton).Checked = True
+        CType(Field(f, "rbAverageDailyBalance"), RadioButton).Checked = True
+        CType(Field(f, "dtMonthEndDate"), DateTimePicker).Value = #1/15/2026#
+        CType(Field(f, "txtInterestPerAnnum"), TextBox).Text = "12"
+        CType(Field(f, "txtMinimumBalanceToCompute"), TextBox).Text = "100"
+        CType(Field(f, "chkComputeDormant"), CheckBox).Checked = True
+        CType(Field(f, "btnProcess"), Button).PerformClick()
+    End Sub
+
     <Fact>
     Public Sub SavingsInterest3PostsEachInterestAgainstTheExpense()
         EnsureAdmin()
@@ -276,13 +287,7 @@ Public Class ComputationTests
         Try
             ShowAccounts(idgl4, code, f.ComboBoxSavingsDeposit, f.cboAccountRegister)
             ShowAccounts(idexp, code & "X", f.cboInterestExpense)
-            f.RadioButtonMonthly.Checked = True
-            f.rbAverageDailyBalance.Checked = True
-            f.dtMonthEndDate.Value = #1/15/2026#
-            f.txtInterestPerAnnum.Text = "12"
-            f.txtMinimumBalanceToCompute.Text = "100"
-            f.chkComputeDormant.Checked = True
-            f.btnProcess.PerformClick()
+            ProcessMonthAt12(f)
             ' 6,000 all month at 12% a year: 60.00 for the month, posted in a journal voucher.
             PickDocument(Of frmSelectDocumentUnused2)(Nothing)
             Raise(f, "btnSelectDocument_Click")
@@ -292,6 +297,48 @@ Public Class ComputationTests
             Assert.Equal(60D, CDec(Scalar("SELECT credit FROM trandet WHERE idtran=@p0 AND idclient=@p1", idtran, idclient)))
             Assert.Equal(CDec(Scalar("SELECT sum(credit) FROM trandet WHERE idtran=@p0", idtran)), CDec(Scalar("SELECT debit FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, idexp)))
             Assert.True(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavingsInterestTransferCreditsEachMembersAccountInTheCreditAccount()
+        EnsureAdmin()
+        Dim code As String = Unique("R")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0),(@p0,@p2,@p2,0),(@p0,@p3,@p3,1)", ProjectID, code, code & "S", code & "X")
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Dim idshare As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "S")
+        Dim idexp As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "X")
+        Dim member As Object = NewClient(False), noshare As Object = NewClient(False)
+        For Each m As Object In {member, noshare}
+            Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, m)
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2025-12-15',1,0)", ProjectID)
+            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,6000)", idgl4, m)
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),(SELECT MAX(idaccount_register) FROM account_register))")
+        Next
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idshare, member)
+        Dim shareaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code)
+
+        Dim main As MDIParent1 = MainWindow()
+        main.SavingsInterestTransferToolStripMenuItem.PerformClick()
+        Dim f As frmSavingsInterestTransfer = main.MdiChildren.OfType(Of frmSavingsInterestTransfer)().First()
+        Try
+            ShowAccounts(idgl4, code, f.ComboBoxSavingsDeposit)
+            ShowAccounts(idshare, code & "S", f.cboAccountRegister)
+            ShowAccounts(idexp, code & "X", f.cboInterestExpense)
+            ProcessMonthAt12(f)
+            ' 6,000 all month at 12% a year: 60.00, only for the member with an account to take it.
+            Assert.Equal("60.00", f.lblTotalInterestAverage.Text)
+            PickDocument(Of frmSelectDocumentUnused2)(code)
+            f.btnSelectDocument.PerformClick()
+            f.btnPostInterest.PerformClick()
+            Dim idtran As Object = Scalar("SELECT t.idtran FROM tran t JOIN doc_num d ON d.iddoc_num=t.iddoc_num WHERE d.doc_num=@p0 AND t.posted=1", code)
+            Assert.True(idtran IsNot Nothing, MessagesText())
+            Assert.Equal(shareaccount.ToString(), Scalar("SELECT ta.idaccount_register FROM trandet td JOIN trandet_account ta ON ta.idtrandet=td.idtrandet WHERE td.idtran=@p0 AND td.idgl4=@p1 AND td.credit=60", idtran, idshare).ToString())
+            Assert.Equal(0L, CLng(Scalar("SELECT count(*) FROM trandet WHERE idtran=@p0 AND idclient=@p1", idtran, noshare)))
+            Assert.Equal(60D, CDec(Scalar("SELECT debit FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, idexp)))
         Finally
             f.Close()
         End Try
