@@ -98,8 +98,8 @@ Public Class EventsTests
             Choose(Of frmSelectClient)("VOTER " & code)
             f.ButtonAdd.PerformClick()
             f.ButtonSave.PerformClick()
-            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM events_attendance ea JOIN events e ON e.idevents=ea.idevents JOIN client c ON c.idclient=ea.idclient " &
-                                        "WHERE e.events_desc=@p0 AND c.client_code=@p1 AND ea.idevents_precinct=@p2", title, code, idprecinct)))
+            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM events_attendance ea JOIN events e ON e.idevents=ea.idevents JOIN client c ON c.idclient=ea.idclient " &
+                                        "WHERE e.events_desc=@p0 AND c.client_code=@p1 AND ea.idevents_precinct=@p2", title, code, idprecinct)), MessagesText())
         Finally
             CloseAll(main)
         End Try
