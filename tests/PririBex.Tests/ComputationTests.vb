@@ -10,17 +10,10 @@ Public Class ComputationTests
         Return Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
     End Function
 
-    ''' <summary>
-    ''' The next document picker of type T takes the number code (the first one when Nothing). The
-    ''' picker fills its list in Shown, which Mono on the virtual display at times never raises for
-    ''' a dialog: it is raised here as the window system does when the list was not filled yet.
-    ''' </summary>
+    ''' <summary>The next document picker of type T takes the number code (the first one when Nothing).</summary>
     Private Shared Sub PickDocument(Of T As Form)(ByVal code As String)
         OnDialog(Of T)(Sub(d)
-                           Dim grid As DataGridView = CType(Field(d, "DataGridView"), DataGridView)
-                           If grid.DataSource Is Nothing Then
-                               GetType(Form).GetMethod("OnShown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, New Object() {EventArgs.Empty})
-                           End If
+                           Dim grid As DataGridView = PickerList(d)
                            For Each r As DataGridViewRow In grid.Rows
                                If code IsNot Nothing AndAlso CStr(r.Cells("doc_num1").Value) = code Then grid.CurrentCell = r.Cells("doc_num1")
                            Next

@@ -28,7 +28,7 @@ Public Class EventsTests
     ''' <summary>The next selection dialog of type T finds the text and selects its first row.</summary>
     Private Shared Sub Choose(Of T As Form)(ByVal text As String)
         OnDialog(Of T)(Sub(d)
-                           Pump(300)
+                           PickerList(d)
                            CType(Field(d, "TextBoxSearch"), TextBox).Text = text
                            Pump(200)
                            CType(Field(d, "ButtonSelect"), Button).PerformClick()

@@ -91,6 +91,23 @@ Public Module TestSupport
         Loop
     End Sub
 
+    ''' <summary>
+    ''' A picker dialog's grid once its list is filled (when the picker is shown). Mono on the virtual
+    ''' display raises Shown late at times, or never: after 3 s it is raised as the window system would.
+    ''' </summary>
+    Public Function PickerList(ByVal d As Form) As DataGridView
+        Dim grid As DataGridView = CType(Field(d, "DataGridView"), DataGridView)
+        Dim t As DateTime = Now
+        Do While grid.DataSource Is Nothing AndAlso (Now - t).TotalMilliseconds < 3000
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        If grid.DataSource Is Nothing Then
+            GetType(Form).GetMethod("OnShown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, New Object() {EventArgs.Empty})
+        End If
+        Return grid
+    End Function
+
     Public Function MessagesText() As String
         SyncLock Messages
             Return String.Join(vbLf, Messages)
