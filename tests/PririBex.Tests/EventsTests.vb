@@ -6,14 +6,6 @@
 ''' </summary>
 Public Class EventsTests
 
-    Private Shared Sub Pump(ByVal ms As Integer)
-        Dim t As DateTime = Now
-        Do While (Now - t).TotalMilliseconds < ms
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
-
     ''' <summary>Opens a screen through its menu item and waits for its Shown to fill it.</summary>
     Private Shared Function Open(Of T As Form)(ByVal main As MDIParent1, ByVal handler As String) As T
         Raise(main, handler)
@@ -160,7 +152,7 @@ Public Class EventsTests
             Raise(f, "ButtonVoter_Click")
             Assert.Contains(precinct, f.TextBoxPrecinct.Text)
             OnDialog(Of frmSelectDocumentUnused)(Sub(d)
-                                                      Pump(300)
+                                                      PickerList(d)
                                                       For Each row As DataGridViewRow In d.DataGridView.Rows
                                                           If CStr(row.Cells("iddoc_num").Value) = CStr(iddoc_num) Then d.DataGridView.CurrentCell = row.Cells("doc_num1")
                                                       Next

@@ -5,14 +5,6 @@
 ''' </summary>
 Public Class LoansTests
 
-    Private Shared Sub Pump(ByVal ms As Integer)
-        Dim t As DateTime = Now
-        Do While (Now - t).TotalMilliseconds < ms
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
-
     ''' <summary>A client and a saved, unposted loan of it; returns idloan.</summary>
     Private Shared Function NewLoan(ByVal amount As Decimal, Optional ByVal released As Boolean = False, Optional ByVal balance As Decimal = 0) As Integer
         Dim code As String = Unique("L")
@@ -96,7 +88,7 @@ Public Class LoansTests
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)), "used")
             ' The client, then amount, terms and rates as typed.
             OnDialog(Of frmSelectClient)(Sub(d)
-                                             Pump(800)
+                                             PickerList(d)
                                              d.TextBoxSearch.Text = "HOUSING " & code
                                              d.ButtonSelect.PerformClick()
                                          End Sub)

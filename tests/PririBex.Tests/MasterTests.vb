@@ -4,15 +4,6 @@
 ''' </summary>
 Public Class MasterTests
 
-    ''' <summary>Waits (pumping messages) until the dialog has listed its data.</summary>
-    Private Shared Sub Listed(ByVal grid As DataGridView)
-        For i As Integer = 1 To 100
-            If grid.DataSource IsNot Nothing Then Exit Sub
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Next
-    End Sub
-
     Private Shared Function NewClient(ByVal closed As Boolean) As String
         Dim code As String = Unique("T")
         Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,@p3)", ProjectID, code, "TEST " & code, closed)

@@ -91,17 +91,31 @@ Public Module TestSupport
         Loop
     End Sub
 
-    ''' <summary>
-    ''' A picker dialog's grid once its list is filled (when the picker is shown). Mono on the virtual
-    ''' display raises Shown late at times, or never: after 3 s it is raised as the window system would.
-    ''' </summary>
-    Public Function PickerList(ByVal d As Form) As DataGridView
-        Dim grid As DataGridView = CType(Field(d, "DataGridView"), DataGridView)
+    Public Sub Pump(ByVal ms As Integer)
         Dim t As DateTime = Now
-        Do While grid.DataSource Is Nothing AndAlso (Now - t).TotalMilliseconds < 3000
+        Do While (Now - t).TotalMilliseconds < ms
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
+    End Sub
+
+    ''' <summary>Waits (pumping messages, up to ms) until the grid has listed its data.</summary>
+    Public Sub Listed(ByVal grid As DataGridView, Optional ByVal ms As Integer = 5000)
+        For i As Integer = 1 To ms \ 50
+            If grid.DataSource IsNot Nothing Then Exit Sub
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A picker dialog's grid once its list is filled (when the picker is shown). Mono on the virtual
+    ''' display raises Shown late at times, or never: after 3 s (before the dialog watcher gives up on
+    ''' the dialog at 5 s) it is raised as the window system would.
+    ''' </summary>
+    Public Function PickerList(ByVal d As Form) As DataGridView
+        Dim grid As DataGridView = CType(Field(d, "DataGridView"), DataGridView)
+        Listed(grid, 3000)
         If grid.DataSource Is Nothing Then
             GetType(Form).GetMethod("OnShown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, New Object() {EventArgs.Empty})
         End If

@@ -151,10 +151,7 @@ Public Class VerificationTests
                                     GetType(frmClientVerification6), GetType(frmClientVerification7), GetType(frmClientVerification8)}
             Using f As Form = CType(Activator.CreateInstance(screen), Form)
                 f.Show()
-                For k As Integer = 1 To 20
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(50)
-                Next
+                Pump(1000)
                 screen.GetField("Client_ID", flags).SetValue(f, CInt(idclient))
                 screen.GetField("loaded_data", flags).SetValue(f, True)
                 screen.GetMethod("RefreshClient", flags).Invoke(f, Nothing)
@@ -235,7 +232,7 @@ Public Class VerificationTests
             Dim f As frmClientVerification = main.MdiChildren.OfType(Of frmClientVerification)().Single()
             Application.DoEvents()
             OnDialog(Of frmSelectClient)(Sub(d)
-                                             Threading.Thread.Sleep(300)
+                                             PickerList(d)
                                              d.TextBoxSearch.Text = CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient))
                                              d.ButtonSelect.PerformClick()
                                          End Sub)
