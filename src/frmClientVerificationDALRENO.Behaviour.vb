@@ -97,6 +97,12 @@ Partial Class frmClientVerificationDALRENO
         If myBindingSourceAccounts.Current Is Nothing Then Exit Sub
         myAdapterAccountsDetails.SelectCommand.Parameters("@idaccount_register").Value = CType(myBindingSourceAccounts.Current, DataRowView)("idaccount_register")
         myAdapterAccountsDetails.Fill(myDataSetAccountsDetails)
+        ' The running balance of the (credit-side) account, line by line, as the other verification screens walk it.
+        Dim end_balance As Double = 0
+        For Each r As DataRow In myDataSetAccountsDetails.Tables(0).Rows
+            end_balance = end_balance + r("credit") - r("debit")
+            r("balance") = end_balance
+        Next
         myBindingSourceAccountsDetails.DataSource = myDataSetAccountsDetails.Tables(0)
         DataGridViewAccountsDetails.DataSource = myBindingSourceAccountsDetails
     End Sub

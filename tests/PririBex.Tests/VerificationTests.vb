@@ -291,4 +291,30 @@ Public Class VerificationTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AccountVerification2RunsTheBalanceOfTheChosenAccount()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idaccount As Object = Nothing, lines As Object() = Nothing
+        Dim idclient As Object = NewSaver(idaccount, lines)
+        Try
+            Raise(main, "AccountVerificationDesign2ToolStripMenuItem_Click")
+            Dim f As frmClientVerificationDALRENO = main.MdiChildren.OfType(Of frmClientVerificationDALRENO)().Single()
+            Application.DoEvents()
+            OnDialog(Of frmSelectClient)(Sub(d)
+                                             PickerList(d)
+                                             d.TextBoxSearch.Text = CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient))
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            f.ButtonSearch.PerformClick()
+            f.TabControl1.SelectedTab = f.TabPageAccounts
+            Application.DoEvents()
+            ' 1,000 deposited, then 250 withdrawn.
+            Assert.Equal({"1,000.00", "750.00"}, f.DataGridViewAccountsDetails.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("balance").FormattedValue)).ToArray())
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
 End Class
