@@ -38,6 +38,7 @@ Partial Public Class frmSavingsInterest3
             End If
 
             FillData_Accounts()
+            FillData_SavingsDeposit()
             FillData_Expense()
             If cboAccountRegister.Items.Count > Val(My.Settings.SavingsDeposit) Then
                 cboAccountRegister.SelectedIndex = Val(My.Settings.SavingsDeposit)

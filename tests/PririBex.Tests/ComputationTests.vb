@@ -264,7 +264,7 @@ Public Class ComputationTests
         EnsureAdmin()
         Dim idclient As Object = NewClient(False)
         Dim code As String = Unique("T")
-        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0),(@p0,@p2,@p2,1)", ProjectID, code, code & "X")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p1,0,1,1),(@p0,@p2,@p2,1,0,0)", ProjectID, code, code & "X")
         Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
         Dim idexp As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "X")
         Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
@@ -278,8 +278,10 @@ Public Class ComputationTests
         Raise(main, "SavingsInterest3ToolStripMenuItem_Click")
         Dim f As frmSavingsInterest3 = main.MdiChildren.OfType(Of frmSavingsInterest3)().First()
         Try
-            ShowAccounts(idgl4, code, f.ComboBoxSavingsDeposit, f.cboAccountRegister)
-            ShowAccounts(idexp, code & "X", f.cboInterestExpense)
+            ' The screen's Load lists the accounts to choose from.
+            f.ComboBoxSavingsDeposit.SelectedValue = idgl4
+            f.cboAccountRegister.SelectedValue = idgl4
+            f.cboInterestExpense.SelectedValue = idexp
             ProcessMonthAt12(f)
             ' 6,000 all month at 12% a year: 60.00 for the month, posted in a journal voucher.
             PickDocument(Of frmSelectDocumentUnused2)(Nothing)
