@@ -2238,17 +2238,17 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' The category (client.idclient_category) of a client; "" when none.
+    ''' The category (client.idclient_category) of a client; 0 when none.
     ''' </summary>
-    Function Get_ClientCategory(ByVal idclient As String) As String
-        Dim ret As String = ""
+    Function Get_ClientCategory(ByVal idclient As String) As Integer
+        Dim ret As Integer = 0
         Dim cmd As New MySqlCommand
         Try
             cmd.Connection = myConn
             cmd.CommandText = "SELECT idclient_category FROM client WHERE idclient=@idclient"
             cmd.Parameters.AddWithValue("@idclient", idclient & "")
             Dim o As Object = cmd.ExecuteScalar()
-            If o IsNot Nothing AndAlso Not IsDBNull(o) Then ret = o.ToString
+            If o IsNot Nothing AndAlso Not IsDBNull(o) Then ret = CInt(o)
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation)
         Finally

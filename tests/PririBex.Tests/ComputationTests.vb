@@ -49,19 +49,33 @@ Public Class ComputationTests
         EnsureAdmin()
         Dim member As Object = NewClient(True)
         Dim other As Object = NewClient(False)
+        Dim code As String = Unique("Q")
         Dim ids As New List(Of Object)
-        For k As Integer = 1 To 2
-            Exec("INSERT INTO dividend (idproject, posted, cancelled) VALUES (@p0,1,0)", ProjectID)
+        For Each kind As String In {"DIVIDEND", "PATRONAGE REFUND"}
+            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 1 FROM doc_type WHERE description=@p2", ProjectID, code & kind.Substring(0, 1), kind)
+            Exec("INSERT INTO dividend (idproject, iddoc_num, posted, cancelled) VALUES (@p0,LAST_INSERT_ID(),1,0)", ProjectID)
             ids.Add(Scalar("SELECT MAX(iddividend) FROM dividend"))
         Next
         Exec("INSERT INTO div_det (iddividend, idclient, dividend, patref) VALUES (@p0,@p1,100,0),(@p0,@p2,40,0),(@p3,@p1,0,50)", ids(0), member, other, ids(1))
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code)
 
-        Using f As New frmDividendPatRef_Distribute2
-            SetField(f, "iddoc_num_dividend", ids(0).ToString())
-            SetField(f, "iddoc_num_patref", ids(1).ToString())
+        Dim main As MDIParent1 = MainWindow()
+        main.DitributeDividendPatrefToolStripMenuItem.PerformClick()
+        Dim f As frmDividendPatRef_Distribute2 = main.MdiChildren.OfType(Of frmDividendPatRef_Distribute2)().First()
+        Try
+            ' One picker for both computations, searched for the number (the dialog watcher must see it closed before it opens again).
+            For Each pick As KeyValuePair(Of String, Button) In {New KeyValuePair(Of String, Button)(code & "D", f.ButtonSelectDividend), New KeyValuePair(Of String, Button)(code & "P", f.ButtonSelectPatref)}
+                OnDialog(Of frmSelectDocumentUsed)(Sub(d)
+                                                       PickerList(d)
+                                                       d.TextBoxSearch.Text = pick.Key
+                                                       d.ButtonSelect.PerformClick()
+                                                   End Sub)
+                pick.Value.PerformClick()
+                Pump(200)
+            Next
             f.TextBoxShareRetention.Text = "10"
             f.TextBoxDamayanAmount.Text = "20"
-            CallPrivate(f, "ProcessDistribution")
+            f.btnProcess.PerformClick()
             Dim rows As DataTable = CType(Field(f, "myData"), DataTable)
             Dim m As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
             ' 100 + 50 = 150: retention 15, damayan 20, net 115.
@@ -76,7 +90,18 @@ Public Class ComputationTests
             ' The distribution report gets the same rows.
             Dim report As New dsDistribute_Dividend2
             Assert.Equal(2, CopyGridToTable(f.dgvData, report.Tables("Distribute_Dividend2")))
-        End Using
+
+            ' Posted in a journal voucher (the members have no client category): 190 debited and credited.
+            PickDocument(Of frmSelectDocumentUnused)(code)
+            f.btnSelectDocument.PerformClick()
+            f.btnPostInterest.PerformClick()
+            Dim idtran As Object = Scalar("SELECT t.idtran FROM tran t JOIN doc_num d ON d.iddoc_num=t.iddoc_num WHERE d.doc_num=@p0 AND t.posted=1", code)
+            Assert.True(idtran IsNot Nothing, MessagesText())
+            Assert.Equal(190D, CDec(Scalar("SELECT sum(debit) FROM trandet WHERE idtran=@p0", idtran)))
+            Assert.Equal(190D, CDec(Scalar("SELECT sum(credit) FROM trandet WHERE idtran=@p0", idtran)))
+        Finally
+            f.Close()
+        End Try
     End Sub
 
     <Fact>
