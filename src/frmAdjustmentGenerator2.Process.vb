@@ -1,8 +1,8 @@
 Imports MySql.Data.MySqlClient
 
 ' The computation of the Adjustment Generator (excess amount transfer), read by PostInterest: the
-' "average" column is debited to the account holding the excess and credited to the member's
-' account in the chosen GL (idaccount_register_savings).
+' "average" column (the amount typed) is debited to the member's account in the "from" GL and
+' credited to the member's account in the chosen GL (idaccount_register_savings).
 Partial Public Class frmAdjustmentGenerator2
 
     Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
@@ -11,9 +11,10 @@ Partial Public Class frmAdjustmentGenerator2
 
     ''' <summary>
     ''' Lists the open accounts of the "from" GL (cboAccountRegister) whose balance at the month end
-    ''' is above zero, each with that whole balance as the amount to transfer, and the member's
-    ''' account in the "to" GL (cboInterestExpense) that receives it. Members without such an
-    ''' account are listed with no receiving account (PostInterest skips them).
+    ''' covers the amount to withdraw (TextBoxAmountWithdraw), as Adjustment Generator does (damayan
+    ''' members only when checked, the recipient left out), each with that amount to transfer, and
+    ''' the member's account in the "to" GL (cboInterestExpense) that receives it. Members without
+    ''' such an account are listed with no receiving account (PostInterest skips them).
     ''' </summary>
     Private Sub ProcessExcess()
         Try
@@ -23,6 +24,7 @@ Partial Public Class frmAdjustmentGenerator2
             End If
             Dim from_gl As String = cboAccountRegister.SelectedValue & ""
             Dim to_gl As String = cboInterestExpense.SelectedValue & ""
+            Dim amount As Double = Val(TextBoxAmountWithdraw.Text.Replace(",", ""))
             If from_gl = to_gl Then
                 MsgBox("The two accounts must differ.", MsgBoxStyle.Exclamation, Me.Text)
                 Exit Sub
@@ -58,7 +60,8 @@ Partial Public Class frmAdjustmentGenerator2
             For i As Integer = 0 To dt.Rows.Count - 1
                 Dim src As DataRow = dt.Rows(i)
                 Dim balance As Double = Math.Round(If(IsDBNull(src("balance")), 0, CDbl(src("balance"))), 2)
-                If balance <= 0 Then Continue For
+                If balance <= 0 OrElse balance < amount OrElse (src("idclient") & "") = (Client_ID & "") Then Continue For
+                If CheckBoxDamayanOnly.Checked AndAlso Not CheckIfDamayanMember(src("idclient")) Then Continue For
                 Dim target As ACCOUNT_REGISTER_ITEMS = Get_AccountRegister(src("idclient") & "", to_gl)
                 Dim r As DataRow = myDataSetSavings.Tables(0).NewRow()
                 r("idaccount_register") = src("idaccount_register") & ""
@@ -72,7 +75,7 @@ Partial Public Class frmAdjustmentGenerator2
                 r("gl4_name") = src("gl4_name") & ""
                 r("idgl4") = src("idgl4") & ""
                 r("current_balance") = balance
-                r("average") = balance
+                r("average") = amount
                 r("lowest") = 0
                 r("interest_avg") = 0
                 r("interest_lowest") = 0

@@ -187,40 +187,54 @@ Public Class ComputationTests
     End Sub
 
     <Fact>
-    Public Sub AdjustmentGeneratorMovesEachExcessToTheMembersAccount()
+    Public Sub AdjustmentGenerator2MovesTheAmountOfEachDamayanMemberButTheRecipient()
         EnsureAdmin()
         Dim code As String = Unique("E")
         Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0),(@p0,@p2,@p2,0)", ProjectID, code & "F", code & "T")
         Dim from_gl As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "F")
         Dim to_gl As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "T")
-        Dim member As Object = NewClient(False)
-        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, from_gl, member)
-        Dim excess As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
-        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, to_gl, member)
-        Dim savings As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
-        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2026-01-10',1,0)", ProjectID)
-        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,250)", from_gl, member)
-        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", excess)
+        ' Each has 250 in the "from" account and an account in the "to" account.
+        Dim member As Object = NewClient(True), recipient As Object = NewClient(True), outsider As Object = NewClient(False)
+        Dim accounts As New Dictionary(Of Object, Object())
+        For Each m As Object In {member, recipient, outsider}
+            Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0),(@p0,@p3,@p2,1,0)", ProjectID, from_gl, m, to_gl)
+            accounts(m) = {Scalar("SELECT MAX(idaccount_register) - 1 FROM account_register"), Scalar("SELECT MAX(idaccount_register) FROM account_register")}
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2026-01-10',1,0)", ProjectID)
+            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,250)", from_gl, m)
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", accounts(m)(0))
+        Next
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code)
 
-        Using f As New frmAdjustmentGenerator2
-            Dim h As IntPtr = f.Handle
-            For Each box As ComboBox In {f.cboAccountRegister, f.cboInterestExpense}
-                Dim gl As New DataTable
-                gl.Columns.Add("idgl4") : gl.Columns.Add("gl4_name")
-                gl.Rows.Add(from_gl.ToString(), "FROM") : gl.Rows.Add(to_gl.ToString(), "TO")
-                box.DataSource = gl
-                box.DisplayMember = "gl4_name"
-                box.ValueMember = "idgl4"
-            Next
-            f.cboAccountRegister.SelectedValue = from_gl.ToString()
-            f.cboInterestExpense.SelectedValue = to_gl.ToString()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "AdjustmentGeneratorToolStripMenuItem_Click")
+        Dim f As frmAdjustmentGenerator2 = main.MdiChildren.OfType(Of frmAdjustmentGenerator2)().First()
+        Try
+            f.cboAccountRegister.SelectedValue = from_gl
+            f.cboInterestExpense.SelectedValue = to_gl
             f.dtMonthEndDate.Value = #1/31/2026#
-            CallPrivate(f, "ProcessExcess")
+            f.TextBoxAmountWithdraw.Text = "100"
+            f.CheckBoxDamayanOnly.Checked = True
+            OnDialog(Of frmSelectClient)(Sub(d)
+                                             PickerList(d)
+                                             d.TextBoxSearch.Text = CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", recipient))
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            f.ButtonRecipientMember.PerformClick()
+            f.btnProcess.PerformClick()
+            ' Only the damayan member who is not the recipient gives, and only the 100.
             Dim rows As DataTable = CType(Field(f, "myDataSetSavings"), DataSet).Tables(0)
-            Dim r As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
-            Assert.Equal(250.0, CDbl(r("average")))
-            Assert.Equal(savings.ToString(), r("idaccount_register_savings").ToString())
-        End Using
+            Assert.Equal({member & ":100"}, rows.Rows.Cast(Of DataRow)().Select(Function(r) r("idclient") & ":" & r("average")).ToArray())
+            PickDocument(Of frmSelectStartingNumber)(code)
+            f.btnSelectDocument.PerformClick()
+            f.btnPostInterest.PerformClick()
+            Dim idtran As Object = Scalar("SELECT t.idtran FROM tran t JOIN doc_num d ON d.iddoc_num=t.iddoc_num WHERE d.doc_num=@p0 AND t.posted=1", code)
+            Assert.True(idtran IsNot Nothing, MessagesText())
+            ' 100 out of the member's "from" account into the member's "to" account.
+            Assert.Equal(100D, CDec(Scalar("SELECT td.debit FROM trandet td JOIN trandet_account ta ON ta.idtrandet=td.idtrandet WHERE td.idtran=@p0 AND ta.idaccount_register=@p1", idtran, accounts(member)(0))))
+            Assert.Equal(100D, CDec(Scalar("SELECT td.credit FROM trandet td JOIN trandet_account ta ON ta.idtrandet=td.idtrandet WHERE td.idtran=@p0 AND ta.idaccount_register=@p1", idtran, accounts(member)(1))))
+        Finally
+            f.Close()
+        End Try
     End Sub
 
     <Fact>
