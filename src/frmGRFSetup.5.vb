@@ -27,7 +27,7 @@ Partial Public Class frmGRFSetup
         tVar = GetVariableValues("report_consolidated_grf_1")
         ' In VB a String compared with Nothing is also equal to "", so a value saved as empty
         ' takes this branch too and is written again each time the form is shown. Only non-empty
-        ' text reaches CInt.
+        ' text reaches CUInt.
         If tVar = Nothing Then
             ' A failed save only shows a message. The box keeps whatever selection the fill left,
             ' and the handler goes on to the next slot.
@@ -42,10 +42,10 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ' CInt throws on text that is not a number, such as "abc". That ends this handler
+            ' CUInt throws on text that is not a number, such as "abc". That ends this handler
             ' before the later boxes, the checkboxes and the "Done." message are set. Numeric text
             ' is rounded with halves going to even, so "12.6" gives 13 and "12.5" gives 12.
-            ComboBoxGRF1.SelectedValue = CInt(tVar)
+            ComboBoxGRF1.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_2")
@@ -59,7 +59,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF2.SelectedValue = CInt(tVar)
+            ComboBoxGRF2.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_3")
@@ -73,7 +73,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF3.SelectedValue = CInt(tVar)
+            ComboBoxGRF3.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_4")
@@ -87,7 +87,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF4.SelectedValue = CInt(tVar)
+            ComboBoxGRF4.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_5")
@@ -101,7 +101,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF5.SelectedValue = CInt(tVar)
+            ComboBoxGRF5.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_6")
@@ -115,7 +115,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF6.SelectedValue = CInt(tVar)
+            ComboBoxGRF6.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_7")
@@ -129,7 +129,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF7.SelectedValue = CInt(tVar)
+            ComboBoxGRF7.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_8")
@@ -143,7 +143,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF8.SelectedValue = CInt(tVar)
+            ComboBoxGRF8.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_9")
@@ -157,7 +157,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF9.SelectedValue = CInt(tVar)
+            ComboBoxGRF9.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_grf_10")
@@ -171,10 +171,10 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxGRF10.SelectedValue = CInt(tVar)
+            ComboBoxGRF10.SelectedValue = CUInt(tVar)
         End If
         ' The NET boxes follow the same rules as the GRF boxes above: an empty or missing value is
-        ' saved as empty, and other text goes through CInt.
+        ' saved as empty, and other text goes through CUInt.
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_1")
         If tVar = Nothing Then
@@ -187,7 +187,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet1.SelectedValue = CInt(tVar)
+            ComboBoxNet1.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_2")
@@ -201,7 +201,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet2.SelectedValue = CInt(tVar)
+            ComboBoxNet2.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_3")
@@ -215,7 +215,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet3.SelectedValue = CInt(tVar)
+            ComboBoxNet3.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_4")
@@ -229,7 +229,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet4.SelectedValue = CInt(tVar)
+            ComboBoxNet4.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_5")
@@ -243,7 +243,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet5.SelectedValue = CInt(tVar)
+            ComboBoxNet5.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_6")
@@ -257,7 +257,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet6.SelectedValue = CInt(tVar)
+            ComboBoxNet6.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_7")
@@ -271,7 +271,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet7.SelectedValue = CInt(tVar)
+            ComboBoxNet7.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_8")
@@ -285,7 +285,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet8.SelectedValue = CInt(tVar)
+            ComboBoxNet8.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_9")
@@ -299,7 +299,7 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet9.SelectedValue = CInt(tVar)
+            ComboBoxNet9.SelectedValue = CUInt(tVar)
         End If
         tVar = Nothing
         tVar = GetVariableValues("report_consolidated_net_10")
@@ -313,68 +313,67 @@ Partial Public Class frmGRFSetup
             End If
 
         Else
-            ComboBoxNet10.SelectedValue = CInt(tVar)
+            ComboBoxNet10.SelectedValue = CUInt(tVar)
         End If
 
         ' Unlike the list variables, a missing include flag is never created here; the box is just
-        ' left unchecked. Only the text True checks it, so a stored "1" or "yes" leaves it
-        ' unchecked.
+        ' left unchecked. Only the text 1, which the close stores for a ticked box, checks it.
         tVar = GetVariableValues("report_consolidated_included_1")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox1.Checked = True
         Else
             CheckBox1.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_2")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox2.Checked = True
         Else
             CheckBox2.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_3")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox3.Checked = True
         Else
             CheckBox3.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_4")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox4.Checked = True
         Else
             CheckBox4.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_5")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox5.Checked = True
         Else
             CheckBox5.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_6")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox6.Checked = True
         Else
             CheckBox6.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_7")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox7.Checked = True
         Else
             CheckBox7.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_8")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox8.Checked = True
         Else
             CheckBox8.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_9")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox9.Checked = True
         Else
             CheckBox9.Checked = False
         End If
         tVar = GetVariableValues("report_consolidated_included_10")
-        If tVar = "True" Then
+        If tVar = "1" Then
             CheckBox10.Checked = True
         Else
             CheckBox10.Checked = False

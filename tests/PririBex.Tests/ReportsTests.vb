@@ -391,4 +391,36 @@ Public Class ReportsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' GRF/Unrealized Gain Setup: the first project's GRF and net accounts and its include box,
+    ''' closed and opened again from the menu, show what was saved, and closing again keeps it.
+    ''' </summary>
+    <Fact>
+    Public Sub GRFSetupShowsAndKeepsWhatWasSaved()
+        Dim main As MDIParent1 = MainWindow()
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1),(@p0,@p2,@p2)", ProjectID, Unique("GRF"), Unique("NET"))
+        Dim open = Function() As Form
+                       CType(Field(main, "GRFUnrealizedGainSetupToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+                       Dim f As Form = main.MdiChildren.Single(Function(c) c.Text = "GRF Setup")
+                       For i As Integer = 1 To 100
+                           If CType(Field(f, "ToolStripStatusLabel1"), ToolStripStatusLabel).Text = "Done." Then Exit For
+                           Pump(50)
+                       Next
+                       Return f
+                   End Function
+        Dim setup As Form = open()
+        Dim boxes = Function() {CType(Field(setup, "ComboBoxGRF1"), ComboBox), CType(Field(setup, "ComboBoxNet1"), ComboBox)}
+        For Each b As ComboBox In boxes()
+            b.SelectedIndex = b.Items.Count - 1
+        Next
+        Dim saved As String() = boxes().Select(Function(b) b.SelectedValue.ToString).ToArray
+        CType(Field(setup, "CheckBox1"), CheckBox).Checked = True
+        setup.Close()
+        setup = open()
+        Assert.Equal(saved, boxes().Select(Function(b) b.SelectedValue.ToString).ToArray)
+        Assert.True(CType(Field(setup, "CheckBox1"), CheckBox).Checked)
+        setup.Close()
+        Assert.Equal({saved(0), saved(1), "1"}, {GetVariableValues("report_consolidated_grf_1"), GetVariableValues("report_consolidated_net_1"), GetVariableValues("report_consolidated_included_1")})
+    End Sub
+
 End Class
