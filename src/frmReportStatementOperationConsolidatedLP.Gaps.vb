@@ -44,7 +44,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
     ''' </summary>
     Private Sub Get_Project_Values()
         For i As Integer = 0 To 9
-            Project_Included(i) = If((GetVariableValues("report_consolidated_included_" & (i + 1).ToString) & "") = "True", "True", "False")
+            Project_Included(i) = If((GetVariableValues("report_consolidated_included_" & (i + 1).ToString) & "") = "1", "True", "False")
             GRF(i) = GetVariableValues("report_consolidated_grf_" & (i + 1).ToString) & ""
             Unrealized(i) = GetVariableValues("report_consolidated_net_" & (i + 1).ToString) & ""
         Next

@@ -423,4 +423,29 @@ Public Class ReportsTests
         Assert.Equal({saved(0), saved(1), "1"}, {GetVariableValues("report_consolidated_grf_1"), GetVariableValues("report_consolidated_net_1"), GetVariableValues("report_consolidated_included_1")})
     End Sub
 
+    ''' <summary>
+    ''' Statement of Income and Expenses - Consolidated: the first project, included as the GRF
+    ''' Setup stores a ticked box, has its year's expenses in its column.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsolidatedIncomeStatementListsTheIncludedProject()
+        Dim main As MDIParent1 = MainWindow()
+        Exec("INSERT INTO gl2 (idgl1, gl2_code, gl2_name) VALUES (5,@p0,@p0)", Unique("R"))
+        Exec("INSERT INTO gl3 (idgl2, gl3_code, gl3_code_level, gl3_name) VALUES (LAST_INSERT_ID(),@p0,@p0,@p0)", Unique("R"))
+        Dim name As String = Unique("POWER ")
+        Exec("INSERT INTO gl4 (idproject, idgl3, gl4_code, gl4_name, debit) VALUES (@p0,LAST_INSERT_ID(),@p1,@p1,1)", ProjectID, name)
+        Dim idgl4 As Integer = NewId()
+        Exec("INSERT INTO tran (idproject, iddoc_type, doc_date, posted, cancelled, idusers) VALUES (@p0,4,'2026-12-05',1,0,1)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, debit, credit) VALUES (LAST_INSERT_ID(),@p0,250,0)", idgl4)
+        SetVariableValues("report_consolidated_included_1", True)
+        CType(Field(main, "StatementOfIncomeAndExpensesConsolidatedToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+        Using f As Form = main.MdiChildren.Single(Function(c) c.Text = "Statement of Income and Expenses Consolidated Report")
+            CType(Field(f, "DateTimePicker1"), DateTimePicker).Value = D2
+            CType(Field(f, "ButtonRefresh"), Button).PerformClick()
+            Dim viewer As Microsoft.Reporting.WinForms.ReportViewer = CType(Field(f, "ReportViewer1"), Microsoft.Reporting.WinForms.ReportViewer)
+            Dim t As DataTable = CType(viewer.LocalReport.DataSources("dsBalanceSheetConsolidated_BalanceSheet").Value, DataTable)
+            Assert.Equal(250D, CDec(t.Select("gl4_name = '" & name & "'").Single()("project1")))
+        End Using
+    End Sub
+
 End Class
