@@ -36,13 +36,13 @@ Public Class frmReportLoanForwardBalance
         Dim having As String = " HAVING loan_balance <> 0"
         If ReportMode = "Over Payment" Then having = " HAVING loan_balance < 0"
         ReportFill(myDataSet.LoanCurrentBalance,
-            "SELECT c.client_code AS code, c.account_name AS name, g.gl4_code, g.gl4_name, l.loan_amount," &
+            "SELECT c.client_code AS code, c.account_name AS name, IFNULL(gd.gender, c.gender) AS gender, g.gl4_code, g.gl4_name, l.loan_amount," &
             " DATE_FORMAT(l.date_granted, '%Y-%m-%d') AS date_granted, DATE_FORMAT(l.maturity, '%Y-%m-%d') AS maturity," &
             " CAST(l.interest_rate AS CHAR) AS interest_rate, l.principal, l.interest, l.service_fee, CAST(l.terms AS CHAR) AS terms, dn.doc_num, l.posted, CAST(l.diminishing AS CHAR) AS diminishing," &
             " (SELECT IFNULL(SUM(td.debit - td.credit), 0) FROM trandet td JOIN trandet_loan tl ON td.idtrandet=tl.idtrandet" &
             " JOIN tran t ON td.idtran=t.idtran WHERE tl.idloan=l.idloan AND td.idgl4=l.idgl4 AND t.posted='1' AND t.cancelled='0'" &
             " AND t.doc_date <= @date_to) AS loan_balance" &
-            " FROM loan l LEFT JOIN client c ON l.idclient=c.idclient LEFT JOIN gl4 g ON l.idgl4=g.idgl4" &
+            " FROM loan l LEFT JOIN client c ON l.idclient=c.idclient LEFT JOIN gender gd ON c.idgender=gd.idgender LEFT JOIN gl4 g ON l.idgl4=g.idgl4" &
             " LEFT JOIN doc_num dn ON l.iddoc_num=dn.iddoc_num" &
             " WHERE l.posted='1' AND l.cancelled='0' AND l.date_granted <= @date_to" &
             " AND (@idgl4='0' OR l.idgl4=@idgl4) AND (@idproject='0' OR l.idproject=@idproject)" &

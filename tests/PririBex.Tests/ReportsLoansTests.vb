@@ -138,6 +138,7 @@ Public Class ReportsLoansTests
                 Dim r As LocalReport = Run(main, item(0), item(1), D)
                 Assert.Equal(14000D, Param(r, "TotalBalance"))
                 Assert.Equal(2, Table(r, "dsLoanCurrentBalance_LoanCurrentBalance").Rows.Count)
+                Assert.Equal("FEMALE", Table(r, "dsLoanCurrentBalance_LoanCurrentBalance").Select("name = 'RL BETA'").Single()("gender").ToString)
             Next
             ' one loan type; an earlier day; no loan paid beyond its balance
             Assert.Equal(11000D, Param(Run(main, "LoanPToolStripMenuItem", "Loan Balance - Per Type", D, , LoanA), "TotalBalance"))
