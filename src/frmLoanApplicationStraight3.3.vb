@@ -649,6 +649,7 @@ Partial Public Class frmLoanApplicationStraight3
 
                 ComboBoxChargesType1.DisplayMember = "loan_charges_type"
                 ComboBoxChargesType1.ValueMember = "idloan_charges_type"
+                Enter_InterestRate(ComboBoxChargesType1.SelectedValue)
 
             Else
                 ' Clears any text left from the previous loan type's list before the empty table

@@ -254,13 +254,16 @@ Public Class LoansTests
 
     ''' <summary>
     ''' A loan entered on an opened screen as the user types it (12,000 at 12% a year over 12
-    ''' months, 2% fee amortized), then Create Amortization.
+    ''' months, 2% fee amortized), then Create Amortization. The rate and term units are set here
+    ''' unless the test picked a loan type whose charges type gives them (units False).
     ''' </summary>
-    Private Shared Sub CreateSchedule(ByVal f As Form, ByVal idloan As Integer, ByVal diminishing As Boolean, ByVal addOn As Boolean)
+    Private Shared Sub CreateSchedule(ByVal f As Form, ByVal idloan As Integer, ByVal diminishing As Boolean, ByVal addOn As Boolean, Optional ByVal units As Boolean = True)
         Dim fi As Reflection.FieldInfo = f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
         fi.SetValue(f, Convert.ChangeType(idloan, fi.FieldType))
-        SetField(f, "interest_type", "YEAR")
-        SetField(f, "terms_type", "MONTH")
+        If units Then
+            SetField(f, "interest_type", "YEAR")
+            SetField(f, "terms_type", "MONTH")
+        End If
         Dim boxes As String() = {"TextBoxLoanAmount", "12000", "TextBoxInterestRate", "12", "TextBoxTerms", "12",
                                  "TextBoxNumberPayment", "12", "TextBoxServiceFeeRate", "2", "TextBoxServiceFeeFixAmt", "0"}
         For i As Integer = 0 To boxes.Length - 1 Step 2
@@ -446,6 +449,39 @@ Public Class LoansTests
             Assert.Equal(CStr(Scalar("SELECT user_name FROM users WHERE idusers=@p0", gsUserID)), CType(Field(f, "TextBoxCreatedBy"), TextBox).Text)
             Assert.Equal(#2/5/2026#, CType(Field(f, "DateTimePickerFirstPayment"), DateTimePicker).Value.Date)
         Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The loan type picked on each straight screen brings its charges type's yearly rate over
+    ''' months: 12,000 at 12% a year for 12 months is 1,440 interest (not 12,000 x 12% x 12).
+    ''' </summary>
+    <Fact>
+    Public Sub LoanTypeBringsTheRateUnitsOfItsChargesType()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("Y")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+        Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',2)", code, account)
+        Dim screens As New Dictionary(Of String, String) From {
+            {"Loan Application - Straight", "LoanApplicationToolStripMenuItem_Click_Menu"},
+            {"Loan Application - DM/CM Straight", "LoanApplicationCMDMToolStripMenuItem_Click"},
+            {"Loan Application - Restructure Straight", "LoanApplicationRestructureToolStripMenuItem_Click"},
+            {"Loan Application - 2", "LoanApplication2ToolStripMenuItem_Click"}}
+        Try
+            For Each screen As KeyValuePair(Of String, String) In screens
+                Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name=@p0", screen.Key)
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenLoanScreen(main, screen.Value, screen.Key)
+                CType(Field(f, "ComboBoxLoanType"), ComboBox).SelectedValue = account
+                CreateSchedule(f, idloan, False, True, False)
+                Assert.True(1440D = CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)), screen.Key & ": " & CStr(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)) & " " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - DM/CM Straight','Loan Application - Restructure Straight')")
             CloseChildren(main)
         End Try
     End Sub
