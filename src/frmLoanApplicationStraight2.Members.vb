@@ -1347,7 +1347,7 @@ Partial Public Class frmLoanApplicationStraight2
     ''' </summary>
     Private Sub CalculateAmortization()
         If RadioButtonDiminishing.Checked Then
-            CalculateAmort_Straight()
+            CalculateAmort_Declining()
         Else
             CalculateAmort_Straight_ORIG2()
         End If
@@ -2820,5 +2820,394 @@ Partial Public Class frmLoanApplicationStraight2
 
         Return status
     End Function
+
+    ' CalculateAmort_Declining: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.5.vb)
+    ''' <summary>
+    ''' Rebuilds the repayment schedule. It removes the loan's rows in amort, writes row 0 at the
+    ''' granted date holding the full balance, then writes one row per payment and updates the loan
+    ''' on the last one. Every text box read here must parse as a number, or CDbl throws and the
+    ''' Catch shows the message. With a payment count below 1 the loop never runs, so nothing
+    ''' follows row 0.
+    ''' </summary>
+    Private Sub CalculateAmort_Declining()
+        Dim MysqlConn3 As MySqlCommand = New MySqlCommand
+        Dim ContractualPayment As Double = 0
+        Dim Day_Granted As Integer = 0
+        Dim Running_Principal As Double = 0
+        Dim addon, deducted As String
+        Dim i As Integer
+        Dim Amortization As Double
+        Dim PrincipalPayment As Double
+        Dim FixedPrincipal As Double
+        Dim InterestRate As Double
+        Dim InterestPayment As Double
+        Dim TotalInterest As Double
+        Dim TotalLoanAmount As Double
+        Dim LoanServiceFeeRate As Double
+        Dim ServicePayment As Double
+        Dim service_payment_first As Double
+        Dim Number_of_Payment As Double
+        Dim savingsPrincipal As Double
+        Dim savingsInterest As Double
+        Dim withdrawnEarnings As Double
+        Dim temp01, temp02 As Double
+        Dim UseNewFormula As Boolean
+        Dim NewContract As Boolean
+        Dim LumpSum As Boolean
+        Dim new_firstday, new_secondday As String
+        Dim txtMaturityDate As Date
+        Dim v_payment_date, v_maturity_date As DateTime
+
+        Try
+            Cursor = Cursors.WaitCursor
+
+            v_maturity_date = DateTimePickerDateGranted.Value
+            v_payment_date = DateTimePickerFirstPayment.Value
+            ' Day_Granted comes from the first payment date, not the granted date. Monthly rows
+            ' snap back to this day, and it picks the first semi-monthly half.
+            Day_Granted = v_payment_date.Day
+            MysqlConn3.Connection = myConn
+
+            'delete all amortization
+            MysqlConn3.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            ' Deleting first lets the schedule be rebuilt any number of times without duplicate
+            ' pay_order rows for the same loan and project.
+            MysqlConn3.Parameters.Clear()
+            MysqlConn3.Parameters.AddWithValue("@idloan", Loan_ID)
+            MysqlConn3.Parameters.AddWithValue("@idproject", ProjectID)
+            MysqlConn3.ExecuteNonQuery()
+
+            i = 0
+
+            Amortization = CDbl(TextBoxLoanAmount.Text)
+            TotalLoanAmount = 0
+            TotalInterest = 0
+            InterestPayment = 0
+
+            'convert interest in monthly %
+            InterestRate = CDbl(TextBoxInterestRate.Text) / 100
+
+            ' Only a yearly rate with monthly terms is divided by 12. Every other combination,
+            ' including DAY terms, keeps the entered rate per period. For example, 12 entered with
+            ' YEAR and MONTH gives 0.12 / 12 = 0.01.
+            Select Case interest_type
+                Case "YEAR"
+                    Select Case terms_type
+                        Case "YEAR"
+                        Case "MONTH"
+                            InterestRate = InterestRate / 12
+                        Case "DAY"
+
+                    End Select
+            End Select
+            FixedPrincipal = 0
+            addon = ""
+            deducted = ""
+
+            LoanServiceFeeRate = CDbl(TextBoxServiceFeeRate.Text) / 100
+            ServicePayment = 0
+            service_payment_first = 0
+
+
+            PrincipalPayment = CDbl(TextBoxLoanAmount.Text)
+            ' savingsPrincipal holds the terms value. LUMPSUM mode uses it as a day count for the
+            ' date step.
+            savingsPrincipal = CDbl(TextBoxTerms.Text)
+            Number_of_Payment = CDbl(TextBoxNumberPayment.Text)
+
+            UseNewFormula = CheckBoxServiceFeeAmortize.Checked
+            temp01 = 0
+            temp02 = 0
+            savingsInterest = 0
+            withdrawnEarnings = 0
+
+            ' Exactly one of addon and deducted is "1". Both are saved on the loan as text flags.
+            If RadioButtonAddOn1.Checked = True Then
+                addon = "1"
+                deducted = "0"
+            Else
+                addon = "0"
+                deducted = "1"
+            End If
+
+            'compute fixed principal
+            FixedPrincipal = Math.Round(PrincipalPayment / Number_of_Payment, 2)
+            'compute total interest
+            TotalInterest = Compute_TotalInterest()
+            'fixed interest payment
+            InterestPayment = Math.Round(TotalInterest / Number_of_Payment, 2)
+            'total loan amount
+            TotalLoanAmount = PrincipalPayment
+
+            ' With add-on, total interest joins the opening balance, while FixedPrincipal stays
+            ' principal divided by the payment count. The last row then absorbs what remains:
+            ' 10,000 plus 1,200 interest over 12 leaves 2,033.37 for it.
+            If RadioButtonAddOn1.Checked = True Then
+                TotalLoanAmount = PrincipalPayment + TotalInterest
+            Else
+                InterestPayment = 0
+            End If
+
+
+            ' The whole fee (principal times rate) is added to the balance once, and
+            ' ServicePayment spreads it per row. For example, 10,000 at 0.02 over 12 puts 200.00
+            ' in the balance and gives 16.67 per row.
+            If CheckBoxServiceFeeAmortize.Checked Then
+                ServicePayment = Math.Round(PrincipalPayment * LoanServiceFeeRate / Number_of_Payment, 2)
+                service_payment_first = Math.Round(PrincipalPayment * LoanServiceFeeRate, 2)
+                TotalLoanAmount = TotalLoanAmount + service_payment_first
+            Else
+                ServicePayment = 0
+            End If
+
+
+            'amortization at date loan granted
+            Amortization = TotalLoanAmount
+            MysqlConn3.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, principal, balance) values(@idproject,@idloan,'0',@date_payment,'0','0','0',@balance)"
+            MysqlConn3.Parameters.Clear()
+            MysqlConn3.Parameters.AddWithValue("@idproject", ProjectID)
+            MysqlConn3.Parameters.AddWithValue("@idloan", Loan_ID)
+            MysqlConn3.Parameters.AddWithValue("@date_payment", Format(DateTimePickerDateGranted.Value, "yyyy-MM-dd"))
+            MysqlConn3.Parameters.AddWithValue("@balance", TotalLoanAmount)
+            MysqlConn3.ExecuteNonQuery()
+
+            NewContract = False
+            ' Picks the half of the month for the first semi-monthly row: a first payment on day
+            ' 15 or earlier starts on the first-half day.
+            If Day_Granted <= 15 Then
+                NewContract = True
+            End If
+
+            new_firstday = "15"
+            new_secondday = "31"
+            LumpSum = True
+
+            If CheckBoxVariableDates.Checked Then
+                new_firstday = TextBox1stHalf.Text
+                new_secondday = TextBox2ndHalf.Text
+            End If
+
+
+            'amortization breakdown
+            For i = 1 To Number_of_Payment
+                ' The last payment is handled before the date step below and ends the loop, so it
+                ' advances the date itself. With a single payment, the row keeps the first payment
+                ' date unchanged.
+                If i = Number_of_Payment Then
+                    If Number_of_Payment > 1 Then
+                        Select Case ComboBoxModePayment.Text
+                            Case "DAILY"
+                                v_payment_date = v_payment_date.AddDays(1)
+                            Case "MONTHLY"
+                                v_payment_date = v_payment_date.AddMonths(1)
+
+                                If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
+                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                Else
+                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
+                                End If
+                            Case "WEEKLY"
+                                v_payment_date = v_payment_date.AddDays(7)
+                            Case "SEMI-MONTHLY"
+                                If NewContract Then
+                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
+                                    v_payment_date = v_payment_date.AddMonths(1)
+                                Else
+                                    If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
+                                        v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                    Else
+                                        v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
+                                    End If
+                                End If
+                            Case "QUARTERLY"
+                                v_payment_date = v_payment_date.AddMonths(3)
+                            Case "SEMI-ANNUAL"
+                                v_payment_date = v_payment_date.AddMonths(6)
+                            Case "ANNUAL"
+                                v_payment_date = v_payment_date.AddMonths(12)
+                            Case "LUMPSUM"
+                                v_payment_date = v_payment_date.AddDays(savingsPrincipal)
+                        End Select
+                    End If
+
+                    ' UseNewFormula mirrors the service-fee checkbox. The two branches differ only
+                    ' in whether ServicePayment goes into the final payment amount.
+                    If UseNewFormula Then
+                        ' FixedPrincipal minus (FixedPrincipal minus Amortization) equals
+                        ' Amortization, so the last row takes the whole remaining balance and
+                        ' leaves it at 0. With 10,000 over 12 payments, no add-on and no fee, rows
+                        ' 1 to 11 take 833.33 each and this row takes 833.37.
+                        FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
+                        InterestPayment = Amortization * InterestRate
+                        Amortization = Math.Round(Amortization - FixedPrincipal, 2)
+                        ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
+                    Else
+                        FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
+                        InterestPayment = Amortization * InterestRate
+                        Amortization = Math.Round(Amortization - FixedPrincipal, 2)
+                        ContractualPayment = Math.Round(FixedPrincipal + InterestPayment, 2)
+                    End If
+
+
+                    MysqlConn3.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount,service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
+                    MysqlConn3.Parameters.Clear()
+                    MysqlConn3.Parameters.AddWithValue("@idproject", ProjectID)
+                    MysqlConn3.Parameters.AddWithValue("@idloan", Loan_ID)
+                    MysqlConn3.Parameters.AddWithValue("@pay_order", i)
+                    MysqlConn3.Parameters.AddWithValue("@date_payment", Format(v_payment_date, "yyyy-MM-dd"))
+                    MysqlConn3.Parameters.AddWithValue("@amount", ContractualPayment)
+                    MysqlConn3.Parameters.AddWithValue("@service", ServicePayment)
+                    MysqlConn3.Parameters.AddWithValue("@interest", InterestPayment)
+                    MysqlConn3.Parameters.AddWithValue("@principal", FixedPrincipal)
+                    MysqlConn3.Parameters.AddWithValue("@balance", Amortization)
+                    MysqlConn3.ExecuteNonQuery()
+
+                    'update loan details
+                    txtMaturityDate = v_payment_date
+                    ' The loan is updated only here, on the last payment. Its principal is the
+                    ' first row's principal, and service_fee is the per-row fee. Interest and
+                    ' amortization are written as '0'.
+                    MysqlConn3.CommandText = "UPDATE loan l SET l.total_loan_amount=@total_loan_amount, l.amortization='0', l.principal=@principal, l.interest='0', l.service_fee=@service_fee" & _
+                    ", l.maturity=@maturity, l.addon=@addon, l.deducted=@deducted WHERE l.idloan= @idloan"
+                    MysqlConn3.Parameters.Clear()
+                    MysqlConn3.Parameters.AddWithValue("@total_loan_amount", TotalLoanAmount)
+                    MysqlConn3.Parameters.AddWithValue("@principal", Running_Principal)
+                    MysqlConn3.Parameters.AddWithValue("@service_fee", ServicePayment)
+                    MysqlConn3.Parameters.AddWithValue("@maturity", Format(txtMaturityDate, "yyyy-MM-dd"))
+                    MysqlConn3.Parameters.AddWithValue("@addon", addon)
+                    MysqlConn3.Parameters.AddWithValue("@deducted", deducted)
+                    MysqlConn3.Parameters.AddWithValue("@idloan", Loan_ID)
+                    MysqlConn3.ExecuteNonQuery()
+
+                    ' When the form was opened with ShowDialog, setting DialogResult closes it
+                    ' once this handler returns.
+                    DialogResult = Windows.Forms.DialogResult.OK
+
+                    Exit For
+                End If
+
+                If i >= 1 Then
+
+                    ' Only MONTHLY and SEMI-MONTHLY hold the first row at the first payment date.
+                    ' The other modes step a full period even on the first row.
+                    Select Case ComboBoxModePayment.Text
+                        Case "DAILY"
+                            v_payment_date = v_payment_date.AddDays(1)
+                        Case "MONTHLY"
+                            ' LumpSum is True only on the first pass, so the first row keeps the
+                            ' first payment's month and later rows add one month. Snapping back to
+                            ' Day_Granted each time keeps a 31st from drifting: Jan 31, then Feb
+                            ' 28 or 29, then Mar 31.
+                            If Not LumpSum Then
+                                v_payment_date = v_payment_date.AddMonths(1)
+                            End If
+
+                            ' Dates are rebuilt as month-day-year text, so IsDate and CDate must
+                            ' read them under a culture that puts the month first. When the month
+                            ' lacks that day, the first of the month plus one month minus one day
+                            ' gives its last day: day 31 in April becomes April 30.
+                            If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
+                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                            Else
+                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
+                            End If
+                        Case "WEEKLY"
+                            v_payment_date = v_payment_date.AddDays(7)
+                        Case "SEMI-MONTHLY"
+                            ' Semi-monthly rows alternate halves because NewContract flips after
+                            ' every row. Starting on the 10th of January with the default days
+                            ' gives Jan 15, Jan 31, Feb 15, then Feb 28 or 29. The first-half day
+                            ' is converted without an IsDate check, so a day not valid in that
+                            ' month throws and the run ends in the Catch.
+                            If NewContract Then
+                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
+                                If Not LumpSum Then
+                                    v_payment_date = v_payment_date.AddMonths(1)
+                                End If
+                            Else
+                                If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
+                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                Else
+                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
+                                End If
+                            End If
+                        Case "QUARTERLY"
+                            v_payment_date = v_payment_date.AddMonths(3)
+                        Case "SEMI-ANNUAL"
+                            v_payment_date = v_payment_date.AddMonths(6)
+                        Case "ANNUAL"
+                            v_payment_date = v_payment_date.AddMonths(12)
+                        Case "LUMPSUM"
+                            v_payment_date = v_payment_date.AddDays(savingsPrincipal)
+                    End Select
+
+                End If
+
+                ' Interest is charged on the balance before this row's principal comes off: a
+                ' 10,000 balance at 0.01 gives 100.00.
+                InterestPayment = Math.Round(Amortization * InterestRate, 2)
+
+                ' SelectedIndex 2 is taken as semi-monthly, so this depends on the item order in
+                ' ComboBoxModePayment, not on its text.
+                If ComboBoxModePayment.SelectedIndex = 2 Then
+                    'if semi-monthly
+                    InterestPayment = Math.Round(InterestPayment / 2, 2)
+                    ServicePayment = Math.Round(ServicePayment / 2, 2)
+                End If
+                'contractual payment
+                ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
+                'pay current balance
+                Amortization = Math.Round(Amortization - FixedPrincipal, 2)
+
+                'insert amortization
+                MysqlConn3.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
+                MysqlConn3.Parameters.Clear()
+                MysqlConn3.Parameters.AddWithValue("@idproject", ProjectID)
+                MysqlConn3.Parameters.AddWithValue("@idloan", Loan_ID)
+                MysqlConn3.Parameters.AddWithValue("@pay_order", i)
+                MysqlConn3.Parameters.AddWithValue("@date_payment", Format(v_payment_date, "yyyy-MM-dd"))
+                MysqlConn3.Parameters.AddWithValue("@amount", ContractualPayment)
+                MysqlConn3.Parameters.AddWithValue("@service", ServicePayment)
+                MysqlConn3.Parameters.AddWithValue("@interest", InterestPayment)
+                MysqlConn3.Parameters.AddWithValue("@principal", FixedPrincipal)
+                MysqlConn3.Parameters.AddWithValue("@balance", Amortization)
+                MysqlConn3.ExecuteNonQuery()
+
+                If NewContract = True Then
+                    NewContract = False
+                Else
+                    NewContract = True
+                End If
+
+                ' Running_Principal is captured once, from the first row. It is what the loan
+                ' record and TextBoxPrincipal receive.
+                If LumpSum = True Then
+                    Running_Principal = FixedPrincipal
+                    LumpSum = False
+                End If
+
+            Next i
+
+            ' Sent as plain SQL on the shared connection, so it commits whatever transaction that
+            ' connection has open.
+            MysqlConn3.CommandText = "COMMIT"
+            MysqlConn3.ExecuteNonQuery()
+
+            FillData_Amortization()
+            'display total principal
+            TextBoxPrincipal.Text = FormatNumber(Running_Principal, 2, TriState.True, TriState.True)
+            TextBoxTotalLoanAmount.Text = FormatNumber(TotalLoanAmount, 2, TriState.True, TriState.True)
+            'get last date
+            DateTimePickerMaturityDate.Value = v_payment_date
+
+            MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            ' Only the command is disposed; myConn is not closed here.
+            MysqlConn3.Dispose()
+            Cursor = Cursors.Default
+        End Try
+    End Sub
 
 End Class

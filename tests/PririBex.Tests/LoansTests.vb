@@ -299,7 +299,8 @@ Public Class LoansTests
             New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2", True, False, 12240D, 808.8D},
             New Object() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure 2", False, True, 12000D, 1440D},
             New Object() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest", True, False, 12240D, 808.8D},
-            New Object() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction", False, True, 12000D, 1440D}}
+            New Object() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction", False, True, 12000D, 1440D},
+            New Object() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", True, False, 12240D, 808.8D}}
         Try
             For Each job As Object() In jobs
                 Messages.Clear()
