@@ -264,6 +264,8 @@ Partial Public Class frmLoanApplicationStraight2
             End If
             'END LOAN
 
+            ' The system date as it is set now (Setup > Project may have set it after the login).
+            Get_SystemDate()
             DateTimePickerDocDate.Value = gsSystemDate
             ButtonStartingNumber.Focus()
 

@@ -487,4 +487,26 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Loan Application opens on the system date that Setup > Project set after the login,
+    ''' without a date error.
+    ''' </summary>
+    <Fact>
+    Public Sub LoanApplicationOpensOnTheSystemDateSetAfterLogin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim saved As String = GetVariableValues("system_date")
+        Dim loggedIn As Date = gsSystemDate
+        Try
+            SetVariableValues("system_date", "2026-01-05")
+            Messages.Clear()
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
+            Assert.DoesNotContain("MinDate", MessagesText())
+            Assert.Equal(#1/5/2026#, CType(Field(f, "DateTimePickerDocDate"), DateTimePicker).Value.Date)
+        Finally
+            SetVariableValues("system_date", If(saved, ""))
+            gsSystemDate = loggedIn
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
