@@ -1062,7 +1062,8 @@ Partial Public Class frmLoanApplicationStraight2
 
 
     Private Sub dgvTranDet_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgvTranDet.CellEndEdit
-        ' An amount typed on a Net Proceeds line is saved at once and the totals shown again.
+        ' An amount typed on a Net Proceeds line is saved at once and the totals shown again; its
+        ' hidden copy (debit2/credit2), which the voucher takes, follows it.
         Try
             If CheckBoxPosted.Checked Then Exit Sub
             Dim col As String = dgvTranDet.Columns(e.ColumnIndex).Name
@@ -1070,6 +1071,7 @@ Partial Public Class frmLoanApplicationStraight2
             If IsDBNull(dgvTranDet.Rows(e.RowIndex).Cells(col).Value) OrElse dgvTranDet.Rows(e.RowIndex).Cells(col).Value Is Nothing Then
                 dgvTranDet.Rows(e.RowIndex).Cells(col).Value = 0
             End If
+            dgvTranDet.Rows(e.RowIndex).Cells(col & "2").Value = dgvTranDet.Rows(e.RowIndex).Cells(col).Value
             myBindingSourceTranDet.EndEdit()
             myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
             RefreshTotals()
@@ -2627,6 +2629,7 @@ Partial Public Class frmLoanApplicationStraight2
             ' In Visual Basic, comparing a string to Nothing also matches an empty string. Either
             ' way no number was reserved, so nothing is created.
             If iddoc_num = Nothing Then
+                MsgBox("No available document. Please issue document.", MsgBoxStyle.Information, Me.Text)
                 Exit Sub
             End If
             doc_num = documentnumberitems.doc_num

@@ -509,4 +509,46 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Create Voucher on Loan Application: with no DM/CM number left it says why and creates
+    ''' nothing; with one issued, the voucher takes the Net Proceeds lines as they stand, an amount
+    ''' typed on a line too (the savings line), and balances without a Refresh.
+    ''' </summary>
+    <Fact>
+    Public Sub ReleaseVoucherTakesTheNetProceedsAsTyped()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("V")
+        Dim idloan As Integer = NewLoan(1000D)
+        Exec("UPDATE loan SET interest_rate=12, service_amount=0 WHERE idloan=@p0", idloan)
+        Dim idclient As Object = Scalar("SELECT idclient FROM loan WHERE idloan=@p0", idloan)
+        ' The loan account, the cash paid out and the savings line (its amount still 0).
+        For Each line As Object() In {New Object() {"L", 1000, 0}, New Object() {"C", 0, 600}, New Object() {"S", 0, 0}}
+            Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code & CStr(line(0)))
+            Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit) SELECT @p0, idgl4, @p1, @p2, @p3 FROM gl4 WHERE gl4_code=@p4", idloan, idclient, line(1), line(2), code & CStr(line(0)))
+        Next
+        Dim dmcm As String = GetDocTypeID("DM/CM")
+        Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", dmcm)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
+            SetField(f, "Loan_ID", idloan)
+            CallPrivate(f, "RefreshLoan")
+            Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            Dim savings As Integer = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("gl4_code").Value) = code & "S").Index
+            grid.Rows(savings).Cells("credit").Value = 400D
+            Raise(f, "dgvTranDet_CellEndEdit", New DataGridViewCellEventArgs(grid.Columns("credit").Index, savings))
+            Messages.Clear()
+            Raise(f, "ButtonCheckVoucher_Click")
+            Assert.Contains("No available document. Please issue document.", MessagesText())
+            Assert.True(IsDBNull(Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)))
+            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, dmcm, Unique("DM"))
+            Raise(f, "ButtonCheckVoucher_Click")
+            Dim idtran As Object = Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)
+            Assert.False(IsDBNull(idtran), MessagesText())
+            Assert.Equal(1000D, CDec(Scalar("SELECT SUM(debit) FROM trandet WHERE idtran=@p0", idtran)))
+            Assert.Equal(1000D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0", idtran)))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
