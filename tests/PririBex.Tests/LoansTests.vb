@@ -510,6 +510,25 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' Loan Application from its menu item, showing a loan of 1,000 whose Net Proceeds lines are
+    ''' the loan account (debit 1,000), the cash paid out (credit 600) and a savings line (code & "S",
+    ''' credit as given).
+    ''' </summary>
+    Private Shared Function LoanApplicationWithNetProceeds(ByVal main As MDIParent1, ByVal code As String, ByVal savings As Decimal) As Form
+        Dim idloan As Integer = NewLoan(1000D)
+        Exec("UPDATE loan SET interest_rate=12, service_amount=0 WHERE idloan=@p0", idloan)
+        Dim idclient As Object = Scalar("SELECT idclient FROM loan WHERE idloan=@p0", idloan)
+        For Each line As Object() In {New Object() {"L", 1000D, 0D}, New Object() {"C", 0D, 600D}, New Object() {"S", 0D, savings}}
+            Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code & CStr(line(0)))
+            Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit) SELECT @p0, idgl4, @p1, @p2, @p3 FROM gl4 WHERE gl4_code=@p4", idloan, idclient, line(1), line(2), code & CStr(line(0)))
+        Next
+        Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
+        SetField(f, "Loan_ID", idloan)
+        CallPrivate(f, "RefreshLoan")
+        Return f
+    End Function
+
+    ''' <summary>
     ''' Create Voucher on Loan Application: with no DM/CM number left it says why and creates
     ''' nothing; with one issued, the voucher takes the Net Proceeds lines as they stand, an amount
     ''' typed on a line too (the savings line), and balances without a Refresh.
@@ -518,20 +537,11 @@ Public Class LoansTests
     Public Sub ReleaseVoucherTakesTheNetProceedsAsTyped()
         Dim main As MDIParent1 = MainWindow()
         Dim code As String = Unique("V")
-        Dim idloan As Integer = NewLoan(1000D)
-        Exec("UPDATE loan SET interest_rate=12, service_amount=0 WHERE idloan=@p0", idloan)
-        Dim idclient As Object = Scalar("SELECT idclient FROM loan WHERE idloan=@p0", idloan)
-        ' The loan account, the cash paid out and the savings line (its amount still 0).
-        For Each line As Object() In {New Object() {"L", 1000, 0}, New Object() {"C", 0, 600}, New Object() {"S", 0, 0}}
-            Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code & CStr(line(0)))
-            Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit) SELECT @p0, idgl4, @p1, @p2, @p3 FROM gl4 WHERE gl4_code=@p4", idloan, idclient, line(1), line(2), code & CStr(line(0)))
-        Next
         Dim dmcm As String = GetDocTypeID("DM/CM")
         Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", dmcm)
         Try
-            Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
-            SetField(f, "Loan_ID", idloan)
-            CallPrivate(f, "RefreshLoan")
+            Dim f As Form = LoanApplicationWithNetProceeds(main, code, 0D)
+            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
             Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
             Dim savings As Integer = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("gl4_code").Value) = code & "S").Index
             grid.Rows(savings).Cells("credit").Value = 400D
@@ -546,6 +556,33 @@ Public Class LoansTests
             Assert.False(IsDBNull(idtran), MessagesText())
             Assert.Equal(1000D, CDec(Scalar("SELECT SUM(debit) FROM trandet WHERE idtran=@p0", idtran)))
             Assert.Equal(1000D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0", idtran)))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Create Selected CV Number on Loan Application creates the release voucher on the DM/CM number
+    ''' the user picks (not the next one), and the loan keeps its own number.
+    ''' </summary>
+    <Fact>
+    Public Sub CreateSelectedCVNumberCreatesTheVoucherOnThePickedNumber()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("W")
+        Dim dmcm As String = GetDocTypeID("DM/CM")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,0)", ProjectID, dmcm, code & "A", code & "B")
+        Try
+            Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D)
+            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
+            Dim loanNumber As Object = Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan)
+            OnDialog(Of frmSelectStartingNumber)(Sub(d)
+                                                     PickerList(d)
+                                                     d.TextBoxSearch.Text = code & "B"
+                                                     d.ButtonSelect.PerformClick()
+                                                 End Sub)
+            Raise(f, "ButtonSelectDocNumber_Click")
+            Assert.Equal(code & "B", CStr(Scalar("SELECT d.doc_num FROM loan l JOIN tran t ON l.idtran=t.idtran JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE l.idloan=@p0", idloan)))
+            Assert.Equal(loanNumber, Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan))
         Finally
             CloseChildren(main)
         End Try
