@@ -1777,8 +1777,8 @@ Partial Public Class frmLoanApplicationStraight2
             Exit Sub
         End If
 
-        ' Each step below commits on its own: the voucher, the document number, the loan link and
-        ' the check number. If a later step throws, the earlier ones are not undone.
+        ' Each step below commits on its own: the voucher and its lines, the document number, the
+        ' loan link and the check number. If a later step throws, the earlier ones are not undone.
         Dim myCommandTran As New MySqlCommand
         Try
             If CV_iddoc_num <> "" Then
@@ -1787,6 +1787,8 @@ Partial Public Class frmLoanApplicationStraight2
                     myCommandTran.Connection = myConn
                     myCommandTran.CommandText = "DELETE FROM tran WHERE idtran=@idtran"
                     myCommandTran.Parameters.AddWithValue("@idtran", IDTran)
+                    myCommandTran.ExecuteNonQuery()
+                    myCommandTran.CommandText = "DELETE FROM trandet WHERE idtran=@idtran"
                     myCommandTran.ExecuteNonQuery()
 
                     ' Marks the voucher's document number as unused once its tran row is gone.

@@ -588,4 +588,26 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Delete Voucher on Loan Application takes the release voucher away with its lines.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteVoucherTakesItsLinesAway()
+        Dim main As MDIParent1 = MainWindow()
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID("DM/CM"), Unique("DM"))
+        Try
+            Dim f As Form = LoanApplicationWithNetProceeds(main, Unique("X"), 400D)
+            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
+            Raise(f, "ButtonCheckVoucher_Click")
+            Dim idtran As Object = Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)
+            Assert.Equal(3L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", idtran)))
+            Raise(f, "ButtonDeleteVoucher_Click")
+            Assert.True(IsDBNull(Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)))
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM tran WHERE idtran=@p0", idtran)))
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", idtran)))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
