@@ -594,7 +594,10 @@ Public Class LoansTests
     <Fact>
     Public Sub DeleteVoucherTakesItsLinesAway()
         Dim main As MDIParent1 = MainWindow()
-        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID("DM/CM"), Unique("DM"))
+        ' The next DM/CM number is the one issued here.
+        Dim dmcm As String = GetDocTypeID("DM/CM")
+        Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", dmcm)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, dmcm, Unique("DM"))
         Try
             Dim f As Form = LoanApplicationWithNetProceeds(main, Unique("X"), 400D)
             Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
