@@ -29,7 +29,9 @@ Public Class frmLoanClosingStatus
     Private Function CreateAdapterCommands_LoanClosing() As MySqlDataAdapter
         Dim adp As New MySqlDataAdapter
         adp.SelectCommand = New MySqlCommand("SELECT l.closed, l.posted, l.released, d.doc_num, c.client_code, c.account_name, g.short_name, " &
-                " l.total_loan_amount, l.loan_balance, l.date_granted, l.maturity, l.doc_date, l.idloan" &
+                " l.total_loan_amount, (SELECT IFNULL(SUM(td.debit),0)-IFNULL(SUM(td.credit),0) FROM trandet td JOIN trandet_loan tl ON td.idtrandet=tl.idtrandet" &
+                " JOIN tran t ON td.idtran=t.idtran WHERE tl.idloan=l.idloan AND td.idgl4=l.idgl4 AND t.posted='1' AND t.cancelled='0') AS loan_balance," &
+                " l.date_granted, l.maturity, l.doc_date, l.idloan" &
                 " FROM loan l" &
                 " LEFT JOIN gl4 g ON l.idgl4=g.idgl4" &
                 " LEFT JOIN doc_num d ON l.iddoc_num=d.iddoc_num" &

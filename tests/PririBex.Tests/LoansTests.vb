@@ -207,19 +207,37 @@ Public Class LoansTests
     <Fact>
     Public Sub ClosingStatusClosesOnlyAPaidUpLoan()
         EnsureAdmin()
-        Dim paid As Integer = NewLoan(1000D, True, 0D)
-        Dim owing As Integer = NewLoan(1000D, True, 250D)
-        Using f As New frmLoanClosingStatus
+        Dim main As MDIParent1 = MainWindow()
+        ' Two released loans on a loan account (loan_balance, the forward balance, stays 0): one
+        ' released 13,440 and unpaid, one released 1,000 and paid.
+        Dim code As String = Unique("C")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+        Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Dim owing As Integer = NewLoan(13440D, True)
+        Dim paid As Integer = NewLoan(1000D, True)
+        Exec("INSERT INTO tran (idproject, iddoc_type, doc_date, posted, cancelled) VALUES (@p0,0,'2026-01-05',1,0)", ProjectID)
+        Dim idtran As Object = Scalar("SELECT LAST_INSERT_ID()")
+        For Each line As Object() In {New Object() {owing, 13440D, 0D}, New Object() {paid, 1000D, 0D}, New Object() {paid, 0D, 1000D}}
+            Exec("UPDATE loan SET idgl4=@p1 WHERE idloan=@p0", line(0), account)
+            Exec("INSERT INTO trandet (idtran, idgl4, debit, credit) VALUES (@p0,@p1,@p2,@p3)", idtran, account, line(1), line(2))
+            Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (LAST_INSERT_ID(),@p0)", line(0))
+        Next
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanClosingStatusToolStripMenuItem_Click", "Loan Closing Status")
             Raise(f, "ButtonRefresh_Click")
             Dim bs As BindingSource = CType(Field(f, "myBindingSource"), BindingSource)
+            Messages.Clear()
             bs.Position = bs.Find("idloan", owing)
             Raise(f, "ButtonCloseLoan_Click")
+            Assert.Contains("Loan has a balance of 13,440.00.", MessagesText())
             Assert.False(CBool(Scalar("SELECT closed FROM loan WHERE idloan=@p0", owing)))
             bs.Position = bs.Find("idloan", paid)
             Raise(f, "ButtonCloseLoan_Click")
             Assert.True(CBool(Scalar("SELECT closed FROM loan WHERE idloan=@p0", paid)))
             Assert.Equal(-1, bs.Find("idloan", paid))
-        End Using
+        Finally
+            CloseChildren(main)
+        End Try
     End Sub
 
     <Fact>
