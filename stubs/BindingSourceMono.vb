@@ -48,6 +48,12 @@ Public Class BindingSource
            (e.ListChangedType <> System.ComponentModel.ListChangedType.ItemAdded OrElse Count = 1) Then
             FormatBindings()
         End If
+        ' .NET's currency manager keeps the position of a list set anew within it (the last row when
+        ' it is shorter); Mono's kept the old one, past the end, and its grid threw "Parameter name: y".
+        If OnMono AndAlso (e.ListChangedType = System.ComponentModel.ListChangedType.Reset OrElse e.ListChangedType = System.ComponentModel.ListChangedType.PropertyDescriptorChanged) AndAlso
+           Count > 0 AndAlso Position >= Count Then
+            GetType(System.Windows.Forms.CurrencyManager).GetField("listposition", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(CurrencyManager, Count - 1)
+        End If
         MyBase.OnListChanged(e)
         ' .NET's bindings show a value that code puts in the current row; Mono's kept showing the
         ' old one (a client chosen for a new loan stayed blank). Only that column's controls read it,

@@ -361,8 +361,8 @@ Public Class LoansTests
     Public Sub ReleaseMonitorReleasesOnlyAPostedLoan()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
-        Dim posted As Integer = NewLoan(1000D)
         Dim unposted As Integer = NewLoan(1000D)
+        Dim posted As Integer = NewLoan(1000D)
         Exec("UPDATE loan SET posted=1 WHERE idloan=@p0", posted)
         Try
             Dim f As Form = OpenLoanScreen(main, "LoanReleasedStatusToolStripMenuItem_Click", "For Releasing Monitor")
@@ -374,7 +374,9 @@ Public Class LoansTests
             Assert.Contains("Loan Not Posted.", MessagesText())
             Assert.False(CBool(Scalar("SELECT released FROM loan WHERE idloan=@p0", unposted)))
             bs.Position = bs.Find("idloan", posted)
+            Messages.Clear()
             Raise(f, "ButtonCloseLoan_Click")
+            Assert.Equal("For Releasing Monitor: Release the loan. Continue?" & vbLf & "For Releasing Monitor: Loan Released successful.", MessagesText())
             Assert.True(CBool(Scalar("SELECT released FROM loan WHERE idloan=@p0", posted)))
             Assert.Equal(-1, bs.Find("idloan", posted))
         Finally
