@@ -28,7 +28,8 @@ Public Class frmLoanReleaseStatus
     End Sub
 
     Private Sub BasicForm_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
-
+        Me.myAdapter = CreateAdapterCommands_LoanClosing()
+        FillData()
     End Sub
     Private Sub FillData()
         Try

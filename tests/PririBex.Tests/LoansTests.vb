@@ -365,8 +365,8 @@ Public Class LoansTests
         Dim posted As Integer = NewLoan(1000D)
         Exec("UPDATE loan SET posted=1 WHERE idloan=@p0", posted)
         Try
+            ' The screen lists the loans when it opens; the posted loan is the last row.
             Dim f As Form = OpenLoanScreen(main, "LoanReleasedStatusToolStripMenuItem_Click", "For Releasing Monitor")
-            Raise(f, "ButtonRefresh_Click")
             Dim bs As BindingSource = CType(Field(f, "myBindingSource"), BindingSource)
             Messages.Clear()
             bs.Position = bs.Find("idloan", unposted)
