@@ -633,4 +633,36 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The Close button closes Loan Application - ZALVATIA, - ZALVATIA 2 (a loan shown, its Salary box
+    ''' empty) and - Modified Interest (its defined rate and amortization boxes empty).
+    ''' </summary>
+    <Fact>
+    Public Sub LoanApplicationScreensCloseWithEmptyBoxes()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idloan As Integer = NewLoan(12000D)
+        Exec("UPDATE loan SET interest_rate=12, service_rate=2, service_amount=0, idusers=@p1, first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, gsUserID)
+        Dim jobs As New List(Of Object()) From {
+            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2", 1},
+            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA", 0},
+            New Object() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest", 1}}
+        Try
+            For Each job As Object() In jobs
+                Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Loan Application - ZALVATIA 2'", job(2))
+                Dim f As Form = OpenLoanScreen(main, CStr(job(0)), CStr(job(1)))
+                If f.GetType() IsNot GetType(frmLoanApplication_NORVEVIA) Then
+                    SetField(f, "Loan_ID", idloan)
+                    CallPrivate(f, "RefreshLoan")
+                End If
+                CType(Field(f, "btnClose"), Button).PerformClick()
+                Pump(500)
+                Assert.False(main.MdiChildren.Contains(f), CStr(job(1)) & " stayed open")
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application - ZALVATIA 2'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
