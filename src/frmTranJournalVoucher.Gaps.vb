@@ -124,9 +124,8 @@ Partial Public Class frmTranJournalVoucher
             drTran("iddoc_num") = iddocnum
             drTran("idusers") = gsUserID
             drTran("iddoc_type") = DocType_ID
-            ' The header date comes from GetForwardDate, not from the date picker used to select
-            ' loans.
-            drTran("doc_date") = GetForwardDate()
+            ' Dated as Add New dates a new document: the system date.
+            drTran("doc_date") = gsSystemDate
             drTran("cancelled") = False
             drTran("posted") = False
             drTran("date_created") = GetServerDate()

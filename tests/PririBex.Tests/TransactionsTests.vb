@@ -535,4 +535,39 @@ Public Class TransactionsTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub StartingNumberStartsANewDocumentOnTheSystemDate()
+        Dim main As MDIParent1 = MainWindow()
+        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
+        Get_SystemDate()
+        ' A forward balance date that is not the system date (the starts took it).
+        Dim forward As Object = Scalar("SELECT forward_balance_date FROM project WHERE idproject=@p0", ProjectID)
+        Exec("UPDATE project SET forward_balance_date=@p1 WHERE idproject=@p0", ProjectID, gsSystemDate.AddYears(-1))
+        Try
+            For Each screen As String() In {New String() {"JournalToolStripMenuItem_Click", "Journal Voucher", "JOURNAL VOUCHER"},
+                                            New String() {"ZALVATIAToolStripMenuItem_Click", "DM/CM", "DM/CM"},
+                                            New String() {"SavingsInterestTransToolStripMenuItem_Click", "Savings Interest", "SAVINGS INTEREST"},
+                                            New String() {"ClosingEntryToolStripMenuItem_Click", "Closing Entry", "CLOSING ENTRY"},
+                                            New String() {"PurchaseJournalToolStripMenuItem_Click", "Purchase Journal", "PURCHASE JOURNAL"}}
+                Dim iddoc_num As String = NewDocNumbers(screen(2), 1)
+                Dim doc_num As String = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
+                Raise(main, screen(0))
+                Application.DoEvents()
+                Dim f As Form = main.MdiChildren.First(Function(c) c.Text = screen(1))
+                OnDialog(Of frmSelectStartingNumber)(Sub(d)
+                                                         PickerList(d)
+                                                         d.TextBoxSearch.Text = doc_num
+                                                         d.ButtonSelect.PerformClick()
+                                                     End Sub)
+                Messages.Clear()
+                CType(Field(f, "ButtonStartingNumber"), Button).PerformClick()
+                Dim doc_date As Object = Scalar("SELECT doc_date FROM tran WHERE iddoc_num=@p0", iddoc_num)
+                f.Close()
+                Assert.True(gsSystemDate.Date = CDate(doc_date), screen(1) & ": " & CStr(doc_date) & " " & MessagesText())
+            Next
+        Finally
+            Exec("UPDATE project SET forward_balance_date=@p1 WHERE idproject=@p0", ProjectID, forward)
+        End Try
+    End Sub
 End Class
