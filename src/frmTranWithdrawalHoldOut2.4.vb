@@ -244,6 +244,8 @@ Partial Public Class frmTranWithdrawalHoldOut2
 
                 'ADD ADMIN FEE
                 Dim rowAdminFee As ModuleStructures.GL_INFO = GetAdminFee()
+                ' No admin-fee line until an admin-fee account is set (Admin Fee button).
+                If rowAdminFee.idgl4 = "" Then Exit Sub
                 ' The admin-fee line starts at zero with no client. It is saved at once so it gets
                 ' its own idtrandet.
                 Dim rowNew As DataRow = myDataSetTranDet.Tables(0).NewRow

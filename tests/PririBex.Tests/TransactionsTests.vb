@@ -478,7 +478,10 @@ Public Class TransactionsTests
             Assert.DoesNotContain("Successfully Activated", MessagesText())
             Assert.False(Check_License_Key_WithdrawalHoldOut())
 
+            ' The pick shows no message (without an admin-fee account it added a line that failed).
+            Messages.Clear()
             PickSavingsAccount(f, client_code)
+            Assert.True("" = MessagesText(), MessagesText())
             Assert.True(TypeInCell(f, "debit", "351"))
             Assert.False(TypeInCell(f, "debit", "350"), MessagesText())
 
@@ -509,10 +512,10 @@ Public Class TransactionsTests
                                                              Raise(d, "frmSelectLoanRelease_Shown")
                                                              d.ButtonSelect.PerformClick()
                                                          End Sub)
-        ' The user clicks the line's account cell first.
+        ' The user double-clicks the line's account cell.
         Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
         g.CurrentCell = g("doc_num_ar", 0)
-        CallPrivate(f, "UpdateAccountReference")
+        Raise(f, "dgvTranDet_DoubleClick")
     End Sub
 
     <Fact>
