@@ -48,10 +48,11 @@ Public Class BindingSource
            (e.ListChangedType <> System.ComponentModel.ListChangedType.ItemAdded OrElse Count = 1) Then
             FormatBindings()
         End If
-        ' .NET's currency manager keeps the position of a list set anew within it (the last row when
-        ' it is shorter); Mono's kept the old one, past the end, and its grid threw "Parameter name: y".
-        If OnMono AndAlso (e.ListChangedType = System.ComponentModel.ListChangedType.Reset OrElse e.ListChangedType = System.ComponentModel.ListChangedType.PropertyDescriptorChanged) AndAlso
-           Count > 0 AndAlso Position >= Count Then
+        ' .NET's list manager keeps its position inside a list that a new table made shorter (a
+        ' picker refilled on each keystroke, a list reloaded after a release); Mono's kept the old
+        ' one past the end, and the grid threw "list position" or "Parameter name: y". Mono's
+        ' Position setter reads that old row first.
+        If OnMono AndAlso e.ListChangedType <> System.ComponentModel.ListChangedType.ItemDeleted AndAlso CurrencyManager IsNot Nothing AndAlso Position >= Count Then
             GetType(System.Windows.Forms.CurrencyManager).GetField("listposition", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(CurrencyManager, Count - 1)
         End If
         MyBase.OnListChanged(e)

@@ -149,4 +149,29 @@ Public Class SharedTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PickerHandsBackTheRowClickedAfterTyping()
+        ' Setup > Debit Account Setup > Add Account (Select GL): the last row clicked, a search typed, then a row of the shorter list clicked.
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("6")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,'PICK A',1,0),(@p0,@p2,'PICK B',1,0),(@p0,@p3,'PICK C',1,0)", ProjectID, code & "1", code & "2", Unique("5"))
+        Raise(main, "DebitAccountSetupToolStripMenuItem_Click")
+        Dim f As frmDebitAccountSetup = main.MdiChildren.OfType(Of frmDebitAccountSetup)().First()
+        Try
+            OnDialog(Of frmSelectGL_All_Debit)(Sub(d)
+                                                   Dim grid As DataGridView = PickerList(d)
+                                                   grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
+                                                   For Each c As Char In code
+                                                       d.TextBoxSearch.AppendText(c)
+                                                   Next
+                                                   grid.CurrentCell = grid.Rows(0).Cells(0)
+                                                   d.ButtonSelect.PerformClick()
+                                               End Sub)
+            f.ToolStripButtonAddAccount.PerformClick()
+            Assert.True(CBool(Scalar("SELECT subsidiary FROM gl4 WHERE gl4_code=@p0", code & "1")), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
