@@ -259,7 +259,7 @@ Public Class frmDocumentIssuance
                             'delete data from tran
                             Call DeleteTransaction(iddoc_num)
                             'delete data from dataset
-                            dgvDocNum.Rows.Remove(myRow)
+                            myBindingSourceDocNum.RemoveAt(myRow.Index)
                         End If
                     Next
                 Else

@@ -314,4 +314,25 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DocumentIssuanceDeletesTheChosenNumber()
+        Dim main As MDIParent1 = MainWindow()
+        Dim num As String = Unique("D")
+        Exec("INSERT INTO doc_type (doc_type, description) VALUES (@p0,@p1)", "D" & Right(num, 4), "TEST " & num)
+        Dim idtype As Object = Scalar("SELECT iddoc_type FROM doc_type WHERE description=@p0", "TEST " & num)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,0)", ProjectID, idtype, num & "1", num & "2")
+        Raise(main, "DocumentIssuanceToolStripMenuItem_Click")
+        Dim f As frmDocumentIssuance = main.MdiChildren.OfType(Of frmDocumentIssuance)().First()
+        Try
+            Listed(f.dgvDocNum)
+            f.ListBox1.SelectedValue = idtype
+            f.dgvDocNum.CurrentCell = f.dgvDocNum.Rows(1).Cells("doc_num")
+            f.btnDelete.PerformClick()
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM doc_num WHERE doc_num=@p0", num & "2")))
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM doc_num WHERE doc_num=@p0", num & "1")))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
