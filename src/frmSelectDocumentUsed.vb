@@ -112,7 +112,9 @@ Public Class frmSelectDocumentUsed
             Me.TextBoxSearch.Focus()
         End If
     End Sub
-    Private Sub frmSelectLoanRelease_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectLoanRelease_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
+        ' Each ShowDialog of the same instance lists the data again, with what the caller passed.
+        If Not Me.Visible Then Exit Sub
         Try
             Application.DoEvents() 'screen paint quicker.
             ' The query is built here rather than in New because its table depends on iddoc_type1,
