@@ -51,4 +51,52 @@ Public Class StartTests
             main.Close()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' What the keyboard makes of typed text, posted to the control that has the focus (the virtual
+    ''' display has no window manager to type into): a character each, and vbLf as the Enter key.
+    ''' </summary>
+    Private Shared Sub TypeKeys(ByVal target As Control, ByVal text As String)
+        Dim winforms As Reflection.Assembly = GetType(Control).Assembly
+        Dim post As Reflection.MethodInfo = winforms.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic, Nothing, New Type() {GetType(IntPtr), winforms.GetType("System.Windows.Forms.Msg"), GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        For Each c As Char In text
+            ' &H100: a key goes down (Enter on a message box); &H102: a character (Enter in a text box is vbCr).
+            post.Invoke(Nothing, New Object() {target.Handle, [Enum].ToObject(post.GetParameters()(1).ParameterType, If(c = vbLf, &H100, &H102)), New IntPtr(If(c = vbLf, 13, AscW(c))), IntPtr.Zero})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordBoxesTakeTheKeysAndTheUserTriesAgain()
+        ' A wrong password and Enter; Enter on the first error box, the password typed again while
+        ' the second is still up, and Enter; then the right password and OK.
+        EnsureAdmin()
+        myConn.Close()
+        Dim keys As New Queue(Of String)({vbLf, "admin" & vbLf})
+        Dim t As New Timer With {.Interval = 10}
+        AddHandler t.Tick, Sub()
+                               Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(b) b.GetType().Name = "MessageBoxForm" AndAlso b.Visible AndAlso b.Tag Is Nothing)
+                               If box Is Nothing OrElse keys.Count = 0 Then Return
+                               box.Tag = "typed"
+                               TypeKeys(box.ActiveControl, keys.Dequeue())
+                           End Sub
+        Using f As New frmLogin
+            f.txtServer.Text = Server
+            f.UsernameTextBox.Text = "admin"
+            f.PasswordTextBox.Text = "wrong"
+            f.Show()
+            AnswerMessages = False
+            t.Start()
+            Try
+                TypeKeys(f.PasswordTextBox, vbCr)
+                Pump(3000)
+            Finally
+                t.Stop()
+                AnswerMessages = True
+            End Try
+            Assert.True(f.Visible, "the login window is gone")
+            f.PasswordTextBox.Text = "admin"
+            f.OK.PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+    End Sub
 End Class

@@ -11,6 +11,8 @@ Public Module TestSupport
     Public Const RootPassword As String = "<root-password>"
     Public Messages As New List(Of String)
     Public MessageAnswer As DialogResult = DialogResult.Yes
+    ''' <summary>False while a test answers the message boxes itself, with keys.</summary>
+    Public AnswerMessages As Boolean = True
     Private ReadOnly handlers As New Dictionary(Of Type, Action(Of Form))
     Private watcher As Threading.Thread
     Private ReadOnly seen As New Dictionary(Of Form, DateTime)
@@ -45,7 +47,7 @@ Public Module TestSupport
                 If Not f.Visible OrElse Not f.IsHandleCreated Then Continue For
                 Dim h As Action(Of Form) = Nothing
                 If f.GetType().Name = "MessageBoxForm" Then
-                    If "done".Equals(f.Tag) Then Continue For
+                    If "done".Equals(f.Tag) OrElse Not AnswerMessages Then Continue For
                     f.Tag = "done"
                     Dim box As Form = f
                     box.BeginInvoke(Sub()
