@@ -335,4 +335,23 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ANewInstallationsProjectHasAForwardDate()
+        Dim main As MDIParent1 = MainWindow()
+        Dim shown As Integer = Messages.Count
+        Try
+            Raise(main, "ProjectsToolStripMenuItem_Click")
+            Pump(500)
+            main.MdiChildren.OfType(Of frmProject2)().First().Close()
+            Raise(main, "ForwardBalanceLoanToolStripMenuItem_Click")
+            Pump(500)
+            Assert.DoesNotContain("DBNull", String.Join(vbLf, Messages.Skip(shown)))
+            Assert.Equal(GetForwardDate(), main.MdiChildren.OfType(Of frmTranForwardBalance)().First().DateTimePickerDocDate.Value)
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
 End Class
