@@ -206,7 +206,7 @@ CREATE TABLE `printerset` (
   `doc_type` varchar(45) NOT NULL DEFAULT '',
   `description` varchar(100) DEFAULT NULL,
   `font` varchar(45) DEFAULT NULL,
-  `font_size` decimal(5,2) DEFAULT NULL,
+  `font_size` varchar(45) DEFAULT NULL,
   `design` varchar(45) DEFAULT NULL,
   `page1` int(10) DEFAULT NULL,
   `page2` int(10) DEFAULT NULL,

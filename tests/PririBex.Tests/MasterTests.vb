@@ -354,4 +354,22 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PrintingSetupAddsAndSavesTheDefaultLayout()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "PrintingSetupToolStripMenuItem1_Click")
+        Dim f As frmPrintingSetup = main.MdiChildren.OfType(Of frmPrintingSetup)().First()
+        Try
+            Exec("DELETE FROM printerset WHERE doc_type='JOURNAL VOUCHER'")
+            Listed(f.DataGridView1)
+            f.ComboBoxPrintingType.SelectedIndex = f.ComboBoxPrintingType.FindString("JOURNAL VOUCHER")
+            f.ButtonAdd.PerformClick()
+            f.ButtonSave.PerformClick()
+            Assert.Equal("7pt", CStr(Scalar("SELECT font_size FROM printerset WHERE doc_type='JOURNAL VOUCHER'")))
+            Assert.Equal("7pt", GetPrintingParameters("JOURNAL VOUCHER").printing_font_size)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
