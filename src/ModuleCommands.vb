@@ -837,9 +837,9 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_GL2() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT idgl2, idgl1, gl2_code, gl2_name, nolevel, closed, date_created, idusers FROM gl2 WHERE idgl1=@idgl1 ORDER BY gl2_code", myConn)
+        myAdapter.SelectCommand = New MySqlCommand("SELECT idgl2, idgl1, gl2_code, gl2_name, nolevel FROM gl2 WHERE idgl1=@idgl1 ORDER BY gl2_code", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idgl1", MySqlDbType.Int32)
-        SetTableCommands(myAdapter, "gl2", "idgl2", "idgl1", "gl2_code", "gl2_name", "nolevel", "closed", "date_created", "idusers")
+        SetTableCommands(myAdapter, "gl2", "idgl2", "idgl1", "gl2_code", "gl2_name", "nolevel")
         Return myAdapter
     End Function
 
@@ -848,10 +848,10 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_GL3() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT idgl3, idgl2, gl3_code, gl3_code_level, gl3_name, nolevel, closed, date_created, idusers FROM gl3 " & _
+        myAdapter.SelectCommand = New MySqlCommand("SELECT idgl3, idgl2, gl3_code, gl3_code_level, gl3_name, nolevel FROM gl3 " & _
                                                    "WHERE idgl2=@idgl2 ORDER BY gl3_code", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idgl2", MySqlDbType.Int32)
-        SetTableCommands(myAdapter, "gl3", "idgl3", "idgl2", "gl3_code", "gl3_code_level", "gl3_name", "nolevel", "closed", "date_created", "idusers")
+        SetTableCommands(myAdapter, "gl3", "idgl3", "idgl2", "gl3_code", "gl3_code_level", "gl3_name", "nolevel")
         Return myAdapter
     End Function
 

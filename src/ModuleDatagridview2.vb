@@ -21,6 +21,7 @@ Public Module ModuleDatagridview2
             .BackgroundColor = SystemColors.Window
         End With
         FitRowsToCellFonts(dgv)
+        ChangeCurrentCheckBoxOnly(dgv)
     End Sub
 
 End Module

@@ -84,6 +84,13 @@ Public Class BindingSource
                 FollowPosition(grid)
             Next
         End If
+        ' .NET's combo box selects the list's current row again when the list is reset (a new table
+        ' for the same list); Mono's was left with nothing selected (Chart of Accounts' Refresh).
+        If OnMono AndAlso e.ListChangedType = System.ComponentModel.ListChangedType.Reset Then
+            For Each combo As System.Windows.Forms.ComboBox In OpenControls().OfType(Of System.Windows.Forms.ComboBox)()
+                If combo.DataSource Is Me AndAlso combo.SelectedIndex = -1 AndAlso Position >= 0 AndAlso Position < combo.Items.Count Then combo.SelectedIndex = Position
+            Next
+        End If
     End Sub
 
     Private reading As Boolean

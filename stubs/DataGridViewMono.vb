@@ -17,4 +17,21 @@ Public Module DataGridViewMono
         If tallest + 5 > dgv.RowTemplate.Height Then dgv.RowTemplate.Height = tallest + 5
     End Sub
 
+    ' .NET's check box cell changes only when it is the grid's current cell. Mono's changed the
+    ' clicked one also when it was not current yet: a save run from CellEndEdit on the mouse-down
+    ' let the click's mouse-up through before the grid moved to the clicked cell (Chart of
+    ' Accounts' Debit), and the box showed unticked while its row kept the tick. Under Mono such a
+    ' change is taken back, as .NET never makes it.
+    Public Sub ChangeCurrentCheckBoxOnly(ByVal dgv As System.Windows.Forms.DataGridView)
+        If Not OnMono Then Return
+        AddHandler dgv.CellContentClick, Sub(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+                                             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+                                             Dim cell As System.Windows.Forms.DataGridViewCheckBoxCell = TryCast(dgv(e.ColumnIndex, e.RowIndex), System.Windows.Forms.DataGridViewCheckBoxCell)
+                                             If cell IsNot Nothing AndAlso cell IsNot dgv.CurrentCell Then
+                                                 cell.EditingCellValueChanged = False
+                                                 dgv.InvalidateCell(cell)
+                                             End If
+                                         End Sub
+    End Sub
+
 End Module

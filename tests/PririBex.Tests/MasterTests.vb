@@ -372,4 +372,48 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ChartOfAccountsSavesATitleAndADebitAndRefreshKeepsTheLists()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "ChartOfAccountsToolStripMenuItem_Click")
+        Dim f As frmChartofAccounts = main.MdiChildren.OfType(Of frmChartofAccounts)().First()
+        Try
+            Listed(f.DataGridViewGL2)
+            ' A new second-level account: its title is typed into the title column, which the grid shows.
+            Dim title As String = Unique("CURRENT ASSETS ")
+            f.ButtonAdd2ndLevel.PerformClick()
+            Dim grid As DataGridView = f.DataGridViewGL2
+            Assert.True(grid.Columns("gl2_name").Width > 100)
+            grid.CurrentCell = grid.CurrentRow.Cells("gl2_name")
+            grid.CurrentCell.Value = title
+            Raise(f, "DataGridViewGL2_CellEndEdit", New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, grid.CurrentRow.Index))
+            Dim idgl2 As Object = Scalar("SELECT idgl2 FROM gl2 WHERE gl2_name=@p0", title)
+            Assert.NotNull(idgl2)
+            Exec("INSERT INTO gl3 (idgl2, gl3_code, gl3_code_level, gl3_name) VALUES (@p0, @p1, @p1, 'CASH')", idgl2, Unique("3"))
+            Dim idgl3 As Object = Scalar("SELECT LAST_INSERT_ID()")
+            For Each name As String In {"CASH ON HAND", "CASH IN BANK"}
+                Exec("INSERT INTO gl4 (idproject, idgl3, gl4_code, gl4_name, debit, date_created) VALUES (@p0, @p1, @p2, @p3, 1, NOW())", ProjectID, idgl3, Unique("4"), name)
+            Next
+            ' Refresh lists the chosen first level's accounts again.
+            f.ButtonRefresh.PerformClick()
+            Assert.Equal("ASSETS", f.ComboBoxFirstLevel.Text)
+            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("gl2_name").Value) = title).Cells("gl2_name")
+            Pump(300)
+            Assert.Equal(1, f.DataGridViewGL3.RowCount)
+            Dim details As DataGridView = f.DataGridViewGL4
+            Assert.Equal(2, details.RowCount)
+            ' A click on the second Debit lands while the first account is still current (its save
+            ' runs on the way): the box is not changed, as on .NET. The next click on it, now current,
+            ' unticks it, and leaving the cell saves it.
+            details.CurrentCell = details.Rows(0).Cells("debit")
+            CallPrivate(details, "OnCellContentClick", New DataGridViewCellEventArgs(details.Columns("debit").Index, 1))
+            details.CurrentCell = details.Rows(1).Cells("debit")
+            CallPrivate(details, "OnCellContentClick", New DataGridViewCellEventArgs(details.Columns("debit").Index, 1))
+            details.CurrentCell = details.Rows(1).Cells("gl4_name")
+            Assert.False(CBool(Scalar("SELECT debit FROM gl4 WHERE idgl3=@p0 AND gl4_name='CASH IN BANK'", idgl3)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
