@@ -614,7 +614,7 @@ CREATE TABLE `client` (
   `idno_sss` varchar(45) DEFAULT NULL,
   `idno_tin` varchar(45) DEFAULT NULL,
   `idno_passport` varchar(45) DEFAULT NULL,
-  `health_care` varchar(45) DEFAULT NULL,
+  `health_care` varchar(45) DEFAULT 'False',
   `idno_philhealth` varchar(45) DEFAULT NULL,
   `idno_pagibig` varchar(45) DEFAULT NULL,
   `idno_driverslicense` varchar(45) DEFAULT NULL,

@@ -416,4 +416,31 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AccountVerificationShowsAMigratedClient()
+        Dim main As MDIParent1 = MainWindow()
+        ' A client as Client Migration inserts it: no health care value.
+        Dim code As String = Unique("M")
+        Exec("INSERT INTO client SET idproject=@p0, client_code=@p1, account_name=@p2, date_created=NOW(), idusers=@p3", ProjectID, code, "MIGRATED " & code, gsUserID)
+        Raise(main, "AccountVerification5ToolStripMenuItem_Click")
+        Dim f As frmClientVerification5 = main.MdiChildren.OfType(Of frmClientVerification5)().First()
+        Try
+            Pump(500)
+            OnDialog(Of frmSelectClient)(Sub(d)
+                                             PickerList(d)
+                                             d.TextBoxSearch.Text = "MIGRATED " & code
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            f.ButtonSearch.PerformClick()
+            ' The health care box is on Other Info: shown, its binding reads the client's value.
+            f.TabControl1.SelectedTab = f.TabPageOtherInfo
+            Pump(500)
+            Assert.Equal(code, f.TextBoxClientCode.Text)
+            Assert.True(f.CheckBoxHealthCare.IsHandleCreated)
+            Assert.False(f.CheckBoxHealthCare.Checked)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
