@@ -22,7 +22,7 @@ Partial Class frmHelp
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.WebBrowser1 = New System.Windows.Forms.WebBrowser
+        Me.WebBrowser1 = New WebBrowser
         Me.SuspendLayout()
         '
         'WebBrowser1
@@ -45,5 +45,5 @@ Partial Class frmHelp
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
+    Friend WithEvents WebBrowser1 As WebBrowser
 End Class

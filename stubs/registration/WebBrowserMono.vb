@@ -1,17 +1,19 @@
 ' A plain stand-in for what Mono's WebBrowser does not do: it needs a Gecko engine (libgluezilla)
 ' that this machine lacks, so Navigate loads nothing, ReadyState stays Uninitialized and Document
 ' stays Nothing, and Computer Registration's wait for ReadyState Complete never ends. Under Mono
-' this one loads the page itself over HTTP: ReadyState is Complete once the answer (or the
-' failure) is in, and Document.Body.OuterText is the page's text; a page that can't be reached
-' reads as a browser's error page does ("This page can’t be displayed"). Elsewhere it is the
-' framework's WebBrowser. The registration screens declare "WebBrowser", which resolves here (the
-' root namespace comes before the imported ones).
+' this one loads the page itself over HTTP (a help page beside the program from its file):
+' ReadyState is Complete once the answer (or the failure) is in, Document.Body.OuterText is the
+' page's text, and that text is what the control shows; a page that can't be reached reads as a
+' browser's error page does ("This page can’t be displayed"). Elsewhere it is the framework's
+' WebBrowser. The registration screens and the help window declare "WebBrowser", which resolves
+' here (the root namespace comes before the imported ones).
 
 Public Class WebBrowser
     Inherits System.Windows.Forms.WebBrowser
 
     Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private page As LoadedPage
+    Private shown As TextBox
 
     ''' <summary>The text of a loaded page, as Document.Body.OuterText reads it.</summary>
     Public Class LoadedPage
@@ -34,6 +36,11 @@ Public Class WebBrowser
         End Property
     End Class
 
+    ' A page beside the program (the help pages) comes as a file Uri: read the same way.
+    Public Shadows Sub Navigate(ByVal url As Uri)
+        If OnMono Then Navigate(url.AbsoluteUri) Else MyBase.Navigate(url)
+    End Sub
+
     Public Shadows Sub Navigate(ByVal urlString As String)
         If Not OnMono Then
             MyBase.Navigate(urlString)
@@ -55,7 +62,13 @@ Public Class WebBrowser
         Catch ex As Exception
             text = "This page can’t be displayed"
         End Try
-        page = New LoadedPage(System.Text.RegularExpressions.Regex.Replace(text, "<[^>]*>", ""))
+        page = New LoadedPage(Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(text, "<[^>]*>", "")))
+        ' Mono draws nothing in the control: the page's text is shown in it instead.
+        If shown Is Nothing Then
+            shown = New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Fill}
+            Controls.Add(shown)
+        End If
+        shown.Text = page.OuterText.Replace(vbLf, vbCrLf)
         OnDocumentCompleted(New WebBrowserDocumentCompletedEventArgs(New Uri(urlString)))
     End Sub
 

@@ -443,4 +443,34 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ReferenceGuideShowsItsPages()
+        Dim main As MDIParent1 = MainWindow()
+        ' The guide the build puts beside PririBex.exe, put beside the program that runs here (the
+        ' test runner, Application.StartupPath) as an installation has it.
+        Dim shipped As String = IO.Path.GetDirectoryName(GetType(frmHelp).Assembly.Location)
+        For Each page As String In IO.Directory.GetFiles(IO.Path.Combine(shipped, "PririBex Reference Guide"), "*.html", IO.SearchOption.AllDirectories)
+            Dim copy As String = Application.StartupPath & page.Substring(shipped.Length)
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(copy))
+            IO.File.Copy(page, copy, True)
+        Next
+        Try
+            Raise(main, "CitrusGuideToolStripMenuItem_Click")
+            Dim help As frmHelp = main.MdiChildren.OfType(Of frmHelp)().First()
+            Pump(500)
+            Assert.Contains("PririBex Reference Guide", help.WebBrowser1.Document.Body.OuterText)
+            Dim project As New frmProject2
+            project.MdiParent = main
+            project.Show()
+            Raise(project, "Button1_Click_1")
+            help = main.MdiChildren.OfType(Of frmHelp)().First(Function(h) h.Text = "Project File-Help")
+            Pump(500)
+            Assert.Contains("Project File Explained", help.WebBrowser1.Document.Body.OuterText)
+        Finally
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+        End Try
+    End Sub
+
 End Class
