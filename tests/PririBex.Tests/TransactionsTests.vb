@@ -573,4 +573,40 @@ Public Class TransactionsTests
             Exec("UPDATE project SET forward_balance_date=@p1 WHERE idproject=@p0", ProjectID, forward)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub JournalVoucherAddNewTakesTheOfferedNumberOnEnterAfterItsPickerWasClosed()
+        Dim main As MDIParent1 = MainWindow()
+        Dim iddoc_num As String = NewDocNumbers("JOURNAL VOUCHER", 2)
+        Dim doc_num As String = CStr(Scalar("SELECT doc_num FROM doc_num WHERE iddoc_num=@p0", iddoc_num))
+        Raise(main, "JournalToolStripMenuItem_Click")
+        Application.DoEvents()
+        Dim f As Form = main.MdiChildren.First(Function(c) c.Text = "Journal Voucher")
+        Try
+            OnDialog(Of frmSelectStartingNumber)(Sub(d)
+                                                     PickerList(d)
+                                                     d.TextBoxSearch.Text = doc_num
+                                                     d.ButtonSelect.PerformClick()
+                                                 End Sub)
+            CType(Field(f, "ButtonStartingNumber"), Button).PerformClick()
+            ' Add New: the user closes the New Number picker with a click on its Close button...
+            OnDialog(Of frmSelectDocumentUnused)(Sub(d)
+                                                     PickerList(d)
+                                                     d.btnClose.Focus()
+                                                     d.btnClose.PerformClick()
+                                                 End Sub)
+            CType(Field(f, "btnAdd"), Button).PerformClick()
+            Pump(200)
+            ' ...and at the next Add New takes the number it offers with Enter.
+            OnDialog(Of frmSelectDocumentUnused)(Sub(d)
+                                                     PickerList(d)
+                                                     ' Enter clicks a focused button; on the list it selects, as the dialog's Select.
+                                                     If TypeOf d.ActiveControl Is Button Then CType(d.ActiveControl, Button).PerformClick() Else d.ButtonSelect.PerformClick()
+                                                 End Sub)
+            CType(Field(f, "btnAdd"), Button).PerformClick()
+            Assert.True(1 = CInt(Scalar("SELECT COUNT(*) FROM tran WHERE iddoc_num=@p0", CInt(iddoc_num) + 1)), MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
