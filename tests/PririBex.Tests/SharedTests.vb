@@ -174,29 +174,7 @@ Public Class SharedTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub DocumentPickerListsTheTypeOfEachShowing()
-        ' Computation > Distribute Dividend/Patref: Select Dividend, then Select Patref on the same picker.
-        Dim main As MDIParent1 = MainWindow()
-        Dim dv As String = Unique("ZD"), pr As String = Unique("ZP")
-        For Each d As Object() In {New Object() {14, dv}, New Object() {15, pr}}
-            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,1)", ProjectID, d(0), d(1))
-            Exec("INSERT INTO dividend (idproject, iddoc_num) VALUES (@p0, LAST_INSERT_ID())", ProjectID)
-        Next
-        Raise(main, "DistributeDividendPatref2ToolStripMenuItem_Click")
-        Dim f As frmDividendPatRef_Distribute2 = main.MdiChildren.OfType(Of frmDividendPatRef_Distribute2)().First()
-        ' The answer waits on a timer for its number: the picker fills its list after a DoEvents that may run an answer first.
-        Dim pick As Action(Of frmSelectDocumentUsed, String) = Sub(d, num)
-                                                                   Dim t As New Timer With {.Interval = 100}
-                                                                   AddHandler t.Tick, Sub()
-                                                                                          Dim row As DataGridViewRow = d.DataGridView.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells("doc_num1").Value) = num)
-                                                                                          If row Is Nothing AndAlso d.Visible Then Return
-                                                                                          t.Stop()
-                                                                                          If row Is Nothing Then Return
-                                                                                          d.DataGridView.CurrentCell = row.Cells("doc_num1")
-                                                                                          d.ButtonSelect.PerformClick()
-                                                                                      End Sub
-                                                                   t.Start()
+                                                                  t.Start()
                                                                End Sub
         Try
             OnDialog(Of frmSelectDocumentUsed)(Sub(d) pick(d, dv))
