@@ -309,29 +309,14 @@ Partial Public Class frmLoanApplicationWithShare
 
 
     Private Sub ButtonSelectDocNumber_Click(sender As Object, e As EventArgs) Handles ButtonSelectDocNumber.Click
-        ' Gives an unposted loan another unused loan number; the old number is freed.
-        Try
-            If gbAdminStatus = False And AddRight = False Then Exit Sub
-            If CheckBoxPosted.Checked Then Exit Sub
-            If myDataSetLoan.Tables.Count = 0 OrElse myDataSetLoan.Tables(0).Rows.Count = 0 Then Exit Sub
-            fSelectDocumentUnused.iddoc_type_pass = DocType_ID
-            If fSelectDocumentUnused.ShowDialog() = DialogResult.OK Then
-                Dim old_iddoc_num As String = myDataSetLoan.Tables(0).Rows(0)("iddoc_num") & ""
-                Dim new_iddoc_num As String = fSelectDocumentUnused.iddoc_num_return
-                If new_iddoc_num = "" Or new_iddoc_num = old_iddoc_num Then Exit Sub
-                myDataSetLoan.Tables(0).Rows(0)("iddoc_num") = new_iddoc_num
-                TextBoxLoanNumber.Text = fSelectDocumentUnused.doc_num_return
-                DocumentUsed(new_iddoc_num)
-                If old_iddoc_num <> "" Then DocumentUnUsed(old_iddoc_num)
-                If Loan_ID > 0 Then
-                    myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
-                End If
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        ' Create Voucher on an unused DM/CM number the user picks, rather than the next one.
+        SelectCVNumber = True
+        ButtonCheckVoucher_Click(sender, e)
+        SelectCVNumber = False
     End Sub
+
+    ' Set while Create Selected CV Number runs: AddNewCheckVoucher asks for the voucher's number.
+    Dim SelectCVNumber As Boolean = False
 
     ' CheckBoxDeleteMultiSelect.CheckedChanged: as in frmLoanApplication_ZALVATIA2
     Private Sub CheckBoxDeleteMultiSelect_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxDeleteMultiSelect.CheckedChanged
@@ -1486,7 +1471,14 @@ Partial Public Class frmLoanApplicationWithShare
             iddoc_num = Nothing
             doc_num = Nothing
             Dim documentnumberitems As New DOCUMENT_NUMBER_ITEMS
-            documentnumberitems = GetAvailableDocNum(iddoc_type)
+            If SelectCVNumber Then
+                fSelectCVNumber.iddoc_type_pass = iddoc_type
+                If fSelectCVNumber.ShowDialog() <> DialogResult.OK Then Exit Sub
+                documentnumberitems.iddoc_num = fSelectCVNumber.iddoc_num_return
+                documentnumberitems.doc_num = fSelectCVNumber.doc_num_return
+            Else
+                documentnumberitems = GetAvailableDocNum(iddoc_type)
+            End If
             iddoc_num = documentnumberitems.iddoc_num
             ' In Visual Basic, comparing a string to Nothing also matches an empty string. Either
             ' way no number was reserved, so nothing is created.

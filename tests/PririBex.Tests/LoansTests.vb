@@ -530,11 +530,11 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Loan Application from its menu item, showing a loan of 1,000 whose Net Proceeds lines are
-    ''' the loan account (debit 1,000), the cash paid out (credit 600) and a savings line (code & "S",
-    ''' credit as given).
+    ''' Loan Application (or the screen of the given menu item) from its menu item, showing a loan of
+    ''' 1,000 whose Net Proceeds lines are the loan account (debit 1,000), the cash paid out (credit 600)
+    ''' and a savings line (code & "S", credit as given).
     ''' </summary>
-    Private Shared Function LoanApplicationWithNetProceeds(ByVal main As MDIParent1, ByVal code As String, ByVal savings As Decimal) As Form
+    Private Shared Function LoanApplicationWithNetProceeds(ByVal main As MDIParent1, ByVal code As String, ByVal savings As Decimal, Optional ByVal handler As String = "LoanApplicationToolStripMenuItem_Click_Menu", Optional ByVal caption As String = "Loan Application") As Form
         Dim idloan As Integer = NewLoan(1000D)
         Exec("UPDATE loan SET interest_rate=12, service_amount=0 WHERE idloan=@p0", idloan)
         Dim idclient As Object = Scalar("SELECT idclient FROM loan WHERE idloan=@p0", idloan)
@@ -542,7 +542,7 @@ Public Class LoansTests
             Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code & CStr(line(0)))
             Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit) SELECT @p0, idgl4, @p1, @p2, @p3 FROM gl4 WHERE gl4_code=@p4", idloan, idclient, line(1), line(2), code & CStr(line(0)))
         Next
-        Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
+        Dim f As Form = OpenLoanScreen(main, handler, caption)
         SetField(f, "Loan_ID", idloan)
         CallPrivate(f, "RefreshLoan")
         Return f
@@ -582,27 +582,30 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Create Selected CV Number on Loan Application creates the release voucher on the DM/CM number
-    ''' the user picks (not the next one), and the loan keeps its own number.
+    ''' Create Selected CV Number on Loan Application and on Loan Application - With Share creates the
+    ''' release voucher on the DM/CM number the user picks (not the next one), and the loan keeps its own number.
     ''' </summary>
     <Fact>
     Public Sub CreateSelectedCVNumberCreatesTheVoucherOnThePickedNumber()
         Dim main As MDIParent1 = MainWindow()
-        Dim code As String = Unique("W")
         Dim dmcm As String = GetDocTypeID("DM/CM")
-        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,0)", ProjectID, dmcm, code & "A", code & "B")
         Try
-            Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D)
-            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
-            Dim loanNumber As Object = Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan)
-            OnDialog(Of frmSelectStartingNumber)(Sub(d)
-                                                     PickerList(d)
-                                                     d.TextBoxSearch.Text = code & "B"
-                                                     d.ButtonSelect.PerformClick()
-                                                 End Sub)
-            Raise(f, "ButtonSelectDocNumber_Click")
-            Assert.Equal(code & "B", CStr(Scalar("SELECT d.doc_num FROM loan l JOIN tran t ON l.idtran=t.idtran JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE l.idloan=@p0", idloan)))
-            Assert.Equal(loanNumber, Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan))
+            For Each screen As String() In {New String() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application"}, New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
+                Dim code As String = Unique("W")
+                Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,0)", ProjectID, dmcm, code & "A", code & "B")
+                Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D, screen(0), screen(1))
+                Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
+                Dim loanNumber As Object = Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan)
+                OnDialog(Of frmSelectStartingNumber)(Sub(d)
+                                                         PickerList(d)
+                                                         d.TextBoxSearch.Text = code & "B"
+                                                         d.ButtonSelect.PerformClick()
+                                                     End Sub)
+                Raise(f, "ButtonSelectDocNumber_Click")
+                Assert.True(code & "B" = CStr(Scalar("SELECT d.doc_num FROM loan l JOIN tran t ON l.idtran=t.idtran JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE l.idloan=@p0", idloan) & ""), screen(1) & ": " & MessagesText())
+                Assert.Equal(loanNumber, Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan))
+                f.Close()
+            Next
         Finally
             CloseChildren(main)
         End Try
