@@ -174,19 +174,4 @@ Public Class SharedTests
         End Try
     End Sub
 
-                                                                  t.Start()
-                                                               End Sub
-        Try
-            OnDialog(Of frmSelectDocumentUsed)(Sub(d) pick(d, dv))
-            f.ButtonSelectDividend.PerformClick()
-            Pump(200)
-            OnDialog(Of frmSelectDocumentUsed)(Sub(d) pick(d, pr))
-            f.ButtonSelectPatref.PerformClick()
-            Assert.Equal(dv, f.TextBoxDividendNumber.Text)
-            Assert.Equal(pr, f.TextBoxPatrefNumber.Text)
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
 End Class
