@@ -65,10 +65,18 @@ Public Class ComputationTests
         Try
             ' One picker for both computations, searched for the number (the dialog watcher must see it closed before it opens again).
             For Each pick As KeyValuePair(Of String, Button) In {New KeyValuePair(Of String, Button)(code & "D", f.ButtonSelectDividend), New KeyValuePair(Of String, Button)(code & "P", f.ButtonSelectPatref)}
+                ' The picker lists its numbers after a DoEvents that may run this answer first: a timer waits for the number.
                 OnDialog(Of frmSelectDocumentUsed)(Sub(d)
-                                                       PickerList(d)
-                                                       d.TextBoxSearch.Text = pick.Key
-                                                       d.ButtonSelect.PerformClick()
+                                                       Dim t As New Timer With {.Interval = 100}
+                                                       AddHandler t.Tick, Sub()
+                                                                              Dim row As DataGridViewRow = d.DataGridView.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells("doc_num1").Value) = pick.Key)
+                                                                              If row Is Nothing AndAlso d.Visible Then Return
+                                                                              t.Stop()
+                                                                              If row Is Nothing Then Return
+                                                                              d.DataGridView.CurrentCell = row.Cells("doc_num1")
+                                                                              d.ButtonSelect.PerformClick()
+                                                                          End Sub
+                                                       t.Start()
                                                    End Sub)
                 pick.Value.PerformClick()
                 Pump(200)

@@ -17,7 +17,7 @@ Public Class MasterTests
         Dim id As Object = Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
         Using f As New frmSelectClient
             OnDialog(Of frmSelectClient)(Sub(d)
-                                              Listed(d.DataGridView)
+                                              PickerList(d)
                                               d.TextBoxSearch.Text = "TEST " & code
                                               d.ButtonSelect.PerformClick()
                                           End Sub)
