@@ -67,15 +67,8 @@ Public Module TestSupport
                         End SyncLock
                         If h IsNot Nothing Then
                             Dim dialog As Form = f
-                            dialog.BeginInvoke(Sub()
-                                                   Try
-                                                       h(dialog)
-                                                   Catch ex As Exception
-                                                       SyncLock Messages
-                                                           Messages.Add("dialog answer failed: " & ex.Message)
-                                                       End SyncLock
-                                                   End Try
-                                               End Sub)
+                            Dim answer As Action(Of Form) = h
+                            dialog.BeginInvoke(Sub() AnswerWhenListed(dialog, answer))
                         End If
                     ElseIf (DateTime.Now - seen(f)).TotalSeconds > 5 Then
                         seen(f) = DateTime.MaxValue.AddDays(-1)
@@ -91,6 +84,29 @@ Public Module TestSupport
                 End If
             Next
         Loop
+    End Sub
+
+    ''' <summary>
+    ''' A picker lists its data after a DoEvents (in its VisibleChanged or Shown), inside which the
+    ''' answer could run before the list and wait for it in vain: the answer waits on a timer, up to
+    ''' 1.5 s, until the dialog's grid (if it has one) is listed.
+    ''' </summary>
+    Private Sub AnswerWhenListed(ByVal dialog As Form, ByVal h As Action(Of Form))
+        Dim grid As DataGridView = TryCast(dialog.GetType().GetProperty("DataGridView", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)?.GetValue(dialog, Nothing), DataGridView)
+        Dim started As DateTime = Now
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               If grid IsNot Nothing AndAlso grid.DataSource Is Nothing AndAlso (Now - started).TotalMilliseconds < 1500 Then Return
+                               t.Stop()
+                               Try
+                                   h(dialog)
+                               Catch ex As Exception
+                                   SyncLock Messages
+                                       Messages.Add("dialog answer failed: " & ex.Message)
+                                   End SyncLock
+                               End Try
+                           End Sub
+        t.Start()
     End Sub
 
     Public Sub Pump(ByVal ms As Integer)
