@@ -38,5 +38,7 @@ for file in tests/PririBex.Tests/*Tests.vb; do
   [ "$total" -gt 0 ] || bad=$(( bad + 1 ))
   passed=$(( passed + total - bad - $(count Skipped) )); failed=$(( failed + bad ))
 done
+# What each failed test said (its message, before the stack trace), so a short log tail shows it.
+awk '/\[FAIL\]/ {n = 12} /Stack Trace:/ {n = 0} n > 0 {print; n--}' "$log"
 echo "$passed passed, $failed failed"
 [ "$failed" -eq 0 ]
