@@ -9,6 +9,10 @@ bash db/start-db.sh "$server" "${PRIRIBEX_DB_DIR:-/tmp/priribex-mysql}"
 dotnet build tests/PririBex.Tests/PririBex.Tests.vbproj -nologo -v q
 export MONO_IOMAP=all PRIRIBEX_DB_SERVER="$server"
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# The runs get a home of their own, so nothing a user's home holds (the program's saved settings,
+# the file dialog's folder and recent-files list) carries into them.
+export HOME=/tmp/priribex-home
+rm -rf "$HOME" && mkdir -p "$HOME"
 if [ -z "${DISPLAY:-}" ]; then
   # One virtual display for the whole run, on the first free display number.
   n=90
