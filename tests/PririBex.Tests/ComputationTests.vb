@@ -153,9 +153,7 @@ Public Class ComputationTests
             main.DitributeDividendPatrefToolStripMenuItem.PerformClick()
             Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Distribute Dividend - PatRef 2"))
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -222,11 +220,7 @@ Public Class ComputationTests
             f.dtMonthEndDate.Value = #1/31/2026#
             f.TextBoxAmountWithdraw.Text = "100"
             f.CheckBoxDamayanOnly.Checked = True
-            OnDialog(Of frmSelectClient)(Sub(d)
-                                             PickerList(d)
-                                             d.TextBoxSearch.Text = CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", recipient))
-                                             d.ButtonSelect.PerformClick()
-                                         End Sub)
+            OnClientPicker(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", recipient)))
             f.ButtonRecipientMember.PerformClick()
             f.btnProcess.PerformClick()
             ' Only the damayan member who is not the recipient gives, and only the 100.

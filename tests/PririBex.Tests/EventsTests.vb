@@ -39,12 +39,6 @@ Public Class EventsTests
         Return title
     End Function
 
-    Private Shared Sub CloseAll(ByVal main As MDIParent1)
-        For Each child As Form In main.MdiChildren
-            child.Close()
-        Next
-    End Sub
-
     <Fact>
     Public Sub EventsRecordSavesAnEvent()
         Dim main As MDIParent1 = MainWindow()
@@ -56,7 +50,7 @@ Public Class EventsTests
             f.ButtonSave.PerformClick()
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM events WHERE events_desc=@p0 AND events_date=CURDATE()", title)))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -93,7 +87,7 @@ Public Class EventsTests
             Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM events_attendance ea JOIN events e ON e.idevents=ea.idevents JOIN client c ON c.idclient=ea.idclient " &
                                         "WHERE e.events_desc=@p0 AND c.client_code=@p1 AND ea.idevents_precinct=@p2", title, code, idprecinct)), MessagesText())
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -121,7 +115,7 @@ Public Class EventsTests
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM events_election_candidates ec JOIN events e ON e.idevents=ec.idevents JOIN client c ON c.idclient=ec.idclient " &
                                         "WHERE e.events_desc=@p0 AND c.client_code=@p1 AND ec.idevents_candidate_position=@p2", title, code, idposition)))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -164,7 +158,7 @@ Public Class EventsTests
             Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM events_ballot_details WHERE idevents_ballot=@p0 AND vote=0", idballot)))
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc_num)))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -187,7 +181,7 @@ Public Class EventsTests
             Assert.Contains("No internet connection.", String.Join(vbLf, Messages.Skip(shown)))
             Assert.True(IsDBNull(Scalar("SELECT activation FROM installation WHERE idinstallation=@p0", id)))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 

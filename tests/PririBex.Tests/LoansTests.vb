@@ -87,11 +87,7 @@ Public Class LoansTests
             Assert.Equal(docno, CStr(loanRow("doc_num")))
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)), "used")
             ' The client, then amount, terms and rates as typed.
-            OnDialog(Of frmSelectClient)(Sub(d)
-                                             PickerList(d)
-                                             d.TextBoxSearch.Text = "HOUSING " & code
-                                             d.ButtonSelect.PerformClick()
-                                         End Sub)
+            OnClientPicker("HOUSING " & code)
             Raise(f, "ButtonSelectClient_Click")
             Assert.Equal(code, CStr(loanRow("client_code")))
             SetField(f, "interest_type", "YEAR")
@@ -257,9 +253,7 @@ Public Class LoansTests
             Raise(main, "LoanClosingStatusToolStripMenuItem_Click")
             Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Loan Closing Status"))
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -298,12 +292,6 @@ Public Class LoansTests
         CType(Field(f, "CheckBoxPosted"), CheckBox).Checked = False
         ' Create Amortization (on some screens one handler serves it and Import Amortization).
         Raise(f, If(f.GetType().GetMethod("ButtonCalculateAmort2_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) Is Nothing, "ButtonCalculateAmort_Click", "ButtonCalculateAmort2_Click"))
-    End Sub
-
-    Private Shared Sub CloseChildren(ByVal main As MDIParent1)
-        For Each child As Form In main.MdiChildren
-            child.Close()
-        Next
     End Sub
 
     <Fact>

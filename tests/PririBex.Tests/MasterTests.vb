@@ -16,11 +16,7 @@ Public Class MasterTests
         Dim code As String = NewClient(True)
         Dim id As Object = Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
         Using f As New frmSelectClient
-            OnDialog(Of frmSelectClient)(Sub(d)
-                                              PickerList(d)
-                                              d.TextBoxSearch.Text = "TEST " & code
-                                              d.ButtonSelect.PerformClick()
-                                          End Sub)
+            OnClientPicker("TEST " & code)
             Assert.Equal(DialogResult.OK, f.ShowDialog())
             Assert.Equal(CStr(id), CStr(f.Idclient_return))
             Assert.Equal(code, CStr(f.client_code_return))
@@ -203,9 +199,7 @@ Public Class MasterTests
             Raise(main, "ChartOfAccountsToolStripMenuItem_Click")
             Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Chart of Accounts"))
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -348,9 +342,7 @@ Public Class MasterTests
             Assert.DoesNotContain("DBNull", String.Join(vbLf, Messages.Skip(shown)))
             Assert.Equal(GetForwardDate(), main.MdiChildren.OfType(Of frmTranForwardBalance)().First().DateTimePickerDocDate.Value)
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -426,11 +418,7 @@ Public Class MasterTests
         Dim f As frmClientVerification5 = main.MdiChildren.OfType(Of frmClientVerification5)().First()
         Try
             Pump(500)
-            OnDialog(Of frmSelectClient)(Sub(d)
-                                             PickerList(d)
-                                             d.TextBoxSearch.Text = "MIGRATED " & code
-                                             d.ButtonSelect.PerformClick()
-                                         End Sub)
+            OnClientPicker("MIGRATED " & code)
             f.ButtonSearch.PerformClick()
             ' The health care box is on Other Info: shown, its binding reads the client's value.
             f.TabControl1.SelectedTab = f.TabPageOtherInfo
@@ -467,9 +455,7 @@ Public Class MasterTests
             Pump(500)
             Assert.Contains("Project File Explained", help.WebBrowser1.Document.Body.OuterText)
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 

@@ -104,12 +104,6 @@ Public Class ReportsLoansTests
         Return CDec(report.Parameters.First(Function(p) p.Name = name).Values(0))
     End Function
 
-    Private Shared Sub CloseAll(ByVal main As MDIParent1)
-        For Each child As Form In main.MdiChildren
-            child.Close()
-        Next
-    End Sub
-
     <Fact>
     Public Sub MonthlyLoanReleasedListsTheLoansOfTheMonth()
         EnsureData()
@@ -121,7 +115,7 @@ Public Class ReportsLoansTests
             Assert.Equal(12000D, CDec(row("balance")))
             Assert.Equal(12000D, ReportSum(Table(r, "dsMonthlyLoanReleased_LoanSummary"), "total_loan"))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -145,7 +139,7 @@ Public Class ReportsLoansTests
             Assert.Equal(15000D, Param(Run(main, "LoanPToolStripMenuItem", "Loan Balance - Per Type", #11/30/2026#, , "0"), "TotalBalance"))
             Assert.Equal(0, Table(Run(main, "LoanBalanceOverPaymentToolStripMenuItem", "Loan Balance - Over Payment", D), "dsLoanCurrentBalance_LoanCurrentBalance").Rows.Count)
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -173,7 +167,7 @@ Public Class ReportsLoansTests
             t = Table(Run(main, "AccountsRecOneDayToolStripMenuItem", "Accounts Rec - One Day", #12/5/2026#), "dsAging_Aging")
             Assert.Equal("RL ALPHA", t.Rows.Cast(Of DataRow).Single()("name").ToString)
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -195,7 +189,7 @@ Public Class ReportsLoansTests
             r = Run(main, "AccountReceivableAnalysisToolStripMenuItem", "Accounts Receivable Analysis (ARA)", D)
             Assert.Equal(14000D, Param(r, "TotalPAR"))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -226,7 +220,7 @@ Public Class ReportsLoansTests
                 Assert.Equal(CDec(p.Value(2)), CDec(row("service_fee")))
             Next
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -243,7 +237,7 @@ Public Class ReportsLoansTests
             ' before the deposits were made
             Assert.Equal(0D, Param(Run(main, "ScheduleBalanceToolStripMenuItem", "Account Balance", #11/1/2026#), "TotalBalance"))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -263,7 +257,7 @@ Public Class ReportsLoansTests
             Assert.Equal(15700D, total(loans))
             Assert.EndsWith("RL LOAN A", loans.Parameters.First(Function(p) p.Name = "Column1").Values(0))
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -286,7 +280,7 @@ Public Class ReportsLoansTests
             t = Table(Run(main, "BirthdayListToolStripMenuItem", "Birthday List", #6/20/2026#, #12/15/2026#), "dsBirthday_BirthdayList")
             Assert.Equal("RL BETA", t.Rows.Cast(Of DataRow).Single()("account_name").ToString)
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -327,7 +321,7 @@ Public Class ReportsLoansTests
                 Assert.Equal(open, main.MdiChildren.Length)
             Next
         Finally
-            CloseAll(main)
+            CloseChildren(main)
         End Try
     End Sub
 

@@ -385,9 +385,7 @@ Public Class ReportsTests
             Raise(main, "CRJDailyToolStripMenuItem_Click")
             Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Report Cash Receipt Journal - Daily"))
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 

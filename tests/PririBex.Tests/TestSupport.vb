@@ -140,6 +140,22 @@ Public Module TestSupport
         Return grid
     End Function
 
+    ''' <summary>Answers the next client picker: searches the text once the list is filled, then Select.</summary>
+    Public Sub OnClientPicker(ByVal search As String)
+        OnDialog(Of frmSelectClient)(Sub(d)
+                                         PickerList(d)
+                                         d.TextBoxSearch.Text = search
+                                         d.ButtonSelect.PerformClick()
+                                     End Sub)
+    End Sub
+
+    ''' <summary>Closes every screen open in the main window.</summary>
+    Public Sub CloseChildren(ByVal main As MDIParent1)
+        For Each child As Form In main.MdiChildren
+            child.Close()
+        Next
+    End Sub
+
     Public Function MessagesText() As String
         SyncLock Messages
             Return String.Join(vbLf, Messages)

@@ -125,9 +125,7 @@ Public Class VerificationTests
             Raise(main, "AccountVerification4ToolStripMenuItem_Click")
             Assert.Equal(1, main.MdiChildren.Count(Function(c) c.Text = "Account Verification 4"))
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -231,11 +229,7 @@ Public Class VerificationTests
             Raise(main, "AccountVerification3ToolStripMenuItem_Click")
             Dim f As frmClientVerification = main.MdiChildren.OfType(Of frmClientVerification)().Single()
             Application.DoEvents()
-            OnDialog(Of frmSelectClient)(Sub(d)
-                                             PickerList(d)
-                                             d.TextBoxSearch.Text = CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient))
-                                             d.ButtonSelect.PerformClick()
-                                         End Sub)
+            OnClientPicker(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
             f.ButtonSearch.PerformClick()
             ' Showing the accounts tab brings up the chosen account's lines.
             f.TabControl1.SelectedTab = f.TabPageAccounts
@@ -260,9 +254,7 @@ Public Class VerificationTests
                 Assert.Equal({"1:1,000.00//1,000.00", "2:/250.00/750.00"}, printed.ToArray())
             End Using
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 
@@ -300,20 +292,14 @@ Public Class VerificationTests
             Raise(main, "AccountVerificationDesign2ToolStripMenuItem_Click")
             Dim f As frmClientVerificationDALRENO = main.MdiChildren.OfType(Of frmClientVerificationDALRENO)().Single()
             Application.DoEvents()
-            OnDialog(Of frmSelectClient)(Sub(d)
-                                             PickerList(d)
-                                             d.TextBoxSearch.Text = CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient))
-                                             d.ButtonSelect.PerformClick()
-                                         End Sub)
+            OnClientPicker(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
             f.ButtonSearch.PerformClick()
             f.TabControl1.SelectedTab = f.TabPageAccounts
             Application.DoEvents()
             ' 1,000 deposited, then 250 withdrawn.
             Assert.Equal({"1,000.00", "750.00"}, f.DataGridViewAccountsDetails.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("balance").FormattedValue)).ToArray())
         Finally
-            For Each child As Form In main.MdiChildren
-                child.Close()
-            Next
+            CloseChildren(main)
         End Try
     End Sub
 
