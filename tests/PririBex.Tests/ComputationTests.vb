@@ -220,7 +220,7 @@ Public Class ComputationTests
             f.dtMonthEndDate.Value = #1/31/2026#
             f.TextBoxAmountWithdraw.Text = "100"
             f.CheckBoxDamayanOnly.Checked = True
-            OnClientPicker(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", recipient)))
+            AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", recipient)))
             f.ButtonRecipientMember.PerformClick()
             f.btnProcess.PerformClick()
             ' Only the damayan member who is not the recipient gives, and only the 100.

@@ -87,7 +87,7 @@ Public Class LoansTests
             Assert.Equal(docno, CStr(loanRow("doc_num")))
             Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc)), "used")
             ' The client, then amount, terms and rates as typed.
-            OnClientPicker("HOUSING " & code)
+            AnswerPicker(Of frmSelectClient)("HOUSING " & code)
             Raise(f, "ButtonSelectClient_Click")
             Assert.Equal(code, CStr(loanRow("client_code")))
             SetField(f, "interest_type", "YEAR")
@@ -584,11 +584,7 @@ Public Class LoansTests
                 Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D, screen(0), screen(1))
                 Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
                 Dim loanNumber As Object = Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan)
-                OnDialog(Of frmSelectStartingNumber)(Sub(d)
-                                                         PickerList(d)
-                                                         d.TextBoxSearch.Text = code & "B"
-                                                         d.ButtonSelect.PerformClick()
-                                                     End Sub)
+                AnswerPicker(Of frmSelectStartingNumber)(code & "B")
                 Raise(f, "ButtonSelectDocNumber_Click")
                 Assert.True(code & "B" = CStr(Scalar("SELECT d.doc_num FROM loan l JOIN tran t ON l.idtran=t.idtran JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE l.idloan=@p0", idloan) & ""), screen(1) & ": " & MessagesText())
                 Assert.Equal(loanNumber, Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan))

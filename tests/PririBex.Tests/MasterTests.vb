@@ -16,7 +16,7 @@ Public Class MasterTests
         Dim code As String = NewClient(True)
         Dim id As Object = Scalar("SELECT idclient FROM client WHERE client_code=@p0", code)
         Using f As New frmSelectClient
-            OnClientPicker("TEST " & code)
+            AnswerPicker(Of frmSelectClient)("TEST " & code)
             Assert.Equal(DialogResult.OK, f.ShowDialog())
             Assert.Equal(CStr(id), CStr(f.Idclient_return))
             Assert.Equal(code, CStr(f.client_code_return))
@@ -418,7 +418,7 @@ Public Class MasterTests
         Dim f As frmClientVerification5 = main.MdiChildren.OfType(Of frmClientVerification5)().First()
         Try
             Pump(500)
-            OnClientPicker("MIGRATED " & code)
+            AnswerPicker(Of frmSelectClient)("MIGRATED " & code)
             f.ButtonSearch.PerformClick()
             ' The health care box is on Other Info: shown, its binding reads the client's value.
             f.TabControl1.SelectedTab = f.TabPageOtherInfo

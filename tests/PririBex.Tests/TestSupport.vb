@@ -140,13 +140,13 @@ Public Module TestSupport
         Return grid
     End Function
 
-    ''' <summary>Answers the next client picker: searches the text once the list is filled, then Select.</summary>
-    Public Sub OnClientPicker(ByVal search As String)
-        OnDialog(Of frmSelectClient)(Sub(d)
-                                         PickerList(d)
-                                         d.TextBoxSearch.Text = search
-                                         d.ButtonSelect.PerformClick()
-                                     End Sub)
+    ''' <summary>Answers the next picker of type T: searches the text once the list is filled, then Select.</summary>
+    Public Sub AnswerPicker(Of T As Form)(ByVal search As String)
+        OnDialog(Of T)(Sub(d)
+                           PickerList(d)
+                           CType(Field(d, "TextBoxSearch"), TextBox).Text = search
+                           CType(Field(d, "ButtonSelect"), Button).PerformClick()
+                       End Sub)
     End Sub
 
     ''' <summary>Closes every screen open in the main window.</summary>

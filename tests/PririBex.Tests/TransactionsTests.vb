@@ -558,11 +558,7 @@ Public Class TransactionsTests
                 Raise(main, screen(0))
                 Application.DoEvents()
                 Dim f As Form = main.MdiChildren.First(Function(c) c.Text = screen(1))
-                OnDialog(Of frmSelectStartingNumber)(Sub(d)
-                                                         PickerList(d)
-                                                         d.TextBoxSearch.Text = doc_num
-                                                         d.ButtonSelect.PerformClick()
-                                                     End Sub)
+                AnswerPicker(Of frmSelectStartingNumber)(doc_num)
                 Messages.Clear()
                 CType(Field(f, "ButtonStartingNumber"), Button).PerformClick()
                 Dim doc_date As Object = Scalar("SELECT doc_date FROM tran WHERE iddoc_num=@p0", iddoc_num)
@@ -583,11 +579,7 @@ Public Class TransactionsTests
         Application.DoEvents()
         Dim f As Form = main.MdiChildren.First(Function(c) c.Text = "Journal Voucher")
         Try
-            OnDialog(Of frmSelectStartingNumber)(Sub(d)
-                                                     PickerList(d)
-                                                     d.TextBoxSearch.Text = doc_num
-                                                     d.ButtonSelect.PerformClick()
-                                                 End Sub)
+            AnswerPicker(Of frmSelectStartingNumber)(doc_num)
             CType(Field(f, "ButtonStartingNumber"), Button).PerformClick()
             ' Add New: the user closes the New Number picker with a click on its Close button...
             OnDialog(Of frmSelectDocumentUnused)(Sub(d)

@@ -229,7 +229,7 @@ Public Class VerificationTests
             Raise(main, "AccountVerification3ToolStripMenuItem_Click")
             Dim f As frmClientVerification = main.MdiChildren.OfType(Of frmClientVerification)().Single()
             Application.DoEvents()
-            OnClientPicker(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
+            AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
             f.ButtonSearch.PerformClick()
             ' Showing the accounts tab brings up the chosen account's lines.
             f.TabControl1.SelectedTab = f.TabPageAccounts
@@ -292,7 +292,7 @@ Public Class VerificationTests
             Raise(main, "AccountVerificationDesign2ToolStripMenuItem_Click")
             Dim f As frmClientVerificationDALRENO = main.MdiChildren.OfType(Of frmClientVerificationDALRENO)().Single()
             Application.DoEvents()
-            OnClientPicker(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
+            AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
             f.ButtonSearch.PerformClick()
             f.TabControl1.SelectedTab = f.TabPageAccounts
             Application.DoEvents()
