@@ -2,8 +2,8 @@ Imports MySql.Data.MySqlClient
 
 Partial Public Class MDIParent1
 
-    ' Enabled/Visible of every menu item as the designer leaves them, so that a logout can
-    ' hand the next login the same menu that the first one had.
+    ' Enabled/Visible of every menu item as the designer leaves them, so that each login (after
+    ' a logout, or a login that failed) sets up the same menu that the first one had.
     Private menu_start_state As New Dictionary(Of ToolStripItem, Boolean())
 
     Private Sub MDIParent1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -19,13 +19,18 @@ Partial Public Class MDIParent1
     End Sub
 
     ''' <summary>
-    ''' Login: OK sets up the project and the menus (SetMenu_4380); Abort (the database was just
-    ''' created) ends the program; a failed login leaves the window with File > Login to try again.
+    ''' Login: OK sets up the project and the menus (SetMenu_4380, on the designer's menu); Abort
+    ''' (the database was just created) ends the program; a failed login leaves the window with
+    ''' only File > Login and Exit, and Help, to use.
     ''' </summary>
     Private Sub ShowLogin()
         Dim fLogin As New frmLogin
         Select Case fLogin.ShowDialog(Me)
             Case System.Windows.Forms.DialogResult.OK
+                For Each pair As KeyValuePair(Of ToolStripItem, Boolean()) In menu_start_state
+                    pair.Key.Enabled = pair.Value(0)
+                    pair.Key.Available = pair.Value(1)
+                Next
                 ProjectID = My.Settings.ProjectID
                 gsProjectName = GetProjectName(ProjectID)
                 gbInitial_Mode = Get_Initial_Mode(ProjectID)
@@ -42,6 +47,13 @@ Partial Public Class MDIParent1
                 LogoutToolStripMenuItem.Visible = True
             Case System.Windows.Forms.DialogResult.Abort
                 Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+            Case Else
+                For Each item As ToolStripItem In MenuStrip.Items
+                    item.Enabled = item Is FileMenu OrElse item Is HelpMenu
+                Next
+                For Each item As ToolStripItem In FileMenu.DropDownItems
+                    item.Enabled = item Is LoginToolStripMenuItem OrElse item Is ExitToolStripMenuItem
+                Next
         End Select
         fLogin.Dispose()
     End Sub
@@ -54,10 +66,8 @@ Partial Public Class MDIParent1
         CloseAllToolStripMenuItem_Click(sender, e)
         Add_Audit_Trail("LOGOUT", "", "")
         myConn.Close()
-        For Each pair As KeyValuePair(Of ToolStripItem, Boolean()) In menu_start_state
-            pair.Key.Enabled = pair.Value(0)
-            pair.Key.Available = pair.Value(1)
-        Next
+        LoginToolStripMenuItem.Visible = True
+        LogoutToolStripMenuItem.Visible = False
         gsUserLogin = ""
         gsUser = ""
         StatusUserName.Text = ""

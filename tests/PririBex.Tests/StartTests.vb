@@ -27,12 +27,7 @@ Public Class StartTests
         EnsureAdmin()
         myConn.Close()
         Dim trialShown As Boolean = False
-        OnDialog(Of frmLogin)(Sub(f)
-                                  f.txtServer.Text = Server
-                                  f.UsernameTextBox.Text = "admin"
-                                  f.PasswordTextBox.Text = "admin"
-                                  f.OK.PerformClick()
-                              End Sub)
+        AnswerAdminLogin()
         OnDialog(Of DialogFreeTrial)(Sub(d)
                                          trialShown = True
                                          d.Cancel_Button.PerformClick()
@@ -98,5 +93,18 @@ Public Class StartTests
             f.OK.PerformClick()
             Assert.Equal(DialogResult.OK, f.DialogResult)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub LogoutLeavesOnlyLoginExitAndHelpUntilTheNextLogin()
+        Dim main As MDIParent1 = MainWindow()
+        OnDialog(Of frmLogin)(Sub(f) f.Cancel.PerformClick())
+        main.LogoutToolStripMenuItem.PerformClick()
+        Assert.False(main.TransactionToolStripMenuItem.Enabled, "Transaction")
+        Assert.False(main.ClientsToolStripMenuItem.Enabled, "File > Clients")
+        Assert.True(main.LoginToolStripMenuItem.Enabled AndAlso main.ExitToolStripMenuItem.Enabled AndAlso main.HelpMenu.Enabled, "Login, Exit, Help")
+        AnswerAdminLogin()
+        main.LoginToolStripMenuItem.PerformClick()
+        Assert.True(main.TransactionToolStripMenuItem.Enabled AndAlso main.ClientsToolStripMenuItem.Enabled AndAlso main.LogoutToolStripMenuItem.Available)
     End Sub
 End Class

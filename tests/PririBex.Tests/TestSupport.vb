@@ -204,17 +204,22 @@ Public Module TestSupport
         Dim main As MDIParent1 = PririBex.My.MyProject.Forms.MDIParent1
         If Not main.Visible Then
             myConn.Close()
-            OnDialog(Of frmLogin)(Sub(f)
-                                      f.txtServer.Text = Server
-                                      f.UsernameTextBox.Text = "admin"
-                                      f.PasswordTextBox.Text = "admin"
-                                      f.OK.PerformClick()
-                                  End Sub)
-            OnDialog(Of DialogFreeTrial)(Sub(d) d.Cancel_Button.PerformClick())
+            AnswerAdminLogin()
             main.Show()
         End If
         Return main
     End Function
+
+    ''' <summary>Answers the next login window with admin/admin, and the Free Trial box with Cancel.</summary>
+    Public Sub AnswerAdminLogin()
+        OnDialog(Of frmLogin)(Sub(f)
+                                  f.txtServer.Text = Server
+                                  f.UsernameTextBox.Text = "admin"
+                                  f.PasswordTextBox.Text = "admin"
+                                  f.OK.PerformClick()
+                              End Sub)
+        OnDialog(Of DialogFreeTrial)(Sub(d) d.Cancel_Button.PerformClick())
+    End Sub
 
     ''' <summary>Runs SQL as the logged-in user and returns the first value.</summary>
     Public Function Scalar(ByVal sql As String, ParamArray args() As Object) As Object
