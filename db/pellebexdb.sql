@@ -1619,8 +1619,10 @@ DELIMITER ;
 -- every sys_variable value is blank (frmLogin blanks them again after restoring this file).
 -- ---------------------------------------------------------------------------------------------
 
+-- The forward-balance date lies before the unregistered valid date (2010-08-31) that caps the
+-- system date, so a past period between the two can be set.
 INSERT INTO `project` (`idproject`,`project_name`,`initial_mode`,`forward_balance_date`,`forward_lock`,`date_entered`,`idusers`) VALUES
-  (1,'MAIN',1,CURDATE(),0,NOW(),1);
+  (1,'MAIN',1,'2010-01-01',0,NOW(),1);
 
 -- The project's withdrawal and admin-fee accounts (Withdrawal fund and admin fee set-up update it).
 INSERT INTO `project_var` (`idproject`) VALUES (1);

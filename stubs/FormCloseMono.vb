@@ -47,3 +47,9 @@ Partial Public Class frmLoanApplication_NORVEVIA
         Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
     End Function
 End Class
+
+Partial Public Class frmProject2
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class

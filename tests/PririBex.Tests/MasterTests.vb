@@ -336,7 +336,14 @@ Public Class MasterTests
         Try
             Raise(main, "ProjectsToolStripMenuItem_Click")
             Pump(500)
-            main.MdiChildren.OfType(Of frmProject2)().First().Close()
+            ' A past period between the forward date and the system date (capped by the valid date).
+            Dim project As frmProject2 = main.MdiChildren.OfType(Of frmProject2)().First()
+            project.CheckBoxAllowPastPeriod.Checked = True
+            project.DateTimePickerPastPeriod.Select()
+            project.DateTimePickerPastPeriod.Value = #8/28/2010#
+            project.Close()
+            Assert.True(project.IsDisposed, MessagesText())
+            Assert.Equal(#8/28/2010#, CDate(GetVariableValues("past_period_date")).Date)
             Raise(main, "ForwardBalanceLoanToolStripMenuItem_Click")
             Pump(500)
             Assert.DoesNotContain("DBNull", String.Join(vbLf, Messages.Skip(shown)))
