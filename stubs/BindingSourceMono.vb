@@ -11,14 +11,26 @@ Public Class BindingSource
     Inherits System.Windows.Forms.BindingSource
 
     Public Sub New()
+        WatchBindings()
     End Sub
 
     Public Sub New(ByVal container As System.ComponentModel.IContainer)
         MyBase.New(container)
+        WatchBindings()
     End Sub
 
     Public Sub New(ByVal dataSource As Object, ByVal dataMember As String)
         MyBase.New(dataSource, dataMember)
+        WatchBindings()
+    End Sub
+
+    ' A binding made after the list is filled shows its value as it is added, before any change
+    ' of the list: its date or number column is set up then (Mono adds it to the list's manager
+    ' first). Bindings made before the list knows its columns are set up on the next change.
+    Private Sub WatchBindings()
+        If OnMono Then AddHandler CurrencyManager.Bindings.CollectionChanged, Sub(sender As Object, e As System.ComponentModel.CollectionChangeEventArgs)
+                                                                                   If e.Action = System.ComponentModel.CollectionChangeAction.Add Then FormatBinding(CType(e.Element, System.Windows.Forms.Binding))
+                                                                               End Sub
     End Sub
 
     Public Shadows Sub EndEdit()
@@ -139,18 +151,22 @@ Public Class BindingSource
 
     Private Sub FormatBindings()
         For Each b As System.Windows.Forms.Binding In OwnBindings()
-            If b.PropertyName = "Text" AndAlso Not hooked.Contains(b) Then
-                Dim column As System.ComponentModel.PropertyDescriptor = GetItemProperties(Nothing).Find(b.BindingMemberInfo.BindingField, True)
-                If column IsNot Nothing AndAlso column.PropertyType Is GetType(Date) Then
-                    hooked.Add(b)
-                    AddHandler b.Format, AddressOf FormatDate
-                    AddHandler b.Parse, AddressOf ParseDate
-                ElseIf column IsNot Nothing AndAlso Array.IndexOf(Numbers, column.PropertyType) >= 0 Then
-                    hooked.Add(b)
-                    AddHandler b.Parse, AddressOf ParseNumber
-                End If
-            End If
+            FormatBinding(b)
         Next
+    End Sub
+
+    Private Sub FormatBinding(ByVal b As System.Windows.Forms.Binding)
+        If b.PropertyName = "Text" AndAlso Not hooked.Contains(b) Then
+            Dim column As System.ComponentModel.PropertyDescriptor = GetItemProperties(Nothing).Find(b.BindingMemberInfo.BindingField, True)
+            If column IsNot Nothing AndAlso column.PropertyType Is GetType(Date) Then
+                hooked.Add(b)
+                AddHandler b.Format, AddressOf FormatDate
+                AddHandler b.Parse, AddressOf ParseDate
+            ElseIf column IsNot Nothing AndAlso Array.IndexOf(Numbers, column.PropertyType) >= 0 Then
+                hooked.Add(b)
+                AddHandler b.Parse, AddressOf ParseNumber
+            End If
+        End If
     End Sub
 
     Private Sub FormatDate(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)

@@ -652,4 +652,34 @@ Public Class LoansTests
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' Post Voucher to Release Loan on Loan Application: the release voucher opens without an error
+    ''' box, and Posted posts it.
+    ''' </summary>
+    <Fact>
+    Public Sub PostVoucherToReleaseLoanPostsTheVoucher()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("P")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID("DM/CM"), code)
+        Try
+            Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D)
+            Raise(f, "ButtonCheckVoucher_Click")
+            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
+            Messages.Clear()
+            OnDialog(Of frmTranZALVATIA_View)(Sub(d)
+                                                 For i As Integer = 1 To 40
+                                                     If d.dgvTranDet.RowCount > 0 Then Exit For
+                                                     Pump(50)
+                                                 Next
+                                                 Raise(d, "CheckBoxPosted_Click")
+                                                 d.Close()
+                                             End Sub)
+            Raise(f, "ButtonViewVoucher_Click")
+            Assert.True(CBool(Scalar("SELECT t.posted FROM loan l JOIN tran t ON l.idtran=t.idtran WHERE l.idloan=@p0", idloan)), MessagesText())
+            Assert.DoesNotContain("DateTime", MessagesText())
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
 End Class
