@@ -171,7 +171,7 @@ Public Class frmProject2
                 End If
             End If
         Else
-            ComboBoxAccount.SelectedValue = CInt(Str)
+            ComboBoxAccount.SelectedValue = CUInt(Str)
         End If
 
         Str = Nothing
@@ -185,7 +185,7 @@ Public Class frmProject2
                 End If
             End If
         Else
-            ComboBoxAccount2.SelectedValue = CInt(Str)
+            ComboBoxAccount2.SelectedValue = CUInt(Str)
         End If
 
         Str = Nothing
@@ -199,7 +199,7 @@ Public Class frmProject2
                 End If
             End If
         Else
-            ComboBoxAccount3.SelectedValue = CInt(Str)
+            ComboBoxAccount3.SelectedValue = CUInt(Str)
         End If
 
         'make the grid read only if user is not admin
