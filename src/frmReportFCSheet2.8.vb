@@ -33,9 +33,9 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ' The stored value must be integer text; CInt throws on anything else, and this method
+            ' The stored value must be integer text; CUInt throws on anything else, and this method
             ' has no handler around it.
-            ComboBoxProject1.SelectedValue = CInt(strValue)
+            ComboBoxProject1.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -50,7 +50,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxProject2.SelectedValue = CInt(strValue)
+            ComboBoxProject2.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -65,7 +65,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxProject3.SelectedValue = CInt(strValue)
+            ComboBoxProject3.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -80,7 +80,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxProject4.SelectedValue = CInt(strValue)
+            ComboBoxProject4.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -95,7 +95,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxProject5.SelectedValue = CInt(strValue)
+            ComboBoxProject5.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -110,7 +110,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxOtherProject1.SelectedValue = CInt(strValue)
+            ComboBoxOtherProject1.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -125,7 +125,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxOtherProject2.SelectedValue = CInt(strValue)
+            ComboBoxOtherProject2.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -140,7 +140,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxOtherProject3.SelectedValue = CInt(strValue)
+            ComboBoxOtherProject3.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -155,7 +155,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxOtherProject4.SelectedValue = CInt(strValue)
+            ComboBoxOtherProject4.SelectedValue = CUInt(strValue)
         End If
 
         strValue = Nothing
@@ -170,7 +170,7 @@ Partial Public Class frmReportFCSheet2
                 End If
             End If
         Else
-            ComboBoxOtherProject5.SelectedValue = CInt(strValue)
+            ComboBoxOtherProject5.SelectedValue = CUInt(strValue)
         End If
     End Sub
 

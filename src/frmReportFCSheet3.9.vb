@@ -105,7 +105,7 @@ Partial Public Class frmReportFCSheet3
         ReturnValue = GetVariableValues("report_fc_sheet2_project_1")
         ' An empty stored string also compares equal to Nothing. A key saved as "" or Nothing
         ' therefore takes this branch on every load and is written again as "". Any other stored
-        ' text must be an integer, or CInt throws.
+        ' text must be an integer, or CUInt throws.
         If ReturnValue = Nothing Then
             If SetVariableValues("report_fc_sheet2_project_1", "") = False Then
                 MsgBox("Project variable save failed.")
@@ -115,7 +115,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxProject1.Items.Count > 0 Then ComboBoxProject1.SelectedValue = 0
             End If
         Else
-            ComboBoxProject1.SelectedValue = CInt(ReturnValue)
+            ComboBoxProject1.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_2")
@@ -126,7 +126,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxProject2.Items.Count > 0 Then ComboBoxProject2.SelectedValue = 0
             End If
         Else
-            ComboBoxProject2.SelectedValue = CInt(ReturnValue)
+            ComboBoxProject2.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_3")
@@ -137,7 +137,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxProject3.Items.Count > 0 Then ComboBoxProject3.SelectedValue = 0
             End If
         Else
-            ComboBoxProject3.SelectedValue = CInt(ReturnValue)
+            ComboBoxProject3.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_4")
@@ -148,7 +148,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxProject4.Items.Count > 0 Then ComboBoxProject4.SelectedValue = 0
             End If
         Else
-            ComboBoxProject4.SelectedValue = CInt(ReturnValue)
+            ComboBoxProject4.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_5")
@@ -159,7 +159,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxProject5.Items.Count > 0 Then ComboBoxProject5.SelectedValue = 0
             End If
         Else
-            ComboBoxProject5.SelectedValue = CInt(ReturnValue)
+            ComboBoxProject5.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_6")
@@ -170,7 +170,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxOtherProject1.Items.Count > 0 Then ComboBoxOtherProject1.SelectedValue = 0
             End If
         Else
-            ComboBoxOtherProject1.SelectedValue = CInt(ReturnValue)
+            ComboBoxOtherProject1.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_7")
@@ -181,7 +181,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxOtherProject2.Items.Count > 0 Then ComboBoxOtherProject2.SelectedValue = 0
             End If
         Else
-            ComboBoxOtherProject2.SelectedValue = CInt(ReturnValue)
+            ComboBoxOtherProject2.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_8")
@@ -192,7 +192,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxOtherProject3.Items.Count > 0 Then ComboBoxOtherProject3.SelectedValue = 0
             End If
         Else
-            ComboBoxOtherProject3.SelectedValue = CInt(ReturnValue)
+            ComboBoxOtherProject3.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_9")
@@ -203,7 +203,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxOtherProject4.Items.Count > 0 Then ComboBoxOtherProject4.SelectedValue = 0
             End If
         Else
-            ComboBoxOtherProject4.SelectedValue = CInt(ReturnValue)
+            ComboBoxOtherProject4.SelectedValue = CUInt(ReturnValue)
         End If
         ReturnValue = Nothing
         ReturnValue = GetVariableValues("report_fc_sheet2_project_10")
@@ -214,7 +214,7 @@ Partial Public Class frmReportFCSheet3
                 If ComboBoxOtherProject5.Items.Count > 0 Then ComboBoxOtherProject5.SelectedValue = 0
             End If
         Else
-            ComboBoxOtherProject5.SelectedValue = CInt(ReturnValue)
+            ComboBoxOtherProject5.SelectedValue = CUInt(ReturnValue)
         End If
     End Sub
 

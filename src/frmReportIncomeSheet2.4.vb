@@ -229,9 +229,9 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            ' The stored value must be numeric text, since CInt raises on anything else and there
+            ' The stored value must be numeric text, since CUInt raises on anything else and there
             ' is no Try in this handler.
-            Me.ComboBoxProject1.SelectedValue = CInt(varValue)
+            Me.ComboBoxProject1.SelectedValue = CUInt(varValue)
         End If
 
 
@@ -246,7 +246,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxProject2.SelectedValue = CInt(varValue)
+            Me.ComboBoxProject2.SelectedValue = CUInt(varValue)
         End If
 
         varValue = Nothing
@@ -260,7 +260,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxProject3.SelectedValue = CInt(varValue)
+            Me.ComboBoxProject3.SelectedValue = CUInt(varValue)
         End If
 
         varValue = Nothing
@@ -274,7 +274,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxProject4.SelectedValue = CInt(varValue)
+            Me.ComboBoxProject4.SelectedValue = CUInt(varValue)
         End If
 
         varValue = Nothing
@@ -288,7 +288,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxProject5.SelectedValue = CInt(varValue)
+            Me.ComboBoxProject5.SelectedValue = CUInt(varValue)
         End If
 
         varValue = Nothing
@@ -302,7 +302,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxOtherProject1.SelectedValue = CInt(varValue)
+            Me.ComboBoxOtherProject1.SelectedValue = CUInt(varValue)
         End If
 
 
@@ -317,7 +317,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxOtherProject2.SelectedValue = CInt(varValue)
+            Me.ComboBoxOtherProject2.SelectedValue = CUInt(varValue)
         End If
 
 
@@ -332,7 +332,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxOtherProject3.SelectedValue = CInt(varValue)
+            Me.ComboBoxOtherProject3.SelectedValue = CUInt(varValue)
         End If
 
 
@@ -347,7 +347,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxOtherProject4.SelectedValue = CInt(varValue)
+            Me.ComboBoxOtherProject4.SelectedValue = CUInt(varValue)
         End If
 
         varValue = Nothing
@@ -361,7 +361,7 @@ Partial Public Class frmReportIncomeSheet2
                 End If
             End If
         Else
-            Me.ComboBoxOtherProject5.SelectedValue = CInt(varValue)
+            Me.ComboBoxOtherProject5.SelectedValue = CUInt(varValue)
         End If
 
 

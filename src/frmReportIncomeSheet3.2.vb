@@ -180,7 +180,7 @@ Partial Public Class frmReportIncomeSheet3
         val = Nothing
         val = GetVariableValues("report_fc_sheet2_project_1")
         ' VB string comparison treats Nothing and "" as equal, so a stored empty string also lands
-        ' here and is written back as "" rather than being passed to CInt.
+        ' here and is written back as "" rather than being passed to CUInt.
         If val = Nothing Then
             ' A missing setting is created as "" so that later loads find a stored value.
             If Not SetVariableValues("report_fc_sheet2_project_1", "") Then
@@ -193,9 +193,9 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ' CInt throws on text that is not a whole number. The value must also match an
+            ' CUInt throws on text that is not a whole number. The value must also match an
             ' idproject in the bound table, or the combo is left with no selection.
-            ComboBoxProject1.SelectedValue = CInt(val)
+            ComboBoxProject1.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -209,7 +209,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxProject2.SelectedValue = CInt(val)
+            ComboBoxProject2.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -223,7 +223,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxProject3.SelectedValue = CInt(val)
+            ComboBoxProject3.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -237,7 +237,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxProject4.SelectedValue = CInt(val)
+            ComboBoxProject4.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -251,7 +251,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxProject5.SelectedValue = CInt(val)
+            ComboBoxProject5.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -265,7 +265,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxOtherProject1.SelectedValue = CInt(val)
+            ComboBoxOtherProject1.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -279,7 +279,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxOtherProject2.SelectedValue = CInt(val)
+            ComboBoxOtherProject2.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -293,7 +293,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxOtherProject3.SelectedValue = CInt(val)
+            ComboBoxOtherProject3.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -307,7 +307,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxOtherProject4.SelectedValue = CInt(val)
+            ComboBoxOtherProject4.SelectedValue = CUInt(val)
         End If
 
         val = Nothing
@@ -321,7 +321,7 @@ Partial Public Class frmReportIncomeSheet3
                 End If
             End If
         Else
-            ComboBoxOtherProject5.SelectedValue = CInt(val)
+            ComboBoxOtherProject5.SelectedValue = CUInt(val)
         End If
     End Sub
 

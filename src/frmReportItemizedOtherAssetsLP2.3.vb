@@ -188,9 +188,9 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ' A stored value that is not a whole number makes CInt throw here. Nothing in this
+            ' A stored value that is not a whole number makes CUInt throw here. Nothing in this
             ' handler catches that, so the rest of the restore is skipped.
-            ComboBoxProject1.SelectedValue = CInt(project_value)
+            ComboBoxProject1.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -204,7 +204,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxProject2.SelectedValue = CInt(project_value)
+            ComboBoxProject2.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -218,7 +218,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxProject3.SelectedValue = CInt(project_value)
+            ComboBoxProject3.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -232,7 +232,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxProject4.SelectedValue = CInt(project_value)
+            ComboBoxProject4.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -246,7 +246,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxProject5.SelectedValue = CInt(project_value)
+            ComboBoxProject5.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -260,7 +260,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxOtherProject1.SelectedValue = CInt(project_value)
+            ComboBoxOtherProject1.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -274,7 +274,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxOtherProject2.SelectedValue = CInt(project_value)
+            ComboBoxOtherProject2.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -288,7 +288,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxOtherProject3.SelectedValue = CInt(project_value)
+            ComboBoxOtherProject3.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -302,7 +302,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxOtherProject4.SelectedValue = CInt(project_value)
+            ComboBoxOtherProject4.SelectedValue = CUInt(project_value)
         End If
 
         project_value = Nothing
@@ -316,7 +316,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP2
                 End If
             End If
         Else
-            ComboBoxOtherProject5.SelectedValue = CInt(project_value)
+            ComboBoxOtherProject5.SelectedValue = CUInt(project_value)
         End If
 
     End Sub

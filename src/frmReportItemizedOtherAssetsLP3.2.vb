@@ -167,9 +167,9 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ' CInt requires the stored text to be a whole number within Integer range. Any other
+            ' CUInt requires the stored text to be a whole number within UInteger range. Any other
             ' text raises an error here, and this method has no handler for it.
-            ComboBoxProject1.SelectedValue = CInt(s)
+            ComboBoxProject1.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -183,7 +183,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxProject2.SelectedValue = CInt(s)
+            ComboBoxProject2.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -197,7 +197,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxProject3.SelectedValue = CInt(s)
+            ComboBoxProject3.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -211,7 +211,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxProject4.SelectedValue = CInt(s)
+            ComboBoxProject4.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -225,7 +225,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxProject5.SelectedValue = CInt(s)
+            ComboBoxProject5.SelectedValue = CUInt(s)
         End If
 
 
@@ -240,7 +240,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxOtherProject1.SelectedValue = CInt(s)
+            ComboBoxOtherProject1.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -254,7 +254,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxOtherProject2.SelectedValue = CInt(s)
+            ComboBoxOtherProject2.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -268,7 +268,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxOtherProject3.SelectedValue = CInt(s)
+            ComboBoxOtherProject3.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -282,7 +282,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxOtherProject4.SelectedValue = CInt(s)
+            ComboBoxOtherProject4.SelectedValue = CUInt(s)
         End If
 
         s = Nothing
@@ -296,7 +296,7 @@ Partial Public Class frmReportItemizedOtherAssetsLP3
                 End If
             End If
         Else
-            ComboBoxOtherProject5.SelectedValue = CInt(s)
+            ComboBoxOtherProject5.SelectedValue = CUInt(s)
         End If
 
     End Sub

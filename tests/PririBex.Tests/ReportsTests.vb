@@ -446,4 +446,37 @@ Public Class ReportsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Financial Statements, Sheet 2 and Sheet 3 (financial condition, income and expenses and
+    ''' itemized other assets/liabilities): the first main and other project chosen, closed and
+    ''' opened again from the menu, are shown again.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsolidatedSheetsShowTheChosenProjectsAgain()
+        EnsureEntries()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each item As String In {"FinancialConditionConsolidatedToolStripMenuItem", "IncomeAndExpensesConsolidatedToolStripMenuItem", "ItemizedScheduleOfOtherAssetsLiabilitiesToolStripMenuItem1",
+                                        "FinancialConditionConsolidatedToolStripMenuItem1", "IncomeAndExpensesConsolidatedToolStripMenuItem1", "ItemizedScheduleOfOtherAssetsLiabilitiesToolStripMenuItem2"}
+                Dim open = Function() As Form
+                               Dim before As Form() = main.MdiChildren
+                               CType(Field(main, item), ToolStripMenuItem).PerformClick()
+                               Return main.MdiChildren.Except(before).Single()
+                           End Function
+                Dim f As Form = open()
+                Dim boxes = Function() {CType(Field(f, "ComboBoxProject1"), ComboBox), CType(Field(f, "ComboBoxOtherProject1"), ComboBox)}
+                For Each b As ComboBox In boxes()
+                    b.SelectedIndex = b.Items.Count - 1
+                Next
+                Dim chosen As String = item & ": " & String.Join(",", boxes().Select(Function(b) b.SelectedValue))
+                f.Close()
+                f = open()
+                Assert.Equal(chosen, item & ": " & String.Join(",", boxes().Select(Function(b) b.SelectedValue)))
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
