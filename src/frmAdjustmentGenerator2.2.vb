@@ -136,8 +136,8 @@ Partial Public Class frmAdjustmentGenerator2
                     End If
                 End If
             Else
-                ' The stored value is converted to an integer to match the idgl4 ValueMember.
-                .cboAccountRegister.SelectedValue = CInt(sProjectValue)
+                ' The stored value is converted to UInteger, the type of the idgl4 ValueMember.
+                .cboAccountRegister.SelectedValue = CUInt(sProjectValue)
             End If
 
 
@@ -152,7 +152,7 @@ Partial Public Class frmAdjustmentGenerator2
                     End If
                 End If
             Else
-                .cboInterestExpense.SelectedValue = CInt(sProjectValue)
+                .cboInterestExpense.SelectedValue = CUInt(sProjectValue)
             End If
 
             ' The voucher adapter is built here, and SelectDocument depends on it.
