@@ -35,7 +35,11 @@ Public Module ModuleCalendarCell
         End Sub
 
         Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
-            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            ' .NET's text box cell sets up the grid's editing control only when it is a text box, so
+            ' the picker the grid made for this cell stays. Mono's puts its own text box in place of
+            ' (and disposes) that picker, so every edit threw here; under Mono the base is not
+            ' called (Mono's grid has already placed the picker, its cell base only checks it).
+            If Not OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
             Dim ctl As CalendarEditingControl = CType(DataGridView.EditingControl, CalendarEditingControl)
             ' An empty cell opens the picker on today's date.
             If Me.Value Is Nothing OrElse IsDBNull(Me.Value) Then
@@ -62,6 +66,8 @@ Public Module ModuleCalendarCell
                 Return DateTime.Now
             End Get
         End Property
+
+        Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
     End Class
 

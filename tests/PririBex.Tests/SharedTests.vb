@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The shared modules that every area calls: user rights, menu options, the audit trail,
-''' document numbers, the document adapters of ModuleCommands and the posting checks.
+''' document numbers, the document adapters of ModuleCommands, the posting checks and the grids'
+''' date cells.
 ''' Each test makes its own rows (codes with a unique suffix).
 ''' </summary>
 Public Class SharedTests
@@ -171,6 +172,29 @@ Public Class SharedTests
             Assert.True(CBool(Scalar("SELECT subsidiary FROM gl4 WHERE gl4_code=@p0", code & "1")), MessagesText())
         Finally
             f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DateCellTakesTheDateSetInItsPicker()
+        ' Events > Events Record: a new event's date set in the grid's date cell is saved.
+        Dim main As MDIParent1 = MainWindow()
+        main.EventsRecordToolStripMenuItem.PerformClick()
+        Pump(600)
+        Dim f As frmEventsRecord = main.MdiChildren.OfType(Of frmEventsRecord)().Single()
+        Try
+            Dim title As String = Unique("DATED ")
+            f.ButtonAdd.PerformClick()
+            Dim grid As DataGridView = f.DataGridView1
+            grid.CurrentRow.Cells("events_desc").Value = title
+            grid.CurrentCell = grid.CurrentRow.Cells("events_date")
+            grid.BeginEdit(True)
+            CType(grid.EditingControl, DateTimePicker).Value = New Date(2031, 5, 17)
+            grid.EndEdit()
+            f.ButtonSave.PerformClick()
+            Assert.Equal(New Date(2031, 5, 17), CDate(Scalar("SELECT events_date FROM events WHERE events_desc=@p0", title)))
+        Finally
+            CloseChildren(main)
         End Try
     End Sub
 
