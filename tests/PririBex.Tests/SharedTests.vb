@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The shared modules that every area calls: user rights, menu options, the audit trail,
 ''' document numbers, the document adapters of ModuleCommands, the posting checks and the grids'
-''' date cells.
+''' date and combo cells.
 ''' Each test makes its own rows (codes with a unique suffix).
 ''' </summary>
 Public Class SharedTests
@@ -193,6 +193,30 @@ Public Class SharedTests
             grid.EndEdit()
             f.ButtonSave.PerformClick()
             Assert.Equal(New Date(2031, 5, 17), CDate(Scalar("SELECT events_date FROM events WHERE events_desc=@p0", title)))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ComboCellShowsTheNameOfItsId()
+        ' Consolidated Setup: a title's Level shows the level's name, and a level chosen there is saved.
+        Dim main As MDIParent1 = MainWindow()
+        Dim title As String = Unique("TITLE ")
+        Exec("INSERT INTO consolidated (idconsolidated_level1, consolidated_title, title_order) VALUES (1,@p0,99)", title)
+        main.ConsolidatedSetupToolStripMenuItem.PerformClick()
+        Pump(600)
+        Dim f As frmConsolidatedSetup = main.MdiChildren.OfType(Of frmConsolidatedSetup)().Single()
+        Try
+            Dim grid As DataGridView = f.DataGridViewTitle
+            Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("consolidated_title").Value) = title)
+            Assert.Equal("ASSETS", row.Cells("idconsolidated_level1").FormattedValue)
+            grid.CurrentCell = row.Cells("idconsolidated_level1")
+            grid.BeginEdit(True)
+            CType(grid.EditingControl, ComboBox).SelectedIndex = 1
+            grid.EndEdit()
+            f.ButtonSave.PerformClick()
+            Assert.Equal(2L, CLng(Scalar("SELECT idconsolidated_level1 FROM consolidated WHERE consolidated_title=@p0", title)))
         Finally
             CloseChildren(main)
         End Try
