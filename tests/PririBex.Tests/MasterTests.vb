@@ -367,9 +367,6 @@ Public Class MasterTests
                    End Function
         Dim f As Form = open()
         Dim boxes = Function() {"ComboBoxAccount", "ComboBoxAccount2", "ComboBoxAccount3"}.Select(Function(n) CType(Field(f, n), ComboBox)).ToArray
-        ' Mono validates every control on close: the past period date of a new installation is
-        ' refused, and Cancel sets it to the day before the system date and lets the screen close.
-        MessageAnswer = DialogResult.Cancel
         Try
             For Each b As ComboBox In boxes()
                 b.SelectedIndex = b.Items.Count - 1
@@ -382,7 +379,6 @@ Public Class MasterTests
             Assert.Equal(chosen, {GetVariableValues("project_privacy_account_1"), GetVariableValues("project_privacy_account_2"), GetVariableValues("project_privacy_account_3")})
         Finally
             CloseChildren(main)
-            MessageAnswer = DialogResult.Yes
         End Try
     End Sub
 
