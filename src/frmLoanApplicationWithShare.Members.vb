@@ -825,7 +825,8 @@ Partial Public Class frmLoanApplicationWithShare
 
 
     Private Sub dgvTranDet_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgvTranDet.CellEndEdit
-        ' An amount typed on a Net Proceeds line is saved at once and the totals shown again.
+        ' An amount typed on a Net Proceeds line is saved at once and the totals shown again; its
+        ' hidden copy (debit2/credit2), which the voucher takes, follows it.
         Try
             If CheckBoxPosted.Checked Then Exit Sub
             Dim col As String = dgvTranDet.Columns(e.ColumnIndex).Name
@@ -833,6 +834,7 @@ Partial Public Class frmLoanApplicationWithShare
             If IsDBNull(dgvTranDet.Rows(e.RowIndex).Cells(col).Value) OrElse dgvTranDet.Rows(e.RowIndex).Cells(col).Value Is Nothing Then
                 dgvTranDet.Rows(e.RowIndex).Cells(col).Value = 0
             End If
+            dgvTranDet.Rows(e.RowIndex).Cells(col & "2").Value = dgvTranDet.Rows(e.RowIndex).Cells(col).Value
             myBindingSourceTranDet.EndEdit()
             myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
             RefreshTotals()

@@ -537,33 +537,37 @@ Public Class LoansTests
     End Function
 
     ''' <summary>
-    ''' Create Voucher on Loan Application: with no DM/CM number left it says why and creates
-    ''' nothing; with one issued, the voucher takes the Net Proceeds lines as they stand, an amount
-    ''' typed on a line too (the savings line), and balances without a Refresh.
+    ''' Create Voucher on Loan Application and on Loan Application - With Share: with no DM/CM number
+    ''' left it creates nothing (Loan Application says why); with one issued, the voucher takes the
+    ''' Net Proceeds lines as they stand, an amount typed on a line too (the savings line), and
+    ''' balances without a Refresh.
     ''' </summary>
     <Fact>
     Public Sub ReleaseVoucherTakesTheNetProceedsAsTyped()
         Dim main As MDIParent1 = MainWindow()
-        Dim code As String = Unique("V")
         Dim dmcm As String = GetDocTypeID("DM/CM")
         Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", dmcm)
         Try
-            Dim f As Form = LoanApplicationWithNetProceeds(main, code, 0D)
-            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
-            Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
-            Dim savings As Integer = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("gl4_code").Value) = code & "S").Index
-            grid.Rows(savings).Cells("credit").Value = 400D
-            Raise(f, "dgvTranDet_CellEndEdit", New DataGridViewCellEventArgs(grid.Columns("credit").Index, savings))
-            Messages.Clear()
-            Raise(f, "ButtonCheckVoucher_Click")
-            Assert.Contains("No available document. Please issue document.", MessagesText())
-            Assert.True(IsDBNull(Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)))
-            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, dmcm, Unique("DM"))
-            Raise(f, "ButtonCheckVoucher_Click")
-            Dim idtran As Object = Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)
-            Assert.False(IsDBNull(idtran), MessagesText())
-            Assert.Equal(1000D, CDec(Scalar("SELECT SUM(debit) FROM trandet WHERE idtran=@p0", idtran)))
-            Assert.Equal(1000D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0", idtran)))
+            For Each screen As String() In {New String() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application"}, New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
+                Dim code As String = Unique("V")
+                Dim f As Form = LoanApplicationWithNetProceeds(main, code, 0D, screen(0), screen(1))
+                Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
+                Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+                Dim savings As Integer = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("gl4_code").Value) = code & "S").Index
+                grid.Rows(savings).Cells("credit").Value = 400D
+                Raise(f, "dgvTranDet_CellEndEdit", New DataGridViewCellEventArgs(grid.Columns("credit").Index, savings))
+                Messages.Clear()
+                Raise(f, "ButtonCheckVoucher_Click")
+                If screen(1) = "Loan Application" Then Assert.Contains("No available document. Please issue document.", MessagesText())
+                Assert.True(IsDBNull(Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)))
+                Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, dmcm, Unique("DM"))
+                Raise(f, "ButtonCheckVoucher_Click")
+                Dim idtran As Object = Scalar("SELECT idtran FROM loan WHERE idloan=@p0", idloan)
+                Assert.False(IsDBNull(idtran), screen(1) & ": " & MessagesText())
+                Assert.Equal(1000D, CDec(Scalar("SELECT SUM(debit) FROM trandet WHERE idtran=@p0", idtran)))
+                Assert.Equal(1000D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0", idtran)))
+                f.Close()
+            Next
         Finally
             CloseChildren(main)
         End Try
