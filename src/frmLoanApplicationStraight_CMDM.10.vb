@@ -95,6 +95,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             ' throwing.
             strLoanTypeID = ComboBoxLoanType.SelectedValue & ""
             FillData_LoanCharges(strLoanTypeID)
+            ' The picked loan type's first charges type gives its rates and their units.
+            Enter_InterestRate(ComboBoxChargesType1.SelectedValue & "")
             ' A new loan type always resets both rates to 0, so they must be entered again for
             ' that type.
             TextBoxInterestRate.Text = 0

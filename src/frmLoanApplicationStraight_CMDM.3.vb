@@ -766,7 +766,6 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 ComboBoxChargesType1.DataSource = myDataSetLoanCharges.Tables(0)
                 ComboBoxChargesType1.DisplayMember = "loan_charges_type"
                 ComboBoxChargesType1.ValueMember = "idloan_charges_type"
-                Enter_InterestRate(ComboBoxChargesType1.SelectedValue)
 
             Else
 

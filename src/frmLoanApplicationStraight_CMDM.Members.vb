@@ -182,7 +182,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     Private Sub ComboBoxChargesType1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxChargesType1.SelectedIndexChanged
         ' A charge type the user picks brings its interest rate, terms and service rate; while the
-        ' list is being bound (not focused) the loading code calls Enter_InterestRate itself.
+        ' list is being bound (not focused) a picked loan type calls Enter_InterestRate itself.
         If Not ComboBoxChargesType1.Focused Then Exit Sub
         If ComboBoxChargesType1.SelectedValue Is Nothing OrElse TypeOf ComboBoxChargesType1.SelectedValue Is DataRowView Then Exit Sub
         Enter_InterestRate(ComboBoxChargesType1.SelectedValue.ToString)

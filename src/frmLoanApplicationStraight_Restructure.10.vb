@@ -120,6 +120,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 loan_type_id = ComboBoxLoanType.SelectedValue & ""
 
                 FillData_LoanCharges(loan_type_id)
+                ' The picked loan type's first charges type gives its rates and their units.
+                Enter_InterestRate(ComboBoxChargesType1.SelectedValue & "")
 
 
                 ' Changing the loan type zeroes both rates, and staff must enter them again for

@@ -606,7 +606,6 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 ComboBoxChargesType1.DataSource = myDataSetLoanCharges.Tables(0)
                 ComboBoxChargesType1.DisplayMember = "loan_charges_type"
                 ComboBoxChargesType1.ValueMember = "idloan_charges_type"
-                Enter_InterestRate(ComboBoxChargesType1.SelectedValue)
             Else
                 ' With no charges, the old text is cleared before the empty table is bound, so no
                 ' stale charge type shows.

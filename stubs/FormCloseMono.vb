@@ -47,3 +47,51 @@ Partial Public Class frmLoanApplication_NORVEVIA
         Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
     End Function
 End Class
+
+Partial Public Class frmLoanApplication_Restructure
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
+Partial Public Class frmLoanApplication_Restructure2
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
+Partial Public Class frmLoanApplicationHousing
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
+Partial Public Class frmLoanApplicationCar
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
+Partial Public Class frmLoanApplicationBenefitsDeduction
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
+Partial Public Class frmLoanApplicationWithShare
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
+Partial Public Class frmLoanApplicationStraight_CMDM
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
+Partial Public Class frmLoanApplicationStraight_Restructure
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class

@@ -626,7 +626,9 @@ Public Class LoansTests
 
     ''' <summary>
     ''' The Close button closes Loan Application - ZALVATIA, - ZALVATIA 2 (a loan shown, its Salary box
-    ''' empty) and - Modified Interest (its defined rate and amortization boxes empty).
+    ''' empty), - Modified Interest (its defined rate and amortization boxes empty) and the other loan
+    ''' screens as they open, with no message on the way: the first loan type has a charges type with
+    ''' a service fee rate, and no loan amount is entered.
     ''' </summary>
     <Fact>
     Public Sub LoanApplicationScreensCloseWithEmptyBoxes()
@@ -634,24 +636,39 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim idloan As Integer = NewLoan(12000D)
         Exec("UPDATE loan SET interest_rate=12, service_rate=2, service_amount=0, idusers=@p1, first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, gsUserID)
+        Dim code As String = Unique("0")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) SELECT @p0, idgl4, 12, 'YEAR', 12, 'MONTH', 2 FROM gl4 WHERE gl4_code=@p0", code)
+        ' Menu item, screen, and the menu option set for it (kept: a Straight screen wins over the second design).
         Dim jobs As New List(Of Object()) From {
-            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2", 1},
-            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA", 0},
-            New Object() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest", 1}}
+            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2", "", 0},
+            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA", "Loan Application - ZALVATIA 2", 0},
+            New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - DM/CM Straight", "Loan Application - DM/CM Straight", 1},
+            New Object() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure 2", "", 0},
+            New Object() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure", "Loan Application - Restructure 2", 0},
+            New Object() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure Straight", "Loan Application - Restructure Straight", 1},
+            New Object() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest", "", 0},
+            New Object() {"LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing", "", 0},
+            New Object() {"LoanApplicationCarToolStripMenuItem_Click", "Loan Application - Car", "", 0},
+            New Object() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction", "", 0},
+            New Object() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share", "", 0}}
         Try
             For Each job As Object() In jobs
-                Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Loan Application - ZALVATIA 2'", job(2))
+                Exec("UPDATE menu_options SET accessibility=@p1 WHERE menu_name=@p0", job(2), job(3))
+                Messages.Clear()
                 Dim f As Form = OpenLoanScreen(main, CStr(job(0)), CStr(job(1)))
-                If f.GetType() IsNot GetType(frmLoanApplication_NORVEVIA) Then
+                If CStr(job(1)).Contains("ZALVATIA") Then
                     SetField(f, "Loan_ID", idloan)
                     CallPrivate(f, "RefreshLoan")
                 End If
                 CType(Field(f, "btnClose"), Button).PerformClick()
                 Pump(500)
                 Assert.False(main.MdiChildren.Contains(f), CStr(job(1)) & " stayed open")
+                Assert.True("" = MessagesText(), CStr(job(1)) & ": " & MessagesText())
             Next
         Finally
-            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application - ZALVATIA 2'")
+            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Loan Application - ZALVATIA 2','Loan Application - Restructure 2')")
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - DM/CM Straight','Loan Application - Restructure Straight')")
             CloseChildren(main)
         End Try
     End Sub
