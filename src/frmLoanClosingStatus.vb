@@ -14,6 +14,11 @@ Public Class frmLoanClosingStatus
         Me.Close()
     End Sub
 
+    Private Sub BasicForm_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+        Me.myAdapter = CreateAdapterCommands_LoanClosing()
+        FillData()
+    End Sub
+
     Private Sub FillData()
         Try
             Me.myDataSet.Tables.Clear()

@@ -219,8 +219,8 @@ Public Class LoansTests
             Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (LAST_INSERT_ID(),@p0)", line(0))
         Next
         Try
+            ' The screen lists the loans when it opens.
             Dim f As Form = OpenLoanScreen(main, "LoanClosingStatusToolStripMenuItem_Click", "Loan Closing Status")
-            Raise(f, "ButtonRefresh_Click")
             Dim bs As BindingSource = CType(Field(f, "myBindingSource"), BindingSource)
             Messages.Clear()
             bs.Position = bs.Find("idloan", owing)
