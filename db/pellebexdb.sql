@@ -510,19 +510,22 @@ CREATE TABLE `client_type` (
   `idclient_type` int(10) unsigned NOT NULL AUTO_INCREMENT,
   `client_type` varchar(45) NOT NULL DEFAULT '',
   `idproject` int(10) unsigned NOT NULL DEFAULT '1',
-  PRIMARY KEY (`idclient_type`)
+  PRIMARY KEY (`idclient_type`),
+  UNIQUE KEY `Index_client_type` (`client_type`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `client_category` (
   `idclient_category` int(10) unsigned NOT NULL AUTO_INCREMENT,
   `client_category` varchar(45) NOT NULL DEFAULT '',
-  PRIMARY KEY (`idclient_category`)
+  PRIMARY KEY (`idclient_category`),
+  UNIQUE KEY `Index_client_category` (`client_category`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `client_branch` (
   `idclient_branch` int(10) unsigned NOT NULL AUTO_INCREMENT,
   `client_branch` varchar(45) NOT NULL DEFAULT '',
-  PRIMARY KEY (`idclient_branch`)
+  PRIMARY KEY (`idclient_branch`),
+  UNIQUE KEY `Index_client_branch` (`client_branch`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `group_area` (
@@ -533,7 +536,8 @@ CREATE TABLE `group_area` (
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
   `idproject` int(10) unsigned NOT NULL DEFAULT '1',
-  PRIMARY KEY (`idgroup_area`)
+  PRIMARY KEY (`idgroup_area`),
+  UNIQUE KEY `Index_group_area` (`group_area`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `cluster` (
@@ -545,7 +549,8 @@ CREATE TABLE `cluster` (
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
   `idproject` int(10) unsigned NOT NULL DEFAULT '1',
-  PRIMARY KEY (`idcluster`)
+  PRIMARY KEY (`idcluster`),
+  UNIQUE KEY `Index_cluster` (`idgroup_area`,`cluster`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `rank` (
@@ -556,7 +561,8 @@ CREATE TABLE `rank` (
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
   `idproject` int(10) unsigned NOT NULL DEFAULT '1',
-  PRIMARY KEY (`idrank`)
+  PRIMARY KEY (`idrank`),
+  UNIQUE KEY `Index_rank` (`rank`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `collector` (
@@ -569,7 +575,8 @@ CREATE TABLE `collector` (
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
   `idproject` int(10) unsigned NOT NULL DEFAULT '1',
-  PRIMARY KEY (`idcollector`)
+  PRIMARY KEY (`idcollector`),
+  UNIQUE KEY `Index_collector` (`idproject`,`surname`,`firstname`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `client` (
@@ -1270,7 +1277,8 @@ CREATE TABLE `bank` (
   `closed` tinyint(1) NOT NULL DEFAULT '0',
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
-  PRIMARY KEY (`idbank`)
+  PRIMARY KEY (`idbank`),
+  UNIQUE KEY `Index_bankname` (`bankname`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `bank_branch` (
@@ -1283,7 +1291,7 @@ CREATE TABLE `bank_branch` (
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
   PRIMARY KEY (`idbank_branch`),
-  KEY `Index_bank` (`idbank`)
+  UNIQUE KEY `Index_bank` (`idbank`,`branch`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 -- The own bank accounts of the cooperative (check issuance).
@@ -1296,7 +1304,8 @@ CREATE TABLE `bank_our` (
   `date_closed` date DEFAULT NULL,
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
-  PRIMARY KEY (`idbank_our`)
+  PRIMARY KEY (`idbank_our`),
+  UNIQUE KEY `Index_idgl4` (`idgl4`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE `check_num` (
@@ -1312,7 +1321,7 @@ CREATE TABLE `check_num` (
   `date_entered` datetime DEFAULT NULL,
   `idusers` int(10) unsigned DEFAULT NULL,
   PRIMARY KEY (`idcheck_num`),
-  KEY `Index_bank_our` (`idbank_our`,`check_num`)
+  UNIQUE KEY `Index_bank_our` (`idbank_our`,`check_num`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 -- Checks issued (disbursements); inbank/bank_amount/page_number come from bank recon.

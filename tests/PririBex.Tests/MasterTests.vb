@@ -382,6 +382,40 @@ Public Class MasterTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Setup > Check Issuance: the same bank account, and the same check numbers of a bank, added a
+    ''' second time are refused as duplicates and stored once.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckIssuanceRefusesTheSameBankAndCheckNumbersTwice()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("7")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p2)", ProjectID, code, "BANK " & code)
+        main.CheckIssuanceToolStripMenuItem1.PerformClick()
+        Dim f As frmCheckIssuance2 = main.MdiChildren.OfType(Of frmCheckIssuance2)().First()
+        Dim count = Function(table As String) CLng(Scalar("SELECT COUNT(*) FROM " & table & " JOIN gl4 g ON b.idgl4=g.idgl4 WHERE g.gl4_code=@p0", code))
+        Try
+            Listed(f.DataGridViewBankOur)
+            Messages.Clear()
+            For i As Integer = 1 To 2
+                AnswerPicker(Of frmSelectGL_All)(code)
+                f.ToolStripButtonAddBank.PerformClick()
+                Pump(300)
+            Next
+            Assert.Contains("Add Bank: Duplicate entry.", MessagesText())
+            Assert.Equal(1L, count("bank_our b"))
+            f.DataGridViewBankOur.CurrentCell = f.DataGridViewBankOur.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("gl4_code").Value) = code).Cells("bankname")
+            f.TextBoxStartingNumber.Text = "100"
+            f.TextBoxNumberItems.Text = "3"
+            f.ButtonAddCheck.PerformClick()
+            f.ButtonAddCheck.PerformClick()
+            Assert.Contains("Add Check: Duplicate entry.", MessagesText())
+            Assert.Equal(3L, count("check_num c JOIN bank_our b ON c.idbank_our=b.idbank_our"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PrintingSetupAddsAndSavesTheDefaultLayout()
         Dim main As MDIParent1 = MainWindow()
