@@ -246,24 +246,10 @@ Public Class ComputationTests
     <Fact>
     Public Sub AdjustmentGenerator2ShowsAndKeepsTheChosenAccounts()
         Dim main As MDIParent1 = MainWindow()
-        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1),(@p0,@p2,@p2)", ProjectID, Unique("AF"), Unique("AT"))
-        Dim open = Function() As frmAdjustmentGenerator2
-                       CType(Field(main, "AdjustmentGeneratorToolStripMenuItem"), ToolStripMenuItem).PerformClick()
-                       Return main.MdiChildren.OfType(Of frmAdjustmentGenerator2)().Single()
-                   End Function
-        Dim f As frmAdjustmentGenerator2 = open()
-        Try
-            f.cboAccountRegister.SelectedIndex = f.cboAccountRegister.Items.Count - 1
-            f.cboInterestExpense.SelectedIndex = f.cboInterestExpense.Items.Count - 2
-            Dim chosen As String() = {CStr(f.cboAccountRegister.SelectedValue), CStr(f.cboInterestExpense.SelectedValue)}
-            f.Close()
-            f = open()
-            Assert.Equal(chosen, {CStr(f.cboAccountRegister.SelectedValue), CStr(f.cboInterestExpense.SelectedValue)})
-            f.Close()
-            Assert.Equal(chosen, {GetVariableValues("excess_amount_from"), GetVariableValues("excess_amount_to")})
-        Finally
-            CloseChildren(main)
-        End Try
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, Unique("AF"))
+        Dim shown As String() = PickedAndShownAgain(main, "AdjustmentGeneratorToolStripMenuItem", "cboAccountRegister", "cboInterestExpense")
+        Assert.Equal(shown(0), shown(1))
+        Assert.Equal(shown(0), "AdjustmentGeneratorToolStripMenuItem: " & GetVariableValues("excess_amount_from") & "," & GetVariableValues("excess_amount_to"))
     End Sub
 
     <Fact>

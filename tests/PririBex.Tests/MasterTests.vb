@@ -361,25 +361,9 @@ Public Class MasterTests
     Public Sub ProjectManagementShowsAndKeepsTheChosenAccounts()
         Dim main As MDIParent1 = MainWindow()
         Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, subsidiary, account) VALUES (@p0,@p1,@p1,1,1),(@p0,@p2,@p2,1,1)", ProjectID, Unique("PA"), Unique("PB"))
-        Dim open = Function() As Form
-                       CType(Field(main, "ProjectsToolStripMenuItem"), ToolStripMenuItem).PerformClick()
-                       Return main.MdiChildren.OfType(Of frmProject2)().Single()
-                   End Function
-        Dim f As Form = open()
-        Dim boxes = Function() {"ComboBoxAccount", "ComboBoxAccount2", "ComboBoxAccount3"}.Select(Function(n) CType(Field(f, n), ComboBox)).ToArray
-        Try
-            For Each b As ComboBox In boxes()
-                b.SelectedIndex = b.Items.Count - 1
-            Next
-            Dim chosen As String() = boxes().Select(Function(b) CStr(b.SelectedValue)).ToArray
-            f.Close()
-            f = open()
-            Assert.Equal(chosen, boxes().Select(Function(b) CStr(b.SelectedValue)).ToArray)
-            f.Close()
-            Assert.Equal(chosen, {GetVariableValues("project_privacy_account_1"), GetVariableValues("project_privacy_account_2"), GetVariableValues("project_privacy_account_3")})
-        Finally
-            CloseChildren(main)
-        End Try
+        Dim shown As String() = PickedAndShownAgain(main, "ProjectsToolStripMenuItem", "ComboBoxAccount", "ComboBoxAccount2", "ComboBoxAccount3")
+        Assert.Equal(shown(0), shown(1))
+        Assert.Equal(shown(0), "ProjectsToolStripMenuItem: " & String.Join(",", {GetVariableValues("project_privacy_account_1"), GetVariableValues("project_privacy_account_2"), GetVariableValues("project_privacy_account_3")}))
     End Sub
 
     ''' <summary>

@@ -455,28 +455,11 @@ Public Class ReportsTests
     Public Sub ConsolidatedSheetsShowTheChosenProjectsAgain()
         EnsureEntries()
         Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each item As String In {"FinancialConditionConsolidatedToolStripMenuItem", "IncomeAndExpensesConsolidatedToolStripMenuItem", "ItemizedScheduleOfOtherAssetsLiabilitiesToolStripMenuItem1",
-                                        "FinancialConditionConsolidatedToolStripMenuItem1", "IncomeAndExpensesConsolidatedToolStripMenuItem1", "ItemizedScheduleOfOtherAssetsLiabilitiesToolStripMenuItem2"}
-                Dim open = Function() As Form
-                               Dim before As Form() = main.MdiChildren
-                               CType(Field(main, item), ToolStripMenuItem).PerformClick()
-                               Return main.MdiChildren.Except(before).Single()
-                           End Function
-                Dim f As Form = open()
-                Dim boxes = Function() {CType(Field(f, "ComboBoxProject1"), ComboBox), CType(Field(f, "ComboBoxOtherProject1"), ComboBox)}
-                For Each b As ComboBox In boxes()
-                    b.SelectedIndex = b.Items.Count - 1
-                Next
-                Dim chosen As String = item & ": " & String.Join(",", boxes().Select(Function(b) b.SelectedValue))
-                f.Close()
-                f = open()
-                Assert.Equal(chosen, item & ": " & String.Join(",", boxes().Select(Function(b) b.SelectedValue)))
-                f.Close()
-            Next
-        Finally
-            CloseChildren(main)
-        End Try
+        For Each item As String In {"FinancialConditionConsolidatedToolStripMenuItem", "IncomeAndExpensesConsolidatedToolStripMenuItem", "ItemizedScheduleOfOtherAssetsLiabilitiesToolStripMenuItem1",
+                                    "FinancialConditionConsolidatedToolStripMenuItem1", "IncomeAndExpensesConsolidatedToolStripMenuItem1", "ItemizedScheduleOfOtherAssetsLiabilitiesToolStripMenuItem2"}
+            Dim shown As String() = PickedAndShownAgain(main, item, "ComboBoxProject1", "ComboBoxOtherProject1")
+            Assert.Equal(shown(0), shown(1))
+        Next
     End Sub
 
 End Class

@@ -149,6 +149,30 @@ Public Module TestSupport
                        End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Opens a screen through its menu item, picks the last item of each named list, closes it and
+    ''' opens it again: the values picked, and the values the lists show again (then closed).
+    ''' </summary>
+    Public Function PickedAndShownAgain(ByVal main As MDIParent1, ByVal item As String, ParamArray lists() As String) As String()
+        Dim open = Function() As Form
+                       Dim before As Form() = main.MdiChildren
+                       CType(Field(main, item), ToolStripMenuItem).PerformClick()
+                       Return main.MdiChildren.Except(before).Single()
+                   End Function
+        Dim f As Form = open()
+        Dim shown = Function() item & ": " & String.Join(",", lists.Select(Function(n) CType(Field(f, n), ComboBox).SelectedValue))
+        For Each n As String In lists
+            Dim box As ComboBox = CType(Field(f, n), ComboBox)
+            box.SelectedIndex = box.Items.Count - 1
+        Next
+        Dim picked As String = shown()
+        f.Close()
+        f = open()
+        Dim again As String = shown()
+        f.Close()
+        Return {picked, again}
+    End Function
+
     ''' <summary>Closes every screen open in the main window.</summary>
     Public Sub CloseChildren(ByVal main As MDIParent1)
         For Each child As Form In main.MdiChildren
