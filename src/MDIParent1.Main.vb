@@ -19,9 +19,9 @@ Partial Public Class MDIParent1
     End Sub
 
     ''' <summary>
-    ''' Login: OK sets up the project and the menus (SetMenu_4380, on the designer's menu); Abort
-    ''' (the database was just created) ends the program; a failed login leaves the window with
-    ''' only File > Login and Exit, and Help, to use.
+    ''' Login: OK sets up the project and the menus (SetMenu_4380, on the designer's menu with the
+    ''' items of the roles off); Abort (the database was just created) ends the program; a failed
+    ''' login leaves the window with only File > Login and Exit, and Help, to use.
     ''' </summary>
     Private Sub ShowLogin()
         Dim fLogin As New frmLogin
@@ -30,6 +30,40 @@ Partial Public Class MDIParent1
                 For Each pair As KeyValuePair(Of ToolStripItem, Boolean()) In menu_start_state
                     pair.Key.Enabled = pair.Value(0)
                     pair.Key.Available = pair.Value(1)
+                Next
+                ' What SetMenu_4380 switches on for a role (admin, supervisor, or UserAccess' access
+                ' rows) starts off, so that each login gets only its own items.
+                For Each item As ToolStripItem In New ToolStripItem() { _
+                        UsersToolStripMenuItem, ProjectsToolStripMenuItem, RestoreDataToolStripMenuItem, CreateImageTableToolStripMenuItem, _
+                        BackupDataToolStripMenuItem, DatabaseToolStripMenuItem, UserLogListToolStripMenuItem, AuditTrailToolStripMenuItem, _
+                        MenuOptionsToolStripMenuItem, RegistrationToolStripMenuItem, ChartOfAccountsToolStripMenuItem, _
+                        ClientsToolStripMenuItem, LoanApplicationToolStripMenuItem, LoanApplication2ToolStripMenuItem, _
+                        LoanApplicationCMDMToolStripMenuItem, AccountRegisterToolStripMenuItem, CashCollectionToolStripMenuItem, _
+                        ForwardBalanceLoanToolStripMenuItem, DocumentIssuanceToolStripMenuItem, JournalToolStripMenuItem, _
+                        WithdrawalToolStripMenuItem, CashDisbursementCheckToolStripMenuItem, CashDisbursementCashToolStripMenuItem, _
+                        ZALVATIAToolStripMenuItem, PurchaseJournalToolStripMenuItem, SalesJournalToolStripMenuItem, _
+                        LoanApplicationRestructureToolStripMenuItem, LoanApplicationHousingToolStripMenuItem, _
+                        LoanApplicationModifiedToolStripMenuItem, LoanApplicationCarToolStripMenuItem, _
+                        LoanApplicationWithBenefitsToolStripMenuItem, LoanClosingStatusToolStripMenuItem, _
+                        LoanReleasedStatusToolStripMenuItem, LoanApplicationWithShareToolStripMenuItem, BatchPaymentPDCToolStripMenuItem, _
+                        BankReconToolStripMenuItem, SavingsInterestTransToolStripMenuItem, CollectionListToolStripMenuItem, _
+                        VerificationToolStripMenuItem, CashReceiptJournalToolStripMenuItem1, CashDisbursementJournalToolStripMenuItem1, _
+                        GeneralJournalToolStripMenuItem2, GeneralLedgerToolStripMenuItem1, FinancialsToolStripMenuItem, _
+                        LoansToolStripMenuItem, CreditAccountsToolStripMenuItem, ColumnInterfaceSummarizedToolStripMenuItem, _
+                        ColumnInterfaceToolStripMenuItem, MembersListToolStripMenuItem, OthersToolStripMenuItem, _
+                        PurchaseJournalToolStripMenuItem1, SalesJournalBookToolStripMenuItem, BIRRequirementsToolStripMenuItem, _
+                        MemberLedgerPrintingToolStripMenuItem, DailyCashPositionToolStripMenuItem1, DailySavingsDepositToolStripMenuItem, _
+                        FiscalYearToolStripMenuItem, LoanSetupToolStripMenuItem, CheckIssuanceToolStripMenuItem1, _
+                        LoanChargesToolStripMenuItem1, PrintingSetupToolStripMenuItem1, ShareCapitalSetupToolStripMenuItem, _
+                        WitdrawalSetupToolStripMenuItem, AccountSetupToolStripMenuItem, SavingsDepositSetupToolStripMenuItem, _
+                        TimeDepositSetupToolStripMenuItem, CustomPrintingToolStripMenuItem, DebitAccountSetupToolStripMenuItem, _
+                        ImportToTransaction2ToolStripMenuItem, SelectProjectToolStripMenuItem, TransactionCheckToolStripMenuItem, _
+                        ComputationToolStripMenuItem, SavingsInterestToolStripMenuItem, SavingsInterest2ToolStripMenuItem, _
+                        SavingsInterest3ToolStripMenuItem, SavingsInterestAccruedToolStripMenuItem, DividendToolStripMenuItem, _
+                        DamayanDistributionToolStripMenuItem, EventsToolsStripMenu, DataAnalysisToolStripMenuItem, LogoutToolStripMenuItem, _
+                        ChangePasswordToolStripMenuItem, CashCollectionWithReprintToolStripMenuItem, WithdrawalHoldOutToolStripMenuItem, _
+                        WithdrawalHoldOut2ToolStripMenuItem, AdjustmentGeneratorToolStripMenuItem, ForwardBalanceToolStripMenuItem1}
+                    item.Enabled = False
                 Next
                 ProjectID = My.Settings.ProjectID
                 gsProjectName = GetProjectName(ProjectID)

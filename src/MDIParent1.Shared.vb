@@ -21,7 +21,11 @@ Partial Public Class MDIParent1
             da.Fill(dt)
             For Each row As DataRow In dt.Rows
                 For Each item As ToolStripItem In AccessMenuItems(row("access").ToString)
-                    item.Enabled = True
+                    ' The menus it lies in too (Computation, Report > Loans), which a role's item may be.
+                    Do While item IsNot Nothing
+                        item.Enabled = True
+                        item = item.OwnerItem
+                    Loop
                 Next
             Next
         Catch ex As Exception

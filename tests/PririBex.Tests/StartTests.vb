@@ -107,4 +107,24 @@ Public Class StartTests
         main.LoginToolStripMenuItem.PerformClick()
         Assert.True(main.TransactionToolStripMenuItem.Enabled AndAlso main.ClientsToolStripMenuItem.Enabled AndAlso main.LogoutToolStripMenuItem.Available)
     End Sub
+
+    <Fact>
+    Public Sub AUserWithoutAdminStatusGetsTheMenusOfHisAccessRowsOnly()
+        Dim main As MDIParent1 = MainWindow()
+        Dim login As String = Unique("c")
+        RootQuery("CREATE USER '" & login & "'@'%' IDENTIFIED BY '1234" & gsPw & "'")
+        RootQuery("GRANT select, insert, update, delete, execute ON *.* TO '" & login & "'@'%'")
+        Exec("INSERT INTO users (user_login, user_name, admin) VALUES (@p0,@p0,0)", login)
+        Exec("INSERT INTO user_access (idproject, idaccess, idusers) SELECT @p0, idaccess, idusers FROM access, users " &
+             "WHERE access IN ('FILE-CLIENT','LOAN BALANCE') AND user_login=@p1", ProjectID, login)
+        Dim items As ToolStripMenuItem() = {main.ClientsToolStripMenuItem, main.LoansToolStripMenuItem, main.ForwardBalanceToolStripMenuItem1,
+            main.LogoutToolStripMenuItem, main.UsersToolStripMenuItem, main.ProjectsToolStripMenuItem, main.JournalToolStripMenuItem, main.FinancialsToolStripMenuItem}
+        AnswerAdminLogin(login, "1234")
+        main.LogoutToolStripMenuItem.PerformClick()
+        Assert.Equal(login, gsUserLogin)
+        Assert.Equal("True,True,True,True,False,False,False,False", String.Join(",", items.Select(Function(i) i.Enabled)))
+        AnswerAdminLogin()
+        main.LogoutToolStripMenuItem.PerformClick()
+        Assert.True(items.All(Function(i) i.Enabled))
+    End Sub
 End Class

@@ -234,12 +234,12 @@ Public Module TestSupport
         Return main
     End Function
 
-    ''' <summary>Answers the next login window with admin/admin, and the Free Trial box with Cancel.</summary>
-    Public Sub AnswerAdminLogin()
+    ''' <summary>Answers the next login window with admin/admin (or the login given), and the Free Trial box with Cancel.</summary>
+    Public Sub AnswerAdminLogin(Optional ByVal user As String = "admin", Optional ByVal password As String = "admin")
         OnDialog(Of frmLogin)(Sub(f)
                                   f.txtServer.Text = Server
-                                  f.UsernameTextBox.Text = "admin"
-                                  f.PasswordTextBox.Text = "admin"
+                                  f.UsernameTextBox.Text = user
+                                  f.PasswordTextBox.Text = password
                                   f.OK.PerformClick()
                               End Sub)
         OnDialog(Of DialogFreeTrial)(Sub(d) d.Cancel_Button.PerformClick())
