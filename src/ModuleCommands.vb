@@ -272,11 +272,12 @@ Public Module ModuleCommands
     End Function
 
     ''' <summary>
-    ''' One client with every field of the profile. Select parameter: @idclient.
+    ''' One client with every field of the profile and the user who made it (user_name, the
+    ''' screens' Created by). Select parameter: @idclient.
     ''' </summary>
     Public Function CreateAdapterCommands_Client() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT * FROM client WHERE idclient=@idclient", myConn)
+        myAdapter.SelectCommand = New MySqlCommand("SELECT c.*, u.user_name FROM client c LEFT JOIN users u ON c.idusers=u.idusers WHERE c.idclient=@idclient", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idclient", MySqlDbType.Int32)
         SetTableCommands(myAdapter, "client", "idclient", "idproject", "client_code", "account_name", "lastname", "firstname", "midname", "spousename", "birthdate",
                          "membership", "gender", "idgender", "civilstatus", "idcivil_status", "education", "occupation", "employee_id", "street", "town", "city",
@@ -1053,7 +1054,7 @@ Public Module ModuleCommands
     ''' The banks whose name matches. Select parameter: @bankname (pattern).
     ''' </summary>
     Public Function CreateAdapterCommands_Bank() As MySqlDataAdapter
-        Return LookupAdapter("bank", "idbank", "bankname", "closed", "date_entered", "idusers")
+        Return LookupAdapter("bank", "idbank", "bankname", "closed", "date_closed", "date_entered", "idusers")
     End Function
 
     ''' <summary>
@@ -1061,11 +1062,11 @@ Public Module ModuleCommands
     ''' </summary>
     Public Function CreateAdapterCommands_BankBranch() As MySqlDataAdapter
         Dim myAdapter As New MySqlDataAdapter
-        myAdapter.SelectCommand = New MySqlCommand("SELECT idbank_branch, idbank, branch, check_type, clearing_days, closed, date_entered, idusers FROM bank_branch " & _
+        myAdapter.SelectCommand = New MySqlCommand("SELECT idbank_branch, idbank, branch, check_type, clearing_days, closed, date_closed, date_entered, idusers FROM bank_branch " & _
                                                    "WHERE idbank=@idbank AND branch LIKE @branch ORDER BY branch", myConn)
         myAdapter.SelectCommand.Parameters.Add("@idbank", MySqlDbType.Int32)
         myAdapter.SelectCommand.Parameters.Add("@branch", MySqlDbType.VarChar).Value = "%"
-        SetTableCommands(myAdapter, "bank_branch", "idbank_branch", "idbank", "branch", "check_type", "clearing_days", "closed", "date_entered", "idusers")
+        SetTableCommands(myAdapter, "bank_branch", "idbank_branch", "idbank", "branch", "check_type", "clearing_days", "closed", "date_closed", "date_entered", "idusers")
         Return myAdapter
     End Function
 

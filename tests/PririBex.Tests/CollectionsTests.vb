@@ -186,6 +186,33 @@ Public Class CollectionsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CheckPaymentTakesANewBankAndBranchAndTheAmount()
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        Dim f As frmTranCashCollection3 = NewCollection(main)
+        Try
+            PayLoanAndAccount(f, m, 50)
+            Raise(f, "ToolStripButtonAddCheck_Click")
+            ' In each picker: Add, the new row's name, Save, Select.
+            For Each picker As Type In {GetType(frmSelectBank), GetType(frmSelectBankBranch)}
+                Dim name As String = m.code & picker.Name
+                Dim add As Action(Of Form) = Sub(d) Later(Sub()
+                                                              CType(Field(d, "ToolStripButtonAddNewBank"), ToolStripButton).PerformClick()
+                                                              CType(CType(Field(d, "myBindingSource"), BindingSource).Current, DataRowView)(If(picker Is GetType(frmSelectBank), "bankname", "branch")) = name
+                                                              CType(Field(d, "ButtonSave"), Button).PerformClick()
+                                                              CType(Field(d, "ButtonSelect"), Button).PerformClick()
+                                                          End Sub)
+                If picker Is GetType(frmSelectBank) Then OnDialog(Of frmSelectBank)(add) Else OnDialog(Of frmSelectBankBranch)(add)
+                Raise(f, If(picker Is GetType(frmSelectBank), "ToolStripButtonBankCheck_Click", "ToolStripButtonBankBranchCheck_Click"))
+                Assert.True(name.Equals(f.dgvCheck.CurrentRow.Cells(If(picker Is GetType(frmSelectBank), "bankname", "branch")).Value), MessagesText())
+            Next
+            Assert.Equal(150D, CDec(f.dgvCheck.CurrentRow.Cells("check_amount").Value))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>Acts on a dialog once it has finished opening (its own Shown/VisibleChanged work done).</summary>
     Private Shared Sub Later(ByVal act As Action)
         Dim t As New Timer With {.Interval = 150}

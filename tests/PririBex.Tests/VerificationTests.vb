@@ -130,6 +130,23 @@ Public Class VerificationTests
     End Sub
 
     <Fact>
+    Public Sub ClientScreensShowWhoMadeTheClientAndClose()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idclient As Object = NewClient()
+        Exec("UPDATE client SET idusers=@p0 WHERE idclient=@p1", gsUserID, idclient)
+        For Each item As String In {"AccountVerification4", "AccountVerification5", "AccountVerification7", "AccountVerification8", "Clients"}
+            CType(Field(main, item & "ToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            Dim f As Form = main.MdiChildren.Last()
+            SetField(f, "Client_ID", CInt(idclient))
+            SetField(f, "loaded_data", True)
+            CallPrivate(f, "RefreshClient")
+            Assert.Equal(Scalar("SELECT user_name FROM users WHERE idusers=@p0", gsUserID), CType(Field(f, "TextBoxCreatedby"), TextBox).Text)
+            f.Close()
+            Assert.True(f.IsDisposed, item & " " & MessagesText())
+        Next
+    End Sub
+
+    <Fact>
     Public Sub VerificationShowsTheClientsAccountsAndLoans()
         EnsureAdmin()
         Dim idclient As Object = NewClient()
