@@ -22,6 +22,7 @@ Public Module ModuleDatagridview2
         End With
         FitRowsToCellFonts(dgv)
         ChangeCurrentCheckBoxOnly(dgv)
+        NoSelectionChangedOnDispose(dgv)
     End Sub
 
 End Module

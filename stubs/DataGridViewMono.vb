@@ -34,4 +34,19 @@ Public Module DataGridViewMono
                                          End Sub
     End Sub
 
+    ' .NET's grid raises no SelectionChanged when it is disposed; Mono's clears its selection first,
+    ' so a screen's handler ran as its form closed, on grids already taken down (Account
+    ' Verification - 3 refilled its disposed loan lines grid and showed "Index was out of range"
+    ' twice). Under Mono a grid of a form being disposed drops its SelectionChanged handlers when
+    ' its window goes, which is before the grid itself is disposed.
+    Public Sub NoSelectionChangedOnDispose(ByVal dgv As System.Windows.Forms.DataGridView)
+        If Not OnMono Then Return
+        AddHandler dgv.HandleDestroyed, Sub(sender As Object, e As EventArgs)
+                                            Dim form As System.Windows.Forms.Form = dgv.FindForm()
+                                            If form Is Nothing OrElse Not form.Disposing Then Return
+                                            Dim events As System.ComponentModel.EventHandlerList = CType(GetType(System.ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dgv), System.ComponentModel.EventHandlerList)
+                                            events(GetType(System.Windows.Forms.DataGridView).GetField("SelectionChangedEvent", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)) = Nothing
+                                        End Sub
+    End Sub
+
 End Module

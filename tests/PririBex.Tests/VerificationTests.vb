@@ -303,4 +303,24 @@ Public Class VerificationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AccountVerification3ClosesWithALoanShown()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idclient As Object = NewClient()
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, total_loan_amount, terms, amortization, service_rate, addon, service_add_on, diminishing, posted, released, cancelled, closed, date_granted, maturity) " &
+             "VALUES (@p0,@p1,@p2,5000,5000,12,450,0,0,0,0,1,1,0,0,'2026-01-05','2027-01-05')", ProjectID, idclient, NewGL("LOAN", True))
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,(SELECT MAX(idloan) FROM loan))", NewLine(#1/5/2026#, Scalar("SELECT idgl4 FROM loan WHERE idloan=(SELECT MAX(idloan) FROM loan)"), idclient, 5000D, 0D))
+        main.AccountVerification3ToolStripMenuItem.PerformClick()
+        Dim f As frmClientVerification = main.MdiChildren.OfType(Of frmClientVerification)().Single()
+        Application.DoEvents()
+        AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
+        f.ButtonSearch.PerformClick()
+        Assert.Equal(1, f.DataGridViewLoans.Rows.Count)
+        Messages.Clear()
+        ' Mono's grids raised SelectionChanged while the closing screen was taken down.
+        f.Close()
+        Application.DoEvents()
+        Assert.Equal("", MessagesText())
+    End Sub
+
 End Class
