@@ -1243,13 +1243,14 @@ Partial Public Class frmLoanApplicationHousing
       End With ' existance dt
    End Sub
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb), on a cash
+    ' disbursement (CV) number: View Voucher opens it in frmTranCashDisbursementCheck_View.
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
         ' the local table.
         Dim myrow As DataRow = myDataSetTran.Tables(0).NewRow
-        Dim iddoc_type As String = GetDocTypeID("DM/CM")
+        Dim iddoc_type As String = GetDocTypeID("CASH DISBURSEMENT")
 
         Try
             ' The action runs only for an admin or a user with AddRight.

@@ -95,8 +95,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             ' throwing.
             strLoanTypeID = ComboBoxLoanType.SelectedValue & ""
             FillData_LoanCharges(strLoanTypeID)
-            ' The picked loan type's first charges type gives its rates and their units.
-            Enter_InterestRate(ComboBoxChargesType1.SelectedValue & "")
+            ' A loan type the user picks (the list focused) brings its first charges type's rates and
+            ' their units; not the saved type RefreshLoan sets before the loan amount box is filled.
+            If ComboBoxLoanType.Focused Then Enter_InterestRate(ComboBoxChargesType1.SelectedValue & "")
             ' A new loan type always resets both rates to 0, so they must be entered again for
             ' that type.
             TextBoxInterestRate.Text = 0

@@ -120,8 +120,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 loan_type_id = ComboBoxLoanType.SelectedValue & ""
 
                 FillData_LoanCharges(loan_type_id)
-                ' The picked loan type's first charges type gives its rates and their units.
-                Enter_InterestRate(ComboBoxChargesType1.SelectedValue & "")
+                ' A loan type the user picks (the list focused) brings its first charges type's rates and
+                ' their units; not the saved type RefreshLoan sets before the loan amount box is filled.
+                If ComboBoxLoanType.Focused Then Enter_InterestRate(ComboBoxChargesType1.SelectedValue & "")
 
 
                 ' Changing the loan type zeroes both rates, and staff must enter them again for

@@ -309,7 +309,7 @@ Partial Public Class frmLoanApplicationWithShare
 
 
     Private Sub ButtonSelectDocNumber_Click(sender As Object, e As EventArgs) Handles ButtonSelectDocNumber.Click
-        ' Create Voucher on an unused DM/CM number the user picks, rather than the next one.
+        ' Create Voucher on an unused CV number the user picks, rather than the next one.
         SelectCVNumber = True
         ButtonCheckVoucher_Click(sender, e)
         SelectCVNumber = False
@@ -1440,13 +1440,14 @@ Partial Public Class frmLoanApplicationWithShare
         End Try
     End Sub
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb), on a cash
+    ' disbursement (CV) number: View Voucher opens it in frmTranCashDisbursementCheck_View.
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
         ' the local table.
         Dim myrow As DataRow = myDataSetTran.Tables(0).NewRow
-        Dim iddoc_type As String = GetDocTypeID("DM/CM")
+        Dim iddoc_type As String = GetDocTypeID("CASH DISBURSEMENT")
 
         Try
             ' The action runs only for an admin or a user with AddRight.

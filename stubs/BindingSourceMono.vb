@@ -36,6 +36,10 @@ Public Class BindingSource
     Public Shadows Sub EndEdit()
         Dim view As DataRowView = TryCast(Current, DataRowView)
         Dim unchanged As Boolean = view IsNot Nothing AndAlso view.Row.RowState = DataRowState.Unchanged
+        ' .NET writes the values into the row's edit (its list manager began it), so the row changes
+        ' once, at the end; Mono's row changed on each value, and its list manager then showed the row
+        ' on every control, so a value not yet written (a voucher's Posted box) went back to the old one.
+        If OnMono AndAlso view IsNot Nothing Then view.BeginEdit()
         For Each b As System.Windows.Forms.Binding In OwnBindings()
             Try
                 b.WriteValue()

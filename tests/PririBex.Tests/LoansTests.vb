@@ -484,6 +484,7 @@ Public Class LoansTests
                 Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name=@p0", screen.Key)
                 Dim idloan As Integer = NewLoan(12000D)
                 Dim f As Form = OpenLoanScreen(main, screen.Value, screen.Key)
+                CType(Field(f, "ComboBoxLoanType"), ComboBox).Focus()
                 CType(Field(f, "ComboBoxLoanType"), ComboBox).SelectedValue = account
                 CreateSchedule(f, idloan, False, True, False)
                 Assert.True(1440D = CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)), screen.Key & ": " & CStr(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)) & " " & MessagesText())
@@ -519,7 +520,7 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Loan Application (or the screen of the given menu item) from its menu item, showing a loan of
-    ''' 1,000 whose Net Proceeds lines are the loan account (debit 1,000), the cash paid out (credit 600)
+    ''' 1,000 whose Net Proceeds lines are the loan account (debit 1,000, the loan's line), the cash paid out (credit 600)
     ''' and a savings line (code & "S", credit as given).
     ''' </summary>
     Private Shared Function LoanApplicationWithNetProceeds(ByVal main As MDIParent1, ByVal code As String, ByVal savings As Decimal, Optional ByVal handler As String = "LoanApplicationToolStripMenuItem_Click_Menu", Optional ByVal caption As String = "Loan Application") As Form
@@ -528,7 +529,7 @@ Public Class LoansTests
         Dim idclient As Object = Scalar("SELECT idclient FROM loan WHERE idloan=@p0", idloan)
         For Each line As Object() In {New Object() {"L", 1000D, 0D}, New Object() {"C", 0D, 600D}, New Object() {"S", 0D, savings}}
             Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code & CStr(line(0)))
-            Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit) SELECT @p0, idgl4, @p1, @p2, @p3 FROM gl4 WHERE gl4_code=@p4", idloan, idclient, line(1), line(2), code & CStr(line(0)))
+            Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit, idloan_previous) SELECT @p0, idgl4, @p1, @p2, @p3, IF(@p2>0,@p0,NULL) FROM gl4 WHERE gl4_code=@p4", idloan, idclient, line(1), line(2), code & CStr(line(0)))
         Next
         Dim f As Form = OpenLoanScreen(main, handler, caption)
         SetField(f, "Loan_ID", idloan)
@@ -537,7 +538,7 @@ Public Class LoansTests
     End Function
 
     ''' <summary>
-    ''' Create Voucher on Loan Application and on Loan Application - With Share: with no DM/CM number
+    ''' Create Voucher on Loan Application and on Loan Application - With Share: with no DM/CM (With Share: CV) number
     ''' left it creates nothing (Loan Application says why); with one issued, the voucher takes the
     ''' Net Proceeds lines as they stand, an amount typed on a line too (the savings line), and
     ''' balances without a Refresh.
@@ -545,10 +546,10 @@ Public Class LoansTests
     <Fact>
     Public Sub ReleaseVoucherTakesTheNetProceedsAsTyped()
         Dim main As MDIParent1 = MainWindow()
-        Dim dmcm As String = GetDocTypeID("DM/CM")
-        Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", dmcm)
         Try
-            For Each screen As String() In {New String() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application"}, New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
+            For Each screen As String() In {New String() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", "DM/CM"}, New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share", "CASH DISBURSEMENT"}}
+                Dim dmcm As String = GetDocTypeID(screen(2))
+                Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", dmcm)
                 Dim code As String = Unique("V")
                 Dim f As Form = LoanApplicationWithNetProceeds(main, code, 0D, screen(0), screen(1))
                 Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
@@ -575,16 +576,15 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Create Selected CV Number on Loan Application and on Loan Application - With Share creates the
-    ''' release voucher on the DM/CM number the user picks (not the next one), and the loan keeps its own number.
+    ''' release voucher on the DM/CM (With Share: CV) number the user picks (not the next one), and the loan keeps its own number.
     ''' </summary>
     <Fact>
     Public Sub CreateSelectedCVNumberCreatesTheVoucherOnThePickedNumber()
         Dim main As MDIParent1 = MainWindow()
-        Dim dmcm As String = GetDocTypeID("DM/CM")
         Try
-            For Each screen As String() In {New String() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application"}, New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
+            For Each screen As String() In {New String() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", "DM/CM"}, New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share", "CASH DISBURSEMENT"}}
                 Dim code As String = Unique("W")
-                Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,0)", ProjectID, dmcm, code & "A", code & "B")
+                Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,0)", ProjectID, GetDocTypeID(screen(2)), code & "A", code & "B")
                 Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D, screen(0), screen(1))
                 Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
                 Dim loanNumber As Object = Scalar("SELECT iddoc_num FROM loan WHERE idloan=@p0", idloan)
@@ -675,31 +675,89 @@ Public Class LoansTests
 
 
     ''' <summary>
+    ''' Create Next CV Number, then Post Voucher to Release Loan (on the screen of the given menu item):
+    ''' the voucher opens in its view (T), and Posted there posts it.
+    ''' </summary>
+    Private Shared Sub PostReleaseVoucher(Of T As Form)(ByVal main As MDIParent1, ByVal docType As String, ByVal handler As String, ByVal caption As String)
+        Dim code As String = Unique("P")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID(docType), code)
+        Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D, handler, caption)
+        Raise(f, "ButtonCheckVoucher_Click")
+        Messages.Clear()
+        OnDialog(Of T)(Sub(d)
+                           For i As Integer = 1 To 40
+                               If CType(Field(d, "dgvTranDet"), DataGridView).RowCount > 0 Then Exit For
+                               Pump(50)
+                           Next
+                           Raise(d, "CheckBoxPosted_Click")
+                           d.Close()
+                       End Sub)
+        Raise(f, "ButtonViewVoucher_Click")
+    End Sub
+
+    ''' <summary>
     ''' Post Voucher to Release Loan on Loan Application: the release voucher opens without an error
     ''' box, and Posted posts it.
     ''' </summary>
     <Fact>
     Public Sub PostVoucherToReleaseLoanPostsTheVoucher()
         Dim main As MDIParent1 = MainWindow()
-        Dim code As String = Unique("P")
-        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID("DM/CM"), code)
         Try
-            Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D)
-            Raise(f, "ButtonCheckVoucher_Click")
-            Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
-            Messages.Clear()
-            OnDialog(Of frmTranZALVATIA_View)(Sub(d)
-                                                 For i As Integer = 1 To 40
-                                                     If d.dgvTranDet.RowCount > 0 Then Exit For
-                                                     Pump(50)
-                                                 Next
-                                                 Raise(d, "CheckBoxPosted_Click")
-                                                 d.Close()
-                                             End Sub)
-            Raise(f, "ButtonViewVoucher_Click")
-            Assert.True(CBool(Scalar("SELECT t.posted FROM loan l JOIN tran t ON l.idtran=t.idtran WHERE l.idloan=@p0", idloan)), MessagesText())
+            PostReleaseVoucher(Of frmTranZALVATIA_View)(main, "DM/CM", "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
+            Assert.True(CBool(Scalar("SELECT t.posted FROM loan l JOIN tran t ON l.idtran=t.idtran WHERE l.idloan=(SELECT MAX(idloan) FROM loan)")), MessagesText())
             Assert.DoesNotContain("DateTime", MessagesText())
         Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' On Loan Application - Housing, - Car, - With Share and - Modified Interest the release voucher is
+    ''' a cash disbursement, which Post Voucher to Release Loan shows, posts and so releases the loan.
+    ''' </summary>
+    <Fact>
+    Public Sub CVScreensPostTheirReleaseVoucher()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String In {"Housing", "Car", "With Share", "Modified Interest"}
+                PostReleaseVoucher(Of frmTranCashDisbursementCheck_View)(main, "CASH DISBURSEMENT", "LoanApplication" & screen.Replace(" ", "").Replace("Interest", "") & "ToolStripMenuItem_Click", "Loan Application - " & screen)
+                Assert.True("1 1" = CStr(Scalar("SELECT CONCAT(t.posted, ' ', l.released) FROM loan l JOIN tran t ON l.idtran=t.idtran WHERE l.idloan=(SELECT MAX(idloan) FROM loan)")), screen & ": " & MessagesText())
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Search > Select Loan on Loan Application - DM/CM Straight and - Restructure Straight loads a saved
+    ''' loan whose type's charges type has a service fee rate, with no message.
+    ''' </summary>
+    <Fact>
+    Public Sub SearchLoadsASavedLoanOnTheStraightDMCMScreens()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("Q")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) SELECT @p0, idgl4, 12, 'YEAR', 12, 'MONTH', 2 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,1)", ProjectID, GetDocTypeID("LOAN APPLICATION"), code)
+        Dim idloan As Integer = NewLoan(12000D, True)
+        Exec("UPDATE loan SET idgl4=(SELECT idgl4 FROM gl4 WHERE gl4_code=@p1), iddoc_num=(SELECT iddoc_num FROM doc_num WHERE doc_num=@p1), interest_rate=12, service_rate=2 WHERE idloan=@p0", idloan, code)
+        Dim client As String = CStr(Scalar("SELECT c.client_code FROM loan l JOIN client c ON l.idclient=c.idclient WHERE l.idloan=@p0", idloan))
+        Try
+            For Each screen As String() In {New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - DM/CM Straight"}, New String() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure Straight"}}
+                Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name=@p0", screen(1))
+                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                OnDialog(Of frmSelectLoanAll)(Sub(d)
+                                                  d.TextBoxSearch.Text = client
+                                                  Raise(d, "frmSelectLoanRelease_Shown")
+                                                  d.ButtonSelectLoan.PerformClick()
+                                              End Sub)
+                Messages.Clear()
+                Raise(f, "ButtonSearch_Click")
+                Assert.True(idloan = CInt(Field(f, "Loan_ID")) AndAlso "" = MessagesText(), screen(1) & ": " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - DM/CM Straight','Loan Application - Restructure Straight')")
             CloseChildren(main)
         End Try
     End Sub
