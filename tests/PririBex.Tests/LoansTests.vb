@@ -680,6 +680,8 @@ Public Class LoansTests
     ''' </summary>
     Private Shared Sub PostReleaseVoucher(Of T As Form)(ByVal main As MDIParent1, ByVal docType As String, ByVal handler As String, ByVal caption As String)
         Dim code As String = Unique("P")
+        ' The next number is the lowest unused one of any project: earlier tests' numbers are taken.
+        Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", GetDocTypeID(docType))
         Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID(docType), code)
         Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D, handler, caption)
         Raise(f, "ButtonCheckVoucher_Click")
