@@ -31,6 +31,17 @@ Partial Public Class MDIParent1
                     pair.Key.Enabled = pair.Value(0)
                     pair.Key.Available = pair.Value(1)
                 Next
+                ProjectID = My.Settings.ProjectID
+                gsProjectName = GetProjectName(ProjectID)
+                gbInitial_Mode = Get_Initial_Mode(ProjectID)
+                Get_SystemDate()
+
+                If GetFreeTrial("pw") Then
+                    If DialogFreeTrial.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+                        ComputerRegistrationToolStripMenuItem1.PerformClick()
+                    End If
+                End If
+
                 ' What SetMenu_4380 switches on for a role (admin, supervisor, or UserAccess' access
                 ' rows) starts off, so that each login gets only its own items.
                 For Each item As ToolStripItem In New ToolStripItem() { _
@@ -65,17 +76,6 @@ Partial Public Class MDIParent1
                         WithdrawalHoldOut2ToolStripMenuItem, AdjustmentGeneratorToolStripMenuItem, ForwardBalanceToolStripMenuItem1}
                     item.Enabled = False
                 Next
-                ProjectID = My.Settings.ProjectID
-                gsProjectName = GetProjectName(ProjectID)
-                gbInitial_Mode = Get_Initial_Mode(ProjectID)
-                Get_SystemDate()
-
-                If GetFreeTrial("pw") Then
-                    If DialogFreeTrial.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-                        ComputerRegistrationToolStripMenuItem1.PerformClick()
-                    End If
-                End If
-
                 SetMenu_4380()
                 LoginToolStripMenuItem.Visible = False
                 LogoutToolStripMenuItem.Visible = True
