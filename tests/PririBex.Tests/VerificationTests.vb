@@ -137,9 +137,9 @@ Public Class VerificationTests
         For Each item As String In {"AccountVerification4", "AccountVerification5", "AccountVerification7", "AccountVerification8", "Clients"}
             CType(Field(main, item & "ToolStripMenuItem"), ToolStripMenuItem).PerformClick()
             Dim f As Form = main.MdiChildren.Last()
-            SetField(f, "Client_ID", CInt(idclient))
-            SetField(f, "loaded_data", True)
-            CallPrivate(f, "RefreshClient")
+            Application.DoEvents()
+            AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
+            CType(Field(f, "ButtonSearch"), Button).PerformClick()
             Assert.Equal(Scalar("SELECT user_name FROM users WHERE idusers=@p0", gsUserID), CType(Field(f, "TextBoxCreatedby"), TextBox).Text)
             f.Close()
             Assert.True(f.IsDisposed, item & " " & MessagesText())
