@@ -67,8 +67,6 @@ Public Module ModuleCalendarCell
             End Get
         End Property
 
-        Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
-
     End Class
 
     Public Class CalendarEditingControl

@@ -50,6 +50,4 @@ Public Class DataGridViewComboBoxColumn
 
     End Class
 
-    Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
-
 End Class

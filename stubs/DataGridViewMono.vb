@@ -5,7 +5,8 @@
 
 Public Module DataGridViewMono
 
-    Private ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+    ' Also read by the grid's date cell (ModuleCalendarCell) and combo box cell (DataGridViewComboBoxMono).
+    Friend ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
     Public Sub FitRowsToCellFonts(ByVal dgv As System.Windows.Forms.DataGridView)
         If Not OnMono Then Return
