@@ -100,6 +100,7 @@ Partial Public Class MDIParent1
         CloseAllToolStripMenuItem_Click(sender, e)
         Add_Audit_Trail("LOGOUT", "", "")
         myConn.Close()
+        MySql.Data.MySqlClient.MySqlConnection.ClearPool(myConn)
         LoginToolStripMenuItem.Visible = True
         LogoutToolStripMenuItem.Visible = False
         gsUserLogin = ""

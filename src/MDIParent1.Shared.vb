@@ -62,7 +62,9 @@ Partial Public Class MDIParent1
                                             LoanApplicationModifiedToolStripMenuItem, LoanApplicationCarToolStripMenuItem,
                                             LoanApplicationWithBenefitsToolStripMenuItem, LoanApplicationWithShareToolStripMenuItem}
             Case "TRANSACTION-PURCHASE JOURNAL"
-                Return New ToolStripItem() {PurchaseJournalToolStripMenuItem, SalesJournalToolStripMenuItem}
+                Return New ToolStripItem() {PurchaseJournalToolStripMenuItem}
+            Case "TRANSACTION-SALES JOURNAL"
+                Return New ToolStripItem() {SalesJournalToolStripMenuItem}
             Case "TRANSACTION-SAVINGS WITHDRAWAL"
                 Return New ToolStripItem() {WithdrawalToolStripMenuItem, WithdrawalHoldOutToolStripMenuItem, WithdrawalHoldOut2ToolStripMenuItem}
             Case "VERIFIER-CLIENT VERIFICATION"

@@ -111,20 +111,61 @@ Public Class StartTests
     <Fact>
     Public Sub AUserWithoutAdminStatusGetsTheMenusOfHisAccessRowsOnly()
         Dim main As MDIParent1 = MainWindow()
-        Dim login As String = Unique("c")
-        RootQuery("CREATE USER '" & login & "'@'%' IDENTIFIED BY '1234" & gsPw & "'")
-        RootQuery("GRANT select, insert, update, delete, execute ON *.* TO '" & login & "'@'%'")
-        Exec("INSERT INTO users (user_login, user_name, admin) VALUES (@p0,@p0,0)", login)
-        Exec("INSERT INTO user_access (idproject, idaccess, idusers) SELECT @p0, idaccess, idusers FROM access, users " &
-             "WHERE access IN ('FILE-CLIENT','LOAN BALANCE') AND user_login=@p1", ProjectID, login)
+        Dim login As String = NewClerk("FILE-CLIENT", "LOAN BALANCE", "TRANSACTION-SALES JOURNAL")
         Dim items As ToolStripMenuItem() = {main.ClientsToolStripMenuItem, main.LoansToolStripMenuItem, main.ForwardBalanceToolStripMenuItem1,
-            main.LogoutToolStripMenuItem, main.UsersToolStripMenuItem, main.ProjectsToolStripMenuItem, main.JournalToolStripMenuItem, main.FinancialsToolStripMenuItem}
+            main.LogoutToolStripMenuItem, main.SalesJournalToolStripMenuItem, main.UsersToolStripMenuItem, main.ProjectsToolStripMenuItem,
+            main.JournalToolStripMenuItem, main.FinancialsToolStripMenuItem, main.PurchaseJournalToolStripMenuItem}
         AnswerAdminLogin(login, "1234")
         main.LogoutToolStripMenuItem.PerformClick()
         Assert.Equal(login, gsUserLogin)
-        Assert.Equal("True,True,True,True,False,False,False,False", String.Join(",", items.Select(Function(i) i.Enabled)))
+        Assert.Equal("True,True,True,True,True,False,False,False,False,False", String.Join(",", items.Select(Function(i) i.Enabled)))
         AnswerAdminLogin()
         main.LogoutToolStripMenuItem.PerformClick()
         Assert.True(items.All(Function(i) i.Enabled))
     End Sub
+
+    <Fact>
+    Public Sub AfterLogoutTheServerChecksAChangedPasswordAgain()
+        Dim main As MDIParent1 = MainWindow()
+        Dim login As String = NewClerk()
+        AnswerAdminLogin(login, "1234")
+        main.LogoutToolStripMenuItem.PerformClick()
+        OnDialog(Of frmChangePassword)(Sub(f)
+                                           f.TextBoxOldPassword.Text = "1234"
+                                           f.TextBoxNewPassword.Text = "pw2026"
+                                           f.TextBoxConfirmPassword.Text = "pw2026"
+                                           f.ButtonOK.PerformClick()
+                                       End Sub)
+        main.ChangePasswordToolStripMenuItem.PerformClick()
+        Messages.Clear()
+        OnDialog(Of frmLogin)(Sub(f)
+                                  f.txtServer.Text = Server
+                                  f.UsernameTextBox.Text = login
+                                  f.PasswordTextBox.Text = "1234"
+                                  f.OK.PerformClick()
+                                  If f.DialogResult = DialogResult.OK Then Return
+                                  f.PasswordTextBox.Text = "pw2026"
+                                  f.OK.PerformClick()
+                              End Sub)
+        OnDialog(Of DialogFreeTrial)(Sub(d) d.Cancel_Button.PerformClick())
+        main.LogoutToolStripMenuItem.PerformClick()
+        Assert.Contains("Access denied", MessagesText())
+        Assert.DoesNotContain("concurrency", MessagesText())
+        Assert.Equal(login, gsUserLogin)
+        AnswerAdminLogin()
+        main.LogoutToolStripMenuItem.PerformClick()
+    End Sub
+
+    ''' <summary>A MariaDB login with password 1234 and a users row without admin status, with the access rows given.</summary>
+    Private Function NewClerk(ParamArray access() As String) As String
+        Dim login As String = Unique("c")
+        RootQuery("CREATE USER '" & login & "'@'%' IDENTIFIED BY '1234" & gsPw & "'")
+        RootQuery("GRANT select, insert, update, delete, execute ON *.* TO '" & login & "'@'%'")
+        Exec("INSERT INTO users (user_login, user_name, admin) VALUES (@p0,@p0,0)", login)
+        For Each a As String In access
+            Exec("INSERT INTO user_access (idproject, idaccess, idusers) SELECT @p0, idaccess, idusers FROM access, users " &
+                 "WHERE access=@p1 AND user_login=@p2", ProjectID, a, login)
+        Next
+        Return login
+    End Function
 End Class
