@@ -169,6 +169,8 @@ Partial Public Class frmLoanApplicationHousing
         End If
         Me.Cursor = Cursors.WaitCursor
         AddNewCheckVoucher()
+        ' With a bank and a check picked, the check pays the net proceeds and balances the voucher.
+        If IDBank > 0 And IDCheck > 0 Then AddCheckItem()
         FillData_TranDetCV(IDTran)
     End Sub
 

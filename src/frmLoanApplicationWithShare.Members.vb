@@ -154,7 +154,8 @@ Partial Public Class frmLoanApplicationWithShare
     Private Sub ButtonCheckVoucher_Click(sender As Object, e As EventArgs) Handles ButtonCheckVoucher.Click
         ' Creates the voucher that releases the loan from its Net Proceeds lines (once per loan).
         If gbAdminStatus = False And AddRight = False Then Exit Sub
-        If CheckBoxPosted.Checked Then Exit Sub
+        ' Bank and Check Number work here on a posted loan only, which takes its voucher with the check.
+        If CheckBoxPosted.Checked And IDCheck = 0 Then Exit Sub
         If Loan_ID <= 0 Then
             MsgBox("Please save the loan application first.", MsgBoxStyle.Information, Me.Text)
             Exit Sub
@@ -169,6 +170,8 @@ Partial Public Class frmLoanApplicationWithShare
         End If
         Me.Cursor = Cursors.WaitCursor
         AddNewCheckVoucher()
+        ' With a bank and a check picked, the check pays the net proceeds and balances the voucher.
+        If IDBank > 0 And IDCheck > 0 Then AddCheckItem()
         FillData_TranDetCV(IDTran)
     End Sub
 

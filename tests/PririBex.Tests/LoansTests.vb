@@ -675,15 +675,23 @@ Public Class LoansTests
 
 
     ''' <summary>
-    ''' Create Next CV Number, then Post Voucher to Release Loan (on the screen of the given menu item):
-    ''' the voucher opens in its view (T), and Posted there posts it.
+    ''' Create Next CV Number (after Bank and Check Number when a bank is named), then Post Voucher to
+    ''' Release Loan (on the screen of the given menu item): the voucher opens in its view (T), and
+    ''' Posted there posts it.
     ''' </summary>
-    Private Shared Sub PostReleaseVoucher(Of T As Form)(ByVal main As MDIParent1, ByVal docType As String, ByVal handler As String, ByVal caption As String)
+    Private Shared Sub PostReleaseVoucher(Of T As Form)(ByVal main As MDIParent1, ByVal docType As String, ByVal handler As String, ByVal caption As String, Optional ByVal bank As String = Nothing)
         Dim code As String = Unique("P")
         ' The next number is the lowest unused one of any project: earlier tests' numbers are taken.
         Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", GetDocTypeID(docType))
         Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID(docType), code)
-        Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D, handler, caption)
+        ' With a bank (and its check number of the same name) picked, 400 of net proceeds is left for the check.
+        Dim f As Form = LoanApplicationWithNetProceeds(main, code, If(bank Is Nothing, 400D, 0D), handler, caption)
+        If bank IsNot Nothing Then
+            AnswerPicker(Of frmSelectBankCompany)(bank)
+            Raise(f, "ButtonBank_Click")
+            AnswerPicker(Of frmSelectCheckNumber)(bank)
+            Raise(f, "ButtonCheckNumber_Click")
+        End If
         Raise(f, "ButtonCheckVoucher_Click")
         Messages.Clear()
         OnDialog(Of T)(Sub(d)
@@ -760,6 +768,26 @@ Public Class LoansTests
             Next
         Finally
             Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - DM/CM Straight','Loan Application - Restructure Straight')")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - Housing, Bank and Check Number picked: Create Voucher puts the check for the
+    ''' net proceeds on the voucher, so Post Voucher to Release Loan posts it and releases the loan, and
+    ''' the check number is used.
+    ''' </summary>
+    <Fact>
+    Public Sub HousingReleaseVoucherPaysTheNetProceedsByThePickedCheck()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("K")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code)
+        Exec("INSERT INTO bank_our (idproject, bankname, idgl4) SELECT @p0, @p1, idgl4 FROM gl4 WHERE gl4_code=@p1", ProjectID, code)
+        Exec("INSERT INTO check_num (idproject, idbank_our, check_num) SELECT @p0, idbank_our, @p1 FROM bank_our WHERE bankname=@p1", ProjectID, code)
+        Try
+            PostReleaseVoucher(Of frmTranCashDisbursementCheck_View)(main, "CASH DISBURSEMENT", "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing", code)
+            Assert.True("1 1 1" = CStr(Scalar("SELECT CONCAT(t.posted, ' ', l.released, ' ', c.used) FROM loan l JOIN tran t ON l.idtran=t.idtran JOIN check_num c ON c.check_num=@p0 WHERE l.idloan=(SELECT MAX(idloan) FROM loan)", code)), MessagesText())
+        Finally
             CloseChildren(main)
         End Try
     End Sub
