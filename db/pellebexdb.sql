@@ -1343,7 +1343,8 @@ CREATE TABLE `check_out` (
   `cancelled` tinyint(1) NOT NULL DEFAULT '0',
   PRIMARY KEY (`idcheck_out`),
   KEY `Index_tran` (`idtran`),
-  KEY `Index_check_num` (`idcheck_num`)
+  KEY `Index_check_num` (`idcheck_num`),
+  CONSTRAINT `FK_check_out_1` FOREIGN KEY (`idtran`) REFERENCES `tran` (`idtran`) ON DELETE CASCADE
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 -- Checks received (collections).

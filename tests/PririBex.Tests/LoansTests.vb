@@ -675,9 +675,9 @@ Public Class LoansTests
 
 
     ''' <summary>
-    ''' Create Next CV Number (after Bank and Check Number when a bank is named), then Post Voucher to
-    ''' Release Loan (on the screen of the given menu item): the voucher opens in its view (T), and
-    ''' Posted there posts it.
+    ''' Create Next CV Number (after Bank and Check Number when a bank is named, and a first voucher
+    ''' made and deleted with them), then Post Voucher to Release Loan (on the screen of the given
+    ''' menu item): the voucher opens in its view (T), and Posted there posts it.
     ''' </summary>
     Private Shared Sub PostReleaseVoucher(Of T As Form)(ByVal main As MDIParent1, ByVal docType As String, ByVal handler As String, ByVal caption As String, Optional ByVal bank As String = Nothing)
         Dim code As String = Unique("P")
@@ -687,10 +687,14 @@ Public Class LoansTests
         ' With a bank (and its check number of the same name) picked, 400 of net proceeds is left for the check.
         Dim f As Form = LoanApplicationWithNetProceeds(main, code, If(bank Is Nothing, 400D, 0D), handler, caption)
         If bank IsNot Nothing Then
-            AnswerPicker(Of frmSelectBankCompany)(bank)
-            Raise(f, "ButtonBank_Click")
-            AnswerPicker(Of frmSelectCheckNumber)(bank)
-            Raise(f, "ButtonCheckNumber_Click")
+            ' Twice: Delete Voucher frees the check, so it is listed and taken again.
+            For round As Integer = 1 To 2
+                AnswerPicker(Of frmSelectBankCompany)(bank)
+                Raise(f, "ButtonBank_Click")
+                AnswerPicker(Of frmSelectCheckNumber)(bank)
+                Raise(f, "ButtonCheckNumber_Click")
+                If round = 1 Then Raise(f, "ButtonCheckVoucher_Click") : Raise(f, "ButtonDeleteVoucher_Click")
+            Next
         End If
         Raise(f, "ButtonCheckVoucher_Click")
         Messages.Clear()
