@@ -48,6 +48,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
         End If
         Me.Cursor = Cursors.WaitCursor
         AddNewCheckVoucher()
+        ' With a bank account picked, it pays the net proceeds and balances the voucher.
+        If IDBankGL > 0 Then AddCheckItem()
         FillData_TranDetCV(IDTran)
     End Sub
 

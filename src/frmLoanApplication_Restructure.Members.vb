@@ -139,6 +139,8 @@ Partial Public Class frmLoanApplication_Restructure
         End If
         Me.Cursor = Cursors.WaitCursor
         AddNewCheckVoucher()
+        ' With a bank account picked, it pays the net proceeds and balances the voucher.
+        If IDBankGL > 0 Then AddCheckItem()
         FillData_TranDetCV(IDTran)
     End Sub
 

@@ -169,6 +169,8 @@ Partial Public Class frmLoanApplication_Restructure2
         End If
         Me.Cursor = Cursors.WaitCursor
         AddNewCheckVoucher()
+        ' With a bank account picked, it pays the net proceeds and balances the voucher.
+        If IDBankGL > 0 Then AddCheckItem()
         FillData_TranDetCV(IDTran)
     End Sub
 

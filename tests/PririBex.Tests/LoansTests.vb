@@ -689,10 +689,16 @@ Public Class LoansTests
         If bank IsNot Nothing Then
             ' Twice: Delete Voucher frees the check, so it is listed and taken again.
             For round As Integer = 1 To 2
-                AnswerPicker(Of frmSelectBankCompany)(bank)
-                Raise(f, "ButtonBank_Click")
-                AnswerPicker(Of frmSelectCheckNumber)(bank)
-                Raise(f, "ButtonCheckNumber_Click")
+                ' A DM/CM screen's Bank picks a GL account (of that name), and takes no check.
+                If docType = "DM/CM" Then
+                    AnswerPicker(Of frmSelectGL)(bank)
+                    Raise(f, "ButtonBank_Click")
+                Else
+                    AnswerPicker(Of frmSelectBankCompany)(bank)
+                    Raise(f, "ButtonBank_Click")
+                    AnswerPicker(Of frmSelectCheckNumber)(bank)
+                    Raise(f, "ButtonCheckNumber_Click")
+                End If
                 If round = 1 Then Raise(f, "ButtonCheckVoucher_Click") : Raise(f, "ButtonDeleteVoucher_Click")
             Next
         End If
@@ -792,6 +798,31 @@ Public Class LoansTests
             PostReleaseVoucher(Of frmTranCashDisbursementCheck_View)(main, "CASH DISBURSEMENT", "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing", code)
             Assert.True("1 1 1" = CStr(Scalar("SELECT CONCAT(t.posted, ' ', l.released, ' ', c.used) FROM loan l JOIN tran t ON l.idtran=t.idtran JOIN check_num c ON c.check_num=@p0 WHERE l.idloan=(SELECT MAX(idloan) FROM loan)", code)), MessagesText())
         Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - Restructure 2, - Restructure, - Restructure Straight and - ZALVATIA 2, a bank
+    ''' account picked with Bank: Create Voucher credits it with the net proceeds, so Post Voucher to
+    ''' Release Loan posts the DM/CM and releases the loan.
+    ''' </summary>
+    <Fact>
+    Public Sub DMCMReleaseVoucherPaysTheNetProceedsFromThePickedBank()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("G")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code)
+        Try
+            ' Menu item, screen, and the menu option switched before it (Restructure 2 off, Restructure Straight on).
+            For Each screen As String() In {New String() {"Restructure", "Restructure 2", ""}, New String() {"Restructure", "Restructure", "Restructure 2"},
+                                            New String() {"Restructure", "Restructure Straight", "Restructure Straight"}, New String() {"CMDM", "ZALVATIA 2", ""}}
+                Exec("UPDATE menu_options SET accessibility=@p1 WHERE menu_name=@p0", "Loan Application - " & screen(2), If(screen(2) = "Restructure 2", 0, 1))
+                PostReleaseVoucher(Of frmTranZALVATIA_View)(main, "DM/CM", "LoanApplication" & screen(0) & "ToolStripMenuItem_Click", "Loan Application - " & screen(1), code)
+                Assert.True("1 1 400.00" = Scalar("SELECT CONCAT(t.posted, ' ', l.released, ' ', SUM(d.credit)) FROM loan l JOIN tran t ON l.idtran=t.idtran JOIN trandet d ON d.idtran=t.idtran JOIN gl4 g ON d.idgl4=g.idgl4 AND g.gl4_code=@p0 WHERE l.idloan=(SELECT MAX(idloan) FROM loan)", code) & "", screen(1) & ": " & MessagesText())
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application - Restructure 2'")
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Restructure Straight'")
             CloseChildren(main)
         End Try
     End Sub
