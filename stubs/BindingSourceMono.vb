@@ -29,8 +29,22 @@ Public Class BindingSource
     ' first). Bindings made before the list knows its columns are set up on the next change.
     Private Sub WatchBindings()
         If OnMono Then AddHandler CurrencyManager.Bindings.CollectionChanged, Sub(sender As Object, e As System.ComponentModel.CollectionChangeEventArgs)
-                                                                                   If e.Action = System.ComponentModel.CollectionChangeAction.Add Then FormatBinding(CType(e.Element, System.Windows.Forms.Binding))
+                                                                                   If e.Action = System.ComponentModel.CollectionChangeAction.Add Then
+                                                                                       FormatBinding(CType(e.Element, System.Windows.Forms.Binding))
+                                                                                       AddHandler CType(e.Element, System.Windows.Forms.Binding).Parse, AddressOf BeginRowEdit
+                                                                                   End If
                                                                                End Sub
+    End Sub
+
+    ' .NET's list manager begins the current row's edit, so the value a bound control writes as it
+    ' loses the focus goes into that edit and the row changes once, when the edit ends (EndEdit, a
+    ' move). Mono's row changed at once, and Mono's manager, once it began an edit itself (a list
+    ' filled before its controls were bound, as a Search does), then showed the row on every
+    ' control: the charges type and terms a loan type had just filled went back to the row's blanks.
+    ' Mono's binding raises Parse just before it writes.
+    Private Sub BeginRowEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
+        Dim view As DataRowView = TryCast(CType(sender, System.Windows.Forms.Binding).BindingManagerBase.Current, DataRowView)
+        If view IsNot Nothing Then view.BeginEdit()
     End Sub
 
     Public Shadows Sub EndEdit()

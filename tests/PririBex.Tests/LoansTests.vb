@@ -763,4 +763,41 @@ Public Class LoansTests
             CloseChildren(main)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Loan Application after Search > Select Loan: a new loan (Starting Number) whose loan type the
+    ''' user picks, the focus then moving on, is saved with that type's charges type and terms.
+    ''' </summary>
+    <Fact>
+    Public Sub NewLoanAfterSearchKeepsTheChargesTypeOfItsLoanType()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("T")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) SELECT @p0, idgl4, 12, 'YEAR', 12, 'MONTH', 2 FROM gl4 WHERE gl4_code=@p0", code)
+        ' The saved loan (posted and released, as Select Loan lists) on number code & "S", the new one on code.
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,1)", ProjectID, GetDocTypeID("LOAN APPLICATION"), code, code & "S")
+        Dim idloan As Integer = NewLoan(12000D, True)
+        Exec("UPDATE loan SET idgl4=(SELECT idgl4 FROM gl4 WHERE gl4_code=@p1), iddoc_num=(SELECT iddoc_num FROM doc_num WHERE doc_num=@p2), interest_rate=12, service_rate=2, service_amount=0 WHERE idloan=@p0", idloan, code, code & "S")
+        Dim client As String = CStr(Scalar("SELECT c.client_code FROM loan l JOIN client c ON l.idclient=c.idclient WHERE l.idloan=@p0", idloan))
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
+            OnDialog(Of frmSelectLoanAll)(Sub(d)
+                                              d.TextBoxSearch.Text = client
+                                              Raise(d, "frmSelectLoanRelease_Shown")
+                                              d.ButtonSelectLoan.PerformClick()
+                                          End Sub)
+            Raise(f, "ButtonSearch_Click")
+            AnswerPicker(Of frmSelectStartingNumberLoan)(code)
+            Raise(f, "ButtonStartingNumber_Click")
+            Dim types As ComboBox = CType(Field(f, "ComboBoxLoanType"), ComboBox)
+            types.Focus()
+            types.SelectedValue = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+            CType(Field(f, "TextBoxInterestRate"), TextBox).Focus()
+            Messages.Clear()
+            Raise(f, "ButtonSave_Click")
+            Assert.Equal(code & " 12 Loan Application: Save successful.", Scalar("SELECT CONCAT(IFNULL(t.loan_charges_type,'none'),' ',l.terms) FROM loan l JOIN doc_num d ON l.iddoc_num=d.iddoc_num LEFT JOIN loan_charges_type t ON l.idloan_charges_type=t.idloan_charges_type WHERE d.doc_num=@p0", code) & " " & MessagesText())
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
 End Class
