@@ -36,12 +36,13 @@ Public Class BindingSource
                                                                                End Sub
     End Sub
 
-    ' .NET's list manager begins the current row's edit, so the value a bound control writes as it
-    ' loses the focus goes into that edit and the row changes once, when the edit ends (EndEdit, a
-    ' move). Mono's row changed at once, and Mono's manager, once it began an edit itself (a list
-    ' filled before its controls were bound, as a Search does), then showed the row on every
-    ' control: the charges type and terms a loan type had just filled went back to the row's blanks.
-    ' Mono's binding raises Parse just before it writes.
+    ' .NET's list manager begins the current row's edit, so the value a bound control writes (as it
+    ' loses the focus, or in EndEdit) goes into that edit and the row changes once, when the edit
+    ' ends (EndEdit, a move). Mono's row changed on each value, and Mono's manager, once it began an
+    ' edit itself (a list filled before its controls were bound, as a Search does), then showed the
+    ' row on every control: a value not yet written went back to the row's (a voucher's Posted box;
+    ' the charges type and terms a loan type had just filled). Mono's binding raises Parse just
+    ' before it writes.
     Private Sub BeginRowEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
         Dim view As DataRowView = TryCast(CType(sender, System.Windows.Forms.Binding).BindingManagerBase.Current, DataRowView)
         If view IsNot Nothing Then view.BeginEdit()
@@ -50,10 +51,6 @@ Public Class BindingSource
     Public Shadows Sub EndEdit()
         Dim view As DataRowView = TryCast(Current, DataRowView)
         Dim unchanged As Boolean = view IsNot Nothing AndAlso view.Row.RowState = DataRowState.Unchanged
-        ' .NET writes the values into the row's edit (its list manager began it), so the row changes
-        ' once, at the end; Mono's row changed on each value, and its list manager then showed the row
-        ' on every control, so a value not yet written (a voucher's Posted box) went back to the old one.
-        If OnMono AndAlso view IsNot Nothing Then view.BeginEdit()
         For Each b As System.Windows.Forms.Binding In OwnBindings()
             Try
                 b.WriteValue()
