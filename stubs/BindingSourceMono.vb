@@ -29,17 +29,28 @@ Public Class BindingSource
     ' first). Bindings made before the list knows its columns are set up on the next change.
     Private Sub WatchBindings()
         If OnMono Then AddHandler CurrencyManager.Bindings.CollectionChanged, Sub(sender As Object, e As System.ComponentModel.CollectionChangeEventArgs)
-                                                                                   If e.Action = System.ComponentModel.CollectionChangeAction.Add Then FormatBinding(CType(e.Element, System.Windows.Forms.Binding))
+                                                                                   If e.Action = System.ComponentModel.CollectionChangeAction.Add Then
+                                                                                       FormatBinding(CType(e.Element, System.Windows.Forms.Binding))
+                                                                                       AddHandler CType(e.Element, System.Windows.Forms.Binding).Parse, AddressOf BeginRowEdit
+                                                                                   End If
                                                                                End Sub
+    End Sub
+
+    ' .NET's list manager begins the current row's edit, so the value a bound control writes (as it
+    ' loses the focus, or in EndEdit) goes into that edit and the row changes once, when the edit
+    ' ends (EndEdit, a move). Mono's row changed on each value, and Mono's manager, once it began an
+    ' edit itself (a list filled before its controls were bound, as a Search does), then showed the
+    ' row on every control: a value not yet written went back to the row's (a voucher's Posted box;
+    ' the charges type and terms a loan type had just filled). Mono's binding raises Parse just
+    ' before it writes.
+    Private Sub BeginRowEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
+        Dim view As DataRowView = TryCast(CType(sender, System.Windows.Forms.Binding).BindingManagerBase.Current, DataRowView)
+        If view IsNot Nothing Then view.BeginEdit()
     End Sub
 
     Public Shadows Sub EndEdit()
         Dim view As DataRowView = TryCast(Current, DataRowView)
         Dim unchanged As Boolean = view IsNot Nothing AndAlso view.Row.RowState = DataRowState.Unchanged
-        ' .NET writes the values into the row's edit (its list manager began it), so the row changes
-        ' once, at the end; Mono's row changed on each value, and its list manager then showed the row
-        ' on every control, so a value not yet written (a voucher's Posted box) went back to the old one.
-        If OnMono AndAlso view IsNot Nothing Then view.BeginEdit()
         For Each b As System.Windows.Forms.Binding In OwnBindings()
             Try
                 b.WriteValue()
