@@ -749,30 +749,43 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' A saved loan (posted and released, as Select Loan lists) on number code & "S", of loan type code,
+    ''' whose charges type (code) has 12% a year, 12 months and a 2% service fee rate.
+    ''' </summary>
+    Private Shared Function SavedLoanOfChargedType(ByVal code As String) As Integer
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) SELECT @p0, idgl4, 12, 'YEAR', 12, 'MONTH', 2 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,1)", ProjectID, GetDocTypeID("LOAN APPLICATION"), code & "S")
+        Dim idloan As Integer = NewLoan(12000D, True)
+        Exec("UPDATE loan SET idgl4=(SELECT idgl4 FROM gl4 WHERE gl4_code=@p1), iddoc_num=(SELECT iddoc_num FROM doc_num WHERE doc_num=@p2), interest_rate=12, service_rate=2 WHERE idloan=@p0", idloan, code, code & "S")
+        Return idloan
+    End Function
+
+    ''' <summary>Search / on a loan screen, the Select Loan picker choosing the loan given.</summary>
+    Private Shared Sub SearchLoan(ByVal f As Form, ByVal idloan As Integer)
+        Dim client As String = CStr(Scalar("SELECT c.client_code FROM loan l JOIN client c ON l.idclient=c.idclient WHERE l.idloan=@p0", idloan))
+        OnDialog(Of frmSelectLoanAll)(Sub(d)
+                                          d.TextBoxSearch.Text = client
+                                          Raise(d, "frmSelectLoanRelease_Shown")
+                                          d.ButtonSelectLoan.PerformClick()
+                                      End Sub)
+        Raise(f, "ButtonSearch_Click")
+    End Sub
+
+    ''' <summary>
     ''' Search > Select Loan on Loan Application - DM/CM Straight and - Restructure Straight loads a saved
     ''' loan whose type's charges type has a service fee rate, with no message.
     ''' </summary>
     <Fact>
     Public Sub SearchLoadsASavedLoanOnTheStraightDMCMScreens()
         Dim main As MDIParent1 = MainWindow()
-        Dim code As String = Unique("Q")
-        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
-        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) SELECT @p0, idgl4, 12, 'YEAR', 12, 'MONTH', 2 FROM gl4 WHERE gl4_code=@p0", code)
-        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,1)", ProjectID, GetDocTypeID("LOAN APPLICATION"), code)
-        Dim idloan As Integer = NewLoan(12000D, True)
-        Exec("UPDATE loan SET idgl4=(SELECT idgl4 FROM gl4 WHERE gl4_code=@p1), iddoc_num=(SELECT iddoc_num FROM doc_num WHERE doc_num=@p1), interest_rate=12, service_rate=2 WHERE idloan=@p0", idloan, code)
-        Dim client As String = CStr(Scalar("SELECT c.client_code FROM loan l JOIN client c ON l.idclient=c.idclient WHERE l.idloan=@p0", idloan))
+        Dim idloan As Integer = SavedLoanOfChargedType(Unique("Q"))
         Try
             For Each screen As String() In {New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - DM/CM Straight"}, New String() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure Straight"}}
                 Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name=@p0", screen(1))
                 Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
-                OnDialog(Of frmSelectLoanAll)(Sub(d)
-                                                  d.TextBoxSearch.Text = client
-                                                  Raise(d, "frmSelectLoanRelease_Shown")
-                                                  d.ButtonSelectLoan.PerformClick()
-                                              End Sub)
                 Messages.Clear()
-                Raise(f, "ButtonSearch_Click")
+                SearchLoan(f, idloan)
                 Assert.True(idloan = CInt(Field(f, "Loan_ID")) AndAlso "" = MessagesText(), screen(1) & ": " & MessagesText())
                 f.Close()
             Next
@@ -835,21 +848,13 @@ Public Class LoansTests
     Public Sub NewLoanAfterSearchKeepsTheChargesTypeOfItsLoanType()
         Dim main As MDIParent1 = MainWindow()
         Dim code As String = Unique("T")
-        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
-        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) SELECT @p0, idgl4, 12, 'YEAR', 12, 'MONTH', 2 FROM gl4 WHERE gl4_code=@p0", code)
-        ' The saved loan (posted and released, as Select Loan lists) on number code & "S", the new one on code.
-        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,1)", ProjectID, GetDocTypeID("LOAN APPLICATION"), code, code & "S")
-        Dim idloan As Integer = NewLoan(12000D, True)
-        Exec("UPDATE loan SET idgl4=(SELECT idgl4 FROM gl4 WHERE gl4_code=@p1), iddoc_num=(SELECT iddoc_num FROM doc_num WHERE doc_num=@p2), interest_rate=12, service_rate=2, service_amount=0 WHERE idloan=@p0", idloan, code, code & "S")
-        Dim client As String = CStr(Scalar("SELECT c.client_code FROM loan l JOIN client c ON l.idclient=c.idclient WHERE l.idloan=@p0", idloan))
+        Dim idloan As Integer = SavedLoanOfChargedType(code)
+        Exec("UPDATE loan SET service_amount=0 WHERE idloan=@p0", idloan)
+        ' The new loan takes number code.
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID("LOAN APPLICATION"), code)
         Try
             Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
-            OnDialog(Of frmSelectLoanAll)(Sub(d)
-                                              d.TextBoxSearch.Text = client
-                                              Raise(d, "frmSelectLoanRelease_Shown")
-                                              d.ButtonSelectLoan.PerformClick()
-                                          End Sub)
-            Raise(f, "ButtonSearch_Click")
+            SearchLoan(f, idloan)
             AnswerPicker(Of frmSelectStartingNumberLoan)(code)
             Raise(f, "ButtonStartingNumber_Click")
             Dim types As ComboBox = CType(Field(f, "ComboBoxLoanType"), ComboBox)
