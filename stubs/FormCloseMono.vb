@@ -60,6 +60,12 @@ Partial Public Class frmLoanApplication_Restructure2
     End Function
 End Class
 
+Partial Public Class frmLoanApplicationStraight2
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class
+
 Partial Public Class frmLoanApplicationHousing
     Public Overrides Function ValidateChildren() As Boolean
         Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)

@@ -651,7 +651,8 @@ Public Class LoansTests
             New Object() {"LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing", "", 0},
             New Object() {"LoanApplicationCarToolStripMenuItem_Click", "Loan Application - Car", "", 0},
             New Object() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction", "", 0},
-            New Object() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share", "", 0}}
+            New Object() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share", "", 0},
+            New Object() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", "", 0}}
         Try
             For Each job As Object() In jobs
                 Exec("UPDATE menu_options SET accessibility=@p1 WHERE menu_name=@p0", job(2), job(3))
