@@ -384,6 +384,17 @@ Public Module ModuleCommands
     End Sub
 
     ''' <summary>
+    ''' The check number (idcheck_num) the voucher idtran issued, "" when it has none.
+    ''' </summary>
+    Public Function Get_IDCheck_Num(ByVal idtran As Integer) As String
+        Dim cmd As New MySqlCommand("SELECT idcheck_num FROM check_out WHERE idtran=@idtran AND idcheck_num IS NOT NULL LIMIT 1", myConn)
+        cmd.Parameters.AddWithValue("@idtran", idtran)
+        Dim o As Object = cmd.ExecuteScalar()
+        If o Is Nothing OrElse IsDBNull(o) Then Return ""
+        Return CStr(o)
+    End Function
+
+    ''' <summary>
     ''' Marks a loan released (its proceeds paid out) when its voucher is posted.
     ''' </summary>
     Public Sub LoanReleased_Set(ByVal idloan As String)

@@ -196,8 +196,9 @@ Partial Public Class frmLoanApplicationCar
     End Sub
     ''' <summary>
     ''' The order matters. The tran row and its document number are released, and the loan is
-    ''' unlinked. ReSet_CheckUsed still reads IDCheck, and the DELETE reads IDTran, before both are
-    ''' zeroed. Clearing the in-memory IDs last lets a new check and voucher start from nothing.
+    ''' unlinked. The voucher's check number is read before the DELETE and freed after it, and the
+    ''' DELETE reads IDTran before it is zeroed. Clearing the in-memory IDs last lets a new check
+    ''' and voucher start from nothing.
     ''' </summary>
     Private Sub Delete_CV()
         If CheckBoxPosted.Checked = True Then Exit Sub
@@ -208,6 +209,7 @@ Partial Public Class frmLoanApplicationCar
 
 
                 If MsgBox("Do you want to DELETE VOUCHER?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                    Dim check_num_used As String = Get_IDCheck_Num(IDTran)
                     mycmd.Connection = myConn
                     mycmd.CommandText = "DELETE FROM tran WHERE idtran=@idtran"
                     mycmd.Parameters.AddWithValue("@idtran", IDTran)
@@ -220,7 +222,7 @@ Partial Public Class frmLoanApplicationCar
                     myAdapterLoan.Update(myDataSetLoan.Tables(0))
 
 
-                    ReSet_CheckUsed(IDCheck)
+                    ReSet_CheckUsed(check_num_used)
                     IDTran = 0
                     IDBank = 0
                     IDBankGL = 0

@@ -225,6 +225,7 @@ Partial Public Class frmLoanApplicationHousing
         Try
             If CV_iddoc_num <> "" Then
                 If MsgBox("Do you want to DELETE VOUCHER?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                    Dim check_num_used As String = Get_IDCheck_Num(IDTran)
                     'delete tran
                     myCommand.Connection = myConn
                     myCommand.CommandText = "DELETE FROM tran WHERE idtran=@idtran"
@@ -237,7 +238,7 @@ Partial Public Class frmLoanApplicationHousing
                     myBindingSourceLoan.EndEdit()
                     myAdapterLoan.Update(myDataSetLoan.Tables(0))
 
-                    ReSet_CheckUsed(IDCheck)
+                    ReSet_CheckUsed(check_num_used)
 
                     'clear
                     IDTran = 0 : IDBank = 0 : IDBankGL = 0 : IDCheck = 0

@@ -978,16 +978,6 @@ Partial Public Class frmLoanApplicationWithShare
     End Sub
 
 
-    ''' <summary>The check number (idcheck_num) the voucher idtran issued, "" when it has none.</summary>
-    Private Function Get_IDCheck_Num(ByVal idtran As Integer) As String
-        Dim cmd As New MySqlCommand("SELECT idcheck_num FROM check_out WHERE idtran=@idtran AND idcheck_num IS NOT NULL LIMIT 1", myConn)
-        cmd.Parameters.AddWithValue("@idtran", idtran)
-        Dim o As Object = cmd.ExecuteScalar()
-        If o Is Nothing OrElse IsDBNull(o) Then Return ""
-        Return CStr(o)
-    End Function
-
-
     ''' <summary>
     ''' Totals of the Net Proceeds lines: debit (the principal and debit charges) less credit (the
     ''' charges taken from the loan) is the net proceeds released to the client.

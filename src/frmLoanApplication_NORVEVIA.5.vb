@@ -247,8 +247,8 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
     ''' <summary>
     ''' Order matters: the transaction is deleted, its document number is released, the loan is
-    ''' unlinked, and then the check number is released. ReSet_CheckUsed must run before IDCheck is
-    ''' cleared below.
+    ''' unlinked, and then the check number that the voucher issued, read before the DELETE, is
+    ''' released.
     ''' </summary>
     Private Sub Delete_CV()
         If CheckBoxPosted.Checked Then Exit Sub
@@ -258,6 +258,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         Try
             If CV_iddoc_num <> "" Then
                 If MsgBox("Do you want to DELETE VOUCHER?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                    Dim check_num_used As String = Get_IDCheck_Num(IDTran)
                     myCommand.Connection = myConn
                     myCommand.CommandText = "DELETE FROM tran WHERE idtran=@idtran"
                     myCommand.Parameters.AddWithValue("@idtran", IDTran)
@@ -268,7 +269,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                     myAdapterLoan.Update(myDataSetLoan.Tables(0))
 
 
-                    ReSet_CheckUsed(IDCheck)
+                    ReSet_CheckUsed(check_num_used)
                     ' Assigning Nothing to an Integer sets it to 0, the value the other handlers
                     ' read as "not selected".
                     IDTran = Nothing

@@ -633,6 +633,9 @@ Public Class LoansTests
     <Fact>
     Public Sub LoanApplicationScreensCloseWithEmptyBoxes()
         EnsureAdmin()
+        ' Loan Application's date picker takes the project's system date.
+        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
+        Get_SystemDate()
         Dim main As MDIParent1 = MainWindow()
         Dim idloan As Integer = NewLoan(12000D)
         Exec("UPDATE loan SET interest_rate=12, service_rate=2, service_amount=0, idusers=@p1, first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, gsUserID)
@@ -700,7 +703,14 @@ Public Class LoansTests
                     AnswerPicker(Of frmSelectCheckNumber)(bank)
                     Raise(f, "ButtonCheckNumber_Click")
                 End If
-                If round = 1 Then Raise(f, "ButtonCheckVoucher_Click") : Raise(f, "ButtonDeleteVoucher_Click")
+                If round = 1 Then
+                    Raise(f, "ButtonCheckVoucher_Click")
+                    ' The view, closed unposted, reloads the loan before Delete Voucher.
+                    OnDialog(Of T)(Sub(d) d.Close())
+                    Raise(f, "ButtonViewVoucher_Click")
+                    Raise(f, "ButtonDeleteVoucher_Click")
+                    If docType <> "DM/CM" Then Assert.False(CBool(Scalar("SELECT used FROM check_num WHERE check_num=@p0", bank)), "check still used: " & MessagesText())
+                End If
             Next
         End If
         Raise(f, "ButtonCheckVoucher_Click")
