@@ -64,8 +64,7 @@ Public Class CollectionsTests
     End Function
 
     Private Shared Function NewCollection(Of T As Form)(ByVal main As MDIParent1) As T
-        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
-        Get_SystemDate()
+        EnsureSystemDate()
         Raise(main, "CashCollectionToolStripMenuItem_Click")
         Application.DoEvents()
         Dim f As T = main.MdiChildren.OfType(Of T)().First()

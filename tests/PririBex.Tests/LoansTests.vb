@@ -634,8 +634,7 @@ Public Class LoansTests
     Public Sub LoanApplicationScreensCloseWithEmptyBoxes()
         EnsureAdmin()
         ' Loan Application's date picker takes the project's system date.
-        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
-        Get_SystemDate()
+        EnsureSystemDate()
         Dim main As MDIParent1 = MainWindow()
         Dim idloan As Integer = NewLoan(12000D)
         Exec("UPDATE loan SET interest_rate=12, service_rate=2, service_amount=0, idusers=@p1, first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, gsUserID)

@@ -222,6 +222,12 @@ Public Module TestSupport
         End If
     End Sub
 
+    ''' <summary>The project's system date (set by the administrator; today when none is set), read as the main window does at login.</summary>
+    Public Sub EnsureSystemDate()
+        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
+        Get_SystemDate()
+    End Sub
+
     ''' <summary>The program's main window (My.Forms' instance), shown and logged in as admin.</summary>
     Public Function MainWindow() As MDIParent1
         EnsureAdmin()

@@ -33,9 +33,7 @@ Public Class TransactionsTests
     ''' <summary>A voucher screen with a new document (its first line open).</summary>
     Private Shared Function NewVoucher(Of T As {Form, New})(ByVal doc_type As String) As T
         EnsureAdmin()
-        ' The project's system date (set by the administrator), read as the main window does at login.
-        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
-        Get_SystemDate()
+        EnsureSystemDate()
         Dim f As New T
         f.Show()
         Application.DoEvents()
@@ -542,8 +540,7 @@ Public Class TransactionsTests
     <Fact>
     Public Sub StartingNumberStartsANewDocumentOnTheSystemDate()
         Dim main As MDIParent1 = MainWindow()
-        If GetVariableValues("system_date") & "" = "" Then SetVariableValues("system_date", Format(Today, "yyyy-MM-dd"))
-        Get_SystemDate()
+        EnsureSystemDate()
         ' A forward balance date that is not the system date (the starts took it).
         Dim forward As Object = Scalar("SELECT forward_balance_date FROM project WHERE idproject=@p0", ProjectID)
         Exec("UPDATE project SET forward_balance_date=@p1 WHERE idproject=@p0", ProjectID, gsSystemDate.AddYears(-1))
