@@ -400,10 +400,10 @@ Partial Public Class frmLoanApplicationHousing
             End If
          End If
 
-         ' & "" turns a missing setting into an empty string. These Housing_ fields hold the
-         ' car-loan settings.
-         Housing_Loan_Code_ID = My.Settings.Car_Loan_Code & ""
-         Housing_Loan_Insurance_ID = My.Settings.Car_Loan_Insurance & ""
+         ' & "" turns a missing setting into an empty string. These are the housing-loan
+         ' settings that the close saves.
+         Housing_Loan_Code_ID = My.Settings.Housing_Loan_Code & ""
+         Housing_Loan_Insurance_ID = My.Settings.Housing_Loan_Insurance & ""
 
          Dim dataGL As GL_INFO = GetGLCodeName(Housing_Loan_Code_ID)
          LabelHousingLoanCode.Text = dataGL.gl4_code & " " & dataGL.gl4_name
@@ -414,8 +414,8 @@ Partial Public Class frmLoanApplicationHousing
          With ComboBoxLoanType
             If .Items.Count > 0 Then
                Dim strText As String
-               ' Each item is selected in turn until its value equals the configured car-loan GL
-               ' id. With no match the loop ends on the last item, as set at 108.
+               ' Each item is selected in turn until its value equals the configured housing-loan
+               ' GL id. With no match the loop ends on the last item, as set at 108.
                For iLoop As System.Int32 = 0 To .Items.Count - 1
                   .SelectedIndex = iLoop
                   strText = .SelectedValue 'Checks the stored Value.

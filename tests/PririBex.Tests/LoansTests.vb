@@ -771,15 +771,37 @@ Public Class LoansTests
         Return idloan
     End Function
 
-    ''' <summary>Search / on a loan screen, the Select Loan picker choosing the loan given.</summary>
-    Private Shared Sub SearchLoan(ByVal f As Form, ByVal idloan As Integer)
+    ''' <summary>Search / on a loan screen, its Select Loan picker (T) choosing the loan given.</summary>
+    Private Shared Sub SearchLoan(Of T As Form)(ByVal f As Form, ByVal idloan As Integer)
         Dim client As String = CStr(Scalar("SELECT c.client_code FROM loan l JOIN client c ON l.idclient=c.idclient WHERE l.idloan=@p0", idloan))
-        OnDialog(Of frmSelectLoanAll)(Sub(d)
-                                          d.TextBoxSearch.Text = client
-                                          Raise(d, "frmSelectLoanRelease_Shown")
-                                          d.ButtonSelectLoan.PerformClick()
-                                      End Sub)
+        OnDialog(Of T)(Sub(d)
+                           CType(Field(d, "TextBoxSearch"), TextBox).Text = client
+                           Raise(d, "frmSelectLoanRelease_Shown")
+                           CType(Field(d, "ButtonSelectLoan"), Button).PerformClick()
+                       End Sub)
         Raise(f, "ButtonSearch_Click")
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - Housing keeps the housing loan account picked with its button when it
+    ''' closes, so Search on its next opening lists the released loans of that account.
+    ''' </summary>
+    <Fact>
+    Public Sub HousingSearchListsTheLoansOfTheAccountPickedBeforeTheScreenClosed()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("H")
+        Dim idloan As Integer = SavedLoanOfChargedType(code)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+            AnswerPicker(Of frmSelectGL_All)(code)
+            Raise(f, "ButtonGLCode_HousingLoan_Click")
+            f.Close()
+            f = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+            SearchLoan(Of frmSelectLoan_Housing)(f, idloan)
+            Assert.True(idloan = CInt(Field(f, "Loan_ID")), CType(Field(f, "LabelHousingLoanCode"), Label).Text & " " & MessagesText())
+        Finally
+            CloseChildren(main)
+        End Try
     End Sub
 
     ''' <summary>
@@ -795,7 +817,7 @@ Public Class LoansTests
                 Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name=@p0", screen(1))
                 Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
                 Messages.Clear()
-                SearchLoan(f, idloan)
+                SearchLoan(Of frmSelectLoanAll)(f, idloan)
                 Assert.True(idloan = CInt(Field(f, "Loan_ID")) AndAlso "" = MessagesText(), screen(1) & ": " & MessagesText())
                 f.Close()
             Next
@@ -864,7 +886,7 @@ Public Class LoansTests
         Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID("LOAN APPLICATION"), code)
         Try
             Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application")
-            SearchLoan(f, idloan)
+            SearchLoan(Of frmSelectLoanAll)(f, idloan)
             AnswerPicker(Of frmSelectStartingNumberLoan)(code)
             Raise(f, "ButtonStartingNumber_Click")
             Dim types As ComboBox = CType(Field(f, "ComboBoxLoanType"), ComboBox)
