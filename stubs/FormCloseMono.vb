@@ -107,3 +107,9 @@ Partial Public Class frmProject2
         Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
     End Function
 End Class
+
+Partial Public Class MDIParent1
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateOnClose(Me, AddressOf MyBase.ValidateChildren)
+    End Function
+End Class

@@ -676,6 +676,22 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>File > Exit validates as the main window closes (ValidateChildren under Mono): with an empty loan screen open, no message.</summary>
+    <Fact>
+    Public Sub ExitWithAnEmptyLoanScreenOpenShowsNoMessage()
+        Dim main As MDIParent1 = MainWindow()
+        EnsureSystemDate()
+        Try
+            OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+            Messages.Clear()
+            Assert.True(main.ValidateChildren())
+            Pump(500)
+            Assert.Equal("", MessagesText())
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 
     ''' <summary>
     ''' Create Next CV Number (after Bank and Check Number when a bank is named, and a first voucher
