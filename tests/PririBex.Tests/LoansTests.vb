@@ -680,7 +680,6 @@ Public Class LoansTests
     <Fact>
     Public Sub ExitWithAnEmptyLoanScreenOpenShowsNoMessage()
         Dim main As MDIParent1 = MainWindow()
-        EnsureSystemDate()
         Try
             OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
             Messages.Clear()
