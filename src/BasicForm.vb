@@ -7,6 +7,7 @@ Public Class BasicForm
     Dim myBindingSource As New BindingSource
     Dim AddRight As Boolean = False
     Dim idloan As String
+    Dim closeSaveFailed As Boolean = False
 
     Private printing_font_size As String
 
@@ -103,9 +104,10 @@ Public Class BasicForm
 
     Private Sub BasicForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
-        ' The close is never cancelled: if the user answers No or the save throws, the unsaved
-        ' changes are dropped with the form.
+        ' If the user answers No, the unsaved changes are dropped with the form. If the save
+        ' throws, the close is cancelled so the edits are kept.
         CheckforChanges()
+        If closeSaveFailed Then e.Cancel = True
 
 
     End Sub
@@ -237,6 +239,8 @@ Public Class BasicForm
 
     Private Sub CheckforChanges()
 
+        closeSaveFailed = False
+
         Try
 
             ' Validate commits the cell still being edited, and EndEdit pushes the current row
@@ -254,6 +258,7 @@ Public Class BasicForm
 
         Catch ex As Exception
 
+            closeSaveFailed = True
             ' Errors are sorted only by their message text, checked in this order. A message
             ' containing both "Column" and "Duplicate" is reported as an empty column.
             If ex.Message Like "*Column*" Then
@@ -364,9 +369,14 @@ Public Class BasicForm
             newRow("date_closed") = DBNull.Value
             newRow("idusers") = gsUserID
             myDataSet.Tables(0).Rows.Add(newRow)
-            ' MoveLast puts the new row in CurrentRow, which the next lines rely on to put the
-            ' cursor in project_name.
-            myBindingSource.MoveLast()
+            ' Moving to the new row's position, which depends on any sort, puts it in CurrentRow,
+            ' which the next lines rely on to put the cursor in project_name.
+            For i As Integer = 0 To myBindingSource.Count - 1
+                If CType(myBindingSource(i), DataRowView).Row Is newRow Then
+                    myBindingSource.Position = i
+                    Exit For
+                End If
+            Next
             DataGridView1.Focus()
             DataGridView1.CurrentCell = DataGridView1("project_name", DataGridView1.CurrentRow.Index)
 
@@ -393,7 +403,11 @@ Public Class BasicForm
             End If
         End If
 
-        If TextBoxNumber.Text <> "" Then
+    End Sub
+
+    Private Sub TextBoxNumber_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxNumber.Leave
+
+        If IsNumeric(TextBoxNumber.Text) Then
             ' Reformats to two decimals with digit grouping, so 1234.5 becomes 1,234.50 under the
             ' current culture.
             TextBoxNumber.Text = FormatNumber(CDbl(TextBoxNumber.Text), 2, TriState.True, TriState.True)
