@@ -64,7 +64,7 @@ Public Class BasicFormClientUpdate
             DataGridView2.DataSource = myDataSetClient_NotFound.Tables(0)
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -199,14 +199,15 @@ Public Class BasicFormClientUpdate
                     Dim myInput2 As String
 
                     myInput2 = myReader2.ReadToEnd()
-                    ' The file is read once in full only to count non-empty lines for the progress
+                    ' The file is read once in full only to count lines for the progress
                     ' percentage. With 200 lines, after 50 processed the bar shows 50 / 200 * 100
                     ' = 25.
-                    Dim tStringArray As String() = myInput2.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim tStringArray As String() = myInput2.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
                     tlinecount = tStringArray.Length
+                    If tStringArray(tStringArray.Length - 1) = "" Then tlinecount = tlinecount - 1
                     myReader2.Close()
 
-                    Dim myReader As StreamReader = File.OpenText(.FileName)
+                    Using myReader As StreamReader = File.OpenText(.FileName)
                     Do While myReader.Peek <> -1
                         Dim myLine As String = myReader.ReadLine
                         ' Column positions are zero-based indexes taken from the two numeric
@@ -267,11 +268,12 @@ Public Class BasicFormClientUpdate
                         End If
                     Loop
                     myReader.Close()
+                    End Using
 
                     newDateTime = GetServerDate()
                     myTimeSpan = newDateTime - dateStart
 
-                    ProgressBar1.Value = countTotTrans / tlinecount * 100
+                    ProgressBar1.Value = If(tlinecount > 0, countTotTrans / tlinecount * 100, 100)
                     lblStatus.Text = CStr(ProgressBar1.Value) & "% Done. " & myTimeSpan.ToString
                     Application.DoEvents()
 
@@ -300,9 +302,10 @@ Public Class BasicFormClientUpdate
 
         Try
             myCommand.Connection = myConn
-            ' This has no WHERE clause, so it clears idclient_type on every client row, not only
-            ' those in ProjectID.
-            myCommand.CommandText = "UPDATE client set idclient_type = null"
+            ' The WHERE clause limits it to client rows in ProjectID, so it clears idclient_type
+            ' only on those.
+            myCommand.CommandText = "UPDATE client set idclient_type = null WHERE idproject=@idproject"
+            myCommand.Parameters.AddWithValue("@idproject", ProjectID)
             myCommand.ExecuteNonQuery()
             bSuccess = True
 
