@@ -98,8 +98,6 @@ Public Class DialogSetDate
 
             End If
 
-            bStatus = True
-
             ' The audit text built here includes the user, document number, new date and the full
             ' reason.
             audit_doc_date = Format(GetServerDate, "yyyy-MM-dd")
@@ -109,6 +107,8 @@ Public Class DialogSetDate
 
             '!----------------------------- audit trail ----------------------------
             Call Add_Audit_Trail(audit_activity, "CASH COLLECTION", audit_str)
+
+            bStatus = True
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), vbExclamation, Text)
@@ -183,11 +183,12 @@ ExitSub:
 
     ''' <summary>
     ''' This runs after Load has read the allow flags. If both flags are False, both radios end up
-    ''' disabled with Future Date checked.
+    ''' disabled with Future Date checked, and OK is disabled.
     ''' </summary>
     Private Sub DialogSetDate_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
         If bAllowFutureDate = False Then
             RadioButtonFutureDate.Enabled = False
+            DateTimePickerFutureDate.Enabled = False
             RadioButtonPastPeriodDate.Checked = True
         End If
 
@@ -195,6 +196,7 @@ ExitSub:
             RadioButtonPastPeriodDate.Enabled = False
             DateTimePickerPastPeriodDate.Enabled = False
             RadioButtonFutureDate.Checked = True
+            OK_Button.Enabled = bAllowFutureDate
         End If
 
     End Sub
