@@ -88,7 +88,7 @@ Public Class DirectPrinting
         End Try
     End Sub
 
-    Private Sub ToolStripLabelSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabelSearch.TextChanged
+    Private Sub ToolStripLabelSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
         Dim key As String
         key = Trim(ToolStripTextBoxSearch.Text)
         myBindingSource.Filter = "unit_description LIKE '%" & Trim(key) & "%' OR unit_abbrev LIKE '%" & Trim(key) & "%'"
