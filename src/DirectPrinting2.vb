@@ -70,7 +70,7 @@ Public Class DirectPrinting2
         End Try
     End Sub
 
-    Private Sub ToolStripLabelSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabelSearch.TextChanged
+    Private Sub ToolStripLabelSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
         Dim searchString As String
         ' Quotes are doubled so the search text cannot end the filter's string literal.
         searchString = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
