@@ -579,7 +579,7 @@ Module Module1
         Dim dcmd1 As MySqlCommand = New MySqlCommand
         Try
             dcmd1.Connection = myConn
-            dcmd1.CommandText = "SELECT MAX(idclient) AS nID from client"
+            dcmd1.CommandText = "SELECT LAST_INSERT_ID() AS nID"
             dtb1.Clear()
             dad1.SelectCommand = dcmd1
             dad1.Fill(dtb1)
