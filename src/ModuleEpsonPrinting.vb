@@ -52,9 +52,9 @@ Module ModuleEpsonPrinting
             Dim lnLen As Integer
             Dim lpBytes As IntPtr
 
-            lnLen = origString.Length
-            ' The string is converted to the system ANSI code page. lnLen counts characters, so it
-            ' equals the bytes written only when each character becomes one byte.
+            lnLen = System.Text.Encoding.Default.GetByteCount(origString)
+            ' The string is converted to the system ANSI code page. lnLen counts the bytes of that
+            ' conversion, so multibyte characters are written in full.
             lpBytes = Marshal.StringToCoTaskMemAnsi(origString)
             di.pDocName = "Print Document"
             ' RAW passes the bytes to the printer unchanged, so control codes embedded in the
@@ -65,19 +65,22 @@ Module ModuleEpsonPrinting
             ' Ask the printer for a handle to it.
             Try
                 ' A printerDefaults value of 0 requests default access.
-                Call OpenPrinter(printerName, lhPrinter, 0)
-                ' Tell the spooler to start a print document on this printer.
-                Call StartDocPrinter(lhPrinter, 1, di)
-                ' Signal the spooler to start this page.
-                Call StartPagePrinter(lhPrinter)
-                ' Signal the spooler to write your string.
-                Call WritePrinter(lhPrinter, lpBytes, lnLen, bytesWritten)
-                ' Signal the spooler that this page is finished
-                Call EndPagePrinter(lhPrinter)
-                ' Signal the spooler that the document is finished.
-                Call EndDocPrinter(lhPrinter)
-                ' Close the handle to the printer.
-                Call ClosePrinter(lhPrinter)
+                If OpenPrinter(printerName, lhPrinter, 0) Then
+                    ' Tell the spooler to start a print document on this printer.
+                    If StartDocPrinter(lhPrinter, 1, di) Then
+                        ' Signal the spooler to start this page.
+                        If StartPagePrinter(lhPrinter) Then
+                            ' Signal the spooler to write your string.
+                            PrintRaw = WritePrinter(lhPrinter, lpBytes, lnLen, bytesWritten)
+                            ' Signal the spooler that this page is finished
+                            PrintRaw = EndPagePrinter(lhPrinter) AndAlso PrintRaw
+                        End If
+                        ' Signal the spooler that the document is finished.
+                        PrintRaw = EndDocPrinter(lhPrinter) AndAlso PrintRaw
+                    End If
+                    ' Close the handle to the printer.
+                    Call ClosePrinter(lhPrinter)
+                End If
 
             Catch ex As DllNotFoundException
                 ' No spooler (winspool.drv) here: the printer stand-in keeps the document as a file.
