@@ -9,6 +9,7 @@ Public Class frmEventsPrecinct
     Private idloan As String
 
     Private printing_font_size As String
+    Private closeSaveFailed As Boolean = False
 
     Public ReadOnly Property Idloan_return()
         Get
@@ -57,9 +58,10 @@ Public Class frmEventsPrecinct
 
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Errors are shown here, but the close is never cancelled, so changes that fail to save
-        ' are lost.
+        ' Errors are shown here, and the close is cancelled so changes that fail to save
+        ' are kept.
         CheckforChanges()
+        e.Cancel = closeSaveFailed
     End Sub
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -135,7 +137,7 @@ Public Class frmEventsPrecinct
             ' Only admins may delete. The grid itself is never made read-only for them.
             If gbAdminStatus = False Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", vbDefaultButton2 + vbQuestion + vbYesNo + vbCritical, Me.Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbDefaultButton2 + vbYesNo + vbCritical, Me.Text) = vbYes Then
 
                 myBindingSource.RemoveCurrent()
 
@@ -160,6 +162,7 @@ Public Class frmEventsPrecinct
 #Region "saving of data"
 
     Private Sub CheckforChanges()
+        closeSaveFailed = False
         Try
             Me.Validate()
             myBindingSource.EndEdit()
@@ -172,6 +175,7 @@ Public Class frmEventsPrecinct
 
             End If
         Catch ex As Exception
+            closeSaveFailed = True
             ' The database error is sorted by its message text: "Column" for a missing required
             ' value, "Duplicate" for a repeated key.
             If ex.Message Like "*Column*" Then
