@@ -8,6 +8,7 @@ Public Class frmAccountRegister
     Dim myBindingSource As New BindingSource
     Dim AddRight As Boolean = False
     Dim DocType_ID As String = ""
+    Dim SaveFailed As Boolean = False
 
     Dim fSelectClient As New frmSelectClientNoClosed
     Dim fSelectAccountSubsidiary As New frmSelectAccountSubsidiary
@@ -22,8 +23,9 @@ Public Class frmAccountRegister
                 ButtonAdd.Enabled = True
 
                 Dim iddoc_num As String = ""
-                If Not IsDBNull(DataGridView1.CurrentRow.Cells("iddoc_num").Value) Then
-                    iddoc_num = DataGridView1.CurrentRow.Cells("iddoc_num").Value
+                Dim fnew As Integer = myBindingSource.Find("idaccount_register", DBNull.Value)
+                If fnew >= 0 AndAlso Not IsDBNull(CType(myBindingSource(fnew), DataRowView)("iddoc_num")) Then
+                    iddoc_num = CType(myBindingSource(fnew), DataRowView)("iddoc_num")
                 End If
                 If Not Unused_AR_Document(iddoc_num) Then
                     MsgBox("Un-using document failed.", MsgBoxStyle.Exclamation, Me.Text)
@@ -283,7 +285,11 @@ Public Class frmAccountRegister
     End Sub
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        SaveFailed = False
         CheckforChanges()
+        If SaveFailed Then
+            e.Cancel = True
+        End If
     End Sub
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Down AndAlso e.Modifiers = Keys.Control Then
@@ -383,7 +389,9 @@ Public Class frmAccountRegister
             If myDataSet.HasChanges Then
                 Dim msgboxresult As MsgBoxResult = MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Me.Text)
                 If msgboxresult = MsgBoxResult.Yes Then
+                    SaveFailed = True
                     myAdapter.Update(myDataSet.Tables(0))
+                    SaveFailed = False
                     MsgBox("Saved successfully.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Me.Text)
                 End If
             End If
@@ -738,6 +746,8 @@ Public Class frmAccountRegister
 
             If SaveDataTable() Then
                 MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
+            Else
+                Exit Sub
             End If
             btnClose.Text = "Close"
             TextBoxSearch.Enabled = True
@@ -786,6 +796,9 @@ Public Class frmAccountRegister
 
     Private Sub ButtonDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
         Try
+            If Not (gbAdminStatus Or AddRight) Then
+                Exit Sub
+            End If
             If DataGridView1.Rows.Count <= 0 Then
                 Exit Sub
             End If
