@@ -23,10 +23,10 @@ Public Class frmAccountRegister_Holdout
                 BindingNavigator1.Enabled = True
                 ButtonAdd.Enabled = True
                 Dim iddoc_num As String = ""
-                If Not IsDBNull(DataGridView1.CurrentRow.Cells("iddoc_num").Value) Then
-                    iddoc_num = DataGridView1.CurrentRow.Cells("iddoc_num").Value
+                Dim i As Int32 = myBindingSource.Find("idaccount_register", DBNull.Value)
+                If i >= 0 AndAlso Not IsDBNull(CType(myBindingSource(i), DataRowView)("iddoc_num")) Then
+                    iddoc_num = CType(myBindingSource(i), DataRowView)("iddoc_num")
                 End If
-                Dim i As Int32 = 0
                 'un-use doc_num
                 If Not Unused_AR_Document(iddoc_num) Then MsgBox("Un-using document failed.", MsgBoxStyle.Exclamation, Me.Text)
                 i = myBindingSource.Find("idaccount_register", DBNull.Value)
@@ -255,6 +255,7 @@ Public Class frmAccountRegister_Holdout
         Try
             If DataGridView1.Rows.Count <= 0 Then Exit Sub
             If Not gbAdminStatus Then Exit Sub
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
             Dim column_name As String = DataGridView1.Columns(e.ColumnIndex).Name
             Select Case column_name
                 Case "closed1"
@@ -347,9 +348,13 @@ Public Class frmAccountRegister_Holdout
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        Validate()
-        myBindingSource.EndEdit()
-        myAdapter.Update(myDataSet.Tables(0))
+        Try
+            Validate()
+            myBindingSource.EndEdit()
+            myAdapter.Update(myDataSet.Tables(0))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
@@ -490,7 +495,7 @@ Public Class frmAccountRegister_Holdout
                     DataGridView1.CurrentRow.Cells("doc_num").Value = doc.doc_num
                 End If
 
-                SaveDataTable()
+                If Not SaveDataTable() Then Exit Sub
 
                 btnClose.Text = "Close"
                 TextBoxSearch.Enabled = True
@@ -541,19 +546,26 @@ Public Class frmAccountRegister_Holdout
     Private Sub ButtonDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
         Try
             If DataGridView1.Rows.Count <= 0 Then Exit Sub
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub ' not dealers
 
             If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 Me.Cursor = Cursors.WaitCursor
                 Application.DoEvents()
+                Dim doc_nums As New List(Of String)
                 If DataGridView1.SelectedRows.Count > 0 Then
                     For Each row As DataGridViewRow In DataGridView1.SelectedRows
+                        If Not IsDBNull(row.Cells("iddoc_num").Value) Then doc_nums.Add(row.Cells("iddoc_num").Value & "")
                         DataGridView1.Rows.Remove(row)
                     Next
                 Else
+                    If Not IsDBNull(DataGridView1.CurrentRow.Cells("iddoc_num").Value) Then doc_nums.Add(DataGridView1.CurrentRow.Cells("iddoc_num").Value & "")
                     myBindingSource.RemoveCurrent()
                 End If
                 myBindingSource.EndEdit()
                 myAdapter.Update(myDataSet.Tables(0))
+                For Each iddoc_num As String In doc_nums
+                    Unused_AR_Document(iddoc_num)
+                Next
             End If
         Catch ex As Exception
             MsgBox(ErrorDisplay(ex.Message), MsgBoxStyle.Exclamation, "Error Message")
@@ -648,6 +660,7 @@ Public Class frmAccountRegister_Holdout
     Private Sub ButtonSetHoldout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetHoldout.Click
         Try
             If DataGridView1.Rows.Count = 0 Then Exit Sub
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub ' not dealers
             If TextBoxHoldOutAmount.Text = "" Then Exit Sub
 
             Dim holdout_value As Double = CDbl(TextBoxHoldOutAmount.Text)
