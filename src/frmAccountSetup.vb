@@ -165,6 +165,7 @@ Public Class frmAccountSetup
         ' Doubling apostrophes stops a quote in the search text from ending the literal in the
         ' filter expression.
         myFilter = myFilter.Replace("'", "''")
+        myFilter = System.Text.RegularExpressions.Regex.Replace(myFilter, "[\[\]\*%]", "[$0]")
         myBindingSource.Filter = "short_name LIKE '" & myFilter & "%' OR gl4_name LIKE '" & myFilter & "%' OR gl4_code LIKE '" & myFilter & "%'"
     End Sub
     Private Sub UpdateGL()
@@ -198,6 +199,11 @@ Public Class frmAccountSetup
     End Sub
     Private Sub ToolStripButtonRemoveAccount_Click(sender As Object, e As EventArgs) Handles ToolStripButtonRemoveAccount.Click
         Try
+            If Not gbAdminStatus Then
+                If Not AddRight Then
+                    Exit Sub
+                End If
+            End If
             If MsgBox("Are you sure to remove this account?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 With DataGridViewAccount
 
