@@ -176,6 +176,16 @@ Public Class frmAccountSetupClient
         Dim strPattern As String = Trim(TextBoxSearch.Text)
         ' Doubling single quotes keeps the filter expression valid, e.g. O'Neil becomes O''Neil.
         strPattern = strPattern.Replace("'", "''")
+        ' Wildcard and bracket characters are wrapped in brackets so they match as plain text.
+        Dim strEscaped As String = ""
+        For Each c As Char In strPattern
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                strEscaped &= "[" & c & "]"
+            Else
+                strEscaped &= c
+            End If
+        Next
+        strPattern = strEscaped
         ' Prefix match on any of the three columns. An empty box gives LIKE '%', which shows every
         ' row.
         myBindingSourceAccounts.Filter = "short_name LIKE '" & strPattern & "%' OR gl4_name LIKE '" & strPattern & "%' OR gl4_code LIKE '" & strPattern & "%'"
@@ -221,8 +231,8 @@ Public Class frmAccountSetupClient
                         .CurrentRow.Cells("subsidiary").Value = False
                         .CurrentRow.Cells("account").Value = False
                         Me.Validate()
-                        myBindingSource.EndEdit()
-                        myAdapter.Update(myDataSet.Tables(0))
+                        myBindingSourceAccounts.EndEdit()
+                        myAdapterAccounts.Update(myDataSetAccounts.Tables(0))
                         loaded = False
                         FillData()
                         loaded = True
@@ -261,14 +271,13 @@ Public Class frmAccountSetupClient
             'gl4 loop
             With myDataSetAccounts.Tables(0)
                 If .Rows.Count > 0 Then
-                    For p = 0 To .Rows.Count - 1
-                        ' Grid row p and table row p are read as the same record. This holds only
-                        ' while the binding source shows every table row in table order, so a
-                        ' search filter left in place shifts which idgl4 goes with which tick. An
+                    For p = 0 To Me.DataGridViewAccount.Rows.Count - 1
+                        ' Each grid row is read together with the table row bound to it, so a
+                        ' search filter or sort still pairs each tick with its own idgl4. An
                         ' unticked cell may hold Nothing, which CBool turns into False.
                         If CBool(Me.DataGridViewAccount.Rows(p).Cells("selected").Value) = True Then
 
-                            Dim idgl4 As String = CStr(.Rows(p).Item("idgl4"))
+                            Dim idgl4 As String = CStr(CType(Me.DataGridViewAccount.Rows(p).DataBoundItem, DataRowView).Item("idgl4"))
 
 
                             'check if existing account
