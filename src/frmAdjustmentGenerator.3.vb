@@ -107,7 +107,9 @@ Partial Public Class frmAdjustmentGenerator
                             NumberDays += 1
                         End If
                     Next
-                    GetAverageDailyBalance = dummy_daily_Average / NumberDays
+                    If NumberDays > 0 Then
+                        GetAverageDailyBalance = dummy_daily_Average / NumberDays
+                    End If
                 End If
             End With
         Catch ex As Exception
@@ -279,17 +281,14 @@ Partial Public Class frmAdjustmentGenerator
             "WHERE tl.idaccount_register=@idaccount_register " & _
             "AND td.idgl4=@idgl4 " & _
             "AND t.posted='1' " & _
-            "AND month(t.doc_date) >=@start_month " & _
-            "AND year(t.doc_date) >=@start_year " & _
-            "AND month(t.doc_date) <=@end_month " & _
-            "AND year(t.doc_date) <=@end_year " & _
+            "AND (year(t.doc_date)*100 + month(t.doc_date)) >= (@start_year*100 + @start_month) " & _
+            "AND (year(t.doc_date)*100 + month(t.doc_date)) <= (@end_year*100 + @end_month) " & _
             "ORDER BY t.doc_date, t.last_update "
             myCommand.Parameters.Clear()
             myCommand.Parameters.AddWithValue("@idaccount_register", idaccount_register)
             myCommand.Parameters.AddWithValue("@idgl4", idgl4)
-            ' Month and year bounds are compared independently, so an entry is included when its
-            ' month lies between the start and end month and its year between the start and end
-            ' year.
+            ' Month and year are combined into one year-month value, so an entry is included when
+            ' its year-month lies between the start and end year-month, even across a year end.
             myCommand.Parameters.AddWithValue("@start_month", Month(FirstMonth_EndDate))
             myCommand.Parameters.AddWithValue("@start_year", Year(FirstMonth_EndDate))
             myCommand.Parameters.AddWithValue("@end_month", Month(Quarterly_EndDate))
@@ -320,7 +319,9 @@ Partial Public Class frmAdjustmentGenerator
                     Next
                     ' Averaged per posted entry across the whole range, with negative running
                     ' balances excluded as in the monthly version.
-                    GetAverageDailyBalance_Quarterly = dummy_daily_Average / NumberDays
+                    If NumberDays > 0 Then
+                        GetAverageDailyBalance_Quarterly = dummy_daily_Average / NumberDays
+                    End If
                 End If
             End With
         Catch ex As Exception
