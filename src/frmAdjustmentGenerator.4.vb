@@ -25,13 +25,13 @@ Partial Public Class frmAdjustmentGenerator
 
             FillData_Accounts()
             FillData_Expense()
-            ' SelectedIndex comes from saved settings. An index past the item count throws, and
-            ' this guard covers only an empty list.
-            If cboAccountRegister.Items.Count > 0 Then
+            ' SelectedIndex comes from saved settings. An index past the item count throws, so
+            ' it is set only when it falls within the list.
+            If cboAccountRegister.Items.Count > My.Settings.SavingsDeposit Then
                 cboAccountRegister.SelectedIndex = My.Settings.SavingsDeposit
             End If
 
-            If cboInterestExpense.Items.Count > 0 Then
+            If cboInterestExpense.Items.Count > My.Settings.InterestExpense Then
                 cboInterestExpense.SelectedIndex = My.Settings.InterestExpense
             End If
 
@@ -78,7 +78,7 @@ Partial Public Class frmAdjustmentGenerator
             myReader.Read()
             If myReader.HasRows Then
                 ' The column name "now()" comes from the unaliased SELECT.
-                GetServerDateTime = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy hh:mm:ss"))
+                GetServerDateTime = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy HH:mm:ss"))
             End If
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
@@ -417,6 +417,10 @@ Partial Public Class frmAdjustmentGenerator
         ' id is empty until SelectDocument has saved a voucher header.
         If id = "" Then
             MsgBox("Please select a JV Number", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If Not IsJVDocAvailable() Then
+            MsgBox("The selected JV Number already has entries", MsgBoxStyle.Information)
             Exit Sub
         End If
         Try
