@@ -203,9 +203,8 @@ Partial Public Class frmAdjustmentGenerator2
 
             If myReader.HasRows Then
                 ' The column is looked up by the literal name "now()", so changing the SELECT text
-                ' breaks this lookup. hh is a 12-hour clock, and the pattern has no AM/PM
-                ' designator.
-                mydatetime = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy hh:mm:ss"))
+                ' breaks this lookup. HH is a 24-hour clock, so no AM/PM designator is needed.
+                mydatetime = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy HH:mm:ss"))
             End If
 
         Catch ex As Exception
@@ -415,8 +414,11 @@ Partial Public Class frmAdjustmentGenerator2
     End Sub
     Private Sub txtInterestPerAnnum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInterestPerAnnum.Validating
         With Me
-            ' An empty box keeps focus in the field until a value is entered.
+            ' An empty or non-numeric box keeps focus in the field until a number is entered.
             If .txtInterestPerAnnum.Text = Nothing Then
+                e.Cancel = True
+                Exit Sub
+            ElseIf Not IsNumeric(.txtInterestPerAnnum.Text) Then
                 e.Cancel = True
                 Exit Sub
             Else
