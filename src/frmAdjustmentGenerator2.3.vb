@@ -22,6 +22,7 @@ Partial Public Class frmAdjustmentGenerator2
             Exit Sub
         End If
 
+        Dim trans As MySqlTransaction = Nothing
         Try
             ' DefaultButton2 makes No the default, so pressing Enter does not start posting.
             If MsgBox("Continue posting the Excess Amount Transfer?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.No Then
@@ -30,6 +31,8 @@ Partial Public Class frmAdjustmentGenerator2
             Label11.Text = "Posting Excess Amounts to JV..."
             Application.DoEvents()
             DisableButtons()
+            trans = myCommand.Connection.BeginTransaction()
+            myCommand.Transaction = trans
             Dim amount = 0.0
             Dim amount_orig = 0.0
             Dim counter As Integer = 0
@@ -143,13 +146,17 @@ Partial Public Class frmAdjustmentGenerator2
             myDataSetTran.Tables(0).Rows(0)("posted") = True
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            trans.Commit()
+            trans = Nothing
 
             Label11.Text = "Posting Done."
             Application.DoEvents()
             lblMode.Text = "Posting successful"
         Catch ex As Exception
+            If trans IsNot Nothing Then trans.Rollback()
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
+            myCommand.Transaction = Nothing
             ' This also runs when the user answers No, so EnableButtons is called even though the
             ' buttons were never disabled.
             Me.Cursor = Cursors.Default
