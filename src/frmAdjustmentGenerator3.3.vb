@@ -108,7 +108,7 @@ Partial Public Class frmAdjustmentGenerator3
                         ctr += 1
                     End If
                 Next
-                GetAverageDailyBalance = sumAvgTmp / ctr
+                GetAverageDailyBalance = If(ctr > 0, sumAvgTmp / ctr, 0)
             End If
             drMyAdap = Nothing
 
@@ -286,8 +286,8 @@ Partial Public Class frmAdjustmentGenerator3
 
             If GetAverageDailyBalance_Quarterly <= 0 Then GetAverageDailyBalance_Quarterly = 0 : Exit Function
 
-            ' Month and year are bounded separately. A row must have its month between @month and
-            ' @month_end and its year between @year and @year_end.
+            ' Year and month are combined into one month count, so a row matches every month from
+            ' @month/@year through @month_end/@year_end, even across a year end.
             myCommand.CommandText = "SELECT td.credit, td.debit " +
                                "FROM trandet td " +
                                "LEFT JOIN tran t on t.idtran=td.idtran " +
@@ -295,10 +295,8 @@ Partial Public Class frmAdjustmentGenerator3
                                "WHERE tl.idaccount_register=@idaccount_register " +
                                "AND td.idgl4=@idgl4 " +
                                "AND t.posted='1' " +
-                               "AND month(t.doc_date) >=@month " +
-                               "AND year(t.doc_date) >=@year " +
-                               "AND month(t.doc_date) <=@month_end " +
-                               "AND year(t.doc_date) <=@year_end " +
+                               "AND year(t.doc_date)*12+month(t.doc_date) >= @year*12+@month " +
+                               "AND year(t.doc_date)*12+month(t.doc_date) <= @year_end*12+@month_end " +
                                "ORDER BY t.doc_date, t.last_update "
             myCommand.Parameters.Clear()
             myCommand.Parameters.AddWithValue("@idaccount_register", idaccount_register)
@@ -332,7 +330,7 @@ Partial Public Class frmAdjustmentGenerator3
                         ctr += 1
                     End If
                 Next
-                GetAverageDailyBalance_Quarterly = sumAvgTmp / ctr
+                GetAverageDailyBalance_Quarterly = If(ctr > 0, sumAvgTmp / ctr, 0)
             End If
             drMyAdap = Nothing
 
@@ -403,10 +401,8 @@ Partial Public Class frmAdjustmentGenerator3
                                "WHERE tl.idaccount_register=@idaccount_register " +
                                "AND td.idgl4=@idgl4 " +
                                "AND t.posted='1' " +
-                               "AND month(t.doc_date) >=@month " +
-                               "AND year(t.doc_date) >=@year " +
-                               "AND month(t.doc_date) <=@month_end " +
-                               "AND year(t.doc_date) <=@year_end " +
+                               "AND year(t.doc_date)*12+month(t.doc_date) >= @year*12+@month " +
+                               "AND year(t.doc_date)*12+month(t.doc_date) <= @year_end*12+@month_end " +
                                "ORDER BY t.doc_date, t.last_update "
             myCommand.Parameters.Clear()
             myCommand.Parameters.AddWithValue("@idaccount_register", idaccount_register)
