@@ -22,12 +22,12 @@ Partial Public Class frmAdjustmentGenerator3
         FillData_Accounts()
         FillData_Expense()
 
-        If cboAccountRegister.Items.Count > 0 Then
+        If cboAccountRegister.Items.Count > 0 AndAlso My.Settings.SavingsDeposit < cboAccountRegister.Items.Count Then
             ' The saved settings are combo indices, not account ids, so they must stay within the
             ' item count. They replace the index 0 set by FillData_Accounts and FillData_Expense.
             cboAccountRegister.SelectedIndex = My.Settings.SavingsDeposit
         End If
-        If cboInterestExpense.Items.Count > 0 Then
+        If cboInterestExpense.Items.Count > 0 AndAlso My.Settings.InterestExpense < cboInterestExpense.Items.Count Then
             cboInterestExpense.SelectedIndex = My.Settings.InterestExpense
         End If
 
@@ -417,6 +417,9 @@ Partial Public Class frmAdjustmentGenerator3
         ElseIf id = "" Then
             MsgBox("Please select a JV Number", MsgBoxStyle.Information)
             Exit Sub
+        ElseIf Not IsJVDocAvailable() Then
+            MsgBox("This JV Number already has posted entries. Please select another JV Number", MsgBoxStyle.Information)
+            Exit Sub
         Else
             Try
                 Dim total, total_average As Double
@@ -453,6 +456,7 @@ Partial Public Class frmAdjustmentGenerator3
                         ' example, 0.004 rounds to 0.00 and is skipped. These rows still count
                         ' toward the progress bar.
                         If total > 0 Then
+                            total_average = total_average + total
                             idclient = dgvData.Rows(i).Cells("idclient").Value & ""
                             id_account_register = dgvData.Rows(i).Cells("idaccount_register").Value & ""
                             idgl4 = dgvData.Rows(i).Cells("idgl4").Value & ""
@@ -489,8 +493,7 @@ Partial Public Class frmAdjustmentGenerator3
                         Application.DoEvents()
                     Next
 
-                    total_average = 0
-                    total_average = Math.Round(CDbl(lblTotalAverage.Text), 2)
+                    total_average = Math.Round(total_average, 2)
 
                     myCommand.Parameters.Clear()
                     myCommand.Parameters.AddWithValue("@idtran", id)
@@ -498,10 +501,8 @@ Partial Public Class frmAdjustmentGenerator3
                     ' because FillData_Expense sets ValueMember to idgl4.
                     myCommand.Parameters.AddWithValue("@idgl4", cboInterestExpense.SelectedValue & "")
                     myCommand.Parameters.AddWithValue("@credit", total_average)
-                    ' The credit is taken from the lblTotalAverage text, not summed from the debit
-                    ' lines inserted above. The voucher balances only when that label equals the
-                    ' sum of the row averages rounded to 2 places and greater than zero. Rounding
-                    ' each row first can make the two sides differ by a few cents.
+                    ' The credit is the sum of the debit lines inserted above, so both sides of
+                    ' the voucher match.
                     myCommand.CommandText = "INSERT INTO trandet(idtran, idgl4, credit, debit) " & _
                                             "VALUES(@idtran,@idgl4,@credit," & _
                                              "'0')"
