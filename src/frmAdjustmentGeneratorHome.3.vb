@@ -114,7 +114,7 @@ Partial Public Class frmAdjustmentGeneratorHome
                     End If
                 Next
 
-                Amount = MemberSavingsFirstMonthBalance / EntryCount
+                If EntryCount > 0 Then Amount = MemberSavingsFirstMonthBalance / EntryCount
             End If
             myReader = Nothing
         Catch ex As Exception
@@ -354,7 +354,7 @@ Partial Public Class frmAdjustmentGeneratorHome
                     End If
                 Next
 
-                Amount = MemberSavingsFirstMonthBalance / EntryCount
+                If EntryCount > 0 Then Amount = MemberSavingsFirstMonthBalance / EntryCount
             End If
             myReader = Nothing
         Catch ex As Exception
