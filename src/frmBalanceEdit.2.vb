@@ -121,8 +121,8 @@ Partial Public Class frmBalanceEdit
             ' FillDataLoansDetails above made debit and credit read-only; this step runs after it
             ' and opens them again, so it must stay after that call.
             With DataGridViewLoansDetails
-                .Columns("debit").ReadOnly = False
-                .Columns("credit").ReadOnly = False
+                If .Columns.Contains("debit") Then .Columns("debit").ReadOnly = False
+                If .Columns.Contains("credit") Then .Columns("credit").ReadOnly = False
 
                 .MultiSelect = False
                 .SelectionMode = DataGridViewSelectionMode.CellSelect
@@ -640,8 +640,8 @@ Partial Public Class frmBalanceEdit
             myDataSetCluster.Tables.Clear()
             da.Fill(myDataSetCluster, "cluster")
 
-            ' When the query returns no rows the combo keeps its previous DataSource, so it can
-            ' still list another area's clusters.
+            ' When the query returns no rows the combo is bound to the empty table, so it no
+            ' longer lists another area's clusters.
             If myDataSetCluster.Tables(0).Rows.Count > 0 Then
 
 
@@ -649,6 +649,8 @@ Partial Public Class frmBalanceEdit
                 ComboBoxCluster.DisplayMember = "cluster"
                 ComboBoxCluster.ValueMember = "idcluster"
 
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
 
         Catch ex As Exception
