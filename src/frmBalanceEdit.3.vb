@@ -259,7 +259,7 @@ Partial Public Class frmBalanceEdit
         tran_id = ""
         ' Printing needs at least one account row. The transaction id comes from the current row
         ' of the account details grid.
-        If DataGridViewAccounts.Rows.Count > 0 Then
+        If DataGridViewAccounts.Rows.Count > 0 AndAlso DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then
             account_id = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
             tran_id = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
         Else
@@ -307,6 +307,7 @@ Partial Public Class frmBalanceEdit
         Try
             f.ShowDialog()
         Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
         Finally
             f.Dispose()
         End Try
