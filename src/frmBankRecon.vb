@@ -118,13 +118,14 @@ Public Class frmBankRecon
         AddBank()
     End Sub
     Private Sub AddBank()
+        Dim newdatarow As DataRow = Nothing
         Try
             ' Non-admins return silently, with no message.
             If gbAdminStatus = False Then
                 Exit Sub
             End If
             If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim newdatarow As DataRow = myDataSetBankOur.Tables(0).NewRow()
+                newdatarow = myDataSetBankOur.Tables(0).NewRow()
                 newdatarow("idgl4") = fSelectGL.Idgl4_return
                 newdatarow("gl4_code") = fSelectGL.gl4_code_return
                 newdatarow("bankname") = fSelectGL.gl4_name_return
@@ -144,10 +145,10 @@ Public Class frmBankRecon
                 DataGridViewBankOur.Focus()
             End If
         Catch ex As Exception
-            ' Drops the last row of the binding source, which is where Rows.Add put the unsaved
-            ' bank.
-            myBindingSourceBankOur.MoveLast()
-            myBindingSourceBankOur.RemoveCurrent()
+            ' Drops the unsaved bank row, if Rows.Add put one in the table.
+            If newdatarow IsNot Nothing AndAlso newdatarow.RowState = DataRowState.Added Then
+                newdatarow.Table.Rows.Remove(newdatarow)
+            End If
             ' MySQL duplicate-key errors begin with "Duplicate", so these get a short message
             ' instead of the raw text.
             If ex.Message Like "Duplicate*" Then
@@ -533,6 +534,9 @@ Public Class frmBankRecon
     Private Sub ButtonPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrint.Click
         ' The report receives the id and name of the selected bank, so a current bank row is
         ' needed.
+        If DataGridViewBankOur.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
         If Not IsDBNull(DataGridViewBankOur.CurrentRow.Cells("idbank_our").Value) Then
             fReportBankRecon.idbank_pass = DataGridViewBankOur.CurrentRow.Cells("idbank_our").Value
             fReportBankRecon.bankname_pass = DataGridViewBankOur.CurrentRow.Cells("bankname").Value
