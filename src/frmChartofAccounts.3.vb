@@ -59,9 +59,11 @@ Partial Public Class frmChartofAccounts
             MsgBox(myerror.Message)
         Finally
             ' Runs after a failed add too, moving focus to the code column of whatever row is
-            ' current.
+            ' current, if there is one.
             DataGridViewGL4.Focus()
-            DataGridViewGL4.CurrentCell = DataGridViewGL4.Item("gl4_code", DataGridViewGL4.CurrentRow.Index)
+            If DataGridViewGL4.CurrentRow IsNot Nothing Then
+                DataGridViewGL4.CurrentCell = DataGridViewGL4.Item("gl4_code", DataGridViewGL4.CurrentRow.Index)
+            End If
         End Try
 
     End Sub
@@ -149,12 +151,25 @@ Partial Public Class frmChartofAccounts
         ' Doubling single quotes keeps the value inside the filter's string literal. For example,
         ' O'Neil becomes 'O''Neil%'.
         val = val.Replace("'", "''")
+        val = EscapeLikeValue(val)
 
         ' Codes match as a prefix and names match anywhere. An empty box gives '%' and '%%', which
         ' match any row with a non-null code or name.
         myBindingSourceGL4.Filter = "gl4_code LIKE '" + val + "%' or gl4_name LIKE '%" + val + "%' "
 
     End Sub
+
+    Private Function EscapeLikeValue(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each c As Char In s
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 
     Private Sub TextBoxSearchAll_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBoxSearchAll.TextChanged
         Dim val As String = Trim(TextBoxSearchAll.Text.ToString)
@@ -242,13 +257,14 @@ Partial Public Class frmChartofAccounts
 
                 a = myBindingSourceGL4.Find("idgl4", DBNull.Value)
                 If a >= 0 Then
+                    Dim newrow As DataRow = CType(myBindingSourceGL4(a), DataRowView).Row
 
-                    code = myDataSetGL4.Tables(0).Rows(a)("gl4_code").ToString & ""
-                    desc = myDataSetGL4.Tables(0).Rows(a)("gl4_name").ToString & ""
+                    code = newrow("gl4_code").ToString & ""
+                    desc = newrow("gl4_name").ToString & ""
                     code_log = "ADD"
                     Dim last_id As String = GetLastID()
-                    myDataSetGL4.Tables(0).Rows(a)("idgl4") = last_id
-                    myDataSetGL4.Tables(0).Rows(a)("date_created") = GetServerDate()
+                    newrow("idgl4") = last_id
+                    newrow("date_created") = GetServerDate()
                     myBindingSourceGL4.EndEdit()
                     Me.myAdapterGL4.Update(Me.myDataSetGL4.Tables(0))
                 End If
@@ -263,6 +279,7 @@ Partial Public Class frmChartofAccounts
             End If
 
         Catch myerror As Exception
+            SaveDataTable = False
             Dim mymessage As String = ""
             ' Like here is the VB pattern operator, so any message containing "Column" is shown as
             ' the empty-column message.
@@ -583,7 +600,7 @@ Partial Public Class frmChartofAccounts
         If DataGridViewGL3.RowCount > 0 Then
             Dim new_account_id As String = Nothing
 
-            new_account_id = DataGridViewGL3.CurrentRow.Cells("idgl3").Value
+            new_account_id = DataGridViewGL3.CurrentRow.Cells("idgl3").Value & ""
 
             ' In VB, comparing a String with Nothing treats Nothing as empty, so an empty id is
             ' rejected here.
@@ -626,7 +643,7 @@ Partial Public Class frmChartofAccounts
         If DataGridViewGL4.RowCount > 0 Then
             Dim new_account_id As String = Nothing
 
-            new_account_id = DataGridViewGL4.CurrentRow.Cells("idgl4").Value
+            new_account_id = DataGridViewGL4.CurrentRow.Cells("idgl4").Value & ""
 
             ' In VB, comparing a String with Nothing treats Nothing as empty, so an empty id is
             ' rejected here.
