@@ -139,7 +139,7 @@ Public Class frmCheckIssuance
         AddBank()
     End Sub
     Private Sub AddBank()
-        Dim thisRow As DataRow
+        Dim thisRow As DataRow = Nothing
         '
         Try
             '
@@ -171,10 +171,11 @@ Public Class frmCheckIssuance
                 DataGridViewBankOur.Focus()
             End If
         Catch ex As Exception
-            ' The row added above is at the end of the table, and it is dropped so the grid does
-            ' not show a bank that was never saved.
-            Me.myBindingSourceBankOur.MoveLast()
-            Me.myBindingSourceBankOur.RemoveCurrent()
+            ' The row added above is dropped while it is still unsaved, so the grid does not show
+            ' a bank that was never saved.
+            If thisRow IsNot Nothing AndAlso thisRow.RowState = DataRowState.Added Then
+                thisRow.Table.Rows.Remove(thisRow)
+            End If
             ' The MySQL duplicate-key error is matched by its leading word, as in AddCheck.
             If ex.Message Like "Duplicate*" Then
                 MsgBox("Duplicate entry.", MsgBoxStyle.Exclamation, "Add Bank")
@@ -410,6 +411,7 @@ Public Class frmCheckIssuance
             Else
                 MsgBox(ex.Message)
             End If
+            Me.myDataSetCheck.RejectChanges()
         Finally
             Me.Cursor = Cursors.Default
             Me.TableLayoutPanel1.Enabled = True
@@ -540,11 +542,11 @@ Public Class frmCheckIssuance
             'ok
             If Me.DataGridViewCheck.RowCount > 0 Then
                 'Get current position
-                row = Me.myBindingSourceCheck.Position
+                row = myDataSetCheck.Tables(0).Rows.IndexOf(CType(Me.myBindingSourceCheck.Current, DataRowView).Row)
                 '
                 With myDataSetCheck.Tables(0)
-                    ' The current position of the binding source is used directly as an index into
-                    ' the table rows.
+                    ' The current item of the binding source is mapped to its index in the table
+                    ' rows.
                     used = .Rows(row)("used")
                     idcheck_num = .Rows(row)("idcheck_num")
                     If used Then
