@@ -149,12 +149,13 @@ Public Class frmCheckIssuance2
     End Sub
     Private Sub AddBank()
         'BUG 3 March 2010 Security
+        Dim dr As DataRow = Nothing
         Try
             ' Non-admin users return here without any message.
             If Not gbAdminStatus Then Exit Sub
             If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                Dim dr As DataRow = myDataSetBankOur.Tables(0).NewRow
+                dr = myDataSetBankOur.Tables(0).NewRow
                 dr("idgl4") = fSelectGL.Idgl4_return
                 dr("gl4_code") = fSelectGL.gl4_code_return
                 dr("bankname") = fSelectGL.gl4_name_return
@@ -181,10 +182,11 @@ Public Class frmCheckIssuance2
             End If
         Catch ex As Exception
 
-            ' A row added by Rows.Add sits last in the list, so removing the last item takes the
-            ' failed insert back out of the grid.
-            myBindingSourceBankOur.MoveLast()
-            myBindingSourceBankOur.RemoveCurrent()
+            ' A row added by Rows.Add that was not stored is taken back out of the table, so the
+            ' failed insert leaves the grid.
+            If dr IsNot Nothing AndAlso dr.RowState = DataRowState.Added Then
+                dr.Table.Rows.Remove(dr)
+            End If
 
             If ex.Message Like "Duplicate*" Then
                 MsgBox("Duplicate entry.", MsgBoxStyle.Exclamation, "Add Bank")
@@ -438,6 +440,12 @@ Public Class frmCheckIssuance2
 
         Catch ex As Exception
 
+            If myDataSetCheck.Tables.Count > 0 Then
+                For i As Integer = myDataSetCheck.Tables(0).Rows.Count - 1 To 0 Step -1
+                    If myDataSetCheck.Tables(0).Rows(i).RowState = DataRowState.Added Then myDataSetCheck.Tables(0).Rows.RemoveAt(i)
+                Next
+            End If
+
             If ex.Message Like "Duplicate*" Then
                 MsgBox("Duplicate entry.", MsgBoxStyle.Exclamation, "Add Check")
             Else
@@ -546,7 +554,7 @@ Public Class frmCheckIssuance2
     End Sub
 
     Private Sub ToolStripButtonSearchCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSearchCheck.Click
-        If Not IsDBNull(DataGridViewBankOur.CurrentRow.Cells("idbank_our").Value) Then
+        If DataGridViewBankOur.CurrentRow IsNot Nothing AndAlso Not IsDBNull(DataGridViewBankOur.CurrentRow.Cells("idbank_our").Value) Then
             gCheckSearch = Trim(ToolStripTextBoxSearchCheck.Text)
             ' The old adapter is disposed before a new one is built and assigned to the field.
             Me.myAdapterCheck.Dispose()
@@ -703,8 +711,8 @@ Public Class frmCheckIssuance2
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            ' This error path reloads the bank list, not the check list.
-            Call FillDataBankOur()
+            ' This error path reloads the check list, so unsaved padded values are dropped.
+            Call FillDataCheck()
 
         Finally
             Me.Cursor = Cursors.Default
@@ -732,7 +740,7 @@ Public Class frmCheckIssuance2
 
     Private Sub ButtonShowChecks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonShowChecks.Click
 
-        If Not IsDBNull(DataGridViewBankOur.CurrentRow.Cells("idbank_our").Value) Then
+        If DataGridViewBankOur.CurrentRow IsNot Nothing AndAlso Not IsDBNull(DataGridViewBankOur.CurrentRow.Cells("idbank_our").Value) Then
             gCheckSearch = Trim(ToolStripTextBoxSearchCheck.Text)
             Me.myAdapterCheck.Dispose()
             Me.myAdapterCheck = CreateAdapterCommands_CheckNumber()
