@@ -111,6 +111,9 @@ Partial Public Class frmClient
                 If Add_Mode = True Then
                     Client_ID = GetLastID()
                     myDataSetClient.Tables(0).Rows(0).Item("idclient") = Client_ID
+                    For Each BeneficiaryRow As DataRow In myDataSetBeneficiary.Tables(0).Rows
+                        If BeneficiaryRow.RowState <> DataRowState.Deleted Then BeneficiaryRow.Item("idclient") = Client_ID
+                    Next
                     ' This overwrites "UPDATE", so the audit trail records ADD for a new client
                     ' and UPDATE for an edited one.
                     ActionDone = "ADD"
@@ -148,7 +151,7 @@ Partial Public Class frmClient
                     ' RawFormat keeps the format the image was loaded in. A picked .png file is
                     ' stored as PNG bytes, not re-encoded.
                     PictureBoxClient.Image.Save(msImage, PictureBoxClient.Image.RawFormat)
-                    bImage = msImage.GetBuffer()
+                    bImage = msImage.ToArray()
                     msImage.Close()
 
                     If myDataSetClientImage.Tables(0).Rows.Count > 0 Then
@@ -411,9 +414,13 @@ Partial Public Class frmClient
         OpenFileDialog1.Title = "Select Client Image File"
         If OpenFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             PictureBoxClient.ImageLocation = OpenFileDialog1.FileName.ToString
+            Dim oldImage As System.Drawing.Image = PictureBoxClient.Image
             PictureBoxClient.Load()
-            ' Image.FromFile keeps the file open until the image is disposed.
-            PictureBoxClient.Image = System.Drawing.Image.FromFile(PictureBoxClient.ImageLocation)
+            Dim loadedImage As System.Drawing.Image = PictureBoxClient.Image
+            ' The file bytes are read into memory, so the file is not kept open.
+            PictureBoxClient.Image = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(PictureBoxClient.ImageLocation)))
+            If loadedImage IsNot Nothing Then loadedImage.Dispose()
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             PictureBoxClient.SizeMode = PictureBoxSizeMode.Zoom
             image_client_changed = True
         End If
