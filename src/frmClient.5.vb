@@ -163,7 +163,7 @@ Partial Public Class frmClient
                 Dim decimal_length As Integer = 2
                 ' Pressing "." when a point already exists selects the last two characters, so the
                 ' next digits overwrite the cents. Example: "1,500.00" selects "00".
-                If TextBoxSubscribedCapital.Text.Length > decimal_length Then
+                If InStr(TextBoxSubscribedCapital.Text, ".") <> 0 AndAlso TextBoxSubscribedCapital.Text.Length > decimal_length Then
                     TextBoxSubscribedCapital.SelectionStart = TextBoxSubscribedCapital.Text.Length - decimal_length
                     TextBoxSubscribedCapital.SelectionLength = decimal_length
                 End If
@@ -188,7 +188,9 @@ Partial Public Class frmClient
     Private Sub TextBoxSubscribedCapital_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles TextBoxSubscribedCapital.LostFocus
         ' Arguments are two decimals, leading zero, parentheses for negatives, and grouping per
         ' regional settings. Examples: 5000 becomes "5,000.00" and 0.5 becomes "0.50".
-        TextBoxSubscribedCapital.Text = FormatNumber(CDbl(TextBoxSubscribedCapital.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        If IsNumeric(TextBoxSubscribedCapital.Text) Then
+            TextBoxSubscribedCapital.Text = FormatNumber(CDbl(TextBoxSubscribedCapital.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        End If
     End Sub
 
     Private Sub TextBoxSubscribedCapital_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextBoxSubscribedCapital.TextChanged
@@ -213,8 +215,8 @@ Partial Public Class frmClient
     End Sub
 
     Private Sub TextBoxSubscribedCapital_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBoxSubscribedCapital.Validating
-        ' Cancelling keeps focus in the box until a value is entered.
-        If TextBoxSubscribedCapital.Text = "" Then
+        ' Cancelling keeps focus in the box until a number is entered.
+        If Not IsNumeric(TextBoxSubscribedCapital.Text) Then
             e.Cancel = True
         Else
             Dim subscribed_capital As Double = 0
@@ -299,14 +301,13 @@ Partial Public Class frmClient
                 MsgBox("Please Save the record first.", MsgBoxStyle.Information)
             Else
                 If fSelectClient.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    ' The old link is removed before the self-check below, so picking this same
-                    ' client ends with no head account link.
-                    HeadAccountDelete(head_account_info.idclient, Client_ID)
-                    head_account_info.idclient = fSelectClient.Idclient_return
-                    head_account_info.client_code = fSelectClient.client_code_return
-                    head_account_info.client_name = fSelectClient.client_name_return
-
-                    If head_account_info.idclient <> Client_ID Then
+                    ' The old link is removed only after the self-check below, so picking this
+                    ' same client keeps the current head account link.
+                    If fSelectClient.Idclient_return <> Client_ID Then
+                        HeadAccountDelete(head_account_info.idclient, Client_ID)
+                        head_account_info.idclient = fSelectClient.Idclient_return
+                        head_account_info.client_code = fSelectClient.client_code_return
+                        head_account_info.client_name = fSelectClient.client_name_return
                         HeadAccountAdd(head_account_info.idclient, Client_ID)
                         TextBoxHeadAccount.Text = fSelectClient.client_code_return & " " & fSelectClient.client_name_return
                     Else
@@ -338,7 +339,7 @@ Partial Public Class frmClient
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message, vbOKOnly)
+            Throw
         Finally
             cmd.Dispose()
             da.Dispose()
@@ -356,7 +357,7 @@ Partial Public Class frmClient
             cmd.Parameters.AddWithValue("@sub_account_id", sub_account_id)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-            MsgBox(ex.Message, vbOKOnly)
+            Throw
         Finally
             cmd.Dispose()
         End Try
