@@ -5,6 +5,7 @@ Public Class frmClientBranch
     Dim myAdapter As New MySqlDataAdapter
     Dim myDataSet As New DataSet
     Dim myBindingSource As New BindingSource
+    Dim mySaveOnCloseFailed As Boolean
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         If btnClose.Text = "Cancel" Then
@@ -59,14 +60,15 @@ Public Class frmClientBranch
 
     Private Sub frmSelectLoanRelease_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Setting the text reloads the grid through TextChanged only when the box was not already
-        ' empty.
-        TextBoxSearch.Text = ""
+        ' empty. With unsaved changes the text is kept, so they are not dropped.
+        If Not myDataSet.HasChanges Then TextBoxSearch.Text = ""
         TextBoxSearch.Focus()
     End Sub
 
     Private Sub frmClientType_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Closing is never cancelled, so answering No discards the changes.
+        ' Closing is cancelled only when a chosen save fails, so answering No discards the changes.
         CheckforChanges()
+        If mySaveOnCloseFailed Then e.Cancel = True
     End Sub
 
     Private Sub frmSelectBank_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -132,7 +134,7 @@ Public Class frmClientBranch
         With DataGridView
             Dim str As String
             ' Blank or whitespace-only entries are stored as DBNull rather than an empty string.
-            str = Trim(.CurrentRow.Cells(e.ColumnIndex).Value)
+            str = Trim(Convert.ToString(.CurrentRow.Cells(e.ColumnIndex).Value))
             If str = "" Then
                 .CurrentRow.Cells(e.ColumnIndex).Value = System.DBNull.Value
             Else
@@ -194,7 +196,7 @@ Public Class frmClientBranch
                 ' On a duplicate, the unsaved row is dropped from the grid.
                 selectedRowIndex = myBindingSource.Find("idclient_branch", System.DBNull.Value)
 
-                myBindingSource.RemoveAt(selectedRowIndex)
+                If selectedRowIndex >= 0 Then myBindingSource.RemoveAt(selectedRowIndex)
 
             Else
                 MsgBox(ex.Message)
@@ -248,7 +250,14 @@ Public Class frmClientBranch
                 ' A delete goes to the database at once and does not wait for Save.
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
-                myAdapter.Update(myDataSet.Tables(0))
+                Try
+                    myAdapter.Update(myDataSet.Tables(0))
+                Catch
+                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
+                        deletedRow.RejectChanges()
+                    Next
+                    Throw
+                End Try
 
             End If
 
@@ -304,13 +313,16 @@ Public Class frmClientBranch
     Private Sub CheckforChanges()
         Try
 
+            mySaveOnCloseFailed = False
             ' Validate and EndEdit commit a cell still being edited so that HasChanges sees it.
             Me.Validate()
             myBindingSource.EndEdit()
 
             If myDataSet.HasChanges Then
                 If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                    mySaveOnCloseFailed = True
                     myAdapter.Update(myDataSet.Tables(0))
+                    mySaveOnCloseFailed = False
 
                     MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
                 End If
