@@ -104,7 +104,7 @@ Public Class frmClientCategory
     Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellEndEdit
         With DataGridView
             ' Get the cell value being edited (new value) and trim it
-            Dim str As String = Trim(.CurrentRow.Cells(e.ColumnIndex).Value)
+            Dim str As String = Trim(Convert.ToString(.CurrentRow.Cells(e.ColumnIndex).Value))
             ' Check if the new value is an empty string
             If str = "" Then
                 ' Set the value to DBNull.Value
@@ -164,7 +164,9 @@ Public Class frmClientCategory
 
                 ' On a duplicate, the unsaved new row is dropped.
                 Dim row_index As Integer = myBindingSource.Find("idclient_category", DBNull.Value)
-                myBindingSource.RemoveAt(row_index)
+                If row_index >= 0 Then
+                    myBindingSource.RemoveAt(row_index)
+                End If
 
             Else
                 MsgBox(ex.Message)
