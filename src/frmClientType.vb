@@ -126,7 +126,7 @@ Public Class frmClientType
 
     Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellEndEdit
         With Me.DataGridView
-            Dim strEditedText As String = Trim(.CurrentRow.Cells(e.ColumnIndex).Value)
+            Dim strEditedText As String = Trim(Convert.ToString(.CurrentRow.Cells(e.ColumnIndex).Value))
 
             ' A blank cell becomes DBNull rather than an empty string, so the database's not-null
             ' rule can reject it. This path does not call Update, so the row stays pending until
