@@ -148,11 +148,11 @@ Public Class frmClientUpdateBirthday
                     myString = sr.ReadToEnd
                     ' The whole file is read once only to count non-empty lines for the progress
                     ' percentage, then read again line by line.
-                    Dim wordlines() As String = myString.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim wordlines() As String = myString.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
                     TotalRows = wordlines.Length
                     sr.Close()
 
-                    Dim svString As StreamReader = File.OpenText(.FileName)
+                    Using svString As StreamReader = File.OpenText(.FileName)
                     Do While svString.Peek <> -1
                         strData = svString.ReadLine
                         Dim wordString() As String = Split(strData, vbTab)
@@ -214,7 +214,7 @@ Public Class frmClientUpdateBirthday
                             CountNum = 0
                         End If
                     Loop
-                    svString.Close()
+                    End Using
                     DTNow = GetServerDate()
                     diffDT = DTNow.Subtract(DTStart)
                     ProgressBar1.Value = CInt((RowCount / TotalRows) * 100)
