@@ -220,16 +220,17 @@ Public Class frmClientUpdateField
 
                     myStreamReader = IO.File.OpenText(.FileName)
                     Dim str As String = myStreamReader.ReadToEnd()
-                    ' The split is on Environment.NewLine, which is CR+LF on Windows. With
-                    ' RemoveEmptyEntries, blank lines are left out of the count used as the 100%
-                    ' mark.
-                    Dim strArray2() As String = str.Split(New String() {System.Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                    ' The split is on CR+LF, LF and CR, and blank lines are kept, so the count
+                    ' used as the 100% mark matches the lines that ReadLine returns.
+                    Dim strArray2() As String = str.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
 
                     RecordCount = CDbl(strArray2.Length)
+                    If str.Length = 0 OrElse str.EndsWith(vbLf) OrElse str.EndsWith(vbCr) Then RecordCount -= 1
 
                     myStreamReader.Close()
 
                     myFileStream = IO.File.OpenText(.FileName)
+                    Try
 
                     Do While myFileStream.Peek <> -1
                         strLine = myFileStream.ReadLine()
@@ -286,11 +287,13 @@ Public Class frmClientUpdateField
                             j = 0
                         End If
                     Loop
+                    Finally
                     myFileStream.Close()
+                    End Try
 
                     ServerDateCurrent = GetServerDate()
                     myTimeSpan = ServerDateCurrent - ServerDateStart
-                    ProgressBar1.Value = CInt(i / RecordCount * 100)
+                    ProgressBar1.Value = If(RecordCount > 0, CInt(i / RecordCount * 100), 100)
                     lblStatus.Text = CInt(ProgressBar1.Value) & "% Done. " & myTimeSpan.ToString
                     System.Windows.Forms.Application.DoEvents()
                 End If
@@ -317,9 +320,9 @@ Public Class frmClientUpdateField
 
         Try
             myCommand.Connection = myConn
-            ' There is no WHERE clause, so this clears the type of every client row, not only rows
-            ' of the current project.
-            myCommand.CommandText = "UPDATE client set idclient_type = null"
+            ' Only the client rows of the current project are cleared.
+            myCommand.CommandText = "UPDATE client set idclient_type = null WHERE idproject=@idproject"
+            myCommand.Parameters.AddWithValue("@idproject", ProjectID)
             myCommand.ExecuteNonQuery()
             ResetClientType = True
         Catch ex As Exception
