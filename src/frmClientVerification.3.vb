@@ -48,7 +48,7 @@ Partial Public Class frmClientVerification
             End If
 
         Else
-            privacy_account_check = True
+            privacy_account_check = Not result.Trim().Equals("False", StringComparison.OrdinalIgnoreCase)
         End If
 
         result = Nothing
