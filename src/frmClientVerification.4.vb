@@ -260,11 +260,13 @@ Partial Public Class frmClientVerification
             myDataSetCluster.Tables.Clear()
             myAdapter.Fill(myDataSetCluster, "cluster")
 
-            ' When no rows come back, the combo box keeps its previous binding and list.
+            ' When no rows come back, the combo box is bound to the empty table.
             If myDataSetCluster.Tables(0).Rows.Count > 0 Then
                 ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
                 ComboBoxCluster.DisplayMember = "cluster"
                 ComboBoxCluster.ValueMember = "idcluster"
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
 
         Catch ex As Exception
@@ -405,7 +407,7 @@ Partial Public Class frmClientVerification
                 ' was loaded from.
                 PictureBoxClient.Image.Save(mstream, PictureBoxClient.Image.RawFormat)
 
-                data = mstream.GetBuffer()
+                data = mstream.ToArray()
                 mstream.Close()
                 ' One image row per client holds both photo and signature. The signature block
                 ' reuses a row that the photo block may have just added.
@@ -429,7 +431,7 @@ Partial Public Class frmClientVerification
                 Dim mstream As New MemoryStream()
                 PictureBoxSignature.Image.Save(mstream, PictureBoxSignature.Image.RawFormat)
 
-                data = mstream.GetBuffer()
+                data = mstream.ToArray()
                 mstream.Close()
                 If myDataSetClientImage.Tables(0).Rows.Count > 0 Then
                     myDataSetClientImage.Tables(0).Rows(0)("signature") = data
