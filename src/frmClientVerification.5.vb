@@ -39,7 +39,7 @@ Partial Public Class frmClientVerification
 
     Private Sub TextBoxLineNumber_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxLineNumber.Validating
         ' A line number of zero is refused, and cancelling keeps focus in the box.
-        If TextBoxLineNumber.Text = 0 Then
+        If Val(TextBoxLineNumber.Text) = 0 Then
             e.Cancel = True
         End If
     End Sub
