@@ -334,12 +334,15 @@ Partial Public Class frmClientVerification
                             If x >= 0 Then
 
 
+                                principal_payment = 0
+                                interest_payment = 0
+                                service_payment = 0
                                 Select Case idgl4
                                     Case package1
                                         DataGridViewLoansDetails.Rows(x).Cells("principal").Value += debit - credit
                                         principal_bal += debit - credit
-                                        ' The three payment values are not reset for each entry.
-                                        ' Each sum below uses the latest credit seen in each
+                                        ' The three payment values are reset for each entry.
+                                        ' Each sum below uses only this entry's credit in its
                                         ' category.
                                         principal_payment = credit
                                     Case interest_code
@@ -351,10 +354,10 @@ Partial Public Class frmClientVerification
                                         service_bal += debit - credit
                                         service_payment = credit
                                 End Select
-                                ' The payment is overwritten every time an entry is booked to row
+                                ' The payment is added to every time an entry is booked to row
                                 ' x. Unlike the newer routine, this one computes no credit or
                                 ' running balance.
-                                DataGridViewLoansDetails.Rows(x).Cells("payment").Value = Math.Round(principal_payment + interest_payment + service_payment, 2)
+                                DataGridViewLoansDetails.Rows(x).Cells("payment").Value += Math.Round(principal_payment + interest_payment + service_payment, 2)
                             End If
 
 
