@@ -192,7 +192,7 @@ Partial Public Class frmClientVerification3
 
                 '-- convert image to Byte array, for BLOB storing in the DB
                 img.Save(ms, img.RawFormat)
-                _imageBytes = ms.GetBuffer
+                _imageBytes = ms.ToArray
                 ms.Close()
 
                 '-- if exists client image row, replace the contents of client_image
@@ -225,7 +225,7 @@ Partial Public Class frmClientVerification3
 
                 '-- convert image to Byte array, for BLOB storing in the DB
                 img.Save(ms, img.RawFormat)
-                _signatureBytes = ms.GetBuffer
+                _signatureBytes = ms.ToArray
                 ms.Close()
 
                 '-- if exists client image row, replace the contents of client_image
@@ -483,7 +483,9 @@ Partial Public Class frmClientVerification3
 
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
 
-            idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then
+                idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            End If
 
             fPassbookAccounts.idaccount_register_pass = idaccount_register
             fPassbookAccounts.line_number_pass = TextBoxLineNumber.Text
