@@ -597,10 +597,10 @@ SkipTran:
 
                                 Case fines_code
 
-                                    ' Fines are accumulated as credit minus debit, the opposite
-                                    ' sign from the other components.
-                                    DataGridViewLoanHistoryDetail.Rows(row_item).Cells("fines_h").Value += credit - debit
-                                    balance_fines += credit - debit
+                                    ' Fines are accumulated as debit minus credit, the same
+                                    ' sign as the other components.
+                                    DataGridViewLoanHistoryDetail.Rows(row_item).Cells("fines_h").Value += debit - credit
+                                    balance_fines += debit - credit
                                     interest_current_fines = credit
 
                             End Select
@@ -680,8 +680,8 @@ SkipTran:
 
         If DataGridViewLoanHistory.Rows.Count > 0 Then
 
-            idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan").Value
-            idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value
+            idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value
+            idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
 
             ' Values are set before ShowDialog, which blocks until the dialog closes, so the
             ' dialog reads them while this form waits.
