@@ -450,7 +450,7 @@ Partial Class frmClientVerification3
                 privacy_account_check = False
             End If
         Else
-            privacy_account_check = True
+            privacy_account_check = CBool(variable_value)
             'display
         End If
 
