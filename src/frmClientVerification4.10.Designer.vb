@@ -422,7 +422,7 @@ Partial Class frmClientVerification4
                 privacy_account_check = False
             End If
         Else
-            privacy_account_check = True
+            privacy_account_check = CBool(s)
         End If
         s = Nothing
 
