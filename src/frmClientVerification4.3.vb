@@ -440,7 +440,7 @@ ByVal sender As Object, ByVal e As System.EventArgs)
                 Dim pic() As Byte
                 Dim ms As New System.IO.MemoryStream()
                 PictureBoxClient.Image.Save(ms, PictureBoxClient.Image.RawFormat)
-                pic = ms.GetBuffer()
+                pic = ms.ToArray()
                 ms.Close()
                 If myDataSetClientImage.Tables(0).Rows.Count > 0 Then
                     myDataSetClientImage.Tables(0).Rows(0)("client_image") = pic
@@ -462,7 +462,7 @@ ByVal sender As Object, ByVal e As System.EventArgs)
                 Dim pic() As Byte
                 Dim ms As New System.IO.MemoryStream()
                 PictureBoxSignature.Image.Save(ms, PictureBoxSignature.Image.RawFormat)
-                pic = ms.GetBuffer()
+                pic = ms.ToArray()
                 ms.Close()
                 ' If the photo step just added a row, the signature goes onto that same row, so a
                 ' client keeps a single image row.
