@@ -32,7 +32,7 @@ Partial Public Class frmClientVerification4
             ' The selected account and detail transaction, together with the typed line number,
             ' tell the passbook form what to print.
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
-            idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
             fPassbookAccounts.idaccount_register_pass = idaccount_register
             fPassbookAccounts.line_number_pass = Me.TextBoxLineNumber.Text
             fPassbookAccounts.idtrandet_pass = idtrandet
@@ -398,6 +398,7 @@ Partial Public Class frmClientVerification4
                 Dim interest_paid As Double = 0
                 Dim service_charge_paid As Double = 0
                 Dim fines_paid As Double = 0
+                Dim last_row As Integer = -1
 
                 Dim pay_single As Boolean = False
 
@@ -486,6 +487,13 @@ Partial Public Class frmClientVerification4
                         ' row above.
                         If pay_single OrElse number_element_row <> 0 Then
                             If number_element_row >= 0 Then
+                                If number_element_row <> last_row Then
+                                    principal_paid = 0
+                                    interest_paid = 0
+                                    service_charge_paid = 0
+                                    fines_paid = 0
+                                    last_row = number_element_row
+                                End If
                                 Select Case idgl
 
                                     Case idgl41
@@ -504,8 +512,8 @@ Partial Public Class frmClientVerification4
                                         service_charge += debit - credit
                                         service_charge_paid = credit
                                     Case gl_fines
-                                        DataGridViewLoanHistoryDetail.Rows(number_element_row).Cells("fines_h").Value += credit - debit
-                                        fines += credit - debit
+                                        DataGridViewLoanHistoryDetail.Rows(number_element_row).Cells("fines_h").Value += debit - credit
+                                        fines += debit - credit
                                         fines_paid = credit
                                 End Select
                                 DataGridViewLoanHistoryDetail.Rows(number_element_row).Cells("payment_h").Value = Math.Round(principal_paid + interest_paid + service_charge_paid + fines_paid, 2)
