@@ -421,7 +421,7 @@ Partial Class frmClientVerification5
                 privacy_account_check = False
             End If
         Else
-            privacy_account_check = True
+            privacy_account_check = CBool(myVariable)
         End If
 
         'set privacy amount
