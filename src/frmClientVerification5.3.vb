@@ -398,7 +398,7 @@ Partial Public Class frmClientVerification5
                 ' Saving in RawFormat keeps the image's original encoding instead of converting
                 ' it.
                 PictureBoxClient.Image.Save(fs, PictureBoxClient.Image.RawFormat)
-                bytes = fs.GetBuffer
+                bytes = fs.ToArray
                 fs.Close()
                 ' When no image row exists, this branch adds one. The signature step below then
                 ' finds Rows.Count > 0 and writes into that same row, so client and signature
@@ -421,7 +421,7 @@ Partial Public Class frmClientVerification5
 
                 Dim fs As New System.IO.MemoryStream
                 PictureBoxSignature.Image.Save(fs, PictureBoxSignature.Image.RawFormat)
-                bytes = fs.GetBuffer
+                bytes = fs.ToArray
                 fs.Close()
                 If myDataSetClientImage.Tables(0).Rows.Count > 0 Then
                     myDataSetClientImage.Tables(0).Rows(0).Item("signature") = bytes
