@@ -37,7 +37,7 @@ Partial Public Class frmClientVerification5
         Dim idtrandet As String = ""
         If DataGridViewAccounts.Rows.Count > 0 Then
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
-            idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
             fPassbookAccounts.idaccount_register_pass = idaccount_register
             fPassbookAccounts.line_number_pass = TextBoxLineNumber.Text
             fPassbookAccounts.idtrandet_pass = idtrandet
@@ -60,7 +60,7 @@ Partial Public Class frmClientVerification5
     End Sub
     Private Sub TextBoxLineNumber_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxLineNumber.Validating
         ' A line number of zero keeps focus in the box until a nonzero value is entered.
-        If CDbl(TextBoxLineNumber.Text) = 0 Then
+        If Val(TextBoxLineNumber.Text) = 0 Then
             e.Cancel = True
         End If
     End Sub
