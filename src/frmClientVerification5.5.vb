@@ -47,7 +47,8 @@ Partial Public Class frmClientVerification5
                                         "left join trandet_account ta on td.idtrandet=ta.idtrandet " & _
                                         "left join trandet_loan tl on td.idtrandet=tl.idtrandet " & _
                                         "left join doc_num d on t.iddoc_num=d.iddoc_num " & _
-                                    "where ta.idaccount_register =@idaccount_register " & where_loan_clause
+                                    "where ta.idaccount_register =@idaccount_register " & where_loan_clause & _
+                                    "order by td.idtrandet"
             sqlSelect.Parameters.AddWithValue("@idaccount_register", tmp_idaccount_register)
 
             ' Clearing first stops rows from an earlier click mixing with this fill. Tables(0)
