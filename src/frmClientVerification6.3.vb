@@ -280,6 +280,8 @@ Partial Public Class frmClientVerification6
                 ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
                 ComboBoxCluster.DisplayMember = "cluster"
                 ComboBoxCluster.ValueMember = "idcluster"
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -423,7 +425,7 @@ Partial Public Class frmClientVerification6
                 'the following code can save an image to database
                 Dim myMemoryStream As MemoryStream = New MemoryStream()
                 PictureBoxClient.Image.Save(myMemoryStream, PictureBoxClient.Image.RawFormat)
-                Dim myData() As Byte = myMemoryStream.GetBuffer()
+                Dim myData() As Byte = myMemoryStream.ToArray()
                 myMemoryStream.Close()
 
                 ' When no image row exists, the photo branch adds one. The signature branch below
@@ -447,7 +449,7 @@ Partial Public Class frmClientVerification6
                 'the following code can save an image to database
                 Dim myMemoryStream5 As MemoryStream = New MemoryStream()
                 PictureBoxSignature.Image.Save(myMemoryStream5, PictureBoxSignature.Image.RawFormat)
-                Dim myData5() As Byte = myMemoryStream5.GetBuffer()
+                Dim myData5() As Byte = myMemoryStream5.ToArray()
                 myMemoryStream5.Close()
 
                 If myDataSetClientImage.Tables(0).Rows.Count > 0 Then
