@@ -57,7 +57,7 @@ Partial Public Class frmClientVerification6
         Dim idaccount_register As String = ""
         Dim idtrandet As String = ""
 
-        If DataGridViewAccounts.Rows.Count > 0 Then
+        If DataGridViewAccounts.Rows.Count > 0 AndAlso DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
             idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
 
