@@ -42,12 +42,13 @@ Partial Public Class frmClientVerification6
                     principal_only_added = True
                 End If
 
-                ' Principal, interest and service are cleared on every row before accumulating, so
+                ' Principal, interest, service and fines are cleared on every row before accumulating, so
                 ' running this again does not double the amounts.
                 For Each dRow As DataGridViewRow In DataGridViewLoanHistoryDetail.Rows
                     dRow.Cells("principal_hd").Value = 0
                     dRow.Cells("interest_hd").Value = 0
                     dRow.Cells("service_h").Value = 0
+                    dRow.Cells("fines_h").Value = 0
                 Next
 
 
