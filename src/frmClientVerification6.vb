@@ -328,7 +328,7 @@ Partial Public Class frmClientVerification6
                 privacy_account_check = False
             End If
         Else
-            privacy_account_check = True
+            privacy_account_check = CBool(Project_Variable_Value)
         End If
         Project_Variable_Value = Nothing
         Project_Variable_Value = GetVariableValues("project_privacy_account_amount")
