@@ -54,7 +54,7 @@ Partial Public Class frmClientVerification7
         Dim idaccount_register As String = ""
         Dim idtrandet As String = ""
 
-        If DataGridViewAccounts.Rows.Count > 0 Then
+        If DataGridViewAccounts.Rows.Count > 0 AndAlso DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then
             ' A current row is needed in both the accounts grid and the details grid.
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
             idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
@@ -91,7 +91,7 @@ Partial Public Class frmClientVerification7
 
     Private Sub TextBoxLineNumber_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxLineNumber.Validating
         ' An empty or zero line number keeps focus in the box.
-        If Trim(TextBoxLineNumber.Text) = "" OrElse TextBoxLineNumber.Text = 0 Then
+        If Trim(TextBoxLineNumber.Text) = "" OrElse Val(TextBoxLineNumber.Text) = 0 Then
             e.Cancel = True
         End If
     End Sub
