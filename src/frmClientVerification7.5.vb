@@ -34,12 +34,13 @@ Partial Public Class frmClientVerification7
                 ' is seeded in grid row 0 from the amortization totals and the loan amount.
                 If docType = "FL" Then diminishing = True
 
-                ' The three columns are zeroed before the loop adds into them with +=. Without
+                ' The four columns are zeroed before the loop adds into them with +=. Without
                 ' this, each call would add onto the previous totals.
                 For Each dgvRow As DataGridViewRow In DataGridViewLoanHistoryDetail.Rows
                     dgvRow.Cells("principal_hd").Value = 0
                     dgvRow.Cells("interest_hd").Value = 0
                     dgvRow.Cells("service_h").Value = 0
+                    dgvRow.Cells("fines_h").Value = 0
                 Next
 
                 Dim gl_info_h As GL_INFO = New GL_INFO
@@ -106,6 +107,7 @@ Partial Public Class frmClientVerification7
                     DataGridViewLoanHistoryDetail.Rows(0).Cells("principal_hd").Value = principal_balance
                 End If
 
+                Dim last_index_id As Integer = -1
                 For rowIndex As Integer = 0 To dtLoanHistoryDetails2.Rows.Count - 1
 
                     Dim idgl4 As String = Nothing
@@ -137,6 +139,13 @@ Partial Public Class frmClientVerification7
                         If Not diminishing AndAlso index_id = 0 Then Continue For
 
                         If index_id >= 0 Then
+                            If index_id <> last_index_id Then
+                                principal_payment = 0
+                                interest_payment = 0
+                                service_payment = 0
+                                fines_payment = 0
+                                last_index_id = index_id
+                            End If
                             ' Select Case runs only the first matching branch. If two GL codes are
                             ' equal, for example both empty when no loan row is selected, only the
                             ' earlier category receives the amount.
@@ -145,9 +154,9 @@ Partial Public Class frmClientVerification7
                                     DataGridViewLoanHistoryDetail.Rows(index_id).Cells("principal_hd").Value += debit - credit
                                     principal_balance += debit - credit
                                     ' These hold the latest credit seen for each category, not a
-                                    ' running sum, and they carry over between rows. For example,
-                                    ' a principal credit of 500 on one row and then an interest
-                                    ' credit of 50 on a later row gives that later row a payment
+                                    ' running sum, and are reset when the grid row changes. For
+                                    ' example, a principal credit of 500 and an interest credit
+                                    ' of 50 in the same transaction give that row a payment
                                     ' of 550.00.
                                     principal_payment = credit
                                 Case interest_code
@@ -224,9 +233,9 @@ Partial Public Class frmClientVerification7
         Dim idloan As String = ""
         Dim idtrandet As String = ""
 
-        ' Only the loan history grid is checked for rows before the detail grid's current row is
-        ' read.
-        If DataGridViewLoanHistory.Rows.Count > 0 Then
+        ' Both the loan history grid and its detail grid must have rows before the detail grid's
+        ' current row is read.
+        If DataGridViewLoanHistory.Rows.Count > 0 And DataGridViewLoanHistoryDetail.Rows.Count > 0 Then
             idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan").Value
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value
 
@@ -516,6 +525,7 @@ Partial Public Class frmClientVerification7
 
         ' Nothing is printed when no client is loaded.
         If Client_ID = Nothing Then Exit Sub
+        If DataGridViewLoans.CurrentRow Is Nothing Then Exit Sub
 
         fPrintingPassbookLoanDetails.loan_type_pass = DataGridViewLoans.CurrentRow.Cells("short_name").Value
         fPrintingPassbookLoanDetails.loan_reference_pass = DataGridViewLoans.CurrentRow.Cells("doc_num1").Value
