@@ -460,7 +460,7 @@ Partial Public Class frmClientVerification7
                 privacy_account_check = False
             End If
         Else
-            privacy_account_check = True
+            Boolean.TryParse(privacy_account_check_value, privacy_account_check)
         End If
 
         privacy_account_amount_value = GetVariableValues("project_privacy_account_amount")
