@@ -391,7 +391,7 @@ Partial Public Class frmClientVerification8
 
                 Me.PictureBoxClient.Image.Save(file, Me.PictureBoxClient.Image.RawFormat)
 
-                byteData = file.GetBuffer
+                byteData = file.ToArray
 
                 file.Close()
 
@@ -417,7 +417,7 @@ Partial Public Class frmClientVerification8
 
                 Me.PictureBoxSignature.Image.Save(file, Me.PictureBoxSignature.Image.RawFormat)
 
-                byteData = file.GetBuffer
+                byteData = file.ToArray
 
                 file.Close()
 
