@@ -55,7 +55,9 @@ Partial Public Class frmClientVerification8
             ' Values are read from the current rows of both grids. The passbook form also gets the
             ' line number text exactly as typed.
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
-            idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then
+                idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            End If
 
             fPassbookAccounts.idaccount_register_pass = idaccount_register
             fPassbookAccounts.line_number_pass = TextBoxLineNumber.Text
