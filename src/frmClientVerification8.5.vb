@@ -40,6 +40,7 @@ Partial Public Class frmClientVerification8
                     dr2.Cells("principal_hd").Value = 0
                     dr2.Cells("interest_hd").Value = 0
                     dr2.Cells("service_h").Value = 0
+                    dr2.Cells("fines_h").Value = 0
                 Next
 
                 Dim gl2 As GL_INFO
@@ -171,7 +172,7 @@ Partial Public Class frmClientVerification8
                     ' The row's net is negated, so a credit balance becomes a positive payment.
                     ' For example, principal -500.00 with nothing else gives 500.00. Rows whose
                     ' net is zero or positive keep the payment_h set in the posting loop.
-                    total_total_2 = dr.Cells("principal_hd").Value + dr.Cells("interest_hd").Value + dr.Cells("service_h").Value + dr.Cells("fines_h").Value
+                    total_total_2 = dr.Cells("principal_hd").Value + dr.Cells("interest_hd").Value + dr.Cells("service_h").Value - dr.Cells("fines_h").Value
                     total_total_2 = Math.Round(total_total_2 * -1, 2)
                     If total_total_2 > 0 Then dr.Cells("payment_h").Value = total_total_2
                 Next
@@ -201,8 +202,8 @@ Partial Public Class frmClientVerification8
         Dim idloan As String = ""
         Dim idtrandet As String = ""
         If Me.DataGridViewLoanHistory.Rows.Count > 0 Then
-            idloan = Me.DataGridViewLoanHistory.CurrentRow.Cells("idloan").Value
-            idtrandet = Me.DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value
+            idloan = Me.DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value
+            idtrandet = Me.DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
             fPassbookLoans.idloan_pass = idloan
             fPassbookLoans.line_number_pass = Me.TextBoxLineNumberLoanHistory.Text
             fPassbookLoans.idtrandet_pass = idtrandet
@@ -214,7 +215,7 @@ Partial Public Class frmClientVerification8
     Private Sub ButtonPrintCustom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintCustom.Click
         Dim idaccount_register As String = ""
         Dim idtrandet As String = ""
-        If Me.DataGridViewAccounts.Rows.Count > 0 Then
+        If Me.DataGridViewAccounts.Rows.Count > 0 And Me.DataGridViewAccountsDetails.Rows.Count > 0 Then
             idaccount_register = Me.DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
             idtrandet = Me.DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
             fCustomPassbookAccounts.idaccount_register_pass = idaccount_register
@@ -277,7 +278,7 @@ Partial Public Class frmClientVerification8
             idloan = Me.DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value
             idtrandet = Me.DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
             fLedgerLoans.loan_history_pass = True
-            fLedgerLoans.line_number_pass = Me.TextBoxLineNumberLoans.Text
+            fLedgerLoans.line_number_pass = Me.TextBoxLineNumberLoanHistory.Text
             fLedgerLoans.idtrandet_pass = idtrandet
             fLedgerLoans.dgvTrandet_pass = Me.DataGridViewLoanHistoryDetail
             fLedgerLoans.ShowDialog()
@@ -290,12 +291,12 @@ Partial Public Class frmClientVerification8
         If Me.DataGridViewLoanHistory.Rows.Count > 0 And Me.DataGridViewLoanHistoryDetail.Rows.Count > 0 Then
             idloan = Me.DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value
             idtrandet = Me.DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
-            fCustomPassbookLoansHistory.line_number_pass = Me.TextBoxLineNumberLoans.Text
+            fCustomPassbookLoansHistory.line_number_pass = Me.TextBoxLineNumberLoanHistory.Text
             fCustomPassbookLoansHistory.idtrandet_pass = idtrandet
             fCustomPassbookLoansHistory.dgvTrandet_pass = Me.DataGridViewLoanHistoryDetail
             fCustomPassbookLoansHistory.dgvLoan_pass = Me.DataGridViewLoanHistory
             Dim row_number As Integer = Me.DataGridViewLoanHistory.CurrentRow.Index
-            ' The history passbook uses the line number typed for the open loans.
+            ' The history passbook uses the line number typed for the loan history.
             fCustomPassbookLoansHistory.dgvLoan_row_pass = row_number
             fCustomPassbookLoansHistory.ShowDialog()
         End If
@@ -432,6 +433,7 @@ Partial Public Class frmClientVerification8
     Private Sub ButtonPrintLoanDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLoanDetails.Click
         ' Client_ID 0 means no client is selected.
         If Client_ID = 0 Then Exit Sub
+        If Me.DataGridViewLoans.CurrentRow Is Nothing Then Exit Sub
         fPrintingPassbookLoanDetails.loan_type_pass = Me.DataGridViewLoans.CurrentRow.Cells("short_name").Value
         fPrintingPassbookLoanDetails.loan_reference_pass = Me.DataGridViewLoans.CurrentRow.Cells("doc_num1").Value
         fPrintingPassbookLoanDetails.total_loan_pass = Me.DataGridViewLoans.CurrentRow.Cells("total_loan_amount").Value
