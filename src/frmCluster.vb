@@ -11,6 +11,7 @@ Public Class frmCluster
     Private myDataSet As New DataSet
     Private myBindingSource As New BindingSource
     Private idgroup_area As String
+    Private bCloseSaveFailed As Boolean
 #End Region
 
 #Region "Functions/Routines"
@@ -71,6 +72,7 @@ Public Class frmCluster
 
     Private Sub frmClientType_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
+        If bCloseSaveFailed Then e.Cancel = True
     End Sub
 
     Private Sub frmSelectBank_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
@@ -104,6 +106,14 @@ Public Class frmCluster
 
     Private Sub FillData()
         Try
+            ' Unsaved changes are offered for saving first. If that save fails, they and the list
+            ' are kept.
+            myBindingSource.EndEdit()
+            If myDataSet.HasChanges Then
+                If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                    If Not SaveDataTable() Then Exit Sub
+                End If
+            End If
             ' Clearing the tables first makes Fill build a new table, so Tables(0) always holds
             ' the latest result.
             myDataSet.Tables.Clear()
@@ -126,7 +136,7 @@ Public Class frmCluster
 
     Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellEndEdit
         With DataGridView
-            Dim sValue As String = Trim(.CurrentRow.Cells(e.ColumnIndex).Value)
+            Dim sValue As String = Trim(Convert.ToString(.CurrentRow.Cells(e.ColumnIndex).Value))
             If sValue = "" Then
                 ' A blank or all-space cell is stored as DBNull rather than "", so it counts as
                 ' missing.
@@ -197,8 +207,10 @@ Public Class frmCluster
     End Function
 
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
+        Dim bSaved As Boolean = False
         Try
-            If Not SaveDataTable() Then
+            bSaved = SaveDataTable()
+            If Not bSaved Then
                 MsgBox("Save not successful.", MsgBoxStyle.Information, Me.Text)
             End If
         Catch ex As Exception
@@ -210,8 +222,10 @@ Public Class frmCluster
                 MsgBox(ex.Message)
             End If
         Finally
-            BindingNavigator.Enabled = True
-            btnClose.Text = "Close"
+            If bSaved Then
+                BindingNavigator.Enabled = True
+                btnClose.Text = "Close"
+            End If
         End Try
     End Sub
 
@@ -275,6 +289,7 @@ Public Class frmCluster
     End Sub
 
     Private Sub CheckforChanges()
+        bCloseSaveFailed = False
         Try
             Validate()
             myBindingSource.EndEdit()
@@ -286,6 +301,7 @@ Public Class frmCluster
                 End If
             End If
         Catch ex As Exception
+            bCloseSaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
