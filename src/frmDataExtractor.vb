@@ -1,5 +1,6 @@
 Imports MySql.Data.MySqlClient
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 Public Class frmDataExtractor
     Dim myAdapter As New MySqlDataAdapter
     Dim myDataSet As New DataSet
@@ -78,16 +79,17 @@ Public Class frmDataExtractor
         Try
             Me.Cursor = Cursors.WaitCursor
 
+            myBindingSource.DataSource = Nothing
             myDataSet.Tables.Clear()
 
             Dim commandText As String = TextBox1.Text.ToLower()
-            If commandText.Contains("show") Then
-            ElseIf commandText.Contains("delete") Then
-            ElseIf commandText.Contains("insert") Then
-            ElseIf commandText.Contains("update") Then
-            ElseIf commandText.Contains("users") Then
-            ElseIf commandText.Contains("installation") Then
-            ElseIf commandText.Contains("sys_variable") Then
+            If Regex.IsMatch(commandText, "\bshow\b") Then
+            ElseIf Regex.IsMatch(commandText, "\bdelete\b") Then
+            ElseIf Regex.IsMatch(commandText, "\binsert\b") Then
+            ElseIf Regex.IsMatch(commandText, "\bupdate\b") Then
+            ElseIf Regex.IsMatch(commandText, "\busers\b") Then
+            ElseIf Regex.IsMatch(commandText, "\binstallation\b") Then
+            ElseIf Regex.IsMatch(commandText, "\bsys_variable\b") Then
             Else
                 myAdapter = CreateAdapterCommands_Data()
                 myAdapter.Fill(myDataSet, "table")
