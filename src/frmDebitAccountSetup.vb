@@ -146,9 +146,21 @@ Public Class frmDebitAccountSetup
         ' Quotes are doubled so a typed apostrophe stays inside the filter literal. Each column is
         ' matched by prefix, so "10" shows rows whose short name, account name or code starts with
         ' 10.
-        Dim filter As String = Trim(TextBoxSearch.Text).Replace("'", "''")
+        Dim filter As String = EscapeLikeValue(Trim(TextBoxSearch.Text)).Replace("'", "''")
         myBindingSource.Filter = "short_name LIKE '" & filter & "%' OR gl4_name LIKE '" & filter & "%' OR gl4_code LIKE '" & filter & "%'"
     End Sub
+
+    Private Function EscapeLikeValue(ByVal value As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In value
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 
     Private Sub UpdateGL()
         Dim myCommand As New MySqlCommand
@@ -181,6 +193,7 @@ Public Class frmDebitAccountSetup
 
     Private Sub ToolStripButtonRemoveAccount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveAccount.Click
         Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
             If MsgBox("Are you sure to remove this account?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                 With DataGridViewAccount
                     If .Rows.Count > 0 Then
