@@ -519,10 +519,6 @@ skipnext:
                             Next
 
                             average_share = Math.Round(average_share / numMonth, 2)
-                            ' Closed members count toward TotalAverage here and keep their
-                            ' dividend; CheckBoxExcludeclosed is not read in this procedure and
-                            ' excluded is always False.
-                            TotalAverage += average_share
                             '-end get average per month
 
 
@@ -545,6 +541,10 @@ skipnext:
                             myRow("dividend") = 0
                             myRow("patref") = 0
                             myRow("average") = average_share
+                            If CheckBoxExcludeclosed.Checked = True AndAlso closed = True Then
+                                myRow("excluded") = True
+                                myRow("average") = 0
+                            End If
                             myRow("doc_num") = .Rows(i)("reference") & ""
                             myRow("client_code") = .Rows(i)("client_code") & ""
                             myRow("account_name") = .Rows(i)("account_name") & ""
@@ -563,6 +563,10 @@ skipnext:
                             myRow("mon12") = balance(12)
                             myDataSetDividend.Tables(0).Rows.Add(myRow)
 
+                            If Not (CheckBoxExcludeclosed.Checked = True AndAlso closed = True) Then
+                                TotalAverage += average_share
+                            End If
+
                         End If
 
                         '--progress count
@@ -574,7 +578,9 @@ skipnext:
                     Next
 
                     Allocated_Income = Math.Round(CDbl(TextBoxAllocatedIncome.Text), 2)
-                    dividendFactor = Math.Round(Allocated_Income / TotalAverage, 8)
+                    If TotalAverage > 0 Then
+                        dividendFactor = Math.Round(Allocated_Income / TotalAverage, 8)
+                    End If
                     TextBoxDividendFactor.Text = dividendFactor
 
                 End If
