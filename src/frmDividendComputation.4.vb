@@ -96,7 +96,7 @@ Partial Public Class frmDividendComputation
             mycommand.Parameters.AddWithValue("@PROJECT", PririBex.ProjectID)
             mycommand.Parameters("@PROJECT").Direction = ParameterDirection.Input
             mycommand.Parameters.AddWithValue("@IDGL4", idgl4)
-            mycommand.Parameters("@@IDGL4").Direction = ParameterDirection.Input
+            mycommand.Parameters("@IDGL4").Direction = ParameterDirection.Input
             mycommand.Parameters.AddWithValue("@SORT_BY", sSortBy)
             mycommand.Parameters("@SORT_BY").Direction = ParameterDirection.Input
 
@@ -206,7 +206,7 @@ Partial Public Class frmDividendComputation
                     ' The factor is allocated income per unit of total average balance, rounded to
                     ' 8 decimals. Example: 10,000 allocated over averages totalling 500,000 gives
                     ' 0.02.
-                    dDivFactor = CDec(Math.Round((dFactor / dTotalIncome), 8))
+                    If dTotalIncome <> 0 Then dDivFactor = CDec(Math.Round((dFactor / dTotalIncome), 8))
                     Me.TextBoxDividendFactor.Text = CStr(dDivFactor)
                 End If
             End With
@@ -321,7 +321,7 @@ Partial Public Class frmDividendComputation
                 GetAccountBalance_Proc = CDbl(myCommandAccountBalance.Parameters("@account_balance").Value)
             End If
         Catch ex As Exception
-            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
+            Throw
         End Try
     End Function
 
