@@ -103,10 +103,9 @@ Partial Public Class frmDividendComputation
                 .FillData_Accounts()
                 .FillData_Accounts2()
                 'SHARE CODE
-                If .cboAccountRegister.Items.Count > 0 Then
-                    ' The stored index must be lower than the item count. Otherwise the assignment
-                    ' throws, the outer Catch shows the error, and the adapters and bindings below
-                    ' are never set up.
+                If .cboAccountRegister.Items.Count > 0 AndAlso My.Settings.Dividend_ShareCode < .cboAccountRegister.Items.Count Then
+                    ' The stored index is applied only when it is lower than the item count.
+                    ' Otherwise the first account chosen by FillData_Accounts stays selected.
                     .cboAccountRegister.SelectedIndex = My.Settings.Dividend_ShareCode
                 End If
 
@@ -539,7 +538,7 @@ Partial Public Class frmDividendComputation
             myCommand1.Parameters.AddWithValue("@iddividend", iddividend)
             myCommand1.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         Finally
 
         End Try
