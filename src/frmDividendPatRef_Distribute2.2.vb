@@ -183,16 +183,14 @@ Partial Public Class frmDividendPatRef_Distribute2
             myCommand.Parameters.AddWithValue("@prmFirstYear", Year(FirstMonth_EndDate))
             myCommand.Parameters.AddWithValue("@prmLastMonth", Month(Quarterly_EndDate))
             myCommand.Parameters.AddWithValue("@prmLastYear", Year(Quarterly_EndDate))
-            ' Months and years are bounded separately, so the first month must not fall later in
-            ' the calendar than the last month.
+            ' Months and years are combined into one month count, so the range may cross a year
+            ' end.
             myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran " & _
                                        "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@prmIdAccountRegister " & _
                                        "AND td.idgl4=@prmIdGl4 " & _
                                        "AND t.posted='1' " & _
-                                       "AND month(t.doc_date) >=@prmFirstMonth " & _
-                                       "AND year(t.doc_date) >=@prmFirstYear " & _
-                                       "AND month(t.doc_date) <=@prmLastMonth " & _
-                                       "AND year(t.doc_date) <=@prmLastYear " & _
+                                       "AND year(t.doc_date) * 12 + month(t.doc_date) >= @prmFirstYear * 12 + @prmFirstMonth " & _
+                                       "AND year(t.doc_date) * 12 + month(t.doc_date) <= @prmLastYear * 12 + @prmLastMonth " & _
                                        "ORDER BY t.doc_date, t.last_update "
             myDataFunction.Clear()
             myAdapter.SelectCommand = myCommand
@@ -226,10 +224,9 @@ Partial Public Class frmDividendPatRef_Distribute2
 
                     Next
 
-                    ' If every row left a negative balance, this is 0 / 0 in Double arithmetic,
-                    ' which gives NaN instead of throwing. With no rows in range, this line is not
-                    ' reached and the opening balance is returned.
-                    GetAverageDailyBalance_Quarterly = average_total / day_total
+                    ' If every row left a negative balance, the average is 0. With no rows in
+                    ' range, this line is not reached and the opening balance is returned.
+                    GetAverageDailyBalance_Quarterly = If(day_total > 0, average_total / day_total, 0)
 
                 End If
 
@@ -301,10 +298,8 @@ Partial Public Class frmDividendPatRef_Distribute2
                                "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@prmIdAccountRegister " & _
                                "AND td.idgl4=@prmIdGl4 " & _
                                "AND t.posted='1' " & _
-                               "AND month(t.doc_date) >=@prmFirstMonth " & _
-                               "AND year(t.doc_date) >=@prmFirstYear " & _
-                               "AND month(t.doc_date) <=@prmLastMonth " & _
-                               "AND year(t.doc_date) <=@prmLastYear " & _
+                               "AND year(t.doc_date) * 12 + month(t.doc_date) >= @prmFirstYear * 12 + @prmFirstMonth " & _
+                               "AND year(t.doc_date) * 12 + month(t.doc_date) <= @prmLastYear * 12 + @prmLastMonth " & _
                                "ORDER BY t.doc_date, t.last_update "
             myDataFunction.Clear()
             myAdapter.SelectCommand = myCommand
@@ -468,7 +463,7 @@ Partial Public Class frmDividendPatRef_Distribute2
 
             myReader.Read()
             If myReader.HasRows Then
-                GetServerDateTime = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy hh:mm:ss"))
+                GetServerDateTime = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy HH:mm:ss"))
             End If
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
