@@ -108,8 +108,8 @@ Partial Public Class frmDividendPatRef_Distribute2
     End Sub
 
     Private Function IsJVDocAvailable() As Boolean
-        ' Starts as True and turns False only when at least one trandet row has this idtran; an
-        ' error is shown and still returns True.
+        ' Starts as True and turns False when at least one trandet row has this idtran; an
+        ' error is shown and returns False.
         IsJVDocAvailable = True
         Try
             Dim total As Integer = 0
@@ -128,6 +128,7 @@ Partial Public Class frmDividendPatRef_Distribute2
             End If
 
         Catch ex As Exception
+            IsJVDocAvailable = False
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
             ' MySQL allows one open reader per connection, so the reader must be closed here
