@@ -26,6 +26,7 @@ Partial Public Class frmDividendPatRef_Distribute2
         Dim acc_register_items_sd As ACCOUNT_REGISTER_ITEMS
 
         Dim idmortuary As Integer
+        Dim tranPost As MySqlTransaction = Nothing
 
         ' Nothing is posted when the grid is empty or no transaction header id is loaded. Both
         ' checks run before the confirmation prompt.
@@ -42,6 +43,9 @@ Partial Public Class frmDividendPatRef_Distribute2
             ' Buttons are disabled before the loop because Application.DoEvents inside it
             ' processes queued clicks, and a second click would post the same rows again.
             DisableButtons()
+
+            tranPost = myCommand.Connection.BeginTransaction()
+            myCommand.Transaction = tranPost
 
             idclient = ""
             amount = 0.0
@@ -315,6 +319,10 @@ Partial Public Class frmDividendPatRef_Distribute2
             myCommand.ExecuteNonQuery()
             '------------------------------------------------------------------------------------------------
 
+            tranPost.Commit()
+            tranPost = Nothing
+            myCommand.Transaction = Nothing
+
             myDataSetTran.Tables(0).Rows(0).Item("posted") = True
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -322,8 +330,15 @@ Partial Public Class frmDividendPatRef_Distribute2
             lblMode.Text = "Posting successful"
 
         Catch ex As Exception
+            If tranPost IsNot Nothing Then
+                Try
+                    tranPost.Rollback()
+                Catch
+                End Try
+            End If
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Text)
         Finally
+            myCommand.Transaction = Nothing
             ' The Finally block always restores the cursor and buttons, whether posting succeeded,
             ' failed, or was cancelled at the prompt.
             Cursor = Cursors.Default
