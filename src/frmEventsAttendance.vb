@@ -11,6 +11,7 @@ Public Class frmEventsAttendance
     Dim fSelectClient As New frmSelectClient
 
     Dim EventID As String
+    Dim saveFailed As Boolean = False
 #Region "Subs and Functions"
 
     Private idloan As String
@@ -62,10 +63,11 @@ Public Class frmEventsAttendance
         End Try
     End Sub
     ''' <summary>
-    ''' e.Cancel is never set, so the form closes whatever the answer or the outcome of the save.
+    ''' e.Cancel is set when the save fails, so the form stays open and the edits are kept.
     ''' </summary>
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
+        e.Cancel = saveFailed
     End Sub
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -116,8 +118,8 @@ Public Class frmEventsAttendance
     Private Sub FillData()
         Try
             ' Clearing the tables makes Fill build a fresh table rather than merging into the old
-            ' one, so Tables(0) holds only the current event's rows and unsaved edits are dropped
-            ' without a prompt.
+            ' one, so Tables(0) holds only the current event's rows; ButtonEvents_Click has already
+            ' offered to save unsaved edits.
             myDataSet.Tables.Clear()
             ' EventID stays Nothing until an event is picked, so the fill run on Shown happens
             ' before any event is chosen.
@@ -154,6 +156,7 @@ Public Class frmEventsAttendance
     End Sub
 
     Private Sub CheckforChanges()
+        saveFailed = False
         Try
             ' Validate and EndEdit commit a pending cell edit so HasChanges can see it.
             Me.Validate()
@@ -166,6 +169,7 @@ Public Class frmEventsAttendance
                 End If
             End If
         Catch ex As Exception
+            saveFailed = True
             ' Errors are sorted by their message text: "Column" means an empty required column,
             ' "Duplicate" a repeated entry.
             If ex.Message Like "*Column*" Then
@@ -275,6 +279,8 @@ Public Class frmEventsAttendance
     Private Sub ButtonEvents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEvents.Click
         ' Choosing an event reloads the grid with that event's attendees.
         If fSelectEvents.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            CheckforChanges()
+            If saveFailed Then Exit Sub
             EventID = fSelectEvents.idevents_return
             TextBoxEventsDescription.Text = fSelectEvents.events_desc_return
             TextBoxEventsDate.Text = fSelectEvents.events_date_return
