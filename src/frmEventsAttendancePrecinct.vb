@@ -6,6 +6,7 @@ Public Class frmEventsAttendancePrecinct
 
     Dim myBindingSource As New BindingSource
     Dim AddRight As Boolean = False
+    Dim SaveFailed As Boolean = False
 
     ''' <summary>
     ''' Each picker is created once and reused by ShowDialog, which hides a form on close instead of
@@ -72,9 +73,10 @@ Public Class frmEventsAttendancePrecinct
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
 
-        ' Closing is never cancelled here. It goes ahead whether the user declines, the save
-        ' succeeds or the save fails.
+        ' Closing is cancelled only when the save fails. It goes ahead when the user declines or
+        ' the save succeeds.
         CheckforChanges()
+        If SaveFailed Then e.Cancel = True
 
 
     End Sub
@@ -143,8 +145,8 @@ Public Class frmEventsAttendancePrecinct
 
 
         Try
-            ' Dropping the old table makes Fill build a fresh "table" at Tables(0). This also
-            ' discards any unsaved rows without asking.
+            ' Dropping the old table makes Fill build a fresh "table" at Tables(0). The event and
+            ' precinct buttons have already offered to save unsaved rows.
             myDataSet.Tables.Clear()
             ' The select command must declare both parameters. Each ID stays Nothing until its
             ' picker returns OK.
@@ -157,6 +159,7 @@ Public Class frmEventsAttendancePrecinct
 
 
         Catch ex As Exception
+            myBindingSource.DataSource = Nothing
             MsgBox(ex.Message)
         End Try
 
@@ -196,6 +199,7 @@ Public Class frmEventsAttendancePrecinct
 
 
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             ' Validate and EndEdit push any pending cell edit into the DataSet so HasChanges sees
             ' it.
@@ -213,6 +217,7 @@ Public Class frmEventsAttendancePrecinct
         Catch ex As Exception
             ' The error is classified by substring of the message text, so other errors mentioning
             ' these words get the same text.
+            SaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
@@ -341,6 +346,8 @@ Public Class frmEventsAttendancePrecinct
     Private Sub ButtonEvents_Click(sender As System.Object, e As System.EventArgs) Handles ButtonEvents.Click
 
         If fSelectEvents.ShowDialog = Windows.Forms.DialogResult.OK Then
+            CheckforChanges()
+            If SaveFailed Then Exit Sub
             EventID = fSelectEvents.idevents_return()
             TextBoxEventsDescription.Text = fSelectEvents.events_desc_return()
             TextBoxEventsDate.Text = fSelectEvents.events_date_return()
@@ -351,6 +358,8 @@ Public Class frmEventsAttendancePrecinct
 
     Private Sub ButtonPrecinct_Click(sender As System.Object, e As System.EventArgs) Handles ButtonPrecinct.Click
            If fSelectEventsPrecinct.ShowDialog = Windows.Forms.DialogResult.OK Then
+            CheckforChanges()
+            If SaveFailed Then Exit Sub
             PrecinctID = fSelectEventsPrecinct.idevents_precinct_return()
             TextBoxPrecinct.Text = fSelectEventsPrecinct.precinct_return()
             FillData()
