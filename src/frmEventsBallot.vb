@@ -178,9 +178,9 @@ Public Class frmEventsBallot
             If gbAdminStatus = False Then Exit Sub
 
             If MsgBox("Do you want to DELETE this item?", 48 + 256 + 4, Me.Text) = MsgBoxResult.Yes Then
-                myBindingSource.RemoveCurrent()
-                myBindingSource.EndEdit()
-                myAdapter.Update(myDataSet.Tables(0))
+                myBindingSourceCandidates.RemoveCurrent()
+                myBindingSourceCandidates.EndEdit()
+                myAdapterCandidates.Update(myDataSetCandidates.Tables(0))
                 MsgBox("Delete successful.", 64 + 0, "Delete")
             End If
         Catch ex As Exception
@@ -194,10 +194,10 @@ Public Class frmEventsBallot
     Private Sub CheckforChanges()
         Try
             Validate()
-            myBindingSource.EndEdit()
-            If myDataSet.HasChanges Then
+            myBindingSourceCandidates.EndEdit()
+            If myDataSetCandidates.HasChanges Then
                 If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Me.Text) = MsgBoxResult.Yes Then
-                    myAdapter.Update(myDataSet.Tables(0))
+                    myAdapterCandidates.Update(myDataSetCandidates.Tables(0))
                     MsgBox("Save successful.", 64 + 0, Me.Text)
                 End If
             End If
@@ -223,18 +223,18 @@ Public Class frmEventsBallot
 
             If DataGridView1.Rows.Count > 0 Then
                 Validate()
-                myBindingSource.EndEdit()
-                If myDataSet.HasChanges = True Then
-                    myAdapter.Update(myDataSet.Tables(0))
+                myBindingSourceCandidates.EndEdit()
+                If myDataSetCandidates.HasChanges = True Then
+                    myAdapterCandidates.Update(myDataSetCandidates.Tables(0))
 
                     ' Find returns -1 when no row has a null idevents_election_candidates; only
                     ' the first such row is given an id.
-                    Dim myRow As Integer = myBindingSource.Find("idevents_election_candidates", DBNull.Value)
+                    Dim myRow As Integer = myBindingSourceCandidates.Find("idevents_election_candidates", DBNull.Value)
                     If myRow >= 0 Then
                         Dim id As String = GetLastID()
                         DataGridView1.Rows(myRow).Cells("idevents_election_candidates").Value = id
-                        myBindingSource.EndEdit()
-                        myAdapter.Update(myDataSet.Tables(0))
+                        myBindingSourceCandidates.EndEdit()
+                        myAdapterCandidates.Update(myDataSetCandidates.Tables(0))
                     End If
                 End If
             End If
@@ -321,11 +321,13 @@ Public Class frmEventsBallot
                 ' the detail rows below can point at it; keep any other insert out from between
                 ' these two lines.
                 Dim idevents_ballot As Integer = GetLastID()
+                DocumentUsed(iddoc_num)
 
                 Dim myTable As DataTable = myDataSetCandidates.Tables(0)
                 ' One unmarked detail line per candidate of the current event. With no candidates
                 ' loaded, no detail lines are written, yet the ballot row is saved and its number
-                ' is still marked used below.
+                ' is already marked used above.
+                myDataSetBallotDetails.Tables(0).Clear()
                 If myTable.Rows.Count > 0 Then
                     For i As Integer = 0 To myTable.Rows.Count - 1
                         ' Add row to table
@@ -340,9 +342,6 @@ Public Class frmEventsBallot
                     myAdapterBallotDetails.Update(myDataSetBallotDetails.Tables(0))
                 End If
                 myTable = Nothing
-                ' Runs only after the ballot and its lines are saved; if an Update above throws,
-                ' the number stays unused.
-                DocumentUsed(iddoc_num)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
