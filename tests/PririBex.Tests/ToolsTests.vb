@@ -26,6 +26,7 @@ Public Class ToolsTests
     <InlineData("UpdateMembersToolStripMenuItem_Click", "Client Birthday Update")>
     <InlineData("EditReportToolStripMenuItem_Click", "Edit Report")>
     <InlineData("Report1ToolStripMenuItem_Click", "Loan Report 1")>
+    <InlineData("UserLogListToolStripMenuItem_Click", "User Log List")>
     Public Sub ToolsMenuItemOpensItsScreenOnce(ByVal handler As String, ByVal caption As String)
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
@@ -73,6 +74,19 @@ Public Class ToolsTests
         Assert.True(ModuleDatabaseUpdates.CheckIfExists_Column("loan_charges_type", "terms_type"))
         Assert.True(ModuleDatabaseUpdates.CheckIfExists_Procedure("proc_dividend"))
         Assert.Equal(1L, CLng(Scalar("SELECT count(*) FROM doc_type WHERE description='PURCHASE JOURNAL'")))
+    End Sub
+
+    <Fact>
+    Public Sub CreateImageTableRunTwiceGivesTheSessionItsChecksBack()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        SyncLock Messages
+            Messages.Clear()
+        End SyncLock
+        Raise(main, "CreateImageTableToolStripMenuItem_Click")
+        Raise(main, "CreateImageTableToolStripMenuItem_Click")
+        Assert.Contains("already exists", MessagesText())
+        Assert.Equal("ON ON", CStr(Scalar("SELECT concat(@@FOREIGN_KEY_CHECKS, ' ', @@UNIQUE_CHECKS)")))
     End Sub
 
     <Fact>
