@@ -30,9 +30,8 @@ Partial Module ModuleDatabaseUpdates
                 sqlcmd.CommandText = "ALTER TABLE `pellebexdb`.`client` ADD COLUMN `damayan_member` BOOLEAN NOT NULL DEFAULT 0;"
                 sqlcmd.ExecuteNonQuery()
 
-                ' Puts back the saved session values. It runs only when every earlier step
-                ' succeeded. If one throws, the Catch is reached with these session settings still
-                ' changed on myConn.
+                ' Puts back the saved session values. If an earlier step throws, the Catch puts
+                ' them back instead.
                 sqlcmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
                     "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
                     "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
@@ -46,6 +45,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             sqlcmd.Dispose()
@@ -97,6 +97,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             sqlcmd.Dispose()
@@ -152,6 +153,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             sqlcmd.Dispose()
@@ -354,6 +356,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             sqlcmd.Dispose()
@@ -404,6 +407,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             sqlcmd.Dispose()
@@ -467,10 +471,30 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             sqlcmd.Dispose()
             Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Puts back the session settings that an update saved in its @OLD_ variables, when one of its
+    ''' steps failed, so myConn does not go on with foreign key and unique checks off. A failure
+    ''' here is ignored, so the step's own error is the one shown.
+    ''' </summary>
+    Private Sub RestoreSessionSettings()
+        Try
+            Using sqlcmd As New MySqlCommand("/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
+                "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
+                "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
+                "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
+                "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
+                "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;", myConn)
+                sqlcmd.ExecuteNonQuery()
+            End Using
+        Catch
         End Try
     End Sub
 
