@@ -37,8 +37,8 @@ Partial Module ModuleDatabaseUpdates
                 cmdMys.CommandText = "UPDATE gl3 set gl3_code_level=null"
                 cmdMys.ExecuteNonQuery()
 
-                ' Puts back the session settings saved above. It is reached only when every
-                ' earlier statement succeeded; an exception jumps straight to the Catch.
+                ' Puts back the session settings saved above. If an earlier statement throws, the
+                ' Catch puts them back instead.
                 cmdMys.CommandText = _
                  "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
                  "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
@@ -53,6 +53,7 @@ Partial Module ModuleDatabaseUpdates
         Catch ex As Exception
             ' Statements that already ran stay applied. Nothing here wraps them in a transaction,
             ' and only the message text is shown.
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             ' Disposing the command does not close myConn, which is shared and is not opened here.
@@ -135,6 +136,7 @@ Partial Module ModuleDatabaseUpdates
                 cmdMys.ExecuteNonQuery()
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmdMys.Dispose()
@@ -212,6 +214,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmdMys.Dispose()
@@ -274,6 +277,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmdMys.Dispose()
@@ -327,6 +331,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmdMys.Dispose()
@@ -457,6 +462,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmdMys.Dispose()
