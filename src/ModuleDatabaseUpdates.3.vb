@@ -39,8 +39,8 @@ Partial Module ModuleDatabaseUpdates
                 End With
 
                 With mycommand
-                    ' Restores the saved settings. If an earlier step throws, this restore is
-                    ' skipped and only the exception message is shown. DDL that already ran is
+                    ' Restores the saved settings. If an earlier step throws, the Catch restores
+                    ' them instead and shows the exception message. DDL that already ran is
                     ' committed by MySQL and stays applied.
                     .CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
                     .ExecuteNonQuery()
@@ -50,6 +50,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
@@ -172,6 +173,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
@@ -224,6 +226,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
@@ -292,6 +295,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
@@ -343,6 +347,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
@@ -428,6 +433,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
