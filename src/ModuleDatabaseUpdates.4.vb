@@ -31,7 +31,7 @@ Partial Module ModuleDatabaseUpdates
                 cmd.ExecuteNonQuery()
 
                 ' This ALTER has no existence check. A second run fails with a duplicate column
-                ' error, which the Catch shows, and the restore block after it is then skipped. It
+                ' error, which the Catch shows after putting back the saved settings. It
                 ' also needs the health_care column to exist, because the new columns are placed
                 ' after it.
                 cmd.CommandText = "ALTER TABLE `pellebexdb`.`client` ADD COLUMN `idno_philhealth` VARCHAR(45) AFTER `health_care`,ADD COLUMN `idno_pagibig` VARCHAR(45) AFTER `idno_philhealth`,ADD COLUMN `idno_driverslicense` VARCHAR(45) AFTER `idno_pagibig`,ADD COLUMN `idno_pnp` VARCHAR(45) AFTER `idno_driverslicense`,ADD COLUMN `idno_policeclearance` VARCHAR(45) AFTER `idno_pnp`,ADD COLUMN `idno_postalid` VARCHAR(45) AFTER `idno_policeclearance`;"
@@ -48,6 +48,7 @@ Partial Module ModuleDatabaseUpdates
         Catch ex As Exception
             ' Every failure ends here as a message box and is not rethrown, so the caller cannot
             ' tell whether the update was applied.
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -92,6 +93,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -153,6 +155,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -255,6 +258,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -332,6 +336,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -378,6 +383,7 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
