@@ -105,6 +105,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()
@@ -198,6 +199,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()
@@ -252,6 +254,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()
@@ -300,6 +303,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()
@@ -350,6 +354,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()
@@ -393,6 +398,7 @@ Partial Module ModuleDatabaseUpdates
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()
