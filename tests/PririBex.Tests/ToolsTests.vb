@@ -77,16 +77,22 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
-    Public Sub CreateImageTableRunTwiceGivesTheSessionItsChecksBack()
+    Public Sub AnUpdateThatFailsPutsBackTheSessionChecks()
         EnsureAdmin()
+        ' Tools > Create Image Table fails on its second run, with the table there.
         Dim main As MDIParent1 = MainWindow()
-        SyncLock Messages
-            Messages.Clear()
-        End SyncLock
         Raise(main, "CreateImageTableToolStripMenuItem_Click")
         Raise(main, "CreateImageTableToolStripMenuItem_Click")
-        Assert.Contains("already exists", MessagesText())
-        Assert.Equal("ON ON", CStr(Scalar("SELECT concat(@@FOREIGN_KEY_CHECKS, ' ', @@UNIQUE_CHECKS)")))
+        Assert.Equal("1 1", CStr(Scalar("SELECT concat(@@FOREIGN_KEY_CHECKS+0, ' ', @@UNIQUE_CHECKS+0)")))
+        ' The blank database has these tables and columns already, so each update fails.
+        Dim updates As Action() = {AddressOf DB_Update_Version4187_Events, AddressOf DB_Update_Version4302_ItemExplanation, _
+                                   AddressOf DB_Update_Version4361_HeadAccount, AddressOf DB_Update_Version5000_AddUserEmail, _
+                                   AddressOf DB_Update_Version4800_IRColumn, AddressOf DB_Update_Version4800_Add_Project_Collector, _
+                                   AddressOf DB_Update_Version4176_DamayanMember}
+        For Each update As Action In updates
+            update()
+            Assert.Equal(update.Method.Name & " 1 1", update.Method.Name & " " & CStr(Scalar("SELECT concat(@@FOREIGN_KEY_CHECKS+0, ' ', @@UNIQUE_CHECKS+0)")))
+        Next
     End Sub
 
     <Fact>
