@@ -289,6 +289,28 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub DataExtractorReadsAnIdusersColumnAndClearsTheGridOnARefusal()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "DataAnalysisToolStripMenuItem_Click")
+        Dim f As frmDataExtractor = main.MdiChildren.OfType(Of frmDataExtractor)().First()
+        Try
+            SyncLock Messages
+                Messages.Clear()
+            End SyncLock
+            f.TextBox1.Text = "SELECT project_name, idusers FROM project WHERE idproject=" & ProjectID
+            Raise(f, "ButtonShowData_Click")
+            Assert.Contains("Data retrieval successful", MessagesText())
+            Assert.Equal(1, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            f.TextBox1.Text = "SELECT * FROM users"
+            Raise(f, "ButtonShowData_Click")
+            Assert.Contains("Data retrieval FAILED", MessagesText())
+            Assert.Equal(0, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UserLogListEndsTheChosenSession()
         Dim main As MDIParent1 = MainWindow()
         Using other As New MySql.Data.MySqlClient.MySqlConnection("server=" & Server & ";user id=" & gsUserLogin & ";password=" & gsUserPassword & gsPw & ";database=pellebexdb")
