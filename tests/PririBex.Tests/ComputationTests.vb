@@ -192,6 +192,43 @@ Public Class ComputationTests
         End Using
     End Sub
 
+    ''' <summary>Damayan: pressing Post again after a post writes no second set of lines.</summary>
+    <Fact>
+    Public Sub DamayanPostsTheVoucherOnce()
+        EnsureAdmin()
+        Dim code As String = Unique("DP")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Dim member As Object = NewClient(True)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, member)
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2026-01-10',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,500)", idgl4, member)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),(SELECT MAX(idaccount_register) FROM account_register))")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code)
+
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "ToolStripMenuAdjustmentGenerator_Click")
+        Dim f As frmAdjustmentGenerator = main.MdiChildren.OfType(Of frmAdjustmentGenerator)().First()
+        Try
+            f.cboAccountRegister.SelectedValue = idgl4
+            f.cboInterestExpense.SelectedValue = idgl4
+            f.dtMonthEndDate.Value = #1/31/2026#
+            f.TextBoxAmountWithdraw.Text = "100"
+            f.CheckBoxDamayanOnly.Checked = True
+            f.btnProcess.PerformClick()
+            PickDocument(Of frmSelectStartingNumber)(code)
+            f.btnSelectDocument.PerformClick()
+            f.btnPostInterest.PerformClick()
+            f.btnPostInterest.PerformClick()
+            Dim idtran As Object = Scalar("SELECT t.idtran FROM tran t JOIN doc_num d ON d.iddoc_num=t.iddoc_num WHERE d.doc_num=@p0 AND t.posted=1", code)
+            Assert.True(idtran IsNot Nothing, MessagesText())
+            ' One debit for the member and one balancing credit.
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", idtran)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AdjustmentGenerator2MovesTheAmountOfEachDamayanMemberButTheRecipient()
         EnsureAdmin()
