@@ -313,16 +313,15 @@ Partial Public Class frmAdjustmentGeneratorHome
             End If
             Amount = MemberSavingsBeforeFirstMonthBalance
 
-            ' Month and year are bounded separately. So the months from FirstMonth_EndDate through
-            ' Quarterly_EndDate are taken as one span only when both dates fall in the same year;
-            ' for example, month 4 through month 6 selects three months.
+            ' Year and month are combined into one month count, so the months from FirstMonth_EndDate
+            ' through Quarterly_EndDate are taken as one span, even across a year end.
+            myCommand.Parameters.AddWithValue("@first_month", Year(FirstMonth_EndDate) * 12 + Month(FirstMonth_EndDate))
+            myCommand.Parameters.AddWithValue("@last_month", Year(Quarterly_EndDate) * 12 + Month(Quarterly_EndDate))
             myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@idaccount_register " & _
                                     "AND td.idgl4=@idgl4 " & _
                                     "AND t.posted='1' " & _
-                                    "AND month(t.doc_date) >='" & Month(FirstMonth_EndDate) & "' " & _
-                                    "AND year(t.doc_date) >='" & Year(FirstMonth_EndDate) & "' " & _
-                                    "AND month(t.doc_date) <='" & Month(Quarterly_EndDate) & "' " & _
-                                    "AND year(t.doc_date) <='" & Year(Quarterly_EndDate) & "' " & _
+                                    "AND year(t.doc_date)*12+month(t.doc_date) >= @first_month " & _
+                                    "AND year(t.doc_date)*12+month(t.doc_date) <= @last_month " & _
                                     "ORDER BY t.doc_date, t.last_update "
             myDataFunction.Clear()
             myAdapter.SelectCommand = myCommand
@@ -427,15 +426,14 @@ Partial Public Class frmAdjustmentGeneratorHome
             MemberSavingsMinimumBalance = MemberSavingsBeforeFirstMonthBalance
             RuntotalPreviousMonth = MemberSavingsBeforeFirstMonthBalance
 
-            ' Uses the same separate month and year bounds as the quarterly average, so both dates
-            ' are expected to share a year.
+            ' Uses the same month span as the quarterly average.
+            myCommand.Parameters.AddWithValue("@first_month", Year(FirstMonth_EndDate) * 12 + Month(FirstMonth_EndDate))
+            myCommand.Parameters.AddWithValue("@last_month", Year(Quarterly_EndDate) * 12 + Month(Quarterly_EndDate))
             myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@idaccount_register " & _
                                     "AND td.idgl4=@idgl4 " & _
                                     "AND t.posted='1' " & _
-                                    "AND month(t.doc_date) >='" & Month(FirstMonth_EndDate) & "' " & _
-                                    "AND year(t.doc_date) >='" & Year(FirstMonth_EndDate) & "' " & _
-                                    "AND month(t.doc_date) <='" & Month(Quarterly_EndDate) & "' " & _
-                                    "AND year(t.doc_date) <='" & Year(Quarterly_EndDate) & "' " & _
+                                    "AND year(t.doc_date)*12+month(t.doc_date) >= @first_month " & _
+                                    "AND year(t.doc_date)*12+month(t.doc_date) <= @last_month " & _
                                     "ORDER BY t.doc_date, t.last_update "
             myDataFunction.Clear()
             myAdapter.SelectCommand = myCommand
