@@ -446,9 +446,12 @@ Partial Public Class frmAdjustmentGenerator2
     End Sub
     Private Sub txtMinimumBalanceToCompute_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMinimumBalanceToCompute.Validating
         With Me
-            ' An empty box keeps focus in the field, and a non-empty value is reformatted to 2
-            ' decimals.
+            ' An empty or non-numeric box keeps focus in the field, and a number is reformatted to
+            ' 2 decimals.
             If .txtMinimumBalanceToCompute.Text = Nothing Then
+                e.Cancel = True
+                Exit Sub
+            ElseIf Not IsNumeric(.txtMinimumBalanceToCompute.Text) Then
                 e.Cancel = True
                 Exit Sub
             Else
