@@ -273,6 +273,8 @@ Partial Public Class frmAdjustmentGenerator
             If .txtInterestPerAnnum.Text = vbNullString Then
                 ' Empty text cancels validation, so focus stays in the box.
                 e.Cancel = True
+            ElseIf Not IsNumeric(.txtInterestPerAnnum.Text) Then
+                e.Cancel = True
             Else
                 ' The value is reformatted to two decimals with grouping, e.g. 1234.5 becomes
                 ' "1,234.50".
@@ -298,6 +300,8 @@ Partial Public Class frmAdjustmentGenerator
         With Me
             If .txtMinimumBalanceToCompute.Text = vbNullString Then
                 ' Empty text cancels validation, so focus stays in the box.
+                e.Cancel = True
+            ElseIf Not IsNumeric(.txtMinimumBalanceToCompute.Text) Then
                 e.Cancel = True
             Else
                 ' The value is reformatted to two decimals with grouping, e.g. 500 becomes
