@@ -76,7 +76,7 @@ Partial Public Class frmAdjustmentGenerator3
             myReader = myCommand.ExecuteReader
             myReader.Read()
             If myReader.HasRows Then
-                myServerDate = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy hh:mm:ss"))
+                myServerDate = UCase(Format(myReader.GetValue(myReader.GetOrdinal("now()")), "MM-dd-yyyy HH:mm:ss"))
             End If
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
@@ -271,9 +271,11 @@ Partial Public Class frmAdjustmentGenerator3
 
     Private Sub txtInterestPerAnnum_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtInterestPerAnnum.Validating
         With Me
-            ' Empty text cancels validation, so focus stays in the box. Any other text is
+            ' Empty or non-numeric text cancels validation, so focus stays in the box. A number is
             ' reformatted with 2 decimals and grouping. For example, 1234.5 becomes "1,234.50".
             If .txtInterestPerAnnum.Text = Nothing Then
+                e.Cancel = True
+            ElseIf Not IsNumeric(.txtInterestPerAnnum.Text) Then
                 e.Cancel = True
             Else
                 .txtInterestPerAnnum.Text = FormatNumber(CDbl(.txtInterestPerAnnum.Text), 2, TriState.True, TriState.True)
@@ -295,9 +297,11 @@ Partial Public Class frmAdjustmentGenerator3
 
     Private Sub txtMinimumBalanceToCompute_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtMinimumBalanceToCompute.Validating
         With Me
-            ' Same rule as the interest rate: an empty value keeps focus, and any other value is
-            ' shown with 2 decimals and digit grouping.
+            ' Same rule as the interest rate: an empty or non-numeric value keeps focus, and a
+            ' number is shown with 2 decimals and digit grouping.
             If .txtMinimumBalanceToCompute.Text = Nothing Then
+                e.Cancel = True
+            ElseIf Not IsNumeric(.txtMinimumBalanceToCompute.Text) Then
                 e.Cancel = True
             Else
                 .txtMinimumBalanceToCompute.Text = FormatNumber(CDbl(.txtMinimumBalanceToCompute.Text), 2, TriState.True, TriState.True)
