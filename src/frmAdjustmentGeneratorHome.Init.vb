@@ -74,6 +74,8 @@ Partial Public Class frmAdjustmentGeneratorHome
             If .txtInterestPerAnnum.Text = vbNullString Then
                 ' Empty text cancels validation, so focus stays in the box.
                 e.Cancel = True
+            ElseIf Not IsNumeric(.txtInterestPerAnnum.Text) Then
+                e.Cancel = True
             Else
                 ' The value is reformatted to two decimals with grouping, e.g. 1234.5 becomes
                 ' "1,234.50".
@@ -99,6 +101,8 @@ Partial Public Class frmAdjustmentGeneratorHome
         With Me
             If .txtMinimumBalanceToCompute.Text = vbNullString Then
                 ' Empty text cancels validation, so focus stays in the box.
+                e.Cancel = True
+            ElseIf Not IsNumeric(.txtMinimumBalanceToCompute.Text) Then
                 e.Cancel = True
             Else
                 ' The value is reformatted to two decimals with grouping, e.g. 500 becomes
