@@ -289,6 +289,22 @@ Public Class ComputationTests
         Assert.Equal(shown(0), "AdjustmentGeneratorToolStripMenuItem: " & GetVariableValues("excess_amount_from") & "," & GetVariableValues("excess_amount_to"))
     End Sub
 
+    ''' <summary>Adjustment Generator 2: pasted text that is no number keeps the focus in the rate box.</summary>
+    <Fact>
+    Public Sub AdjustmentGenerator2KeepsTheFocusOnARateThatIsNoNumber()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "AdjustmentGeneratorToolStripMenuItem_Click")
+        Dim f As frmAdjustmentGenerator2 = main.MdiChildren.OfType(Of frmAdjustmentGenerator2)().First()
+        Try
+            f.txtInterestPerAnnum.Text = "abc"
+            Dim e As New System.ComponentModel.CancelEventArgs
+            Raise(f, "txtInterestPerAnnum_Validating", e)
+            Assert.True(e.Cancel)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SavingsInterestGivesEachAccountItsMonthsInterest()
         EnsureAdmin()
