@@ -327,13 +327,14 @@ Partial Public Class frmAdjustmentGenerator
                 count = CInt(myReader.GetValue(myReader.GetOrdinal("count(*)")))
                 If count > 0 Then
 
-                    ' The voucher counts as unavailable once it has any detail line. On a query
-                    ' error the result stays True.
+                    ' The voucher counts as unavailable once it has any detail line, or on a
+                    ' query error.
                     IsJVDocAvailable = False
 
                 End If
             End If
         Catch ex As Exception
+            IsJVDocAvailable = False
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
         Finally
             If Not myReader.IsClosed Then myReader.Close()
