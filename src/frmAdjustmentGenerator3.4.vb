@@ -310,8 +310,8 @@ Partial Public Class frmAdjustmentGenerator3
     End Sub
 
     ''' <summary>
-    ''' Returns True when the current idtran has no trandet lines yet. It also returns True when the
-    ''' query itself fails, because bolCheck starts as True.
+    ''' Returns True when the current idtran has no trandet lines yet, and False when the query
+    ''' itself fails.
     ''' </summary>
     Private Function IsJVDocAvailable() As Boolean
         Dim bolCheck As Boolean = True
@@ -330,6 +330,7 @@ Partial Public Class frmAdjustmentGenerator3
                 End If
             End If
         Catch ex As Exception
+            bolCheck = False
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
             If Not myReader.IsClosed Then myReader.Close()
