@@ -50,9 +50,9 @@ Partial Public Class frmSavingsInterest3
 
     Private Sub txtInterestPerAnnum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInterestPerAnnum.Validating
         With txtInterestPerAnnum
-            ' Empty text cancels validation, which keeps focus in the box until a value is
-            ' entered.
-            If .Text = Nothing Then
+            ' Empty or non-numeric text cancels validation, which keeps focus in the box until a
+            ' number is entered.
+            If .Text = Nothing Or Not IsNumeric(.Text) Then
                 e.Cancel = True
             Else
                 ' Normalises the value to two decimals with grouping, so "5" becomes "5.00" and
@@ -78,9 +78,9 @@ Partial Public Class frmSavingsInterest3
 
     Private Sub txtMinimumBalanceToCompute_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMinimumBalanceToCompute.Validating
         With txtMinimumBalanceToCompute
-            ' Empty text cancels validation, which keeps focus in the box until a value is
-            ' entered.
-            If .Text = Nothing Then
+            ' Empty or non-numeric text cancels validation, which keeps focus in the box until a
+            ' number is entered.
+            If .Text = Nothing Or Not IsNumeric(.Text) Then
                 e.Cancel = True
             Else
                 ' Normalises the value to two decimals with grouping, so "5" becomes "5.00" and
