@@ -238,8 +238,8 @@ Partial Public Class frmSavingsInterestNew
 
     Private Sub txtInterestPerAnnum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInterestPerAnnum.Validating
         With Me
-            If .txtInterestPerAnnum.Text = vbNullString Then
-                ' Empty text cancels validation, so focus stays in the box.
+            If .txtInterestPerAnnum.Text = vbNullString Or Not IsNumeric(.txtInterestPerAnnum.Text) Then
+                ' Empty or non-numeric text cancels validation, so focus stays in the box.
                 e.Cancel = True
             Else
                 ' The value is reformatted to two decimals with grouping, e.g. 1234.5 becomes
@@ -264,8 +264,8 @@ Partial Public Class frmSavingsInterestNew
 
     Private Sub txtMinimumBalanceToCompute_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMinimumBalanceToCompute.Validating
         With Me
-            If .txtMinimumBalanceToCompute.Text = vbNullString Then
-                ' Empty text cancels validation, so focus stays in the box.
+            If .txtMinimumBalanceToCompute.Text = vbNullString Or Not IsNumeric(.txtMinimumBalanceToCompute.Text) Then
+                ' Empty or non-numeric text cancels validation, so focus stays in the box.
                 e.Cancel = True
             Else
                 ' The value is reformatted to two decimals with grouping, e.g. 500 becomes
