@@ -129,6 +129,7 @@ Public Class frmEventsAttendance
             DataGridView1.DataSource = myBindingSource
             BindingNavigator1.BindingSource = myBindingSource
         Catch ex As Exception
+            myBindingSource.DataSource = Nothing
             MsgBox(ex.Message)
             Exit Sub
         End Try
@@ -139,7 +140,7 @@ Public Class frmEventsAttendance
             ' Only admins may delete; the event-add right alone is not enough.
             If gbAdminStatus = False Then Exit Sub
             ' DefaultButton2 makes Enter answer No.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 ' Deletes go to the database at once, unlike adds, which wait for Save.
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
