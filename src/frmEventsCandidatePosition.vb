@@ -8,6 +8,7 @@ Public Class frmEventsCandidatePosition
     Dim myDataSet As New DataSet
     Dim myBindingSource As New BindingSource
     Dim AddRight As Boolean = False
+    Dim SaveFailed As Boolean = False
     Dim idloan As String
 
     Dim printing_font_size As String
@@ -62,8 +63,9 @@ Public Class frmEventsCandidatePosition
     End Sub
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The form closes whatever the answer or the save outcome, because e.Cancel is never set.
+        ' The form stays open only when the save fails, so the unsaved rows are kept.
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -129,7 +131,7 @@ Public Class frmEventsCandidatePosition
             If gbAdminStatus = False Then
                 Exit Sub
             End If
-            If MsgBox("Do you want to DELETE this item?", vbQuestion + vbDefaultButton2 + vbYesNo + vbCritical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", vbDefaultButton2 + vbYesNo + vbCritical, Me.Text) = MsgBoxResult.Yes Then
                 ' Update sends every pending change in the table, not just this removal, so
                 ' unsaved edits are written here too. With no current row, RemoveCurrent throws
                 ' and the message box shows the error.
@@ -148,6 +150,7 @@ Public Class frmEventsCandidatePosition
 
 #Region "CheckforChanges"
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             Me.Validate()
             myBindingSource.EndEdit()
@@ -160,6 +163,7 @@ Public Class frmEventsCandidatePosition
             End If
 
         Catch ex As Exception
+            SaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
