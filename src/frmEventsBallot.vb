@@ -16,6 +16,7 @@ Public Class frmEventsBallot
     Dim myBindingSourceCandidates As BindingSource = New BindingSource
 
     Dim AddRight As Boolean = False
+    Dim SaveFailed As Boolean = False
 
     Dim fSelectEvents As New frmSelectEvents
     Dim EventID As String
@@ -72,9 +73,10 @@ Public Class frmEventsBallot
     End Sub
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is never cancelled; if the save fails, the message is shown and the form still
-        ' closes.
+        ' Closing is cancelled only when the save fails; the message is shown and the edits are
+        ' kept.
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -192,6 +194,7 @@ Public Class frmEventsBallot
     End Sub
 
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             Validate()
             myBindingSourceCandidates.EndEdit()
@@ -202,6 +205,7 @@ Public Class frmEventsBallot
                 End If
             End If
         Catch ex As Exception
+            SaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", 48 + 0, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
