@@ -72,6 +72,9 @@ Public Class EventsTests
             p.ButtonSave.PerformClick()
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM events_precinct WHERE precinct=@p0", precinct)))
             Assert.Contains("Duplicate", String.Join(vbLf, Messages.Skip(shown)))
+            ' Closing saves it again; that save fails too, so the screen stays open with the row.
+            p.Close()
+            Assert.Contains(p, main.MdiChildren)
             CType(Field(p, "myDataSet"), DataSet).RejectChanges()
 
             Dim title As String = NewEvent()
@@ -86,6 +89,13 @@ Public Class EventsTests
             f.ButtonSave.PerformClick()
             Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM events_attendance ea JOIN events e ON e.idevents=ea.idevents JOIN client c ON c.idclient=ea.idclient " &
                                         "WHERE e.events_desc=@p0 AND c.client_code=@p1 AND ea.idevents_precinct=@p2", title, code, idprecinct)), MessagesText())
+            ' An attendee added but not saved is saved (answer Yes) before another event is picked.
+            Dim code2 As String = NewClient()
+            Choose(Of frmSelectClient)("VOTER " & code2)
+            f.ButtonAdd.PerformClick()
+            Choose(Of frmSelectEvents)(NewEvent())
+            Raise(f, "ButtonEvents_Click")
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM events_attendance ea JOIN client c ON c.idclient=ea.idclient WHERE c.client_code=@p0", code2)))
         Finally
             CloseChildren(main)
         End Try
