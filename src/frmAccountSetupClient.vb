@@ -225,6 +225,9 @@ Public Class frmAccountSetupClient
 
     Private Sub ToolStripButtonRemoveAccount_Click(sender As Object, e As EventArgs) Handles ToolStripButtonRemoveAccount.Click
         Try
+            If Not (gbAdminStatus Or AddRight) Then
+                Exit Sub
+            End If
             If MsgBox("Are you sure to remove this account?", vbYesNo + vbDefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 With DataGridViewAccount
                     If .Rows.Count > 0 Then
