@@ -193,6 +193,11 @@ Public Class frmSavingsSetup
 
     Private Sub ToolStripButtonRemoveAccount_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonRemoveAccount.Click
         Try
+            If gbAdminStatus = False Then
+                If AddRight = False Then
+                    Exit Sub
+                End If
+            End If
             Dim msgresult As MsgBoxResult = MsgBox("Are you sure to remove this account?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text)
             If msgresult = MsgBoxResult.Yes Then
                 With DataGridViewAccount
