@@ -189,6 +189,7 @@ Public Class frmShareSetup
 
     Private Sub ToolStripButtonRemoveAccount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveAccount.Click
         Try
+            If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Are you sure to remove this account?", vbYesNo + vbDefaultButton2, Me.Text) = vbYes Then
                 With DataGridViewAccount
                     If .Rows.Count > 0 Then
