@@ -202,6 +202,7 @@ Public Class frmTimeDepSetup
 
     Private Sub ToolStripButtonRemoveAccount_Click(sender As Object, e As EventArgs) Handles ToolStripButtonRemoveAccount.Click
         Try
+            If gbAdminStatus = False And AddRight = False Then Exit Sub
             If MsgBox("Are you sure to remove this account?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 With DataGridViewAccount
                     If .Rows.Count > 0 Then
