@@ -176,9 +176,10 @@ Public Class frmWithdrawalSetup
 
     Private Sub TextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
         Dim find As String
-        ' Quotes are doubled for the filter expression. An empty search gives LIKE '%', which
-        ' matches every non-null value.
+        ' Quotes are doubled for the filter expression, and *, %, [ and ] are put in brackets so
+        ' they match as plain text. An empty search gives LIKE '%', which matches every non-null value.
         find = Trim(TextBoxSearch.Text).Replace("'", "''")
+        find = System.Text.RegularExpressions.Regex.Replace(find, "[\[\]\*%]", "[$0]")
         myBindingSource.Filter = "short_name LIKE '" & find & "%' OR gl4_name LIKE '" & find & "%' OR gl4_code LIKE '" & find & "%'"
     End Sub
 
@@ -215,6 +216,9 @@ Public Class frmWithdrawalSetup
 
     Private Sub ToolStripButtonRemoveAccount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveAccount.Click
         Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
             If MsgBox("Are you sure to remove this account?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 With DataGridViewAccount
                     If .Rows.Count > 0 Then
