@@ -279,6 +279,29 @@ Public Class CollectionsTests
     End Sub
 
     <Fact>
+    Public Sub AccountRegisterCancelKeepsASavedAccountsDocumentUsed()
+        ' A new line added, the saved account clicked, then Cancel: only the new line goes.
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        Raise(main, "AccountRegisterToolStripMenuItem_Click")
+        Application.DoEvents()
+        Dim f As frmAccountRegister_Holdout = main.MdiChildren.OfType(Of frmAccountRegister_Holdout)().First()
+        Try
+            Dim iddoc_num As String = CStr(Scalar("SELECT iddoc_num FROM account_register WHERE idaccount_register=@p0", m.idaccount))
+            Exec("UPDATE doc_num SET used=1 WHERE iddoc_num=@p0", iddoc_num)
+            CType(Field(f, "TextBoxSearch"), TextBox).Text = m.code
+            Dim grid As DataGridView = CType(Field(f, "DataGridView1"), DataGridView)
+            Raise(f, "ButtonAdd_Click")
+            grid.CurrentCell = grid.Rows(0).Cells("client_code")
+            Raise(f, "btnClose_Click")
+            Assert.True(CBool(Scalar("SELECT used FROM doc_num WHERE iddoc_num=@p0", iddoc_num)), MessagesText())
+            Assert.Equal(1, grid.RowCount)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BatchPDCPaymentTurnsTheDaysChecksIntoAnOR()
         Dim main As MDIParent1 = MainWindow()
         Dim m As Member = NewMember()
