@@ -287,6 +287,49 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub ClientCreateAccountOpensTheAccountTickedAfterASearch()
+        ' File > Clients > Create Account: a search typed, then the one account listed ticked and saved.
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = NewClient(False)
+        Dim gl_code As String = Unique("9")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, subsidiary, account) VALUES (@p0,@p1,'FIRST',1,1),(@p0,@p2,'TICKED',1,1)", ProjectID, Unique("0"), gl_code)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used, cancelled) VALUES (@p0,@p1,@p2,0,0),(@p0,@p1,@p3,0,0)", ProjectID, GetDocTypeID("ACCOUNT REGISTER"), Unique("7"), Unique("7"))
+        Raise(main, "ClientsToolStripMenuItem_Click")
+        Dim f As frmClient = main.MdiChildren.OfType(Of frmClient)().First()
+        Try
+            AnswerPicker(Of frmSelectClient)("TEST " & code)
+            f.ButtonSearch.PerformClick()
+            OnDialog(Of frmAccountSetupClient)(Sub(d)
+                                                   Listed(d.DataGridViewAccount)
+                                                   d.TextBoxSearch.Text = gl_code
+                                                   d.DataGridViewAccount.Rows(0).Cells("selected").Value = True
+                                                   d.ButtonSave.PerformClick()
+                                               End Sub)
+            f.ButtonCreateAccount.PerformClick()
+            Assert.True("TICKED" = Scalar("SELECT GROUP_CONCAT(g.gl4_name) FROM account_register a JOIN client c ON c.idclient=a.idclient JOIN gl4 g ON g.idgl4=a.idgl4 WHERE c.client_code=@p0", code) & "", MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CreditAccountSetupSearchTakesBracketsAndWildcardsAsText()
+        ' Setup > Credit Account Setup: a search holding [, ] and * lists the account named with them.
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("9")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p2,0,1,1)", ProjectID, code, "[S*] " & code)
+        Raise(main, "AccountSetupToolStripMenuItem_Click")
+        Dim f As frmAccountSetup = main.MdiChildren.OfType(Of frmAccountSetup)().First()
+        Try
+            Listed(f.DataGridViewAccount)
+            f.TextBoxSearch.Text = "[S*] " & code
+            Assert.Equal(1, f.DataGridViewAccount.RowCount)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoanChargesAddsATermForTheChosenLoan()
         Dim main As MDIParent1 = MainWindow()
         Dim code As String = Unique("7")
