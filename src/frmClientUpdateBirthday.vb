@@ -217,7 +217,7 @@ Public Class frmClientUpdateBirthday
                     End Using
                     DTNow = GetServerDate()
                     diffDT = DTNow.Subtract(DTStart)
-                    ProgressBar1.Value = CInt((RowCount / TotalRows) * 100)
+                    ProgressBar1.Value = If(TotalRows > 0, CInt((RowCount / TotalRows) * 100), 100)
                     lblStatus.Text = ProgressBar1.Value & "% Done. " & diffDT.ToString
                     Application.DoEvents()
                 End If
