@@ -240,8 +240,9 @@ Public Class frmClientUpdateBirthday
         Dim myCmd As New MySqlCommand
         Try
             myCmd.Connection = myConn
-            ' This has no project filter, so it clears the birthdate of every client in the table.
-            myCmd.CommandText = "UPDATE client set birthdate = null"
+            ' Only the client rows of the current project are cleared.
+            myCmd.CommandText = "UPDATE client set birthdate = null WHERE idproject=@idproject"
+            myCmd.Parameters.AddWithValue("@idproject", ProjectID)
             myCmd.ExecuteNonQuery()
             RunSuccess = True
         Catch ex As Exception
