@@ -176,7 +176,7 @@ Partial Public Class frmClient
                     Dim msImage As New System.IO.MemoryStream
                     Dim bImage() As Byte
                     PictureBoxSignature.Image.Save(msImage, PictureBoxSignature.Image.RawFormat)
-                    bImage = msImage.GetBuffer()
+                    bImage = msImage.ToArray()
                     msImage.Close()
 
                     If myDataSetClientImage.Tables(0).Rows.Count > 0 Then
@@ -432,8 +432,13 @@ Partial Public Class frmClient
         OpenFileDialog1.Title = "Select Client Image File"
         If OpenFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             PictureBoxSignature.ImageLocation = OpenFileDialog1.FileName.ToString
+            Dim oldImage As System.Drawing.Image = PictureBoxSignature.Image
             PictureBoxSignature.Load()
-            PictureBoxSignature.Image = System.Drawing.Image.FromFile(PictureBoxSignature.ImageLocation)
+            Dim loadedImage As System.Drawing.Image = PictureBoxSignature.Image
+            ' The file bytes are read into memory, so the file is not kept open.
+            PictureBoxSignature.Image = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(PictureBoxSignature.ImageLocation)))
+            If loadedImage IsNot Nothing Then loadedImage.Dispose()
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             PictureBoxSignature.SizeMode = PictureBoxSizeMode.Zoom
             image_signature_changed = True
         End If
