@@ -529,6 +529,26 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub NewClientKeepsTheBeneficiariesAddedBeforeItsFirstSave()
+        Dim main As MDIParent1 = MainWindow()
+        main.ClientsToolStripMenuItem.PerformClick()
+        Dim f As frmClient = main.MdiChildren.OfType(Of frmClient)().First()
+        Try
+            Pump(500)
+            Dim code As String = Unique("N")
+            f.ButtonAdd.PerformClick()
+            f.TextBoxClientCode.Text = code
+            f.TextBoxAccountName.Text = "NEW " & code
+            f.ToolStripButtonAddBeneficiary.PerformClick()
+            f.DataGridViewBeneficiary.CurrentRow.Cells("name").Value = "HEIR " & code
+            f.ButtonSave.PerformClick()
+            Assert.Equal(Scalar("SELECT idclient FROM client WHERE client_code=@p0", code), Scalar("SELECT idclient FROM beneficiary WHERE name=@p0", "HEIR " & code))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ReferenceGuideShowsItsPages()
         Dim main As MDIParent1 = MainWindow()
         ' The guide the build puts beside PririBex.exe, put beside the program that runs here (the
