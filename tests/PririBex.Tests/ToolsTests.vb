@@ -353,4 +353,20 @@ Public Class ToolsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ClientBirthdayResetKeepsOtherProjectsBirthdays()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("B")
+        Exec("INSERT INTO client (idproject, client_code, account_name, birthdate) VALUES (@p0,@p1,'OTHER, PROJECT','1975-02-03')", CInt(ProjectID) + 1, code)
+        main.UpdateMembersToolStripMenuItem.PerformClick()
+        Dim f As frmClientUpdateBirthday = main.MdiChildren.OfType(Of frmClientUpdateBirthday)().First()
+        Try
+            f.ButtonResetClientType.PerformClick()
+            Assert.Contains("Reset Client Birthday successful", MessagesText())
+            Assert.False(IsDBNull(Scalar("SELECT birthdate FROM client WHERE client_code=@p0", code)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
