@@ -5,6 +5,7 @@ Public Class frmClientCategory
     Private myAdapter As MySqlDataAdapter = New MySqlDataAdapter()
     Private myDataSet As DataSet = New DataSet()
     Private myBindingSource As BindingSource = New BindingSource
+    Private bCloseSaveFailed As Boolean
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         ' While a new row is being added, this button reads "Cancel". Setting DialogResult to None
@@ -38,14 +39,15 @@ Public Class frmClientCategory
     End Sub
     ''' <summary>
     ''' Setting the text raises TextChanged only if the box held text, which reloads the grid with
-    ''' all rows.
+    ''' all rows. With unsaved changes the text is kept, so they are not dropped.
     ''' </summary>
     Private Sub frmSelectLoanRelease_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
-        TextBoxSearch.Text = ""
+        If Not myDataSet.HasChanges Then TextBoxSearch.Text = ""
         TextBoxSearch.Focus()
     End Sub
     Private Sub frmClientType_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Call CheckforChanges()
+        If bCloseSaveFailed Then e.Cancel = True
     End Sub
     Private Sub frmSelectBank_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is on, so the form sees these keys before the grid or the search box. Divide
@@ -177,8 +179,10 @@ Public Class frmClientCategory
     End Function
 
     Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
+        Dim bSaved As Boolean = False
         Try
-            If SaveDataTable() = False Then
+            bSaved = SaveDataTable()
+            If bSaved = False Then
                 MsgBox("Save not successful.", MsgBoxStyle.Information, Me.Text)
             End If
 
@@ -192,9 +196,11 @@ Public Class frmClientCategory
             End If
 
         Finally
-            ' These reset even when the save fails, which ends add mode.
-            BindingNavigator.Enabled = True
-            btnClose.Text = "Close"
+            ' These reset only when the save worked, so a failed save stays in add mode.
+            If bSaved Then
+                BindingNavigator.Enabled = True
+                btnClose.Text = "Close"
+            End If
         End Try
     End Sub
 
@@ -211,7 +217,14 @@ Public Class frmClientCategory
                 ' The delete is sent to the database at once rather than waiting for Save.
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
-                myAdapter.Update(myDataSet.Tables(0))
+                Try
+                    myAdapter.Update(myDataSet.Tables(0))
+                Catch
+                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
+                        deletedRow.RejectChanges()
+                    Next
+                    Throw
+                End Try
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -252,9 +265,10 @@ Public Class frmClientCategory
     End Sub
 
     ''' <summary>
-    ''' Closing goes ahead whether the user declines or the save fails.
+    ''' Closing goes ahead when the user declines, and is cancelled when the save fails.
     ''' </summary>
     Private Sub CheckforChanges()
+        bCloseSaveFailed = False
         Try
             Me.Validate()
             myBindingSource.EndEdit()
@@ -266,6 +280,7 @@ Public Class frmClientCategory
                 End If
             End If
         Catch ex As Exception
+            bCloseSaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
