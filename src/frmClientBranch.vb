@@ -209,9 +209,11 @@ Public Class frmClientBranch
     End Function
 
     Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
+        Dim bSaved As Boolean = False
         Try
 
-            If SaveDataTable() = False Then
+            bSaved = SaveDataTable()
+            If bSaved = False Then
                 MsgBox("Save not successful.", MsgBoxStyle.Information, Me.Text)
             End If
 
@@ -226,8 +228,10 @@ Public Class frmClientBranch
 
 
         Finally
-            BindingNavigator.Enabled = True
-            btnClose.Text = "Close"
+            If bSaved Then
+                BindingNavigator.Enabled = True
+                btnClose.Text = "Close"
+            End If
         End Try
     End Sub
 
