@@ -65,10 +65,10 @@ Public Class frmClientType
 
     ''' <summary>
     ''' Clearing a non-empty search box raises TextChanged, so returning to the form reloads the
-    ''' full list.
+    ''' full list. With unsaved changes the text is kept, so they are not dropped.
     ''' </summary>
     Private Sub frmSelectLoanRelease_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        TextBoxSearch.Text = ""
+        If Not myDataSet.HasChanges Then TextBoxSearch.Text = ""
         TextBoxSearch.Focus()
     End Sub
     ''' <summary>
@@ -259,7 +259,14 @@ Public Class frmClientType
                 ' the Update below sends the delete at once.
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
-                myAdapter.Update(myDataSet.Tables(0))
+                Try
+                    myAdapter.Update(myDataSet.Tables(0))
+                Catch
+                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
+                        deletedRow.RejectChanges()
+                    Next
+                    Throw
+                End Try
             End If
         Catch ex As System.Exception
             MsgBox(ex.Message)
