@@ -247,7 +247,15 @@ Public Class frmCluster
                 myBindingSource.EndEdit()
 
                 ' This sends the delete at once, along with any other pending edits in the table.
-                myAdapter.Update(myDataSet.Tables(0))   '' CHANGES --> DATABASE  
+                ' If it fails, the deleted row is put back.
+                Try
+                    myAdapter.Update(myDataSet.Tables(0))   '' CHANGES --> DATABASE  
+                Catch
+                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
+                        deletedRow.RejectChanges()
+                    Next
+                    Throw
+                End Try
 
             End If
         Catch ex As Exception
