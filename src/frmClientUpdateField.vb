@@ -63,7 +63,7 @@ Public Class frmClientUpdateField
             DataGridView2.DataSource = myDataSetClient_NotFound.Tables(0)
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
