@@ -27,13 +27,15 @@ Partial Public Class frmClientVerification3
 
             myAdapterCluster.SelectCommand = myCommandCluster
             ' Tables are cleared before Fill so Tables(0) is always this query's result. If the
-            ' area has no clusters, the combo keeps whatever list it had before.
+            ' area has no clusters, the combo is bound to the empty table.
             myDataSetCluster.Tables.Clear()
             myAdapterCluster.Fill(myDataSetCluster, "cluster")
             If myDataSetCluster.Tables(0).Rows.Count > 0 Then
                 ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
                 ComboBoxCluster.DisplayMember = "cluster"
                 ComboBoxCluster.ValueMember = "idcluster"
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
         Catch ex As Exception
             MsgBox(ex.Message) 'Run time error
