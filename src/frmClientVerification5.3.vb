@@ -266,6 +266,8 @@ Partial Public Class frmClientVerification5
                 ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
                 ComboBoxCluster.DisplayMember = "cluster"
                 ComboBoxCluster.ValueMember = "idcluster"
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
