@@ -528,10 +528,10 @@ Partial Public Class frmClientVerification5
                                         service_loan += total_principal_amort - total_interest_amort
                                         service_paid_row = total_interest_amort
                                     Case idgl_4_fines
-                                        ' Fines go the other way, credit minus debit, unlike the
-                                        ' other categories.
-                                        Me.DataGridViewLoanHistoryDetail.Rows(rindex).Cells("fines_h").Value += total_interest_amort - total_principal_amort
-                                        fines_loan += total_interest_amort - total_principal_amort
+                                        ' Fines carry debit minus credit, like the other
+                                        ' categories.
+                                        Me.DataGridViewLoanHistoryDetail.Rows(rindex).Cells("fines_h").Value += total_principal_amort - total_interest_amort
+                                        fines_loan += total_principal_amort - total_interest_amort
                                         fines_paid_row = total_interest_amort
                                 End Select
                                 Me.DataGridViewLoanHistoryDetail.Rows(rindex).Cells("payment_h").Value = Math.Round(principal_paid_row + interest_paid_row + service_paid_row + fines_paid_row, 2)
