@@ -418,6 +418,7 @@ Partial Public Class frmClientVerification5
                 Dim interest_paid_row As Double = 0
                 Dim service_paid_row As Double = 0
                 Dim fines_paid_row As Double = 0
+                Dim last_row As Integer = -1
 
                 Dim is_fl As Boolean = False
                 Dim doc_type As String = ""
@@ -512,6 +513,13 @@ Partial Public Class frmClientVerification5
                         If is_fl = True OrElse rindex <> 0 Then
                             If rindex >= 0 Then
 
+                                If rindex <> last_row Then
+                                    principal_paid_row = 0
+                                    interest_paid_row = 0
+                                    service_paid_row = 0
+                                    fines_paid_row = 0
+                                    last_row = rindex
+                                End If
                                 Select Case idgl_principal
                                     Case idgl_4
                                         ' Rows and running totals carry debit minus credit, so a
