@@ -59,6 +59,7 @@ Partial Public Class frmClientVerification
                 Dim interest_current_fines As Double
 
                 interest_current_fines = 0
+                Dim last_row As Integer = -1
 
                 Dim doc_type As String
 
@@ -221,6 +222,13 @@ Partial Public Class frmClientVerification
 
                         If row_item >= 0 Then
 
+                            If row_item <> last_row Then
+                                principal_current = 0
+                                interest_current = 0
+                                service_current = 0
+                                interest_current_fines = 0
+                                last_row = row_item
+                            End If
                             Select Case gl_code2
 
                                 Case principal_code
@@ -231,9 +239,8 @@ Partial Public Class frmClientVerification
                                     DataGridViewLoanHistoryDetail.Rows(row_item).Cells("principal").Value += debit - credit
                                     balance_principal += debit - credit
 
-                                    ' The *_current values are not reset per row. A component's
-                                    ' last credit stays in the payment sum until a later
-                                    ' transaction for that same component replaces it.
+                                    ' The *_current values are reset when the row changes, so the
+                                    ' payment sum holds only this row's credits.
                                     principal_current = credit
 
                                 Case interest_code
