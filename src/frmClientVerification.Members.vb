@@ -508,7 +508,7 @@ SkipTran:
 
         If DataGridViewLoanHistory.Rows.Count > 0 Then
 
-            idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan").Value
+            idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan_history").Value
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value
 
             ' Values are set before ShowDialog, which blocks until the dialog closes, so the
