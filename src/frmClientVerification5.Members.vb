@@ -346,8 +346,8 @@ Handles ButtonPrintLoanDetails.Click
         idtrandet = ""
 
         If DataGridViewLoanHistory.Rows.Count > 0 Then
-            idloan = CStr(DataGridViewLoanHistory.CurrentRow.Cells("idloan").Value)
-            idtrandet = CStr(DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value)
+            idloan = CStr(DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value)
+            idtrandet = CStr(DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value)
 
             fPassbookLoans.idloan_pass = idloan
             fPassbookLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
