@@ -12,7 +12,7 @@ Partial Public Class frmClientVerification
         ' from.
         If DataGridViewAccounts.Rows.Count > 0 Then
             temp_idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
-            temp_idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then temp_idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
             fPassbookAccounts.idaccount_register_pass = temp_idaccount_register
             ' The line number is passed as the typed text.
             fPassbookAccounts.line_number_pass = TextBoxLineNumber.Text
