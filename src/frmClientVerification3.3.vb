@@ -710,7 +710,7 @@ SkipTran:
         If DataGridViewAccounts.Rows.Count > 0 Then
 
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
-            idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
 
             fCustomPassbookAccounts.idaccount_register_pass = idaccount_register
             fCustomPassbookAccounts.line_number_pass = TextBoxLineNumber.Text
@@ -732,7 +732,7 @@ SkipTran:
         If DataGridViewAccounts.Rows.Count > 0 Then
 
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
-            idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
 
             fLedgerAccounts.idaccount_register_pass = idaccount_register
             fLedgerAccounts.line_number_pass = TextBoxLineNumber.Text
