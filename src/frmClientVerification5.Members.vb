@@ -250,7 +250,7 @@ Partial Public Class frmClientVerification5
 
         If DataGridViewAccounts.Rows.Count > 0 Then
             idaccount_register = CStr(DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value)
-            idtrandet = CStr(DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value)
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then idtrandet = CStr(DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value)
 
             fCustomPassbookAccounts.idaccount_register_pass = idaccount_register
             fCustomPassbookAccounts.line_number_pass = TextBoxLineNumber.Text
@@ -270,7 +270,7 @@ Partial Public Class frmClientVerification5
 
         If DataGridViewAccounts.Rows.Count > 0 Then
             idaccount_register = CStr(DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value)
-            idtrandet = CStr(DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value)
+            If DataGridViewAccountsDetails.CurrentRow IsNot Nothing Then idtrandet = CStr(DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value)
 
             fLedgerAccounts.idaccount_register_pass = idaccount_register
             fLedgerAccounts.line_number_pass = TextBoxLineNumber.Text
