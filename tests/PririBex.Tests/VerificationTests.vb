@@ -379,4 +379,23 @@ Public Class VerificationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub LineNumberBoxRefusesABlankLine()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each item As String In {"AccountVerification3ToolStripMenuItem_Click", "AccountVerification5ToolStripMenuItem_Click"}
+                Dim before As Form() = main.MdiChildren
+                Raise(main, item)
+                Dim f As Form = main.MdiChildren.Except(before).Single()
+                CType(Field(f, "TextBoxLineNumber"), TextBox).Text = ""
+                Dim leaving As New System.ComponentModel.CancelEventArgs
+                Raise(f, "TextBoxLineNumber_Validating", leaving)
+                Assert.True(leaving.Cancel, item)
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
