@@ -331,14 +331,16 @@ Partial Public Class frmClientVerification7
 
             da.Fill(myDataSetCluster, "cluster")
 
-            ' The combo is rebound only when rows exist. An empty result leaves it with its
-            ' previous list.
+            ' The combo is rebound to the new result, so an area without clusters shows an empty
+            ' list.
             If myDataSetCluster.Tables(0).Rows.Count > 0 Then
                 With ComboBoxCluster
                     .DataSource = myDataSetCluster.Tables(0)
                     .DisplayMember = "cluster"
                     .ValueMember = "idcluster"
                 End With
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
