@@ -256,6 +256,8 @@ Partial Public Class frmClientVerification8
                 ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
                 ComboBoxCluster.DisplayMember = "cluster"
                 ComboBoxCluster.ValueMember = "idcluster"
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
