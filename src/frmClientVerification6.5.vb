@@ -118,6 +118,7 @@ Partial Public Class frmClientVerification6
                     DataGridViewLoanHistoryDetail.Rows(0).Cells("principal_hd").Value = total_principal
                 End If
 
+                Dim last_index As Integer = -1
                 For y As Integer = 0 To dtGrid.Rows.Count - 1
                     Dim gl4 As String = Nothing
 
@@ -156,6 +157,13 @@ Partial Public Class frmClientVerification6
                         ' index is allowed.
                         If principal_only_added = True OrElse index_end <> Nothing Then
                             If index_end >= 0 Then
+                                If index_end <> last_index Then
+                                    principal_paid = 0
+                                    interest_paid = 0
+                                    service_paid = 0
+                                    fines_paid = 0
+                                    last_index = index_end
+                                End If
 
                                 ' gl4 is matched against the loan's GL ids in this order. If two
                                 ' ids are equal, only the first matching case gets the amount.
@@ -165,10 +173,10 @@ Partial Public Class frmClientVerification6
                                             .Value += debit - credit
                                             total_principal += debit - credit
                                             ' These hold the last credit seen for each GL, not a
-                                            ' running sum, and they keep their value into later
-                                            ' rows. For example, an interest credit of 100 on one
-                                            ' row followed by a principal credit of 500 on the
-                                            ' next gives that next row a payment of 600.
+                                            ' running sum, and are reset when the grid row
+                                            ' changes. For example, an interest credit of 100 and
+                                            ' a principal credit of 500 in the same transaction
+                                            ' give that row a payment of 600.
                                             principal_paid = CDbl(credit)
                                         End With
 
@@ -215,11 +223,12 @@ Partial Public Class frmClientVerification6
                 TextBoxServiceBalance2.Text = FormatNumber(total_service_paid, 2, TriState.True, TriState.True)
 
                 Dim total_credit As Double = 0
-                ' This overwrites payment_h wherever the four columns sum to a negative amount.
-                ' For example, principal -500, interest -100, service 0 and fines 0 give 600. Rows
-                ' whose sum is zero or positive keep the value written in the loop above.
+                ' This overwrites payment_h wherever principal, interest and service less fines
+                ' sum to a negative amount. Fines already carry the opposite sign. For example,
+                ' principal -500, interest -100, service 0 and fines 50 give 650. Rows whose sum is
+                ' zero or positive keep the value written in the loop above.
                 For Each drv As DataGridViewRow In DataGridViewLoanHistoryDetail.Rows
-                    total_credit = CDbl(drv.Cells("principal_hd").Value + drv.Cells("interest_hd").Value + drv.Cells("service_h").Value + drv.Cells("fines_h").Value)
+                    total_credit = CDbl(drv.Cells("principal_hd").Value + drv.Cells("interest_hd").Value + drv.Cells("service_h").Value - drv.Cells("fines_h").Value)
                     total_credit = Math.Round(total_credit * -1, 2)
 
                     If total_credit > 0 Then
@@ -247,9 +256,9 @@ Partial Public Class frmClientVerification6
         idloan = ""
         idtrandet = ""
 
-        If DataGridViewLoanHistory.Rows.Count > 0 Then
-            idloan = CStr(DataGridViewLoanHistory.CurrentRow.Cells("idloan").Value)
-            idtrandet = CStr(DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value)
+        If DataGridViewLoanHistory.Rows.Count > 0 And DataGridViewLoanHistoryDetail.Rows.Count > 0 Then
+            idloan = CStr(DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value)
+            idtrandet = CStr(DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value)
 
             fPassbookLoans.idloan_pass = idloan
             fPassbookLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
@@ -289,7 +298,7 @@ Partial Public Class frmClientVerification6
         idaccount_register = ""
         idtrandet = ""
 
-        If DataGridViewAccounts.Rows.Count > 0 Then
+        If DataGridViewAccounts.Rows.Count > 0 And DataGridViewAccountsDetails.Rows.Count > 0 Then
             idaccount_register = CStr(DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value)
             idtrandet = CStr(DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value)
 
@@ -309,7 +318,7 @@ Partial Public Class frmClientVerification6
         idaccount_register = ""
         idtrandet = ""
 
-        If DataGridViewAccounts.Rows.Count > 0 Then
+        If DataGridViewAccounts.Rows.Count > 0 And DataGridViewAccountsDetails.Rows.Count > 0 Then
             idaccount_register = CStr(DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value)
             idtrandet = CStr(DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value)
 
@@ -380,7 +389,7 @@ Partial Public Class frmClientVerification6
 
             ' True marks that the grid passed is the loan history detail grid.
             fLedgerLoans.loan_history_pass = True
-            fLedgerLoans.line_number_pass = TextBoxLineNumberLoans.Text
+            fLedgerLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fLedgerLoans.idtrandet_pass = idtrandet
             fLedgerLoans.dgvTrandet_pass = DataGridViewLoanHistoryDetail
             fLedgerLoans.ShowDialog()
@@ -398,7 +407,7 @@ Partial Public Class frmClientVerification6
             idloan = CStr(DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value)
             idtrandet = CStr(DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value)
 
-            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoans.Text
+            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fCustomPassbookLoansHistory.idtrandet_pass = idtrandet
             fCustomPassbookLoansHistory.dgvTrandet_pass = DataGridViewLoanHistoryDetail
 
@@ -628,6 +637,7 @@ Partial Public Class frmClientVerification6
     Private Sub ButtonPrintLoanDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 Handles ButtonPrintLoanDetails.Click
         If Client_ID = 0 Then Exit Sub
+        If DataGridViewLoans.CurrentRow Is Nothing Then Exit Sub
 
         fPrintingPassbookLoanDetails.loan_type_pass = DataGridViewLoans.CurrentRow.Cells("short_name").Value
         fPrintingPassbookLoanDetails.loan_reference_pass = DataGridViewLoans.CurrentRow.Cells("doc_num1").Value
