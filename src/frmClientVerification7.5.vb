@@ -184,13 +184,14 @@ Partial Public Class frmClientVerification7
                 TextBoxInterestBalance2.Text = FormatNumber(interest_balance, 2, True, True)
                 TextBoxServiceBalance2.Text = FormatNumber(service_balance, 2, True, True)
 
-                ' This pass overwrites payment_h with the negated sum of the four columns, but
-                ' only when that sum is below zero. For example, principal -500, interest -50,
-                ' service 0 and fines 0 gives 550.00. Rows that net to zero or to a debit keep the
-                ' payment set in the loop above.
+                ' This pass overwrites payment_h with the negated sum of principal, interest and
+                ' service less fines, whose sign is already the opposite, but only when that sum
+                ' is below zero. For example, principal -500, interest -50, service 0 and fines 20
+                ' gives 570.00. Rows that net to zero or to a debit keep the payment set in the
+                ' loop above.
                 Dim tot_payment As Double = 0
                 For Each dgvRow As DataGridViewRow In DataGridViewLoanHistoryDetail.Rows
-                    tot_payment = dgvRow.Cells("principal_hd").Value + dgvRow.Cells("interest_hd").Value + dgvRow.Cells("service_h").Value + dgvRow.Cells("fines_h").Value
+                    tot_payment = dgvRow.Cells("principal_hd").Value + dgvRow.Cells("interest_hd").Value + dgvRow.Cells("service_h").Value - dgvRow.Cells("fines_h").Value
                     tot_payment = Math.Round(tot_payment * (-1), 2)
                     If tot_payment > 0 Then
                         dgvRow.Cells("payment_h").Value = tot_payment
@@ -236,8 +237,8 @@ Partial Public Class frmClientVerification7
         ' Both the loan history grid and its detail grid must have rows before the detail grid's
         ' current row is read.
         If DataGridViewLoanHistory.Rows.Count > 0 And DataGridViewLoanHistoryDetail.Rows.Count > 0 Then
-            idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan").Value
-            idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value
+            idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value
+            idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
 
             fPassbookLoans.idloan_pass = idloan
             fPassbookLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
@@ -254,7 +255,7 @@ Partial Public Class frmClientVerification7
         Dim idaccount_register As String = ""
         Dim idtrandet As String = ""
 
-        If DataGridViewAccounts.Rows.Count > 0 Then
+        If DataGridViewAccounts.Rows.Count > 0 And DataGridViewAccountsDetails.Rows.Count > 0 Then
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
             idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
 
@@ -272,7 +273,7 @@ Partial Public Class frmClientVerification7
         Dim idaccount_register As String = ""
         Dim idtrandet As String = ""
 
-        If DataGridViewAccounts.Rows.Count > 0 Then
+        If DataGridViewAccounts.Rows.Count > 0 And DataGridViewAccountsDetails.Rows.Count > 0 Then
             idaccount_register = DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
             idtrandet = DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
 
@@ -343,7 +344,7 @@ Partial Public Class frmClientVerification7
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
 
             fLedgerLoans.loan_history_pass = True
-            fLedgerLoans.line_number_pass = TextBoxLineNumberLoans.Text
+            fLedgerLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fLedgerLoans.idtrandet_pass = idtrandet
             fLedgerLoans.dgvTrandet_pass = DataGridViewLoanHistoryDetail
 
@@ -363,7 +364,7 @@ Partial Public Class frmClientVerification7
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
 
 
-            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoans.Text
+            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fCustomPassbookLoansHistory.idtrandet_pass = idtrandet
             fCustomPassbookLoansHistory.dgvTrandet_pass = DataGridViewLoanHistoryDetail
             fCustomPassbookLoansHistory.dgvLoan_pass = DataGridViewLoanHistory
