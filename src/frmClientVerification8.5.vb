@@ -105,6 +105,7 @@ Partial Public Class frmClientVerification8
                 Dim gl_id2 As String
                 Dim idloan_detail2 As Integer
 
+                Dim last_detail2 As Integer = -1
                 For count_loan = 0 To dtb.Rows.Count - 1
 
                     gl_id2 = Nothing
@@ -130,6 +131,13 @@ Partial Public Class frmClientVerification8
                         ' no row matches, and the next test skips that case.
                         If fast_loan_2 = True Or idloan_detail2 <> 0 Then
                             If idloan_detail2 >= 0 Then
+                                If idloan_detail2 <> last_detail2 Then
+                                    total_principal_payment_2 = 0
+                                    total_interest_payment_2 = 0
+                                    total_service_payment_2 = 0
+                                    total_fines_payment_2 = 0
+                                    last_detail2 = idloan_detail2
+                                End If
                                 ' The first matching Case wins. If two GL codes are equal, only
                                 ' the earliest one gets the amount.
                                 Select Case gl_id2
@@ -140,8 +148,9 @@ Partial Public Class frmClientVerification8
                                         Me.DataGridViewLoanHistoryDetail.Rows(idloan_detail2).Cells("principal_hd").Value += sum_debit2 - sum_credit2
                                         total_principal_2 += sum_debit2 - sum_credit2
                                         ' The payment variables keep only the credit of the latest
-                                        ' line for their GL, not a running sum. payment_h combines
-                                        ' the latest credit seen for each of the four GLs.
+                                        ' line for their GL, not a running sum, and are reset when
+                                        ' the grid row changes. payment_h combines the latest
+                                        ' credit seen in that row for each of the four GLs.
                                         total_principal_payment_2 = sum_credit2
                                     Case interest_id_2
                                         Me.DataGridViewLoanHistoryDetail.Rows(idloan_detail2).Cells("interest_hd").Value += sum_debit2 - sum_credit2
@@ -201,7 +210,7 @@ Partial Public Class frmClientVerification8
     Private Sub ButtonPrintLoanHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLoanHistory.Click
         Dim idloan As String = ""
         Dim idtrandet As String = ""
-        If Me.DataGridViewLoanHistory.Rows.Count > 0 Then
+        If Me.DataGridViewLoanHistory.Rows.Count > 0 And Me.DataGridViewLoanHistoryDetail.Rows.Count > 0 Then
             idloan = Me.DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value
             idtrandet = Me.DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
             fPassbookLoans.idloan_pass = idloan
@@ -228,7 +237,7 @@ Partial Public Class frmClientVerification8
     Private Sub ButtonLedger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLedger.Click
         Dim idaccount_register As String = ""
         Dim idtrandet As String = ""
-        If Me.DataGridViewAccounts.Rows.Count > 0 Then
+        If Me.DataGridViewAccounts.Rows.Count > 0 And Me.DataGridViewAccountsDetails.Rows.Count > 0 Then
             idaccount_register = Me.DataGridViewAccounts.CurrentRow.Cells("idaccount_register").Value
             idtrandet = Me.DataGridViewAccountsDetails.CurrentRow.Cells("idtrandet").Value
             fLedgerAccounts.idaccount_register_pass = idaccount_register
