@@ -181,6 +181,51 @@ Public Class VerificationTests
     End Sub
 
     <Fact>
+    Public Sub LoanHistoryPaymentCountsTheFinesAndPrints()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idclient As Object = NewClient()
+        Dim principal As Object = NewGL("LOAN", True)
+        Dim fines As Object = NewGL("FINES", False)
+        Exec("UPDATE gl4 SET fines=@p0 WHERE idgl4=@p1", fines, principal)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, total_loan_amount, terms, amortization, service_rate, addon, service_add_on, diminishing, posted, released, cancelled, closed, date_granted, maturity) " &
+             "VALUES (@p0,@p1,@p2,5000,5000,12,450,0,0,0,0,1,1,0,1,'2026-01-05','2027-01-05')", ProjectID, idclient, principal)
+        ' The release, then one receipt paying 500 principal and 100 fines.
+        Dim release As Object = NewLine(#1/5/2026#, principal, idclient, 5000D, 0D)
+        Dim receipt As Object = NewLine(#2/5/2026#, principal, idclient, 0D, 500D)
+        NewLine(#2/5/2026#, fines, idclient, 0D, 100D, False, Scalar("SELECT idtran FROM trandet WHERE idtrandet=@p0", receipt))
+        For Each idtrandet As Object In {release, receipt}
+            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,(SELECT iddoc_type FROM doc_type WHERE doc_type='JV'),@p1,1)", ProjectID, Unique(""))
+            Exec("UPDATE tran t JOIN trandet td ON td.idtran=t.idtran SET t.iddoc_num=LAST_INSERT_ID() WHERE td.idtrandet=@p0", idtrandet)
+        Next
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) SELECT td.idtrandet, (SELECT MAX(idloan) FROM loan) FROM trandet td JOIN trandet t2 ON t2.idtran=td.idtran WHERE t2.idtrandet IN (@p0,@p1)", release, receipt)
+        Try
+            For Each item As String In {"AccountVerification4", "AccountVerification7", "AccountVerification8"}
+                CType(Field(main, item & "ToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+                Dim f As Form = main.MdiChildren.Last()
+                Application.DoEvents()
+                AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
+                CType(Field(f, "ButtonSearch"), Button).PerformClick()
+                CType(Field(f, "TabControl1"), TabControl).SelectedTab = CType(Field(f, "TabPageLoanHistory"), TabPage)
+                Application.DoEvents()
+                Raise(f, "DataGridViewLoanHistory_SelectionChanged")
+                Dim detail As DataGridView = CType(Field(f, "DataGridViewLoanHistoryDetail"), DataGridView)
+                Assert.Equal(600.0, CDbl(detail.Rows(1).Cells("payment_h").Value))
+                Dim printed As Boolean = False
+                OnDialog(Of frmPrintingPassbookLoans)(Sub(d)
+                                                          printed = True
+                                                          d.Close()
+                                                      End Sub)
+                Raise(f, "ButtonPrintLoanHistory_Click")
+                Assert.True(printed, item & " " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AccountVerification2ShowsTheShareLoanAndSavingsPassbooks()
         EnsureAdmin()
         Dim idclient As Object = NewClient()
