@@ -174,6 +174,7 @@ Partial Public Class frmChartofAccounts
     Private Sub TextBoxSearchAll_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBoxSearchAll.TextChanged
         Dim val As String = Trim(TextBoxSearchAll.Text.ToString)
         val = val.Replace("'", "''")
+        val = EscapeLikeValue(val)
         ' Same filter as the detailed search, applied to the all-accounts list.
         myBindingSourceGL4All.Filter = "gl4_code LIKE '" + val + "%' or gl4_name LIKE '%" + val + "%' "
     End Sub
