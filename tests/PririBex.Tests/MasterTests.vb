@@ -443,6 +443,40 @@ Public Class MasterTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Setup > Check Issuance: a refused bank leaves the banks that the search shows, and check
+    ''' numbers refused as duplicates are not sent again with the next ones.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckIssuanceKeepsTheListAfterARefusedAdd()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("7")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p2),(@p0,@p3,@p4)", ProjectID, code & "1", "BANK " & code & "1", code & "2", "BANK " & code & "2")
+        main.CheckIssuanceToolStripMenuItem1.PerformClick()
+        Dim f As frmCheckIssuance2 = main.MdiChildren.OfType(Of frmCheckIssuance2)().First()
+        Try
+            Listed(f.DataGridViewBankOur)
+            Messages.Clear()
+            For Each gl As String In {"1", "2", "2"}
+                AnswerPicker(Of frmSelectGL_All)(code & gl)
+                f.ToolStripButtonAddBank.PerformClick()
+                Pump(300)
+                ' The second bank is added again while the search shows the first bank only.
+                f.ToolStripTextBoxSearchBank.Text = "BANK " & code & "1"
+            Next
+            Assert.Contains("Add Bank: Duplicate entry.", MessagesText())
+            Assert.Equal(1, f.DataGridViewBankOur.RowCount)
+            For Each start As String In {"100", "100", "200"}
+                f.TextBoxStartingNumber.Text = start
+                f.TextBoxNumberItems.Text = "1"
+                f.ButtonAddCheck.PerformClick()
+            Next
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM check_num c JOIN bank_our b ON c.idbank_our=b.idbank_our JOIN gl4 g ON b.idgl4=g.idgl4 WHERE g.gl4_code=@p0", code & "1")))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PrintingSetupAddsAndSavesTheDefaultLayout()
         Dim main As MDIParent1 = MainWindow()
