@@ -249,6 +249,29 @@ Public Class TransactionsTests
         End Using
     End Sub
 
+    ''' <summary>Bank Recon: a bank added again is refused, and the bank that the search shows stays listed.</summary>
+    <Fact>
+    Public Sub BankReconKeepsTheShownBankWhenAnAddIsRefused()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim shown_gl As String = NewAccount("BANK"), other_gl As String = NewAccount("BANK")
+        Exec("INSERT INTO bank_our (idproject, bankname, idgl4) VALUES (@p0,@p1,@p2),(@p0,@p3,@p4)", ProjectID, "SHOWN " & shown_gl, shown_gl, "OTHER " & other_gl, other_gl)
+        Raise(main, "BankReconToolStripMenuItem_Click")
+        Dim f As frmBankRecon = main.MdiChildren.OfType(Of frmBankRecon)().First()
+        Try
+            Listed(f.DataGridViewBankOur)
+            Messages.Clear()
+            f.ToolStripTextBoxSearchBank.Text = "SHOWN " & shown_gl
+            AnswerPicker(Of frmSelectGL_All)(CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", other_gl)))
+            f.ToolStripButtonAddBank.PerformClick()
+            Pump(300)
+            Assert.Contains("Add Bank: Duplicate entry.", MessagesText())
+            Assert.Equal(1, f.DataGridViewBankOur.RowCount)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DisbursementCheckPostsWhenItsCheckCoversTheLinesAndTakesTheCheckNumber()
         EnsureAdmin()
