@@ -539,6 +539,21 @@ Public Class MasterTests
         End Try
     End Sub
 
+    ''' <summary>Chart of Accounts: brackets and asterisks typed in the search box are looked for as text.</summary>
+    <Fact>
+    Public Sub ChartOfAccountsSearchTakesBracketsAndAsterisks()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "ChartOfAccountsToolStripMenuItem_Click")
+        Dim f As frmChartofAccounts = main.MdiChildren.OfType(Of frmChartofAccounts)().First()
+        Try
+            Listed(f.DataGridViewGL4)
+            f.ToolStripTextBoxSearch.Text = "[A*B"
+            Assert.Equal(0, f.DataGridViewGL4.RowCount)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AccountVerificationShowsAMigratedClient()
         Dim main As MDIParent1 = MainWindow()
