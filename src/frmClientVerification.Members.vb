@@ -410,7 +410,7 @@ SkipTran:
             idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan_history").Value
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value
 
-            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoans.Text
+            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fCustomPassbookLoansHistory.idtrandet_pass = idtrandet
             fCustomPassbookLoansHistory.dgvTrandet_pass = Me.DataGridViewLoanHistoryDetail
             fCustomPassbookLoansHistory.dgvLoan_pass = Me.DataGridViewLoanHistory
@@ -493,7 +493,7 @@ SkipTran:
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet").Value
 
             fLedgerLoans.loan_history_pass = True
-            fLedgerLoans.line_number_pass = TextBoxLineNumberLoans.Text
+            fLedgerLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fLedgerLoans.idtrandet_pass = idtrandet
             fLedgerLoans.dgvTrandet_pass = Me.DataGridViewLoanHistoryDetail
 
