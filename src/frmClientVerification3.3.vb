@@ -805,7 +805,7 @@ SkipTran:
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
 
             fLedgerLoans.loan_history_pass = True
-            fLedgerLoans.line_number_pass = TextBoxLineNumberLoans.Text
+            fLedgerLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fLedgerLoans.idtrandet_pass = idtrandet
             fLedgerLoans.dgvTrandet_pass = Me.DataGridViewLoanHistoryDetail
 
@@ -822,7 +822,7 @@ SkipTran:
             idloan = DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value
             idtrandet = DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value
 
-            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoans.Text
+            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fCustomPassbookLoansHistory.idtrandet_pass = idtrandet
             fCustomPassbookLoansHistory.dgvTrandet_pass = Me.DataGridViewLoanHistoryDetail
             fCustomPassbookLoansHistory.dgvLoan_pass = Me.DataGridViewLoanHistory
