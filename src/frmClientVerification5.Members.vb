@@ -229,7 +229,7 @@ Partial Public Class frmClientVerification5
             idloan = CStr(DataGridViewLoanHistory.CurrentRow.Cells("idloan_h").Value)
             idtrandet = CStr(DataGridViewLoanHistoryDetail.CurrentRow.Cells("idtrandet_h").Value)
 
-            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoans.Text
+            fCustomPassbookLoansHistory.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fCustomPassbookLoansHistory.idtrandet_pass = idtrandet
             fCustomPassbookLoansHistory.dgvTrandet_pass = DataGridViewLoanHistoryDetail
 
@@ -315,7 +315,7 @@ Partial Public Class frmClientVerification5
 
             ' True marks that the grid passed is the loan history detail grid.
             fLedgerLoans.loan_history_pass = True
-            fLedgerLoans.line_number_pass = TextBoxLineNumberLoans.Text
+            fLedgerLoans.line_number_pass = TextBoxLineNumberLoanHistory.Text
             fLedgerLoans.idtrandet_pass = idtrandet
             fLedgerLoans.dgvTrandet_pass = DataGridViewLoanHistoryDetail
             fLedgerLoans.ShowDialog()
