@@ -480,7 +480,7 @@ Partial Public Class frmClientVerification7
 
                 PictureBoxClient.Image.Save(ms, PictureBoxClient.Image.RawFormat)
 
-                bytearray = ms.GetBuffer()
+                bytearray = ms.ToArray()
 
                 ms.Close()
 
@@ -509,7 +509,7 @@ Partial Public Class frmClientVerification7
 
                 PictureBoxSignature.Image.Save(ms, PictureBoxSignature.Image.RawFormat)
 
-                bytearray = ms.GetBuffer()
+                bytearray = ms.ToArray()
 
                 ms.Close()
 
