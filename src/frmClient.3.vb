@@ -597,14 +597,16 @@ Partial Public Class frmClient
             myDataSetCluster.Tables.Clear()
             Adapter.Fill(myDataSetCluster, "cluster")
 
-            ' As with the other lookups, an area with no clusters leaves the combo showing the
-            ' list it already had.
+            ' An area with no clusters gets the empty list, so no cluster of the previous area
+            ' stays to be picked.
             If myDataSetCluster.Tables(0).Rows.Count > 0 Then
 
                 ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
                 ComboBoxCluster.DisplayMember = "cluster"
                 ComboBoxCluster.ValueMember = "idcluster"
 
+            Else
+                ComboBoxCluster.DataSource = myDataSetCluster.Tables(0)
             End If
 
         Catch ex As Exception
