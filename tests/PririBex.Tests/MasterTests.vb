@@ -313,7 +313,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub CreditAccountSetupSearchTakesBracketsAndWildcardsAsText()
+    Public Sub SearchesTakeBracketsAndWildcardsAsText()
         ' Setup > Credit Account Setup: a search holding [, ] and * lists the account named with them.
         Dim main As MDIParent1 = MainWindow()
         Dim code As String = Unique("9")
@@ -326,6 +326,16 @@ Public Class MasterTests
             Assert.Equal(1, f.DataGridViewAccount.RowCount)
         Finally
             f.Close()
+        End Try
+        ' File > Chart of Accounts: a search with an unclosed [ and * lists nothing, with no error.
+        Raise(main, "ChartOfAccountsToolStripMenuItem_Click")
+        Dim c As frmChartofAccounts = main.MdiChildren.OfType(Of frmChartofAccounts)().First()
+        Try
+            Listed(c.DataGridViewGL4)
+            c.ToolStripTextBoxSearch.Text = "[A*B"
+            Assert.Equal(0, c.DataGridViewGL4.RowCount)
+        Finally
+            c.Close()
         End Try
     End Sub
 
@@ -534,21 +544,6 @@ Public Class MasterTests
             CallPrivate(details, "OnCellContentClick", New DataGridViewCellEventArgs(details.Columns("debit").Index, 1))
             details.CurrentCell = details.Rows(1).Cells("gl4_name")
             Assert.False(CBool(Scalar("SELECT debit FROM gl4 WHERE idgl3=@p0 AND gl4_name='CASH IN BANK'", idgl3)))
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    ''' <summary>Chart of Accounts: brackets and asterisks typed in the search box are looked for as text.</summary>
-    <Fact>
-    Public Sub ChartOfAccountsSearchTakesBracketsAndAsterisks()
-        Dim main As MDIParent1 = MainWindow()
-        Raise(main, "ChartOfAccountsToolStripMenuItem_Click")
-        Dim f As frmChartofAccounts = main.MdiChildren.OfType(Of frmChartofAccounts)().First()
-        Try
-            Listed(f.DataGridViewGL4)
-            f.ToolStripTextBoxSearch.Text = "[A*B"
-            Assert.Equal(0, f.DataGridViewGL4.RowCount)
         Finally
             f.Close()
         End Try
