@@ -200,8 +200,8 @@ Public Class VerificationTests
         Next
         Exec("INSERT INTO trandet_loan (idtrandet, idloan) SELECT td.idtrandet, (SELECT MAX(idloan) FROM loan) FROM trandet td JOIN trandet t2 ON t2.idtran=td.idtran WHERE t2.idtrandet IN (@p0,@p1)", release, receipt)
         Try
-            For Each item As String In {"AccountVerification4", "AccountVerification7", "AccountVerification8"}
-                CType(Field(main, item & "ToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            For Each item As String In {"AccountVerification", "AccountVerification5", "AccountVerification4", "AccountVerification7", "AccountVerification8"}
+                Raise(main, item & "ToolStripMenuItem_Click")
                 Dim f As Form = main.MdiChildren.Last()
                 Application.DoEvents()
                 AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
@@ -383,45 +383,6 @@ Public Class VerificationTests
         f.Close()
         Application.DoEvents()
         Assert.Equal("", MessagesText())
-    End Sub
-
-    <Fact>
-    Public Sub LoanHistoryPaymentCountsItsFines()
-        EnsureAdmin()
-        Dim idclient As Object = NewClient()
-        Dim interest As Object = NewGL("INTEREST", False)
-        Dim fines As Object = NewGL("FINES", False)
-        Dim principal As Object = NewGL("LOAN", True, interest)
-        Exec("UPDATE gl4 SET fines=@p0 WHERE idgl4=@p1", fines, principal)
-        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, total_loan_amount, terms, amortization, service_rate, addon, service_add_on, diminishing, posted, released, cancelled, closed, date_granted, maturity) " &
-             "VALUES (@p0,@p1,@p2,5000,5000,12,450,0,0,0,0,1,1,0,1,'2026-01-05','2027-01-05')", ProjectID, idclient, principal)
-        Dim idloan As Object = Scalar("SELECT MAX(idloan) FROM loan")
-        Dim pay As Object = NewLine(#2/5/2026#, principal, idclient, 0D, 1000D)
-        Dim idtran As Object = Scalar("SELECT idtran FROM trandet WHERE idtrandet=@p0", pay)
-        ' A release, then one payment of 1,000 principal, 100 interest and 50 fines.
-        For Each line As Object In {NewLine(#1/5/2026#, principal, idclient, 5000D, 0D), pay, NewLine(#2/5/2026#, interest, idclient, 0D, 100D, False, idtran), NewLine(#2/5/2026#, fines, idclient, 0D, 50D, False, idtran)}
-            Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,@p1)", line, idloan)
-            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,(SELECT iddoc_type FROM doc_type WHERE doc_type='JV'),@p1,1)", ProjectID, Unique(""))
-            Exec("UPDATE tran t JOIN trandet td ON td.idtran=t.idtran SET t.iddoc_num=LAST_INSERT_ID() WHERE td.idtrandet=@p0 AND t.iddoc_num IS NULL", line)
-        Next
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each item As String In {"AccountVerificationToolStripMenuItem_Click", "AccountVerification5ToolStripMenuItem_Click"}
-                Dim before As Form() = main.MdiChildren
-                Raise(main, item)
-                Dim f As Form = main.MdiChildren.Except(before).Single()
-                Application.DoEvents()
-                AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
-                CType(Field(f, "ButtonSearch"), Button).PerformClick()
-                CType(Field(f, "TabControl1"), TabControl).SelectedTab = CType(Field(f, "TabPageLoanHistory"), TabPage)
-                Application.DoEvents()
-                Dim detail As DataGridView = CType(Field(f, "DataGridViewLoanHistoryDetail"), DataGridView)
-                Assert.Equal(1150.0, CDbl(detail.Rows(1).Cells("payment_h").Value))
-                f.Close()
-            Next
-        Finally
-            CloseChildren(main)
-        End Try
     End Sub
 
     <Fact>
