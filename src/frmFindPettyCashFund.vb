@@ -234,8 +234,10 @@ Public Class frmFindPettyCashFund
 
     Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
         Dim Search As String = Trim(TextBoxSearch.Text)
-        ' Quotes are doubled for the filter's string literal, so O'Hara becomes 'O''Hara'. An
-        ' empty box gives '%%', which shows every row.
+        Search = System.Text.RegularExpressions.Regex.Replace(Search, "[\[\]\*%]", "[$0]")
+        ' Quotes are doubled for the filter's string literal, so O'Hara becomes 'O''Hara', and *, %,
+        ' [ and ] are put in brackets so they match as plain text. An empty box gives '%%', which
+        ' shows every row.
         myBindingSource.Filter = "doc_num LIKE '%" & Replace(Trim(Search), "'", "''") & "%' "
         ' Returns to the first row so the position stays inside the filtered set.
         myBindingSource.MoveFirst()
