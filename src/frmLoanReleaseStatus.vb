@@ -129,9 +129,11 @@ Public Class frmLoanReleaseStatus
     End Sub
 
     Private Sub ToolStripTextBoxSearch_TextChanged(sender As System.Object, e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
-        ' Single quotes are doubled so the typed text stays inside the filter's string literal. An
-        ' empty box gives LIKE '%%', which matches any non-null value.
+        ' Single quotes are doubled so the typed text stays inside the filter's string literal, and
+        ' *, %, [ and ] are put in brackets so they match as plain text. An empty box gives
+        ' LIKE '%%', which matches any non-null value.
         Dim search_string As String = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
+        search_string = System.Text.RegularExpressions.Regex.Replace(search_string, "[\[\]\*%]", "[$0]")
         myBindingSource.Filter = "client_code LIKE '%" & Trim(search_string) & "%' OR account_name LIKE '%" & Trim(search_string) & "%' OR doc_num LIKE '%" & Trim(search_string) & "%'"
     End Sub
 
