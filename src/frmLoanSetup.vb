@@ -495,8 +495,10 @@ Public Class frmLoanSetup
 
     Private Sub TextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
         ' Single quotes are doubled so the text stays inside the filter literal. For example,
-        ' "it's" becomes "it''s". An empty search gives '%%', which matches every row.
+        ' "it's" becomes "it''s"; *, %, [ and ] are put in brackets so they match as plain text. An
+        ' empty search gives '%%', which matches every row.
         Dim SearchString As String = Trim(TextBoxSearch.Text).Replace("'", "''")
+        SearchString = System.Text.RegularExpressions.Regex.Replace(SearchString, "[\[\]\*%]", "[$0]")
         ' The search matches short name, title or code anywhere in the value.
         myBindingSource.Filter = "short_name LIKE '%" & SearchString & "%' OR gl4_name LIKE '%" & SearchString & "%' OR gl4_code LIKE '%" & SearchString & "%'"
     End Sub
