@@ -92,7 +92,9 @@ Public Class frmSelectCollector
 
     Private Sub TextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
         Dim lookfor As String = Trim(TextBoxSearch.Text.ToString).Replace("'", "''")
-        ' Surname must start with the text, while first name may contain it anywhere. Quotes are
+        lookfor = System.Text.RegularExpressions.Regex.Replace(lookfor, "[\[\]\*%]", "[$0]")
+        ' Surname must start with the text, while first name may contain it anywhere. *, %, [ and ]
+        ' are put in brackets so they match as plain text. Quotes are
         ' doubled so a name like O'Brien keeps the expression valid: "surname LIKE 'O''Brien%' or
         ' firstname LIKE '%O''Brien%' ".
         myBindingSource.Filter = "surname LIKE '" & lookfor & "%' or firstname LIKE '%" & lookfor & "%' "
