@@ -80,9 +80,11 @@ Public Class frmSelectModePayment
     Private Sub TextBoxSearch_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBoxSearch.TextChanged
         Dim filter_string As String
         filter_string = Trim(TextBoxSearch.Text)
+        filter_string = System.Text.RegularExpressions.Regex.Replace(filter_string, "[\[\]\*%]", "[$0]")
 
         ' Single quotes are doubled so a search containing an apostrophe still forms a valid
-        ' filter expression. Matching is by prefix, and an empty box matches every row.
+        ' filter expression, and *, %, [ and ] are in brackets so they match as plain text.
+        ' Matching is by prefix, and an empty box matches every row.
         myBindingSource.Filter = "modepayment LIKE '" & Replace(filter_string, "'", "''") & "%'"
     End Sub
 
