@@ -504,8 +504,10 @@ Partial Public Class frmTranBilling3
     Private Sub TextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
         Dim search As String
         search = Trim(TextBoxSearch.Text)
-        ' Single quotes are doubled to escape them inside the filter expression's string literal.
+        ' Single quotes are doubled to escape them inside the filter expression's string literal,
+        ' and *, %, [ and ] are put in brackets so they match as plain text.
         search = search.Replace("'", "''")
+        search = System.Text.RegularExpressions.Regex.Replace(search, "[\[\]\*%]", "[$0]")
         ' client_code matches anywhere in its text, account_name only at the start. An empty box
         ' gives '%%' and '%', which match every row with a non-null value.
         myBindingSourceTranDet.Filter = "client_code LIKE '%" & search & "%'" & " OR account_name LIKE '" & search & "%'"
