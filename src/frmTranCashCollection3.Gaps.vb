@@ -84,8 +84,9 @@ Partial Public Class frmTranCashCollection3
     Private Sub TextBoxSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
 
         ' Single quotes are doubled so the text stays one literal in the DataView filter, e.g.
-        ' O'Neil becomes O''Neil.
+        ' O'Neil becomes O''Neil, and *, %, [ and ] are put in brackets to match as plain text.
         Dim search As String = Trim(TextBoxSearch.Text.ToString).Replace("'", "''")
+        search = System.Text.RegularExpressions.Regex.Replace(search, "[\[\]\*%]", "[$0]")
 
         ' Client code and name match anywhere in the field. The loan document number matches only
         ' from its start.
