@@ -57,8 +57,9 @@ Partial Public Class frmTranJournalVoucher
     Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
         Dim searchtext As String = Trim(TextBoxSearch.Text.ToString)
         ' Doubling apostrophes keeps a typed quote from ending the string literal in the filter
-        ' expression.
+        ' expression, and *, %, [ and ] are put in brackets so they match as plain text.
         searchtext = searchtext.Replace("'", "''")
+        searchtext = System.Text.RegularExpressions.Regex.Replace(searchtext, "[\[\]\*%]", "[$0]")
         ' Client code and account name match anywhere in the text. The loan reference matches only
         ' as a prefix.
         Me.myBindingSourceTranDet.Filter = "client_code LIKE '%" & searchtext & "%' or account_name LIKE '%" & searchtext & "%' or doc_num_loan LIKE '" & searchtext & "%' "
