@@ -202,8 +202,9 @@ Partial Public Class frmTranSalesJournal
     Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
         Dim SearchString As String
         ' Doubling single quotes keeps the text inside the quoted literals of the filter
-        ' expression.
+        ' expression, and *, %, [ and ] are put in brackets so they match as plain text.
         SearchString = Trim(TextBoxSearch.Text.ToString).Replace("'", "''")
+        SearchString = System.Text.RegularExpressions.Regex.Replace(SearchString, "[\[\]\*%]", "[$0]")
         ' Client code and name match anywhere in the text, but the loan document number matches
         ' only as a prefix. An empty search becomes '%%' and '%', which keep every row with a
         ' non-null value in any of the three columns.
