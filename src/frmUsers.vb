@@ -731,8 +731,10 @@ Public Class frmUsers
         ' filter data in dgv
 
         Dim Search As String = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
+        Search = System.Text.RegularExpressions.Regex.Replace(Search, "[\[\]\*%]", "[$0]")
 
-        ' Single quotes are doubled for the filter expression, and the match is a prefix on name
+        ' Single quotes are doubled for the filter expression, *, %, [ and ] are put in brackets so
+        ' they match as plain text, and the match is a prefix on name
         ' or login. For O'B the filter is "user_name LIKE 'O''B%' OR user_login LIKE 'O''B%'".
         myBindingSource.Filter = "user_name LIKE '" & Search & "%'" & " OR " & "user_login LIKE '" & Search & "%'"
 
