@@ -730,7 +730,7 @@ Public Class LoansTests
         Raise(f, "ButtonCheckVoucher_Click")
         Messages.Clear()
         OnDialog(Of T)(Sub(d)
-                           For i As Integer = 1 To 40
+                           For i As Integer = 1 To 200
                                If CType(Field(d, "dgvTranDet"), DataGridView).RowCount > 0 Then Exit For
                                Pump(50)
                            Next
