@@ -65,7 +65,6 @@ Partial Module ModuleDatabaseUpdates
     Public Sub DB_Update_Version4361_HeadAccount()
 
         Const sNewVersion As String = "4.3.6.1 Head Account"
-        Dim bSettingsSaved As Boolean = False
         Dim mycommand As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand
         Dim mydt As DataTable = New DataTable
         Dim myAdapter As MySql.Data.MySqlClient.MySqlDataAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter
@@ -84,7 +83,6 @@ Partial Module ModuleDatabaseUpdates
                     .CommandText = "/*!40101 SET @OLD_CHARACTER_SET_CLIENT=@@CHARACTER_SET_CLIENT */;/*!40101 SET @OLD_CHARACTER_SET_RESULTS=@@CHARACTER_SET_RESULTS */;/*!40101 SET @OLD_COLLATION_CONNECTION=@@COLLATION_CONNECTION */;/*!40101 SET NAMES utf8 */;/*!40014 SET @OLD_UNIQUE_CHECKS=@@UNIQUE_CHECKS, UNIQUE_CHECKS=0 */;/*!40014 SET @OLD_FOREIGN_KEY_CHECKS=@@FOREIGN_KEY_CHECKS, FOREIGN_KEY_CHECKS=0 */;/*!40101 SET @OLD_SQL_MODE=@@SQL_MODE, SQL_MODE='NO_AUTO_VALUE_ON_ZERO' */;USE pellebexdb;"
                     .ExecuteNonQuery()
                 End With
-                bSettingsSaved = True
 
                 With mycommand
                     ' The unique pair stops the same sub-account being linked twice to one head.
@@ -108,19 +106,12 @@ Partial Module ModuleDatabaseUpdates
                     .CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
                     .ExecuteNonQuery()
                 End With
-                bSettingsSaved = False
 
 
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
-            If bSettingsSaved Then
-                Try
-                    mycommand.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    mycommand.ExecuteNonQuery()
-                Catch
-                End Try
-            End If
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
