@@ -1458,4 +1458,12 @@ Public Module ModuleCommands
         Return CreateAdapterCommands_Verification_LoansDetailsEdit(principal_id, interest_id, service_id)
     End Function
 
+    ''' <summary>
+    ''' Puts [, ], * and % of a search text in brackets, so a LIKE filter of a BindingSource or
+    ''' DataView matches them as plain text: "50%" becomes "50[%]". Quotes are left as they are.
+    ''' </summary>
+    Public Function EscapeLikeValue(ByVal value As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(value, "[\[\]\*%]", "[$0]")
+    End Function
+
 End Module

@@ -165,7 +165,7 @@ Public Class frmAccountSetup
         ' Doubling apostrophes stops a quote in the search text from ending the literal in the
         ' filter expression.
         myFilter = myFilter.Replace("'", "''")
-        myFilter = System.Text.RegularExpressions.Regex.Replace(myFilter, "[\[\]\*%]", "[$0]")
+        myFilter = EscapeLikeValue(myFilter)
         myBindingSource.Filter = "short_name LIKE '" & myFilter & "%' OR gl4_name LIKE '" & myFilter & "%' OR gl4_code LIKE '" & myFilter & "%'"
     End Sub
     Private Sub UpdateGL()

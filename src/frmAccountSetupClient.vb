@@ -177,15 +177,7 @@ Public Class frmAccountSetupClient
         ' Doubling single quotes keeps the filter expression valid, e.g. O'Neil becomes O''Neil.
         strPattern = strPattern.Replace("'", "''")
         ' Wildcard and bracket characters are wrapped in brackets so they match as plain text.
-        Dim strEscaped As String = ""
-        For Each c As Char In strPattern
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                strEscaped &= "[" & c & "]"
-            Else
-                strEscaped &= c
-            End If
-        Next
-        strPattern = strEscaped
+        strPattern = EscapeLikeValue(strPattern)
         ' Prefix match on any of the three columns. An empty box gives LIKE '%', which shows every
         ' row.
         myBindingSourceAccounts.Filter = "short_name LIKE '" & strPattern & "%' OR gl4_name LIKE '" & strPattern & "%' OR gl4_code LIKE '" & strPattern & "%'"

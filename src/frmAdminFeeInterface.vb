@@ -289,26 +289,11 @@ Public Class frmAdminFeeInterface
     Private Sub ToolStripTextBoxSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
         ' The filter expression wraps the text in single quotes, so each quote is doubled. For
         ' example, cash'on becomes cash''on and is not read as the end of the string.
-        Dim str_search As String = EscapeLikeValue(Trim(ToolStripTextBoxSearch.Text))
+        Dim str_search As String = EscapeLikeValue(Trim(ToolStripTextBoxSearch.Text)).Replace("'", "''")
         ' This matches on either code or name. An empty box gives '%%', which shows every loaded
         ' row.
         myBindingSource.Filter = "gl4_code LIKE '%" & Trim(str_search) & "%' OR gl4_name LIKE '%" & Trim(str_search) & "%'"
     End Sub
-
-    Private Function EscapeLikeValue(ByVal value As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In value
-            Select Case c
-                Case "["c, "]"c, "*"c, "%"c
-                    sb.Append("[").Append(c).Append("]")
-                Case "'"c
-                    sb.Append("''")
-                Case Else
-                    sb.Append(c)
-            End Select
-        Next
-        Return sb.ToString()
-    End Function
 
     ''' <summary>
     ''' A double click does the same as the Select button, including its permission check.

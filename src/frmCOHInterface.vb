@@ -1,5 +1,4 @@
 Imports MySql.Data.MySqlClient
-Imports System.Text.RegularExpressions
 
 Public Class frmCOHInterface
     Private myAdapter As New MySqlDataAdapter
@@ -253,7 +252,7 @@ Public Class frmCOHInterface
     Private Sub ToolStripTextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
         Dim str As String = Trim(ToolStripTextBoxSearch.Text)
         str = str.Replace("'", "''")
-        str = Regex.Replace(str, "[\[\]\*%]", "[$0]")
+        str = EscapeLikeValue(str)
         ' Quotes are doubled so a search like O'Neil becomes O''Neil and still forms a valid
         ' filter expression. The filter runs on the rows already loaded and does not requery the
         ' database.

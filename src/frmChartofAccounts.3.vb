@@ -159,18 +159,6 @@ Partial Public Class frmChartofAccounts
 
     End Sub
 
-    Private Function EscapeLikeValue(ByVal s As String) As String
-        Dim sb As New System.Text.StringBuilder()
-        For Each c As Char In s
-            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
-                sb.Append("[").Append(c).Append("]")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString()
-    End Function
-
     Private Sub TextBoxSearchAll_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBoxSearchAll.TextChanged
         Dim val As String = Trim(TextBoxSearchAll.Text.ToString)
         val = val.Replace("'", "''")

@@ -150,18 +150,6 @@ Public Class frmDebitAccountSetup
         myBindingSource.Filter = "short_name LIKE '" & filter & "%' OR gl4_name LIKE '" & filter & "%' OR gl4_code LIKE '" & filter & "%'"
     End Sub
 
-    Private Function EscapeLikeValue(ByVal value As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In value
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                sb.Append("[").Append(c).Append("]")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString()
-    End Function
-
     Private Sub UpdateGL()
         Dim myCommand As New MySqlCommand
         Try

@@ -234,7 +234,7 @@ Public Class frmFindPettyCashFund
 
     Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
         Dim Search As String = Trim(TextBoxSearch.Text)
-        Search = System.Text.RegularExpressions.Regex.Replace(Search, "[\[\]\*%]", "[$0]")
+        Search = EscapeLikeValue(Search)
         ' Quotes are doubled for the filter's string literal, so O'Hara becomes 'O''Hara', and *, %,
         ' [ and ] are put in brackets so they match as plain text. An empty box gives '%%', which
         ' shows every row.

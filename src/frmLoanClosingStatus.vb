@@ -92,7 +92,7 @@ Public Class frmLoanClosingStatus
 
     Private Sub ToolStripTextBoxSearch_TextChanged(sender As System.Object, e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
         Dim search_string As String = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
-        search_string = System.Text.RegularExpressions.Regex.Replace(search_string, "[\[\]\*%]", "[$0]")
+        search_string = EscapeLikeValue(search_string)
         myBindingSource.Filter = "client_code LIKE '%" & search_string & "%' OR account_name LIKE '%" & search_string & "%' OR doc_num LIKE '%" & search_string & "%'"
     End Sub
 

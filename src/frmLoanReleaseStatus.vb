@@ -133,7 +133,7 @@ Public Class frmLoanReleaseStatus
         ' *, %, [ and ] are put in brackets so they match as plain text. An empty box gives
         ' LIKE '%%', which matches any non-null value.
         Dim search_string As String = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
-        search_string = System.Text.RegularExpressions.Regex.Replace(search_string, "[\[\]\*%]", "[$0]")
+        search_string = EscapeLikeValue(search_string)
         myBindingSource.Filter = "client_code LIKE '%" & Trim(search_string) & "%' OR account_name LIKE '%" & Trim(search_string) & "%' OR doc_num LIKE '%" & Trim(search_string) & "%'"
     End Sub
 

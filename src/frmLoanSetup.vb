@@ -498,7 +498,7 @@ Public Class frmLoanSetup
         ' "it's" becomes "it''s"; *, %, [ and ] are put in brackets so they match as plain text. An
         ' empty search gives '%%', which matches every row.
         Dim SearchString As String = Trim(TextBoxSearch.Text).Replace("'", "''")
-        SearchString = System.Text.RegularExpressions.Regex.Replace(SearchString, "[\[\]\*%]", "[$0]")
+        SearchString = EscapeLikeValue(SearchString)
         ' The search matches short name, title or code anywhere in the value.
         myBindingSource.Filter = "short_name LIKE '%" & SearchString & "%' OR gl4_name LIKE '%" & SearchString & "%' OR gl4_code LIKE '%" & SearchString & "%'"
     End Sub

@@ -364,7 +364,7 @@ Public Class frmPettyCashFund
     Private Sub TextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
         Dim SearchText As String
         SearchText = Trim(TextBoxSearch.Text)
-        SearchText = System.Text.RegularExpressions.Regex.Replace(SearchText, "[\[\]\*%]", "[$0]")
+        SearchText = EscapeLikeValue(SearchText)
         ' Single quotes are doubled so the filter string stays valid; for example, A'1 becomes
         ' A''1. *, %, [ and ] are put in brackets so they match as plain text. Empty text gives
         ' '%%', which matches every non-null doc_num.

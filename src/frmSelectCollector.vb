@@ -92,7 +92,7 @@ Public Class frmSelectCollector
 
     Private Sub TextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
         Dim lookfor As String = Trim(TextBoxSearch.Text.ToString).Replace("'", "''")
-        lookfor = System.Text.RegularExpressions.Regex.Replace(lookfor, "[\[\]\*%]", "[$0]")
+        lookfor = EscapeLikeValue(lookfor)
         ' Surname must start with the text, while first name may contain it anywhere. *, %, [ and ]
         ' are put in brackets so they match as plain text. Quotes are
         ' doubled so a name like O'Brien keeps the expression valid: "surname LIKE 'O''Brien%' or

@@ -80,7 +80,7 @@ Public Class frmSelectModePayment
     Private Sub TextBoxSearch_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBoxSearch.TextChanged
         Dim filter_string As String
         filter_string = Trim(TextBoxSearch.Text)
-        filter_string = System.Text.RegularExpressions.Regex.Replace(filter_string, "[\[\]\*%]", "[$0]")
+        filter_string = EscapeLikeValue(filter_string)
 
         ' Single quotes are doubled so a search containing an apostrophe still forms a valid
         ' filter expression, and *, %, [ and ] are in brackets so they match as plain text.

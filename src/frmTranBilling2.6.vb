@@ -260,7 +260,7 @@ Partial Public Class frmTranBilling2
         ' Doubling the quotes keeps a typed apostrophe from ending the filter's string literal, and
         ' *, %, [ and ] are put in brackets so they match as plain text.
         Dim StrFind = Trim(TextBoxSearch.Text).Replace("'", "''")
-        StrFind = System.Text.RegularExpressions.Regex.Replace(StrFind, "[\[\]\*%]", "[$0]")
+        StrFind = EscapeLikeValue(StrFind)
         ' The client code matches the text anywhere, but the account name must start with it. For
         ' example, "AB" matches code "X-AB1" and name "Abel", but not name "Cabot".
         myBindingSourceTranDet.Filter = "client_code LIKE '%" & StrFind & "%' OR account_name LIKE '" & StrFind & "%'"

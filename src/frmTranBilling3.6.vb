@@ -507,7 +507,7 @@ Partial Public Class frmTranBilling3
         ' Single quotes are doubled to escape them inside the filter expression's string literal,
         ' and *, %, [ and ] are put in brackets so they match as plain text.
         search = search.Replace("'", "''")
-        search = System.Text.RegularExpressions.Regex.Replace(search, "[\[\]\*%]", "[$0]")
+        search = EscapeLikeValue(search)
         ' client_code matches anywhere in its text, account_name only at the start. An empty box
         ' gives '%%' and '%', which match every row with a non-null value.
         myBindingSourceTranDet.Filter = "client_code LIKE '%" & search & "%'" & " OR account_name LIKE '" & search & "%'"

@@ -568,7 +568,7 @@ Partial Public Class frmTranCashCollection
         ' Single quotes are doubled so the text stays one literal in the DataView filter, e.g.
         ' O'Neil becomes O''Neil, and *, %, [ and ] are put in brackets to match as plain text.
         Dim search As String = Trim(TextBoxSearch.Text.ToString).Replace("'", "''")
-        search = System.Text.RegularExpressions.Regex.Replace(search, "[\[\]\*%]", "[$0]")
+        search = EscapeLikeValue(search)
 
         ' Client code and name match anywhere in the field. The loan document number matches only
         ' from its start.

@@ -605,7 +605,7 @@ Partial Public Class frmTranCashCollectionReprint
         ' Doubling apostrophes keeps a typed quote from ending the string literal in the filter
         ' expression, and *, %, [ and ] are put in brackets so they match as plain text.
         searchtext = searchtext.Replace("'", "''")
-        searchtext = System.Text.RegularExpressions.Regex.Replace(searchtext, "[\[\]\*%]", "[$0]")
+        searchtext = EscapeLikeValue(searchtext)
         ' Client code and account name match anywhere in the text. The loan reference matches only
         ' as a prefix.
         Me.myBindingSourceTranDet.Filter = "client_code LIKE '%" & searchtext & "%' or account_name LIKE '%" & searchtext & "%' or doc_num_loan LIKE '" & searchtext & "%' "

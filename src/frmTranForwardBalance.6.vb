@@ -299,7 +299,7 @@ nxt:
         ' Single quotes are doubled so a quote in the search text cannot end the filter string
         ' early, and *, %, [ and ] are put in brackets so they match as plain text.
         Dim find As String = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
-        find = System.Text.RegularExpressions.Regex.Replace(find, "[\[\]\*%]", "[$0]")
+        find = EscapeLikeValue(find)
         ' Any text match in client code, account name, loan document number or AR document number
         ' keeps the row visible.
         myBindingSourceTranDet.Filter = "client_code LIKE '%" & Trim(find) & "%' OR account_name LIKE '%" & Trim(find) & "%' OR doc_num_loan LIKE '%" & Trim(find) & "%' OR doc_num_ar LIKE '%" & Trim(find) & "%'"

@@ -204,7 +204,7 @@ Partial Public Class frmTranSalesJournal
         ' Doubling single quotes keeps the text inside the quoted literals of the filter
         ' expression, and *, %, [ and ] are put in brackets so they match as plain text.
         SearchString = Trim(TextBoxSearch.Text.ToString).Replace("'", "''")
-        SearchString = System.Text.RegularExpressions.Regex.Replace(SearchString, "[\[\]\*%]", "[$0]")
+        SearchString = EscapeLikeValue(SearchString)
         ' Client code and name match anywhere in the text, but the loan document number matches
         ' only as a prefix. An empty search becomes '%%' and '%', which keep every row with a
         ' non-null value in any of the three columns.

@@ -731,7 +731,7 @@ Public Class frmUsers
         ' filter data in dgv
 
         Dim Search As String = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
-        Search = System.Text.RegularExpressions.Regex.Replace(Search, "[\[\]\*%]", "[$0]")
+        Search = EscapeLikeValue(Search)
 
         ' Single quotes are doubled for the filter expression, *, %, [ and ] are put in brackets so
         ' they match as plain text, and the match is a prefix on name

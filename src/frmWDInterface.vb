@@ -329,7 +329,7 @@ Public Class frmWDInterface
 
   Private Sub ToolStripTextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
     Dim mysearchtext As String = Trim(ToolStripTextBoxSearch.Text)
-    mysearchtext = System.Text.RegularExpressions.Regex.Replace(mysearchtext, "[\[\]\*%]", "[$0]")
+    mysearchtext = EscapeLikeValue(mysearchtext)
     ' This filters the rows already loaded; typing "cash" keeps rows whose code or title contains
     ' "cash", without a new query. *, %, [ and ] are put in brackets so they match as plain text.
     myBindingSource.Filter = "gl4_code LIKE '%" & Trim(mysearchtext) & "%' OR gl4_name LIKE '%" & Trim(mysearchtext) & "%'"

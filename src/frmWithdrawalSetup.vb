@@ -179,7 +179,7 @@ Public Class frmWithdrawalSetup
         ' Quotes are doubled for the filter expression, and *, %, [ and ] are put in brackets so
         ' they match as plain text. An empty search gives LIKE '%', which matches every non-null value.
         find = Trim(TextBoxSearch.Text).Replace("'", "''")
-        find = System.Text.RegularExpressions.Regex.Replace(find, "[\[\]\*%]", "[$0]")
+        find = EscapeLikeValue(find)
         myBindingSource.Filter = "short_name LIKE '" & find & "%' OR gl4_name LIKE '" & find & "%' OR gl4_code LIKE '" & find & "%'"
     End Sub
 
