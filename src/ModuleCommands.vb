@@ -1466,4 +1466,19 @@ Public Module ModuleCommands
         Return System.Text.RegularExpressions.Regex.Replace(value, "[\[\]\*%]", "[$0]")
     End Function
 
+    ''' <summary>
+    ''' Sends a table's changes; if that fails, the rows deleted in it are put back before the error
+    ''' goes on to the caller, so a row whose delete was refused stays listed.
+    ''' </summary>
+    Public Sub UpdatePuttingBackFailedDeletes(ByVal adapter As MySqlDataAdapter, ByVal table As DataTable)
+        Try
+            adapter.Update(table)
+        Catch
+            For Each deletedRow As DataRow In table.Select("", "", DataViewRowState.Deleted)
+                deletedRow.RejectChanges()
+            Next
+            Throw
+        End Try
+    End Sub
+
 End Module

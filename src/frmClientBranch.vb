@@ -254,14 +254,7 @@ Public Class frmClientBranch
                 ' A delete goes to the database at once and does not wait for Save.
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
-                Try
-                    myAdapter.Update(myDataSet.Tables(0))
-                Catch
-                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
-                        deletedRow.RejectChanges()
-                    Next
-                    Throw
-                End Try
+                UpdatePuttingBackFailedDeletes(myAdapter, myDataSet.Tables(0))
 
             End If
 

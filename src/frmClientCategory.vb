@@ -217,14 +217,7 @@ Public Class frmClientCategory
                 ' The delete is sent to the database at once rather than waiting for Save.
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
-                Try
-                    myAdapter.Update(myDataSet.Tables(0))
-                Catch
-                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
-                        deletedRow.RejectChanges()
-                    Next
-                    Throw
-                End Try
+                UpdatePuttingBackFailedDeletes(myAdapter, myDataSet.Tables(0))
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -259,14 +259,7 @@ Public Class frmClientType
                 ' the Update below sends the delete at once.
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
-                Try
-                    myAdapter.Update(myDataSet.Tables(0))
-                Catch
-                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
-                        deletedRow.RejectChanges()
-                    Next
-                    Throw
-                End Try
+                UpdatePuttingBackFailedDeletes(myAdapter, myDataSet.Tables(0))
             End If
         Catch ex As System.Exception
             MsgBox(ex.Message)

@@ -248,14 +248,7 @@ Public Class frmCluster
 
                 ' This sends the delete at once, along with any other pending edits in the table.
                 ' If it fails, the deleted row is put back.
-                Try
-                    myAdapter.Update(myDataSet.Tables(0))   '' CHANGES --> DATABASE  
-                Catch
-                    For Each deletedRow As DataRow In myDataSet.Tables(0).Select("", "", DataViewRowState.Deleted)
-                        deletedRow.RejectChanges()
-                    Next
-                    Throw
-                End Try
+                UpdatePuttingBackFailedDeletes(myAdapter, myDataSet.Tables(0))   '' CHANGES --> DATABASE  
 
             End If
         Catch ex As Exception
