@@ -729,13 +729,17 @@ Public Class LoansTests
         End If
         Raise(f, "ButtonCheckVoucher_Click")
         Messages.Clear()
+        ' The view lists its lines in its Shown, whose DoEvents can run this answer: a timer waits for
+        ' the lines and the end of the load, so the load goes on meanwhile.
         OnDialog(Of T)(Sub(d)
-                           For i As Integer = 1 To 200
-                               If CType(Field(d, "dgvTranDet"), DataGridView).RowCount > 0 Then Exit For
-                               Pump(50)
-                           Next
-                           Raise(d, "CheckBoxPosted_Click")
-                           d.Close()
+                           Dim wait As New Timer With {.Interval = 50}
+                           AddHandler wait.Tick, Sub()
+                                                     If CType(Field(d, "dgvTranDet"), DataGridView).RowCount = 0 OrElse CType(Field(d, "lblStatus"), Label).Text <> "Ready." Then Return
+                                                     wait.Stop()
+                                                     Raise(d, "CheckBoxPosted_Click")
+                                                     d.Close()
+                                                 End Sub
+                           wait.Start()
                        End Sub)
         Raise(f, "ButtonViewVoucher_Click")
     End Sub

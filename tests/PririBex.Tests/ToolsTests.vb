@@ -357,7 +357,9 @@ Public Class ToolsTests
     Public Sub ClientBirthdayResetKeepsOtherProjectsBirthdays()
         Dim main As MDIParent1 = MainWindow()
         Dim code As String = Unique("B")
-        Exec("INSERT INTO client (idproject, client_code, account_name, birthdate) VALUES (@p0,@p1,'OTHER, PROJECT','1975-02-03')", CInt(ProjectID) + 1, code)
+        ' A project of its own, so no later project takes over the client.
+        Exec("INSERT INTO project (project_name) VALUES (@p0)", Unique("OTHER "))
+        Exec("INSERT INTO client (idproject, client_code, account_name, birthdate) VALUES (LAST_INSERT_ID(),@p0,'OTHER, PROJECT','1975-02-03')", code)
         main.UpdateMembersToolStripMenuItem.PerformClick()
         Dim f As frmClientUpdateBirthday = main.MdiChildren.OfType(Of frmClientUpdateBirthday)().First()
         Try
