@@ -485,22 +485,20 @@ Partial Public Class MDIParent1
                                     "KEY `FK_client_image_1` (`idclient`)," & _
                                     "CONSTRAINT `FK_client_image_1` FOREIGN KEY (`idclient`) REFERENCES `client` (`idclient`) ON DELETE CASCADE" & _
                                     ") ENGINE=InnoDB DEFAULT CHARSET=latin1;"
-                ' If this CREATE fails, for example because the table already exists, the
-                ' restore batch still runs before control reaches the Catch.
-                Try
-                    comm.ExecuteNonQuery()
-                Finally
-                    ' Restores the values saved by the first batch. The @OLD_ variables exist only in
-                    ' that session, so this must run on the same connection.
-                    comm.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
-                                        "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
-                                        "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
-                                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
-                                        "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
-                                        "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;" & _
-                                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    comm.ExecuteNonQuery()
-                End Try
+                ' If this CREATE fails, for example because the table already exists, control
+                ' jumps to the Catch, which puts back the settings from the first batch.
+                comm.ExecuteNonQuery()
+
+                ' Restores the values saved by the first batch. The @OLD_ variables exist only in
+                ' that session, so this must run on the same connection.
+                comm.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
+                                    "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
+                                    "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
+                                    "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
+                                    "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
+                                    "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;" & _
+                                    "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
+                comm.ExecuteNonQuery()
                 ' Reached only after all three batches succeed.
                 MsgBox("Update successful.")
             End If
@@ -508,6 +506,7 @@ Partial Public Class MDIParent1
         Catch ex As Exception
             ' Any server or connection error lands here. Nothing is undone, because MySQL commits
             ' CREATE TABLE implicitly.
+            RestoreSessionSettings()
             MsgBox(ex.Message)
 
         Finally

@@ -366,7 +366,7 @@ Partial Module ModuleDatabaseUpdates
                 cmdMys.ExecuteNonQuery()
 
                 ' There is no IF NOT EXISTS, so a second run raises a table-exists error that the
-                ' Catch shows, after the restore batch below has still run. The unique key on
+                ' Catch shows after putting back the session settings. The unique key on
                 ' idtrandet allows at most one explanation row per idtrandet. Both columns are NOT
                 ' NULL with defaults of 0 and ''.
                 cmdMys.CommandText = _
@@ -379,22 +379,21 @@ Partial Module ModuleDatabaseUpdates
                     "UNIQUE KEY `Index_2` (`idtrandet`)" & _
                     ") ENGINE=InnoDB DEFAULT CHARSET=latin1;" & _
                     "/*!40000 ALTER TABLE `menu_options` ENABLE KEYS */;"
-                Try
-                    cmdMys.ExecuteNonQuery()
-                Finally
-                    cmdMys.CommandText = _
-                        "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
-                        "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
-                        "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
-                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
-                        "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
-                        "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;" & _
-                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    cmdMys.ExecuteNonQuery()
-                End Try
+                cmdMys.ExecuteNonQuery()
+
+                cmdMys.CommandText = _
+                    "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
+                    "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
+                    "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
+                    "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
+                    "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
+                    "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;" & _
+                    "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
+                cmdMys.ExecuteNonQuery()
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmdMys.Dispose()

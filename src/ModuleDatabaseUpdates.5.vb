@@ -36,30 +36,27 @@ Partial Module ModuleDatabaseUpdates
                                     "/*!40014 SET @OLD_UNIQUE_CHECKS=@@UNIQUE_CHECKS, UNIQUE_CHECKS=0 */;" & _
                                     "/*!40014 SET @OLD_FOREIGN_KEY_CHECKS=@@FOREIGN_KEY_CHECKS, FOREIGN_KEY_CHECKS=0 */;" & _
                                     "/*!40101 SET @OLD_SQL_MODE=@@SQL_MODE, SQL_MODE='NO_AUTO_VALUE_ON_ZERO' */;"
-                ' The restore batch runs in a Finally, so if the ALTER throws, this session still
-                ' gets back its saved UNIQUE_CHECKS, FOREIGN_KEY_CHECKS and SQL_MODE before the
-                ' Catch reports the error.
+                ' If any later step throws, the Catch puts back the saved UNIQUE_CHECKS,
+                ' FOREIGN_KEY_CHECKS and SQL_MODE before it reports the error.
                 myCmd.ExecuteNonQuery()
                 ' A second run fails with a duplicate column error, which is reported. Existing
                 ' rows get an empty string, and `collector_change` must exist or the ALTER fails.
                 myCmd.CommandText = "ALTER TABLE `users` ADD COLUMN `email` VARCHAR(100) NOT NULL DEFAULT '' AFTER `collector_change`;"
-                Try
-                    myCmd.ExecuteNonQuery()
-                Finally
-                    myCmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
-                                        "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
-                                        "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
-                                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
-                                        "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
-                                        "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;" & _
-                                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    myCmd.ExecuteNonQuery()
-                End Try
+                myCmd.ExecuteNonQuery()
+                myCmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
+                                    "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
+                                    "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
+                                    "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
+                                    "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
+                                    "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;" & _
+                                    "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
+                myCmd.ExecuteNonQuery()
                 MsgBox("Update successful.")
             End If
         Catch ex As Exception
             ' Errors are only shown, not rethrown, so callers cannot tell whether the step ran.
             ' Statements that succeeded before the failure stay applied.
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()

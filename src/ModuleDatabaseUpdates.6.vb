@@ -24,21 +24,19 @@ Partial Module ModuleDatabaseUpdates
                 ' accepted even where the server mode forbids zero dates. interest_receivable has
                 ' no default, so existing rows get NULL. The ALTER is one statement, so a rerun
                 ' fails on the duplicate column and changes nothing.
-                Try
-                    cmd.CommandText = "ALTER TABLE `pellebexdb`.`gl4` MODIFY COLUMN `date_created` DATETIME NOT NULL DEFAULT 0,MODIFY COLUMN `idusers` INTEGER UNSIGNED NOT NULL DEFAULT 0,ADD COLUMN `interest_receivable` INTEGER UNSIGNED AFTER `hold_out_amount`;"
-                    cmd.ExecuteNonQuery()
+                cmd.CommandText = "ALTER TABLE `pellebexdb`.`gl4` MODIFY COLUMN `date_created` DATETIME NOT NULL DEFAULT 0,MODIFY COLUMN `idusers` INTEGER UNSIGNED NOT NULL DEFAULT 0,ADD COLUMN `interest_receivable` INTEGER UNSIGNED AFTER `hold_out_amount`;"
+                cmd.ExecuteNonQuery()
 
-                Finally
-                    ' Puts back the session settings saved in the first step.
-                    cmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    cmd.ExecuteNonQuery()
-                End Try
+                ' Puts back the session settings saved in the first step.
+                cmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
+                cmd.ExecuteNonQuery()
 
                 MsgBox("Update successful.")
 
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -66,20 +64,19 @@ Partial Module ModuleDatabaseUpdates
 
                 ' MODIFY redefines the whole column, so email becomes nullable with no explicit
                 ' default. Values are stored in latin1.
-                Try
-                    cmd.CommandText = "ALTER TABLE `pellebexdb`.`client` MODIFY COLUMN `email` VARCHAR(100) CHARACTER SET latin1 COLLATE latin1_swedish_ci;"
-                    cmd.ExecuteNonQuery()
+                cmd.CommandText = "ALTER TABLE `pellebexdb`.`client` MODIFY COLUMN `email` VARCHAR(100) CHARACTER SET latin1 COLLATE latin1_swedish_ci;"
+                cmd.ExecuteNonQuery()
 
-                Finally
-                    cmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    cmd.ExecuteNonQuery()
-                End Try
+
+                cmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
+                cmd.ExecuteNonQuery()
 
                 MsgBox("Update successful.")
 
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -108,20 +105,19 @@ Partial Module ModuleDatabaseUpdates
                 ' These ALTERs run as several statements in one command. Each commits on its own,
                 ' so if a later one fails, the earlier tables keep their new column. DEFAULT 1
                 ' assigns every existing row to project 1.
-                Try
-                    cmd.CommandText = "ALTER TABLE `pellebexdb`.`collector` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;ALTER TABLE `pellebexdb`.`client_type` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `client_type`;ALTER TABLE `pellebexdb`.`group_area` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;ALTER TABLE `pellebexdb`.`cluster` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;ALTER TABLE `pellebexdb`.`rank` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;"
-                    cmd.ExecuteNonQuery()
+                cmd.CommandText = "ALTER TABLE `pellebexdb`.`collector` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;ALTER TABLE `pellebexdb`.`client_type` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `client_type`;ALTER TABLE `pellebexdb`.`group_area` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;ALTER TABLE `pellebexdb`.`cluster` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;ALTER TABLE `pellebexdb`.`rank` ADD COLUMN `idproject` INTEGER UNSIGNED NOT NULL DEFAULT 1 AFTER `idusers`;"
+                cmd.ExecuteNonQuery()
 
-                Finally
-                    cmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    cmd.ExecuteNonQuery()
-                End Try
+
+                cmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
+                cmd.ExecuteNonQuery()
 
                 MsgBox("Update successful.")
 
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()

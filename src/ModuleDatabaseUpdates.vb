@@ -484,7 +484,7 @@ Partial Module ModuleDatabaseUpdates
     ''' steps failed, so myConn does not go on with foreign key and unique checks off. A failure
     ''' here is ignored, so the step's own error is the one shown.
     ''' </summary>
-    Private Sub RestoreSessionSettings()
+    Friend Sub RestoreSessionSettings()
         Try
             Using sqlcmd As New MySqlCommand("/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
                 "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
