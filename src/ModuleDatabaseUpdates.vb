@@ -166,7 +166,6 @@ Partial Module ModuleDatabaseUpdates
     ''' </summary>
     Public Sub DB_Update_Version4187_Events()
         Dim sqlcmd As New MySqlCommand
-        Dim sessionSaved As Boolean = False
         Try
             If MsgBox("Version 4.1.8.7. Events." & vbNewLine & "Continue? ", MsgBoxStyle.YesNo, "Database Update") = MsgBoxResult.Yes Then
 
@@ -181,7 +180,6 @@ Partial Module ModuleDatabaseUpdates
                 "/*!40101 SET @OLD_SQL_MODE=@@SQL_MODE, SQL_MODE='NO_AUTO_VALUE_ON_ZERO' */;" & _
                 "USE pellebexdb;"
                 sqlcmd.ExecuteNonQuery()
-                sessionSaved = True
 
                 ' There is no IF NOT EXISTS, so a second run stops at this statement and never
                 ' reaches the two inserts at the end. The zero default for events_date is accepted
@@ -298,21 +296,8 @@ Partial Module ModuleDatabaseUpdates
             End If
 
         Catch ex As Exception
+            RestoreSessionSettings()
             MsgBox(ex.Message)
-            If sessionSaved Then
-                Try
-                    sqlcmd.CommandText = "/*!40101 SET SQL_MODE=@OLD_SQL_MODE */;" & _
-                        "/*!40014 SET FOREIGN_KEY_CHECKS=@OLD_FOREIGN_KEY_CHECKS */;" & _
-                        "/*!40014 SET UNIQUE_CHECKS=@OLD_UNIQUE_CHECKS */;" & _
-                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;" & _
-                        "/*!40101 SET CHARACTER_SET_RESULTS=@OLD_CHARACTER_SET_RESULTS */;" & _
-                        "/*!40101 SET COLLATION_CONNECTION=@OLD_COLLATION_CONNECTION */;" & _
-                        "/*!40101 SET CHARACTER_SET_CLIENT=@OLD_CHARACTER_SET_CLIENT */;"
-                    sqlcmd.ExecuteNonQuery()
-                Catch restoreEx As Exception
-                    MsgBox(restoreEx.Message)
-                End Try
-            End If
         Finally
             sqlcmd.Dispose()
         End Try
