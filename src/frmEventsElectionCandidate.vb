@@ -7,6 +7,7 @@ Public Class frmEventsElectionCandidate
     Dim AddRight As Boolean = False
     Dim fSelectEvents As New frmSelectEvents
     Dim fSelectClient As New frmSelectClient
+    Dim SaveFailed As Boolean = False
     ''' <summary>
     ''' Holds the selected event id as text. It is Nothing until an event is chosen.
     ''' </summary>
@@ -72,7 +73,9 @@ Public Class frmEventsElectionCandidate
     ''' Answering No lets the form close and the unsaved rows are lost.
     ''' </summary>
     Private Sub BasicForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        SaveFailed = False
         CheckforChanges()
+        If SaveFailed Then e.Cancel = True
     End Sub
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -220,6 +223,7 @@ Public Class frmEventsElectionCandidate
                 End If
             End If
         Catch ex As Exception
+            SaveFailed = True
             ' Same message matching as in Prompt; "Column" wins over "Duplicate".
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
