@@ -6,6 +6,7 @@ Public Class frmEventsRecord
     Private AddRight As Boolean = False
     Private idloan As String
     Private printing_font_size As String
+    Private SaveOnCloseFailed As Boolean = False
 
     ReadOnly Property Idloan_return()
         Get
@@ -57,9 +58,10 @@ Public Class frmEventsRecord
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' The close goes ahead whatever the user answers and even when the save fails, because
-        ' e.Cancel is never set.
+        ' The close goes ahead whatever the user answers, unless the save fails.
+        SaveOnCloseFailed = False
         CheckforChanges()
+        e.Cancel = SaveOnCloseFailed
 
     End Sub
 
@@ -143,7 +145,7 @@ Public Class frmEventsRecord
             End If
 
             ' DefaultButton2 makes No the default answer.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 ' The row is removed and the delete is sent to the database at once, without
                 ' waiting for Save.
                 myBindingSource.RemoveCurrent()
@@ -173,6 +175,7 @@ Public Class frmEventsRecord
                 End If
             End If
         Catch ex As Exception
+            SaveOnCloseFailed = True
 
             ' These checks match words in the exception text, so a different driver message falls
             ' through to the raw text.
