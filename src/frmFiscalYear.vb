@@ -128,7 +128,7 @@ Public Class frmFiscalYear
             If gbAdminStatus = False Then Return
             If myDataSetFiscal_Year.Tables(0).Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 Application.DoEvents()
                 ' Deleting a year is written to the database at once, unlike month deletions,
                 ' which wait for SaveDocument.
@@ -240,7 +240,7 @@ Public Class frmFiscalYear
                 ' The year row still lacking an id is the one added but not yet saved; removing it
                 ' drops the rejected year.
                 Dim intResult As Integer = myBindingSourceFiscal_Year.Find("idFiscal_Year", DBNull.Value)
-                myBindingSourceFiscal_Year.RemoveAt(intResult)
+                If intResult >= 0 Then myBindingSourceFiscal_Year.RemoveAt(intResult)
             Else
                 MsgBox(ex.Message)
             End If
@@ -289,7 +289,7 @@ Public Class frmFiscalYear
             If gbAdminStatus = False Then Return
             If myDataSetFiscal_Month.Tables(0).Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 Application.DoEvents()
                 ' The month row is only marked removed; it leaves the database on the next save.
                 myBindingSourceFiscal_Month.RemoveCurrent()
