@@ -54,9 +54,9 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF1.DataSource = dt1
                 ComboBoxGRF1.DisplayMember = "gl_name"
                 ComboBoxGRF1.ValueMember = "idgl4"
-                ' If the project has no gl4 rows, the list is empty and this index is out of
-                ' range. The exception goes to the Catch, and the remaining slots are skipped.
-                ComboBoxGRF1.SelectedIndex = 0
+                ' If the project has no gl4 rows, the list is empty and no first row is selected.
+                ' The remaining slots are still filled.
+                If dt1.Rows.Count > 0 Then ComboBoxGRF1.SelectedIndex = 0
             End If
             If Not project_name_array(1) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -68,7 +68,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF2.DataSource = dt2
                 ComboBoxGRF2.DisplayMember = "gl_name"
                 ComboBoxGRF2.ValueMember = "idgl4"
-                ComboBoxGRF2.SelectedIndex = 0
+                If dt2.Rows.Count > 0 Then ComboBoxGRF2.SelectedIndex = 0
             End If
             If Not project_name_array(2) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -80,7 +80,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF3.DataSource = dt3
                 ComboBoxGRF3.DisplayMember = "gl_name"
                 ComboBoxGRF3.ValueMember = "idgl4"
-                ComboBoxGRF3.SelectedIndex = 0
+                If dt3.Rows.Count > 0 Then ComboBoxGRF3.SelectedIndex = 0
             End If
             If Not project_name_array(3) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -92,7 +92,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF4.DataSource = dt4
                 ComboBoxGRF4.DisplayMember = "gl_name"
                 ComboBoxGRF4.ValueMember = "idgl4"
-                ComboBoxGRF4.SelectedIndex = 0
+                If dt4.Rows.Count > 0 Then ComboBoxGRF4.SelectedIndex = 0
             End If
             If Not project_name_array(4) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -104,7 +104,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF5.DataSource = dt5
                 ComboBoxGRF5.DisplayMember = "gl_name"
                 ComboBoxGRF5.ValueMember = "idgl4"
-                ComboBoxGRF5.SelectedIndex = 0
+                If dt5.Rows.Count > 0 Then ComboBoxGRF5.SelectedIndex = 0
             End If
             If Not project_name_array(5) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -116,7 +116,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF6.DataSource = dt6
                 ComboBoxGRF6.DisplayMember = "gl_name"
                 ComboBoxGRF6.ValueMember = "idgl4"
-                ComboBoxGRF6.SelectedIndex = 0
+                If dt6.Rows.Count > 0 Then ComboBoxGRF6.SelectedIndex = 0
             End If
             If Not project_name_array(6) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -128,7 +128,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF7.DataSource = dt7
                 ComboBoxGRF7.DisplayMember = "gl_name"
                 ComboBoxGRF7.ValueMember = "idgl4"
-                ComboBoxGRF7.SelectedIndex = 0
+                If dt7.Rows.Count > 0 Then ComboBoxGRF7.SelectedIndex = 0
             End If
             If Not project_name_array(7) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -140,7 +140,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF8.DataSource = dt8
                 ComboBoxGRF8.DisplayMember = "gl_name"
                 ComboBoxGRF8.ValueMember = "idgl4"
-                ComboBoxGRF8.SelectedIndex = 0
+                If dt8.Rows.Count > 0 Then ComboBoxGRF8.SelectedIndex = 0
             End If
             If Not project_name_array(8) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -152,7 +152,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF9.DataSource = dt9
                 ComboBoxGRF9.DisplayMember = "gl_name"
                 ComboBoxGRF9.ValueMember = "idgl4"
-                ComboBoxGRF9.SelectedIndex = 0
+                If dt9.Rows.Count > 0 Then ComboBoxGRF9.SelectedIndex = 0
             End If
             If Not project_name_array(9) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -164,7 +164,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxGRF10.DataSource = dt10
                 ComboBoxGRF10.DisplayMember = "gl_name"
                 ComboBoxGRF10.ValueMember = "idgl4"
-                ComboBoxGRF10.SelectedIndex = 0
+                If dt10.Rows.Count > 0 Then ComboBoxGRF10.SelectedIndex = 0
             End If
         Catch ex As Exception
             ' Only the message text is shown. The user is not told which slot failed, and the
@@ -219,8 +219,8 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet1.DataSource = dt1
                 ComboBoxNet1.DisplayMember = "gl_name"
                 ComboBoxNet1.ValueMember = "idgl4"
-                ' An empty account list raises here and ends the Net pass for all later slots.
-                ComboBoxNet1.SelectedIndex = 0
+                ' An empty account list leaves no selection, and the later slots are still filled.
+                If dt1.Rows.Count > 0 Then ComboBoxNet1.SelectedIndex = 0
             End If
             If Not project_name_array(1) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -232,7 +232,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet2.DataSource = dt2
                 ComboBoxNet2.DisplayMember = "gl_name"
                 ComboBoxNet2.ValueMember = "idgl4"
-                ComboBoxNet2.SelectedIndex = 0
+                If dt2.Rows.Count > 0 Then ComboBoxNet2.SelectedIndex = 0
             End If
             If Not project_name_array(2) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -244,7 +244,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet3.DataSource = dt3
                 ComboBoxNet3.DisplayMember = "gl_name"
                 ComboBoxNet3.ValueMember = "idgl4"
-                ComboBoxNet3.SelectedIndex = 0
+                If dt3.Rows.Count > 0 Then ComboBoxNet3.SelectedIndex = 0
             End If
             If Not project_name_array(3) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -256,7 +256,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet4.DataSource = dt4
                 ComboBoxNet4.DisplayMember = "gl_name"
                 ComboBoxNet4.ValueMember = "idgl4"
-                ComboBoxNet4.SelectedIndex = 0
+                If dt4.Rows.Count > 0 Then ComboBoxNet4.SelectedIndex = 0
             End If
             If Not project_name_array(4) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -268,7 +268,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet5.DataSource = dt5
                 ComboBoxNet5.DisplayMember = "gl_name"
                 ComboBoxNet5.ValueMember = "idgl4"
-                ComboBoxNet5.SelectedIndex = 0
+                If dt5.Rows.Count > 0 Then ComboBoxNet5.SelectedIndex = 0
             End If
             If Not project_name_array(5) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -280,7 +280,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet6.DataSource = dt6
                 ComboBoxNet6.DisplayMember = "gl_name"
                 ComboBoxNet6.ValueMember = "idgl4"
-                ComboBoxNet6.SelectedIndex = 0
+                If dt6.Rows.Count > 0 Then ComboBoxNet6.SelectedIndex = 0
             End If
             If Not project_name_array(6) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -292,7 +292,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet7.DataSource = dt7
                 ComboBoxNet7.DisplayMember = "gl_name"
                 ComboBoxNet7.ValueMember = "idgl4"
-                ComboBoxNet7.SelectedIndex = 0
+                If dt7.Rows.Count > 0 Then ComboBoxNet7.SelectedIndex = 0
             End If
             If Not project_name_array(7) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -304,7 +304,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet8.DataSource = dt8
                 ComboBoxNet8.DisplayMember = "gl_name"
                 ComboBoxNet8.ValueMember = "idgl4"
-                ComboBoxNet8.SelectedIndex = 0
+                If dt8.Rows.Count > 0 Then ComboBoxNet8.SelectedIndex = 0
             End If
             If Not project_name_array(8) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -316,7 +316,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet9.DataSource = dt9
                 ComboBoxNet9.DisplayMember = "gl_name"
                 ComboBoxNet9.ValueMember = "idgl4"
-                ComboBoxNet9.SelectedIndex = 0
+                If dt9.Rows.Count > 0 Then ComboBoxNet9.SelectedIndex = 0
             End If
             If Not project_name_array(9) = "" Then
                 myCommand.CommandText = "SELECT idgl4, gl4_code, IF(short_name='' or isnull(short_name),gl4_name,concat(short_name,' --',gl4_code)) as gl_name FROM gl4 WHERE idproject=@idproject " & _
@@ -328,7 +328,7 @@ Partial Public Class frmGRFSetup
                 ComboBoxNet10.DataSource = dt10
                 ComboBoxNet10.DisplayMember = "gl_name"
                 ComboBoxNet10.ValueMember = "idgl4"
-                ComboBoxNet10.SelectedIndex = 0
+                If dt10.Rows.Count > 0 Then ComboBoxNet10.SelectedIndex = 0
             End If
         Catch ex As Exception
             ' The Net fill reports errors the same way. A failure here does not undo the GRF
