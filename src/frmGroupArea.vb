@@ -96,8 +96,11 @@ Public Class frmGroupArea
 
     Private Sub frmSelectLoanRelease_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
 
-        ' Clearing a non-empty search box raises TextChanged, which reloads the full list.
-        TextBoxSearch.Text = ""
+        ' Clearing a non-empty search box raises TextChanged, which reloads the full list. With
+        ' unsaved changes the text is kept, so they are not dropped.
+        If Not myDataSet.HasChanges Then
+            TextBoxSearch.Text = ""
+        End If
         TextBoxSearch.Focus()
 
     End Sub
@@ -155,7 +158,7 @@ Public Class frmGroupArea
 
     Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellEndEdit
         With Me.DataGridView
-            Dim str As String = Trim(CStr(.CurrentRow.Cells(e.ColumnIndex).Value))
+            Dim str As String = Trim(Convert.ToString(.CurrentRow.Cells(e.ColumnIndex).Value))
             ' A blank cell becomes DBNull and is not sent to the database. The row stays pending
             ' until a later non-blank edit or save.
             If str = "" Then
@@ -165,8 +168,12 @@ Public Class frmGroupArea
 
                 ' EndEdit commits the grid value into the DataRow. Without it, Update would not
                 ' see this edit.
-                Me.myBindingSource.EndEdit()
-                Me.myAdapter.Update(Me.myDataSet.Tables(0))
+                Try
+                    Me.myBindingSource.EndEdit()
+                    Me.myAdapter.Update(Me.myDataSet.Tables(0))
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             End If
 
         End With
@@ -220,7 +227,9 @@ Public Class frmGroupArea
                 MsgBox("Duplicate entry. Try again.", MsgBoxStyle.Exclamation, Me.Text)
                 ' After a duplicate error, the unsaved new row is taken out of the list.
                 Dim i As Integer = Me.myBindingSource.Find("idgroup_area", DBNull.Value)
-                Me.myBindingSource.RemoveAt(i)
+                If i >= 0 Then
+                    Me.myBindingSource.RemoveAt(i)
+                End If
             Else
                 MsgBox(ex.Message)
             End If
