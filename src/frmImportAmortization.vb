@@ -93,6 +93,9 @@ Public Class frmImportAmortization
 
         Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
         Dim total_lines As Double = 0
+        Dim r As IO.StreamReader = Nothing
+        Dim backup_amort As DataTable = Nothing
+        Dim import_failed As Boolean = False
         
         Try
             With Me.OpenFileDialog1
@@ -110,6 +113,9 @@ Public Class frmImportAmortization
                     Application.DoEvents()
 
                     'place all amrt to zero 
+                    ' Row 0 is the caller's opening line (grant date, loan balance); the file's first
+                    ' line replaces it.
+                    backup_amort = myDataSetAmortization.Tables(0).Copy()
                     With myDataSetAmortization.Tables(0)
                         For i As Integer = 1 To .Rows.Count - 1
                             .Rows(i)("principal") = 0
@@ -133,7 +139,7 @@ Public Class frmImportAmortization
                     stream_lines.Close()
 
 
-                    Dim r As IO.StreamReader = IO.File.OpenText(.FileName)
+                    r = IO.File.OpenText(.FileName)
 
                     Dim AllTextInFile As String
                     Dim cnt As Integer = 0
@@ -187,18 +193,27 @@ Public Class frmImportAmortization
                     r.Close()
 
                     ' This is reached only after the loop finishes without error. The Finally
-                    ' block closes the form on every path, including a cancelled file dialog, and
-                    ' any rows written before an exception stay changed.
+                    ' block closes the form after a success or a cancelled file dialog; after an
+                    ' exception the imported columns are restored and the form stays open.
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End With
         Catch exp As Exception
+            import_failed = True
+            If backup_amort IsNot Nothing Then
+                For i As Integer = 0 To backup_amort.Rows.Count - 1
+                    For Each col As String In New String() {"date_payment", "principal", "interest", "service", "amount", "balance"}
+                        myDataSetAmortization.Tables(0).Rows(i)(col) = backup_amort.Rows(i)(col)
+                    Next
+                Next
+            End If
             MsgBox(exp.Message)
         Finally
+            If r IsNot Nothing Then r.Close()
             Me.Cursor = Cursors.Default
             cmd.Dispose()
             Me.TableLayoutPanel1.Enabled = True
-            Me.Close()
+            If Not import_failed Then Me.Close()
         End Try
 
        
