@@ -139,7 +139,6 @@ Public Class frmInterestComputation
 
             Dim number_of_days As Integer = 0
             Dim computed_interest As Decimal = 0
-            ServerDate = DateTimePickerCurrentDate.Value
             ' Days counts whole days only and drops any time of day. It goes negative when the
             ' last payment date is later than the current date, and then the interest is negative
             ' too.
