@@ -12,7 +12,7 @@ Public Class frmInterestInterface
     End Property
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         ' idgl4 is set only when an account was picked with ButtonSelect during this dialog.
-        If Not SetVariableValues("interest_interface", idgl4) Then
+        If idgl4 <> "" AndAlso Not SetVariableValues("interest_interface", idgl4) Then
             MsgBox("Saving variable save failed.")
         End If
         ' The dialog closes with OK even when the save failed, after the message.
