@@ -110,8 +110,13 @@ Public Class frmItemExplanation
     Private Sub frmItemExplanation_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' The adapter is built here, before FillData_Explanation, which needs its SelectCommand
         ' and the @idtrandet parameter already in place.
+        Me.AutoValidate = AutoValidate.EnableAllowFocusChange
         myAdapterExp = CreateAdapterCommands_Item_Explanation()
         FillData_Explanation()
+        If myDataSetExp.Tables.Count = 0 Then
+            Me.Close()
+            Return
+        End If
         ' A Static flag means the Text binding is added only once per form instance, even if Shown
         ' runs again.
         Static HasBinding As Boolean
@@ -170,8 +175,8 @@ Public Class frmItemExplanation
     End Sub
 
     Private Sub TextBoxExplanation_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxExplanation.Validating
-        ' Empty text cancels validation, so it is never pushed to the row and focus stays in the
-        ' box.
+        ' Empty text cancels validation, so it is never pushed to the row; the focus may still
+        ' leave the box (AutoValidate is set in Shown), so Close and Save can be used.
         If String.IsNullOrEmpty(TextBoxExplanation.Text) Then
             e.Cancel = True
         End If
