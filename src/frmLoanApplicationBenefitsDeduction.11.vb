@@ -35,6 +35,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         Try
             Me.Cursor = Cursors.WaitCursor
             mycmd.Connection = myConn
+            Dim serviceFeeEntered As Double = CDbl(TextBoxServiceFeeFixAmt.Text)
             ' Any earlier schedule for this loan and project is deleted first, so a rerun replaces
             ' it instead of adding a second set of rows.
             mycmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -82,18 +83,22 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             Dim addLoanAmountSF As Double
             Dim addAmortizationSF As Double
 
-            ' An empty or non-numeric fee box throws here, after the old schedule is already
-            ' deleted; the catch only reports it.
-            fixServiceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
+            ' The fee box is read before the old schedule is deleted. An empty or non-numeric
+            ' entry throws there; the catch only reports it.
+            fixServiceFee = serviceFeeEntered
             addServiceFee = 0.0
 
             addServiceFee = fixServiceFee
             currentServiceFee = 0.0
 
             If CheckBoxServiceFeeAmortize.Checked = True Then
-                ' The fee is spread over the monthly term count. Example: 600 over 12 terms gives
+                ' The fee is spread over the number of rows. Example: 600 over 12 monthly terms gives
                 ' 50.00 on each row that carries a service amount.
-                currentServiceFee = Math.Round(addServiceFee / myTerms, 2)
+                If myModePayment = "SEMI-MONTHLY" Then
+                    currentServiceFee = Math.Round(addServiceFee / (myTerms * 2), 2)
+                Else
+                    currentServiceFee = Math.Round(addServiceFee / myTerms, 2)
+                End If
             End If
             addLoanAmountSF = 0.0
             addLoanAmountSF = Math.Round(myPrincipalBalance + addServiceFee, 2)
@@ -123,9 +128,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             mycmd.Parameters.AddWithValue("@service", 0.0)
 
             If myModePayment = "SEMI-MONTHLY" Then
-                ' Terms are doubled only after CalcAmort and the per-row service fee have used the
-                ' monthly count. CalcAmort expects months and halves the payment itself, so moving
-                ' this earlier would change both amounts.
+                ' Terms are doubled only after CalcAmort has used the monthly count. CalcAmort
+                ' expects months and halves the payment itself, so moving this earlier would
+                ' change the payment.
                 myTerms *= 2
             End If
             With mycmd
@@ -133,9 +138,11 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     ' GET LAST ITEM
                     If amortizationPayDateSeq = myTerms Then
                         If myModePayment <> "SEMI-MONTHLY" Then
-                            ' With a single term the only installment comes here, so a monthly one
-                            ' is dated a month after FirstPaymentDate's month.
-                            amortizationPayDate = amortizationPayDate.AddMonths(1)
+                            ' With a single term the only installment comes here and stays in
+                            ' FirstPaymentDate's month.
+                            If bFirst = False Then
+                                amortizationPayDate = amortizationPayDate.AddMonths(1)
+                            End If
                             myPDate = ""
                             If RadioButtonPayroll.Checked = True Then
                                 ' Payroll mode pays each month on the second-half payday.
