@@ -94,7 +94,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             ' Kept as a string so it can be compared with interest_code and
                             ' service_code.
                             idgl4 = .Rows(i)("idgl4")
-                            gl4_name = .Rows(i)("gl4_name")
+                            If Not IsDBNull(.Rows(i)("gl4_name")) Then
+                                gl4_name = .Rows(i)("gl4_name")
+                            End If
 
                             ' The stored percent is a whole number. It becomes a fraction rounded
                             ' to 4 places, e.g. 1.5 becomes 0.015, and 1.23456 becomes 0.0123.
@@ -192,9 +194,13 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                             amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
                                         End If
                                     Else
-                                        ' Charges that are not interest-rate charges take a flat
-                                        ' share of the loan amount whatever the term.
-                                        amount = Math.Round(loan_amount * percent, 2)
+                                        ' Percentage charges that are not interest-rate charges take
+                                        ' a flat share of the loan amount whatever the term.
+                                        If .Rows(i)("percentage") Then
+                                            amount = Math.Round(loan_amount * percent, 2)
+                                        Else
+                                            amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                        End If
                                     End If
                                 End If
 
