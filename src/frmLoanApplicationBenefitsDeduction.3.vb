@@ -474,10 +474,10 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                 Me.ButtonSearch.Enabled = True
 
-                ' This runs after the SelectedValue binding, so the combo shows the last loan type
-                ' whatever idgl4 the current row holds. FillData_LoanCharges above ran with the
+                ' The last loan type is the default only when no loan row is loaded; an existing
+                ' row keeps the idgl4 it holds. FillData_LoanCharges above ran with the
                 ' value selected before this line.
-                If Me.ComboBoxLoanType.Items.Count > 0 Then
+                If Me.ComboBoxLoanType.Items.Count > 0 AndAlso myBindingSourceLoan.Count = 0 Then
                     'default last 
                     Me.ComboBoxLoanType.SelectedIndex = Me.ComboBoxLoanType.Items.Count - 1
                 End If
