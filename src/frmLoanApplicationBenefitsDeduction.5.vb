@@ -81,7 +81,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        If TextBoxTerms.Text <> "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
     End Sub
 
     Private Sub TextBoxTerms_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.TextChanged
@@ -120,40 +120,40 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() * 365, 0)
                 ElseIf terms_type = "MONTH" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TermsValue() * 30
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TermsValue()
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    TextBoxNumberPayment.Text = TermsValue() * 12
                 ElseIf terms_type = "MONTH" Then
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    TextBoxNumberPayment.Text = TermsValue() * 24
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                    TextBoxNumberPayment.Text = TermsValue() * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    TextBoxNumberPayment.Text = TermsValue() * 52
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = TermsValue() * 4
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = TermsValue() * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                TextBoxNumberPayment.Text = TermsValue() * 2
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
         End Select
@@ -169,6 +169,12 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             TextBoxServiceFeeFixAmt.Text = FormatNumber(service_fee_fix_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
         End If
     End Sub
+
+    Private Function TermsValue() As Double
+        Dim value As Double = 0
+        Double.TryParse(TextBoxTerms.Text, value)
+        Return value
+    End Function
 
     Private Sub ComboBoxModePayment_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxModePayment.SelectedIndexChanged
         Calculate_NumberPayment()
