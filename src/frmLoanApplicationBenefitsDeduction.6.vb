@@ -39,7 +39,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
             ' Clearing the old rows first lets the schedule be regenerated without duplicating
             ' pay_order rows. The CDbl conversions below run after this, so non-numeric or empty
-            ' input raises an exception once the old rows are already deleted.
+            ' input raises an exception after the delete, and the transaction is rolled back.
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -385,7 +387,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                 End If
             Next
 
-            ' An exception before this point skips the COMMIT, and nothing here rolls back rows
+            ' An exception before this point skips the COMMIT, and the Catch rolls back rows
             ' already written.
             cmd.Parameters.Clear()
             cmd.CommandText = "COMMIT"
@@ -406,6 +408,12 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
 
         Catch ex As Exception
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandText = "ROLLBACK"
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
