@@ -83,8 +83,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             total_principal1 = 0
             total_interest1 = 0
             service_fee_month = 0
-            ' Interest deducted in advance: installments carry no interest and the balance stays
-            ' at the loan amount. total_interest1 still keeps the per-period interest for the loan
+            ' Interest deducted in advance: installments carry no interest and the balance starts
+            ' at the loan amount, plus the service fee when it is amortized. total_interest1 still
+            ' keeps the per-period interest for the loan
             ' row.
             If RadioButtonDeductedInAdvance1.Checked Then
                 Select Case ComboBoxModePayment.Text
@@ -122,6 +123,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                 service_fee_month = total_service_fee
                 If pServiceIsAmortize = False Then
                     total_service_fee = 0
+                Else
+                    balance = Math.Round(pPrincipalAmount + (pPrincipalAmount * service_fee), 2)
                 End If
             Else
                 ' This table matches the one above. A change to one mode's formula must be made in
@@ -254,6 +257,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                         str_date = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-01-" & Year(dateMyStart).ToString
                                         dateMyStart1 = CDate(str_date)
                                         If pBlnAdd1Month Then
+                                            dateMyStart1 = dateMyStart1.AddMonths(1)
                                         Else
                                             dateMyStart1 = dateMyStart1.AddMonths(1)
                                         End If
@@ -365,6 +369,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                     str_date = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-01-" & Year(dateMyStart).ToString
                                     dateMyStart1 = CDate(str_date)
                                     If pBlnAdd1Month Then
+                                        dateMyStart1 = dateMyStart1.AddMonths(1)
                                     Else
                                         dateMyStart1 = dateMyStart1.AddMonths(1)
                                     End If
@@ -425,9 +430,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             MySQLCommand.ExecuteNonQuery()
 
             Call FillData_Amortization()
-            ' After the loop total_amount holds the last row's amount, including any rounding
-            ' adjustment.
-            TextBoxAmortization.Text = FormatNumber(total_amount, 2, TriState.True, TriState.True)
+            ' The regular installment, as stored on the loan row, not the adjusted last row.
+            TextBoxAmortization.Text = FormatNumber(total_amount1, 2, TriState.True, TriState.True)
             TextBoxPrincipal.Text = FormatNumber(total_principal1, 2, TriState.True, TriState.True)
             TextBoxInterest.Text = FormatNumber(total_interest1, 2, TriState.True, TriState.True)
             TextBoxServiceFee.Text = FormatNumber(total_service_fee, 2, TriState.True, TriState.True)
