@@ -63,6 +63,10 @@ Partial Public Class frmLoanApplicationCar
             If dgvTranDet.RowCount <= 0 Then Exit Sub
             If fSelectBank.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Application.DoEvents()
+                If IDBank <> fSelectBank.Idbank_return Then
+                    IDCheck = 0
+                    TextBoxCheckNumber.Text = ""
+                End If
                 IDBank = fSelectBank.Idbank_return
                 IDBankGL = fSelectBank.Idgl4_return
                 TextBoxBank.Text = fSelectBank.bankname_return
@@ -260,12 +264,13 @@ Partial Public Class frmLoanApplicationCar
             MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
-        ' There cannot be more checks than amortization rows.
-        If myDataSetAmortization.Tables(0).Rows.Count < TextBoxNumberCheckToIssue.Text Then
+        ' There cannot be more checks than instalments. The first amortization row (pay_order 0)
+        ' is the opening balance, not an instalment.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < Val(TextBoxNumberCheckToIssue.Text) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
-        If TextBoxNumberCheckToIssue.Text = 0 Or TextBoxNumberCheckToIssue.Text = "" Then
+        If TextBoxNumberCheckToIssue.Text = "" OrElse Val(TextBoxNumberCheckToIssue.Text) = 0 Then
             MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
@@ -306,6 +311,7 @@ Partial Public Class frmLoanApplicationCar
                     count_check = 0
                     count_check = CInt(CDbl(TextBoxNumberCheckToIssue.Text))
 
+                    ' Row 0 is the opening balance, so the checks start at row 1, the first instalment.
                     For count_ctr = 1 To count_check
 
                         Dim pay_no As String
@@ -396,7 +402,7 @@ Partial Public Class frmLoanApplicationCar
             e.KeyChar = ChrW(0)
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) Then
+            If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) Then
                 e.KeyChar = ChrW(0)
             End If
         End If
@@ -448,6 +454,7 @@ Partial Public Class frmLoanApplicationCar
             Dim tb As TextBox
             With DataGridViewPDC
                 tb = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 ' Decimal-only key filtering is applied only when editing the service_fee or
                 ' check_amount cells.
                 If .CurrentRow.Cells("service_fee").Selected Or .CurrentRow.Cells("check_amount").Selected Then
@@ -486,7 +493,7 @@ Partial Public Class frmLoanApplicationCar
             e.KeyChar = ChrW(0)
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) Then
                 e.KeyChar = ChrW(0)
             End If
         End If
