@@ -109,7 +109,7 @@ Partial Public Class frmLoanApplicationCar
             TableLayout_Disable()
             ButtonSearch.Enabled = True
 
-            If ComboBoxLoanType.Items.Count > 0 Then
+            If Loan_ID <= 0 AndAlso ComboBoxLoanType.Items.Count > 0 Then
                ComboBoxLoanType.SelectedIndex = ComboBoxLoanType.Items.Count - 1
             End If
          End If
@@ -126,7 +126,7 @@ Partial Public Class frmLoanApplicationCar
          LabelInsurancePayable.Text = dataGL.gl4_code & " " & dataGL.gl4_name
 
          With ComboBoxLoanType
-            If .Items.Count > 0 Then
+            If Loan_ID <= 0 AndAlso .Items.Count > 0 Then
                Dim strText As String
                ' Each item is selected in turn until its value equals the configured car-loan GL
                ' id. With no match the loop ends on the last item, as set at 108.
@@ -219,8 +219,9 @@ Partial Public Class frmLoanApplicationCar
             ComboBoxChargesType1.DisplayMember = "loan_charges_type"
             ComboBoxChargesType1.ValueMember = "idloan_charges_type"
 
-            ' The rates and terms of the first charge type in the list are applied at once.
-            Enter_InterestRate(ComboBoxChargesType1.SelectedValue)
+            ' The rates and terms of the first charge type in the list are applied at once,
+            ' except while an existing loan is being loaded.
+            If loaded_data Or Loan_ID <= 0 Then Enter_InterestRate(ComboBoxChargesType1.SelectedValue)
          Else
             ' With no charge types, the empty table is still bound so the previous list is
             ' replaced and no text remains.
