@@ -130,6 +130,9 @@ Partial Public Class frmLoanApplicationCar
 
             mycommand.Connection = myConn
 
+            mycommand.CommandText = "START TRANSACTION"
+            mycommand.ExecuteNonQuery()
+
             'delete amortization if existing
             mycommand.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             mycommand.Parameters.Clear()
@@ -504,6 +507,12 @@ Partial Public Class frmLoanApplicationCar
 
             MsgBox("Amortization created successfully.", vbInformation + vbOKOnly, Text)
         Catch ex As Exception
+            Try
+                mycommand.Parameters.Clear()
+                mycommand.CommandText = "ROLLBACK"
+                mycommand.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             mycommand.Dispose()
