@@ -127,12 +127,13 @@ Partial Public Class frmLoanApplicationCar
                     service_fee = 0
                 End If
             Else
-                ' Interest is only computed for interest type YEAR with term type MONTH or DAY.
+                ' Interest is only computed for interest type YEAR with term type YEAR, MONTH or DAY.
                 ' For any other combination balance_temp keeps its initial 0 and every row carries
                 ' no interest.
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
+                            balance_temp = Math.Round(principal * interest_rate * terms, 2)
                         Case "MONTH"
                             ' terms is overwritten here with years rounded to 2 places, and the
                             ' LUMPSUM date step later adds this same value as days. Example: 10
@@ -322,10 +323,10 @@ Partial Public Class frmLoanApplicationCar
                     Exit For
                 End If
 
-                ' value starts at 1, so this always runs. Every non-final row advances the date
-                ' before it is stored, so for MONTHLY row 1 falls one month after the
-                ' first-payment picker.
-                If value >= 1 Then
+                ' Row 1 keeps the first-payment date, except SEMI-MONTHLY, which snaps it to the
+                ' 15th or month end of that month. Later non-final rows advance the date before it
+                ' is stored.
+                If value > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             date_temp1 = date_temp1.AddDays(1)
@@ -364,12 +365,10 @@ Partial Public Class frmLoanApplicationCar
                                     ' if endofmonth is not a valid date set to first of the month then add 1month then minus 1day
                                     first_day4 = Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & "01" & "-" & Year(date_temp1).ToString
                                     date_temp3 = CDate(first_day4)
-                                    ' Here the previous date is the 15th, so first of month plus
-                                    ' one month minus one day lands on that same month's end: Apr
-                                    ' 15 gives Apr 30.
-                                    If IsEndOfMonth = False Then
-                                        date_temp3 = date_temp3.AddMonths(1)
-                                    End If
+                                    ' Here the previous date is in this same month, so first of
+                                    ' month plus one month minus one day lands on that month's
+                                    ' end: Apr 15 gives Apr 30.
+                                    date_temp3 = date_temp3.AddMonths(1)
                                     date_temp3 = date_temp3.AddDays(-1)
                                     date_temp1 = date_temp3
                                 Else
@@ -432,7 +431,7 @@ Partial Public Class frmLoanApplicationCar
             FillData_Amortization()
 
             'Setting textbox amortization amount
-            TextBoxAmortization.Text = FormatNumber(amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
+            TextBoxAmortization.Text = FormatNumber(amortization_total, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxPrincipal.Text = FormatNumber(principal_total, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxInterest.Text = FormatNumber(interest_total, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxServiceFee.Text = FormatNumber(service_fee, 2, TriState.True, TriState.True, TriState.UseDefault)
