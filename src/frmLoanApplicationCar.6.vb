@@ -72,7 +72,7 @@ Partial Public Class frmLoanApplicationCar
             result_interest = 0
             result_service_fee_percent = 0
             ' Deducted in advance: the instalment interest x stays 0, so rows carry principal and,
-            ' if amortized, service fee only. The opening balance stays at the loan amount.
+            ' if amortized, service fee only. The opening balance is the loan amount, plus the fee if amortized.
             If RadioButtonDeductedInAdvance1.Checked Then
                 Select Case ComboBoxModePayment.Text
                     Case "DAILY"
@@ -117,6 +117,9 @@ Partial Public Class frmLoanApplicationCar
                 ' The fee share is computed either way, but it is kept in rows and on the loan
                 ' only when the fee is amortized.
                 If service_fee_amortize Then
+                    result = Math.Round(z + x + result_service_fee, 2)
+                    amortization = result
+                    result_with_spread = Math.Round(months + (months * result_percent), 2)
                 Else
                     result_service_fee = 0
                 End If
@@ -201,10 +204,10 @@ Partial Public Class frmLoanApplicationCar
                                 Date_Payment = Date_Payment.AddDays(1)
                             Case "MONTHLY"
                                 Date_Payment = Date_Payment.AddMonths(1)
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & Date_Payment_day & "-" & Year(Date_Payment).ToString) Then
-                                    Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & Date_Payment_day & "-" & Year(Date_Payment).ToString)
+                                If Date_Payment_day <= Date.DaysInMonth(Year(Date_Payment), Month(Date_Payment)) Then
+                                    Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), Date_Payment_day)
                                 Else
-                                    Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-01-" & Year(Date_Payment).ToString)
+                                    Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), 1)
                                     Date_Payment = Date_Payment.AddMonths(1)
                                     Date_Payment = Date_Payment.AddDays(-1)
                                 End If
@@ -212,15 +215,15 @@ Partial Public Class frmLoanApplicationCar
                                 Date_Payment = Date_Payment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If leming_semimonthly Then
-                                    Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & semi_monthly_first_payment_kung_15days & "-" & Year(Date_Payment).ToString)
+                                    Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), CInt(semi_monthly_first_payment_kung_15days))
                                     If addition_first_month = False Then
                                         Date_Payment = Date_Payment.AddMonths(1)
                                     End If
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & semi_monthly_last_second & "-" & Year(Date_Payment).ToString) Then
-                                        Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & semi_monthly_last_second & "-" & Year(Date_Payment).ToString)
+                                    If CInt(semi_monthly_last_second) <= Date.DaysInMonth(Year(Date_Payment), Month(Date_Payment)) Then
+                                        Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), CInt(semi_monthly_last_second))
                                     Else
-                                        Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-01-" & Year(Date_Payment).ToString)
+                                        Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), 1)
                                         If addition_first_month = False Then
                                             Date_Payment = Date_Payment.AddMonths(1)
                                         End If
@@ -295,10 +298,10 @@ Partial Public Class frmLoanApplicationCar
                             Date_Payment = Date_Payment.AddDays(1)
                         Case "MONTHLY"
                             Date_Payment = Date_Payment.AddMonths(1)
-                            If IsDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & Date_Payment_day & "-" & Year(Date_Payment).ToString) Then
-                                Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & Date_Payment_day & "-" & Year(Date_Payment).ToString)
+                            If Date_Payment_day <= Date.DaysInMonth(Year(Date_Payment), Month(Date_Payment)) Then
+                                Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), Date_Payment_day)
                             Else
-                                Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-01-" & Year(Date_Payment).ToString)
+                                Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), 1)
                                 Date_Payment = Date_Payment.AddMonths(1)
                                 Date_Payment = Date_Payment.AddDays(-1)
                             End If
@@ -310,18 +313,16 @@ Partial Public Class frmLoanApplicationCar
                         ' one day is used.
                         Case "SEMI-MONTHLY"
                             If leming_semimonthly Then
-                                Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & semi_monthly_first_payment_kung_15days & "-" & Year(Date_Payment).ToString)
+                                Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), CInt(semi_monthly_first_payment_kung_15days))
                                 If addition_first_month = False Then
                                     Date_Payment = Date_Payment.AddMonths(1)
                                 End If
                             Else
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & semi_monthly_last_second & "-" & Year(Date_Payment).ToString) Then
-                                    Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-" & semi_monthly_last_second & "-" & Year(Date_Payment).ToString)
+                                If CInt(semi_monthly_last_second) <= Date.DaysInMonth(Year(Date_Payment), Month(Date_Payment)) Then
+                                    Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), CInt(semi_monthly_last_second))
                                 Else
-                                    Date_Payment = CDate(Microsoft.VisualBasic.Right("00" & Month(Date_Payment).ToString, 2) & "-01-" & Year(Date_Payment).ToString)
-                                    If addition_first_month = False Then
-                                        Date_Payment = Date_Payment.AddMonths(1)
-                                    End If
+                                    Date_Payment = New Date(Year(Date_Payment), Month(Date_Payment), 1)
+                                    Date_Payment = Date_Payment.AddMonths(1)
                                     Date_Payment = Date_Payment.AddDays(-1)
                                 End If
                             End If
