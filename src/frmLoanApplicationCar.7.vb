@@ -42,12 +42,18 @@ Partial Public Class frmLoanApplicationCar
             date_granted = DateTimePickerDateGranted.Value
             due_date = DateTimePickerFirstPayment.Value
             day1st = due_date.Day ' getting the day, this is going to be maintained until we get to the final payment
+            'reading the numeric boxes before the schedule is cleared
+            loan_amount = CDbl(TextBoxLoanAmount.Text)
+            interest_rate = CDbl(TextBoxInterestRate.Text) / 100
+            service_fee_rate = CDbl(TextBoxServiceFeeRate.Text) / 100
+            termdays = CDbl(TextBoxTerms.Text)
+            number_payment = CDbl(TextBoxNumberPayment.Text)
             comm.Connection = myConn
             comm.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             comm.Parameters.AddWithValue("@idloan", CStr(Loan_ID))
             comm.Parameters.AddWithValue("@idproject", ProjectID)
-            ' Existing rows are deleted before any input box is parsed, so an empty or
-            ' non-numeric box leaves this loan with no schedule rows after the error message.
+            ' The numeric boxes are read above, so an empty or non-numeric box stops the
+            ' routine before the existing rows are deleted.
             comm.ExecuteNonQuery() 'clearing all data in amortization based on loan id
 
             'working on amortization
@@ -162,40 +168,40 @@ Partial Public Class frmLoanApplicationCar
                                 due_date = due_date.AddDays(1)
                             Case "MONTHLY"
                                 due_date = due_date.AddMonths(1)
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                             & day1st & "-" & Year(due_date).ToString) Then
                                     Dim ss As String
                                     ss = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                    datess = ss
+                                    datess = ToMdy(ss)
                                     datess = datess.AddMonths(1)
                                     datess = datess.AddDays(-1)
                                     due_date = datess
                                 Else
-                                    due_date = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
-                                            & day1st & "-" & Year(due_date).ToString
+                                    due_date = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                            & day1st & "-" & Year(due_date).ToString)
                                 End If
                             Case "WEEKLY"
                                 due_date = due_date.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 'description for semi monthly
                                 If interest_amortized Then
-                                    datess = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
-                                        & firstpayment & "-" & Year(due_date).ToString
+                                    datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                        & firstpayment & "-" & Year(due_date).ToString)
                                     datess = datess.AddMonths(1)
                                     due_date = datess
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                    If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                             & lastpayment & "-" & Year(due_date).ToString) Then
 
                                         Dim stirr As String
                                         stirr = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                        datess = stirr
+                                        datess = ToMdy(stirr)
                                         datess = datess.AddMonths(1)
                                         datess = datess.AddDays(-1)
                                         due_date = datess
                                     Else
-                                        datess = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
-                                             & lastpayment & "-" & Year(due_date).ToString
+                                        datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                             & lastpayment & "-" & Year(due_date).ToString)
                                         due_date = datess
                                     End If
                                 End If
@@ -217,14 +223,16 @@ Partial Public Class frmLoanApplicationCar
                         ' principal minus (principal minus balance) is just the balance, so
                         ' the last row pays off whatever is left, rounding included. 10000
                         ' over 3 rows gives 3333.33, 3333.33, then 3333.34, ending at 0.
-                        principal = Math.Round(principal - (principal - loan_amount), 2)
-                        interest = loan_amount * interest_rate
-                        loan_amount = Math.Round(loan_amount - principal, 2)
+                        principal = Math.Round(principal - (principal - loan_amount) - total_service_fee, 2)
+                        interest = Math.Round(loan_amount * interest_rate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = Math.Round(interest / 2, 2) 'semi monthly
+                        loan_amount = Math.Round(loan_amount - principal - total_service_fee, 2)
                         amort = Math.Round(principal + interest + total_service_fee, 2)
                     Else
 
                         principal = Math.Round(principal - (principal - loan_amount), 2)
-                        interest = loan_amount * interest_rate
+                        interest = Math.Round(loan_amount * interest_rate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = Math.Round(interest / 2, 2) 'semi monthly
                         loan_amount = Math.Round(loan_amount - principal, 2)
                         amort = Math.Round(principal + interest, 2)
                     End If
@@ -285,20 +293,20 @@ Partial Public Class frmLoanApplicationCar
                             ' Each month is rebuilt from day1st rather than from the previous
                             ' date, so a clamped day does not drift. Day 31 gives Jan 31, Feb
                             ' 28 or 29, then Mar 31 again.
-                            If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                            If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                         & day1st & "-" & Year(due_date).ToString) Then
                                 ' A day that does not exist in the month falls back to the
                                 ' first of the month, plus one month, less one day, which is
                                 ' the last day. Day 31 in April gives Apr 30.
                                 Dim ss As String
                                 ss = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                datess = ss
+                                datess = ToMdy(ss)
                                 datess = datess.AddMonths(1)
                                 datess = datess.AddDays(-1)
                                 due_date = datess
                             Else
-                                due_date = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
-                                        & day1st & "-" & Year(due_date).ToString
+                                due_date = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                        & day1st & "-" & Year(due_date).ToString)
                             End If
                         Case "WEEKLY"
                             due_date = due_date.AddDays(7)
@@ -307,25 +315,25 @@ Partial Public Class frmLoanApplicationCar
                         ' only moves forward on a 15th row after the first period.
                         Case "SEMI-MONTHLY"
                             If interest_amortized Then
-                                datess = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
-                                    & firstpayment & "-" & Year(due_date).ToString
+                                datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                    & firstpayment & "-" & Year(due_date).ToString)
                                 If Not first_period Then
                                     datess = datess.AddMonths(1)
                                 End If
                                 due_date = datess
                             Else
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                         & lastpayment & "-" & Year(due_date).ToString) Then
 
                                     Dim stirr As String
                                     stirr = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                    datess = stirr
+                                    datess = ToMdy(stirr)
                                     datess = datess.AddMonths(1)
                                     datess = datess.AddDays(-1)
                                     due_date = datess
                                 Else
-                                    datess = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
-                                         & lastpayment & "-" & Year(due_date).ToString
+                                    datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                         & lastpayment & "-" & Year(due_date).ToString)
                                     due_date = datess
                                 End If
                             End If
@@ -346,12 +354,10 @@ Partial Public Class frmLoanApplicationCar
                 interest = Math.Round(loan_amount * interest_rate, 2)
                 If ComboBoxModePayment.SelectedIndex = 2 Then 'semi monthly
                     interest = Math.Round(interest / 2, 2)
-
-                    total_service_fee = Math.Round(total_service_fee / 2, 2)
                 End If
 
                 amort = Math.Round(principal + interest + total_service_fee, 2)
-                loan_amount = Math.Round(loan_amount - principal, 2)
+                loan_amount = Math.Round(loan_amount - principal - total_service_fee, 2)
                 comm.Parameters.Clear()
                 comm.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, " &
                                     "balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
@@ -397,6 +403,15 @@ Partial Public Class frmLoanApplicationCar
             Cursor = Cursors.Default
         End Try
     End Sub
+
+    Private Shared Function IsMdy(ByVal s As String) As Boolean
+        Dim d As Date
+        Return Date.TryParseExact(s, "MM-d-yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+    End Function
+
+    Private Shared Function ToMdy(ByVal s As String) As Date
+        Return Date.ParseExact(s, "MM-d-yyyy", System.Globalization.CultureInfo.InvariantCulture)
+    End Function
 
     Private Sub TextBoxInterestRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxInterestRate.KeyPress
 
