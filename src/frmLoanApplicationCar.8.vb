@@ -20,6 +20,7 @@ Partial Public Class frmLoanApplicationCar
         Dim myAmortization As Double
         Dim mdTotalInterest As Double
         Dim mdTotalPrincipalCol As Double = 0.0
+        Dim mySavedCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
 
         Dim myInterest As Double
         mdTotalInterest = 0.0
@@ -34,6 +35,7 @@ Partial Public Class frmLoanApplicationCar
 
             Me.Cursor = Cursors.WaitCursor
 
+            Dim ServiceFeeEntered As Double = CDbl(TextBoxServiceFeeFixAmt.Text)
             cmd.Connection = myConn
             ' Removing the loan's existing rows first means a rerun replaces the schedule instead
             ' of adding a second set of pay_order entries.
@@ -62,16 +64,16 @@ Partial Public Class frmLoanApplicationCar
             Dim ServiceFee, nServiceFeeAmort, DeductedServiceFee As Double
             nServiceFeeAmort = 0.0
 
-            ' CDbl throws on an empty or non-numeric fee box. By then the loan's old rows are
-            ' already deleted, and the Catch below only reports the error.
-            ServiceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
+            ' The fee box is read before the loan's old rows are deleted, so an empty or
+            ' non-numeric entry leaves the existing schedule in place.
+            ServiceFee = ServiceFeeEntered
             DeductedServiceFee = 0.0
             nServiceFeeAmort = ServiceFee 'for deduction 
             If CheckBoxServiceFeeAmortize.Checked Then
-                ' The fee is split over the month count before any semi-monthly doubling. The
-                ' share is stored in the service column of every row and is not added to amount or
-                ' principal.
-                DeductedServiceFee = Math.Round(nServiceFeeAmort / myTerms, 2) 'for deduction which  goes to principal
+                ' The fee is split over the instalment count, twice the month count for
+                ' semi-monthly. The share is stored in the service column of every row and is not
+                ' added to amount or principal.
+                DeductedServiceFee = Math.Round(nServiceFeeAmort / If(myModePayment = "SEMI-MONTHLY", myTerms * 2, myTerms), 2) 'for deduction which  goes to principal
             End If
 
             Dim nPrincipalOrg As Double = 0
@@ -97,20 +99,21 @@ Partial Public Class frmLoanApplicationCar
             cmd.ExecuteNonQuery()
 
 
-            ' Terms are doubled only here, after CalcAmort and the service-fee split have both
-            ' used the month count. From here on myTerms counts instalments, not months.
+            ' Terms are doubled only here, after CalcAmort has used the month count. From here
+            ' on myTerms counts instalments, not months.
             If myModePayment = "SEMI-MONTHLY" Then
                 myTerms = myTerms * 2
             End If
 
+            System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
             For x_looper As Integer = 1 To myTerms
 
                 If x_looper = myTerms Then
 
                     If myModePayment <> "SEMI-MONTHLY" Then
-                        ' The final monthly instalment always advances one month, even when it is
-                        ' also the first.
-                        mySelectedDate = mySelectedDate.AddMonths(1)
+                        ' The final monthly instalment advances one month unless it is also the
+                        ' first.
+                        If boolIsFirstMonth = False Then mySelectedDate = mySelectedDate.AddMonths(1)
                         Dim myChkDate As String
                         myChkDate = ""
                         If RadioButtonPayroll.Checked Then
@@ -411,6 +414,7 @@ Partial Public Class frmLoanApplicationCar
                 End If
 
             Next
+            System.Threading.Thread.CurrentThread.CurrentCulture = mySavedCulture
 
             ' Shows the loan amount as passed in, without any add-on fee. The two payment fields
             ' show the level payment.
@@ -431,6 +435,7 @@ Partial Public Class frmLoanApplicationCar
             ' rethrown. Rows written before the failure stay in the table.
             MsgBox(ex.Message & "- Diminishing")
         Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = mySavedCulture
             cmd.Dispose()
 
             Me.Cursor = Cursors.Default
