@@ -99,7 +99,7 @@ Partial Public Class frmLoanApplicationHousing
 
                             debit = .Rows(i)("debit")
                             idgl4_v = .Rows(i)("idgl4")
-                            gl4_name = .Rows(i)("gl4_name")
+                            If Not IsDBNull(.Rows(i)("gl4_name")) Then gl4_name = .Rows(i)("gl4_name")
 
                             ' The rate is stored as a whole percentage, so 2.5 becomes 0.025.
                             ' Rounding to 4 places drops finer digits: 1.23456 becomes 0.0123.
@@ -259,7 +259,8 @@ Partial Public Class frmLoanApplicationHousing
                                 If account_register.doc_num <> Nothing Then
                                     row_tmp("idaccount_register") = account_register.idaccount_register
                                     row_tmp("doc_num_ar") = account_register.doc_num
-                                Else ' new register item
+                                End If
+                                If account_register.doc_num = Nothing Then ' new register item
 
                                     If gl_interest <> "" Or gl_pcsc <> "" Then
                                         ' Only the interest code, not the service code, gets the
@@ -314,6 +315,8 @@ Partial Public Class frmLoanApplicationHousing
 
                                     End If
 
+                                End If
+
                                     row_tmp("idgl4") = .Rows(i)("idgl4")
                                     row_tmp("idclient") = myDataSetLoan.Tables(0).Rows(0).Item("idclient")
                                     row_tmp("client_code") = myDataSetLoan.Tables(0).Rows(0).Item("client_code")
@@ -338,8 +341,6 @@ Partial Public Class frmLoanApplicationHousing
                                     myDataSetTranDet.Tables(0).Rows.Add(row_tmp)
                                     myBindingSourceTranDet.EndEdit()
                                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                                End If
 
                             End If
 
