@@ -282,8 +282,14 @@ Partial Public Class frmLoanApplicationHousing
             Exit Sub
         End If
 
-        ' Stops when more checks are asked for than there are amortization rows.
-        If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+        If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+
+        ' Stops when more checks are asked for than there are instalments. The first
+        ' amortization row (pay_order 0) is the opening balance, not an instalment.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < CDbl(TextBoxNumberCheckToIssue.Text) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
@@ -293,14 +299,18 @@ Partial Public Class frmLoanApplicationHousing
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
 
             'CREATE PDC
             'DELETE EXISTING PDC
+            myTransaction = myConn.BeginTransaction()
             Dim myCommand As New MySqlCommand
             myCommand.Connection = myConn
-            ' Every stored PDC for this loan is deleted right away, before the new rows are saved.
+            myCommand.Transaction = myTransaction
+            ' Every stored PDC for this loan is deleted in the same transaction as the save of the
+            ' new rows, so both are kept or neither is.
             ' The confirmation above is the only guard.
             myCommand.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             myCommand.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -321,6 +331,7 @@ Partial Public Class frmLoanApplicationHousing
 
                 Dim i As Integer
 
+                ' Row 0 is the opening balance, so the checks start at row 1, the first instalment.
                 For i = 1 To number_to_issue
                     Dim pay_order As String = ""
                     Dim date_payment As String = ""
@@ -360,6 +371,8 @@ Partial Public Class frmLoanApplicationHousing
                 Validate()
                 myBindingSourcePDC.EndEdit()
                 myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                myTransaction.Commit()
+                myTransaction = Nothing
                 ' Reloads from the database so the grid shows the rows as stored.
                 FillData_PDC()
                 RefreshTotals()
@@ -367,6 +380,7 @@ Partial Public Class frmLoanApplicationHousing
             End If
             myTable = Nothing
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -424,7 +438,7 @@ Partial Public Class frmLoanApplicationHousing
             ' check amount of 1145.50.
             principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
             interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            _service_fee = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            _service_fee = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
             total = Math.Round(total + _service_fee, 2)
             .CurrentRow.Cells("check_amount").Value = principal + interest + _service_fee
 
@@ -437,11 +451,11 @@ Partial Public Class frmLoanApplicationHousing
             If .Cells("bankname").Selected Then
                 If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Application.DoEvents()
-                    With myDataSetPDC.Tables(0)
-                        ' The binding source position is used as the table row index. This matches
-                        ' the clicked row only while the binding source is not sorted or filtered.
-                        .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                        .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                    With CType(myBindingSourcePDC.Current, DataRowView).Row
+                        ' The binding source's current item gives the table row, so it matches
+                        ' the clicked row even when the binding source is sorted or filtered.
+                        .Item("idbank") = fSelectBankPDC.Idbank_return
+                        .Item("bankname") = fSelectBankPDC.bankname_return
                     End With
                     Validate()
                     myBindingSourcePDC.EndEdit()
@@ -476,11 +490,11 @@ Partial Public Class frmLoanApplicationHousing
                     If .Cells("bankname").Selected Then
                         If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                             Application.DoEvents()
-                            With myDataSetPDC.Tables(0)
+                            With CType(myBindingSourcePDC.Current, DataRowView).Row
                                 ' Same bank change as the double-click, triggered by Enter on the
                                 ' bank name cell.
-                                .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                                .Item("idbank") = fSelectBankPDC.Idbank_return
+                                .Item("bankname") = fSelectBankPDC.bankname_return
                             End With
                             Validate()
                             myBindingSourcePDC.EndEdit()
