@@ -18,18 +18,6 @@ Partial Public Class frmLoanApplicationHousing
             End If
 
 
-            ' Clear ids left over from the previously shown loan so they do not leak into the new
-            ' one.
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
             Dim doc_num As String = Nothing
 
 
@@ -44,6 +32,18 @@ Partial Public Class frmLoanApplicationHousing
                 iddoc_num = fSelectDocumentUnused.iddoc_num_return
 
                 doc_num = fSelectDocumentUnused.doc_num_return
+
+                ' Clear ids left over from the previously shown loan so they do not leak into the new
+                ' one.
+                IDTran = 0
+                IDBank = 0
+                IDBankGL = 0
+                IDCheck = 0
+
+                TextBoxBank.Text = ""
+                TextBoxCheckNumber.Text = ""
+                TextBoxCVDocNum.Text = ""
+                TextBoxCurrentAmortization.Text = ""
 
             Else
                 Exit Sub
@@ -301,7 +301,7 @@ Partial Public Class frmLoanApplicationHousing
 
                 ' A period is suppressed when the text already has one. For a formatted amount
                 ' like "1,234.00", this selects "00" so the next digits overwrite the cents.
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
@@ -387,7 +387,7 @@ Partial Public Class frmLoanApplicationHousing
                 End If
 
                 Dim decimal_length As Integer = 2
-                If TextBoxTerms.Text.Length > decimal_length Then
+                If InStr(TextBoxTerms.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxTerms.Text.Length > decimal_length Then
                     TextBoxTerms.SelectionStart = TextBoxTerms.Text.Length - decimal_length
                     TextBoxTerms.SelectionLength = decimal_length
                 End If
@@ -409,7 +409,7 @@ Partial Public Class frmLoanApplicationHousing
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        If TextBoxTerms.Text <> "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
 
     End Sub
     Private Sub TextBoxTerms_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.TextChanged
@@ -452,7 +452,7 @@ Partial Public Class frmLoanApplicationHousing
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Math.Round(TextBoxTerms.Text * 365, 0)
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Math.Round(TextBoxTerms.Text * 365, 0)
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
                 ElseIf terms_type = "DAY" Then
@@ -460,7 +460,7 @@ Partial Public Class frmLoanApplicationHousing
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 12
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TextBoxTerms.Text * 12
                 ElseIf terms_type = "MONTH" Then
                     ' Math.Round rounds halves to even by default, so 12.5 months gives 12
                     ' payments and 13.5 gives 14.
@@ -468,21 +468,21 @@ Partial Public Class frmLoanApplicationHousing
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 24
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TextBoxTerms.Text * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 52
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TextBoxTerms.Text * 52
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
                 ' SEMI-ANNUAL and ANNUAL ignore terms_type, and LUMPSUM is always one payment.
