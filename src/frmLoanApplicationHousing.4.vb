@@ -50,6 +50,7 @@ Partial Public Class frmLoanApplicationHousing
                         Exit Sub
                     End If
 
+                    Dim wasReleased As Boolean = CheckBoxReleased.Checked
                     CheckBoxPosted.Checked = True
                     ' Posting always clears the released flag.
                     CheckBoxReleased.Checked = False
@@ -59,6 +60,9 @@ Partial Public Class frmLoanApplicationHousing
                         TableLayout_Disable()
                         Me.Cursor = Cursors.Default
                         MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                    Else
+                        CheckBoxPosted.Checked = False
+                        CheckBoxReleased.Checked = wasReleased
                     End If
 
                 End If
@@ -213,15 +217,15 @@ Partial Public Class frmLoanApplicationHousing
                                 ' not exist in the new month, the last day of that month is used
                                 ' instead. The string is built month-day-year, so it has to be
                                 ' parsed in that order.
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString) = False Then
+                                If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString) = False Then
                                     Dim tmpDate1 As String
                                     tmpDate1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-01-" & Year(FirstPayDate).ToString
-                                    Dim tmpHolder1 As Date = tmpDate1
+                                    Dim tmpHolder1 As Date = ToDateMdy(tmpDate1)
                                     tmpHolder1 = tmpHolder1.AddMonths(1)
                                     tmpHolder1 = tmpHolder1.AddDays(-1)
                                     FirstPayDate = tmpHolder1
                                 Else
-                                    FirstPayDate = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString
+                                    FirstPayDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString)
                                 End If
                             Case "WEEKLY"
                                 FirstPayDate = FirstPayDate.AddDays(7)
@@ -231,7 +235,7 @@ Partial Public Class frmLoanApplicationHousing
                                 ' From Jan 20 they run Jan 20, Feb 15, Feb 28/29, Mar 15.
                                 If boolSemi = True Then
                                     Dim tmpHolder1 As Date
-                                    tmpHolder1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf1 & "-" & Year(FirstPayDate).ToString
+                                    tmpHolder1 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf1 & "-" & Year(FirstPayDate).ToString)
                                     ' bolFirst is already False whenever this runs, because dates
                                     ' only move from the second row on and the first row clears
                                     ' it. So the 15th always lands in the month after the previous
@@ -243,9 +247,9 @@ Partial Public Class frmLoanApplicationHousing
                                 Else
                                     Dim tmpDate1 As String
                                     tmpDate1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf2 & "-" & Year(FirstPayDate).ToString
-                                    If IsDate(tmpDate1) = False Then
+                                    If IsDateMdy(tmpDate1) = False Then
                                         Dim tmpHolder1 As Date
-                                        tmpHolder1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-01-" & Year(FirstPayDate).ToString
+                                        tmpHolder1 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-01-" & Year(FirstPayDate).ToString)
                                         If bolFirst = False Then
                                             tmpHolder1 = tmpHolder1.AddMonths(1)
                                         End If
@@ -253,7 +257,7 @@ Partial Public Class frmLoanApplicationHousing
                                         FirstPayDate = tmpHolder1
                                     Else
                                         Dim tmpHolder1 As Date
-                                        tmpHolder1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf2 & "-" & Year(FirstPayDate).ToString
+                                        tmpHolder1 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf2 & "-" & Year(FirstPayDate).ToString)
                                         FirstPayDate = tmpHolder1
                                     End If
 
@@ -338,22 +342,22 @@ Partial Public Class frmLoanApplicationHousing
                             FirstPayDate = FirstPayDate.AddDays(1)
                         Case "MONTHLY"
                             FirstPayDate = FirstPayDate.AddMonths(1)
-                            If IsDate(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString) = False Then
+                            If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString) = False Then
                                 Dim tmpDate1 As String
                                 tmpDate1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-01-" & Year(FirstPayDate).ToString
-                                Dim tmpHolder1 As Date = tmpDate1
+                                Dim tmpHolder1 As Date = ToDateMdy(tmpDate1)
                                 tmpHolder1 = tmpHolder1.AddMonths(1)
                                 tmpHolder1 = tmpHolder1.AddDays(-1)
                                 FirstPayDate = tmpHolder1
                             Else
-                                FirstPayDate = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString
+                                FirstPayDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & tmpDay & "-" & Year(FirstPayDate).ToString)
                             End If
                         Case "WEEKLY"
                             FirstPayDate = FirstPayDate.AddDays(7)
                         Case "SEMI-MONTHLY"
                             If boolSemi = True Then
                                 Dim tmpHolder1 As Date
-                                tmpHolder1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf1 & "-" & Year(FirstPayDate).ToString
+                                tmpHolder1 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf1 & "-" & Year(FirstPayDate).ToString)
                                 If bolFirst = False Then
                                     tmpHolder1 = tmpHolder1.AddMonths(1)
                                 End If
@@ -361,9 +365,9 @@ Partial Public Class frmLoanApplicationHousing
                             Else
                                 Dim tmpDate1 As String
                                 tmpDate1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf2 & "-" & Year(FirstPayDate).ToString
-                                If IsDate(tmpDate1) = False Then
+                                If IsDateMdy(tmpDate1) = False Then
                                     Dim tmpHolder1 As Date
-                                    tmpHolder1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-01-" & Year(FirstPayDate).ToString
+                                    tmpHolder1 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-01-" & Year(FirstPayDate).ToString)
                                     If bolFirst = False Then
                                         tmpHolder1 = tmpHolder1.AddMonths(1)
                                     End If
@@ -371,7 +375,7 @@ Partial Public Class frmLoanApplicationHousing
                                     FirstPayDate = tmpHolder1
                                 Else
                                     Dim tmpHolder1 As Date
-                                    tmpHolder1 = Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf2 & "-" & Year(FirstPayDate).ToString
+                                    tmpHolder1 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(FirstPayDate).ToString, 2) & "-" & DayHalf2 & "-" & Year(FirstPayDate).ToString)
                                     FirstPayDate = tmpHolder1
                                 End If
 
@@ -442,6 +446,15 @@ Partial Public Class frmLoanApplicationHousing
             Me.Cursor = Cursors.Default
         End Try
     End Sub
+
+    Private Function IsDateMdy(ByVal s As String) As Boolean
+        Dim d As Date
+        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+    End Function
+
+    Private Function ToDateMdy(ByVal s As String) As Date
+        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
+    End Function
 
 
 End Class
