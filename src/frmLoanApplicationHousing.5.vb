@@ -83,8 +83,9 @@ Partial Public Class frmLoanApplicationHousing
                             IntDeductAmt = amount_item_loan * IntRate * (12) * (amount_terms / 360)
                     End Select
 
-                    ' Interest is taken up front, so instalments carry principal only and the
-                    ' balance starts at the bare loan amount. amount_interest is only the
+                    ' Interest is taken up front, so instalments carry no interest and the
+                    ' balance starts at the loan amount, plus the whole service fee when it is
+                    ' amortized. amount_interest is only the
                     ' per-instalment share kept on the loan row, e.g. 14,400 over 12 payments is
                     ' 1,200.
                     monthly_interest = 0
@@ -99,6 +100,12 @@ Partial Public Class frmLoanApplicationHousing
                     amount_interest = Math.Round(IntDeductAmt / amount_payment, 2)
                     ServFeeAmount = Math.Round((amount_item_loan * ServFeeRate) / amount_payment, 2)
                     amount_serv_fee = ServFeeAmount
+
+                    If amount_serv_amort = True Then
+                        PaymentAmount = Math.Round(PrinAmort + monthly_interest + ServFeeAmount, 2)
+                        amount_amort = PaymentAmount
+                        BalOfLoan = Math.Round(amount_item_loan + (amount_item_loan * ServFeeRate), 2)
+                    End If
 
                     ' Zeroed for the same reason as in the add-on branch. The regular rows
                     ' subtract ServFeeAmount unconditionally.
@@ -327,9 +334,7 @@ Partial Public Class frmLoanApplicationHousing
                                     Else
                                         If Not IsDate(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString) Then
                                             Dim tempdate As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString
-                                            If Semi_Date = False Then
-                                                tempdate = tempdate.AddMonths(1)
-                                            End If
+                                            tempdate = tempdate.AddMonths(1)
                                             tempdate = tempdate.AddDays(-1)
                                             dtfirstpayment = tempdate
                                         Else
@@ -387,9 +392,10 @@ Partial Public Class frmLoanApplicationHousing
 
                 FillData_Amortization()
 
-                ' PaymentAmount now holds the last, adjusted instalment. ServFeeAmount is zero
-                ' when the fee is not amortized.
-                TextBoxAmortization.Text = FormatNumber(PaymentAmount, 2, TriState.True, TriState.True)
+                ' amount_amort is the regular instalment stored on the loan row; PaymentAmount
+                ' holds the last, adjusted one. ServFeeAmount is zero when the fee is not
+                ' amortized.
+                TextBoxAmortization.Text = FormatNumber(amount_amort, 2, TriState.True, TriState.True)
                 TextBoxPrincipal.Text = FormatNumber(amount_principal, 2, TriState.True, TriState.True)
                 TextBoxInterest.Text = FormatNumber(amount_interest, 2, TriState.True, TriState.True)
                 TextBoxServiceFee.Text = FormatNumber(ServFeeAmount, 2, TriState.True, TriState.True)
