@@ -123,7 +123,7 @@ Partial Public Class frmLoanApplicationHousing
                 End Select
 
                 ' When paid in advance, interest is kept out of installments and out of the
-                ' balance, so the balance starts at the plain loan amount. temp_interest still
+                ' balance, so the balance starts at the loan amount plus any amortized fee. temp_interest still
                 ' records the per-payment share for the loan row.
                 add_on_interest = 0
                 db_amount_pay = Math.Round((prev_balance / TextBoxNumberPayment.Text), 2)
@@ -141,6 +141,8 @@ Partial Public Class frmLoanApplicationHousing
                     ' When the fee is not amortized it is zeroed, so the rows and the loan record
                     ' carry no fee.
                     service_fee = 0
+                Else
+                    new_balance = Math.Round(prev_balance + prev_balance * new_service_rate, 2)
                 End If
 
             Else 'NORMAL DEDUCTED PAYMENT
@@ -247,14 +249,14 @@ Partial Public Class frmLoanApplicationHousing
                                 ' AddMonths gives Feb 28, then Mar 28. With it, March goes back to
                                 ' Mar 31. When that day does not exist in the month, the last day
                                 ' of the month is used.
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_pay & "-" & Year(prev_date_pay).ToString) = False Then
+                                If day_pay > Date.DaysInMonth(Year(prev_date_pay), Month(prev_date_pay)) Then
                                     'MONTH LAST DATE
-                                    new_date = Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & "01" & "-" & Year(prev_date_pay).ToString
+                                    new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), 1)
                                     new_date = new_date.AddMonths(1)
                                     new_date = new_date.AddDays(-1)
                                     prev_date_pay = new_date
                                 Else
-                                    prev_date_pay = Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_pay & "-" & Year(prev_date_pay).ToString
+                                    prev_date_pay = DateSerial(Year(prev_date_pay), Month(prev_date_pay), day_pay)
                                 End If
 
                             Case "WEEKLY"
@@ -262,24 +264,21 @@ Partial Public Class frmLoanApplicationHousing
                             Case "SEMI-MONTHLY"
                                 'INCREASE MONTH
                                 If is_15 = True Then
-                                    ' The built strings read month-day-year. CDate and IsDate
-                                    ' parse them with the current culture, so they give the
-                                    ' intended date only where that culture reads the month first.
-                                    new_date = CDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & newday & "-" & Year(prev_date_pay).ToString)
+                                    ' The dates are built from year, month and day numbers, so
+                                    ' they do not depend on the current culture.
+                                    new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), CInt(newday))
                                     If flag_new = False Then
                                         new_date = new_date.AddMonths(1)
                                     End If
                                     prev_date_pay = new_date
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_first_pay & "-" & Year(prev_date_pay).ToString) = False Then
-                                        new_date = Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & "01" & "-" & Year(prev_date_pay).ToString
-                                        If flag_new = False Then
-                                            new_date = new_date.AddMonths(1)
-                                        End If
+                                    If CInt(day_first_pay) > Date.DaysInMonth(Year(prev_date_pay), Month(prev_date_pay)) Then
+                                        new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), 1)
+                                        new_date = new_date.AddMonths(1)
                                         new_date = new_date.AddDays(-1)
                                         prev_date_pay = new_date
                                     Else
-                                        new_date = CDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_first_pay & "-" & Year(prev_date_pay).ToString)
+                                        new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), CInt(day_first_pay))
                                         prev_date_pay = new_date
                                     End If
                                 End If
@@ -362,13 +361,13 @@ Partial Public Class frmLoanApplicationHousing
                             Case "MONTHLY"
 
                                 prev_date_pay = prev_date_pay.AddMonths(1)
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_pay & "-" & Year(prev_date_pay).ToString) = False Then
-                                    new_date = Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & "01" & "-" & Year(prev_date_pay).ToString
+                                If day_pay > Date.DaysInMonth(Year(prev_date_pay), Month(prev_date_pay)) Then
+                                    new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), 1)
                                     new_date = new_date.AddMonths(1)
                                     new_date = new_date.AddDays(-1)
                                     prev_date_pay = new_date
                                 Else
-                                    prev_date_pay = Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_pay & "-" & Year(prev_date_pay).ToString
+                                    prev_date_pay = DateSerial(Year(prev_date_pay), Month(prev_date_pay), day_pay)
                                 End If
 
                             Case "WEEKLY"
@@ -378,21 +377,19 @@ Partial Public Class frmLoanApplicationHousing
 
                                 'INCREASE MONTH
                                 If is_15 = True Then
-                                    new_date = CDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & newday & "-" & Year(prev_date_pay).ToString)
+                                    new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), CInt(newday))
                                     If flag_new = False Then
                                         new_date = new_date.AddMonths(1)
                                     End If
                                     prev_date_pay = new_date
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_first_pay & "-" & Year(prev_date_pay).ToString) = False Then
-                                        new_date = Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & "01" & "-" & Year(prev_date_pay).ToString
-                                        If flag_new = False Then
-                                            new_date = new_date.AddMonths(1)
-                                        End If
+                                    If CInt(day_first_pay) > Date.DaysInMonth(Year(prev_date_pay), Month(prev_date_pay)) Then
+                                        new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), 1)
+                                        new_date = new_date.AddMonths(1)
                                         new_date = new_date.AddDays(-1)
                                         prev_date_pay = new_date
                                     Else
-                                        new_date = CDate(Microsoft.VisualBasic.Right("00" & Month(prev_date_pay).ToString, 2) & "-" & day_first_pay & "-" & Year(prev_date_pay).ToString)
+                                        new_date = DateSerial(Year(prev_date_pay), Month(prev_date_pay), CInt(day_first_pay))
                                         prev_date_pay = new_date
                                     End If
                                 End If
