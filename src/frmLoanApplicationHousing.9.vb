@@ -47,6 +47,10 @@ Partial Public Class frmLoanApplicationHousing
         Try
             Me.Cursor = Cursors.WaitCursor
 
+            ' CDbl throws on empty or non-numeric text. This runs before the delete below, so the
+            ' existing schedule is kept and the Catch shows the message.
+            interestX2 = CDbl(TextBoxServiceFeeFixAmt.Text)
+
             cmd.Connection = myConn
             ' The old schedule for this loan and project is removed first, so a rerun replaces the
             ' rows instead of adding a second set.
@@ -75,16 +79,16 @@ Partial Public Class frmLoanApplicationHousing
             nFirstPayment = True
             LoanAmountX = 0
 
-            ' CDbl throws on empty or non-numeric text. This runs after the delete above, so the
-            ' schedule is left empty and the Catch shows the message.
-            interestX2 = CDbl(TextBoxServiceFeeFixAmt.Text)
-
             amortX = 0
             LoanAmountX = interestX2
             If CheckBoxServiceFeeAmortize.Checked = True Then
-                ' The fee is split over the term count before it is doubled, so each row's service
-                ' share is fee / months. For example, 1,200 over 12 gives 100 per row.
-                amortX = System.Math.Round(LoanAmountX / myTerms, 2)
+                ' The fee is split over the number of rows, so each row's service share is
+                ' fee / rows. For example, 1,200 over 12 monthly rows gives 100 per row.
+                If myModePayment = "SEMI-MONTHLY" Then
+                    amortX = System.Math.Round(LoanAmountX / (myTerms * 2), 2)
+                Else
+                    amortX = System.Math.Round(LoanAmountX / myTerms, 2)
+                End If
             End If
 
             BalanceX = 0
@@ -122,10 +126,12 @@ Partial Public Class frmLoanApplicationHousing
                 If i = myTerms Then
                     If myModePayment <> "SEMI-MONTHLY" Then
 
-                        ' On the last monthly row the month always advances, even when it is also
-                        ' the first row. With one term, the only instalment falls a month after
-                        ' the first payment date.
-                        CreateDate = CreateDate.AddMonths(1)
+                        ' On the last monthly row the month advances, unless it is also the first
+                        ' row. With one term, the only instalment falls in the month of the first
+                        ' payment date.
+                        If Not nFirstPayment Then
+                            CreateDate = CreateDate.AddMonths(1)
+                        End If
                         Dim S As String = ""
 
                         If RadioButtonPayroll.Checked = True Then
