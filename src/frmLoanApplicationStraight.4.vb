@@ -78,7 +78,9 @@ Partial Public Class frmLoanApplicationStraight
                 ' becomes 182.
                 If terms_type = "YEAR" Then
                     '365 days in a year
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365)
+                    If TextBoxTerms.Text <> "" Then
+                        TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365)
+                    End If
                 ElseIf terms_type = "MONTH" Then
                     '30 days in a month
                     If TextBoxTerms.Text <> "" Then
@@ -94,7 +96,9 @@ Partial Public Class frmLoanApplicationStraight
             Case "MONTHLY"
 
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    If TextBoxTerms.Text <> "" Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    End If
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(CDbl(Val(TextBoxTerms.Text)))
 
@@ -102,14 +106,18 @@ Partial Public Class frmLoanApplicationStraight
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
 
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    If TextBoxTerms.Text <> "" Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    End If
                 Else
                     TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 2)
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
 
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    If TextBoxTerms.Text <> "" Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    End If
                 Else
                     TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 4)
                 End If
@@ -117,9 +125,11 @@ Partial Public Class frmLoanApplicationStraight
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
 
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    If TextBoxTerms.Text <> "" Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    End If
                 Else
-                    TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 4)
+                    TextBoxNumberPayment.Text = Math.Round(CDbl(Val(TextBoxTerms.Text) / 3))
                 End If
 
             ' SEMI-ANNUAL and ANNUAL ignore terms_type and read the term as a count of years.
@@ -173,6 +183,8 @@ Partial Public Class frmLoanApplicationStraight
                                 Me.Cursor = Cursors.Default
                                 MsgBox("UN-Post successful.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Text)
 
+                            Else
+                                CheckBoxPosted.Checked = True
                             End If
                         End If
                     End If
