@@ -24,6 +24,8 @@ Partial Public Class frmLoanApplicationStraight
             ' The command is reused for every later statement, so this parameter stays bound for
             ' all of them.
             strsql.Parameters.AddWithValue("@idproject", ProjectID)
+            strsql.CommandText = "START TRANSACTION"
+            strsql.ExecuteNonQuery()
             ' The schedule is rebuilt from scratch, so earlier rows for this loan and project are
             ' removed first.
             strsql.CommandText = "DELETE FROM amort WHERE idloan='" & Loan_ID & "'AND idproject=@idproject"
@@ -294,7 +296,7 @@ Partial Public Class frmLoanApplicationStraight
             Next
 
             ' This runs only after every row has been written. On an exception, the catch block
-            ' shows the message and no COMMIT is sent.
+            ' rolls back, shows the message and no COMMIT is sent.
             strsql.CommandText = "COMMIT"
             strsql.ExecuteNonQuery()
 
@@ -309,6 +311,11 @@ Partial Public Class frmLoanApplicationStraight
             DateTimePickerMaturityDate.Value = date_payment
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
         Catch ex As Exception
+            Try
+                strsql.CommandText = "ROLLBACK"
+                strsql.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             ' This runs on success and on failure, so the cursor is always reset.
