@@ -59,8 +59,8 @@ Partial Public Class frmLoanApplicationStraight
             Dim _InterestPayment22 As Double
             Dim _ServiceFee As Double
 
-            ' The deducted-in-advance branch never reassigns this, so its opening balance is just
-            ' the loan amount.
+            ' The deducted-in-advance branch only adds an amortized fee to this, so its opening
+            ' balance is otherwise the loan amount.
             DBalance = CDbl(Me.TextBoxLoanAmount.Text)
 
             DTotalLoanAmount = 0 'total loan amount
@@ -134,14 +134,17 @@ Partial Public Class frmLoanApplicationStraight
 
                 If BServiceFeeAmort = False Then
                     _ServiceFee = 0
+                Else
+                    DBalance = Math.Round(DLoanAmount + (DLoanAmount * DServiceFeeP), 2)
                 End If
 
             Else
-                ' Add-on interest is only computed for a yearly rate with MONTH or DAY terms. Any
-                ' other combination leaves DInterest at 0.
+                ' Add-on interest is only computed for a yearly rate with YEAR, MONTH or DAY terms.
+                ' Any other combination leaves DInterest at 0.
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
+                            DInterest = Math.Round(DLoanAmount * DInterestRate * DTerms, 2)
                         Case "MONTH"
                             ' Months are turned into years rounded to 2 places. 18 months gives
                             ' 1.5, so 10000 at 12% earns 1800.
@@ -225,19 +228,19 @@ Partial Public Class frmLoanApplicationStraight
                                 DateFirstPayment = DateFirstPayment.AddDays(1)
                             Case "MONTHLY"
                                 DateFirstPayment = DateFirstPayment.AddMonths(1)
-                                ' The date is rebuilt as month-day-year text, which IsDate and
-                                ' CDate read using the current culture. If the kept day does not
+                                ' The date is rebuilt from its year, month and the kept day. If
+                                ' the kept day does not
                                 ' exist, the date falls back to the month's last day. For example,
                                 ' Jan 31 gives Feb 28, then Mar 31.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intDay & "-" & Year(DateFirstPayment).ToString) Then
+                                If intDay > Date.DaysInMonth(Year(DateFirstPayment), Month(DateFirstPayment)) Then
                                     Dim NewDate As String = (Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString)
-                                    MyNewDate = CDate(NewDate)
+                                    MyNewDate = New Date(Year(DateFirstPayment), Month(DateFirstPayment), 1)
                                     MyNewDate = MyNewDate.AddMonths(1)
                                     MyNewDate = MyNewDate.AddDays(-1)
                                     DateFirstPayment = MyNewDate
 
                                 Else
-                                    DateFirstPayment = Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intDay & "-" & Year(DateFirstPayment).ToString
+                                    DateFirstPayment = New Date(Year(DateFirstPayment), Month(DateFirstPayment), intDay)
 
                                 End If
 
@@ -337,15 +340,15 @@ Partial Public Class frmLoanApplicationStraight
                                 DateFirstPayment = DateFirstPayment.AddDays(1)
                             Case "MONTHLY"
                                 DateFirstPayment = DateFirstPayment.AddMonths(1)
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intDay & "-" & Year(DateFirstPayment).ToString) Then
+                                If intDay > Date.DaysInMonth(Year(DateFirstPayment), Month(DateFirstPayment)) Then
                                     Dim NewDate As String = (Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString)
-                                    MyNewDate = CDate(NewDate)
+                                    MyNewDate = New Date(Year(DateFirstPayment), Month(DateFirstPayment), 1)
                                     MyNewDate = MyNewDate.AddMonths(1)
                                     MyNewDate = MyNewDate.AddDays(-1)
                                     DateFirstPayment = MyNewDate
 
                                 Else
-                                    DateFirstPayment = Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intDay & "-" & Year(DateFirstPayment).ToString
+                                    DateFirstPayment = New Date(Year(DateFirstPayment), Month(DateFirstPayment), intDay)
 
                                 End If
 
@@ -428,9 +431,9 @@ Partial Public Class frmLoanApplicationStraight
 
             Call FillData_Amortization()
 
-            ' netPayment now holds the last instalment, including its rounding adjustment. It can
-            ' therefore differ by cents from the amortization stored on the loan.
-            Me.TextBoxAmortization.Text = FormatNumber(netPayment, 2, TriState.True, TriState.True)
+            ' The regular amortization stored on the loan is shown, not the last instalment with
+            ' its rounding adjustment.
+            Me.TextBoxAmortization.Text = FormatNumber(_TotalDue3, 2, TriState.True, TriState.True)
             Me.TextBoxPrincipal.Text = FormatNumber(_Principal22, 2, TriState.True, TriState.True)
             Me.TextBoxInterest.Text = FormatNumber(_InterestPayment22, 2, TriState.True, TriState.True)
             Me.TextBoxServiceFee.Text = FormatNumber(_ServiceFee, 2, TriState.True, TriState.True)
