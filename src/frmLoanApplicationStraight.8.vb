@@ -33,8 +33,9 @@ Partial Public Class frmLoanApplicationStraight
 
             CMD.Connection = MyConn
             ' The old schedule is removed first so a rebuild replaces rows instead of appending.
-            ' This runs before any field is parsed, so non-numeric input below leaves the loan
-            ' with no amort rows.
+            ' This runs inside a transaction, so a failure below rolls the removal back.
+            CMD.CommandText = "START TRANSACTION"
+            CMD.ExecuteNonQuery()
             CMD.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             CMD.Parameters.Clear()
             CMD.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -146,18 +147,18 @@ Partial Public Class frmLoanApplicationStraight
                                 payment_date = payment_date.AddDays(1)
                             Case "MONTHLY"
                                 payment_date = payment_date.AddMonths(1)
-                                ' The date text is built month-first (MM-d-yyyy), so IsDate and
-                                ' CDate need a culture that reads month first. A day past month
+                                ' The date is built from its year, month and day parts, so it does
+                                ' not depend on the regional date format. A day past month
                                 ' end falls back to the last day, e.g. due day 31 in April: 04-01
                                 ' plus one month minus one day gives April 30.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & due_day & "-" & Year(payment_date).ToString) Then
+                                If due_day > DateTime.DaysInMonth(payment_date.Year, payment_date.Month) Then
                                     end_month_last = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-01-" & Year(payment_date).ToString
-                                    tmp_date = CDate(end_month_last)
+                                    tmp_date = New DateTime(payment_date.Year, payment_date.Month, 1)
                                     tmp_date = tmp_date.AddMonths(1)
                                     tmp_date = tmp_date.AddDays(-1)
                                     payment_date = tmp_date
                                 Else
-                                    payment_date = CDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & due_day & "-" & Year(payment_date).ToString)
+                                    payment_date = New DateTime(payment_date.Year, payment_date.Month, due_day)
                                 End If
                             Case "WEEKLY"
                                 payment_date = payment_date.AddDays(7)
@@ -165,18 +166,18 @@ Partial Public Class frmLoanApplicationStraight
                                 ' Unlike the earlier rows, the final row always moves the 15th
                                 ' forward one month.
                                 If stopper_day = True Then
-                                    tmp_date = CDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & new_due_day & "-" & Year(payment_date).ToString)
+                                    tmp_date = New DateTime(payment_date.Year, payment_date.Month, CInt(new_due_day))
                                     tmp_date = tmp_date.AddMonths(1)
                                     payment_date = tmp_date
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & ms & "-" & Year(payment_date).ToString) Then
+                                    If CInt(ms) > DateTime.DaysInMonth(payment_date.Year, payment_date.Month) Then
                                         end_semi_last = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-01-" & Year(payment_date).ToString
-                                        tmp_date = CDate(end_semi_last)
+                                        tmp_date = New DateTime(payment_date.Year, payment_date.Month, 1)
                                         tmp_date = tmp_date.AddMonths(1)
                                         tmp_date = tmp_date.AddDays(-1)
                                         payment_date = tmp_date
                                     Else
-                                        tmp_date = CDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & ms & "-" & Year(payment_date).ToString)
+                                        tmp_date = New DateTime(payment_date.Year, payment_date.Month, CInt(ms))
                                         payment_date = tmp_date
                                     End If
 
@@ -194,19 +195,20 @@ Partial Public Class frmLoanApplicationStraight
 
 
                     If stopper = True Then
-                        ' This reduces to the remaining balance, so balance ends at 0.00. Example:
-                        ' 833.30 left with a regular principal of 833.33 makes the last principal
-                        ' 833.30.
-                        principal_amort_result = Math.Round(principal_amort_result - (principal_amort_result - balance), 2)
-                        ' Final-row interest is not rounded and not halved for semi-monthly,
-                        ' unlike the earlier rows.
-                        interest_due = balance * savings_acct
-                        balance = Math.Round(balance - principal_amort_result, 2)
+                        ' This reduces to the remaining balance less this row's service fee, so
+                        ' balance ends at 0.00. Example: 850.00 left with a fee of 16.67 makes the
+                        ' last principal 833.33.
+                        principal_amort_result = Math.Round(principal_amort_result - (principal_amort_result - balance) - savings_int, 2)
+                        ' Final-row interest is rounded and halved like the earlier rows.
+                        interest_due = Math.Round(balance * savings_acct, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest_due = Math.Round(interest_due / 2, 2) ' IF SEMI MONTHLY
+                        balance = Math.Round(balance - principal_amort_result - savings_int, 2)
                         total_amort = Math.Round(principal_amort_result + interest_due + savings_int, 2)
                     Else
 
                         principal_amort_result = Math.Round(principal_amort_result - (principal_amort_result - balance), 2)
-                        interest_due = balance * savings_acct
+                        interest_due = Math.Round(balance * savings_acct, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest_due = Math.Round(interest_due / 2, 2) ' IF SEMI MONTHLY
                         balance = Math.Round(balance - principal_amort_result, 2)
                         total_amort = Math.Round(principal_amort_result + interest_due, 2)
                     End If
@@ -248,7 +250,7 @@ Partial Public Class frmLoanApplicationStraight
                         'this is for the 2nd to last amortization 
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
-                                payment_date = payment_date.AddDays(1)
+                                If Not isFirstIteration Then payment_date = payment_date.AddDays(1)
 
                             Case "MONTHLY"
                                 ' The first monthly row stays in the first payment's month.
@@ -258,21 +260,21 @@ Partial Public Class frmLoanApplicationStraight
                                     payment_date = payment_date.AddMonths(1)
                                 End If
 
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & due_day & "-" & Year(payment_date).ToString) Then
+                                If due_day > DateTime.DaysInMonth(payment_date.Year, payment_date.Month) Then
                                     change_month = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-01-" & Year(payment_date).ToString
-                                    tmp_date = CDate(change_month)
+                                    tmp_date = New DateTime(payment_date.Year, payment_date.Month, 1)
                                     tmp_date = tmp_date.AddMonths(1)
                                     tmp_date = tmp_date.AddDays(-1)
                                     payment_date = tmp_date
                                 Else
-                                    payment_date = CDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & due_day & "-" & Year(payment_date).ToString)
+                                    payment_date = New DateTime(payment_date.Year, payment_date.Month, due_day)
                                 End If
 
                             Case "WEEKLY"
-                                payment_date = payment_date.AddDays(7)
+                                If Not isFirstIteration Then payment_date = payment_date.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If stopper_day = True Then
-                                    tmp_date = CDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & new_due_day & "-" & Year(payment_date).ToString)
+                                    tmp_date = New DateTime(payment_date.Year, payment_date.Month, CInt(new_due_day))
                                     ' The first semi-monthly row stays in the first payment's
                                     ' month. Later mid-slot rows step one month past the previous
                                     ' end-slot row's month.
@@ -281,26 +283,26 @@ Partial Public Class frmLoanApplicationStraight
                                     End If
                                     payment_date = tmp_date
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & ms & "-" & Year(payment_date).ToString) Then
+                                    If CInt(ms) > DateTime.DaysInMonth(payment_date.Year, payment_date.Month) Then
                                         change_semi = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-01-" & Year(payment_date).ToString
-                                        tmp_date = CDate(change_semi)
+                                        tmp_date = New DateTime(payment_date.Year, payment_date.Month, 1)
                                         tmp_date = tmp_date.AddMonths(1)
                                         tmp_date = tmp_date.AddDays(-1)
                                         payment_date = tmp_date
                                     Else
-                                        tmp_date = CDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & ms & "-" & Year(payment_date).ToString)
+                                        tmp_date = New DateTime(payment_date.Year, payment_date.Month, CInt(ms))
                                         payment_date = tmp_date
                                     End If
 
                                 End If
                             Case "QUARTERLY"
-                                payment_date = payment_date.AddMonths(3)
+                                If Not isFirstIteration Then payment_date = payment_date.AddMonths(3)
                             Case "SEMI-ANNUAL"
-                                payment_date = payment_date.AddMonths(6)
+                                If Not isFirstIteration Then payment_date = payment_date.AddMonths(6)
                             Case "ANNUAL"
-                                payment_date = payment_date.AddMonths(12)
+                                If Not isFirstIteration Then payment_date = payment_date.AddMonths(12)
                             Case "LUMPSUM"
-                                payment_date = payment_date.AddDays(days_term)
+                                If Not isFirstIteration Then payment_date = payment_date.AddDays(days_term)
                         End Select
                     End If
 
@@ -311,12 +313,12 @@ Partial Public Class frmLoanApplicationStraight
                     ' the date step above matches on Text.
                     If ComboBoxModePayment.SelectedIndex = 2 Then ' IF SEMI MONTHLY
                         interest_due = Math.Round(interest_due / 2, 2)
-                        savings_int = Math.Round(savings_int / 2, 2)
+                        savings_int = If(stopper, Math.Round(((loanAmount * service_rate) / number_payment), 2), 0.0)
                     End If
 
                     total_amort = Math.Round(principal_amort_result + interest_due + savings_int, 2)
 
-                    balance = Math.Round(balance - principal_amort_result, 2)
+                    balance = Math.Round(balance - principal_amort_result - savings_int, 2)
 
                     CMD.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
                     CMD.Parameters.Clear()
@@ -360,6 +362,12 @@ Partial Public Class frmLoanApplicationStraight
             DateTimePickerMaturityDate.Value = payment_date
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
         Catch ex As Exception
+            Try
+                CMD.Parameters.Clear()
+                CMD.CommandText = "ROLLBACK"
+                CMD.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
             Exit Sub
         Finally
