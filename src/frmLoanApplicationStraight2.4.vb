@@ -449,7 +449,7 @@ Partial Public Class frmLoanApplicationStraight2
                 ' A dot typed into an already formatted value selects the last two characters, so
                 ' the next digits overwrite the cents. For example, "1,000.00" then "." then "5"
                 ' gives "1,000.5".
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If TextBoxLoanAmount.Text.Length > 2 AndAlso InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
@@ -516,7 +516,7 @@ Partial Public Class frmLoanApplicationStraight2
             End If
             If Asc(e.KeyChar) = Asc(".") Then
                 If InStr(TextBoxTerms.Text, ".", CompareMethod.Text) <> 0 Then e.KeyChar = Chr(0)
-                If TextBoxTerms.Text.Length > iD0 Then
+                If TextBoxTerms.Text.Length > iD0 AndAlso InStr(TextBoxTerms.Text, ".", CompareMethod.Text) <> 0 Then
                     TextBoxTerms.SelectionStart = TextBoxTerms.Text.Length - iD0
                     TextBoxTerms.SelectionLength = iD0
                 End If
@@ -537,7 +537,7 @@ Partial Public Class frmLoanApplicationStraight2
     Private Sub TextBoxTerms_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxTerms.LostFocus
         ' This is the final formatting after editing decimals, where TextChanged leaves the text
         ' alone.
-        If Not TextBoxTerms.Text = "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
+        If IsNumeric(TextBoxTerms.Text) Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxTerms_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxTerms.TextChanged
