@@ -60,7 +60,7 @@ Partial Public Class frmLoanApplicationStraight2
                 If terms_type = "YEAR" Then
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
                 ' The term type is not checked, so a term of 3 gives 6 payments.
@@ -146,15 +146,17 @@ Partial Public Class frmLoanApplicationStraight2
                         TableLayout_Disable()
                         Me.Cursor = Cursors.Default
                         MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                        ' The posting audit entry is written only when SaveDataTable succeeds.
+                        audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
+                        audit_reference = "#" + TextBoxLoanNumber.Text
+                        audit_activity = "POSTED"
+                        audit_str = audit_reference + " / " + audit_doc_date
+                        Call Add_Audit_Trail(audit_activity, "LOAN", audit_str)
 
 
+                    Else
+                        CheckBoxPosted.Checked = False
                     End If
-                    ' The posting audit entry is written whatever SaveDataTable returns.
-                    audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
-                    audit_reference = "#" + TextBoxLoanNumber.Text
-                    audit_activity = "POSTED"
-                    audit_str = audit_reference + " / " + audit_doc_date
-                    Call Add_Audit_Trail(audit_activity, "LOAN", audit_str)
                 End If
             End If
         Catch ex As Exception
