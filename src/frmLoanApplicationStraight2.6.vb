@@ -20,11 +20,11 @@ Partial Public Class frmLoanApplicationStraight2
             If Asc(e.KeyChar) = 46 Then
                 ' A second period is discarded, so the rate holds at most one decimal point.
                 If InStr(Me.TextBoxServiceFeeRate.Text, ".") Then e.KeyChar = vbNullChar
-                ' When a period gets through and the text is longer than four characters, the last
-                ' four are selected, so the period replaces them. For example, "12345" followed by
-                ' "." becomes "1.".
+                ' A period typed into a value that already has one selects the last four
+                ' characters, so the next digits overwrite the decimals. A first period is typed
+                ' as is.
                 Dim places As Integer = 4
-                If Me.TextBoxServiceFeeRate.Text.Length > places Then
+                If InStr(Me.TextBoxServiceFeeRate.Text, ".") <> 0 AndAlso Me.TextBoxServiceFeeRate.Text.Length > places Then
                     Me.TextBoxServiceFeeRate.SelectionStart = Me.TextBoxServiceFeeRate.Text.Length - places
                     Me.TextBoxServiceFeeRate.SelectionLength = places
                 End If
@@ -138,6 +138,8 @@ Partial Public Class frmLoanApplicationStraight2
                             MsgBox("LOAN RELEASED successful.", vbInformation, Me.Text)
                         End If
                     Else
+                        Me.CheckBoxReleased.Checked = False
+                        Me.CheckBoxPosted.Checked = False
                         MsgBox("LOAN RELEASED Failed.", vbInformation, Me.Text)
                     End If
                 End If
