@@ -178,9 +178,9 @@ Partial Public Class frmLoanApplicationStraight2New
                 FillData_LoanCharges(ComboBoxLoanType.SelectedValue & "")
                 TableLayout_Disable()
                 ButtonSearch.Enabled = True
-                ' Runs after the bindings exist. The items are ordered by gl4_name, so this
-                ' selects the alphabetically last loan type.
-                If ComboBoxLoanType.Items.Count > 0 Then
+                ' Runs after the bindings exist. The items are ordered by gl4_name, so for a new
+                ' loan this selects the alphabetically last loan type.
+                If ComboBoxLoanType.Items.Count > 0 AndAlso Loan_ID <= 0 Then
                     ComboBoxLoanType.SelectedIndex = ComboBoxLoanType.Items.Count - 1
                 End If
             End If
