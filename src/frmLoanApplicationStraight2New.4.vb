@@ -292,7 +292,7 @@ Partial Public Class frmLoanApplicationStraight2New
                 End If
                 ' Selects the two digits after the point so the next digits overwrite them. In
                 ' "12.00" the point itself is rejected and "00" is highlighted.
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
@@ -384,7 +384,7 @@ Partial Public Class frmLoanApplicationStraight2New
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
+        If TextBoxTerms.Text <> "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxTerms_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.TextChanged
@@ -432,6 +432,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Case "DAILY"
                 '//365 DAYS/ YEAR
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     ' Math.Round uses banker's rounding here, so 1.5 years gives 547.5, which
                     ' rounds to 548.
                     TextBoxNumberPayment.Text = Math.Round(TextBoxTerms.Text * 365, 0)
@@ -446,6 +447,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Case "MONTHLY"
                 '//12 MONTHS/YEAR
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
@@ -453,6 +455,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Case "SEMI-MONTHLY"
                 '//24 CHECKS/YEAR
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = (TextBoxTerms.Text * 24)
                 Else
                     ' Any terms_type other than YEAR is counted as months, two payments each, so 6
@@ -462,6 +465,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Case "WEEKLY"
                 '//52 weeks PER YEAR
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = (TextBoxTerms.Text * 52)
                 Else
                     ' Any terms_type other than YEAR is counted as months at four weeks each, so 6
@@ -471,9 +475,10 @@ Partial Public Class frmLoanApplicationStraight2New
             Case "QUARTERLY"
                 '//4
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
 
             Case "SEMI-ANNUAL"
