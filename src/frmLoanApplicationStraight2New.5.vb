@@ -49,6 +49,9 @@ Partial Public Class frmLoanApplicationStraight2New
             Day_Granted = v_payment_date.Day
             MysqlConn3.Connection = myConn
 
+            MysqlConn3.CommandText = "START TRANSACTION"
+            MysqlConn3.ExecuteNonQuery()
+
             'delete all amortization
             MysqlConn3.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             ' Deleting first lets the schedule be rebuilt any number of times without duplicate
@@ -219,12 +222,18 @@ Partial Public Class frmLoanApplicationStraight2New
                         ' leaves it at 0. With 10,000 over 12 payments, no add-on and no fee, rows
                         ' 1 to 11 take 833.33 each and this row takes 833.37.
                         FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
-                        InterestPayment = Amortization * InterestRate
+                        InterestPayment = Math.Round(Amortization * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then
+                            InterestPayment = Math.Round(InterestPayment / 2, 2)
+                        End If
                         Amortization = Math.Round(Amortization - FixedPrincipal, 2)
                         ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
                     Else
                         FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
-                        InterestPayment = Amortization * InterestRate
+                        InterestPayment = Math.Round(Amortization * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then
+                            InterestPayment = Math.Round(InterestPayment / 2, 2)
+                        End If
                         Amortization = Math.Round(Amortization - FixedPrincipal, 2)
                         ContractualPayment = Math.Round(FixedPrincipal + InterestPayment, 2)
                     End If
@@ -245,6 +254,9 @@ Partial Public Class frmLoanApplicationStraight2New
 
                     'update loan details
                     txtMaturityDate = v_payment_date
+                    If LumpSum = True Then
+                        Running_Principal = FixedPrincipal
+                    End If
                     ' The loan is updated only here, on the last payment. Its principal is the
                     ' first row's principal, and service_fee is the per-row fee. Interest and
                     ' amortization are written as '0'.
@@ -332,8 +344,9 @@ Partial Public Class frmLoanApplicationStraight2New
                 ' ComboBoxModePayment, not on its text.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     'if semi-monthly
+                    ' The fee is already spread over the semi-monthly payment count, so only the
+                    ' monthly interest is halved.
                     InterestPayment = Math.Round(InterestPayment / 2, 2)
-                    ServicePayment = Math.Round(ServicePayment / 2, 2)
                 End If
                 'contractual payment
                 ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
@@ -383,6 +396,11 @@ Partial Public Class frmLoanApplicationStraight2New
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                MysqlConn3.CommandText = "ROLLBACK"
+                MysqlConn3.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             ' Only the command is disposed; myConn is not closed here.
