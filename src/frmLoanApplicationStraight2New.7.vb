@@ -24,16 +24,19 @@ Partial Public Class frmLoanApplicationStraight2New
             FirstHalfDay = True
         End If
         amort = 0
+        Dim myTrans As MySqlTransaction = Nothing
         Try
             Cursor = Cursors.WaitCursor
             myCmd.Connection = myConn
+            myTrans = myConn.BeginTransaction()
+            myCmd.Transaction = myTrans
             ' These two parameters are added once and reused by every statement run on myCmd
             ' below. The other values are written into the SQL text.
             myCmd.Parameters.AddWithValue("@idloan", LoanId)
             myCmd.Parameters.AddWithValue("@idproject", ProjectID)
             ' Existing rows are removed first so a rebuild replaces the schedule instead of
-            ' appending to it. Nothing here runs in a transaction, so an exception midway keeps
-            ' the delete and any rows already inserted, and the catch only shows the message.
+            ' appending to it. The delete and inserts run in one transaction, so an exception
+            ' midway rolls them all back before the catch shows the message.
             myCmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             myCmd.ExecuteNonQuery()
             Dim Y As Integer
@@ -51,7 +54,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Dim ServiceFee, ServiceFeeAmortized, ServiceFeeTotal As Double
             ServiceFeeTotal = 0
             ' This runs after the DELETE above. An empty or non-numeric fee box therefore throws
-            ' here, and the loan is left with no schedule rows.
+            ' here, and the catch rolls the DELETE back.
             ServiceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
             ServiceFeeAmortized = 0
             ServiceFeeTotal = ServiceFee
@@ -136,6 +139,8 @@ Partial Public Class frmLoanApplicationStraight2New
                     bypassPayment = False
                 End If
             Next X
+            myTrans.Commit()
+            myTrans = Nothing
             ' The displayed total includes the service fee only when it was added on to the
             ' balance.
             If CheckBoxServiceFeeAddOn.Checked = True Then
@@ -156,6 +161,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Call RefreshLoan()
             MsgBox("Amortization schedule created successfully.", MsgBoxStyle.Information)
         Catch ex As Exception
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             MsgBox(ex.Message & "- Diminishing")
         Finally
             myCmd.Dispose()
@@ -182,9 +188,12 @@ Partial Public Class frmLoanApplicationStraight2New
             FirstHalfDay = True
         End If
         amort = 0
+        Dim myTrans As MySqlTransaction = Nothing
         Try
             Cursor = Cursors.WaitCursor
             myCmd.Connection = myConn
+            myTrans = myConn.BeginTransaction()
+            myCmd.Transaction = myTrans
             myCmd.Parameters.AddWithValue("@idloan", LoanId)
             myCmd.Parameters.AddWithValue("@idproject", ProjectID)
             myCmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -275,6 +284,8 @@ Partial Public Class frmLoanApplicationStraight2New
                     bypassPayment = False
                 End If
             Next X
+            myTrans.Commit()
+            myTrans = Nothing
             If CheckBoxServiceFeeAddOn.Checked = True Then
                 TextBoxTotalLoanAmount.Text = FormatNumber(myLoanAmount + ServiceFee, 2, TriState.True, TriState.True, TriState.UseDefault)
             Else
@@ -289,6 +300,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Call RefreshLoan()
             MsgBox("Amortization schedule created successfully.", MsgBoxStyle.Information)
         Catch ex As Exception
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             MsgBox(ex.Message & "- Diminishing")
         Finally
             myCmd.Dispose()
