@@ -231,16 +231,21 @@ Partial Public Class frmLoanApplicationStraight3
                 ' The loan is written first, then co-makers, then transaction details. If one
                 ' update throws, the later ones are not sent and the function returns False.
                 myAdapterLoan.Update(myDataSetLoan.Tables(0))
-                myAdapterComaker.Update(myDataSetComaker.Tables(0))
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                 ' A new loan row has no idloan until the database assigns one, so it is read back
-                ' with GetLastID after the update. Writing it into the row marks the row Modified
-                ' again, so the dataset reports changes until the next save.
+                ' with GetLastID right after the loan update and given to the new co-makers.
+                ' Writing it into the row marks the row Modified again, so the dataset reports
+                ' changes until the next save.
                 If IsDBNull(myDataSetLoan.Tables(0).Rows(0).Item("idloan")) Then
                     Loan_ID = GetLastID()
                     myDataSetLoan.Tables(0).Rows(0).Item("idloan") = Loan_ID
+                    For Each drComaker As DataRow In myDataSetComaker.Tables(0).Rows
+                        If drComaker.RowState = DataRowState.Added Then drComaker.Item("idloan") = Loan_ID
+                    Next
                 End If
+
+                myAdapterComaker.Update(myDataSetComaker.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 ' The loan adapter may bring the new id back into the row itself (ModuleCommands).
                 Loan_ID = myDataSetLoan.Tables(0).Rows(0).Item("idloan")
 
