@@ -56,7 +56,7 @@ Partial Public Class frmLoanApplicationStraight3
                 If terms_type = "YEAR" Then
                     ' 2 years daily gives 730 payments; a month counts as 30 days, so 3 months
                     ' gives 90.
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
                 ElseIf terms_type = "DAY" Then
@@ -64,21 +64,21 @@ Partial Public Class frmLoanApplicationStraight3
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    ' YEAR branches use CDbl, which throws on empty or non-numeric text, while Val
-                    ' elsewhere yields 0. No handler here catches it.
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    ' YEAR branches use Val like the others, so empty or non-numeric text
+                    ' yields 0.
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 52
                 Else
                     ' A month counts as 4 weeks here, so 3 months weekly gives 12, while 1 year
                     ' weekly gives 52.
@@ -86,15 +86,23 @@ Partial Public Class frmLoanApplicationStraight3
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
-                Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
-            ' SEMI-ANNUAL and ANNUAL ignore terms_type; the term is multiplied as it stands.
+            ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other term as months.
             Case "SEMI-ANNUAL"
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 ' LUMPSUM is always a single payment, whatever the term.
                 TextBoxNumberPayment.Text = 1
@@ -131,6 +139,8 @@ Partial Public Class frmLoanApplicationStraight3
                                         TableLayout_Enable()
                                         Me.Cursor = Cursors.Default
                                         MsgBox("UN-Post successful.", MsgBoxStyle.Information, Me.Text)
+                                    Else
+                                        CheckBoxPosted.Checked = True
                                     End If
                                 End If
                             End If
