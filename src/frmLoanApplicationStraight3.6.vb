@@ -131,16 +131,16 @@ Partial Public Class frmLoanApplicationStraight3
                             Case "MONTHLY"
                                 'CHECK NEXT MONTH IF HAS >= 28
                                 DateFirstPayment = DateFirstPayment.AddMonths(1)
-                                If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & myPayDay & "-" & Year(DateFirstPayment).ToString) Then
+                                If myPayDay > Date.DaysInMonth(Year(DateFirstPayment), Month(DateFirstPayment)) Then
                                     Dim nextMonthFirstDay As String = Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString
-                                    Dim nextEnternMonthFirstDay As Date = CDate(nextMonthFirstDay)
+                                    Dim nextEnternMonthFirstDay As Date = New Date(Year(DateFirstPayment), Month(DateFirstPayment), 1)
                                     'ADD ONE MONTH
                                     nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddMonths(1)
                                     'MINUS ONE DAY
                                     nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddDays(-1)
                                     DateFirstPayment = nextEnternMonthFirstDay
                                 Else
-                                    DateFirstPayment = CDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & myPayDay & "-" & Year(DateFirstPayment).ToString())
+                                    DateFirstPayment = New Date(Year(DateFirstPayment), Month(DateFirstPayment), myPayDay)
                                 End If
                             Case "WEEKLY"
                                 DateFirstPayment = DateFirstPayment.AddDays(7)
@@ -242,19 +242,19 @@ Partial Public Class frmLoanApplicationStraight3
                         Case "MONTHLY"
                             'CHECK NEXT MONTH IF HAS >= 28
                             DateFirstPayment = DateFirstPayment.AddMonths(1)
-                            ' The month-day-year string parses only when the pay day exists in
+                            ' The pay day is used only when it exists in
                             ' that month. Otherwise the last day of the month is used, built as
                             ' the first of the month plus one month minus one day.
-                            If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & myPayDay & "-" & Year(DateFirstPayment).ToString) Then
+                            If myPayDay > Date.DaysInMonth(Year(DateFirstPayment), Month(DateFirstPayment)) Then
                                 Dim nextMonthFirstDay = Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString
-                                Dim nextEnternMonthFirstDay As Date = CDate(nextMonthFirstDay)
+                                Dim nextEnternMonthFirstDay As Date = New Date(Year(DateFirstPayment), Month(DateFirstPayment), 1)
                                 'ADD ONE MONTH
                                 nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddMonths(1)
                                 'MINUS ONE DAY
                                 nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddDays(-1)
                                 DateFirstPayment = nextEnternMonthFirstDay
                             Else
-                                DateFirstPayment = CDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & myPayDay & "-" & Year(DateFirstPayment).ToString())
+                                DateFirstPayment = New Date(Year(DateFirstPayment), Month(DateFirstPayment), myPayDay)
                             End If
                         Case "WEEKLY"
                             DateFirstPayment = DateFirstPayment.AddDays(7)
