@@ -23,15 +23,9 @@ Partial Public Class frmLoanApplicationStraight3
             thismonth = payment_date.Day
 
             cmd1.Connection = myConn
-            'delete amort
-            cmd1.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-            cmd1.Parameters.Clear()
-            cmd1.Parameters.AddWithValue("@idloan", Loan_ID)
-            cmd1.Parameters.AddWithValue("@idproject", ProjectID)
-            cmd1.ExecuteNonQuery()
 
 
-            ' CDbl throws on blank or non-numeric text, and this runs after the DELETE above.
+            ' CDbl throws on blank or non-numeric text, and this runs before the DELETE below.
             Dim total_loan_amount As Double = CDbl(Me.TextBoxLoanAmount.Text)
             Dim total_loan_amount_due As Double = 0
             Dim total_loan_amount_with_interest As Double = 0
@@ -161,6 +155,13 @@ Partial Public Class frmLoanApplicationStraight3
             ' The total due is kept here because total_loan_amount is decreased row by row in the
             ' loop.
             total_loan_amount_due = total_loan_amount
+
+            'delete amort
+            cmd1.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            cmd1.Parameters.Clear()
+            cmd1.Parameters.AddWithValue("@idloan", Loan_ID)
+            cmd1.Parameters.AddWithValue("@idproject", ProjectID)
+            cmd1.ExecuteNonQuery()
 
             'insert total loan
             cmd1.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, principal, balance) values(@idproject,@idloan,'0',@date_payment,'0','0','0',@balance)"
@@ -321,9 +322,9 @@ Partial Public Class frmLoanApplicationStraight3
 
                     Exit For
                 Else
-                    ' The date is stepped before each row is written, on every pass, including the
-                    ' first.
-                    If MonthCounter1 >= 1 Then
+                    ' The date is stepped before each row is written, except on the first pass, where
+                    ' only the semi-monthly schedule moves to its 15th or month-end date.
+                    If MonthCounter1 > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 payment_date = payment_date.AddDays(1)
@@ -367,10 +368,7 @@ Partial Public Class frmLoanApplicationStraight3
                                         Dim dateval2 As New Date
                                         dateval2 = CType(dateval, Date)
 
-                                        If MonthCounter Then
-                                        Else
-                                            dateval2 = dateval2.AddMonths(1)
-                                        End If
+                                        dateval2 = dateval2.AddMonths(1)
 
                                         dateval2 = dateval2.AddDays(-1)
                                         payment_date = dateval2
@@ -426,7 +424,7 @@ Partial Public Class frmLoanApplicationStraight3
             cmd1.ExecuteNonQuery()
 
             FillData_Amortization()
-            Me.TextBoxAmortization.Text = FormatNumber(total_amortization, 2, True, True)
+            Me.TextBoxAmortization.Text = FormatNumber(total_amort, 2, True, True)
             Me.TextBoxPrincipal.Text = FormatNumber(total_principal, 2, True, True)
             Me.TextBoxInterest.Text = FormatNumber(total_interest2, 2, True, True)
             Me.TextBoxServiceFee.Text = FormatNumber(total_service_fee, 2, True, True)
