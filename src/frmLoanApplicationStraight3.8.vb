@@ -39,13 +39,6 @@ Partial Public Class frmLoanApplicationStraight3
             intstart_day = dtePaymentDate.Day
 
             amort_comm.Connection = myConn
-            amort_comm.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-            amort_comm.Parameters.Clear()
-            amort_comm.Parameters.AddWithValue("@idloan", Loan_ID)
-            amort_comm.Parameters.AddWithValue("@idproject", ProjectID)
-            ' This runs before any input is parsed. If the text boxes below fail to convert, this
-            ' loan is left with no schedule rows and the exception message is shown.
-            amort_comm.ExecuteNonQuery()
 
             dblBalance = CDbl(TextBoxLoanAmount.Text)
             dblTotalLoanAmount = 0
@@ -66,6 +59,14 @@ Partial Public Class frmLoanApplicationStraight3
             intMonthTerms = CDbl(TextBoxTerms.Text)
             dblNumberPayment = CDbl(TextBoxNumberPayment.Text)
             blnCheckServiceFee = CheckBoxServiceFeeAmortize.Checked
+
+            amort_comm.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            amort_comm.Parameters.Clear()
+            amort_comm.Parameters.AddWithValue("@idloan", Loan_ID)
+            amort_comm.Parameters.AddWithValue("@idproject", ProjectID)
+            ' This runs after the inputs above are parsed. If a text box fails to convert, the
+            ' existing schedule rows stay and the exception message is shown.
+            amort_comm.ExecuteNonQuery()
 
             dblTotalAmount = 0
             dblPrincipalAmount = 0
@@ -318,9 +319,9 @@ Partial Public Class frmLoanApplicationStraight3
 
                     Exit For
                 Else
-                    ' This is always true, so even instalment 1 is dated one period after the
-                    ' first-payment date.
-                    If i >= 1 Then
+                    ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                    ' to the 15th or the month end.
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 dtePaymentDate = dtePaymentDate.AddDays(1)
@@ -349,9 +350,7 @@ Partial Public Class frmLoanApplicationStraight3
                                     If Not IsDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString) Then
                                         Dim strTempDate As String = Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & "01" & "-" & Year(dtePaymentDate).ToString
                                         Dim dtex As Date = CDate(strTempDate)
-                                        If start_or_else = False Then
-                                            dtex = dtex.AddMonths(1)
-                                        End If
+                                        dtex = dtex.AddMonths(1)
                                         dtex = dtex.AddDays(-1)
                                         dtePaymentDate = dtex
                                     Else
