@@ -5,6 +5,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     Private Sub CreateAmortizationDiminishing(ByVal myModePayment As String, ByVal FirstPaymentDate As Date, ByVal LoanId As String, ByVal myLoanAmount As Double, ByVal myInterestRate As Double, ByVal DateGranted As Date, ByVal myTerms As Integer, ByVal FirstHalfDate_Str As String, ByVal SecondHalfDate_Str As String, amortization_org As Double)
         Dim myCommand As New MySqlCommand
+        Dim myTrans As MySqlTransaction = Nothing
         Dim myAmort As Double
         Dim myTotalPrincipal As Double = 0, myTotalInterest As Double = 0
         Dim myLastDate As Date = FirstPaymentDate
@@ -21,6 +22,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         Try
             Me.Cursor = Cursors.WaitCursor
             myCommand.Connection = myConn
+            myTrans = myConn.BeginTransaction()
+            myCommand.Transaction = myTrans
             ' These two parameters are shared by every statement run through myCommand below.
             myCommand.Parameters.AddWithValue("@idproject", ProjectID)
             myCommand.Parameters.AddWithValue("@idloan", LoanId)
@@ -58,9 +61,13 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             myBalanceServiceFee = myServiceFee
 
             If CheckBoxServiceFeeAmortize.Checked = True Then
-                ' The amortised fee is divided by the term as passed in, before any doubling. For
-                ' example, 600 over 12 gives 50.00 per instalment row.
-                myServiceFeeAmort = Math.Round(myBalanceServiceFee / myTerms, 2)
+                ' The amortised fee is divided by the number of instalment rows. For example, 600
+                ' over 12 monthly instalments gives 50.00 per row. Semi-monthly doubles the rows.
+                If myModePayment = "SEMI-MONTHLY" Then
+                    myServiceFeeAmort = Math.Round(myBalanceServiceFee / (myTerms * 2), 2)
+                Else
+                    myServiceFeeAmort = Math.Round(myBalanceServiceFee / myTerms, 2)
+                End If
             End If
 
             Dim myTotalInterestService As Double = 0
@@ -95,7 +102,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 ' is principal plus interest, not myAmort.
                 If a = myTerms Then
                     If myModePayment <> "SEMI-MONTHLY" Then
-                        myForDate = myForDate.AddMonths(1)
+                        If mFirstLoop = False Then
+                            myForDate = myForDate.AddMonths(1)
+                        End If
                         Dim ResultDate As String = ""
                         ' With payroll selected, monthly instalments fall on the second-half day.
                         ' Otherwise they fall on the day of the first payment date.
@@ -334,14 +343,21 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             ' The maturity date is the date of the last instalment written.
             DateTimePickerMaturityDate.Value = myForDate
 
-            ' Pending edits on the bound loan row are saved after the schedule rows. Each amort
-            ' insert above has already run on its own.
+            myTrans.Commit()
+            myTrans = Nothing
+
+            ' Pending edits on the bound loan row are saved after the schedule rows. The amort
+            ' changes above are committed together first.
             Me.Validate()
             Me.myBindingSourceLoan.EndEdit()
             Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
 
         Catch myerror As Exception
-            ' A failure is only reported. Any amort rows inserted before it stay in the table.
+            ' A failure is reported. Uncommitted amort changes are rolled back.
+            If myTrans IsNot Nothing Then
+                myTrans.Rollback()
+            End If
+            Me.DialogResult = Windows.Forms.DialogResult.None
             MsgBox(myerror.Message & "- Diminishing")
         Finally
             myCommand.Dispose()
