@@ -22,7 +22,12 @@ Partial Public Class frmLoanApplicationStraight_CMDM
       MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+    If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    ' Row 0 of the schedule is the opening balance; the checks pay the rows after it.
+    If myDataSetAmortization.Tables(0).Rows.Count - 1 < CDbl(TextBoxNumberCheckToIssue.Text) Then
       MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
@@ -140,7 +145,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
     End If
     If Asc(e.KeyChar) = 46 Then
       'allow only 1 decimal point
-      If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+      If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) <> 0 Then
         e.KeyChar = ChrW(0)
       End If
     End If
@@ -193,6 +198,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
     If TypeOf e.Control Is TextBox Then
       Dim tb As TextBox
       tb = CType(e.Control, TextBox)
+      RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
 
       With DataGridViewPDC
         If .CurrentRow.Cells("service_fee").Selected Or .CurrentRow.Cells("check_amount").Selected Then
@@ -243,7 +249,13 @@ Partial Public Class frmLoanApplicationStraight_CMDM
       MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+    If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    ' Row 0 of the schedule is the opening balance; the new checks pay the rows after the
+    ' existing checks.
+    If myDataSetAmortization.Tables(0).Rows.Count - 1 < myDataSetPDC.Tables(0).Rows.Count + CDbl(TextBoxNumberCheckToIssue.Text) Then
       MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
@@ -320,7 +332,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
   Private Sub TextBoxServiceFeeRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
     ' Rates keep four decimal places and amounts keep two, matching the TextChanged handlers.
-    TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeRate.Text) Then
+      TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    End If
   End Sub
 
   Private Sub TextBoxServiceFeeRate_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.TextChanged
@@ -359,7 +373,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
   End Sub
 
   Private Sub TextBoxLoanAmount_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.LostFocus
-    TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxLoanAmount.Text) Then
+      TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End If
   End Sub
 
   Private Sub TextBoxLoanAmount_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.TextChanged
@@ -389,7 +405,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
   End Sub
 
   Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
-    TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxInterestRate.Text) Then
+      TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    End If
   End Sub
 
   Private Sub TextBoxInterestRate_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.TextChanged
@@ -462,7 +480,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
   End Sub
 
   Private Sub TextBoxServiceFeeFixAmt_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
-    TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeFixAmt.Text) Then
+      TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    End If
   End Sub
 
   Private Sub TextBoxServiceFeeFixAmt_TextChanged(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.TextChanged
