@@ -693,7 +693,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         Try
             myCommand.Connection = myConn
 
-            sqlQuery = "SELECT idmodepayment, modepayment FROM modepayment "
+            sqlQuery = "SELECT idmodepayment, modepayment FROM modepayment ORDER BY idmodepayment "
 
             'Give your query here
             myCommand.CommandText = sqlQuery
@@ -713,10 +713,11 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 ComboBoxModePayment.DisplayMember = "modepayment"
                 ComboBoxModePayment.ValueMember = "idmodepayment"
 
-                ' Index 3 is the fourth row in the order the query returns. With one to three rows
-                ' this assignment throws, the catch shows the message, and the DataSource stays
-                ' set with no forced selection.
-                ComboBoxModePayment.SelectedIndex = 3
+                ' Index 3 is the fourth row in idmodepayment order. With one to three rows no
+                ' selection is forced and the DataSource stays set.
+                If myDataSetModePayment.Tables(0).Rows.Count > 3 Then
+                    ComboBoxModePayment.SelectedIndex = 3
+                End If
 
             End If
 
