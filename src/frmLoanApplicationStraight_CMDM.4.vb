@@ -395,7 +395,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             If gbAdminStatus = True Then
                 If CheckBoxPosted.Checked = True Then Exit Sub
                 Dim myMsg As MsgBoxResult
-                myMsg = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question + MsgBoxStyle.Critical, Me.Text)
+                myMsg = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text)
                 If myMsg = MsgBoxResult.Yes Then
                     ' Read iddoc_num before RemoveCurrent. Once the row is deleted its current
                     ' values can no longer be read, and the number is still needed to release the
@@ -478,7 +478,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 ' A second period is dropped. In "12.50" the selection also moves to "50", so the
                 ' next digit typed replaces the cents.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then e.KeyChar = ""
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
