@@ -77,7 +77,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        If TextBoxTerms.Text <> "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, True, True) 'decimal
+        If IsNumeric(TextBoxTerms.Text) Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, True, True) 'decimal
     End Sub
 
     Private Sub TextBoxTerms_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.TextChanged
@@ -149,7 +149,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 If terms_type = "YEAR" Then
                     TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
 
             ' SEMI-ANNUAL and ANNUAL ignore terms_type and use the term value as typed.
@@ -167,7 +167,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
     End Sub
 
     Private Sub ComboBoxModePayment_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxModePayment.SelectedIndexChanged
-        Call Calculate_NumberPayment()
+        If TextBoxTerms.Text <> "" Then Call Calculate_NumberPayment()
     End Sub
 
 #End Region
@@ -202,6 +202,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                         TableLayout_Enable()
                         Me.Cursor = Cursors.Default
                         MsgBox("UN-Post successful.", MsgBoxStyle.Information, Me.Text)
+                    Else
+                        CheckBoxPosted.Checked = True
                     End If
                 End If
             Else    'post
@@ -220,6 +222,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             TableLayout_Enable()
                             Me.Cursor = Cursors.Default
                             MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                        Else
+                            CheckBoxPosted.Checked = False
                         End If
                     End If
                 End If
