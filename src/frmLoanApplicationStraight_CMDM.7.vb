@@ -101,8 +101,11 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 service_fee_amount = Math.Round((jloan_amount * service_fee_rate / jnumber_payment), 2)
                 jtotal_service_fee_amort = service_fee_amount
                 ' When the fee is not amortized, the rows and the loan record carry a fee of 0.
+                ' When it is amortized, the starting balance includes the whole fee.
                 If jservice_fee_check = False Then
                     service_fee_amount = 0
+                Else
+                    loan_amount = Math.Round(jloan_amount + (jloan_amount * service_fee_rate), 2)
                 End If
 
             Else
@@ -113,10 +116,11 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 If interest_type = "YEAR" Then
                     ' Interest here is computed only when interest_type is YEAR, with the rate
                     ' taken as annual. MONTH terms become years rounded to 2 places, so 7 months
-                    ' gives 0.58. DAY terms use a 360-day year. With terms_type YEAR, or any other
-                    ' interest_type, loan_balance stays 0 and no interest is added.
+                    ' gives 0.58. DAY terms use a 360-day year. With any other interest_type,
+                    ' loan_balance stays 0 and no interest is added.
                     Select Case terms_type
                         Case "YEAR"
+                            loan_balance = Math.Round(jloan_amount * int_rate * jterms, 2)
                         Case "MONTH"
                             ' jterms keeps this converted value, and LUMPSUM later steps the date
                             ' by jterms days.
@@ -195,8 +199,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
                 ' The final installment is handled on its own and ends the loop. With a single
                 ' payment the date is not stepped, so it falls on the first-payment date.
-                ' Otherwise, outside SEMI-MONTHLY, every installment including the first is one
-                ' step after the previous date.
+                ' Otherwise, outside SEMI-MONTHLY, the first installment falls on the first-payment
+                ' date and each later one is one step after the previous date.
                 If i = jnumber_payment Then
 
                     If jnumber_payment > 1 Then
@@ -322,7 +326,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                     Exit For
                 End If
 
-                If i >= 1 Then
+                If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     '----------
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
@@ -362,9 +366,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                     Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
                                     Dim new_date As Date = CDate(str_date)
 
-                                    If flag_bimonth = False Then
-                                        new_date = new_date.AddMonths(1)
-                                    End If
+                                    new_date = new_date.AddMonths(1)
 
                                     new_date = new_date.AddDays(-1)
                                     date_payment = new_date
@@ -422,8 +424,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             FillData_Amortization()
 
             ' amort_amount now holds the final, adjusted installment, which can differ by cents
-            ' from jtotal_amortization.
-            TextBoxAmortization.Text = FormatNumber(amort_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
+            ' from jtotal_amortization, the regular installment saved to the loan.
+            TextBoxAmortization.Text = FormatNumber(jtotal_amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxPrincipal.Text = FormatNumber(jprincipal_paid, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxInterest.Text = FormatNumber(jint_paid, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxServiceFee.Text = FormatNumber(service_fee_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
