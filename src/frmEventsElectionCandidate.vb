@@ -175,7 +175,7 @@ Public Class frmEventsElectionCandidate
             If gbAdminStatus = False Then Return
 
             'warn user about deleting a record and make sure he knows what he's doing
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                 'remove from bindingsource and update the dataset
                 myBindingSource.RemoveCurrent()
