@@ -265,7 +265,7 @@ Public Class frmGroupArea
             ' Non-administrators get no prompt and no message.
             If gbAdminStatus = False Then Exit Sub
             If Me.myDataSet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                 Application.DoEvents()
                 ' RemoveCurrent marks the row deleted, and the Update below sends the delete at
                 ' once.
