@@ -152,7 +152,7 @@ Public Class frmItemExplanation
 
     Private Sub ButtonDelete_Click(sender As Object, e As EventArgs) Handles ButtonDelete.Click
         Try
-            If MsgBox("Delete this item explanation. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "") = MsgBoxResult.Yes Then
+            If MsgBox("Delete this item explanation. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "") = MsgBoxResult.Yes Then
                 ' RemoveCurrent marks the row deleted, and Update then sends the delete for it.
                 myBindingSourceExp.RemoveCurrent()
                 myBindingSourceExp.EndEdit()
