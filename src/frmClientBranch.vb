@@ -247,7 +247,7 @@ Public Class frmClientBranch
             End If
 
             If MsgBox("Do you want to DELETE this item?", _
-                        CType(MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                        CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
 
                 Application.DoEvents()
 
