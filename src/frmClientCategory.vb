@@ -212,7 +212,7 @@ Public Class frmClientCategory
                 Exit Sub
             End If
             If myDataSet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 Application.DoEvents()
                 ' The delete is sent to the database at once rather than waiting for Save.
                 myBindingSource.RemoveCurrent()
