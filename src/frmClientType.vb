@@ -252,7 +252,7 @@ Public Class frmClientType
             If myDataSet.Tables(0).Rows.Count <= 0 Then Exit Sub
 
             ' No is the default button.
-            Dim intResult As Integer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text)
+            Dim intResult As Integer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text)
             If intResult = MsgBoxResult.Yes Then
                 Application.DoEvents()
                 ' A row that was never saved is simply dropped. A saved row is marked deleted, and
