@@ -8,12 +8,14 @@ Public Class frmFiscalYear
     Dim IDMaster As Integer
     Private fSelectLoanType As New frmSelectLoanType
     Private fSelectGL As New frmSelectGL_All
+    Private SaveFailed As Boolean = False
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 
     Private Sub frmLoanCharges_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     Private Sub frmLoanCharges_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
@@ -193,15 +195,16 @@ Public Class frmFiscalYear
     End Sub
 
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             If gbAdminStatus = False Then Return
             myBindingSourceFiscal_Year.EndEdit()
             myBindingSourceFiscal_Month.EndEdit()
             If (myDataSetFiscal_Year.HasChanges = True) Or (myDataSetFiscal_Month.HasChanges = True) Then
-                ' Answering No leaves the changes pending in the datasets; closing does not stop
-                ' either way.
+                ' Answering No leaves the changes pending in the datasets; closing stops only
+                ' when the save fails.
                 If MsgBox("Your changes haven't been saved yet. Do you want to save them?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Information, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
-                    SaveDocument()
+                    SaveFailed = Not SaveDocument()
                 End If
             End If
         Catch ex As Exception
