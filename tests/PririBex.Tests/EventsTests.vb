@@ -40,6 +40,40 @@ Public Class EventsTests
     End Function
 
     <Fact>
+    Public Sub EventAndCandidateStayOpenWhenTheSaveOnCloseFails()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            ' A member stands in an event.
+            Dim title As String = NewEvent()
+            Dim code As String = NewClient()
+            Exec("INSERT INTO events_candidate_position (candidate_position) VALUES (@p0)", title)
+            Exec("INSERT INTO events_election_candidates (idevents, idclient, idevents_candidate_position) SELECT e.idevents, c.idclient, p.idevents_candidate_position " &
+                 "FROM events e, client c, events_candidate_position p WHERE e.events_desc=@p0 AND c.client_code=@p1 AND p.candidate_position=@p0", title, code)
+
+            ' The event's delete is refused (it has candidates); closing (Yes, save) keeps the screen.
+            Dim r As frmEventsRecord = Open(Of frmEventsRecord)(main, "EventsRecordToolStripMenuItem_Click")
+            Dim events As BindingSource = CType(Field(r, "myBindingSource"), BindingSource)
+            events.Position = events.Find("events_desc", title)
+            Raise(r, "ToolStripButtonDelete_Click")
+            r.Close()
+            Assert.True(main.MdiChildren.Contains(r), MessagesText())
+            CType(Field(r, "myDataSet"), DataSet).RejectChanges()
+
+            ' The member added to it a second time is refused too.
+            Dim f As frmEventsElectionCandidate = Open(Of frmEventsElectionCandidate)(main, "ElectionToolStripMenuItem_Click")
+            Choose(Of frmSelectEvents)(title)
+            Raise(f, "ButtonEvents_Click")
+            Choose(Of frmSelectClient)("VOTER " & code)
+            f.ButtonAdd.PerformClick()
+            f.Close()
+            Assert.Contains(f, main.MdiChildren)
+            CType(Field(f, "myDataSet"), DataSet).RejectChanges()
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EventsRecordSavesAnEvent()
         Dim main As MDIParent1 = MainWindow()
         Try
