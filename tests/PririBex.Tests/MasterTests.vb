@@ -11,6 +11,53 @@ Public Class MasterTests
     End Function
 
     <Fact>
+    Public Sub GroupAreaCellLeftBlankOrDuplicatedIsReported()
+        EnsureAdmin()
+        Dim name As String = Unique("AREA ")
+        Exec("INSERT INTO group_area (group_area, idproject) VALUES (@p0,@p1)", name, ProjectID)
+        Using f As New frmGroupArea
+            f.Show()
+            Listed(f.DataGridView)
+            Pump(300)
+            f.ToolStripButtonAddLoanCharges_Type.PerformClick()
+            Dim cell As Integer = f.DataGridView.Columns("group_area").Index
+            ' The new row's name cell is left without typing (DBNull), then given a name in use.
+            Raise(f, "DataGridView_CellEndEdit", New DataGridViewCellEventArgs(cell, f.DataGridView.CurrentRow.Index))
+            Messages.Clear()
+            f.DataGridView.CurrentRow.Cells(cell).Value = name
+            Raise(f, "DataGridView_CellEndEdit", New DataGridViewCellEventArgs(cell, f.DataGridView.CurrentRow.Index))
+            Assert.Contains("Duplicate", MessagesText())
+            CType(Field(f, "myDataSet"), DataSet).RejectChanges()
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FiscalYearRenamedToAYearInUseIsRefused()
+        Dim main As MDIParent1 = MainWindow()
+        Dim first As String = Unique("Y")
+        Dim second As String = Unique("Y")
+        Exec("INSERT INTO fiscal_year (fiscal_year) VALUES (@p0), (@p1)", first, second)
+        Try
+            Raise(main, "FiscalYearToolStripMenuItem_Click")
+            Pump(600)
+            Dim f As frmFiscalYear = main.MdiChildren.OfType(Of frmFiscalYear)().Single()
+            Dim years As DataSet = CType(Field(f, "myDataSetFiscal_Year"), DataSet)
+            years.Tables(0).Select("fiscal_year='" & first & "'")(0)("fiscal_year") = second
+            Messages.Clear()
+            f.ButtonSave.PerformClick()
+            Assert.Contains("Duplicate", MessagesText())
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM fiscal_year WHERE fiscal_year=@p0", first)))
+            ' Closing saves it again (Yes); that save fails too, so the screen stays open.
+            f.Close()
+            Assert.Contains(f, main.MdiChildren)
+            years.RejectChanges()
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClientDialogHandsBackTheChosenClient()
         EnsureAdmin()
         Dim code As String = NewClient(True)
