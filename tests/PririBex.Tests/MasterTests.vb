@@ -11,7 +11,7 @@ Public Class MasterTests
     End Function
 
     <Fact>
-    Public Sub GroupAreaCellLeftBlankOrDuplicatedIsReported()
+    Public Sub GroupAreaCellLeftBlankOrDuplicatedIsReportedAndKept()
         EnsureAdmin()
         Dim name As String = Unique("AREA ")
         Exec("INSERT INTO group_area (group_area, idproject) VALUES (@p0,@p1)", name, ProjectID)
@@ -19,6 +19,7 @@ Public Class MasterTests
             f.Show()
             Listed(f.DataGridView)
             Pump(300)
+            f.TextBoxSearch.Text = name
             f.ToolStripButtonAddLoanCharges_Type.PerformClick()
             Dim cell As Integer = f.DataGridView.Columns("group_area").Index
             ' The new row's name cell is left without typing (DBNull), then given a name in use.
@@ -27,6 +28,9 @@ Public Class MasterTests
             f.DataGridView.CurrentRow.Cells(cell).Value = name
             Raise(f, "DataGridView_CellEndEdit", New DataGridViewCellEventArgs(cell, f.DataGridView.CurrentRow.Index))
             Assert.Contains("Duplicate", MessagesText())
+            ' Coming back to the screen keeps the search and the unsaved row.
+            Raise(f, "frmSelectLoanRelease_Activated")
+            Assert.True(CType(Field(f, "myDataSet"), DataSet).HasChanges())
             CType(Field(f, "myDataSet"), DataSet).RejectChanges()
             f.Close()
         End Using
