@@ -5,6 +5,7 @@ Public Class frmRank
     Dim myAdapter As New MySqlDataAdapter
     Dim myDataSet As New DataSet
     Dim myBindingSource As New BindingSource
+    Dim SaveFailed As Boolean = False
 
     Private Sub btnClose_Click(sender As System.Object, e As System.EventArgs) Handles btnClose.Click
         If btnClose.Text = "Cancel" Then
@@ -100,13 +101,15 @@ Public Class frmRank
     End Sub
 
     Private Sub frmSelectLoanRelease_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
-        TextBoxSearch.Text = ""
+        ' With unsaved changes the search text is kept, so the list is not reloaded over them.
+        If Not myDataSet.HasChanges Then TextBoxSearch.Text = ""
         TextBoxSearch.Focus()
     End Sub
 
     Private Sub frmClientType_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     Private Sub frmSelectBank_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -176,7 +179,7 @@ Public Class frmRank
             Dim sValue As String
             ' Blank or whitespace-only text is stored as DBNull, so empty descriptions fail the
             ' column's null rule on save instead of being saved as empty strings.
-            sValue = Trim(.CurrentRow.Cells(e.ColumnIndex).Value)
+            sValue = Trim(Convert.ToString(.CurrentRow.Cells(e.ColumnIndex).Value))
 
             If sValue = "" Then
                 .CurrentRow.Cells(e.ColumnIndex).Value = DBNull.Value
@@ -357,10 +360,11 @@ Public Class frmRank
     End Sub
 
     ''' <summary>
-    ''' This is called from FormClosing and never cancels the close. Answering No, or any save
-    ''' error, loses the changes.
+    ''' This is called from FormClosing. Answering No loses the changes; a save error sets
+    ''' SaveFailed, so the close is cancelled and they are kept.
     ''' </summary>
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             Me.Validate()
             Me.myBindingSource.EndEdit()
@@ -380,6 +384,7 @@ Public Class frmRank
             Exit Sub
 
         Catch ex As Exception
+            SaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
