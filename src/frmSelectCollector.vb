@@ -10,6 +10,7 @@ Public Class frmSelectCollector
     Private idcollector1 As String
     Private collector_name As String
     Private AddRight As Boolean = False
+    Private SaveFailed As Boolean = False
 
     ''' <summary>
     ''' Stays Nothing unless a row was selected.
@@ -40,9 +41,10 @@ Public Class frmSelectCollector
     End Sub
 
     Private Sub frmSelectCollector_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is never cancelled, whether the user declines or the save fails. This also runs
+        ' Closing is cancelled only when the save fails, so the edits are kept. This also runs
         ' after Select sets DialogResult.
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     ''' <summary>
@@ -198,6 +200,7 @@ Public Class frmSelectCollector
     End Sub
 
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             Me.Validate()
             myBindingSource.EndEdit()
@@ -209,6 +212,7 @@ Public Class frmSelectCollector
                 End If
             End If
         Catch ex As Exception
+            SaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
