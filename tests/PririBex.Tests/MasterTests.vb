@@ -62,6 +62,31 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub RankCellLeftBlankIsNoErrorAndARefusedSaveOnCloseKeepsItOpen()
+        EnsureAdmin()
+        Dim name As String = Unique("RANK ")
+        Exec("INSERT INTO `rank` (`rank`) VALUES (@p0)", name)
+        Using f As New frmRank
+            f.Show()
+            Listed(f.DataGridView)
+            Pump(300)
+            f.TextBoxSearch.Text = name
+            f.ToolStripButtonAddLoanCharges_Type.PerformClick()
+            Dim cell As Integer = f.DataGridView.Columns("rank").Index
+            Raise(f, "DataGridView_CellEndEdit", New DataGridViewCellEventArgs(cell, f.DataGridView.CurrentRow.Index))
+            ' Coming back keeps the new row; given a rank in use, the save on close fails.
+            Raise(f, "frmSelectLoanRelease_Activated")
+            Assert.True(CType(Field(f, "myDataSet"), DataSet).HasChanges())
+            f.DataGridView.CurrentRow.Cells(cell).Value = name
+            Messages.Clear()
+            f.Close()
+            Assert.True(f.Visible, MessagesText())
+            CType(Field(f, "myDataSet"), DataSet).RejectChanges()
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClientDialogHandsBackTheChosenClient()
         EnsureAdmin()
         Dim code As String = NewClient(True)
