@@ -55,6 +55,72 @@ Public Class LoansTests
         Assert.Equal(13680D, CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=0", idloan)))
     End Sub
 
+    ''' <summary>
+    ''' Import Amortization on Loan Application - With Share: a file whose third line has a
+    ''' principal that is no number stops the import, and the loan's schedule shows its amounts as
+    ''' before (none zeroed, none half taken from the file).
+    ''' </summary>
+    <Fact>
+    Public Sub FailedImportLeavesTheScheduleAsItWas()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idloan As Integer = NewLoan(12000D)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Unique("amort") & ".txt")
+        IO.File.WriteAllText(file, String.Join(vbCrLf, {"2026-01-05" & vbTab & "0" & vbTab & "0" & vbTab & "0" & vbTab & "0" & vbTab & "12240",
+                                                       "2026-02-05" & vbTab & "1000" & vbTab & "122.40" & vbTab & "20" & vbTab & "1142.40" & vbTab & "11240",
+                                                       "2026-03-05" & vbTab & "x" & vbTab & "112.40" & vbTab & "20" & vbTab & "1132.40" & vbTab & "10240"}) & vbCrLf)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share")
+            CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
+            CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
+            CreateSchedule(f, idloan, True, False)
+            Dim t As DataTable = CType(Field(f, "myDataSetAmortization"), DataSet).Tables(0)
+            Dim amounts = Function() String.Join(";", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", {r("principal"), r("interest"), r("service"), r("amount"), r("balance")})))
+            Dim before As String = amounts()
+            Assert.True(13 = t.Rows.Count, MessagesText())
+            OnDialog(Of frmImportAmortization)(Sub(d)
+                                                   Dim columns As NumericUpDown() = {d.NumericUpDownDatePayment, d.NumericUpDownPrincipal, d.NumericUpDownInterest, d.NumericUpDownServiceFee, d.NumericUpDownAmortization, d.NumericUpDownBalance}
+                                                   For i As Integer = 0 To columns.Length - 1
+                                                       columns(i).Value = i
+                                                   Next
+                                                   d.CheckBoxIncludeDate.Checked = False
+                                                   d.CheckBoxIncludeServiceFee.Checked = True
+                                                   OpenAmortFile(d.OpenFileDialog1, file)
+                                                   d.ButtonImportAmortization.PerformClick()
+                                                   If d.Visible Then d.Close()
+                                               End Sub)
+            Messages.Clear()
+            Raise(f, "ButtonCalculateAmort_Click")
+            Dim after As String = amounts()
+            Assert.Contains("principal", MessagesText())
+            Assert.True(before = after, MessagesText() & vbLf & after)
+        Finally
+            CloseChildren(main)
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ''' <summary>The user types a file name into Mono's open-file dialog and presses Open.</summary>
+    Private Shared Sub OpenAmortFile(ByVal dialog As FileDialog, ByVal path As String)
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim open As Button = CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button)
+        Dim ticks As Integer = 0, clicks As Integer = 0
+        Dim t As New Timer With {.Interval = 250}
+        AddHandler t.Tick, Sub()
+                               ticks += 1
+                               Dim shown As Boolean = open.FindForm() IsNot Nothing AndAlso open.FindForm().Visible
+                               If (Not shown AndAlso clicks > 0) OrElse ticks > 40 Then
+                                   t.Stop()
+                               ElseIf shown Then
+                                   clicks += 1
+                                   CType(GetType(FileDialog).GetField("mwfFileView", flags).GetValue(dialog), ListView).SelectedItems.Clear()
+                                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
+                                   open.PerformClick()
+                               End If
+                           End Sub
+        t.Start()
+    End Sub
+
     <Fact>
     Public Sub HousingApplicationIsEnteredSavedAndScheduled()
         EnsureAdmin()
