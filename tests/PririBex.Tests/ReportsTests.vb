@@ -88,6 +88,36 @@ Public Class ReportsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' GRF/Unrealized Gain Setup: a project that has no accounts yet leaves its lists empty, and
+    ''' the GRF and net lists of the project after it are still filled with that project's accounts.
+    ''' </summary>
+    <Fact>
+    Public Sub GRFSetupFillsTheProjectsAfterOneWithoutAccounts()
+        Dim main As MDIParent1 = MainWindow()
+        Exec("INSERT INTO project (project_name) VALUES (@p0)", Unique("NO ACCOUNTS "))
+        Dim empty As Integer = NewId()
+        Exec("INSERT INTO project (project_name) VALUES (@p0)", Unique("ACCOUNTS "))
+        Dim filled As Integer = NewId()
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", filled, Unique("GRF"))
+        Dim slot As Integer = CInt(Scalar("SELECT COUNT(*) FROM project WHERE idproject<=@p0", filled))
+        Try
+            Messages.Clear()
+            CType(Field(main, "GRFUnrealizedGainSetupToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            Dim f As Form = main.MdiChildren.Single(Function(c) c.Text = "GRF Setup")
+            For i As Integer = 1 To 100
+                If CType(Field(f, "ToolStripStatusLabel1"), ToolStripStatusLabel).Text = "Done." Then Exit For
+                Pump(50)
+            Next
+            Dim counts As String = CType(Field(f, "ComboBoxGRF" & slot), ComboBox).Items.Count & " " & CType(Field(f, "ComboBoxNet" & slot), ComboBox).Items.Count
+            f.Close()
+            Assert.True(counts = "1 1", counts & " " & MessagesText())
+        Finally
+            Exec("DELETE FROM gl4 WHERE idproject=@p0", filled)
+            Exec("DELETE FROM project WHERE idproject IN (@p0,@p1)", empty, filled)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TrialBalanceMonthlyBeginningPlusMovementGivesEnding()
         EnsureEntries()
