@@ -50,6 +50,68 @@ Public Class VerificationTests
         Assert.Equal(0, Fill_StatementAccounts(ds.Tables("ClientStatementDebit"), idclient.ToString(), #2/1/2026#, #2/28/2026#, "DEBIT"))
     End Sub
 
+    ''' <summary>
+    ''' Account Verification 5, Interest Computation: the days since the loan's last line are counted
+    ''' to the server's date, also when this machine's date is another (a server in another time
+    ''' zone).
+    ''' </summary>
+    <Fact>
+    Public Sub InterestComputationCountsTheDaysToTheServersDate()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idclient As Object = NewClient()
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, total_loan_amount, terms, amortization, interest_rate, service_rate, addon, service_add_on, diminishing, posted, released, cancelled, closed, date_granted, maturity) " &
+             "VALUES (@p0,@p1,@p2,5000,5000,12,450,12,0,0,0,0,1,1,0,0,'2026-01-05','2027-01-05')", ProjectID, idclient, NewGL("LOAN", True))
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,(SELECT MAX(idloan) FROM loan))", NewLine(#1/5/2026#, Scalar("SELECT idgl4 FROM loan WHERE idloan=(SELECT MAX(idloan) FROM loan)"), idclient, 5000D, 0D))
+        Dim zone As Object = Scalar("SELECT @@session.time_zone")
+        Exec("SET time_zone=@p0", If(DateTime.UtcNow.AddHours(14).Date <> Now.Date, "+14:00", "-12:00"))
+        Try
+            Dim server As Date = CDate(Scalar("SELECT CURDATE()"))
+            Assert.NotEqual(Now.Date, server)
+            Raise(main, "AccountVerification5ToolStripMenuItem_Click")
+            Dim f As Form = main.MdiChildren.Single(Function(c) c.Text = "Account Verification 5")
+            Application.DoEvents()
+            AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
+            CType(Field(f, "ButtonSearch"), Button).PerformClick()
+            Application.DoEvents()
+            Dim days As String = Nothing
+            OnDialog(Of frmInterestComputation)(Sub(d)
+                                                    If d.TextBoxNumberDays.Text = "" Then GetType(Form).GetMethod("OnShown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, New Object() {EventArgs.Empty})
+                                                    days = d.TextBoxNumberDays.Text
+                                                    d.Close()
+                                                End Sub)
+            Raise(f, "ButtonInterestComputation_Click")
+            Assert.True(CStr((server - #1/5/2026#).Days) = days, days & " " & MessagesText())
+        Finally
+            Exec("SET time_zone=@p0", zone)
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Account Verification 5, Interest Interface: OK without picking another account keeps the
+    ''' interest account that was set.
+    ''' </summary>
+    <Fact>
+    Public Sub InterestInterfaceOKKeepsTheSetAccount()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim before As String = GetVariableValues("interest_interface")
+        Dim interest As String = CStr(NewGL("INTEREST", False))
+        SetVariableValues("interest_interface", interest)
+        Try
+            Raise(main, "AccountVerification5ToolStripMenuItem_Click")
+            Dim f As Form = main.MdiChildren.Single(Function(c) c.Text = "Account Verification 5")
+            Application.DoEvents()
+            OnDialog(Of frmInterestInterface)(Sub(d) d.OK_Button.PerformClick())
+            Raise(f, "ButtonInterestInterface_Click")
+            Assert.True(interest = GetVariableValues("interest_interface"), MessagesText())
+        Finally
+            SetVariableValues("interest_interface", If(before, "0"))
+            CloseChildren(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LoanStatementSplitsPrincipalInterestAndPassbookStartsAtTheChosenLine()
         EnsureAdmin()
