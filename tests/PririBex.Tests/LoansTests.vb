@@ -187,6 +187,55 @@ Public Class LoansTests
         End Using
     End Sub
 
+    ''' <summary>The Car screen's schedule: count, principal, service and last balance of the payments.</summary>
+    Private Shared Function CarSchedule(ByVal idloan As Integer) As String
+        Return CStr(Scalar("SELECT CONCAT(COUNT(*),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
+    End Function
+
+    <Fact>
+    Public Sub CarDiminishingScheduleBillsTheAmortizedFeeOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Dim idloan As Integer = NewLoan(12000D)
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationCarToolStripMenuItem_Click", "Loan Application - Car")
+            Messages.Clear()
+            ' The balance starts at 12,240 (loan and 2% fee); each payment takes its principal and
+            ' its fee off it, so the loan is repaid once and the fee once, ending at zero.
+            CreateSchedule(f, idloan, True, False)
+            Assert.True(CarSchedule(idloan) = "12 12000.00 240.00 0.00", CarSchedule(idloan) & " " & MessagesText())
+            ' Semi-monthly: 24 payments, each with its share of the same fee.
+            Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+            mode.SelectedIndex = 2
+            CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "24"
+            Messages.Clear()
+            Raise(f, "ButtonCalculateAmort2_Click")
+            Assert.True(CarSchedule(idloan) = "24 12000.00 240.00 0.00", CarSchedule(idloan) & " " & MessagesText())
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CarScheduleIsKeptWhenABoxFailsToConvert()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each diminishing As Boolean In {False, True}
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenLoanScreen(main, "LoanApplicationCarToolStripMenuItem_Click", "Loan Application - Car")
+                CreateSchedule(f, idloan, diminishing, Not diminishing)
+                ' The rate box emptied: the schedule is not made again, and the old one stays.
+                CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
+                Raise(f, "ButtonCalculateAmort2_Click")
+                Assert.Equal(13L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0", idloan)))
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TotalInterestFollowsTheRateAndTermUnits()
         EnsureAdmin()
