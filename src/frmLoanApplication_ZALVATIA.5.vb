@@ -7,7 +7,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
     ''' Rebuilds the whole repayment schedule for this loan and updates the loan's totals. Row 0
     ''' holds the opening balance, and rows 1 to N are the instalments. The last row takes all
     ''' rounding leftovers so the balance ends at zero. A blank or non-numeric input makes CDbl
-    ''' throw, and the message box in the Catch block reports it.
+    ''' throw; the Catch block rolls the schedule back and reports it.
     ''' </summary>
     Private Sub CalculateAmort_Straight()
         Dim SQLCommand As New MySqlCommand
@@ -28,8 +28,10 @@ Partial Public Class frmLoanApplication_ZALVATIA
             date_first_payment = DateTimePickerFirstPayment.Value
             Day = date_first_payment.Day
             SQLCommand.Connection = myConn
+            SQLCommand.CommandText = "START TRANSACTION"
+            SQLCommand.ExecuteNonQuery()
             ' Clears earlier rows for this loan and project first, so running this again replaces
-            ' the schedule instead of adding a second copy.
+            ' the schedule instead of adding a second copy; an error before the COMMIT rolls back.
             SQLCommand.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             SQLCommand.Parameters.Clear()
             SQLCommand.Parameters.AddWithValue("@idloan", CStr(Loan_ID))
@@ -342,6 +344,12 @@ Partial Public Class frmLoanApplication_ZALVATIA
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
 
         Catch ex As Exception
+            Try
+                SQLCommand.Parameters.Clear()
+                SQLCommand.CommandText = "ROLLBACK"
+                SQLCommand.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             ' Always runs, even after an error. The shared connection is not closed here.
