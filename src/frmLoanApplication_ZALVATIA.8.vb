@@ -21,10 +21,12 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             C_date = DateCome.Day
             cmd.Connection = myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             cmd.Parameters.AddWithValue("@idloan", Loan_ID)
             cmd.Parameters.AddWithValue("@idproject", ProjectID)
             ' Existing schedule rows for this loan and project are removed first, so recomputing
-            ' replaces the schedule instead of adding to it.
+            ' replaces the schedule instead of adding to it; an error before the COMMIT rolls back.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.ExecuteNonQuery()
 
@@ -319,6 +321,12 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandText = "ROLLBACK"
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
