@@ -185,17 +185,19 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
 
                     If service_fee_amortize Then
-                        ' On the last payment the principal becomes whatever balance is left, so
-                        ' the balance ends at exactly zero and absorbs the rounding of the fixed
-                        ' principal. For 10,000 over 3 payments, the first two take 3,333.33 and
-                        ' the last takes 3,333.34.
-                        frmla_loantotal = Math.Round(frmla_loantotal - (frmla_loantotal - balance), 2)
-                        InterestPerPayment = (balance) * InterestRate
-                        balance = Math.Round((balance) - (frmla_loantotal), 2)
+                        ' On the last payment the principal becomes whatever balance is left less
+                        ' this payment's fee, so the balance ends at exactly zero and absorbs the
+                        ' rounding of the fixed principal. For 10,000 over 3 payments, the first
+                        ' two take 3,333.33 and the last takes 3,333.34.
+                        frmla_loantotal = Math.Round(frmla_loantotal - (frmla_loantotal - balance) - AmountServiceFeeValue, 2)
+                        InterestPerPayment = Math.Round((balance) * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then InterestPerPayment = Math.Round((InterestPerPayment / 2), 2)
+                        balance = Math.Round((balance) - (frmla_loantotal) - AmountServiceFeeValue, 2)
                         Amortization = Math.Round(frmla_loantotal + InterestPerPayment + AmountServiceFeeValue, 2)
                     Else
                         frmla_loantotal = Math.Round(frmla_loantotal - (frmla_loantotal - balance), 2)
-                        InterestPerPayment = (balance) * InterestRate
+                        InterestPerPayment = Math.Round((balance) * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then InterestPerPayment = Math.Round((InterestPerPayment / 2), 2)
                         balance = Math.Round((balance) - (frmla_loantotal), 2)
                         Amortization = Math.Round(frmla_loantotal + InterestPerPayment, 2)
                     End If
@@ -282,15 +284,16 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 ' declining. For a balance of 12,000 at 0.01 per period, interest is 120, and with
                 ' 1,000 principal the payment is 1,120.
                 InterestPerPayment = Math.Round((balance) * InterestRate, 2)
-                ' With the third entry of the mode list selected, the interest and the service
-                ' share computed above are halved before the payment is built.
+                ' With the third entry of the mode list (SEMI-MONTHLY) selected, the monthly
+                ' interest is halved; the service share is already per payment.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     InterestPerPayment = Math.Round((InterestPerPayment / 2), 2)
-                    AmountServiceFeeValue = Math.Round((AmountServiceFeeValue / 2), 2)
                 End If
 
+                ' The payment takes its principal and its service share off the balance, which
+                ' holds the amortized fee.
                 Amortization = Math.Round(frmla_loantotal + InterestPerPayment + AmountServiceFeeValue, 2)
-                balance = Math.Round((balance) - (frmla_loantotal), 2)
+                balance = Math.Round((balance) - (frmla_loantotal) - AmountServiceFeeValue, 2)
 
                 cmd.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,'" & PayNumber & "','" & Format(DateCome, "yyyy-MM-dd") & "','" & Amortization & "','" & AmountServiceFeeValue & "','" & InterestPerPayment & "','" & frmla_loantotal & "','" & balance & "')"
                 cmd.ExecuteNonQuery()
