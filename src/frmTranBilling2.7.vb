@@ -10,6 +10,7 @@ Partial Public Class frmTranBilling2
         Dim cntr As Integer = 0
         Dim cntr_ctrl As Integer = 0
         Dim total_record As Double = 0
+        Dim myReader As IO.StreamReader = Nothing
 
         Try
             ' This stays False for the whole import and is set back to True only in Finally.
@@ -30,7 +31,6 @@ Partial Public Class frmTranBilling2
 
                     '========== Variable Recast of the datatables
                     Dim str As String
-                    Dim myReader As IO.StreamReader
                     Dim myReader2 As IO.StreamReader
                     Dim str2 As String
                     Dim str_array() As String
@@ -192,6 +192,7 @@ Partial Public Class frmTranBilling2
             lDisplay_Details = True
             Me.Cursor = Cursors.Default
             TableLayoutPanel2.Enabled = True
+            If myReader IsNot Nothing Then myReader.Close()
             rsTranDet.Dispose()
             adp.Dispose()
             cmd.Dispose()
