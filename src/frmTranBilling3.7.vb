@@ -184,6 +184,7 @@ Partial Public Class frmTranBilling3
             lDisplay_Details = True
             Cursor = Cursors.Default
             TableLayoutPanel2.Enabled = True
+            If FileReader IsNot Nothing Then FileReader.Close()
             dt.Dispose()
             da.Dispose()
             myCmd.Dispose()
