@@ -26,6 +26,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             DefaultMaturity_Day = PaymentDate.Day
 
             mycon.Connection = myConn
+            ' The delete and the new rows are one transaction: a failure below rolls the delete back.
+            mycon.CommandText = "START TRANSACTION"
+            mycon.ExecuteNonQuery()
 
             ''delete existing AMORTIZATION
             mycon.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -110,7 +113,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 total_service_fee = 0
             End If
             ' The running balance starts from the total loan amount, so add-on interest and an
-            ' amortized fee are part of the balance that interest is charged on.
+            ' amortized fee are part of the balance that interest is charged on. Each row takes its
+            ' principal and its fee off the balance.
             LoanAmount = Total_Loan_Amount
 
             ' Pay order 0 is the opening row, dated on the grant date, with zero amounts and the
@@ -185,21 +189,24 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 PaymentDate = PaymentDate.AddDays(TotalTerms)
                         End Select
                     End If
+                    ' The final row's interest is worked out as on the other rows: rounded, and
+                    ' halved for semi-monthly.
+                    total_interest = Math.Round(LoanAmount * InterestType_Rate, 2)
+                    If ComboBoxModePayment.SelectedIndex = 2 Then
+                        total_interest = Math.Round(total_interest / 2, 2)
+                    End If
                     If Amortize Then
-                        ' The final row's principal is whatever balance remains, since principal -
-                        ' (principal - balance) equals the balance, so the schedule always ends at
-                        ' zero and absorbs rounding. Example: 10,000 over 3 payments gives
-                        ' 3,333.33 a row; after two rows 3,333.34 is left, and that becomes the
-                        ' last principal.
-                        principal = Math.Round(principal - (principal - LoanAmount), 2)
-                        total_interest = LoanAmount * InterestType_Rate
-                        LoanAmount = Math.Round(LoanAmount - principal, 2)
+                        ' The final row's principal is whatever balance remains after this row's
+                        ' fee, so the schedule always ends at zero and absorbs rounding. Example:
+                        ' 10,000 over 3 payments gives 3,333.33 a row; after two rows 3,333.34 is
+                        ' left, and that becomes the last principal.
+                        principal = Math.Round(LoanAmount - total_service_fee, 2)
+                        LoanAmount = Math.Round(LoanAmount - principal - total_service_fee, 2)
                         net_amortization = Math.Round(principal + total_interest + total_service_fee, 2)
                     Else
                         ' Same closing rule as the amortized branch, but the amount leaves out the
                         ' service fee.
                         principal = Math.Round(principal - (principal - LoanAmount), 2)
-                        total_interest = LoanAmount * InterestType_Rate
                         LoanAmount = Math.Round(LoanAmount - principal, 2)
                         net_amortization = Math.Round(principal + total_interest, 2)
                     End If
@@ -247,7 +254,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                     DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 End If
-                If number_payment >= 1 Then
+                ' The first row falls on the first payment date; semi-monthly moves it to the 15th
+                ' or the month end of that month.
+                If number_payment > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             PaymentDate = PaymentDate.AddDays(1)
@@ -312,15 +321,15 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 ' Interest is the remaining balance times the periodic rate, taken before this
                 ' row's principal comes off. Example: a 12,000 balance at 1% a month gives 120.00.
                 total_interest = Math.Round(LoanAmount * InterestType_Rate, 2)
-                ' When the mode list's entry at index 2 is selected, this row's interest and
-                ' service fee are halved.
+                ' When the mode list's entry at index 2 (SEMI-MONTHLY) is selected, this row's
+                ' interest is halved. The fee per row is already shared over the half-month
+                ' payments.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     total_interest = Math.Round(total_interest / 2, 2)
-                    total_service_fee = Math.Round(total_service_fee / 2, 2)
                 End If
                 net_amortization = Math.Round(principal + total_interest + total_service_fee, 2)
 
-                LoanAmount = Math.Round(LoanAmount - principal, 2)
+                LoanAmount = Math.Round(LoanAmount - principal - total_service_fee, 2)
 
                 mycon.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
                 mycon.Parameters.Clear()
@@ -363,6 +372,11 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
 
         Catch ex As Exception
+            Try
+                mycon.CommandText = "ROLLBACK"
+                mycon.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             ' Runs on success and on failure, so the cursor is always restored.
