@@ -41,6 +41,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             DayStart = DueDate.Day
 
             mySQLCmd.Connection = myConn
+            ' The removal and the new rows are one transaction; a failure below rolls it back.
+            mySQLCmd.CommandText = "START TRANSACTION"
+            mySQLCmd.ExecuteNonQuery()
             ' Existing rows for this loan and project are removed first, so rebuilding the
             ' schedule does not leave duplicate pay_order rows.
             mySQLCmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -50,7 +53,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             mySQLCmd.ExecuteNonQuery()
 
             ' Text box values are converted implicitly to Double. Empty or non-numeric text
-            ' throws, and the Catch reports it.
+            ' throws, and the Catch rolls back and reports it.
             LoanAmount = TextBoxLoanAmount.Text
             TotalLoanAmount = 0.0
             TotalInterest = 0.0
@@ -369,6 +372,11 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
 
         Catch ex As Exception
+            Try
+                mySQLCmd.CommandText = "ROLLBACK"
+                mySQLCmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
 
         Finally
