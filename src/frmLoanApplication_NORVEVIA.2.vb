@@ -681,7 +681,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         Try
             mySelectCommand.Connection = myConn
 
-            mySelectCommand.CommandText = "SELECT idmodepayment, modepayment FROM modepayment "
+            mySelectCommand.CommandText = "SELECT idmodepayment, modepayment FROM modepayment ORDER BY idmodepayment "
 
             myTable.Clear()
 
@@ -695,9 +695,11 @@ Partial Public Class frmLoanApplication_NORVEVIA
                 ComboBoxModePayment.DataSource = myDataSetModePayment.Tables(0)
                 ComboBoxModePayment.DisplayMember = "modepayment"
                 ComboBoxModePayment.ValueMember = "idmodepayment"
-                ' This needs at least four payment modes. With one to three rows it throws an
-                ' ArgumentOutOfRangeException, which is caught and shown as a message.
-                ComboBoxModePayment.SelectedIndex = 3
+                ' Index 3 is the fourth mode in idmodepayment order. With one to three rows no
+                ' selection is forced.
+                If myDataSetModePayment.Tables(0).Rows.Count > 3 Then
+                    ComboBoxModePayment.SelectedIndex = 3
+                End If
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
