@@ -498,7 +498,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
             If Not gbAdminStatus Then Exit Sub
             If CheckBoxPosted.Checked = True Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
 
                 ' Read the document number before RemoveCurrent, because a deleted row's current
                 ' values can no longer be read.
@@ -578,11 +578,10 @@ Partial Public Class frmLoanApplication_NORVEVIA
             ' other Unicode number characters.
             If Not Char.IsNumber(e.KeyChar) And Asc(e.KeyChar) <> 8 And Asc(e.KeyChar) <> 46 Then e.KeyChar = Chr(0)
             If Asc(e.KeyChar) = 46 Then
-                ' A second '.' is dropped.
+                ' A second '.' is dropped, and the cents after the first one are selected, so the
+                ' next digit typed replaces them. A first '.' is inserted where it is typed.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then e.KeyChar = Chr(0)
-                ' The last two characters are selected before the '.' is inserted, so the dot
-                ' replaces them. Typing '.' after "12500" gives "125.".
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
