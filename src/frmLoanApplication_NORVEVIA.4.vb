@@ -67,7 +67,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Try
     End Sub
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        If IsNumeric(TextBoxTerms.Text) Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
     End Sub
     ''' <summary>
     ''' While the caret is in the whole-number part, each edit is reformatted to 2 places and the
@@ -140,7 +140,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                 If terms_type = "YEAR" Then
                     TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
                 Else
-                    TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 4)
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
                 TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 2)
@@ -154,7 +154,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Select
     End Sub
     Private Sub ComboBoxModePayment_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxModePayment.SelectedIndexChanged
-        Calculate_NumberPayment()
+        If TextBoxTerms.Text <> "" Then Calculate_NumberPayment()
     End Sub
 
     ''' <summary>
@@ -181,9 +181,14 @@ Partial Public Class frmLoanApplication_NORVEVIA
                     Application.DoEvents()
                     CheckBoxPosted.Checked = False
                     ' Commits the pending row edit so the cleared flag is in the table before the
-                    ' adapter writes it.
-                    myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    ' adapter writes it. A failed save puts the box back.
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Text)
 
@@ -209,6 +214,8 @@ Partial Public Class frmLoanApplication_NORVEVIA
                         Me.Cursor = Cursors.Default
 
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxPosted.Checked = False
                     End If
                 End If
             End If
