@@ -323,8 +323,13 @@ Partial Public Class frmLoanApplication_NORVEVIA
             Exit Sub
         End If
 
-        ' The number of checks may not exceed the number of amortization rows.
-        If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+        If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        ' The number of checks may not exceed the number of payments: row 0 of the schedule is
+        ' the opening balance.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < CDbl(TextBoxNumberCheckToIssue.Text) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         ElseIf CDbl(TextBoxNumberCheckToIssue.Text) = 0 Or TextBoxNumberCheckToIssue.Text = "" Then
@@ -516,6 +521,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
             With DataGridViewPDC
 
                 txt = CType(e.Control, TextBox)
+                RemoveHandler txt.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
 
                 ' Only the service fee and check amount cells are limited to decimal input.
                 If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
