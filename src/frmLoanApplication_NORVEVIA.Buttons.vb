@@ -21,7 +21,13 @@ Partial Public Class frmLoanApplication_NORVEVIA
       MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+    If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    ' Row 0 of the schedule is the opening balance; the new checks pay the rows after the
+    ' existing checks.
+    If myDataSetAmortization.Tables(0).Rows.Count - 1 < myDataSetPDC.Tables(0).Rows.Count + CDbl(TextBoxNumberCheckToIssue.Text) Then
       MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
@@ -688,10 +694,13 @@ Partial Public Class frmLoanApplication_NORVEVIA
                                             tran_amount = Math.Round(CDbl(.Rows(j).Item("amount")), 2)
                                         End If
                                     Else
-                                        ' Charges without the interest_rate flag always take a
-                                        ' percentage of the loan here, even when the percentage
-                                        ' flag is off.
-                                        tran_amount = Math.Round(loan_amount * percent_value, 2)
+                                        ' Charges without the interest_rate flag take a percentage
+                                        ' of the loan or their flat amount, without term factoring.
+                                        If CBool(.Rows(j).Item("percentage")) = True Then
+                                            tran_amount = Math.Round(loan_amount * percent_value, 2)
+                                        Else
+                                            tran_amount = Math.Round(CDbl(.Rows(j).Item("amount")), 2)
+                                        End If
                                     End If
                                 End If
                                 'END RESTRUCTURE
@@ -916,6 +925,9 @@ Partial Public Class frmLoanApplication_NORVEVIA
             PymtDt = DateTimePickerFirstPayment.Value
             payday = PymtDt.Day
             mySQL.Connection = myConn
+            ' The removal and the new rows are one transaction; a failure below rolls it back.
+            mySQL.CommandText = "START TRANSACTION"
+            mySQL.ExecuteNonQuery()
             ' Rows are removed first so that running this again for the same loan and project does
             ' not leave two rows with the same pay_order.
             mySQL.CommandText = "DELETE FROM amort WHERE idloan=@idloan " & _
@@ -1242,7 +1254,12 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
         Catch ex As Exception
             ' Errors from converting non-numeric text boxes also land here. Statements already
-            ' executed before the failure are not undone by this method.
+            ' executed before the failure are rolled back.
+            Try
+                mySQL.CommandText = "ROLLBACK"
+                mySQL.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
 
         Finally
@@ -1296,8 +1313,10 @@ Partial Public Class frmLoanApplication_NORVEVIA
             ' Remove all amortization
             command.Connection = Module1.myConn
             ' Module1.myConn must already be open; it is neither opened nor closed here. The old
-            ' schedule is deleted before any text box is converted, so a non-numeric entry below
-            ' ends in the Catch after this delete has run.
+            ' schedule is deleted inside a transaction, so a non-numeric entry below ends in the
+            ' Catch, which rolls the delete back.
+            command.CommandText = "START TRANSACTION"
+            command.ExecuteNonQuery()
             command.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             command.Parameters.Clear()
             command.Parameters.AddWithValue("@idloan", CStr(Loan_ID))
@@ -1370,11 +1389,10 @@ Partial Public Class frmLoanApplication_NORVEVIA
             Interest = Math.Round((_Total_Interest / term_number), 2)
             ' Initial setup for Loan Amount
             Total_Loan_Amt = dbl_LoanAmount ' Initialize Loan Amount
-            ' Principal per row comes from the loan amount alone, so add-on interest and an
-            ' amortized service fee raise the balance without raising the regular principal, and
-            ' that extra is paid in the last row's principal. Example: 12,000.00 over 12 payments
-            ' with deducted interest and a 10% amortized fee starts at 13,200.00, takes 1,000.00 a
-            ' row and leaves 2,200.00 for the last row.
+            ' Principal per row comes from the loan amount alone. An amortized service fee raises
+            ' the balance and each row takes its fee share off it with the principal. Example:
+            ' 12,000.00 over 12 payments with deducted interest and a 10% amortized fee starts at
+            ' 13,200.00 and takes 1,000.00 principal and 100.00 fee a row.
             If RadioButtonAddOn1.Checked = True Then
                 ' Initial setup for Loan Amount
                 Total_Loan_Amt = dbl_LoanAmount + _Total_Interest
@@ -1504,20 +1522,22 @@ Partial Public Class frmLoanApplication_NORVEVIA
                     ' For Last Repayment item
                     ' To remove decimal in last row
 
+                    ' The last row's interest is worked out as on the other rows: rounded, and
+                    ' halved for semi-monthly.
+                    Interest = Math.Round((Total_Loan_Amt * Interest_Rate), 2)
+                    If ComboBoxModePayment.SelectedIndex = 2 Then
+                        Interest = Math.Round((Interest / 2), 2)
+                    End If
                     If servicefeeAmortize = True Then
-                        ' Initial setup for Principal
-                        Principal = Math.Round((Principal - (Principal - Total_Loan_Amt)), 2)
-                        ' Initial setup for Interest
-                        Interest = Total_Loan_Amt * Interest_Rate
-                        ' loan amount minus principal that make the loan balance zero.
-                        Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal), 2)
+                        ' The principal is what remains after this row's fee.
+                        Principal = Math.Round((Total_Loan_Amt - _Total_Service_Fee), 2)
+                        ' loan amount minus principal and fee that make the loan balance zero.
+                        Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal - _Total_Service_Fee), 2)
                         ' Initialize Amortization, add interest
                         Payment = Math.Round(Principal + Interest + _Total_Service_Fee, 2)
                     Else
                         ' Initial setup for Principal
                         Principal = Math.Round((Principal - (Principal - Total_Loan_Amt)), 2)
-                        ' Initial setup for Interest
-                        Interest = Total_Loan_Amt * Interest_Rate
                         ' loan amount minus principal that make the loan balance zero.
                         Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal), 2)
                         Payment = Math.Round(Principal + Interest, 2)
@@ -1562,16 +1582,14 @@ Partial Public Class frmLoanApplication_NORVEVIA
                     Exit For ' End For loop
                 End If
 
-                If Pay_Order >= 1 Then
+                ' Row 1 falls on the first-payment date; semi-monthly moves it to the 15th or the
+                ' month end of that month.
+                If Pay_Order > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     modepayment = ComboBoxModePayment.Text
                     Select Case modepayment
                         Case "DAILY"
                             datepayment = datepayment.AddDays(1)
                         Case "MONTHLY"
-                            ' On the first row MONTHLY and SEMI-MONTHLY do not advance, so row 1
-                            ' falls in the month of the first-payment date. Every other mode
-                            ' advances even on the first row, so its row 1 falls one interval
-                            ' after that date.
                             If firstLoop = False Then
                                 datepayment = datepayment.AddMonths(1)
                             End If
@@ -1644,16 +1662,15 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
                 ' Semi-monthly is detected here by list position, not by the text the date steps
                 ' compare, so reordering the payment-mode items changes which mode gets halved
-                ' interest and fee.
+                ' interest. The fee per row is already shared over the half-month payments.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     ' Semi-monthly
                     Interest = Math.Round((Interest / 2), 2)
-                    _Total_Service_Fee = Math.Round((_Total_Service_Fee / 2), 2)
                 End If
 
                 Payment = Math.Round((Principal + Interest + _Total_Service_Fee), 2)
                 ' Loan Amount after Payment
-                Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal), 2)
+                Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal - _Total_Service_Fee), 2)
 
                 ' Insert SQL command to execute add record
                 ' MYSQL Table: amort
@@ -1702,6 +1719,11 @@ Partial Public Class frmLoanApplication_NORVEVIA
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
 
         Catch ex As Exception
+            Try
+                command.CommandText = "ROLLBACK"
+                command.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             command.Dispose()
