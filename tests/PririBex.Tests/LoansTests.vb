@@ -351,6 +351,137 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>Menu item and caption of Loan Application - DM/CM Straight (its menu option on) and - Modified Interest.</summary>
+    Private Shared ReadOnly DMCMStraightAndModified As String()() = {New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - DM/CM Straight"},
+                                                                       New String() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest"}}
+
+    ''' <summary>One of DMCMStraightAndModified, opened by its menu item.</summary>
+    Private Shared Function OpenDMCMStraight(ByVal main As MDIParent1, Optional ByVal screen As String() = Nothing) As Form
+        If screen Is Nothing Then screen = DMCMStraightAndModified(0)
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application - DM/CM Straight'")
+        Return OpenLoanScreen(main, screen(0), screen(1))
+    End Function
+
+    ''' <summary>Loan Application - DM/CM Straight and - Modified Interest: a 12-month term paid QUARTERLY is 4 payments (not 48).</summary>
+    <Fact>
+    Public Sub DMCMStraightQuarterlyTermInMonthsGivesAPaymentEachQuarter()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In DMCMStraightAndModified
+                Dim f As Form = OpenDMCMStraight(main, screen)
+                SetField(f, "terms_type", "MONTH")
+                CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                mode.DropDownStyle = ComboBoxStyle.DropDown
+                mode.Text = "QUARTERLY"
+                CallPrivate(f, "Calculate_NumberPayment")
+                Assert.True(4.0 = CDbl(CType(Field(f, "TextBoxNumberPayment"), TextBox).Text), screen(1) & ": " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
+                f.Close()
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - DM/CM Straight and - Modified Interest, 12 monthly payments: Create PDC and
+    ''' Add Check write one check per payment from payment 1, and refuse more checks than payments,
+    ''' keeping the checks saved.
+    ''' </summary>
+    <Fact>
+    Public Sub DMCMStraightPostDatedChecksPayTheScheduledPaymentsAndNoMore()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim checks As String = "SELECT CONCAT(COUNT(*),' ',COUNT(DISTINCT pay_no),' ',MIN(pay_no),' ',MAX(pay_no),' ',MIN(check_date)) FROM pdc WHERE idloan=@p0"
+        Try
+            For Each screen As String() In DMCMStraightAndModified
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenDMCMStraight(main, screen)
+                CreateSchedule(f, idloan, False, True)
+                Dim boxes As String() = {"TextBoxCheckNumberPDC", "1001", "TextBoxBankAccount", "ACC", "TextBoxBankName", "BANK"}
+                For i As Integer = 0 To boxes.Length - 1 Step 2
+                    CType(Field(f, boxes(i)), TextBox).Text = boxes(i + 1)
+                Next
+                Dim count As TextBox = CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox)
+                ' Button, checks to issue, the checks saved after it, refused (more checks than payments).
+                For Each job As String() In {New String() {"ButtonCreatePDC_Click", "12", "12 12 1 12 2026-02-05", ""},
+                                             New String() {"ButtonCreatePDC_Click", "13", "12 12 1 12 2026-02-05", "refused"},
+                                             New String() {"ButtonCreatePDC_Click", "10", "10 10 1 10 2026-02-05", ""},
+                                             New String() {"ButtonAddCheck_Click", "3", "10 10 1 10 2026-02-05", "refused"},
+                                             New String() {"ButtonAddCheck_Click", "2", "12 12 1 12 2026-02-05", ""}}
+                    Messages.Clear()
+                    count.Text = job(1)
+                    Raise(f, job(0))
+                    Dim got As String = Scalar(checks, idloan) & ""
+                    Assert.True(job(2) = got AndAlso (job(3) = "") = Not MessagesText().Contains("Number of checks is more than amortization."), screen(1) & " " & job(0) & " " & job(1) & ": " & got & " " & MessagesText())
+                Next
+                f.Close()
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - DM/CM Straight and - Modified Interest, Net Proceeds > Compute: a flat charge
+    ''' (no percentage, no interest rate) of the loan's charges type is booked at its amount.
+    ''' </summary>
+    <Fact>
+    Public Sub DMCMStraightComputeBooksAFlatChargeAtItsAmount()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In DMCMStraightAndModified
+                Dim code As String = Unique("F")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
+                Dim fee As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code & "L")
+                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
+                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
+                Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
+                Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, amount, percent, percentage, debit, net_proceed) VALUES (@p0,@p1,150,0,0,0,1)", charges, fee)
+                Dim idloan As Integer = NewLoan(12000D)
+                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
+                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
+                Dim f As Form = OpenDMCMStraight(main, screen)
+                SetField(f, "Loan_ID", idloan)
+                CallPrivate(f, "RefreshLoan")
+                Messages.Clear()
+                Raise(f, "ButtonCompute_Click")
+                Dim got As Object = Scalar("SELECT ROUND(SUM(credit),2) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, fee)
+                Assert.True("150.00" = CStr(got & ""), screen(1) & ": " & CStr(got & "") & " " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - DM/CM Straight, diminishing: 12,000 with the 2% fee amortized starts at
+    ''' 12,240, and each payment takes its 1,000 principal and 20 fee off the balance, so the
+    ''' principal paid is the loan, not the loan and the fee again; 1% a month on 12,240, 11,220, ...
+    ''' 1,020 is 795.60.
+    ''' </summary>
+    <Fact>
+    Public Sub DMCMStraightDiminishingScheduleTakesTheFeeOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idloan As Integer = NewLoan(12000D)
+        Try
+            Dim f As Form = OpenDMCMStraight(main)
+            CreateSchedule(f, idloan, True, False)
+            Assert.Equal("12 12000.00 795.60 240.00 0.00 2026-02-05", CStr(Scalar("SELECT CONCAT(COUNT(*),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(interest),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2),' ',MIN(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)))
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LoansMenuOpensEachScreenOnce()
         EnsureAdmin()
