@@ -462,6 +462,31 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' Loan Application - DM/CM Straight: an emptied loan amount, interest rate or fixed fee box loses the
+    ''' focus without a conversion error.
+    ''' </summary>
+    <Fact>
+    Public Sub DMCMStraightEmptiedAmountBoxesLoseTheFocusQuietly()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Dim f As Form = OpenDMCMStraight(main)
+            Messages.Clear()
+            For Each box As String In {"TextBoxLoanAmount", "TextBoxInterestRate", "TextBoxServiceFeeFixAmt"}
+                Dim tb As TextBox = CType(Field(f, box), TextBox)
+                tb.Focus()
+                tb.Text = ""
+                CType(Field(f, "TextBoxNotes"), TextBox).Focus()
+                Pump(100)
+                Assert.True("" = tb.Text AndAlso "" = MessagesText(), box & ": " & tb.Text & " " & MessagesText())
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Loan Application - DM/CM Straight, diminishing: 12,000 with the 2% fee amortized starts at
     ''' 12,240, and each payment takes its 1,000 principal and 20 fee off the balance, so the
     ''' principal paid is the loan, not the loan and the fee again; 1% a month on 12,240, 11,220, ...
