@@ -315,6 +315,55 @@ Public Class LoansTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Loan Application - 2: a term in months paid quarterly or semi-annually gives one payment a
+    ''' quarter or a half year, so 12 months give 4 and 2 payments.
+    ''' </summary>
+    <Fact>
+    Public Sub LoanApplication2CountsQuarterlyAndSemiAnnualPaymentsOfAMonthTerm()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplication2ToolStripMenuItem_Click", "Loan Application - 2")
+            SetField(f, "terms_type", "MONTH")
+            CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
+            Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+            mode.DropDownStyle = ComboBoxStyle.DropDown
+            For Each job As String() In {New String() {"QUARTERLY", "4"}, New String() {"SEMI-ANNUAL", "2"}}
+                mode.Text = job(0)
+                CallPrivate(f, "Calculate_NumberPayment")
+                Assert.Equal(job(0) & " " & job(1), job(0) & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application New (opened beside the Loan List), diminishing, 12,000 over 12 months paid
+    ''' semi-monthly, the 2% fee amortized: each of the 24 payments carries 10 of the 240 fee.
+    ''' </summary>
+    <Fact>
+    Public Sub LoanApplicationNewSemiMonthlyScheduleCarriesTheWholeFee()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idloan As Integer = NewLoan(12000D)
+        Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application New'")
+        Try
+            Raise(main, "LoanApplicationToolStripMenuItem_Click_Menu")
+            Pump(1500)
+            Dim f As Form = main.MdiChildren.First(Function(c) c.Text = "Loan Application New")
+            CreateSchedule(f, idloan, True, False)
+            CType(Field(f, "ComboBoxModePayment"), ComboBox).Text = "SEMI-MONTHLY"
+            CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "24"
+            Messages.Clear()
+            Raise(f, "ButtonCalculateAmort2_Click")
+            Assert.Equal("24 240.00 Loan Application New: Amortization created successfully.", Scalar("SELECT CONCAT(COUNT(*),' ',FORMAT(SUM(service),2)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan) & " " & MessagesText())
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application New'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ClosingStatusClosesOnlyAPaidUpLoan()
         EnsureAdmin()
