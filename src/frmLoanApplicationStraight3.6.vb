@@ -22,9 +22,11 @@ Partial Public Class frmLoanApplicationStraight3
             myPayDay = DateFirstPayment.Day
 
             myCMD.Connection = myConn
+            myCMD.CommandText = "START TRANSACTION"
+            myCMD.ExecuteNonQuery()
 
             ' Old rows for this loan and project are removed first, so running this again rebuilds
-            ' the schedule instead of adding to it.
+            ' the schedule instead of adding to it. A box that fails to parse below rolls it back.
             myCMD.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             myCMD.Parameters.Clear()
             myCMD.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -335,8 +337,7 @@ Partial Public Class frmLoanApplicationStraight3
 
             Next
 
-            ' Reached only if every statement above ran; an exception goes straight to the message
-            ' box without it.
+            ' Reached only if every statement above ran; an exception rolls them back in the Catch.
             myCMD.CommandText = "COMMIT"
             myCMD.Parameters.Clear()
             myCMD.ExecuteNonQuery()
@@ -352,6 +353,12 @@ Partial Public Class frmLoanApplicationStraight3
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
+            Try
+                myCMD.CommandText = "ROLLBACK"
+                myCMD.Parameters.Clear()
+                myCMD.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             myCMD.Dispose()
