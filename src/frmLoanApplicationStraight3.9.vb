@@ -18,6 +18,8 @@ Partial Public Class frmLoanApplicationStraight3
             paydate = _datePayment.Day
 
             command.Connection = myConn
+            command.CommandText = "START TRANSACTION"
+            command.ExecuteNonQuery()
             ' Old rows for this loan and project are removed first, so regenerating replaces the
             ' schedule instead of appending to it.
             command.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -27,8 +29,8 @@ Partial Public Class frmLoanApplicationStraight3
             command.ExecuteNonQuery()
 
             Dim due_index As Integer = 0
-            ' CDbl throws on empty or non-numeric text. The Catch below shows the message, and by
-            ' then the delete above has already run.
+            ' CDbl throws on empty or non-numeric text. The Catch below rolls the delete above back
+            ' and shows the message.
             Dim LoanAmount As Double = CDbl(TextBoxLoanAmount.Text)
             Dim TotalLoanAmount As Double = 0
             Dim TotalInterest As Double = 0
@@ -164,7 +166,8 @@ Partial Public Class frmLoanApplicationStraight3
                         ' payments gives 3333.33 per row, 3333.34 remains after two rows, and that
                         ' becomes the last principal.
                         MPR_Principal = Math.Round(MPR_Principal - (MPR_Principal - LoanAmount), 2)
-                        MPR_Interest = LoanAmount * _InterestRate
+                        MPR_Interest = Math.Round(LoanAmount * _InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then MPR_Interest = Math.Round(MPR_Interest / 2, 2)
                         LoanAmount = Math.Round(LoanAmount - MPR_Principal, 2)
                         total_amortization = Math.Round(MPR_Principal + MPR_Interest + MPR_Service, 2)
                     Else
@@ -172,7 +175,8 @@ Partial Public Class frmLoanApplicationStraight3
                         ' Same closing step as above, but the service share is left out of the
                         ' amount.
                         MPR_Principal = Math.Round(MPR_Principal - (MPR_Principal - LoanAmount), 2)
-                        MPR_Interest = LoanAmount * _InterestRate
+                        MPR_Interest = Math.Round(LoanAmount * _InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then MPR_Interest = Math.Round(MPR_Interest / 2, 2)
                         LoanAmount = Math.Round(LoanAmount - MPR_Principal, 2)
                         total_amortization = Math.Round(MPR_Principal + MPR_Interest, 2)
                     End If
@@ -258,8 +262,8 @@ Partial Public Class frmLoanApplicationStraight3
                 ' This is keyed on the item's position in the combo list, not its text as the date
                 ' logic is, so reordering the items changes which mode gets halved.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
+                    ' The service share is already spread over the semi-monthly payment count.
                     MPR_Interest = Math.Round(MPR_Interest / 2, 2)
-                    MPR_Service = Math.Round(MPR_Service / 2, 2)
                 End If
 
                 total_amortization = Math.Round((MPR_Principal + MPR_Interest + MPR_Service), 2)
@@ -304,6 +308,12 @@ Partial Public Class frmLoanApplicationStraight3
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information + vbOKOnly, Me.Text)
         Catch ex As Exception
+            Try
+                command.CommandText = "ROLLBACK"
+                command.Parameters.Clear()
+                command.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             command.Dispose()
