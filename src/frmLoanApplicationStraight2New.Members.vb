@@ -1877,17 +1877,19 @@ Partial Public Class frmLoanApplicationStraight2New
             first_day_month = firstpayment.Day
 
             c.Connection = myConn
+            c.CommandText = "START TRANSACTION"
+            c.ExecuteNonQuery()
 
 
             ' Clearing the old rows first means running this again replaces the schedule instead
-            ' of adding a second set of pay_order rows.
+            ' of adding a second set of pay_order rows. A failure below rolls it back.
             c.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             c.Parameters.Clear()
             c.Parameters.AddWithValue("@idloan", Loan_ID)
             c.Parameters.AddWithValue("@idproject", ProjectID)
             c.ExecuteNonQuery()
             ' Blank or non-numeric text makes these implicit conversions throw, which lands in the
-            ' Catch below.
+            ' Catch below and rolls the delete back.
             Dim total_loan_amount As Double = TextBoxLoanAmount.Text
             Dim total_loan As Double = 0.00
             Dim interest_rate As Double = 0.00
@@ -2022,9 +2024,9 @@ Partial Public Class frmLoanApplicationStraight2New
             ' not move to the next month.
             Dim full_15th As Boolean = True
 
-            ' Every row, including the first, moves the date one period on before it is written.
-            ' The row for i equal to the number of payments is the last one and also updates the
-            ' header.
+            ' The first row keeps the first payment date (semi-monthly moves it to its 15th or month
+            ' end); every later row moves the date one period on before it is written. The row for i
+            ' equal to the number of payments is the last one and also updates the header.
             For i As Integer = 1 To a_no_payment
                 If i = a_no_payment Then
                     If a_no_payment > 1 Then
@@ -2122,7 +2124,7 @@ Partial Public Class frmLoanApplicationStraight2New
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    If i >= 1 Then
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 firstpayment = firstpayment.AddDays(1)
@@ -2147,7 +2149,7 @@ Partial Public Class frmLoanApplicationStraight2New
                                 Else
                                     If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
                                         Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
-                                        If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
+                                        tempDateFP = tempDateFP.AddMonths(1)
                                         tempDateFP = tempDateFP.AddDays(-1)
                                         firstpayment = tempDateFP
                                     Else
@@ -2195,17 +2197,15 @@ Partial Public Class frmLoanApplicationStraight2New
                 End If
             Next
 
-            ' Sent as plain SQL on the shared connection. No transaction object is opened in this
-            ' method.
+            ' Ends the transaction started above.
             c.CommandText = "COMMIT"
             c.Parameters.Clear()
             c.ExecuteNonQuery()
 
             FillData_Amortization()
 
-            ' amortization holds the last row's amount here, while the other boxes show the
-            ' regular per-row values.
-            TextBoxAmortization.Text = FormatNumber(amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
+            ' Like the other boxes, the regular per-row amount saved on the loan.
+            TextBoxAmortization.Text = FormatNumber(my_amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxPrincipal.Text = FormatNumber(my_principal, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxInterest.Text = FormatNumber(my_interest, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxServiceFee.Text = FormatNumber(my_sf_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
@@ -2218,6 +2218,12 @@ Partial Public Class frmLoanApplicationStraight2New
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                c.CommandText = "ROLLBACK"
+                c.Parameters.Clear()
+                c.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             c.Dispose()
