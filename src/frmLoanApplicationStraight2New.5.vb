@@ -279,10 +279,10 @@ Partial Public Class frmLoanApplicationStraight2New
                     Exit For
                 End If
 
-                If i >= 1 Then
+                If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
 
-                    ' Only MONTHLY and SEMI-MONTHLY hold the first row at the first payment date.
-                    ' The other modes step a full period even on the first row.
+                    ' The first row keeps the first payment date; semi-monthly moves it to its 15th
+                    ' or month end.
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             v_payment_date = v_payment_date.AddDays(1)
