@@ -211,7 +211,9 @@ Partial Public Class frmLoanApplicationStraight3
                     Exit For
                 End If
 
-                If due_index >= 1 Then
+                ' The first row keeps the first payment date; semi-monthly moves it to its 15th or
+                ' month end.
+                If due_index > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             _datePayment = _datePayment.AddDays(1)
