@@ -338,6 +338,34 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>Loan Application New, opened by the Loan List that Loan Application opens with that menu option.</summary>
+    Private Shared Function OpenLoanApplicationNew(ByVal main As MDIParent1) As Form
+        Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application New'")
+        Raise(main, "LoanApplicationToolStripMenuItem_Click_Menu")
+        Pump(1500)
+        Return main.MdiChildren.First(Function(c) c.Text = "Loan Application New")
+    End Function
+
+    ''' <summary>
+    ''' Loan Application New, straight, 12 monthly payments: the first falls on the first payment
+    ''' date (Feb 5) and the last on Jan 5 a year later.
+    ''' </summary>
+    <Fact>
+    Public Sub LoanApplicationNewStraightScheduleStartsOnTheFirstPaymentDate()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idloan As Integer = NewLoan(12000D)
+        Try
+            Dim f As Form = OpenLoanApplicationNew(main)
+            Messages.Clear()
+            CreateSchedule(f, idloan, False, True)
+            Assert.Equal("2026-02-05 2027-01-05 Loan Application New: Amortization created successfully.", Scalar("SELECT CONCAT(MIN(date_payment),' ',MAX(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan) & " " & MessagesText())
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application New'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Loan Application New (opened beside the Loan List), diminishing, 12,000 over 12 months paid
     ''' semi-monthly, the 2% fee amortized: each of the 24 payments carries 10 of the 240 fee.
@@ -346,12 +374,8 @@ Public Class LoansTests
     Public Sub LoanApplicationNewSemiMonthlyScheduleCarriesTheWholeFee()
         Dim main As MDIParent1 = MainWindow()
         Dim idloan As Integer = NewLoan(12000D)
-        Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
-        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application New'")
         Try
-            Raise(main, "LoanApplicationToolStripMenuItem_Click_Menu")
-            Pump(1500)
-            Dim f As Form = main.MdiChildren.First(Function(c) c.Text = "Loan Application New")
+            Dim f As Form = OpenLoanApplicationNew(main)
             CreateSchedule(f, idloan, True, False)
             CType(Field(f, "ComboBoxModePayment"), ComboBox).Text = "SEMI-MONTHLY"
             CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "24"
