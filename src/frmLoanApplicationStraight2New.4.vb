@@ -482,11 +482,19 @@ Partial Public Class frmLoanApplicationStraight2New
                 End If
 
             Case "SEMI-ANNUAL"
-                ' Doubles the term whatever terms_type is.
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                ' A YEAR term is read as years and any other term as months.
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
             Case "ANNUAL"
-                ' Takes the term as the number of payments, rounded to a whole count.
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                ' Rounded to a whole count; a term in months gives one payment a year.
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
         End Select
