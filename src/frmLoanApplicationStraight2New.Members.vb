@@ -1117,6 +1117,8 @@ Partial Public Class frmLoanApplicationStraight2New
                         TableLayout_Disable()
                         Cursor = Cursors.Default 'Change the cursor to default style.
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxPosted.Checked = False
                     End If
                 End If
             End If
