@@ -115,15 +115,15 @@ Partial Public Class frmLoanApplication_Restructure
 
     Private Sub Calculate_NumberPayment()
         ' This needs an exact match on the mode text and on terms_type, which is set outside this
-        ' method. Anything unmatched leaves the number of payments unchanged. CDbl throws on empty
-        ' text, while Val returns 0. Val also stops at the first character it cannot read, so a
-        ' grouped value like "1,234.00" reads as 1.
+        ' method. Anything unmatched leaves the number of payments unchanged. Val returns 0 for empty
+        ' text, and stops at the first character it cannot read, so a grouped value like
+        ' "1,234.00" reads as 1.
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 If terms_type = "YEAR" Then
                     ' Fractional years round to whole days. For example, 1.5 years gives 547.5,
                     ' which Math.Round takes to the even value 548.
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
                     ' A month counts as 30 days, so 3 months gives 90 payments.
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
@@ -133,33 +133,41 @@ Partial Public Class frmLoanApplication_Restructure
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
                     ' Years become 12 payments each, so 2.5 years gives 30.
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 52
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
-                Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
-                ' SEMI-ANNUAL and ANNUAL do not look at terms_type.
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other term as months.
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 ' A lump sum is always a single payment.
                 TextBoxNumberPayment.Text = 1
