@@ -292,7 +292,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
                 ' Typing a dot in an already formatted value selects the last two characters, so
                 ' the following digits replace the cents, e.g. the "00" in "12.00".
-                If Me.TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(Me.TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And Me.TextBoxLoanAmount.Text.Length > 2 Then
 
                     Me.TextBoxLoanAmount.SelectionStart = Me.TextBoxLoanAmount.Text.Length - 2
                     Me.TextBoxLoanAmount.SelectionLength = 2
@@ -465,7 +465,7 @@ Partial Public Class frmLoanApplication_Restructure2
                 ''''
                 If terms_type = "YEAR" Then
                     ' Math.Round rounds halves to even: 1.5 years gives 547.5, which becomes 548.
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then
                         ' Months count as 30 days here, so 6 months gives 180 daily payments.
@@ -478,33 +478,41 @@ Partial Public Class frmLoanApplication_Restructure2
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 24
                 Else
                     TextBoxNumberPayment.Text = (Val(TextBoxTerms.Text) * 2)
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 52
                 Else
                     TextBoxNumberPayment.Text = (Val(TextBoxTerms.Text) * 4)
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 Else
-                    TextBoxNumberPayment.Text = (Val(TextBoxTerms.Text) * 4)
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
-                ' SEMI-ANNUAL and ANNUAL take the terms as given, whatever terms_type is.
-                TextBoxNumberPayment.Text = (Val(TextBoxTerms.Text) * 2)
+                ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other term as months.
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 ' A lump sum is always a single payment.
                 TextBoxNumberPayment.Text = 1
