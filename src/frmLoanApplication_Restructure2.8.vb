@@ -20,9 +20,11 @@ Partial Public Class frmLoanApplication_Restructure2
 
             With cmd
                 .Connection = myConn
+                .CommandText = "START TRANSACTION"
+                .ExecuteNonQuery()
                 ' Removes the previous schedule so a rerun replaces it rather than appending. This
                 ' runs before the text fields are converted below. A blank or non-numeric field
-                ' then leaves the loan with no schedule rows, and the error is shown by the Catch.
+                ' then rolls it back in the Catch, which shows the error.
                 .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@idloan", CStr(Loan_ID))
@@ -239,12 +241,14 @@ Partial Public Class frmLoanApplication_Restructure2
                             ' service fee folded into the opening balance. Example: 10,000 over 3
                             ' payments of 3,333.33 leaves 3,333.34 here.
                             amort_principal = Math.Round((amort_principal - (amort_principal - amort_loan)), 2)
-                            amort_interest = amort_loan * amort_rate
+                            amort_interest = Math.Round(amort_loan * amort_rate, 2)
+                            If Me.ComboBoxModePayment.SelectedIndex = 2 Then amort_interest = Math.Round(amort_interest / 2, 2)
                             amort_loan = Math.Round((amort_loan - amort_principal), 2)
                             amort = Math.Round(amort_principal + amort_interest + amort_service_fee, 2)
                         Else
                             amort_principal = Math.Round((amort_principal - (amort_principal - amort_loan)), 2)
-                            amort_interest = amort_loan * amort_rate
+                            amort_interest = Math.Round(amort_loan * amort_rate, 2)
+                            If Me.ComboBoxModePayment.SelectedIndex = 2 Then amort_interest = Math.Round(amort_interest / 2, 2)
                             amort_loan = Math.Round((amort_loan - amort_principal), 2)
                             amort = Math.Round(amort_principal + amort_interest, 2)
                         End If
@@ -288,7 +292,9 @@ Partial Public Class frmLoanApplication_Restructure2
 
                     Else
 
-                        If amrtCounter >= 1 Then
+                        ' The first payment keeps the first payment date; semi-monthly moves it to
+                        ' its 15th or month end.
+                        If amrtCounter > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                             '----------------------------- DATEADD Maturity DAte ---------------------------
 
                             Select Case ComboBoxModePayment.Text
@@ -374,12 +380,11 @@ Partial Public Class frmLoanApplication_Restructure2
                         ' 100.00 first, then 91.67 on 9,166.67.
                         amort_interest = Math.Round(amort_loan * amort_rate, 2)
 
-                        ' Index 2 of ComboBoxModePayment gets half the period interest and service
-                        ' fee, so this depends on the item order of that list. The final payment
-                        ' above is not halved.
+                        ' Index 2 of ComboBoxModePayment gets half the period interest (the fee is
+                        ' already spread over the payment count), so this depends on the item order
+                        ' of that list. The final payment above is halved the same way.
                         If Me.ComboBoxModePayment.SelectedIndex = 2 Then
                             amort_interest = Math.Round(amort_interest / 2, 2)
-                            amort_service_fee = Math.Round(amort_service_fee / 2, 2)
 
                         End If
 
@@ -437,6 +442,12 @@ Partial Public Class frmLoanApplication_Restructure2
             End With
 
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
