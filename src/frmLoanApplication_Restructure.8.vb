@@ -61,9 +61,11 @@ Partial Public Class frmLoanApplication_Restructure
 
             ' Remove all amortization
             command.Connection = Module1.myConn
+            command.CommandText = "START TRANSACTION"
+            command.ExecuteNonQuery()
             ' Module1.myConn must already be open; it is neither opened nor closed here. The old
             ' schedule is deleted before any text box is converted, so a non-numeric entry below
-            ' ends in the Catch after this delete has run.
+            ' ends in the Catch, which rolls this delete back.
             command.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             command.Parameters.Clear()
             command.Parameters.AddWithValue("@idloan", CStr(Loan_ID))
@@ -274,7 +276,8 @@ Partial Public Class frmLoanApplication_Restructure
                         ' Initial setup for Principal
                         Principal = Math.Round((Principal - (Principal - Total_Loan_Amt)), 2)
                         ' Initial setup for Interest
-                        Interest = Total_Loan_Amt * Interest_Rate
+                        Interest = Math.Round(Total_Loan_Amt * Interest_Rate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then Interest = Math.Round(Interest / 2, 2)
                         ' loan amount minus principal that make the loan balance zero.
                         Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal), 2)
                         ' Initialize Amortization, add interest
@@ -283,7 +286,8 @@ Partial Public Class frmLoanApplication_Restructure
                         ' Initial setup for Principal
                         Principal = Math.Round((Principal - (Principal - Total_Loan_Amt)), 2)
                         ' Initial setup for Interest
-                        Interest = Total_Loan_Amt * Interest_Rate
+                        Interest = Math.Round(Total_Loan_Amt * Interest_Rate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then Interest = Math.Round(Interest / 2, 2)
                         ' loan amount minus principal that make the loan balance zero.
                         Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal), 2)
                         Payment = Math.Round(Principal + Interest, 2)
@@ -328,16 +332,15 @@ Partial Public Class frmLoanApplication_Restructure
                     Exit For ' End For loop
                 End If
 
-                If Pay_Order >= 1 Then
+                ' Row 1 keeps the first payment date; semi-monthly moves it to its 15th or month end.
+                If Pay_Order > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     modepayment = ComboBoxModePayment.Text
                     Select Case modepayment
                         Case "DAILY"
                             datepayment = datepayment.AddDays(1)
                         Case "MONTHLY"
                             ' On the first row MONTHLY and SEMI-MONTHLY do not advance, so row 1
-                            ' falls in the month of the first-payment date. Every other mode
-                            ' advances even on the first row, so its row 1 falls one interval
-                            ' after that date.
+                            ' falls in the month of the first-payment date.
                             If firstLoop = False Then
                                 datepayment = datepayment.AddMonths(1)
                             End If
@@ -410,11 +413,10 @@ Partial Public Class frmLoanApplication_Restructure
 
                 ' Semi-monthly is detected here by list position, not by the text the date steps
                 ' compare, so reordering the payment-mode items changes which mode gets halved
-                ' interest and fee.
+                ' interest. The fee is already spread over the payment count.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     ' Semi-monthly
                     Interest = Math.Round((Interest / 2), 2)
-                    _Total_Service_Fee = Math.Round((_Total_Service_Fee / 2), 2)
                 End If
 
                 Payment = Math.Round((Principal + Interest + _Total_Service_Fee), 2)
@@ -468,6 +470,12 @@ Partial Public Class frmLoanApplication_Restructure
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
 
         Catch ex As Exception
+            Try
+                command.CommandText = "ROLLBACK"
+                command.Parameters.Clear()
+                command.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             command.Dispose()
