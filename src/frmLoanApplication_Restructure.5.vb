@@ -51,6 +51,8 @@ Partial Public Class frmLoanApplication_Restructure
             PymtDt = DateTimePickerFirstPayment.Value
             payday = PymtDt.Day
             mySQL.Connection = myConn
+            mySQL.CommandText = "START TRANSACTION"
+            mySQL.ExecuteNonQuery()
             ' Rows are removed first so that running this again for the same loan and project does
             ' not leave two rows with the same pay_order.
             mySQL.CommandText = "DELETE FROM amort WHERE idloan=@idloan " & _
@@ -359,8 +361,7 @@ Partial Public Class frmLoanApplication_Restructure
                     longer_monthly = False
                 End If
             Next
-            ' This is sent as plain SQL on the shared connection, so it commits whatever that
-            ' connection has open, including the delete and inserts above.
+            ' This ends the transaction started above, with the delete and inserts.
             mySQL.CommandText = "COMMIT"
             mySQL.ExecuteNonQuery()
             FillData_Amortization()
@@ -376,8 +377,14 @@ Partial Public Class frmLoanApplication_Restructure
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Me.Text)
 
         Catch ex As Exception
-            ' Errors from converting non-numeric text boxes also land here. Statements already
-            ' executed before the failure are not undone by this method.
+            ' Errors from converting non-numeric text boxes also land here; the delete and
+            ' inserts already run are rolled back.
+            Try
+                mySQL.CommandText = "ROLLBACK"
+                mySQL.Parameters.Clear()
+                mySQL.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
 
         Finally
