@@ -102,6 +102,10 @@ Partial Public Class frmLoanApplication_Restructure2
             ' decides which SEMI-MONTHLY slot comes next.
             ils_day_payment = vDateTimePickerDueDate.Day
             cmd.Connection = myConn
+            ' The delete and the inserts run in one transaction: a box that fails to convert
+            ' below rolls the delete back.
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             'Delete amort records if it is existing
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
@@ -409,6 +413,12 @@ Partial Public Class frmLoanApplication_Restructure2
             Me.DateTimePickerMaturityDate.Value = vDateTimePickerDueDate
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
