@@ -230,6 +230,8 @@ Partial Public Class frmLoanApplication_Restructure
                             TableLayout_Disable()
                             Me.Cursor = Cursors.Default
                             MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                        Else
+                            CheckBoxPosted.Checked = False
                         End If
                     End If
 
