@@ -61,6 +61,8 @@ Partial Public Class frmLoanApplication_Restructure2
                         TableLayout_Disable()
                         Cursor = Cursors.Default 'Change the cursor to default style.
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxPosted.Checked = False
                     End If
                 End If
             End If
