@@ -217,16 +217,16 @@ Partial Public Class frmLoanApplicationStraight2New
                     ' UseNewFormula mirrors the service-fee checkbox. The two branches differ only
                     ' in whether ServicePayment goes into the final payment amount.
                     If UseNewFormula Then
-                        ' FixedPrincipal minus (FixedPrincipal minus Amortization) equals
-                        ' Amortization, so the last row takes the whole remaining balance and
-                        ' leaves it at 0. With 10,000 over 12 payments, no add-on and no fee, rows
-                        ' 1 to 11 take 833.33 each and this row takes 833.37.
-                        FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
+                        ' The last row takes the remaining balance less its fee, so the balance
+                        ' ends at 0 and the fee is not collected a second time in the principal.
+                        ' With 10,000 over 12 payments, no add-on and no fee, rows 1 to 11 take
+                        ' 833.33 each and this row takes 833.37.
+                        FixedPrincipal = Math.Round(Amortization - ServicePayment, 2)
                         InterestPayment = Math.Round(Amortization * InterestRate, 2)
                         If ComboBoxModePayment.SelectedIndex = 2 Then
                             InterestPayment = Math.Round(InterestPayment / 2, 2)
                         End If
-                        Amortization = Math.Round(Amortization - FixedPrincipal, 2)
+                        Amortization = Math.Round(Amortization - FixedPrincipal - ServicePayment, 2)
                         ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
                     Else
                         FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
@@ -350,8 +350,8 @@ Partial Public Class frmLoanApplicationStraight2New
                 End If
                 'contractual payment
                 ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
-                'pay current balance
-                Amortization = Math.Round(Amortization - FixedPrincipal, 2)
+                'pay current balance (the fee in the opening balance is paid off row by row)
+                Amortization = Math.Round(Amortization - FixedPrincipal - ServicePayment, 2)
 
                 'insert amortization
                 MysqlConn3.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
