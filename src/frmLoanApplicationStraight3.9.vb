@@ -160,15 +160,15 @@ Partial Public Class frmLoanApplicationStraight3
                     End If
                     If service_fee_deduct_amortize Then
 
-                        ' Subtracting the difference leaves MPR_Principal equal to LoanAmount, so
-                        ' the last principal takes the whole remaining balance and the balance
-                        ' ends at 0. Example with no add-on and no amortized service: 10000 over 3
-                        ' payments gives 3333.33 per row, 3333.34 remains after two rows, and that
-                        ' becomes the last principal.
-                        MPR_Principal = Math.Round(MPR_Principal - (MPR_Principal - LoanAmount), 2)
+                        ' The last principal takes the remaining balance less this row's fee, so
+                        ' the balance ends at 0 and the fee is not collected a second time.
+                        ' Example with no add-on and no amortized service: 10000 over 3 payments
+                        ' gives 3333.33 per row, 3333.34 remains after two rows, and that becomes
+                        ' the last principal.
+                        MPR_Principal = Math.Round(LoanAmount - MPR_Service, 2)
                         MPR_Interest = Math.Round(LoanAmount * _InterestRate, 2)
                         If ComboBoxModePayment.SelectedIndex = 2 Then MPR_Interest = Math.Round(MPR_Interest / 2, 2)
-                        LoanAmount = Math.Round(LoanAmount - MPR_Principal, 2)
+                        LoanAmount = Math.Round(LoanAmount - MPR_Principal - MPR_Service, 2)
                         total_amortization = Math.Round(MPR_Principal + MPR_Interest + MPR_Service, 2)
                     Else
 
@@ -259,7 +259,7 @@ Partial Public Class frmLoanApplicationStraight3
                 End If
 
                 ' Interest is taken on the balance before this row's principal is removed, which
-                ' is what makes it declining. The balance drops by principal only.
+                ' is what makes it declining. The balance drops by principal and fee.
                 MPR_Interest = Math.Round(LoanAmount * _InterestRate, 2)
                 ' This is keyed on the item's position in the combo list, not its text as the date
                 ' logic is, so reordering the items changes which mode gets halved.
@@ -269,7 +269,8 @@ Partial Public Class frmLoanApplicationStraight3
                 End If
 
                 total_amortization = Math.Round((MPR_Principal + MPR_Interest + MPR_Service), 2)
-                LoanAmount = Math.Round(LoanAmount - MPR_Principal, 2)
+                ' The amortized fee in the opening balance comes off with each row's principal.
+                LoanAmount = Math.Round(LoanAmount - MPR_Principal - MPR_Service, 2)
                 command.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
                 command.Parameters.Clear()
                 command.Parameters.AddWithValue("@idproject", ProjectID)
