@@ -138,11 +138,11 @@ Partial Public Class frmLoanApplication_Restructure
             Interest = Math.Round((_Total_Interest / term_number), 2)
             ' Initial setup for Loan Amount
             Total_Loan_Amt = dbl_LoanAmount ' Initialize Loan Amount
-            ' Principal per row comes from the loan amount alone, so add-on interest and an
-            ' amortized service fee raise the balance without raising the regular principal, and
-            ' that extra is paid in the last row's principal. Example: 12,000.00 over 12 payments
-            ' with deducted interest and a 10% amortized fee starts at 13,200.00, takes 1,000.00 a
-            ' row and leaves 2,200.00 for the last row.
+            ' Principal per row comes from the loan amount alone, so add-on interest raises the
+            ' balance without raising the regular principal, and that extra is paid in the last
+            ' row's principal. An amortized service fee is in the balance too and comes off row by
+            ' row with each row's fee. Example: 12,000.00 over 12 payments with deducted interest
+            ' and a 10% amortized fee starts at 13,200.00 and takes 1,000.00 + 100.00 a row.
             If RadioButtonAddOn1.Checked = True Then
                 ' Initial setup for Loan Amount
                 Total_Loan_Amt = dbl_LoanAmount + _Total_Interest
@@ -274,12 +274,12 @@ Partial Public Class frmLoanApplication_Restructure
 
                     If servicefeeAmortize = True Then
                         ' Initial setup for Principal
-                        Principal = Math.Round((Principal - (Principal - Total_Loan_Amt)), 2)
+                        Principal = Math.Round(Total_Loan_Amt - _Total_Service_Fee, 2)
                         ' Initial setup for Interest
                         Interest = Math.Round(Total_Loan_Amt * Interest_Rate, 2)
                         If ComboBoxModePayment.SelectedIndex = 2 Then Interest = Math.Round(Interest / 2, 2)
                         ' loan amount minus principal that make the loan balance zero.
-                        Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal), 2)
+                        Total_Loan_Amt = Math.Round(Total_Loan_Amt - Principal - _Total_Service_Fee, 2)
                         ' Initialize Amortization, add interest
                         Payment = Math.Round(Principal + Interest + _Total_Service_Fee, 2)
                     Else
@@ -421,7 +421,7 @@ Partial Public Class frmLoanApplication_Restructure
 
                 Payment = Math.Round((Principal + Interest + _Total_Service_Fee), 2)
                 ' Loan Amount after Payment
-                Total_Loan_Amt = Math.Round((Total_Loan_Amt - Principal), 2)
+                Total_Loan_Amt = Math.Round(Total_Loan_Amt - Principal - _Total_Service_Fee, 2)
 
                 ' Insert SQL command to execute add record
                 ' MYSQL Table: amort
