@@ -235,15 +235,15 @@ Partial Public Class frmLoanApplication_Restructure2
                         End If
 
                         If amort_interestAmortize Then
-                            ' Principal minus (principal minus balance) is just the remaining
-                            ' balance, so the final payment clears whatever is left and ends at
-                            ' zero. This includes rounding residue and any add-on interest or
-                            ' service fee folded into the opening balance. Example: 10,000 over 3
-                            ' payments of 3,333.33 leaves 3,333.34 here.
-                            amort_principal = Math.Round((amort_principal - (amort_principal - amort_loan)), 2)
+                            ' The final principal is the remaining balance less this row's fee,
+                            ' so the balance ends at zero without collecting the fee again. This
+                            ' includes rounding residue and any add-on interest folded into the
+                            ' opening balance. Example: 10,000 over 3 payments of 3,333.33 leaves
+                            ' 3,333.34 here.
+                            amort_principal = Math.Round(amort_loan - amort_service_fee, 2)
                             amort_interest = Math.Round(amort_loan * amort_rate, 2)
                             If Me.ComboBoxModePayment.SelectedIndex = 2 Then amort_interest = Math.Round(amort_interest / 2, 2)
-                            amort_loan = Math.Round((amort_loan - amort_principal), 2)
+                            amort_loan = Math.Round(amort_loan - amort_principal - amort_service_fee, 2)
                             amort = Math.Round(amort_principal + amort_interest + amort_service_fee, 2)
                         Else
                             amort_principal = Math.Round((amort_principal - (amort_principal - amort_loan)), 2)
@@ -390,7 +390,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
                         amort = Math.Round(amort_principal + amort_interest + amort_service_fee, 2)
 
-                        amort_loan = Math.Round(amort_loan - amort_principal, 2)
+                        amort_loan = Math.Round(amort_loan - amort_principal - amort_service_fee, 2)
 
                         '----------------------------- Variable Amortization ---------------------------
                         .CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
