@@ -338,6 +338,34 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Diminishing schedule on Loan Application - 2, - Restructure 2 and - Restructure (12,000 at 12%
+    ''' a year over 12 months, 2% fee amortized): the fee comes off the balance row by row and is
+    ''' collected once (12,000 principal, 240 fee, 1% a month on 12,240, 11,220, ... = 795.60), and
+    ''' the first payment falls on the first payment date.
+    ''' </summary>
+    <Fact>
+    Public Sub LoanApplication2AndRestructureDiminishingSchedulesCollectTheFeeOnce()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In {New String() {"LoanApplication2ToolStripMenuItem_Click", "Loan Application - 2", "1"},
+                                            New String() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure 2", "1"},
+                                            New String() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure", "0"}}
+                Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Loan Application - Restructure 2'", CInt(screen(2)))
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                Messages.Clear()
+                CreateSchedule(f, idloan, True, False)
+                Dim got As String = screen(1) & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' ',FORMAT(SUM(principal),2),' ',FORMAT(SUM(interest),2),' ',FORMAT(SUM(service),2),' ',MIN(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
+                Assert.True(screen(1) & ": 12 12,000.00 795.60 240.00 2026-02-05" = got, got & " " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application - Restructure 2'")
+            CloseChildren(main)
+        End Try
+    End Sub
+
     ''' <summary>Loan Application New, opened by the Loan List that Loan Application opens with that menu option.</summary>
     Private Shared Function OpenLoanApplicationNew(ByVal main As MDIParent1) As Form
         Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
