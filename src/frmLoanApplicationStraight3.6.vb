@@ -150,16 +150,16 @@ Partial Public Class frmLoanApplicationStraight3
 
                                 '15TH
                                 If bol15th30th = True Then
-                                    Dim nextEnternMonth As Date = CDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay15th & "-" & Year(DateFirstPayment).ToString())
+                                    Dim nextEnternMonth As Date = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay15th & "-" & Year(DateFirstPayment).ToString())
                                     If is1stEntry = False Then
                                         nextEnternMonth = nextEnternMonth.AddMonths(1)
                                     End If
                                     DateFirstPayment = nextEnternMonth
                                 Else
                                     '30TH
-                                    If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString) Then
                                         Dim nextMonthFirstDay As String = Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString
-                                        Dim nextEnternMonthFirstDay As Date = CDate(nextMonthFirstDay)
+                                        Dim nextEnternMonthFirstDay As Date = ToDateMdy(nextMonthFirstDay)
                                         'ADD ONE MONTH
                                         If is1stEntry = False Then
                                             nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddMonths(1)
@@ -168,7 +168,7 @@ Partial Public Class frmLoanApplicationStraight3
                                         nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddDays(-1)
                                         DateFirstPayment = nextEnternMonthFirstDay
                                     Else
-                                        Dim nextEnternMonth As Date = CDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString())
+                                        Dim nextEnternMonth As Date = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString())
                                         DateFirstPayment = nextEnternMonth
 
                                     End If
@@ -266,17 +266,17 @@ Partial Public Class frmLoanApplicationStraight3
                             If bol15th30th = True Then
                                 ' This month's 15th plus one month, so the date moves to the 15th
                                 ' of the following month.
-                                Dim nextEnternMonth As Date = CDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay15th & "-" & Year(DateFirstPayment).ToString())
+                                Dim nextEnternMonth As Date = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay15th & "-" & Year(DateFirstPayment).ToString())
                                 If is1stEntry = False Then
                                     nextEnternMonth = nextEnternMonth.AddMonths(1)
                                 End If
                                 DateFirstPayment = nextEnternMonth
                             Else
                                 '30TH
-                                If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString) Then
                                     Dim nextMonthFirstDay = Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString
 
-                                    Dim nextEnternMonthFirstDay As Date = CDate(nextMonthFirstDay)
+                                    Dim nextEnternMonthFirstDay As Date = ToDateMdy(nextMonthFirstDay)
                                     'ADD ONE MONTH
                                     If is1stEntry = False Then
                                         nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddMonths(1)
@@ -285,7 +285,7 @@ Partial Public Class frmLoanApplicationStraight3
                                     nextEnternMonthFirstDay = nextEnternMonthFirstDay.AddDays(-1)
                                     DateFirstPayment = nextEnternMonthFirstDay
                                 Else
-                                    Dim nextEnternMonth As Date = CDate(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString())
+                                    Dim nextEnternMonth As Date = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & strDay30th & "-" & Year(DateFirstPayment).ToString())
                                     DateFirstPayment = nextEnternMonth
                                 End If
                             End If
@@ -366,5 +366,14 @@ Partial Public Class frmLoanApplicationStraight3
         End Try
     End Sub
 
+    ''' <summary>Reads a month-day-year text built from a date's parts, whatever the regional format.</summary>
+    Private Shared Function IsDateMdy(ByVal s As String) As Boolean
+        Dim d As Date
+        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+    End Function
+
+    Private Shared Function ToDateMdy(ByVal s As String) As Date
+        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
+    End Function
 
 End Class
