@@ -124,10 +124,10 @@ Partial Public Class frmLoanApplicationStraight3
                                 _datePayment = _datePayment.AddMonths(1)
                                 ' Same day clamping as the regular rows, applied to the final
                                 ' installment.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString) Then 'for semimonthly_month_30
-                                    _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString) Then 'for semimonthly_month_30
+                                    _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
                                 Else
-                                    _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString)
+                                    _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString)
                                 End If
                             Case "WEEKLY"
                                 _datePayment = _datePayment.AddDays(7)
@@ -135,15 +135,14 @@ Partial Public Class frmLoanApplicationStraight3
                                 If do_once Then 'check for payments on every 15
                                     ' On the last row the 15th always moves one month on, because
                                     ' the first-row exception no longer applies.
-                                    _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly1st & "-" & Year(_datePayment).ToString).AddMonths(1)
+                                    _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly1st & "-" & Year(_datePayment).ToString).AddMonths(1)
                                 Else
-                                    ' The built string is month-day-year. IsDate and CDate read it
-                                    ' with the current culture, so this assumes month-first date
-                                    ' parsing.
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString) Then
-                                        _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
+                                    ' The built string is month-day-year, read as such whatever the
+                                    ' regional format.
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString) Then
+                                        _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
                                     Else
-                                        _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString)
+                                        _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString)
                                     End If
                                 End If
                             Case "QUARTERLY"
@@ -225,26 +224,26 @@ Partial Public Class frmLoanApplicationStraight3
                             ' last day: 04-31 is not a date, so 04-01 plus a month minus a day
                             ' gives 04-30. paydate keeps the first payment's day, so a month
                             ' clamped to 30 goes back to 31 when the next month has one.
-                            If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString) Then 'for semimonthly_month_30
-                                _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
+                            If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString) Then 'for semimonthly_month_30
+                                _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
                             Else
-                                _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString)
+                                _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & paydate & "-" & Year(_datePayment).ToString)
                             End If
                         Case "WEEKLY"
                             _datePayment = _datePayment.AddDays(7)
                         Case "SEMI-MONTHLY"
                             If do_once Then 'check for payments on every 15
-                                _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly1st & "-" & Year(_datePayment).ToString)
+                                _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly1st & "-" & Year(_datePayment).ToString)
                                 ' The 15th moves to the next month only after the first row, while
                                 ' the month-end row stays in the current month. With a first
                                 ' payment on day 10 the dates run 15th, month end, 15th of the
                                 ' next month, and so on.
                                 If Not SemiMonthEndYes Then _datePayment = _datePayment.AddMonths(1)
                             Else
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString) Then
-                                    _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString) Then
+                                    _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-01-" & Year(_datePayment).ToString).AddMonths(1).AddDays(-1)
                                 Else
-                                    _datePayment = CDate(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString)
+                                    _datePayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(_datePayment).ToString, 2) & "-" & mday_semimonthly_end & "-" & Year(_datePayment).ToString)
                                 End If
                             End If
                         Case "QUARTERLY"
