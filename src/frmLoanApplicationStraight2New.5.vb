@@ -185,22 +185,22 @@ Partial Public Class frmLoanApplicationStraight2New
                             Case "MONTHLY"
                                 v_payment_date = v_payment_date.AddMonths(1)
 
-                                If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                If IsDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
+                                    v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
                                 Else
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
+                                    v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
                                 End If
                             Case "WEEKLY"
                                 v_payment_date = v_payment_date.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If NewContract Then
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
+                                    v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
                                     v_payment_date = v_payment_date.AddMonths(1)
                                 Else
-                                    If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
-                                        v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                    If IsDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
+                                        v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
                                     Else
-                                        v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
+                                        v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
                                     End If
                                 End If
                             Case "QUARTERLY"
@@ -295,14 +295,14 @@ Partial Public Class frmLoanApplicationStraight2New
                                 v_payment_date = v_payment_date.AddMonths(1)
                             End If
 
-                            ' Dates are rebuilt as month-day-year text, so IsDate and CDate must
-                            ' read them under a culture that puts the month first. When the month
+                            ' Dates are rebuilt as month-day-year text and read as such whatever
+                            ' the regional format. When the month
                             ' lacks that day, the first of the month plus one month minus one day
                             ' gives its last day: day 31 in April becomes April 30.
-                            If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
-                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                            If IsDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
+                                v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
                             Else
-                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
+                                v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
                             End If
                         Case "WEEKLY"
                             v_payment_date = v_payment_date.AddDays(7)
@@ -313,15 +313,15 @@ Partial Public Class frmLoanApplicationStraight2New
                             ' is converted without an IsDate check, so a day not valid in that
                             ' month throws and the run ends in the Catch.
                             If NewContract Then
-                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
+                                v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
                                 If Not LumpSum Then
                                     v_payment_date = v_payment_date.AddMonths(1)
                                 End If
                             Else
-                                If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                If IsDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
+                                    v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
                                 Else
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
+                                    v_payment_date = ToDateMdy(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
                                 End If
                             End If
                         Case "QUARTERLY"
@@ -564,4 +564,15 @@ Partial Public Class frmLoanApplicationStraight2New
             Cursor = Cursors.Default
         End Try
     End Sub
+
+    ''' <summary>Reads a month-day-year text built from a date's parts, whatever the regional format.</summary>
+    Private Shared Function IsDateMdy(ByVal s As String) As Boolean
+        Dim d As Date
+        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+    End Function
+
+    Private Shared Function ToDateMdy(ByVal s As String) As Date
+        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
+    End Function
+
 End Class
