@@ -163,42 +163,42 @@ Partial Public Class frmLoanApplication_Restructure
                                 PymtDt = PymtDt.AddDays(1)
                             Case ("MONTHLY")
                                 PymtDt = PymtDt.AddMonths(1)
-                                ' The date string is built month-day-year, and IsDate and CDate
-                                ' read it with the current culture. Reapplying the original payday
+                                ' The date string is built month-day-year and read as such whatever
+                                ' the regional format. Reapplying the original payday
                                 ' stops a short month from dragging later dates earlier.
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                                If Not IsDate(days_actual) Then
+                                If Not IsDateMdy(days_actual) Then
                                     ' When the payday does not exist in this month, the date falls
                                     ' back to the month's last day. For example, payday 31 in
                                     ' February 2024: 02-01-2024 plus one month minus one day is
                                     ' 02-29-2024. The next month then returns to 03-31-2024.
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString
-                                    Dim tmp As Date = CDate(days_actual)
+                                    Dim tmp As Date = ToDateMdy(days_actual)
                                     tmp = tmp.AddMonths(1)
                                     tmp = tmp.AddDays(-1)
                                     PymtDt = tmp
                                 Else
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                                    PymtDt = CDate(days_actual)
+                                    PymtDt = ToDateMdy(days_actual)
                                 End If
                             Case ("WEEKLY")
                                 PymtDt = PymtDt.AddDays(7)
                             Case ("SEMI-MONTHLY")
                                 If normal_days Then
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & end_normal_days_half & "-" & Year(PymtDt).ToString
-                                    Dim tmp As Date = CDate(days_actual)
+                                    Dim tmp As Date = ToDateMdy(days_actual)
                                     If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                     PymtDt = tmp
                                 Else
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                    If Not IsDate(days_actual) Then
-                                        Dim tmp As Date = CDate(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString)
+                                    If Not IsDateMdy(days_actual) Then
+                                        Dim tmp As Date = ToDateMdy(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString)
                                         If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                         tmp = tmp.AddDays(-1)
                                         PymtDt = tmp
                                     Else
                                         days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                        Dim tmp As Date = CDate(days_actual)
+                                        Dim tmp As Date = ToDateMdy(days_actual)
                                         PymtDt = tmp
                                     End If
                                 End If
@@ -282,15 +282,15 @@ Partial Public Class frmLoanApplication_Restructure
                         Case ("MONTHLY")
                             PymtDt = PymtDt.AddMonths(1)
                             days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                            If Not IsDate(days_actual) Then
+                            If Not IsDateMdy(days_actual) Then
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString
-                                Dim tmp As Date = CDate(days_actual)
+                                Dim tmp As Date = ToDateMdy(days_actual)
                                 tmp = tmp.AddMonths(1)
                                 tmp = tmp.AddDays(-1)
                                 PymtDt = tmp
                             Else
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                                PymtDt = CDate(days_actual)
+                                PymtDt = ToDateMdy(days_actual)
                             End If
                         Case ("WEEKLY")
                             PymtDt = PymtDt.AddDays(7)
@@ -299,21 +299,21 @@ Partial Public Class frmLoanApplication_Restructure
                             ' month-end date, the 15th is moved into the next month.
                             If normal_days Then
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & end_normal_days_half & "-" & Year(PymtDt).ToString
-                                Dim tmp As Date = CDate(days_actual)
+                                Dim tmp As Date = ToDateMdy(days_actual)
                                 If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                 PymtDt = tmp
                             Else
                                 ' This uses the 31st, or the month's last day when the 31st does
                                 ' not exist. For example, April gives 04-30.
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                If Not IsDate(days_actual) Then
-                                    Dim tmp As Date = CDate(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01" & "-" & Year(PymtDt).ToString)
+                                If Not IsDateMdy(days_actual) Then
+                                    Dim tmp As Date = ToDateMdy(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01" & "-" & Year(PymtDt).ToString)
                                     If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                     tmp = tmp.AddDays(-1)
                                     PymtDt = tmp
                                 Else
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                    Dim tmp As Date = CDate(days_actual)
+                                    Dim tmp As Date = ToDateMdy(days_actual)
                                     PymtDt = tmp
                                 End If
                             End If
@@ -392,5 +392,15 @@ Partial Public Class frmLoanApplication_Restructure
             Cursor = Cursors.Default
         End Try
     End Sub
+
+    ''' <summary>Reads a month-day-year text built from a date's parts, whatever the regional format.</summary>
+    Private Shared Function IsDateMdy(ByVal s As String) As Boolean
+        Dim d As Date
+        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+    End Function
+
+    Private Shared Function ToDateMdy(ByVal s As String) As Date
+        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
+    End Function
 
 End Class
