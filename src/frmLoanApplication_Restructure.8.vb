@@ -225,14 +225,14 @@ Partial Public Class frmLoanApplication_Restructure
                             Case "MONTHLY"
                                 datepayment = datepayment.AddMonths(1)
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                                If Not IsDate(psql) Then
-                                    computed_end_date = CDate(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
+                                If Not IsDateMdy(psql) Then
+                                    computed_end_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
                                     computed_end_date = computed_end_date.AddMonths(1)
                                     computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                     datepayment = computed_end_date
                                 Else
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                                    datepayment = psql
+                                    datepayment = ToDateMdy(psql)
                                 End If
                             Case "WEEKLY"
                                 datepayment = datepayment.AddDays(7)
@@ -240,21 +240,21 @@ Partial Public Class frmLoanApplication_Restructure
                                 ' 15, then end of month, then next month 15
                                 If sp15 = True Then
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsp15 & "-" & Year(datepayment).ToString()
-                                    computed_end_date = CDate(psql)
+                                    computed_end_date = ToDateMdy(psql)
                                     computed_end_date = computed_end_date.AddMonths(1)
                                     datepayment = computed_end_date
                                 Else
                                     ' if sp15 = False
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                    If Not IsDate(psql) Then
+                                    If Not IsDateMdy(psql) Then
                                         ' Check if month is diff to apply to end of each month
-                                        computed_end_date = CDate(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
+                                        computed_end_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
                                         computed_end_date = computed_end_date.AddMonths(1)
                                         computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                         datepayment = computed_end_date
                                     Else
                                         psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                        datepayment = CDate(psql)
+                                        datepayment = ToDateMdy(psql)
                                     End If
                                 End If
                             Case "QUARTERLY"
@@ -346,16 +346,16 @@ Partial Public Class frmLoanApplication_Restructure
                             End If
                             ' Equal amounts on every month
                             psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                            If Not IsDate(psql) Then
+                            If Not IsDateMdy(psql) Then
                                 ' The first of the month plus one month minus one day is that
                                 ' month's last day, e.g. the 29th for February in a leap year.
-                                computed_end_date = CDate(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
+                                computed_end_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
                                 computed_end_date = computed_end_date.AddMonths(1)
                                 computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                 datepayment = computed_end_date
                             Else
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                                datepayment = psql
+                                datepayment = ToDateMdy(psql)
                             End If
                         Case "WEEKLY"
                             datepayment = datepayment.AddDays(7)
@@ -370,7 +370,7 @@ Partial Public Class frmLoanApplication_Restructure
                             If sp15 = True Then
                                 ' loop 2 months. 1 for now that is 15, and 1 next month 15
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsp15 & "-" & Year(datepayment).ToString()
-                                computed_end_date = CDate(psql)
+                                computed_end_date = ToDateMdy(psql)
                                 ' Next month 15
                                 If firstLoop = False Then
                                     computed_end_date = computed_end_date.AddMonths(1)
@@ -379,16 +379,16 @@ Partial Public Class frmLoanApplication_Restructure
                             Else
                                 ' if sp15 = False
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                If Not IsDate(psql) Then
+                                If Not IsDateMdy(psql) Then
                                     ' Check if month is diff to apply to end of each month
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString()
-                                    computed_end_date = CDate(psql)
+                                    computed_end_date = ToDateMdy(psql)
                                     computed_end_date = computed_end_date.AddMonths(1)
                                     computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                     datepayment = computed_end_date
                                 Else
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                    datepayment = CDate(psql)
+                                    datepayment = ToDateMdy(psql)
                                 End If
                             End If
                         Case "QUARTERLY"
