@@ -221,35 +221,35 @@ Partial Public Class frmLoanApplication_Restructure2
                             Case "MONTHLY"
                                 vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(1)
                                 ' Same due-date rules as for the regular rows below.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                     vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                    vNextDate = CDate(vFirstOfMonth)
+                                    vNextDate = ToDateMdy(vFirstOfMonth)
                                     vNextDate = vNextDate.AddMonths(1)
                                     vNextDate = vNextDate.AddDays(-1)
                                     vDateTimePickerDueDate = vNextDate
                                 Else
-                                    vDateTimePickerDueDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    vDateTimePickerDueDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
                                 End If
                             Case "WEEKLY"
                                 vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If vMonthly Then
-                                    vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                     If Not vsemi_monthly Then
                                         vNextDate = vNextDate.AddMonths(1)
                                     End If
                                     vDateTimePickerDueDate = vNextDate
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                         vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                        vNextDate = CDate(vFirstOfMonth)
+                                        vNextDate = ToDateMdy(vFirstOfMonth)
                                         If Not vsemi_monthly Then
                                             vNextDate = vNextDate.AddMonths(1)
                                         End If
                                         vNextDate = vNextDate.AddDays(-1)
                                         vDateTimePickerDueDate = vNextDate
                                     Else
-                                        vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                        vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                         vDateTimePickerDueDate = vNextDate
                                     End If
                                 End If
@@ -324,14 +324,14 @@ Partial Public Class frmLoanApplication_Restructure2
                             ' drifting. When that day does not exist in the target month, IsDate
                             ' fails and the due date falls to the month's last day: first of month
                             ' plus one month minus one day.
-                            If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                            If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                 vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                vNextDate = CDate(vFirstOfMonth)
+                                vNextDate = ToDateMdy(vFirstOfMonth)
                                 vNextDate = vNextDate.AddMonths(1)
                                 vNextDate = vNextDate.AddDays(-1)
                                 vDateTimePickerDueDate = vNextDate
                             Else
-                                vDateTimePickerDueDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
+                                vDateTimePickerDueDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
                             End If
                         Case "WEEKLY"
                             vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(7)
@@ -340,7 +340,7 @@ Partial Public Class frmLoanApplication_Restructure2
                             ' month. After a month-end row, the next due date is the 15th of the
                             ' following month.
                             If vMonthly Then
-                                vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                 If Not vsemi_monthly Then
                                     vNextDate = vNextDate.AddMonths(1)
                                 End If
@@ -349,16 +349,16 @@ Partial Public Class frmLoanApplication_Restructure2
                                 ' Month-end slot: day vLastDayOfMonth in the same month as the
                                 ' previous mid-month row. If that day does not exist, such as 31
                                 ' in a 30-day month, the month's last day is used.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                     vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                    vNextDate = CDate(vFirstOfMonth)
+                                    vNextDate = ToDateMdy(vFirstOfMonth)
                                     If Not vsemi_monthly Then
                                         vNextDate = vNextDate.AddMonths(1)
                                     End If
                                     vNextDate = vNextDate.AddDays(-1)
                                     vDateTimePickerDueDate = vNextDate
                                 Else
-                                    vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                     vDateTimePickerDueDate = vNextDate
                                 End If
                             End If
@@ -431,4 +431,15 @@ Partial Public Class frmLoanApplication_Restructure2
     Private Sub CheckBoxPosted_Click(sender As Object, e As EventArgs) Handles CheckBoxPosted.Click
         PostTran()
     End Sub
+
+    ''' <summary>Reads a month-day-year text built from a date's parts, whatever the regional format.</summary>
+    Private Shared Function IsDateMdy(ByVal s As String) As Boolean
+        Dim d As Date
+        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+    End Function
+
+    Private Shared Function ToDateMdy(ByVal s As String) As Date
+        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
+    End Function
+
 End Class
