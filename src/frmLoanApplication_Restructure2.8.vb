@@ -179,18 +179,18 @@ Partial Public Class frmLoanApplication_Restructure2
 
                                     'check if end of month or not
                                     Dim dateTemp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                    If Not IsDate(dateTemp) Then
+                                    If Not IsDateMdy(dateTemp) Then
                                         '31 february does not exist!
 
                                         Dim today As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                        Dim first_day As Date = CDate(today)
+                                        Dim first_day As Date = ToDateMdy(today)
                                         first_day = first_day.AddMonths(1)
                                         first_day = first_day.AddDays(-1)
                                         dtp = first_day
 
                                     Else
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                        dtp = CDate(temp)
+                                        dtp = ToDateMdy(temp)
                                     End If
 
 
@@ -199,22 +199,22 @@ Partial Public Class frmLoanApplication_Restructure2
                                 Case "SEMI-MONTHLY"
                                     If carry_over Then
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & first_half & "-" & Year(dtp).ToString
-                                        Dim s As Date = CDate(temp)
+                                        Dim s As Date = ToDateMdy(temp)
                                         s = s.AddMonths(1)
                                         dtp = s
                                     Else
 
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString
-                                        If Not IsDate(temp) Then
+                                        If Not IsDateMdy(temp) Then
                                             Dim today2 As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                            Dim first_day2 As Date = CDate(today2)
+                                            Dim first_day2 As Date = ToDateMdy(today2)
                                             first_day2 = first_day2.AddMonths(1)
                                             first_day2 = first_day2.AddDays(-1)
                                             dtp = first_day2
                                         Else
 
 
-                                            Dim s As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
+                                            Dim s As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
                                             dtp = s
 
                                         End If
@@ -310,11 +310,11 @@ Partial Public Class frmLoanApplication_Restructure2
 
                                     'check if end of month or not
                                     Dim dateTemp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                    If Not IsDate(dateTemp) Then
+                                    If Not IsDateMdy(dateTemp) Then
 
                                         '31 february does not exist!
                                         Dim today As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                        Dim first_day As Date = CDate(today)
+                                        Dim first_day As Date = ToDateMdy(today)
                                         first_day = first_day.AddMonths(1)
                                         first_day = first_day.AddDays(-1)
                                         dtp = first_day
@@ -322,7 +322,7 @@ Partial Public Class frmLoanApplication_Restructure2
                                     Else
 
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                        dtp = CDate(temp)
+                                        dtp = ToDateMdy(temp)
                                     End If
 
 
@@ -335,7 +335,7 @@ Partial Public Class frmLoanApplication_Restructure2
                                     ' sits in the earlier month before AddMonths(1).
                                     If carry_over Then
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & first_half & "-" & Year(dtp).ToString
-                                        Dim s As Date = CDate(temp)
+                                        Dim s As Date = ToDateMdy(temp)
                                         If Not not_add_first Then
                                             s = s.AddMonths(1)
                                         End If
@@ -344,10 +344,10 @@ Partial Public Class frmLoanApplication_Restructure2
 
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString
 
-                                        If Not IsDate(temp) Then
+                                        If Not IsDateMdy(temp) Then
 
                                             Dim today As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                            Dim first_day As Date = CDate(today)
+                                            Dim first_day As Date = ToDateMdy(today)
                                             first_day = first_day.AddMonths(1)
                                             first_day = first_day.AddDays(-1)
                                             dtp = first_day
@@ -356,7 +356,7 @@ Partial Public Class frmLoanApplication_Restructure2
                                         Else
 
 
-                                            Dim s As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
+                                            Dim s As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
                                             dtp = s
 
                                         End If
