@@ -376,19 +376,23 @@ Public Class LoansTests
     End Function
 
     ''' <summary>
-    ''' Loan Application New, straight, 12 monthly payments: the first falls on the first payment
-    ''' date (Feb 5) and the last on Jan 5 a year later.
+    ''' Loan Application New, straight, 12 monthly payments, on a day-first regional format: the
+    ''' first falls on the first payment date (Feb 5) and the last on Jan 5 a year later.
     ''' </summary>
     <Fact>
     Public Sub LoanApplicationNewStraightScheduleStartsOnTheFirstPaymentDate()
         Dim main As MDIParent1 = MainWindow()
         Dim idloan As Integer = NewLoan(12000D)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
             Dim f As Form = OpenLoanApplicationNew(main)
             Messages.Clear()
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
             CreateSchedule(f, idloan, False, True)
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             Assert.Equal("2026-02-05 2027-01-05 Loan Application New: Amortization created successfully.", Scalar("SELECT CONCAT(MIN(date_payment),' ',MAX(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan) & " " & MessagesText())
         Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application New'")
             CloseChildren(main)
         End Try
