@@ -49,6 +49,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             pay_day = firstPaymentDate.Day
             Com.Connection = myConn
             'DELETE FIRST THE PAYMENTS
+            ' Inside a transaction, so input that fails to convert below rolls the delete back.
+            Com.CommandText = "START TRANSACTION"
+            Com.ExecuteNonQuery()
             Com.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             Com.Parameters.Clear()
             Com.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -343,6 +346,12 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             DateTimePickerMaturityDate.Value = firstPaymentDate
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
         Catch ex As Exception
+            Try
+                Com.Parameters.Clear()
+                Com.CommandText = "ROLLBACK"
+                Com.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             Com.Dispose()
