@@ -99,7 +99,7 @@ Partial Public Class frmLoanApplicationWithShare
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
+        If TextBoxTerms.Text <> "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxTerms_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.TextChanged
@@ -132,8 +132,7 @@ Partial Public Class frmLoanApplicationWithShare
 
     ''' <summary>
     ''' Turns the term, counted in terms_type units, into a payment count for the selected mode. A
-    ''' mode or terms_type matching no case leaves the field unchanged. The YEAR branches use CDbl,
-    ''' which throws on empty text, while Val gives 0.
+    ''' mode or terms_type matching no case leaves the field unchanged. Empty terms count as 0.
     ''' </summary>
     Private Sub Calculate_NumberPayment()
         Select Case ComboBoxModePayment.Text
@@ -141,56 +140,62 @@ Partial Public Class frmLoanApplicationWithShare
                 'Daily word equivalence
                 If terms_type = "YEAR" Then
                     ' Math.Round rounds halves to even: 0.5 year gives 182.5, which becomes 182.
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() * 365, 0)
                 ElseIf terms_type = "MONTH" Then
                     ' A month counts as 30 days: 6 months give 180.
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TermsValue() * 30
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TermsValue()
                 End If
             Case "MONTHLY"
                 'Monthly word equivalence
                 If terms_type = "YEAR" Then
                     ' 1.5 years give 18 payments.
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    TextBoxNumberPayment.Text = TermsValue() * 12
                 ElseIf terms_type = "MONTH" Then
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
                 End If
             Case "SEMI-MONTHLY"
                 'Semi-monthly word equivalence
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    TextBoxNumberPayment.Text = TermsValue() * 24
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                    TextBoxNumberPayment.Text = TermsValue() * 2
                 End If
             Case "WEEKLY"
                 'Weekly word equivalence
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    TextBoxNumberPayment.Text = TermsValue() * 52
                 Else
                     ' A month counts as 4 weeks: 3 months give 12.
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = TermsValue() * 4
                 End If
             Case "QUARTERLY"
                 'Quarterly word equivalence
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = TermsValue() * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() / 3, 0)
 
                 End If
             ' SEMI-ANNUAL and ANNUAL ignore terms_type.
             Case "SEMI-ANNUAL"
                 'Semi-annual word equivalence
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                TextBoxNumberPayment.Text = TermsValue() * 2
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
             Case "LUMPSUM"
                 ' LUMPSUM is always a single payment, whatever the term.
                 TextBoxNumberPayment.Text = 1
         End Select
 
     End Sub
+
+    Private Function TermsValue() As Double
+        Dim value As Double = 0
+        Double.TryParse(TextBoxTerms.Text, value)
+        Return value
+    End Function
 
     Private Sub ComboBoxModePayment_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxModePayment.SelectedIndexChanged
         ' The payment count follows every change of mode.
