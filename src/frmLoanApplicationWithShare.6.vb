@@ -35,7 +35,10 @@ Partial Public Class frmLoanApplicationWithShare
             cmd.Connection = myConn
 
             ' Old rows for this loan and project are removed first, so a rerun replaces the
-            ' schedule instead of adding to it.
+            ' schedule instead of adding to it. This runs in a transaction, so input that fails to
+            ' convert below rolls the delete back.
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -53,7 +56,7 @@ Partial Public Class frmLoanApplicationWithShare
             Dim service_fee_deduced As Boolean
             Dim total_interest, total_amortization, total_service_fee, total_principal, total_balance As Double
             ' The text boxes convert implicitly. Empty or non-numeric input throws to the Catch,
-            ' and the DELETE above has already run by then.
+            ' which rolls the DELETE above back.
             total_balance = TextBoxLoanAmount.Text
             total_loan_amount = 0.0
             interest_amount = 0.0
@@ -124,6 +127,9 @@ Partial Public Class frmLoanApplicationWithShare
                     ' When the fee is not amortised, the rows and the loan row carry a service fee
                     ' of 0.
                     total_service_fee = 0
+                Else
+                    ' The rows pay the fee, so the balance starts at the loan plus the fee.
+                    total_balance = System.Math.Round((orig_balance + (orig_balance * service_fee_rate)), 2)
                 End If
             Else
                 'interest on arrears
@@ -269,10 +275,7 @@ Partial Public Class frmLoanApplicationWithShare
                                         tempDate_end_month = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-01-" & Year(mFirstPayment).ToString
 
                                         tempDate_15_31 = tempDate_end_month
-                                        If tempDay_first_schedule = False Then
-                                            tempDate_15_31 = tempDate_15_31.AddMonths(1)
-
-                                        End If
+                                        tempDate_15_31 = tempDate_15_31.AddMonths(1)
                                         tempDate_15_31 = tempDate_15_31.AddDays(-1)
 
                                         mFirstPayment = tempDate_15_31
@@ -395,10 +398,7 @@ Partial Public Class frmLoanApplicationWithShare
                                         tempDate_end_month = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-01-" & Year(mFirstPayment).ToString
 
                                         tempDate_15_31 = tempDate_end_month
-                                        If tempDay_first_schedule = False Then
-                                            tempDate_15_31 = tempDate_15_31.AddMonths(1)
-
-                                        End If
+                                        tempDate_15_31 = tempDate_15_31.AddMonths(1)
                                         tempDate_15_31 = tempDate_15_31.AddDays(-1)
 
                                         mFirstPayment = tempDate_15_31
@@ -454,16 +454,14 @@ Partial Public Class frmLoanApplicationWithShare
 
             Next
 
-            ' Plain COMMIT on the shared connection. It matters only if autocommit is off there;
-            ' otherwise each statement above was committed as it ran.
+            ' Ends the transaction started before the DELETE.
             cmd.CommandText = "COMMIT"
             cmd.Parameters.Clear()
             cmd.ExecuteNonQuery()
 
             FillData_Amortization()
-            ' Shows the last row's amount, which the closing adjustment may have changed from the
-            ' regular payment.
-            Me.TextBoxAmortization.Text = FormatNumber(amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
+            ' Shows the regular payment, as stored on the loan row, not the adjusted last row.
+            Me.TextBoxAmortization.Text = FormatNumber(total_amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
             Me.TextBoxPrincipal.Text = FormatNumber(total_principal, 2, TriState.True, TriState.True, TriState.UseDefault)
             Me.TextBoxInterest.Text = FormatNumber(total_interest, 2, TriState.True, TriState.True, TriState.UseDefault)
             Me.TextBoxServiceFee.Text = FormatNumber(total_service_fee, 2, TriState.True, TriState.True, TriState.UseDefault)
@@ -473,6 +471,12 @@ Partial Public Class frmLoanApplicationWithShare
             MsgBox("Amortization created successfully.", vbInformation, Text)
 
         Catch ex As Exception
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandText = "ROLLBACK"
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
 
         Finally
