@@ -54,6 +54,9 @@ Partial Public Class frmLoanApplicationWithShare
                 .Connection = myConn
 
                 '1. Delete Data First
+                ' Inside a transaction, so input that fails to convert below rolls the delete back.
+                .CommandText = "START TRANSACTION"
+                .ExecuteNonQuery()
                 .CommandText = "DELETE FROM amort WHERE idloan=@idloan " & _
                 "AND idproject=@idproject"
                 .Parameters.Clear()
@@ -68,7 +71,7 @@ Partial Public Class frmLoanApplicationWithShare
                 Dim index As Integer = 0
 
                 ' The text boxes convert to Double implicitly. Empty or non-numeric text throws
-                ' here, and the Catch only shows the message.
+                ' here, and the Catch rolls the delete back and shows the message.
                 balance_loan_amount = TextBoxLoanAmount.Text
                 total_loan_amount = 0.0
                 total_interest = 0.0
@@ -540,8 +543,14 @@ Partial Public Class frmLoanApplicationWithShare
 
 
         Catch ex As Exception
-            ' Any failure, such as non-numeric input or an impossible date, stops the calculation
-            ' and shows only the message.
+            ' Any failure, such as non-numeric input or an impossible date, stops the calculation,
+            ' rolls back what it wrote and shows the message.
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandText = "ROLLBACK"
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
 
         Finally
