@@ -90,7 +90,9 @@ Partial Public Class frmLoanApplicationWithShare
 
                         debit = .Rows(i)("debit")
                         idgl4 = .Rows(i)("idgl4")
-                        gl4_name = .Rows(i)("gl4_name")
+                        If Not IsDBNull(.Rows(i)("gl4_name")) Then
+                            gl4_name = .Rows(i)("gl4_name")
+                        End If
                         ' The charge stores a whole percentage, so it is scaled to a fraction and
                         ' rounded to four places. For example 2.5 becomes 0.025 and 1.23456
                         ' becomes 0.0123.
@@ -201,7 +203,11 @@ Partial Public Class frmLoanApplicationWithShare
 
                                 Else
                                     ' for other charges
-                                    amount = Math.Round(loan_amount * percent, 2)
+                                    If .Rows(i)("percentage") = True Then
+                                        amount = Math.Round(loan_amount * percent, 2)
+                                    Else
+                                        amount = Math.Round(.Rows(i)("amount"), 2)
+                                    End If
                                 End If
                                 
                             End If
