@@ -236,6 +236,97 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>With Benefits Deduction and With Share, from their menu items.</summary>
+    Private Shared ReadOnly BenefitsAndShare As String()() = {
+        New String() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction"},
+        New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
+
+    ''' <summary>Quarterly over 12 months is 4 payments, one each three months (not 48).</summary>
+    <Fact>
+    Public Sub QuarterlyOverMonthsIsAPaymentEachThreeMonths()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In BenefitsAndShare
+                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                SetField(f, "terms_type", "MONTH")
+                CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                mode.SelectedIndex = mode.FindStringExact("QUARTERLY")
+                Dim count As String = CType(Field(f, "TextBoxNumberPayment"), TextBox).Text
+                Assert.True(4.0 = CDbl(count), screen(1) & ": " & count)
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Create Amortization again with the interest rate box emptied fails, and the schedule made
+    ''' before stays (straight and diminishing).
+    ''' </summary>
+    <Fact>
+    Public Sub ScheduleStaysWhenARerunCannotReadTheRate()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In BenefitsAndShare
+                For Each diminishing As Boolean In {False, True}
+                    Dim idloan As Integer = NewLoan(12000D)
+                    Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                    If TypeOf f Is frmLoanApplicationWithShare Then
+                        CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
+                        CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
+                    End If
+                    CreateSchedule(f, idloan, diminishing, Not diminishing)
+                    Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)))
+                    CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
+                    Raise(f, "ButtonCalculateAmort2_Click")
+                    Assert.True(12L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)), screen(1) & If(diminishing, " diminishing", " straight"))
+                    f.Close()
+                Next
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Net Proceeds > Compute books a charge of a fixed amount (150, no percentage) at that amount
+    ''' when the loan's account has no interest or service account.
+    ''' </summary>
+    <Fact>
+    Public Sub ComputeBooksAFixedChargeAtItsAmount()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In BenefitsAndShare
+                Dim code As String = Unique("F")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
+                Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code & "L")
+                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
+                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
+                Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
+                Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, percent, percentage, amount, debit, net_proceed) VALUES (@p0,@p1,0,0,150,0,1)", charges, charge)
+                Dim idloan As Integer = NewLoan(12000D)
+                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
+                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
+                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                SetField(f, "Loan_ID", idloan)
+                CallPrivate(f, "RefreshLoan")
+                Messages.Clear()
+                Raise(f, "ButtonCompute_Click")
+                Dim booked As Object = Scalar("SELECT SUM(credit) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, charge)
+                Assert.True(Not IsDBNull(booked) AndAlso 150D = CDec(booked), screen(1) & ": " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TotalInterestFollowsTheRateAndTermUnits()
         EnsureAdmin()
