@@ -191,12 +191,13 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     End If
                     If serviceFeeAmortize Then
                         ' prin - (prin - amort) is just amort, so the last instalment repays the
-                        ' whole remaining balance and the schedule ends at zero. Example: 1000
-                        ' over 3 payments gives prin 333.33 for two rows and 333.34 here.
-                        prin = Math.Round(prin - (prin - amort), 2)
+                        ' remaining balance less its fee share and the schedule ends at zero.
+                        ' Example: 1000 over 3 payments gives prin 333.33 for two rows and 333.34
+                        ' here.
+                        prin = Math.Round(prin - (prin - amort) - total_service_fee, 2)
 
                         int = amort * inte_rate_SL
-                        amort = Math.Round((amort - prin), 2)
+                        amort = Math.Round((amort - prin - total_service_fee), 2)
                         total_amort = Math.Round(prin + int + total_service_fee, 2)
                     Else
                         prin = Math.Round(prin - (prin - amort), 2)
@@ -236,13 +237,12 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                     DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
-                ElseIf i >= 1 Then
+                ElseIf i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY" : firstPaymentDate = firstPaymentDate.AddDays(1)
                         Case "MONTHLY"
-                            ' On the first pass flag_initial_fpe keeps the picked month, so the
-                            ' first MONTHLY instalment lands in the first payment month. Modes
-                            ' such as DAILY and WEEKLY step once before the first row.
+                            ' The first instalment keeps the picked first payment date; only
+                            ' SEMI-MONTHLY comes here for it, to anchor on the 15th or month end.
                             If Not flag_initial_fpe Then
                                 firstPaymentDate = firstPaymentDate.AddMonths(1)
                             End If
@@ -300,13 +300,14 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                 End If
                 int = Math.Round(amort * inte_rate_SL, 2)
                 ' This keys on list position, not the mode text, so reordering the items in
-                ' ComboBoxModePayment changes which mode gets halved interest and service fee.
+                ' ComboBoxModePayment changes which mode gets halved interest. The service fee
+                ' share is already per payment.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     int = Math.Round(int / 2, 2)
-                    total_service_fee = Math.Round(total_service_fee / 2, 2)
                 End If
                 total_amort = Math.Round(prin + int + total_service_fee, 2)
-                amort = Math.Round(amort - prin, 2)
+                ' The balance holds the amortized fee, so each payment takes its share off too.
+                amort = Math.Round(amort - prin - total_service_fee, 2)
                 Com.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject, @idloan, @pay_order, @date_payment, @amount, @service, @interest, @principal, @balance)"
                 Com.Parameters.Clear()
                 Com.Parameters.AddWithValue("@idproject", ProjectID)
