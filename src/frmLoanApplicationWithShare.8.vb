@@ -297,12 +297,13 @@ Partial Public Class frmLoanApplicationWithShare
 
                         'NEW AMORT
                         If service_fee_amortize = True Then
-                            ' This works out to the remaining balance, so the last payment pays
-                            ' off exactly what is left and the balance ends at 0.00. Its interest
-                            ' is not rounded here, unlike the regular rows.
-                            condi_principal = Math.Round(condi_principal - (condi_principal - balance_loan_amount), 2)
+                            ' This works out to the remaining balance less this payment's fee
+                            ' share, so the last payment pays off exactly what is left and the
+                            ' balance ends at 0.00. Its interest is not rounded here, unlike the
+                            ' regular rows.
+                            condi_principal = Math.Round(condi_principal - (condi_principal - balance_loan_amount) - condi_service_fee, 2)
                             condi_interest = balance_loan_amount * interest_rate
-                            balance_loan_amount = Math.Round(balance_loan_amount - condi_principal, 2)
+                            balance_loan_amount = Math.Round(balance_loan_amount - condi_principal - condi_service_fee, 2)
                             amort_temp = Math.Round(condi_principal + condi_interest + condi_service_fee, 2)
                         Else
                             condi_principal = Math.Round(condi_principal - (condi_principal - balance_loan_amount), 2)
@@ -374,7 +375,9 @@ Partial Public Class frmLoanApplicationWithShare
 
                         Exit For
                     Else
-                        If index >= 1 Then
+                        ' The first row keeps the picked first payment date; only SEMI-MONTHLY
+                        ' steps for it, to anchor on the first or second half date.
+                        If index > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                             Select Case ComboBoxModePayment.Text
                                 Case "DAILY"
                                     due_date = due_date.AddDays(1)
@@ -458,19 +461,20 @@ Partial Public Class frmLoanApplicationWithShare
 
                         'New Condi
                         condi_interest = Math.Round(balance_loan_amount * interest_rate, 2)
-                        ' When the third item of the mode list is selected, the interest and
-                        ' service fee for the row are halved.
+                        ' When the third item of the mode list (SEMI-MONTHLY) is selected, the
+                        ' monthly interest for the row is halved; the service fee share is
+                        ' already per payment.
                         If ComboBoxModePayment.SelectedIndex = 2 Then
                             condi_interest = Math.Round(condi_interest / 2, 2)
-                            condi_service_fee = Math.Round(condi_service_fee / 2, 2)
                         End If
 
                         'new amortization
                         amort_temp = Math.Round(condi_principal + condi_interest + condi_service_fee, 2)
 
                         ' The balance is reduced only after the interest is computed, so each
-                        ' row's interest uses the balance at the start of that period.
-                        balance_loan_amount = Math.Round(balance_loan_amount - condi_principal, 2)
+                        ' row's interest uses the balance at the start of that period. It holds
+                        ' the amortized fee, so the row's fee share comes off too.
+                        balance_loan_amount = Math.Round(balance_loan_amount - condi_principal - condi_service_fee, 2)
 
                         'total amort
                         total_amort_only = amort_temp
