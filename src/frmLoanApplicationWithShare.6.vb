@@ -347,11 +347,9 @@ Partial Public Class frmLoanApplicationWithShare
 
                     'repayment
 
-                    If PAY_ORDER_NO >= 1 Then
-                        ' PAY_ORDER_NO is at least 1 throughout the loop, so the date always moves
-                        ' one step before a row is written, the first row included. For the
-                        ' fixed-step modes, instalment 1 falls one period after the chosen
-                        ' first-payment date.
+                    ' The first instalment keeps the chosen first-payment date; only SEMI-MONTHLY
+                    ' steps for it, to anchor on the 15th or the month end.
+                    If PAY_ORDER_NO > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 mFirstPayment = mFirstPayment.AddDays(1)
