@@ -263,11 +263,11 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Create Amortization again with the interest rate box emptied fails, and the schedule made
-    ''' before stays (straight and diminishing).
+    ''' A schedule starts on the first payment date, and Create Amortization again with the
+    ''' interest rate box emptied fails and leaves it as it was (straight and diminishing).
     ''' </summary>
     <Fact>
-    Public Sub ScheduleStaysWhenARerunCannotReadTheRate()
+    Public Sub ScheduleStartsOnTheFirstPaymentAndStaysWhenARerunCannotReadTheRate()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
         Try
@@ -281,6 +281,7 @@ Public Class LoansTests
                     End If
                     CreateSchedule(f, idloan, diminishing, Not diminishing)
                     Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)))
+                    Assert.Equal(#2/5/2026#, CDate(Scalar("SELECT date_payment FROM amort WHERE idloan=@p0 AND pay_order=1", idloan)))
                     CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
                     Raise(f, "ButtonCalculateAmort2_Click")
                     Assert.True(12L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)), screen(1) & If(diminishing, " diminishing", " straight"))
@@ -320,6 +321,47 @@ Public Class LoansTests
                 Raise(f, "ButtonCompute_Click")
                 Dim booked As Object = Scalar("SELECT SUM(credit) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, charge)
                 Assert.True(Not IsDBNull(booked) AndAlso 150D = CDec(booked), screen(1) & ": " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Diminishing on With Benefits Deduction and With Share: the amortized 2% fee (240) is billed
+    ''' once, monthly and semi-monthly, the principal is the loan (12,000) and the balance ends at 0;
+    ''' quarterly, the first payment falls on the first payment date.
+    ''' </summary>
+    <Fact>
+    Public Sub DiminishingBillsTheFeeOnceFromTheFirstPaymentDate()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In BenefitsAndShare
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                If TypeOf f Is frmLoanApplicationWithShare Then
+                    CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
+                    CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
+                End If
+                CreateSchedule(f, idloan, True, False)
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                For Each run As Object() In {New Object() {"MONTHLY", 12}, New Object() {"SEMI-MONTHLY", 24}}
+                    If CStr(run(0)) <> "MONTHLY" Then
+                        mode.SelectedIndex = mode.FindStringExact(CStr(run(0)))
+                        CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = CStr(run(1))
+                        Raise(f, "ButtonCalculateAmort2_Click")
+                    End If
+                    Dim got As String = screen(1) & " " & CStr(run(0)) & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' ',SUM(principal),' ',SUM(service),' ',MIN(balance)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
+                    Assert.True(12000D = CDec(Scalar("SELECT SUM(principal) FROM amort WHERE idloan=@p0", idloan)), got)
+                    Assert.True(240D = CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)), got)
+                    Assert.True(0D = CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=@p1", idloan, run(1))), got)
+                Next
+                mode.SelectedIndex = mode.FindStringExact("QUARTERLY")
+                CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "4"
+                Raise(f, "ButtonCalculateAmort2_Click")
+                Assert.Equal(#2/5/2026#, CDate(Scalar("SELECT date_payment FROM amort WHERE idloan=@p0 AND pay_order=1", idloan)))
                 f.Close()
             Next
         Finally
