@@ -523,7 +523,7 @@ Partial Public Class frmLoanApplicationWithShare
 
     ' TextBoxInterestRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
-    TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If TextBoxInterestRate.Text <> "" Then TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxInterestRate.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -556,7 +556,7 @@ Partial Public Class frmLoanApplicationWithShare
 
     ' TextBoxLoanAmount.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxLoanAmount_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.LostFocus
-    TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If TextBoxLoanAmount.Text <> "" Then TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxLoanAmount.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -717,7 +717,7 @@ Partial Public Class frmLoanApplicationWithShare
 
     ' TextBoxServiceFeeFixAmt.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeFixAmt_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
-    TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If TextBoxServiceFeeFixAmt.Text <> "" Then TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeFixAmt.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -749,7 +749,7 @@ Partial Public Class frmLoanApplicationWithShare
     ' TextBoxServiceFeeRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
     ' Rates keep four decimal places and amounts keep two, matching the TextChanged handlers.
-    TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If TextBoxServiceFeeRate.Text <> "" Then TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeRate.TextChanged: as in frmLoanApplicationStraight_CMDM
