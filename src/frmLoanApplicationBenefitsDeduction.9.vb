@@ -196,13 +196,15 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                         ' here.
                         prin = Math.Round(prin - (prin - amort) - total_service_fee, 2)
 
-                        int = amort * inte_rate_SL
+                        int = Math.Round(amort * inte_rate_SL, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then int = Math.Round(int / 2, 2)
                         amort = Math.Round((amort - prin - total_service_fee), 2)
                         total_amort = Math.Round(prin + int + total_service_fee, 2)
                     Else
                         prin = Math.Round(prin - (prin - amort), 2)
 
-                        int = amort * inte_rate_SL
+                        int = Math.Round(amort * inte_rate_SL, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then int = Math.Round(int / 2, 2)
                         amort = Math.Round((amort - prin), 2)
                         total_amort = Math.Round(prin + int, 2)
                     End If
