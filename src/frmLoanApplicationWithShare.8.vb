@@ -299,15 +299,17 @@ Partial Public Class frmLoanApplicationWithShare
                         If service_fee_amortize = True Then
                             ' This works out to the remaining balance less this payment's fee
                             ' share, so the last payment pays off exactly what is left and the
-                            ' balance ends at 0.00. Its interest is not rounded here, unlike the
+                            ' balance ends at 0.00. Its interest is rounded and halved like the
                             ' regular rows.
                             condi_principal = Math.Round(condi_principal - (condi_principal - balance_loan_amount) - condi_service_fee, 2)
-                            condi_interest = balance_loan_amount * interest_rate
+                            condi_interest = Math.Round(balance_loan_amount * interest_rate, 2)
+                            If ComboBoxModePayment.SelectedIndex = 2 Then condi_interest = Math.Round(condi_interest / 2, 2)
                             balance_loan_amount = Math.Round(balance_loan_amount - condi_principal - condi_service_fee, 2)
                             amort_temp = Math.Round(condi_principal + condi_interest + condi_service_fee, 2)
                         Else
                             condi_principal = Math.Round(condi_principal - (condi_principal - balance_loan_amount), 2)
-                            condi_interest = balance_loan_amount * interest_rate
+                            condi_interest = Math.Round(balance_loan_amount * interest_rate, 2)
+                            If ComboBoxModePayment.SelectedIndex = 2 Then condi_interest = Math.Round(condi_interest / 2, 2)
                             balance_loan_amount = Math.Round(balance_loan_amount - condi_principal, 2)
                             amort_temp = Math.Round(condi_principal + condi_interest, 2)
                         End If
