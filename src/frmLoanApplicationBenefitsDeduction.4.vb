@@ -565,7 +565,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                 'this code will highlight the last 2 digits after the decimal
                 'point when the decimal point is entered
-                If Me.TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(Me.TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And Me.TextBoxLoanAmount.Text.Length > 2 Then
                     Me.TextBoxLoanAmount.SelectionStart = Me.TextBoxLoanAmount.Text.Length - 2
                     Me.TextBoxLoanAmount.SelectionLength = 2
                 End If
