@@ -59,7 +59,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                 ' After formatting, the last two characters are the decimals. Selecting them lets
                 ' the next digits overwrite them, while a second dot is still suppressed above.
                 Dim max_after_decimal_point As Integer = 2
-                If TextBoxTerms.Text.Length > max_after_decimal_point Then
+                If InStr(TextBoxTerms.Text, ".", CompareMethod.Text) <> 0 And TextBoxTerms.Text.Length > max_after_decimal_point Then
                     TextBoxTerms.SelectionStart = TextBoxTerms.Text.Length - max_after_decimal_point
                     TextBoxTerms.SelectionLength = max_after_decimal_point
                 End If
