@@ -371,16 +371,16 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             ' with digits and Backspace. Every other key is swallowed by setting KeyChar to
             ' Chr(0). Char.IsNumber accepts any Unicode number character, not only 0-9.
             If Char.IsNumber(e.KeyChar) = False And Asc(e.KeyChar) <> Keys.Back And Asc(e.KeyChar) <> Keys.Delete Then e.KeyChar = Chr(0)
-            ' This branch handles the period. A second period is swallowed. When the text is
-            ' longer than four characters, the last four are selected, so an accepted period
-            ' replaces them.
+            ' This branch handles the period. A second period is swallowed, and when the text
+            ' is longer than four characters its last four are selected, so the next digits
+            ' overwrite them.
             If Asc(e.KeyChar) = Keys.Delete Then
                 Dim well As Integer
                 If InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) <> 0 Then
                     e.KeyChar = Chr(0)
                 End If
                 well = 4
-                If TextBoxInterestRate.Text.Length > well Then
+                If InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) <> 0 And TextBoxInterestRate.Text.Length > well Then
                     TextBoxInterestRate.SelectionStart = TextBoxInterestRate.Text.Length - well
                     TextBoxInterestRate.SelectionLength = well
                 End If
@@ -410,7 +410,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     e.KeyChar = Chr(0)
                 End If
                 well = 4
-                If TextBoxServiceFeeRate.Text.Length > well Then
+                If InStr(TextBoxServiceFeeRate.Text, ".", CompareMethod.Text) <> 0 And TextBoxServiceFeeRate.Text.Length > well Then
                     TextBoxServiceFeeRate.SelectionStart = TextBoxServiceFeeRate.Text.Length - well
                     TextBoxServiceFeeRate.SelectionLength = well
                 End If
