@@ -571,7 +571,7 @@ Partial Public Class frmLoanApplicationWithShare
                 End If
 
                 'Two decimal places
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
