@@ -75,7 +75,7 @@ Partial Public Class frmLoanApplicationWithShare
                 Dim Decimalplaces As Integer = 2
                 ' Once formatted, the last two characters are the decimals, e.g. "00" in
                 ' "1,234.00". They are selected so typing replaces them.
-                If TextBoxTerms.Text.Length > Decimalplaces Then
+                If InStr(TextBoxTerms.Text, ".", CompareMethod.Text) <> 0 And TextBoxTerms.Text.Length > Decimalplaces Then
                     TextBoxTerms.SelectionStart = TextBoxTerms.Text.Length - Decimalplaces
                     TextBoxTerms.SelectionLength = Decimalplaces
 
