@@ -585,9 +585,9 @@ Partial Public Class frmLoanApplicationWithShare
                 ' Blocks a second period.
                 If InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) <> 0 Then e.KeyChar = ChrW(0)
                 Dim maxDecimalDigits As Integer = 6
-                ' When the text is longer than six characters, the last six are selected, so a
-                ' typed period replaces them.
-                If TextBoxInterestRate.Text.Length > maxDecimalDigits Then
+                ' When the text already holds a period and is longer than six characters, the
+                ' last six are selected, so the next digits overwrite them.
+                If InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) <> 0 And TextBoxInterestRate.Text.Length > maxDecimalDigits Then
                     TextBoxInterestRate.SelectionStart = TextBoxInterestRate.Text.Length - maxDecimalDigits
                     TextBoxInterestRate.SelectionLength = maxDecimalDigits
                 End If
@@ -625,7 +625,7 @@ Partial Public Class frmLoanApplicationWithShare
                 ' Same rules as the interest rate box, but a longer text has only its last four
                 ' characters selected.
                 Dim maxDecimalDigits As Integer = 4
-                If TextBoxServiceFeeRate.Text.Length > maxDecimalDigits Then
+                If InStr(TextBoxServiceFeeRate.Text, ".", CompareMethod.Text) <> 0 And TextBoxServiceFeeRate.Text.Length > maxDecimalDigits Then
                     TextBoxServiceFeeRate.SelectionStart = TextBoxServiceFeeRate.Text.Length - maxDecimalDigits
                     TextBoxServiceFeeRate.SelectionLength = maxDecimalDigits
                 End If
