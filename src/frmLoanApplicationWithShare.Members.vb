@@ -690,7 +690,7 @@ Partial Public Class frmLoanApplicationWithShare
         'do not accept decimal point when already format
         'has a decimal point and must have a max of numbers
         'if it already is
-        If TextBoxServiceFeeFixAmt.Text.Length > max_float Then
+        If InStr(TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text) <> 0 And TextBoxServiceFeeFixAmt.Text.Length > max_float Then
           ' Selects the last two characters so the next keys overwrite the decimal digits instead
           ' of adding more.
           TextBoxServiceFeeFixAmt.SelectionStart = TextBoxServiceFeeFixAmt.Text.Length - max_float
