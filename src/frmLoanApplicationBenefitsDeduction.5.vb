@@ -227,6 +227,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                         TableLayout_Disable()
                         Cursor = Cursors.Default
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxPosted.Checked = False
                     End If
                 End If
             End If
