@@ -273,6 +273,8 @@ Partial Public Class frmLoanApplicationWithShare
                             audit_activity = "POSTED"
                             audit_str = audit_reference & " / " & audit_doc_date
                             Add_Audit_Trail(audit_activity, "LOAN", audit_str)
+                        Else
+                            CheckBoxPosted.Checked = False
                         End If
                     End If
                 End If
