@@ -113,7 +113,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
     ''' <summary>
     ''' The terms are read in the unit held in terms_type ("YEAR", "MONTH" or "DAY"). For example,
     ''' DAILY with 2 years gives 730 payments, and MONTHLY with 2 years gives 24. If a mode and unit
-    ''' pair is not matched, the previous count stays. SEMI-ANNUAL and ANNUAL ignore the unit.
+    ''' pair is not matched, the previous count stays. SEMI-ANNUAL and ANNUAL read months unless YEAR.
     ''' </summary>
     Private Sub Calculate_NumberPayment()
 
@@ -151,9 +151,17 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     TextBoxNumberPayment.Text = Math.Round(TermsValue() / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
-                TextBoxNumberPayment.Text = TermsValue() * 2
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = TermsValue() * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() / 6, 0)
+                End If
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() / 12, 0)
+                End If
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
         End Select
