@@ -178,12 +178,20 @@ Partial Public Class frmLoanApplicationWithShare
                     TextBoxNumberPayment.Text = Math.Round(TermsValue() / 3, 0)
 
                 End If
-            ' SEMI-ANNUAL and ANNUAL ignore terms_type.
+            ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other term as months.
             Case "SEMI-ANNUAL"
                 'Semi-annual word equivalence
-                TextBoxNumberPayment.Text = TermsValue() * 2
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = TermsValue() * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() / 6, 0)
+                End If
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue(), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(TermsValue() / 12, 0)
+                End If
             Case "LUMPSUM"
                 ' LUMPSUM is always a single payment, whatever the term.
                 TextBoxNumberPayment.Text = 1
