@@ -241,9 +241,11 @@ Public Class LoansTests
         New String() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction"},
         New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
 
-    ''' <summary>Quarterly over 12 months is 4 payments, one each three months (not 48).</summary>
+    ''' <summary>
+    ''' Over 12 months, quarterly is 4 payments (not 48), semi-annual 2 (not 24) and annual 1 (not 12).
+    ''' </summary>
     <Fact>
-    Public Sub QuarterlyOverMonthsIsAPaymentEachThreeMonths()
+    Public Sub PaymentCountOverMonthsIsOneEachQuarterHalfYearOrYear()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
         Try
@@ -252,9 +254,11 @@ Public Class LoansTests
                 SetField(f, "terms_type", "MONTH")
                 CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
                 Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                mode.SelectedIndex = mode.FindStringExact("QUARTERLY")
-                Dim count As String = CType(Field(f, "TextBoxNumberPayment"), TextBox).Text
-                Assert.True(4.0 = CDbl(count), screen(1) & ": " & count)
+                For Each run As Object() In {New Object() {"QUARTERLY", 4.0}, New Object() {"SEMI-ANNUAL", 2.0}, New Object() {"ANNUAL", 1.0}}
+                    mode.SelectedIndex = mode.FindStringExact(CStr(run(0)))
+                    Dim count As String = CType(Field(f, "TextBoxNumberPayment"), TextBox).Text
+                    Assert.True(CDbl(run(1)) = CDbl(count), screen(1) & " " & CStr(run(0)) & ": " & count)
+                Next
                 f.Close()
             Next
         Finally
