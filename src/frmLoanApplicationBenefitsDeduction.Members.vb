@@ -21,11 +21,12 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
       MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+    ' Row 0 of the amortization is the opening balance, not an instalment.
+    If myDataSetAmortization.Tables(0).Rows.Count - 1 < myDataSetPDC.Tables(0).Rows.Count + Val(TextBoxNumberCheckToIssue.Text) Then
       MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If CDbl(TextBoxNumberCheckToIssue.Text) = 0 Or TextBoxNumberCheckToIssue.Text = "" Then
+    If TextBoxNumberCheckToIssue.Text = "" OrElse Val(TextBoxNumberCheckToIssue.Text) = 0 Then
       MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
@@ -213,13 +214,14 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             Exit Sub
         End If
 
-        ' The number of checks cannot be more than the number of amortization rows.
-        If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+        ' The number of checks cannot be more than the number of instalments. Row 0 of the
+        ' amortization is the opening balance, not an instalment.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < Val(TextBoxNumberCheckToIssue.Text) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
 
-        If CDbl(TextBoxNumberCheckToIssue.Text) = 0 Or TextBoxNumberCheckToIssue.Text = "" Then
+        If TextBoxNumberCheckToIssue.Text = "" OrElse Val(TextBoxNumberCheckToIssue.Text) = 0 Then
             MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
