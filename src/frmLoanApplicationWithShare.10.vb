@@ -379,7 +379,8 @@ Partial Public Class frmLoanApplicationWithShare
             MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
-        If myDataSetAmortization.Tables(0).Rows.Count < TextBoxNumberCheckToIssue.Text Then
+        ' The first amortization row (pay_order 0) is the opening balance, not an instalment.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < TextBoxNumberCheckToIssue.Text Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
