@@ -7,6 +7,7 @@ Public Class frmAccountSetup
     Dim loaded As Boolean = False
     Dim AddRight As Boolean = False
     Dim fSelectGL_All As New frmSelectGL_All_Credit
+    Dim SaveFailed As Boolean = False
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
@@ -20,7 +21,7 @@ Public Class frmAccountSetup
     End Sub
     Private Sub BasicForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
-
+        e.Cancel = SaveFailed
     End Sub
     Private Sub frmLoanSetup_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
@@ -80,10 +81,11 @@ Public Class frmAccountSetup
         End Try
     End Sub
     ''' <summary>
-    ''' Closing is never cancelled here. If the user answers No or the save fails, the edits are
-    ''' lost.
+    ''' Closing is cancelled only when the save fails, so the edits are kept. If the user answers
+    ''' No, the edits are lost.
     ''' </summary>
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             ' Validate and EndEdit push the cell being edited into the table. Without them
             ' HasChanges misses the last edit.
@@ -97,6 +99,7 @@ Public Class frmAccountSetup
                 End If
             End If
         Catch myerror As Exception
+            SaveFailed = True
             ' Errors are sorted by the wording of their message, so any other wording shows the
             ' raw message.
             If myerror.Message Like "*Column*" Then
