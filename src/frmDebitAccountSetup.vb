@@ -6,6 +6,7 @@ Public Class frmDebitAccountSetup
     Private loaded As Boolean = False
     Private AddRight As Boolean = False
     Private fSelectGL_All As New frmSelectGL_All_Debit
+    Private SaveFailed As Boolean = False
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
@@ -19,8 +20,9 @@ Public Class frmDebitAccountSetup
     End Sub
 
     Private Sub BasicForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Closing is never cancelled. Answering No, or a failed save, loses the pending changes.
+        ' Closing is cancelled only when the save fails. Answering No loses the pending changes.
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
     Private Sub frmLoanSetup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
@@ -70,6 +72,7 @@ Public Class frmDebitAccountSetup
         End Try
     End Sub
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             ' Validate and EndEdit commit the cell being edited, so HasChanges sees it.
             Me.Validate()
@@ -81,6 +84,7 @@ Public Class frmDebitAccountSetup
                 End If
             End If
         Catch ex As Exception
+            SaveFailed = True
             ' Errors are sorted by words in the server's message text, so other wording falls
             ' through to the raw message.
             If ex.Message Like "*Column*" Then
