@@ -8,6 +8,7 @@ Public Class frmLoanSetup
     Private myBindingSource As New BindingSource
     Private loaded As Boolean = False
     Private AddRight As Boolean = False
+    Private SaveFailed As Boolean = False
     ''' <summary>
     ''' One picker form is reused by every account button. Idgl4_return is read only after it
     ''' returns OK.
@@ -174,9 +175,9 @@ Public Class frmLoanSetup
     End Sub
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The form closes whatever the answer, and also when the save fails, because the close is
-        ' never cancelled.
+        ' The form closes whatever the answer, unless the save fails.
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     Private Sub frmLoanSetup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -253,6 +254,7 @@ Public Class frmLoanSetup
 
     Private Sub CheckforChanges()
         ' Check for changes - then send to datatable.
+        SaveFailed = False
         Try
             ' Validate pushes the focused text box into the bound row, and EndEdit commits the
             ' current row edit. Without both steps, the last typed value would not count in
@@ -269,6 +271,7 @@ Public Class frmLoanSetup
                 End If
             End If
         Catch ex As Exception
+            SaveFailed = True
             ' Errors are mapped by matching their message text. The checks run in order, so a
             ' message containing both "Column" and "Duplicate" shows the empty-column text.
             If ex.Message Like "*Column*" Then
