@@ -87,6 +87,38 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub AccountSetupsStayOpenWhenTheSaveOnCloseFails()
+        ' Setup > Credit Account Setup and Loan Setup: an account given a trans code in use, then the
+        ' screen closed and the save accepted. The save fails, so the screen stays open with the edit.
+        Dim main As MDIParent1 = MainWindow()
+        Dim taken As String = Unique("T")
+        Dim credit As String = Unique("9")
+        Dim loan As String = Unique("8")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account, trans_code) VALUES (@p0,@p1,'HOLDER',0,0,0,@p1),(@p0,@p2,'CREDIT',0,1,1,NULL),(@p0,@p3,'LOAN',1,1,0,NULL)", ProjectID, taken, credit, loan)
+        Raise(main, "AccountSetupToolStripMenuItem_Click")
+        Dim a As frmAccountSetup = main.MdiChildren.OfType(Of frmAccountSetup)().First()
+        Raise(main, "LoanSetupToolStripMenuItem_Click")
+        Dim l As frmLoanSetup = main.MdiChildren.OfType(Of frmLoanSetup)().First()
+        Dim screens As Form() = {a, l}
+        Try
+            Listed(a.DataGridViewAccount)
+            Listed(l.DataGridViewLoan)
+            For Each f As Form In screens
+                CType(Field(f, "myDataSet"), DataSet).Tables(0).Select("gl4_code IN ('" & credit & "','" & loan & "')")(0)("trans_code") = taken
+                Messages.Clear()
+                f.Close()
+                Assert.Contains("Duplicate", MessagesText())
+                Assert.Contains(f, main.MdiChildren)
+            Next
+        Finally
+            For Each f As Form In screens
+                CType(Field(f, "myDataSet"), DataSet).RejectChanges()
+                If Not f.IsDisposed Then f.Close()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClientDialogHandsBackTheChosenClient()
         EnsureAdmin()
         Dim code As String = NewClient(True)
