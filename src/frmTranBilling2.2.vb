@@ -6,11 +6,12 @@ Partial Public Class frmTranBilling2
     End Sub
 
     ''' <summary>
-    ''' Closing is never cancelled here. Answering No to the save prompt lets the form close and the
-    ''' unsaved edits are dropped.
+    ''' Closing is cancelled only when the save fails. Answering No to the save prompt lets the form
+    ''' close and the unsaved edits are dropped.
     ''' </summary>
     Private Sub frmTranCashCollection_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     ''' <summary>
@@ -354,6 +355,7 @@ Partial Public Class frmTranBilling2
     Dim fSelectAccountRegisterEdit As New frmSelectAccountRegisterBillingEdit
 
     Dim AddRight As Boolean = False
+    Dim SaveFailed As Boolean = False
 
     Dim lDisplayIt As Boolean = True
     Dim lDisplay_Details As Boolean = True
@@ -494,6 +496,7 @@ Partial Public Class frmTranBilling2
     ''' </summary>
     Private Sub CheckforChanges()
 
+        SaveFailed = False
         Try
 
             If Not (gbAdminStatus Or AddRight) Then

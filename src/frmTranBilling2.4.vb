@@ -178,6 +178,7 @@ Partial Public Class frmTranBilling2
             End If
 
         Catch ex As Exception
+            SaveFailed = True
             MsgBox(ex.Message)
         End Try
     End Sub
