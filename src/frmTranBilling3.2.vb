@@ -58,6 +58,7 @@ Partial Public Class frmTranBilling3
     Dim fSelectLoanPostedReleaseEdit As New frmSelectLoanPostedReleaseBillingEdit
     Dim fSelectAccountRegisterEdit As New frmSelectAccountRegisterBillingEdit
     Dim AddRight As Boolean = False
+    Dim SaveFailed As Boolean = False
     Dim lDisplayIt As Boolean = True
     Dim lDisplay_Details As Boolean = True
 
@@ -66,10 +67,11 @@ Partial Public Class frmTranBilling3
     End Sub
 
     ''' <summary>
-    ''' Closing is never cancelled here, so answering No discards the changes.
+    ''' Closing is cancelled only when the save fails, so answering No discards the changes.
     ''' </summary>
     Private Sub frmTranCashCollection_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     Private Sub frmTranCashCollection_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -364,6 +366,7 @@ Partial Public Class frmTranBilling3
     End Sub
 
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             ' Users without rights and posted statements get no prompt, so any changes to them are
             ' dropped when the document changes or the form closes.

@@ -145,6 +145,7 @@ Partial Public Class frmTranBilling3
                 MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
             End If
         Catch ex As Exception
+            SaveFailed = True
             MsgBox(ex.Message)
         End Try
     End Sub
