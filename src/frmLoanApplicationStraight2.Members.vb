@@ -764,13 +764,13 @@ Partial Public Class frmLoanApplicationStraight2
                 e.KeyChar = ""
             End If
             ' A second period is dropped. When a period is typed into text longer than 6
-            ' characters, the last 6 characters are selected.
+            ' characters that already hold one, the last 6 characters are selected.
             If Asc(e.KeyChar) = 46 Then
                 If InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) Then
                     e.KeyChar = ""
                 End If
                 maxLen = 6
-                If TextBoxInterestRate.Text.Length > maxLen Then
+                If TextBoxInterestRate.Text.Length > maxLen AndAlso InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) <> 0 Then
                     TextBoxInterestRate.SelectionStart = TextBoxInterestRate.Text.Length - maxLen
                     TextBoxInterestRate.SelectionLength = maxLen
                 End If
@@ -946,7 +946,7 @@ Partial Public Class frmLoanApplicationStraight2
         'do not accept decimal point when already format
         'has a decimal point and must have a max of numbers
         'if it already is
-        If TextBoxServiceFeeFixAmt.Text.Length > max_float Then
+        If TextBoxServiceFeeFixAmt.Text.Length > max_float AndAlso InStr(TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text) <> 0 Then
           ' Selects the last two characters so the next keys overwrite the decimal digits instead
           ' of adding more.
           TextBoxServiceFeeFixAmt.SelectionStart = TextBoxServiceFeeFixAmt.Text.Length - max_float
