@@ -495,7 +495,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 End If
 
                 'FORMAT WITH DECIMAL POINT
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If TextBoxLoanAmount.Text.Length > 2 AndAlso InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
