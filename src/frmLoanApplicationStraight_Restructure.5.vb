@@ -97,7 +97,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     e.KeyChar = Chr(0)
                 End If
                 Dim decimalplace As Integer = 2
-                If TextBoxTerms.Text.Length > decimalplace Then
+                If TextBoxTerms.Text.Length > decimalplace AndAlso InStr(TextBoxTerms.Text, ".", vbTextCompare) <> 0 Then
                     TextBoxTerms.SelectionStart() = TextBoxTerms.Text.Length - decimalplace
                     TextBoxTerms.SelectionLength = decimalplace
                 End If
