@@ -353,10 +353,10 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 If InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) <> 0 Then
                     e.KeyChar = Chr(0)
                 End If
-                ' Typing '.' into text longer than four characters selects the last four, so the
-                ' key replaces them.
+                ' Typing '.' into text longer than four characters that already holds a point
+                ' selects the last four, so the next digits replace the decimals.
                 pos = 4
-                If TextBoxInterestRate.Text.Length > pos Then
+                If TextBoxInterestRate.Text.Length > pos AndAlso InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text) <> 0 Then
                     TextBoxInterestRate.SelectionStart = TextBoxInterestRate.Text.Length - pos
                     TextBoxInterestRate.SelectionLength = pos
                 End If
@@ -391,7 +391,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     e.KeyChar = Chr(0)
                 End If
                 pos = 4
-                If TextBoxServiceFeeRate.Text.Length > pos Then
+                If TextBoxServiceFeeRate.Text.Length > pos AndAlso InStr(TextBoxServiceFeeRate.Text, ".", CompareMethod.Text) <> 0 Then
                     TextBoxServiceFeeRate.SelectionStart = TextBoxServiceFeeRate.Text.Length - pos
                     TextBoxServiceFeeRate.SelectionLength = pos
                 End If
