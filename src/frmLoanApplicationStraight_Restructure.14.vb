@@ -279,7 +279,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 ' next digits replace the decimals.
                 If InStr(Me.TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text) <> 0 Then e.KeyChar = Chr(0)
                 maxlength_l = 2
-                If Me.TextBoxServiceFeeFixAmt.Text.Length > maxlength_l Then
+                If Me.TextBoxServiceFeeFixAmt.Text.Length > maxlength_l AndAlso InStr(Me.TextBoxServiceFeeFixAmt.Text, ".", CompareMethod.Text) <> 0 Then
                     Me.TextBoxServiceFeeFixAmt.SelectionStart = Me.TextBoxServiceFeeFixAmt.Text.Length - maxlength_l
                     Me.TextBoxServiceFeeFixAmt.SelectionLength = maxlength_l
                 End If
