@@ -1846,17 +1846,19 @@ Partial Public Class frmLoanApplicationStraight2
             first_day_month = firstpayment.Day
 
             c.Connection = myConn
+            c.CommandText = "START TRANSACTION"
+            c.ExecuteNonQuery()
 
 
             ' Clearing the old rows first means running this again replaces the schedule instead
-            ' of adding a second set of pay_order rows.
+            ' of adding a second set of pay_order rows. A failure below rolls it back.
             c.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             c.Parameters.Clear()
             c.Parameters.AddWithValue("@idloan", Loan_ID)
             c.Parameters.AddWithValue("@idproject", ProjectID)
             c.ExecuteNonQuery()
             ' Blank or non-numeric text makes these implicit conversions throw, which lands in the
-            ' Catch below.
+            ' Catch below and rolls the delete back.
             Dim total_loan_amount As Double = TextBoxLoanAmount.Text
             Dim total_loan As Double = 0.00
             Dim interest_rate As Double = 0.00
@@ -1991,9 +1993,9 @@ Partial Public Class frmLoanApplicationStraight2
             ' not move to the next month.
             Dim full_15th As Boolean = True
 
-            ' Every row, including the first, moves the date one period on before it is written.
-            ' The row for i equal to the number of payments is the last one and also updates the
-            ' header.
+            ' The first row keeps the first payment date (semi-monthly moves it to its 15th or month
+            ' end); every later row moves the date one period on before it is written. The row for i
+            ' equal to the number of payments is the last one and also updates the header.
             For i As Integer = 1 To a_no_payment
                 If i = a_no_payment Then
                     If a_no_payment > 1 Then
@@ -2091,7 +2093,7 @@ Partial Public Class frmLoanApplicationStraight2
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    If i >= 1 Then
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 firstpayment = firstpayment.AddDays(1)
@@ -2116,7 +2118,7 @@ Partial Public Class frmLoanApplicationStraight2
                                 Else
                                     If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
                                         Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
-                                        If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
+                                        tempDateFP = tempDateFP.AddMonths(1)
                                         tempDateFP = tempDateFP.AddDays(-1)
                                         firstpayment = tempDateFP
                                     Else
@@ -2164,17 +2166,15 @@ Partial Public Class frmLoanApplicationStraight2
                 End If
             Next
 
-            ' Sent as plain SQL on the shared connection. No transaction object is opened in this
-            ' method.
+            ' Ends the transaction started above.
             c.CommandText = "COMMIT"
             c.Parameters.Clear()
             c.ExecuteNonQuery()
 
             FillData_Amortization()
 
-            ' amortization holds the last row's amount here, while the other boxes show the
-            ' regular per-row values.
-            TextBoxAmortization.Text = FormatNumber(amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
+            ' Like the other boxes, the regular per-row amount saved on the loan.
+            TextBoxAmortization.Text = FormatNumber(my_amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxPrincipal.Text = FormatNumber(my_principal, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxInterest.Text = FormatNumber(my_interest, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxServiceFee.Text = FormatNumber(my_sf_amount, 2, TriState.True, TriState.True, TriState.UseDefault)
@@ -2187,6 +2187,12 @@ Partial Public Class frmLoanApplicationStraight2
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                c.CommandText = "ROLLBACK"
+                c.Parameters.Clear()
+                c.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             c.Dispose()
@@ -2524,6 +2530,9 @@ Partial Public Class frmLoanApplicationStraight2
             Day_Granted = v_payment_date.Day
             MysqlConn3.Connection = myConn
 
+            MysqlConn3.CommandText = "START TRANSACTION"
+            MysqlConn3.ExecuteNonQuery()
+
             'delete all amortization
             MysqlConn3.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             ' Deleting first lets the schedule be rebuilt any number of times without duplicate
@@ -2689,17 +2698,21 @@ Partial Public Class frmLoanApplicationStraight2
                     ' UseNewFormula mirrors the service-fee checkbox. The two branches differ only
                     ' in whether ServicePayment goes into the final payment amount.
                     If UseNewFormula Then
-                        ' FixedPrincipal minus (FixedPrincipal minus Amortization) equals
-                        ' Amortization, so the last row takes the whole remaining balance and
-                        ' leaves it at 0. With 10,000 over 12 payments, no add-on and no fee, rows
-                        ' 1 to 11 take 833.33 each and this row takes 833.37.
-                        FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
-                        InterestPayment = Amortization * InterestRate
-                        Amortization = Math.Round(Amortization - FixedPrincipal, 2)
+                        ' The last row takes the remaining balance less its fee, so the balance
+                        ' ends at 0 and the fee is not collected a second time in the principal.
+                        FixedPrincipal = Math.Round(Amortization - ServicePayment, 2)
+                        InterestPayment = Math.Round(Amortization * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then
+                            InterestPayment = Math.Round(InterestPayment / 2, 2)
+                        End If
+                        Amortization = Math.Round(Amortization - FixedPrincipal - ServicePayment, 2)
                         ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
                     Else
                         FixedPrincipal = Math.Round(FixedPrincipal - (FixedPrincipal - Amortization), 2)
-                        InterestPayment = Amortization * InterestRate
+                        InterestPayment = Math.Round(Amortization * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then
+                            InterestPayment = Math.Round(InterestPayment / 2, 2)
+                        End If
                         Amortization = Math.Round(Amortization - FixedPrincipal, 2)
                         ContractualPayment = Math.Round(FixedPrincipal + InterestPayment, 2)
                     End If
@@ -2720,6 +2733,9 @@ Partial Public Class frmLoanApplicationStraight2
 
                     'update loan details
                     txtMaturityDate = v_payment_date
+                    If LumpSum = True Then
+                        Running_Principal = FixedPrincipal
+                    End If
                     ' The loan is updated only here, on the last payment. Its principal is the
                     ' first row's principal, and service_fee is the per-row fee. Interest and
                     ' amortization are written as '0'.
@@ -2742,10 +2758,10 @@ Partial Public Class frmLoanApplicationStraight2
                     Exit For
                 End If
 
-                If i >= 1 Then
+                If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
 
-                    ' Only MONTHLY and SEMI-MONTHLY hold the first row at the first payment date.
-                    ' The other modes step a full period even on the first row.
+                    ' The first row keeps the first payment date; semi-monthly moves it to its 15th
+                    ' or month end.
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             v_payment_date = v_payment_date.AddDays(1)
@@ -2807,13 +2823,14 @@ Partial Public Class frmLoanApplicationStraight2
                 ' ComboBoxModePayment, not on its text.
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     'if semi-monthly
+                    ' The fee is already spread over the semi-monthly payment count, so only the
+                    ' monthly interest is halved.
                     InterestPayment = Math.Round(InterestPayment / 2, 2)
-                    ServicePayment = Math.Round(ServicePayment / 2, 2)
                 End If
                 'contractual payment
                 ContractualPayment = Math.Round(FixedPrincipal + InterestPayment + ServicePayment, 2)
-                'pay current balance
-                Amortization = Math.Round(Amortization - FixedPrincipal, 2)
+                'pay current balance (the fee in the opening balance is paid off row by row)
+                Amortization = Math.Round(Amortization - FixedPrincipal - ServicePayment, 2)
 
                 'insert amortization
                 MysqlConn3.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
@@ -2858,6 +2875,11 @@ Partial Public Class frmLoanApplicationStraight2
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                MysqlConn3.CommandText = "ROLLBACK"
+                MysqlConn3.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             ' Only the command is disposed; myConn is not closed here.
