@@ -164,7 +164,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then
                         TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
@@ -177,30 +177,30 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
                 End If
 
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
 
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 End If
 
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
 
             ' SEMI-ANNUAL and ANNUAL ignore terms_type, and LUMPSUM is always a single payment.
@@ -248,6 +248,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             TableLayout_Enable()
                             Me.Cursor = Cursors.Default
                             MsgBox("UN-Post successful.", MsgBoxStyle.Information, Me.Text)
+                        Else
+                            CheckBoxPosted.Checked = True
                         End If
                     End If
                 End If
@@ -273,6 +275,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                         TableLayout_Enable()
                         Me.Cursor = Cursors.Default
                         MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                    Else
+                        CheckBoxPosted.Checked = False
                     End If
                 End If
 
