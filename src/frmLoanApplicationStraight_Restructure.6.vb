@@ -50,7 +50,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             commandDatabase.Connection = myConn
 
             ' The schedule is rebuilt from scratch, so every existing row for this loan and
-            ' project is removed first.
+            ' project is removed first, inside a transaction that a failure below rolls back.
+            commandDatabase.CommandText = "START TRANSACTION"
+            commandDatabase.ExecuteNonQuery()
             commandDatabase.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             commandDatabase.Parameters.Clear()
             commandDatabase.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -449,8 +451,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 End If
 
             Next
-            ' This is sent as a plain statement on the shared connection and ends whatever
-            ' transaction that connection has open. An exception earlier in the method skips it.
+            ' This ends the transaction started above. An exception earlier in the method skips
+            ' it and rolls back instead.
             commandDatabase.CommandText = "COMMIT"
             commandDatabase.Parameters.Clear()
             commandDatabase.ExecuteNonQuery()
@@ -474,6 +476,12 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
+            Try
+                commandDatabase.Parameters.Clear()
+                commandDatabase.CommandText = "ROLLBACK"
+                commandDatabase.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             commandDatabase.Dispose()
