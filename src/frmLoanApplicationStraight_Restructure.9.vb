@@ -25,7 +25,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             sqlcom.Connection = myConn
 
             ' The old schedule is deleted first, so recomputing replaces the rows instead of
-            ' adding a second set of pay_order values.
+            ' adding a second set of pay_order values. A failure below rolls it back.
+            sqlcom.CommandText = "START TRANSACTION"
+            sqlcom.ExecuteNonQuery()
             sqlcom.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             sqlcom.Parameters.Clear()
             sqlcom.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -127,14 +129,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             Case "MONTHLY"
                                 loop_start_date = loop_start_date.AddMonths(1)
                                 'IF LAST DAY OF THE FEBRUARY TO ASSIGN IS OTHER THEN SPECIFIED DAY ADD MONTH IT WOULD DEFAULT THE VALUE TO LAST DAY OF FEBRUARY
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & threshold & "-" & Year(loop_start_date).ToString) Then
+                                If CInt(threshold) > Date.DaysInMonth(loop_start_date.Year, loop_start_date.Month) Then
                                     first_day = Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-01-" & Year(loop_start_date).ToString
-                                    dtsemi = CDate(first_day)
+                                    dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, 1)
                                     dtsemi = dtsemi.AddMonths(1)
                                     dtsemi = dtsemi.AddDays(-1)
                                     loop_start_date = dtsemi
                                 Else
-                                    loop_start_date = CDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & threshold & "-" & Year(loop_start_date).ToString)
+                                    loop_start_date = New Date(loop_start_date.Year, loop_start_date.Month, CInt(threshold))
                                 End If
 
                             Case "WEEKLY"
@@ -145,19 +147,19 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
                                 '1 - 15; 16 - 30; 17 - 31
                                 If semi_month Then
-                                    dtsemi = CDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & semi_terms & "-" & Year(loop_start_date).ToString)
+                                    dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, CInt(semi_terms))
                                     dtsemi = dtsemi.AddMonths(1)
 
                                     loop_start_date = dtsemi
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & semi_semi_terms & "-" & Year(loop_start_date).ToString) Then
+                                    If CInt(semi_semi_terms) > Date.DaysInMonth(loop_start_date.Year, loop_start_date.Month) Then
                                         first_day = Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-01-" & Year(loop_start_date).ToString
-                                        dtsemi = CDate(first_day)
+                                        dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, 1)
                                         dtsemi = dtsemi.AddMonths(1)
                                         dtsemi = dtsemi.AddDays(-1)
                                         loop_start_date = dtsemi
                                     Else
-                                        dtsemi = CDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & semi_semi_terms & "-" & Year(loop_start_date).ToString)
+                                        dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, CInt(semi_semi_terms))
                                         loop_start_date = dtsemi
                                     End If
                                 End If
@@ -173,17 +175,17 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     End If
                     'last payment
                     If amortize_service_fee Then
-                        ' Principal - (principal - outstanding) equals the outstanding balance, so
-                        ' the last row clears the balance to zero and absorbs rounding leftovers.
-                        ' With deducted interest and no fee, 10000 over 12 gives 833.33 a month,
-                        ' and the 12th principal is 833.37.
-                        principal = Math.Round(principal - (principal - outstanding), 2)
+                        ' The last row takes the outstanding balance less its fee, so the balance
+                        ' ends at zero and the fee is not collected again in the principal.
+                        principal = Math.Round(outstanding - total_service_fee, 2)
                         interest = outstanding * interest_rate
-                        outstanding = Math.Round(outstanding - principal, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = interest / 2 ' semi monthly
+                        outstanding = Math.Round(outstanding - principal - total_service_fee, 2)
                         amortization = Math.Round(principal + interest + total_service_fee, 2)
                     Else
                         principal = Math.Round(principal - (principal - outstanding), 2)
                         interest = outstanding * interest_rate
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = interest / 2 ' semi monthly
                         outstanding = Math.Round(outstanding - principal, 2)
                         amortization = Math.Round(principal + interest, 2)
                     End If
@@ -221,8 +223,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     Exit For
                 End If
 
-                'add days here
-                If cnt >= 1 Then
+                'add days here (the first row keeps the first payment date; semi-monthly moves it to
+                ' its 15th or month end)
+                If cnt > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             loop_start_date = loop_start_date.AddDays(1)
@@ -231,14 +234,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 loop_start_date = loop_start_date.AddMonths(1)
                             End If
                             'IF LAST DAY OF THE FEBRUARY TO ASSIGN IS OTHER THEN SPECIFIED DAY ADD MONTH IT WOULD DEFAULT THE VALUE TO LAST DAY OF FEBRUARY
-                            If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & threshold & "-" & Year(loop_start_date).ToString) Then
+                            If CInt(threshold) > Date.DaysInMonth(loop_start_date.Year, loop_start_date.Month) Then
                                 first_day = Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-01-" & Year(loop_start_date).ToString
-                                dtsemi = CDate(first_day)
+                                dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, 1)
                                 dtsemi = dtsemi.AddMonths(1)
                                 dtsemi = dtsemi.AddDays(-1)
                                 loop_start_date = dtsemi
                             Else
-                                loop_start_date = CDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & threshold & "-" & Year(loop_start_date).ToString)
+                                loop_start_date = New Date(loop_start_date.Year, loop_start_date.Month, CInt(threshold))
                             End If
                         Case "WEEKLY"
                             loop_start_date = loop_start_date.AddDays(7)
@@ -248,20 +251,20 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
                             '1 - 15; 16 - 30; 17 - 31
                             If semi_month Then
-                                dtsemi = CDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & semi_terms & "-" & Year(loop_start_date).ToString)
+                                dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, CInt(semi_terms))
                                 If Not semi_description Then
                                     dtsemi = dtsemi.AddMonths(1)
                                 End If
                                 loop_start_date = dtsemi
                             Else
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & semi_semi_terms & "-" & Year(loop_start_date).ToString) Then
+                                If CInt(semi_semi_terms) > Date.DaysInMonth(loop_start_date.Year, loop_start_date.Month) Then
                                     first_day = Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-01-" & Year(loop_start_date).ToString
-                                    dtsemi = CDate(first_day)
+                                    dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, 1)
                                     dtsemi = dtsemi.AddMonths(1)
                                     dtsemi = dtsemi.AddDays(-1)
                                     loop_start_date = dtsemi
                                 Else
-                                    dtsemi = CDate(Microsoft.VisualBasic.Right("00" & Month(loop_start_date).ToString, 2) & "-" & semi_semi_terms & "-" & Year(loop_start_date).ToString)
+                                    dtsemi = New Date(loop_start_date.Year, loop_start_date.Month, CInt(semi_semi_terms))
                                     loop_start_date = dtsemi
                                 End If
                             End If
@@ -285,12 +288,11 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 If ComboBoxModePayment.SelectedIndex = 2 Then
                     'semi monthly
                     interest = Math.Round(interest / 2, 2)
-                    total_service_fee = Math.Round(total_service_fee / 2, 2)
                 End If
 
                 amortization = Math.Round(principal + interest + total_service_fee, 2)
 
-                outstanding = Math.Round(outstanding - principal, 2)
+                outstanding = Math.Round(outstanding - principal - total_service_fee, 2)
                 sqlcom.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
                 sqlcom.Parameters.Clear()
                 sqlcom.Parameters.AddWithValue("@idproject", ProjectID)
@@ -309,9 +311,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 Else
                     semi_month = True
                 End If
-                ' Only the first row skips the month step, so monthly and semi-monthly schedules
-                ' start in the first-payment month. The other modes start one interval after the
-                ' picker date.
+                ' Only the first row skips the month step, so every schedule starts on or in the
+                ' first-payment month.
                 If semi_description Then semi_description = False
             Next
 
@@ -332,6 +333,12 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Me.Text)
         Catch ex As Exception
+            Try
+                sqlcom.Parameters.Clear()
+                sqlcom.CommandText = "ROLLBACK"
+                sqlcom.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             sqlcom.Dispose()
