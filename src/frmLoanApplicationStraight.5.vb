@@ -127,37 +127,37 @@ Partial Public Class frmLoanApplicationStraight
                                 date_payment = date_payment.AddDays(1)
                             Case "MONTHLY"
                                 date_payment = date_payment.AddMonths(1)
-                                If IsDate((Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString)) = False Then
+                                If CInt(day_payment) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                     Dim sDate As Date
                                     Dim orig As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                    sDate = CDate(orig)
+                                    sDate = New Date(date_payment.Year, date_payment.Month, 1)
                                     sDate = sDate.AddMonths(1)
                                     sDate = sDate.AddDays(-1)
                                     date_payment = sDate
                                 Else
-                                    date_payment = CDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString)
+                                    date_payment = New Date(date_payment.Year, date_payment.Month, CInt(day_payment))
                                 End If
                             Case "WEEKLY"
                                 date_payment = date_payment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 Dim semidate As Date
                                 If dayDivider Then
-                                    semidate = CDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & sem_monthly & "-" & Year(date_payment).ToString)
+                                    semidate = New Date(date_payment.Year, date_payment.Month, CInt(sem_monthly))
                                     If Not isEnd Then
                                         semidate = semidate.AddMonths(1)
                                     End If
                                     date_payment = semidate
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_pull & "-" & Year(date_payment).ToString) = False Then
+                                    If CInt(day_pull) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                         Dim orig1 As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                        semidate = CDate(orig1)
+                                        semidate = New Date(date_payment.Year, date_payment.Month, 1)
                                         If Not isEnd Then
                                             semidate = semidate.AddMonths(1)
                                         End If
                                         semidate = semidate.AddDays(-1)
                                         date_payment = semidate
                                     Else
-                                        semidate = CDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_pull & "-" & Year(date_payment).ToString)
+                                        semidate = New Date(date_payment.Year, date_payment.Month, CInt(day_pull))
                                         date_payment = semidate
                                     End If
                                 End If
@@ -222,22 +222,22 @@ Partial Public Class frmLoanApplicationStraight
                                 ' AddMonths clamps to a short month, so the date is rebuilt on the
                                 ' first payment's day when that day exists. For example, Jan 31
                                 ' goes to Feb 28, then to Mar 31, not Mar 28.
-                                If IsDate((Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString)) = False Then
+                                If CInt(day_payment) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                     Dim sDate As Date
                                     Dim orig As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                    sDate = CDate(orig)
+                                    sDate = New Date(date_payment.Year, date_payment.Month, 1)
                                     sDate = sDate.AddMonths(1)
                                     sDate = sDate.AddDays(-1)
                                     date_payment = sDate
                                 Else
-                                    date_payment = CDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString)
+                                    date_payment = New Date(date_payment.Year, date_payment.Month, CInt(day_payment))
                                 End If
                             Case "WEEKLY"
                                 date_payment = date_payment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 Dim semidate As Date
                                 If dayDivider Then
-                                    semidate = CDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & sem_monthly & "-" & Year(date_payment).ToString)
+                                    semidate = New Date(date_payment.Year, date_payment.Month, CInt(sem_monthly))
                                     If Not isEnd Then
                                         semidate = semidate.AddMonths(1)
                                     End If
@@ -245,16 +245,16 @@ Partial Public Class frmLoanApplicationStraight
                                 Else
                                     ' A day 31 that does not exist in the month falls back to that
                                     ' month's last day: the 1st, plus one month, minus one day.
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_pull & "-" & Year(date_payment).ToString) = False Then
+                                    If CInt(day_pull) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                         Dim orig1 As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                        semidate = CDate(orig1)
+                                        semidate = New Date(date_payment.Year, date_payment.Month, 1)
                                         If Not isEnd Then
                                             semidate = semidate.AddMonths(1)
                                         End If
                                         semidate = semidate.AddDays(-1)
                                         date_payment = semidate
                                     Else
-                                        semidate = CDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_pull & "-" & Year(date_payment).ToString)
+                                        semidate = New Date(date_payment.Year, date_payment.Month, CInt(day_pull))
                                         date_payment = semidate
                                     End If
                                 End If
