@@ -27,6 +27,7 @@ Partial Public Class frmLoanApplicationStraight2
                 If terms_type = "YEAR" Then
                     ' A term of 2 years gives 730 daily payments; a month counts as 30 days, so 6
                     ' months gives 180.
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = Math.Round((TextBoxTerms.Text * 365), 0)
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then
@@ -39,18 +40,21 @@ Partial Public Class frmLoanApplicationStraight2
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 52
                 Else
                     ' Months are taken as four weeks, so 3 months gives 12 weekly payments.
@@ -58,6 +62,7 @@ Partial Public Class frmLoanApplicationStraight2
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
+                    If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
                 Else
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
