@@ -792,7 +792,7 @@ Partial Public Class frmLoanApplicationStraight2
 
     ' TextBoxInterestRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
-    TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxInterestRate.Text) Then TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxInterestRate.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -973,7 +973,7 @@ Partial Public Class frmLoanApplicationStraight2
 
     ' TextBoxServiceFeeFixAmt.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeFixAmt_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
-    TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeFixAmt.Text) Then TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeFixAmt.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -1005,7 +1005,7 @@ Partial Public Class frmLoanApplicationStraight2
     ' TextBoxServiceFeeRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
     ' Rates keep four decimal places and amounts keep two, matching the TextChanged handlers.
-    TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeRate.Text) Then TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeRate.TextChanged: as in frmLoanApplicationStraight_CMDM
