@@ -190,7 +190,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
     Private Sub TextBoxServiceFeeRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
         ' Rates show 4 decimals: 2.5 becomes 2.5000. With parentheses on, a negative value shows
         ' in brackets.
-        Me.TextBoxServiceFeeRate.Text = FormatNumber(CDbl(Me.TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True)
+        If IsNumeric(Me.TextBoxServiceFeeRate.Text) Then Me.TextBoxServiceFeeRate.Text = FormatNumber(CDbl(Me.TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxServiceFeeRate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxServiceFeeRate.TextChanged
@@ -225,7 +225,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
     End Sub
 
     Private Sub TextBoxLoanAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxLoanAmount.LostFocus
-        Me.TextBoxLoanAmount.Text = FormatNumber(CDbl(Me.TextBoxLoanAmount.Text), 2, TriState.True, TriState.True)
+        If IsNumeric(Me.TextBoxLoanAmount.Text) Then Me.TextBoxLoanAmount.Text = FormatNumber(CDbl(Me.TextBoxLoanAmount.Text), 2, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxLoanAmount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxLoanAmount.TextChanged
@@ -247,7 +247,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
     End Sub
 
     Private Sub TextBoxInterestRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
-        Me.TextBoxInterestRate.Text = FormatNumber(CDbl(Me.TextBoxInterestRate.Text), 4, TriState.True, TriState.True)
+        If IsNumeric(Me.TextBoxInterestRate.Text) Then Me.TextBoxInterestRate.Text = FormatNumber(CDbl(Me.TextBoxInterestRate.Text), 4, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxInterestRate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxInterestRate.TextChanged
@@ -302,7 +302,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
     End Sub
 
     Private Sub TextBoxServiceFeeFixAmt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
-        Me.TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(Me.TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True)
+        If IsNumeric(Me.TextBoxServiceFeeFixAmt.Text) Then Me.TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(Me.TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxServiceFeeFixAmt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.TextChanged
