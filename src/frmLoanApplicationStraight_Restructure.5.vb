@@ -120,7 +120,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        If TextBoxTerms.Text <> "" Then
+        If IsNumeric(TextBoxTerms.Text) Then
             TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
         End If
     End Sub
