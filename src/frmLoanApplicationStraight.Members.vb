@@ -744,9 +744,13 @@ Partial Public Class frmLoanApplicationStraight
                                                 dAmount = Math.Round(CDbl(dt.Rows(i).Item("amount")), 2)
                                             End If
                                         Else
-                                            ' With interest_rate off, this path uses percent of
-                                            ' the loan amount regardless of the percentage flag.
-                                            dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double), 2)
+                                            ' With interest_rate off, a percentage of the loan
+                                            ' amount or the flat amount, without term factoring.
+                                            If CBool(dt.Rows(i).Item("percentage")) Then
+                                                dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double), 2)
+                                            Else
+                                                dAmount = Math.Round(CDbl(dt.Rows(i).Item("amount")), 2)
+                                            End If
                                         End If
                                     End If
 
