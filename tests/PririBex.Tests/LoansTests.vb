@@ -441,11 +441,10 @@ Public Class LoansTests
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
         Try
-            ' Loan Application - Straight, then Loan Application (its menu option off): 12 months
-            ' paid QUARTERLY are 4 payments, not 48.
-            For Each straight As Boolean In {True, False}
-                Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Loan Application - Straight'", straight)
-                Dim f As Form = OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", If(straight, "Loan Application - Straight", "Loan Application"))
+            ' Loan Application - Straight, Restructure Straight, then Loan Application (the menu
+            ' options off): 12 months paid QUARTERLY are 4 payments, not 48.
+            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight", "Loan Application"}
+                Dim f As Form = OpenStraightScreen(main, caption)
                 SetField(f, "terms_type", "MONTH")
                 CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
                 Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
@@ -456,28 +455,37 @@ Public Class LoansTests
                 f.Close()
             Next
         Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
             CloseChildren(main)
         End Try
     End Sub
+
+    ''' <summary>Loan Application - Straight or - Restructure Straight (its menu option on), else Loan Application.</summary>
+    Private Shared Function OpenStraightScreen(ByVal main As MDIParent1, ByVal caption As String) As Form
+        Exec("UPDATE menu_options SET accessibility=(menu_name=@p0) WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')", caption)
+        Return OpenLoanScreen(main, If(caption.Contains("Restructure"), "LoanApplicationRestructureToolStripMenuItem_Click", "LoanApplicationToolStripMenuItem_Click_Menu"), caption)
+    End Function
 
     <Fact>
     Public Sub StraightScreenDiminishingScheduleCollectsTheFeeOnce()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
-        Dim idloan As Integer = NewLoan(12000D)
         Try
             ' 12,000 at 12% a year over 12 months, 2% fee amortized: the balance starts at 12,240
             ' and each row takes 1,000 principal and the 20 fee off it, so it ends at 0.
-            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application - Straight'")
-            CreateSchedule(OpenLoanScreen(main, "LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application - Straight"), idloan, True, False)
-            Dim got As String = CStr(Scalar("SELECT CONCAT(COUNT(*),' ',SUM(principal),' ',SUM(service),' ',SUM(interest)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)) & " " & MessagesText()
-            Assert.True(12000D = CDec(Scalar("SELECT SUM(principal) FROM amort WHERE idloan=@p0", idloan)), got)
-            Assert.True(240D = CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)), got)
-            Assert.True(795.6D = CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)), got)
-            Assert.Equal(0D, CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=12", idloan)))
+            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
+                Messages.Clear()
+                Dim idloan As Integer = NewLoan(12000D)
+                CreateSchedule(OpenStraightScreen(main, caption), idloan, True, False)
+                Dim got As String = caption & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' ',SUM(principal),' ',SUM(service),' ',SUM(interest)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)) & " " & MessagesText()
+                Assert.True(12000D = CDec(Scalar("SELECT SUM(principal) FROM amort WHERE idloan=@p0", idloan)), got)
+                Assert.True(240D = CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)), got)
+                Assert.True(795.6D = CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)), got)
+                Assert.True(0D = CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=12", idloan)), got)
+                CloseChildren(main)
+            Next
         Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
             CloseChildren(main)
         End Try
     End Sub
