@@ -491,6 +491,30 @@ Public Class LoansTests
     End Sub
 
     <Fact>
+    Public Sub StraightScreensKeepTheScheduleWhenARerunCannotReadTheRate()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            ' Straight and diminishing: Create Amortization again with the rate box emptied fails
+            ' and leaves the 12 payments made before.
+            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
+                For Each diminishing As Boolean In {False, True}
+                    Dim idloan As Integer = NewLoan(12000D)
+                    Dim f As Form = OpenStraightScreen(main, caption)
+                    CreateSchedule(f, idloan, diminishing, Not diminishing)
+                    CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
+                    Raise(f, "ButtonCalculateAmort_Click")
+                    Assert.True(12L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)), caption & " " & diminishing.ToString())
+                    CloseChildren(main)
+                Next
+            Next
+        Finally
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PrintedApplicationGetsTheLoanAndItsSchedule()
         EnsureAdmin()
         Dim idloan As Integer = NewLoan(5000D)
