@@ -114,10 +114,15 @@ Partial Public Class frmLoanApplicationStraight2
                     Application.DoEvents()
 
                     ' The flag is cleared before EndEdit so the bound column is already unposted
-                    ' when the adapter writes the row back.
+                    ' when the adapter writes the row back. A failed save puts the box back.
                     CheckBoxPosted.Checked = False
-                    myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     RefreshLoan()
                     ' The month is written as its abbreviated name, and the entry reads loan
