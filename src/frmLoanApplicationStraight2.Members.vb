@@ -2007,30 +2007,30 @@ Partial Public Class frmLoanApplicationStraight2
                                 ' Tries the original first-payment day in the new month. If that
                                 ' day does not exist, it uses the month's last day. E.g. Jan 31
                                 ' gives Feb 29 2024, then Mar 31, so the day does not stay at 29.
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                If CInt(first_day_month) > Date.DaysInMonth(firstpayment.Year, firstpayment.Month) Then  'daytime 31
+                                    Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, 1)
                                     tempDateFP = tempDateFP.AddMonths(1)
                                     tempDateFP = tempDateFP.AddDays(-1)
                                     firstpayment = tempDateFP
                                 Else
-                                    firstpayment = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString
+                                    firstpayment = New Date(firstpayment.Year, firstpayment.Month, CInt(first_day_month))
                                 End If
 
                             Case "WEEKLY"
                                 firstpayment = firstpayment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If bFirst_15th_payment Then
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString
+                                    Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, CInt(full_30th))
                                     If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
                                     firstpayment = tempDateFP
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                    If CInt(full_last) > Date.DaysInMonth(firstpayment.Year, firstpayment.Month) Then
+                                        Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, 1)
                                         If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
                                         tempDateFP = tempDateFP.AddDays(-1)
                                         firstpayment = tempDateFP
                                     Else
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString
+                                        Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, CInt(full_last))
                                         firstpayment = tempDateFP
                                     End If
                                 End If
@@ -2100,29 +2100,29 @@ Partial Public Class frmLoanApplicationStraight2
                             Case "MONTHLY"
                                 firstpayment = firstpayment.AddMonths(1)
 
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                If CInt(first_day_month) > Date.DaysInMonth(firstpayment.Year, firstpayment.Month) Then  'daytime 31
+                                    Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, 1)
                                     tempDateFP = tempDateFP.AddMonths(1)
                                     tempDateFP = tempDateFP.AddDays(-1)
                                     firstpayment = tempDateFP
                                 Else
-                                    firstpayment = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString
+                                    firstpayment = New Date(firstpayment.Year, firstpayment.Month, CInt(first_day_month))
                                 End If
                             Case "WEEKLY"
                                 firstpayment = firstpayment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If bFirst_15th_payment Then
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString
+                                    Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, CInt(full_30th))
                                     If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
                                     firstpayment = tempDateFP
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                    If CInt(full_last) > Date.DaysInMonth(firstpayment.Year, firstpayment.Month) Then
+                                        Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, 1)
                                         tempDateFP = tempDateFP.AddMonths(1)
                                         tempDateFP = tempDateFP.AddDays(-1)
                                         firstpayment = tempDateFP
                                     Else
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString
+                                        Dim tempDateFP As Date = New Date(firstpayment.Year, firstpayment.Month, CInt(full_last))
                                         firstpayment = tempDateFP
                                     End If
                                 End If
@@ -2666,22 +2666,22 @@ Partial Public Class frmLoanApplicationStraight2
                             Case "MONTHLY"
                                 v_payment_date = v_payment_date.AddMonths(1)
 
-                                If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                If CInt(Day_Granted) > Date.DaysInMonth(v_payment_date.Year, v_payment_date.Month) Then
+                                    v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, 1).AddMonths(1).AddDays(-1)
                                 Else
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
+                                    v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, CInt(Day_Granted))
                                 End If
                             Case "WEEKLY"
                                 v_payment_date = v_payment_date.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If NewContract Then
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
+                                    v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, CInt(new_firstday))
                                     v_payment_date = v_payment_date.AddMonths(1)
                                 Else
-                                    If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
-                                        v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                    If CInt(new_secondday) > Date.DaysInMonth(v_payment_date.Year, v_payment_date.Month) Then
+                                        v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, 1).AddMonths(1).AddDays(-1)
                                     Else
-                                        v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
+                                        v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, CInt(new_secondday))
                                     End If
                                 End If
                             Case "QUARTERLY"
@@ -2774,14 +2774,13 @@ Partial Public Class frmLoanApplicationStraight2
                                 v_payment_date = v_payment_date.AddMonths(1)
                             End If
 
-                            ' Dates are rebuilt as month-day-year text, so IsDate and CDate must
-                            ' read them under a culture that puts the month first. When the month
-                            ' lacks that day, the first of the month plus one month minus one day
+                            ' Dates are rebuilt from year, month and day, whatever the regional
+                            ' date format. When the month lacks that day, the first of the month plus one month minus one day
                             ' gives its last day: day 31 in April becomes April 30.
-                            If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString) = False Then
-                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                            If CInt(Day_Granted) > Date.DaysInMonth(v_payment_date.Year, v_payment_date.Month) Then
+                                v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, 1).AddMonths(1).AddDays(-1)
                             Else
-                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & Day_Granted & "-" & Year(v_payment_date).ToString)
+                                v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, CInt(Day_Granted))
                             End If
                         Case "WEEKLY"
                             v_payment_date = v_payment_date.AddDays(7)
@@ -2789,18 +2788,18 @@ Partial Public Class frmLoanApplicationStraight2
                             ' Semi-monthly rows alternate halves because NewContract flips after
                             ' every row. Starting on the 10th of January with the default days
                             ' gives Jan 15, Jan 31, Feb 15, then Feb 28 or 29. The first-half day
-                            ' is converted without an IsDate check, so a day not valid in that
+                            ' is used without a month-length check, so a day not valid in that
                             ' month throws and the run ends in the Catch.
                             If NewContract Then
-                                v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_firstday & "-" & Year(v_payment_date).ToString())
+                                v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, CInt(new_firstday))
                                 If Not LumpSum Then
                                     v_payment_date = v_payment_date.AddMonths(1)
                                 End If
                             Else
-                                If IsDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString) = False Then
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-01-" & Year(v_payment_date).ToString).AddMonths(1).AddDays(-1)
+                                If CInt(new_secondday) > Date.DaysInMonth(v_payment_date.Year, v_payment_date.Month) Then
+                                    v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, 1).AddMonths(1).AddDays(-1)
                                 Else
-                                    v_payment_date = CDate(Strings.Right("00" & Month(v_payment_date).ToString, 2) & "-" & new_secondday & "-" & Year(v_payment_date).ToString)
+                                    v_payment_date = New Date(v_payment_date.Year, v_payment_date.Month, CInt(new_secondday))
                                 End If
                             End If
                         Case "QUARTERLY"
