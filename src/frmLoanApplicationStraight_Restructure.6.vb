@@ -178,19 +178,10 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             Case "MONTHLY"
                                 PaymentDate = PaymentDate.AddMonths(1)
 
-                                ' This checks whether DayPayment exists in the new month. The text
-                                ' is month-first (MM-dd-yyyy) and is read under the current
-                                ' culture, as is every date string built in this method.
-                                If IsDate(Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                            "-" & _
-                                            DayPayment & _
-                                            "-" & _
-                                            Year(PaymentDate).ToString) = False Then
-                                    Dim FirstDayText As String = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                        "-" & _
-                                                        "01" & _
-                                                        "-" & _
-                                                        Year(PaymentDate).ToString
+                                ' This checks whether DayPayment exists in the new month. Every
+                                ' date in this method is built from year, month and day.
+                                If CInt(DayPayment) > Date.DaysInMonth(PaymentDate.Year, PaymentDate.Month) Then
+                                    Dim FirstDayText As Date = New Date(PaymentDate.Year, PaymentDate.Month, 1)
 
                                     ' The first of the month, plus one month, minus one day gives
                                     ' that month's last day: 1 Apr, then 1 May, then 30 Apr.
@@ -199,11 +190,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                     dt = dt.AddDays(-1)
                                     PaymentDate = dt
                                 Else
-                                    PaymentDate = CDate(Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                            "-" & _
-                                                            DayPayment & _
-                                                            "-" & _
-                                                            Year(PaymentDate).ToString)
+                                    PaymentDate = New Date(PaymentDate.Year, PaymentDate.Month, CInt(DayPayment))
                                 End If
                             Case "WEEKLY"
                                 PaymentDate = PaymentDate.AddDays(7)
@@ -212,11 +199,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 ' was a month-end. With flagS cleared it moves one month on, so 31
                                 ' Jan leads to 15 Feb.
                                 If straight = True Then
-                                    dt = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                        "-" & _
-                                                        FirstPaymentDate & _
-                                                        "-" & _
-                                                        Year(PaymentDate).ToString
+                                    dt = New Date(PaymentDate.Year, PaymentDate.Month, CInt(FirstPaymentDate))
                                     If flagS = False Then
                                         dt = dt.AddMonths(1)
                                     End If
@@ -224,16 +207,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 Else
                                     ' The month-end slot is the 31st when the month has one,
                                     ' otherwise the last day, so 15 Feb leads to 28 or 29 Feb.
-                                    If IsDate(Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                          "-" & _
-                                                          EndDateText & _
-                                                          "-" & _
-                                                          Year(PaymentDate).ToString) = False Then
-                                        Dim FirstDayText As String = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                        "-" & _
-                                                        "01" & _
-                                                        "-" & _
-                                                        Year(PaymentDate).ToString
+                                    If CInt(EndDateText) > Date.DaysInMonth(PaymentDate.Year, PaymentDate.Month) Then
+                                        Dim FirstDayText As Date = New Date(PaymentDate.Year, PaymentDate.Month, 1)
 
                                         dt = FirstDayText
 
@@ -244,11 +219,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                         dt = dt.AddDays(-1)
                                         PaymentDate = dt
                                     Else
-                                        dt = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                            "-" & _
-                                                            EndDateText & _
-                                                            "-" & _
-                                                            Year(PaymentDate).ToString
+                                        dt = New Date(PaymentDate.Year, PaymentDate.Month, CInt(EndDateText))
                                         PaymentDate = dt
                                     End If
                                 End If
@@ -340,54 +311,30 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 ' new month restores it: 31 Jan, then 28 or 29 Feb, then 31 Mar.
                                 PaymentDate = PaymentDate.AddMonths(1)
 
-                                ' This uses the same month-first text and last-day fallback as the
+                                ' This uses the same day check and last-day fallback as the
                                 ' final-instalment branch, so the two copies must be kept in step.
-                                If IsDate(Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                    "-" & _
-                                    DayPayment & _
-                                    "-" & _
-                                    Year(PaymentDate).ToString) = False Then
-                                    Dim FirstDayText As String = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                        "-" & _
-                                                        "01" & _
-                                                        "-" & _
-                                                        Year(PaymentDate).ToString
+                                If CInt(DayPayment) > Date.DaysInMonth(PaymentDate.Year, PaymentDate.Month) Then
+                                    Dim FirstDayText As Date = New Date(PaymentDate.Year, PaymentDate.Month, 1)
 
                                     dt = FirstDayText
                                     dt = dt.AddMonths(1)
                                     dt = dt.AddDays(-1)
                                     PaymentDate = dt
                                 Else
-                                    PaymentDate = CDate(Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                            "-" & _
-                                                            DayPayment & _
-                                                            "-" & _
-                                                            Year(PaymentDate).ToString)
+                                    PaymentDate = New Date(PaymentDate.Year, PaymentDate.Month, CInt(DayPayment))
                                 End If
                             Case "WEEKLY"
                                 PaymentDate = PaymentDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If straight = True Then
-                                    dt = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                        "-" & _
-                                                        FirstPaymentDate & _
-                                                        "-" & _
-                                                        Year(PaymentDate).ToString
+                                    dt = New Date(PaymentDate.Year, PaymentDate.Month, CInt(FirstPaymentDate))
                                     If flagS = False Then
                                         dt = dt.AddMonths(1)
                                     End If
                                     PaymentDate = dt
                                 Else
-                                    If IsDate(Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                          "-" & _
-                                                          EndDateText & _
-                                                          "-" & _
-                                                          Year(PaymentDate).ToString) = False Then
-                                        Dim FirstDayText As String = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                        "-" & _
-                                                        "01" & _
-                                                        "-" & _
-                                                        Year(PaymentDate).ToString
+                                    If CInt(EndDateText) > Date.DaysInMonth(PaymentDate.Year, PaymentDate.Month) Then
+                                        Dim FirstDayText As Date = New Date(PaymentDate.Year, PaymentDate.Month, 1)
 
                                         dt = FirstDayText
                                         If flagS = False Then
@@ -396,11 +343,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                         dt = dt.AddDays(-1)
                                         PaymentDate = dt
                                     Else
-                                        dt = Strings.Right("00" & Month(PaymentDate).ToString, 2) & _
-                                                            "-" & _
-                                                            EndDateText & _
-                                                            "-" & _
-                                                            Year(PaymentDate).ToString
+                                        dt = New Date(PaymentDate.Year, PaymentDate.Month, CInt(EndDateText))
                                         PaymentDate = dt
                                     End If
                                 End If
