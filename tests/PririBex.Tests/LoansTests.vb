@@ -515,6 +515,29 @@ Public Class LoansTests
     End Sub
 
     <Fact>
+    Public Sub StraightScreensDateTheScheduleUnderADayFirstDateFormat()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            ' First payment 5 Feb 2026, monthly: the 5th of each month, under dd/MM/yyyy too.
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
+                For Each diminishing As Boolean In {False, True}
+                    Dim idloan As Integer = NewLoan(12000D)
+                    CreateSchedule(OpenStraightScreen(main, caption), idloan, diminishing, Not diminishing)
+                    Assert.Equal(caption & " 2026-03-05 2027-01-05", caption & " " & CStr(Scalar("SELECT CONCAT(MAX(IF(pay_order=2,date_payment,NULL)),' ',MAX(date_payment)) FROM amort WHERE idloan=@p0", idloan)))
+                    CloseChildren(main)
+                Next
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PrintedApplicationGetsTheLoanAndItsSchedule()
         EnsureAdmin()
         Dim idloan As Integer = NewLoan(5000D)
