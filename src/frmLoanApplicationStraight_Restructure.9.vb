@@ -178,14 +178,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                         ' The last row takes the outstanding balance less its fee, so the balance
                         ' ends at zero and the fee is not collected again in the principal.
                         principal = Math.Round(outstanding - total_service_fee, 2)
-                        interest = outstanding * interest_rate
-                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = interest / 2 ' semi monthly
+                        interest = Math.Round(outstanding * interest_rate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = Math.Round(interest / 2, 2) ' semi monthly
                         outstanding = Math.Round(outstanding - principal - total_service_fee, 2)
                         amortization = Math.Round(principal + interest + total_service_fee, 2)
                     Else
                         principal = Math.Round(principal - (principal - outstanding), 2)
-                        interest = outstanding * interest_rate
-                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = interest / 2 ' semi monthly
+                        interest = Math.Round(outstanding * interest_rate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest = Math.Round(interest / 2, 2) ' semi monthly
                         outstanding = Math.Round(outstanding - principal, 2)
                         amortization = Math.Round(principal + interest, 2)
                     End If
