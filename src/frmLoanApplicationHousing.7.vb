@@ -129,25 +129,25 @@ Partial Public Class frmLoanApplicationHousing
                             Case "MONTHLY"
                                 DateDue = DateDue.AddMonths(1)
 
-                                ' The date is built as month-day-year text, so parsing depends on
-                                ' the current culture reading the month first. When PayDay does
-                                ' not exist in the month (for example the 31st in February), the
-                                ' month's last day is used instead.
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString) = False Then
-                                    DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
+                                ' The date is built as month-day-year text and parsed in that
+                                ' order, whatever the culture. When PayDay does not exist in the
+                                ' month (for example the 31st in February), the month's last day
+                                ' is used instead.
+                                If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString) = False Then
+                                    DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
                                 Else
-                                    DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString)
+                                    DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString)
                                 End If
                             Case "WEEKLY"
                                 DateDue = DateDue.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If flgSemi2Quanta = True Then
-                                    DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiMiddleDay & "-" & Year(DateDue).ToString).AddMonths(1)
+                                    DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiMiddleDay & "-" & Year(DateDue).ToString).AddMonths(1)
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString) = False Then
-                                        DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
+                                    If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString) = False Then
+                                        DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
                                     Else
-                                        DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString)
+                                        DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString)
                                     End If
                                 End If
                             Case "QUARTERLY"
@@ -226,10 +226,10 @@ Partial Public Class frmLoanApplicationHousing
                                     DateDue = DateDue.AddMonths(1)
                                 End If
 
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString) = False Then
-                                    DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
+                                If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString) = False Then
+                                    DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
                                 Else
-                                    DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString)
+                                    DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & PayDay & "-" & Year(DateDue).ToString)
                                 End If
                             Case "WEEKLY"
                                 DateDue = DateDue.AddDays(7)
@@ -239,13 +239,13 @@ Partial Public Class frmLoanApplicationHousing
                                     ' ahead a month except on the first payment. The flag clear
                                     ' means the month's last day. Starting 10 Jan, the dues run 15
                                     ' Jan, 31 Jan, 15 Feb, then the end of Feb.
-                                    DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiMiddleDay & "-" & Year(DateDue).ToString)
+                                    DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiMiddleDay & "-" & Year(DateDue).ToString)
                                     If first_payment = False Then DateDue = DateDue.AddMonths(1)
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString) = False Then
-                                        DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
+                                    If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString) = False Then
+                                        DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-01-" & Year(DateDue).ToString).AddMonths(1).AddDays(-1)
                                     Else
-                                        DateDue = CDate(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString)
+                                        DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString)
                                     End If
                                 End If
                             Case "QUARTERLY"
