@@ -415,6 +415,86 @@ Public Class LoansTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Loan Application - Housing, a term of 12 months paid QUARTERLY: one payment every three
+    ''' months, so 4 payments (not 12 x 4).
+    ''' </summary>
+    <Fact>
+    Public Sub HousingQuarterlyPaymentsOnAMonthTermAreFour()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+            SetField(f, "terms_type", "MONTH")
+            CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
+            Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+            mode.DropDownStyle = ComboBoxStyle.DropDown
+            mode.Text = "QUARTERLY"
+            Raise(f, "ComboBoxModePayment_SelectedIndexChanged")
+            Assert.Equal(4D, CDec(CType(Field(f, "TextBoxNumberPayment"), TextBox).Text))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - Housing, Create PDC: 12 checks for a 12-payment schedule are one per
+    ''' instalment (pay 1 to 12); asking for 13 is refused and the 12 stay.
+    ''' </summary>
+    <Fact>
+    Public Sub HousingPdcAreOnePerInstalmentAndKeptWhenTooManyAreAsked()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idloan As Integer = NewLoan(12000D)
+        Try
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+            CreateSchedule(f, idloan, False, True)
+            CType(Field(f, "TextBoxCheckNumberPDC"), TextBox).Text = "1001"
+            CType(Field(f, "TextBoxBankAccount"), TextBox).Text = "123-456"
+            CType(Field(f, "TextBoxBankName"), TextBox).Text = "BANK"
+            CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = "12"
+            Messages.Clear()
+            Raise(f, "ButtonCreatePDC_Click")
+            Dim pdc As String = CStr(Scalar("SELECT CONCAT(COUNT(*),' ',MIN(pay_no),' ',MAX(pay_no)) FROM pdc WHERE idloan=@p0", idloan))
+            Assert.True("12 1 12" = pdc, pdc & " " & MessagesText())
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM pdc WHERE idloan=@p0 AND check_amount=0", idloan)))
+            CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = "13"
+            Messages.Clear()
+            Raise(f, "ButtonCreatePDC_Click")
+            Assert.Contains("Number of checks is more than amortization.", MessagesText())
+            Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM pdc WHERE idloan=@p0", idloan)))
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loan Application - Housing where dates are written day first (en-GB): a monthly schedule,
+    ''' straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
+    ''' </summary>
+    <Fact>
+    Public Sub HousingScheduleDatesDoNotDependOnTheDateOrderOfTheCulture()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            For Each diminishing As Boolean In {False, True}
+                Dim idloan As Integer = NewLoan(12000D)
+                Messages.Clear()
+                Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+                CreateSchedule(f, idloan, diminishing, Not diminishing)
+                Dim dates As String = CStr(Scalar("SELECT GROUP_CONCAT(DATE_FORMAT(date_payment,'%Y-%m-%d') ORDER BY pay_order SEPARATOR ' ') FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
+                Dim want As String = String.Join(" ", Enumerable.Range(0, 12).Select(Function(n) Format(#2/5/2026#.AddMonths(n), "yyyy-MM-dd")))
+                Assert.True(want = dates, diminishing & ": " & dates & " " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            CloseChildren(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ReleaseVoucherMustBalanceBeforeItPosts()
         EnsureAdmin()
