@@ -20,15 +20,6 @@ Partial Public Class frmLoanApplicationHousing
             Dim DateDue As Date = DateTimePickerFirstPayment.Value
             PayDay = DateDue.Day
 
-            cmd.Connection = myConn
-            ' Existing rows are removed first, so running this again replaces the schedule instead
-            ' of adding a second set of pay_order rows.
-            cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-            cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@idloan", Loan_ID)
-            cmd.Parameters.AddWithValue("@idproject", ProjectID)
-            cmd.ExecuteNonQuery()
-
             Dim i As Integer = 0
             Dim LoanAmount As Double = CDbl(TextBoxLoanAmount.Text) ' Total Loan Amount
             Dim total_payment As Double = 0.0
@@ -103,6 +94,16 @@ Partial Public Class frmLoanApplicationHousing
             ' whole service fee. Later interest is charged on that figure, not on the bare loan.
             LoanAmount = total_payment
 
+            cmd.Connection = myConn
+            ' Existing rows are removed once every box has been read, so running this again
+            ' replaces the schedule instead of adding a second set of pay_order rows, and a box
+            ' that does not convert leaves the old schedule in place.
+            cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@idloan", Loan_ID)
+            cmd.Parameters.AddWithValue("@idproject", ProjectID)
+            cmd.ExecuteNonQuery()
+
             'Insert New Amortization
             cmd.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, principal, balance) values(@idproject,@idloan,'0',@date_payment,'0','0','0',@balance)"
             cmd.Parameters.Clear()
@@ -165,18 +166,20 @@ Partial Public Class frmLoanApplicationHousing
                     End If
 
                     If servicefee_amortize = True Then 'Check if tagged as amortize
-                        ' This simplifies to the remaining balance. For example, 100000 over 3
-                        ' payments gives 33333.33 twice, which leaves 33333.34 as the last
-                        ' principal.
-                        principal_payment = Math.Round(principal_payment - (principal_payment - LoanAmount), 2) ' The last amortization of principal
-                        ' Interest here is stored unrounded; only the amount due is rounded.
-                        interest_payment = (LoanAmount * InterestRate)
-                        LoanAmount = Math.Round(LoanAmount - principal_payment, 2)
+                        ' This simplifies to the remaining balance less this row's fee. For
+                        ' example, 100000 over 3 payments gives 33333.33 twice, which leaves
+                        ' 33333.34 as the last principal.
+                        principal_payment = Math.Round(principal_payment - (principal_payment - LoanAmount) - total_service_fee_amortize, 2) ' The last amortization of principal
+                        ' Interest is rounded, and halved for semi-monthly, as on the other rows.
+                        interest_payment = Math.Round(LoanAmount * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest_payment = Math.Round(interest_payment / 2, 2)
+                        LoanAmount = Math.Round(LoanAmount - principal_payment - total_service_fee_amortize, 2)
                         AmortDue = Math.Round(principal_payment + interest_payment + total_service_fee_amortize, 2)
 
                     Else
                         principal_payment = Math.Round(principal_payment - (principal_payment - LoanAmount), 2)
-                        interest_payment = (LoanAmount * InterestRate)
+                        interest_payment = Math.Round(LoanAmount * InterestRate, 2)
+                        If ComboBoxModePayment.SelectedIndex = 2 Then interest_payment = Math.Round(interest_payment / 2, 2)
                         LoanAmount = Math.Round(LoanAmount - principal_payment, 2)
                         AmortDue = Math.Round(principal_payment + interest_payment, 2)
                     End If
@@ -214,7 +217,9 @@ Partial Public Class frmLoanApplicationHousing
                     DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    If i >= 1 Then
+                    ' The first row falls on the first-payment date itself. Semi-monthly still
+                    ' anchors it on the 15th or the month end of that month.
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 DateDue = DateDue.AddDays(1)
@@ -262,16 +267,16 @@ Partial Public Class frmLoanApplicationHousing
                     ' For example, a balance of 112000 at 0.01 gives 1120.
                     interest_payment = Math.Round(LoanAmount * InterestRate, 2)
                     ' Index 2 depends on the order of items in the payment-mode list. For that
-                    ' mode, the interest and service fee of the period are halved.
+                    ' mode (semi-monthly), the interest of the period is halved. The fee share is
+                    ' already per payment, so it stays whole.
                     If ComboBoxModePayment.SelectedIndex = 2 Then
                         interest_payment = Math.Round(interest_payment / 2, 2)
-                        total_service_fee_amortize = Math.Round(total_service_fee_amortize / 2, 2)
-
                     End If
                     AmortDue = Math.Round(principal_payment + interest_payment + total_service_fee_amortize, 2)
                     ' The balance drops after interest is worked out, so each period's interest
-                    ' uses the previous balance.
-                    LoanAmount = Math.Round(LoanAmount - principal_payment, 2)
+                    ' uses the previous balance. The fee paid comes off with the principal, since
+                    ' the opening balance includes the whole fee.
+                    LoanAmount = Math.Round(LoanAmount - principal_payment - total_service_fee_amortize, 2)
                     cmd.CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@idproject", ProjectID)
