@@ -469,6 +469,34 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' Loan Application - Housing, diminishing with the 2% fee amortized, monthly and semi-monthly:
+    ''' the 12,000 loan is paid once as principal and the 240 fee once as service, ending at 0.
+    ''' </summary>
+    <Fact>
+    Public Sub HousingDiminishingScheduleBillsTheFeeOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each semi As Boolean In {False, True}
+                Dim idloan As Integer = NewLoan(12000D)
+                Messages.Clear()
+                Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+                CreateSchedule(f, idloan, True, False)
+                If semi Then
+                    CType(Field(f, "ComboBoxModePayment"), ComboBox).Text = "SEMI-MONTHLY"
+                    CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "24"
+                    Raise(f, "ButtonCalculateAmort2_Click")
+                End If
+                Dim got As String = CStr(Scalar("SELECT CONCAT(COUNT(*),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
+                Assert.True(If(semi, "24", "12") & " 12000.00 240.00 0.00" = got, got & " " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Loan Application - Housing where dates are written day first (en-GB): a monthly schedule,
     ''' straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
     ''' </summary>
