@@ -89,6 +89,10 @@ Partial Public Class frmLoanApplicationHousing
             tmpDay = FirstPayDate.Day
 
             cmd.Connection = myConn
+            ' The delete and the new rows form one transaction, committed below, so an error
+            ' rolls back to the old schedule.
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             ' Existing rows for this loan and project are removed first, so regenerating replaces
             ' the schedule instead of adding to it.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -97,8 +101,8 @@ Partial Public Class frmLoanApplicationHousing
             cmd.Parameters.AddWithValue("@idproject", ProjectID)
             cmd.ExecuteNonQuery()
 
-            ' Text that is not a number throws here and goes to the Catch, so the COMMIT further
-            ' down is never reached.
+            ' Text that is not a number throws here and goes to the Catch, which rolls back, so
+            ' the COMMIT further down is never reached and the old schedule stays.
             Dim vLoanAmount As Double = Me.TextBoxLoanAmount.Text
             Dim vLoanTotalAmount As Double = 0
             Dim vTotalInterest As Double = 0
@@ -440,6 +444,12 @@ Partial Public Class frmLoanApplicationHousing
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
         Catch ex As Exception
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandText = "ROLLBACK"
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
