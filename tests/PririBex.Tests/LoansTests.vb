@@ -497,6 +497,30 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' Loan Application - Housing, Create Amortization again with the interest rate box emptied:
+    ''' the message shows and the loan keeps its schedule (straight and diminishing).
+    ''' </summary>
+    <Fact>
+    Public Sub HousingScheduleStaysWhenARerunCannotReadTheRate()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each diminishing As Boolean In {False, True}
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+                CreateSchedule(f, idloan, diminishing, Not diminishing)
+                CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
+                Messages.Clear()
+                Raise(f, "ButtonCalculateAmort2_Click")
+                Assert.True(13L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0", idloan)), diminishing & ": " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Loan Application - Housing where dates are written day first (en-GB): a monthly schedule,
     ''' straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
     ''' </summary>
