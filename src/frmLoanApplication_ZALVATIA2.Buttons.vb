@@ -495,9 +495,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
             With cmd
                 .Connection = myConn
+                .CommandText = "START TRANSACTION"
+                .ExecuteNonQuery()
                 ' Removes the previous schedule so a rerun replaces it rather than appending. This
                 ' runs before the text fields are converted below. A blank or non-numeric field
-                ' then leaves the loan with no schedule rows, and the error is shown by the Catch.
+                ' then rolls it back in the Catch, which shows the error.
                 .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@idloan", CStr(Loan_ID))
@@ -708,18 +710,20 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                         End If
 
                         If amort_interestAmortize Then
-                            ' Principal minus (principal minus balance) is just the remaining
-                            ' balance, so the final payment clears whatever is left and ends at
-                            ' zero. This includes rounding residue and any add-on interest or
-                            ' service fee folded into the opening balance. Example: 10,000 over 3
-                            ' payments of 3,333.33 leaves 3,333.34 here.
-                            amort_principal = Math.Round((amort_principal - (amort_principal - amort_loan)), 2)
-                            amort_interest = amort_loan * amort_rate
-                            amort_loan = Math.Round((amort_loan - amort_principal), 2)
+                            ' The final principal is the remaining balance less this row's fee,
+                            ' so the balance ends at zero without collecting the fee again. This
+                            ' includes rounding residue and any add-on interest folded into the
+                            ' opening balance. Example: 10,000 over 3 payments of 3,333.33 leaves
+                            ' 3,333.34 here.
+                            amort_principal = Math.Round(amort_loan - amort_service_fee, 2)
+                            amort_interest = Math.Round(amort_loan * amort_rate, 2)
+                            If Me.ComboBoxModePayment.SelectedIndex = 2 Then amort_interest = Math.Round(amort_interest / 2, 2)
+                            amort_loan = Math.Round(amort_loan - amort_principal - amort_service_fee, 2)
                             amort = Math.Round(amort_principal + amort_interest + amort_service_fee, 2)
                         Else
                             amort_principal = Math.Round((amort_principal - (amort_principal - amort_loan)), 2)
-                            amort_interest = amort_loan * amort_rate
+                            amort_interest = Math.Round(amort_loan * amort_rate, 2)
+                            If Me.ComboBoxModePayment.SelectedIndex = 2 Then amort_interest = Math.Round(amort_interest / 2, 2)
                             amort_loan = Math.Round((amort_loan - amort_principal), 2)
                             amort = Math.Round(amort_principal + amort_interest, 2)
                         End If
@@ -763,7 +767,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                     Else
 
-                        If amrtCounter >= 1 Then
+                        ' The first payment keeps the first payment date; semi-monthly moves it to
+                        ' its 15th or month end.
+                        If amrtCounter > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                             '----------------------------- DATEADD Maturity DAte ---------------------------
 
                             Select Case ComboBoxModePayment.Text
@@ -849,18 +855,17 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                         ' 100.00 first, then 91.67 on 9,166.67.
                         amort_interest = Math.Round(amort_loan * amort_rate, 2)
 
-                        ' Index 2 of ComboBoxModePayment gets half the period interest and service
-                        ' fee, so this depends on the item order of that list. The final payment
-                        ' above is not halved.
+                        ' Index 2 of ComboBoxModePayment gets half the period interest (the fee is
+                        ' already spread over the payment count), so this depends on the item order
+                        ' of that list. The final payment above is halved the same way.
                         If Me.ComboBoxModePayment.SelectedIndex = 2 Then
                             amort_interest = Math.Round(amort_interest / 2, 2)
-                            amort_service_fee = Math.Round(amort_service_fee / 2, 2)
 
                         End If
 
                         amort = Math.Round(amort_principal + amort_interest + amort_service_fee, 2)
 
-                        amort_loan = Math.Round(amort_loan - amort_principal, 2)
+                        amort_loan = Math.Round(amort_loan - amort_principal - amort_service_fee, 2)
 
                         '----------------------------- Variable Amortization ---------------------------
                         .CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, service, interest, principal, balance) values(@idproject,@idloan,@pay_order,@date_payment,@amount,@service,@interest,@principal,@balance)"
@@ -912,6 +917,12 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             End With
 
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
@@ -951,6 +962,10 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             ' decides which SEMI-MONTHLY slot comes next.
             ils_day_payment = vDateTimePickerDueDate.Day
             cmd.Connection = myConn
+            ' The delete and the inserts run in one transaction: a box that fails to convert
+            ' below rolls the delete back.
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             'Delete amort records if it is existing
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
@@ -1258,6 +1273,12 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Me.DateTimePickerMaturityDate.Value = vDateTimePickerDueDate
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
