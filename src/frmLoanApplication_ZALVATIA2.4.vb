@@ -24,16 +24,6 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 Exit Sub
             End If
 
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
 
             Dim dtserver As Date
 
@@ -49,9 +39,20 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                 return_iddoc = fSelectDocumentUnused.iddoc_num_return
                 return_doc_num = fSelectDocumentUnused.doc_num_return
+
+                ' The previous loan's voucher, bank and check are cleared only once a new number
+                ' is picked.
+                IDTran = 0
+                IDBank = 0
+                IDBankGL = 0
+                IDCheck = 0
+
+                TextBoxBank.Text = ""
+                TextBoxCheckNumber.Text = ""
+                TextBoxCVDocNum.Text = ""
+                TextBoxCurrentAmortization.Text = ""
             Else
-                ' Cancelling the picker leaves the current loan rows as they are. Only the ids and
-                ' four text boxes above have been reset.
+                ' Cancelling the picker leaves the current loan as it is.
                 Exit Sub
             End If
 
@@ -275,7 +276,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                 ' A second point is swallowed but still selects the last two characters. In
                 ' "1,500.00", "00" is selected so the next digits replace the decimals.
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
@@ -390,7 +391,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 If InStr(TextBoxTerms.Text, ".", CompareMethod.Text) Then e.KeyChar = ChrW(0)
                 Dim decimal_places As Integer = 2
 
-                If TextBoxTerms.Text.Length > decimal_places Then
+                If InStr(TextBoxTerms.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxTerms.Text.Length > decimal_places Then
                     TextBoxTerms.SelectionStart = TextBoxTerms.Text.Length - decimal_places
                     TextBoxTerms.SelectionLength = decimal_places
                 End If
@@ -464,7 +465,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)          'added 20111309
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)          'added 20111309
                 ElseIf terms_type = "MONTH" Then
                     If Not TextBoxTerms.Text = "" Then
                         TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
@@ -476,27 +477,27 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round((Val(TextBoxTerms.Text)), 0)   'added ,0 20111325
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
 
 
