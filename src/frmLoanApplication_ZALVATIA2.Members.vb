@@ -151,15 +151,20 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                         MsgBox("No Amortization. Please create it first!.", MsgBoxStyle.Information, Text)
                         Exit Try
                     End If
+                    Dim wasReleased As Boolean = CheckBoxReleased.Checked
                     CheckBoxPosted.Checked = True
                     ' A posted loan is saved as not released.
                     CheckBoxReleased.Checked = False
-                    ' The screen refreshes and locks only when the save reports success.
+                    ' The screen refreshes and locks only when the save reports success; otherwise
+                    ' both boxes go back to what they showed.
                     If SaveDataTable() = True Then
                         RefreshLoan()
                         TableLayout_Disable()
                         Cursor = Cursors.Default 'Change the cursor to default style.
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxPosted.Checked = False
+                        CheckBoxReleased.Checked = wasReleased
                     End If
                 End If
             End If
