@@ -310,9 +310,13 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Exit Sub
         End If
 
-        ' The text is compared with the row count as a number, so this check runs before the empty
-        ' and zero checks below.
-        If myDataSetAmortization.Tables(0).Rows.Count < TextBoxNumberCheckToIssue.Text Then
+        If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        ' The first amortization row (pay_order 0) is the opening balance, not an instalment.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < CDbl(TextBoxNumberCheckToIssue.Text) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
             Exit Sub
         End If
@@ -322,16 +326,18 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
                 Exit Sub
             End If
 
-            ' Existing PDCs for the loan are deleted and committed before the new rows are saved.
-            ' No transaction spans both steps, so if the save below fails, the loan is left with
-            ' no PDCs.
+            ' Existing PDCs for the loan are deleted in the same transaction as the save of the
+            ' new rows, so both are kept or neither is.
+            myTransaction = myConn.BeginTransaction()
             Dim myCommandPDCdelete As New MySqlCommand
             myCommandPDCdelete.Connection = myConn
+            myCommandPDCdelete.Transaction = myTransaction
             myCommandPDCdelete.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             myCommandPDCdelete.Parameters.AddWithValue("@idloan", Loan_ID)
             myCommandPDCdelete.ExecuteNonQuery()
@@ -387,6 +393,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                     Me.Validate()
                     myBindingSourcePDC.EndEdit()
                     myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                    myTransaction.Commit()
+                    myTransaction = Nothing
 
                     ' Reloads from the database so the grid shows the rows as stored rather than
                     ' the rows built in memory.
@@ -396,6 +404,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             End With
 
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -458,7 +467,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             ' gives a check amount of 1095.5.
             principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
             interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            service_fee = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            service_fee = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
 
             interest_sum = Math.Round(interest_sum + service_fee, 2)
 
@@ -477,11 +486,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Application.DoEvents()
 
-                    With myDataSetPDC.Tables(0)
-                        ' The row is found by the binding source position. That index matches the
-                        ' DataTable row only while the grid is neither sorted nor filtered.
-                        .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                        .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                    With CType(myBindingSourcePDC.Current, DataRowView).Row
+                        ' The binding source's current item gives the table row, so it matches
+                        ' the clicked row even when the grid is sorted or filtered.
+                        .Item("idbank") = fSelectBankPDC.Idbank_return
+                        .Item("bankname") = fSelectBankPDC.bankname_return
                     End With
 
                     Me.Validate()
@@ -515,12 +524,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                         If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                             Application.DoEvents()
 
-                            With myDataSetPDC.Tables(0)
-                                ' The row is found by the binding source position. That index
-                                ' matches the DataTable row only while the grid is neither sorted
-                                ' nor filtered.
-                                .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                            With CType(myBindingSourcePDC.Current, DataRowView).Row
+                                ' The binding source's current item gives the table row, so it
+                                ' matches the clicked row even when the grid is sorted or filtered.
+                                .Item("idbank") = fSelectBankPDC.Idbank_return
+                                .Item("bankname") = fSelectBankPDC.bankname_return
                             End With
 
                             Me.Validate()
