@@ -654,18 +654,18 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                                     'check if end of month or not
                                     Dim dateTemp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                    If Not IsDate(dateTemp) Then
+                                    If Not IsDateMdy(dateTemp) Then
                                         '31 february does not exist!
 
                                         Dim today As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                        Dim first_day As Date = CDate(today)
+                                        Dim first_day As Date = ToDateMdy(today)
                                         first_day = first_day.AddMonths(1)
                                         first_day = first_day.AddDays(-1)
                                         dtp = first_day
 
                                     Else
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                        dtp = CDate(temp)
+                                        dtp = ToDateMdy(temp)
                                     End If
 
 
@@ -674,22 +674,22 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                 Case "SEMI-MONTHLY"
                                     If carry_over Then
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & first_half & "-" & Year(dtp).ToString
-                                        Dim s As Date = CDate(temp)
+                                        Dim s As Date = ToDateMdy(temp)
                                         s = s.AddMonths(1)
                                         dtp = s
                                     Else
 
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString
-                                        If Not IsDate(temp) Then
+                                        If Not IsDateMdy(temp) Then
                                             Dim today2 As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                            Dim first_day2 As Date = CDate(today2)
+                                            Dim first_day2 As Date = ToDateMdy(today2)
                                             first_day2 = first_day2.AddMonths(1)
                                             first_day2 = first_day2.AddDays(-1)
                                             dtp = first_day2
                                         Else
 
 
-                                            Dim s As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
+                                            Dim s As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
                                             dtp = s
 
                                         End If
@@ -785,11 +785,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                                     'check if end of month or not
                                     Dim dateTemp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                    If Not IsDate(dateTemp) Then
+                                    If Not IsDateMdy(dateTemp) Then
 
                                         '31 february does not exist!
                                         Dim today As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                        Dim first_day As Date = CDate(today)
+                                        Dim first_day As Date = ToDateMdy(today)
                                         first_day = first_day.AddMonths(1)
                                         first_day = first_day.AddDays(-1)
                                         dtp = first_day
@@ -797,7 +797,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                     Else
 
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & dtpMonthPay & "-" & Year(dtp).ToString
-                                        dtp = CDate(temp)
+                                        dtp = ToDateMdy(temp)
                                     End If
 
 
@@ -810,7 +810,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                     ' sits in the earlier month before AddMonths(1).
                                     If carry_over Then
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & first_half & "-" & Year(dtp).ToString
-                                        Dim s As Date = CDate(temp)
+                                        Dim s As Date = ToDateMdy(temp)
                                         If Not not_add_first Then
                                             s = s.AddMonths(1)
                                         End If
@@ -819,10 +819,10 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                                         Dim temp As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString
 
-                                        If Not IsDate(temp) Then
+                                        If Not IsDateMdy(temp) Then
 
                                             Dim today As String = Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-01" & "-" & Year(dtp).ToString
-                                            Dim first_day As Date = CDate(today)
+                                            Dim first_day As Date = ToDateMdy(today)
                                             first_day = first_day.AddMonths(1)
                                             first_day = first_day.AddDays(-1)
                                             dtp = first_day
@@ -831,7 +831,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                         Else
 
 
-                                            Dim s As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
+                                            Dim s As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(dtp).ToString, 2) & "-" & second_half & "-" & Year(dtp).ToString)
                                             dtp = s
 
                                         End If
@@ -1079,35 +1079,35 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                             Case "MONTHLY"
                                 vDateTimePickerDueDate = vDateTimePickerDueDate.AddMonths(1)
                                 ' Same due-date rules as for the regular rows below.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                     vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                    vNextDate = CDate(vFirstOfMonth)
+                                    vNextDate = ToDateMdy(vFirstOfMonth)
                                     vNextDate = vNextDate.AddMonths(1)
                                     vNextDate = vNextDate.AddDays(-1)
                                     vDateTimePickerDueDate = vNextDate
                                 Else
-                                    vDateTimePickerDueDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    vDateTimePickerDueDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
                                 End If
                             Case "WEEKLY"
                                 vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If vMonthly Then
-                                    vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                     If Not vsemi_monthly Then
                                         vNextDate = vNextDate.AddMonths(1)
                                     End If
                                     vDateTimePickerDueDate = vNextDate
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                         vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                        vNextDate = CDate(vFirstOfMonth)
+                                        vNextDate = ToDateMdy(vFirstOfMonth)
                                         If Not vsemi_monthly Then
                                             vNextDate = vNextDate.AddMonths(1)
                                         End If
                                         vNextDate = vNextDate.AddDays(-1)
                                         vDateTimePickerDueDate = vNextDate
                                     Else
-                                        vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                        vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                         vDateTimePickerDueDate = vNextDate
                                     End If
                                 End If
@@ -1182,14 +1182,14 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                             ' drifting. When that day does not exist in the target month, IsDate
                             ' fails and the due date falls to the month's last day: first of month
                             ' plus one month minus one day.
-                            If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                            If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                 vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                vNextDate = CDate(vFirstOfMonth)
+                                vNextDate = ToDateMdy(vFirstOfMonth)
                                 vNextDate = vNextDate.AddMonths(1)
                                 vNextDate = vNextDate.AddDays(-1)
                                 vDateTimePickerDueDate = vNextDate
                             Else
-                                vDateTimePickerDueDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
+                                vDateTimePickerDueDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & ils_day_payment & "-" & Year(vDateTimePickerDueDate).ToString)
                             End If
                         Case "WEEKLY"
                             vDateTimePickerDueDate = vDateTimePickerDueDate.AddDays(7)
@@ -1198,7 +1198,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                             ' month. After a month-end row, the next due date is the 15th of the
                             ' following month.
                             If vMonthly Then
-                                vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                 If Not vsemi_monthly Then
                                     vNextDate = vNextDate.AddMonths(1)
                                 End If
@@ -1207,16 +1207,16 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                 ' Month-end slot: day vLastDayOfMonth in the same month as the
                                 ' previous mid-month row. If that day does not exist, such as 31
                                 ' in a 30-day month, the month's last day is used.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString) Then
                                     vFirstOfMonth = Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-01-" & Year(vDateTimePickerDueDate).ToString
-                                    vNextDate = CDate(vFirstOfMonth)
+                                    vNextDate = ToDateMdy(vFirstOfMonth)
                                     If Not vsemi_monthly Then
                                         vNextDate = vNextDate.AddMonths(1)
                                     End If
                                     vNextDate = vNextDate.AddDays(-1)
                                     vDateTimePickerDueDate = vNextDate
                                 Else
-                                    vNextDate = CDate(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
+                                    vNextDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(vDateTimePickerDueDate).ToString, 2) & "-" & vLastDayOfMonth & "-" & Year(vDateTimePickerDueDate).ToString)
                                     vDateTimePickerDueDate = vNextDate
                                 End If
                             End If
@@ -1340,6 +1340,17 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
         Return documentnumberitemsnothing
 
+    End Function
+
+    ' The schedule's date strings are built month-day-year; they are read in that order whatever
+    ' the culture.
+    Private Function IsDateMdy(ByVal s As String) As Boolean
+        Dim d As Date
+        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+    End Function
+
+    Private Function ToDateMdy(ByVal s As String) As Date
+        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
     End Function
 
 End Class
