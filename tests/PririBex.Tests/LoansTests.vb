@@ -521,25 +521,28 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Loan Application - Housing where dates are written day first (en-GB): a monthly schedule,
-    ''' straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
+    ''' Loan Application - Housing and - ZALVATIA 2 where dates are written day first (en-GB): a
+    ''' monthly schedule, straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
     ''' </summary>
     <Fact>
-    Public Sub HousingScheduleDatesDoNotDependOnTheDateOrderOfTheCulture()
+    Public Sub ScheduleDatesDoNotDependOnTheDateOrderOfTheCulture()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            For Each diminishing As Boolean In {False, True}
-                Dim idloan As Integer = NewLoan(12000D)
-                Messages.Clear()
-                Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
-                CreateSchedule(f, idloan, diminishing, Not diminishing)
-                Dim dates As String = CStr(Scalar("SELECT GROUP_CONCAT(DATE_FORMAT(date_payment,'%Y-%m-%d') ORDER BY pay_order SEPARATOR ' ') FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
-                Dim want As String = String.Join(" ", Enumerable.Range(0, 12).Select(Function(n) Format(#2/5/2026#.AddMonths(n), "yyyy-MM-dd")))
-                Assert.True(want = dates, diminishing & ": " & dates & " " & MessagesText())
-                f.Close()
+            For Each screen As String() In {New String() {"LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing"},
+                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2"}}
+                For Each diminishing As Boolean In {False, True}
+                    Dim idloan As Integer = NewLoan(12000D)
+                    Messages.Clear()
+                    Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                    CreateSchedule(f, idloan, diminishing, Not diminishing)
+                    Dim dates As String = CStr(Scalar("SELECT GROUP_CONCAT(DATE_FORMAT(date_payment,'%Y-%m-%d') ORDER BY pay_order SEPARATOR ' ') FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
+                    Dim want As String = String.Join(" ", Enumerable.Range(0, 12).Select(Function(n) Format(#2/5/2026#.AddMonths(n), "yyyy-MM-dd")))
+                    Assert.True(want = dates, screen(1) & " " & diminishing & ": " & dates & " " & MessagesText())
+                    f.Close()
+                Next
             Next
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
