@@ -439,7 +439,7 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Loan Application - Housing, Create PDC: 12 checks for a 12-payment schedule are one per
-    ''' instalment (pay 1 to 12); asking for 13 is refused and the 12 stay.
+    ''' instalment (pay 1 to 12); asking for 13, or Add Check for one more, is refused and the 12 stay.
     ''' </summary>
     <Fact>
     Public Sub HousingPdcAreOnePerInstalmentAndKeptWhenTooManyAreAsked()
@@ -461,6 +461,12 @@ Public Class LoansTests
             CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = "13"
             Messages.Clear()
             Raise(f, "ButtonCreatePDC_Click")
+            Assert.Contains("Number of checks is more than amortization.", MessagesText())
+            Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM pdc WHERE idloan=@p0", idloan)))
+            ' Add Check: one more after the 12 is more than the schedule has.
+            CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = "1"
+            Messages.Clear()
+            Raise(f, "ButtonAddCheck_Click")
             Assert.Contains("Number of checks is more than amortization.", MessagesText())
             Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM pdc WHERE idloan=@p0", idloan)))
         Finally
