@@ -527,6 +527,41 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' Loan Application - Housing, Compute: a charge to an account the client already has a register
+    ''' for is booked on that register, at its amount.
+    ''' </summary>
+    <Fact>
+    Public Sub HousingComputeBooksAChargeOnTheClientsRegister()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Dim code As String = Unique("R")
+            Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, account) VALUES (@p0,@p1,@p1,0,1)", ProjectID, code & "C")
+            Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
+            Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code & "L")
+            Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
+            Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
+            Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
+            Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, percent, percentage, amount, debit, net_proceed) VALUES (@p0,@p1,0,0,150,0,1)", charges, charge)
+            Dim idloan As Integer = NewLoan(12000D)
+            Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
+                 "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
+            ' The client's register for the charge's account.
+            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,1,@p1,1)", ProjectID, code & "D")
+            Exec("INSERT INTO account_register (idproject, iddoc_num, doc_date, idgl4, idclient, closed) SELECT @p0, iddoc_num, '2026-01-05', @p1, (SELECT idclient FROM loan WHERE idloan=@p2), 0 FROM doc_num WHERE doc_num=@p3", ProjectID, charge, idloan, code & "D")
+            Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
+            SetField(f, "Loan_ID", idloan)
+            CallPrivate(f, "RefreshLoan")
+            Messages.Clear()
+            Raise(f, "ButtonCompute_Click")
+            Dim booked As Object = Scalar("SELECT SUM(credit) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1 AND idaccount_register IS NOT NULL", idloan, charge)
+            Assert.True(Not IsDBNull(booked) AndAlso 150D = CDec(booked), MessagesText())
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Loan Application - Housing and - ZALVATIA 2 where dates are written day first (en-GB): a
     ''' monthly schedule, straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
     ''' </summary>
