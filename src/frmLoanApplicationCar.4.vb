@@ -277,33 +277,33 @@ Partial Public Class frmLoanApplicationCar
                                 ' Otherwise the last day of the month is used. For example, with
                                 ' an anchor of 31: Jan 31 becomes Feb 28, then Mar 28 is restored
                                 ' to Mar 31.
-                                If Not IsMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & day_grant & "-" & Year(FirstPay).ToString) Then 'end of month
+                                If Not IsDateMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & day_grant & "-" & Year(FirstPay).ToString) Then 'end of month
                                     StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-01-" & Year(FirstPay).ToString
 
-                                    sNewDate = ToMdy(StringDate)
+                                    sNewDate = ToDateMdy(StringDate)
 
                                     sNewDate = sNewDate.AddMonths(1)
                                     sNewDate = sNewDate.AddDays(-1)
                                     FirstPay = sNewDate
                                 Else
                                     StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & day_grant & "-" & Year(FirstPay).ToString
-                                    FirstPay = ToMdy(StringDate)
+                                    FirstPay = ToDateMdy(StringDate)
                                 End If
                             Case "WEEKLY"
                                 FirstPay = FirstPay.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If is_spare Then
                                     StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & spare_first & "-" & Year(FirstPay).ToString
-                                    sNewDate = ToMdy(StringDate)
+                                    sNewDate = ToDateMdy(StringDate)
                                     If Not is_firstmonth Then
                                         sNewDate = sNewDate.AddMonths(1)
                                     End If
                                     FirstPay = sNewDate
                                 Else
-                                    If Not IsMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & str_last & "-" & Year(FirstPay).ToString) Then 'end of month
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & str_last & "-" & Year(FirstPay).ToString) Then 'end of month
                                         StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-01-" & Year(FirstPay).ToString
 
-                                        sNewDate = ToMdy(StringDate)
+                                        sNewDate = ToDateMdy(StringDate)
                                         If Not is_firstmonth Then
                                             sNewDate = sNewDate.AddMonths(1)
                                         End If
@@ -313,7 +313,7 @@ Partial Public Class frmLoanApplicationCar
                                     Else
                                         StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & str_last & "-" & Year(FirstPay).ToString
 
-                                        sNewDate = ToMdy(StringDate)
+                                        sNewDate = ToDateMdy(StringDate)
                                         FirstPay = sNewDate
                                     End If
                                 End If
@@ -392,10 +392,10 @@ Partial Public Class frmLoanApplicationCar
                             ' Same anchor-day rule as the last-payment branch: restore day_grant,
                             ' or fall back to the month's last day. Both copies must stay
                             ' identical or the final due date drifts from the rest.
-                            If Not IsMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & day_grant & "-" & Year(FirstPay).ToString) Then 'end of month
+                            If Not IsDateMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & day_grant & "-" & Year(FirstPay).ToString) Then 'end of month
                                 StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-01-" & Year(FirstPay).ToString
 
-                                sNewDate = ToMdy(StringDate)
+                                sNewDate = ToDateMdy(StringDate)
 
                                 sNewDate = sNewDate.AddMonths(1)
 
@@ -404,7 +404,7 @@ Partial Public Class frmLoanApplicationCar
                                 FirstPay = sNewDate
                             Else
                                 StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & day_grant & "-" & Year(FirstPay).ToString
-                                FirstPay = ToMdy(StringDate)
+                                FirstPay = ToDateMdy(StringDate)
                             End If
                         Case "WEEKLY"
                             FirstPay = FirstPay.AddDays(7)
@@ -413,7 +413,7 @@ Partial Public Class frmLoanApplicationCar
                             ' because the month-end date before it is still in the previous month.
                             If is_spare Then
                                 StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & spare_first & "-" & Year(FirstPay).ToString
-                                sNewDate = ToMdy(StringDate)
+                                sNewDate = ToDateMdy(StringDate)
                                 If Not is_firstmonth Then
                                     sNewDate = sNewDate.AddMonths(1)
                                 End If
@@ -422,10 +422,10 @@ Partial Public Class frmLoanApplicationCar
                                 ' If the month has no 31st, the date is built from the 1st plus
                                 ' one month minus one day. That gives the last day of the same
                                 ' month as FirstPay.
-                                If Not IsMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & str_last & "-" & Year(FirstPay).ToString) Then 'end of month
+                                If Not IsDateMdy(Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & str_last & "-" & Year(FirstPay).ToString) Then 'end of month
                                     StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-01-" & Year(FirstPay).ToString
 
-                                    sNewDate = ToMdy(StringDate)
+                                    sNewDate = ToDateMdy(StringDate)
                                     If Not is_firstmonth Then
                                         sNewDate = sNewDate.AddMonths(1)
                                     End If
@@ -435,7 +435,7 @@ Partial Public Class frmLoanApplicationCar
                                 Else
                                     StringDate = Microsoft.VisualBasic.Strings.Right("00" + Month(FirstPay).ToString, 2) & "-" & str_last & "-" & Year(FirstPay).ToString
 
-                                    sNewDate = ToMdy(StringDate)
+                                    sNewDate = ToDateMdy(StringDate)
                                     FirstPay = sNewDate
                                 End If
                             End If

@@ -168,16 +168,16 @@ Partial Public Class frmLoanApplicationCar
                                 due_date = due_date.AddDays(1)
                             Case "MONTHLY"
                                 due_date = due_date.AddMonths(1)
-                                If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                             & day1st & "-" & Year(due_date).ToString) Then
                                     Dim ss As String
                                     ss = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                    datess = ToMdy(ss)
+                                    datess = ToDateMdy(ss)
                                     datess = datess.AddMonths(1)
                                     datess = datess.AddDays(-1)
                                     due_date = datess
                                 Else
-                                    due_date = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                    due_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                             & day1st & "-" & Year(due_date).ToString)
                                 End If
                             Case "WEEKLY"
@@ -185,22 +185,22 @@ Partial Public Class frmLoanApplicationCar
                             Case "SEMI-MONTHLY"
                                 'description for semi monthly
                                 If interest_amortized Then
-                                    datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                    datess = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                         & firstpayment & "-" & Year(due_date).ToString)
                                     datess = datess.AddMonths(1)
                                     due_date = datess
                                 Else
-                                    If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                             & lastpayment & "-" & Year(due_date).ToString) Then
 
                                         Dim stirr As String
                                         stirr = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                        datess = ToMdy(stirr)
+                                        datess = ToDateMdy(stirr)
                                         datess = datess.AddMonths(1)
                                         datess = datess.AddDays(-1)
                                         due_date = datess
                                     Else
-                                        datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                        datess = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                              & lastpayment & "-" & Year(due_date).ToString)
                                         due_date = datess
                                     End If
@@ -293,19 +293,19 @@ Partial Public Class frmLoanApplicationCar
                             ' Each month is rebuilt from day1st rather than from the previous
                             ' date, so a clamped day does not drift. Day 31 gives Jan 31, Feb
                             ' 28 or 29, then Mar 31 again.
-                            If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                            If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                         & day1st & "-" & Year(due_date).ToString) Then
                                 ' A day that does not exist in the month falls back to the
                                 ' first of the month, plus one month, less one day, which is
                                 ' the last day. Day 31 in April gives Apr 30.
                                 Dim ss As String
                                 ss = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                datess = ToMdy(ss)
+                                datess = ToDateMdy(ss)
                                 datess = datess.AddMonths(1)
                                 datess = datess.AddDays(-1)
                                 due_date = datess
                             Else
-                                due_date = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                due_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                         & day1st & "-" & Year(due_date).ToString)
                             End If
                         Case "WEEKLY"
@@ -315,24 +315,24 @@ Partial Public Class frmLoanApplicationCar
                         ' only moves forward on a 15th row after the first period.
                         Case "SEMI-MONTHLY"
                             If interest_amortized Then
-                                datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                datess = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                     & firstpayment & "-" & Year(due_date).ToString)
                                 If Not first_period Then
                                     datess = datess.AddMonths(1)
                                 End If
                                 due_date = datess
                             Else
-                                If Not IsMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                         & lastpayment & "-" & Year(due_date).ToString) Then
 
                                     Dim stirr As String
                                     stirr = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                    datess = ToMdy(stirr)
+                                    datess = ToDateMdy(stirr)
                                     datess = datess.AddMonths(1)
                                     datess = datess.AddDays(-1)
                                     due_date = datess
                                 Else
-                                    datess = ToMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
+                                    datess = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" _
                                          & lastpayment & "-" & Year(due_date).ToString)
                                     due_date = datess
                                 End If
@@ -403,15 +403,6 @@ Partial Public Class frmLoanApplicationCar
             Cursor = Cursors.Default
         End Try
     End Sub
-
-    Private Shared Function IsMdy(ByVal s As String) As Boolean
-        Dim d As Date
-        Return Date.TryParseExact(s, "MM-d-yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
-    End Function
-
-    Private Shared Function ToMdy(ByVal s As String) As Date
-        Return Date.ParseExact(s, "MM-d-yyyy", System.Globalization.CultureInfo.InvariantCulture)
-    End Function
 
     Private Sub TextBoxInterestRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxInterestRate.KeyPress
 

@@ -457,14 +457,5 @@ Partial Public Class frmLoanApplicationHousing
         End Try
     End Sub
 
-    Private Function IsDateMdy(ByVal s As String) As Boolean
-        Dim d As Date
-        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
-    End Function
-
-    Private Function ToDateMdy(ByVal s As String) As Date
-        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
-    End Function
-
 
 End Class

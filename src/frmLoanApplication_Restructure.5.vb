@@ -393,14 +393,4 @@ Partial Public Class frmLoanApplication_Restructure
         End Try
     End Sub
 
-    ''' <summary>Reads a month-day-year text built from a date's parts, whatever the regional format.</summary>
-    Private Shared Function IsDateMdy(ByVal s As String) As Boolean
-        Dim d As Date
-        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
-    End Function
-
-    Private Shared Function ToDateMdy(ByVal s As String) As Date
-        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
-    End Function
-
 End Class

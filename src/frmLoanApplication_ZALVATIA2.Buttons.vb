@@ -1348,15 +1348,4 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
     End Function
 
-    ' The schedule's date strings are built month-day-year; they are read in that order whatever
-    ' the culture.
-    Private Function IsDateMdy(ByVal s As String) As Boolean
-        Dim d As Date
-        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
-    End Function
-
-    Private Function ToDateMdy(ByVal s As String) As Date
-        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
-    End Function
-
 End Class
