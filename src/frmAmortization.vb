@@ -300,7 +300,7 @@ Public Class frmAmortization
             ' Only admins can delete. Update sends the removal to the database at once.
             If gbAdminStatus = False Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 Me.myBindingSource.RemoveCurrent()
                 Me.myBindingSource.EndEdit()
 

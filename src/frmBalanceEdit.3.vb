@@ -138,7 +138,7 @@ Partial Public Class frmBalanceEdit
             If Not gbAdminStatus Then Exit Sub
 
             ' vbDefaultButton2 makes No the default answer, so pressing Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", vbQuestion + vbCritical + vbYesNo + vbDefaultButton2, Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbCritical + vbYesNo + vbDefaultButton2, Text) = vbYes Then
                 myBindingSourceBeneficiary.RemoveCurrent()
                 myBindingSourceBeneficiary.EndEdit()
                 ' RemoveCurrent only marks the row. The adapter update is what deletes it in the

@@ -165,7 +165,7 @@ Public Class frmBankRecon
                 Exit Sub
             End If
             Dim ans As Integer
-            ans = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = vbYes Then
                 Application.DoEvents()
                 ' idgl4 is read before RemoveCurrent, while the row still exists, because it is
@@ -203,7 +203,7 @@ Public Class frmBankRecon
             Dim ans As Integer
             ' DefaultButton2 makes No the default, so pressing Enter never confirms a close,
             ' delete or tag.
-            ans = MsgBox("Do you want to CLOSE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("Do you want to CLOSE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = vbYes Then
                 Application.DoEvents()
                 With DataGridViewBankOur
@@ -223,7 +223,7 @@ Public Class frmBankRecon
     Private Sub UnCloseItem()
         Try
             Dim ans As Integer
-            ans = MsgBox("Do you want to UNCLOSE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("Do you want to UNCLOSE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = vbYes Then
                 Application.DoEvents()
                 With DataGridViewBankOur
@@ -241,7 +241,7 @@ Public Class frmBankRecon
     Private Sub BatchCheck()
         Try
             Dim ans As Integer
-            ans = MsgBox("Batch check?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("Batch check?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = vbYes Then
                 Application.DoEvents()
                 With DataGridViewCheck
@@ -260,7 +260,7 @@ Public Class frmBankRecon
     Private Sub UnBatchCheck()
         Try
             Dim ans As Integer
-            ans = MsgBox("UN-Batch check?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("UN-Batch check?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = vbYes Then
                 Application.DoEvents()
                 With DataGridViewCheck
@@ -346,7 +346,7 @@ Public Class frmBankRecon
                 Exit Sub
             End If
             Dim ans As Integer
-            ans = MsgBox("Remove bank from check issuance?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("Remove bank from check issuance?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = vbYes Then
                 ' idgl4 is read before the row is removed, because ReSet_BankCompany needs it
                 ' afterwards.
@@ -428,7 +428,7 @@ Public Class frmBankRecon
                     inbank = .CurrentRow.Cells("inbank").Value
                 End If
                 If inbank = True Then
-                    If MsgBox("Untagged Inbank check?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = vbYes Then
+                    If MsgBox("Untagged Inbank check?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = vbYes Then
                         Application.DoEvents()
                         page_number = 0
                         check_amount = 0
@@ -445,7 +445,7 @@ Public Class frmBankRecon
                         myCommand.ExecuteNonQuery()
                     End If
                 Else
-                    If MsgBox("Tag Inbank check?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = vbYes Then
+                    If MsgBox("Tag Inbank check?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = vbYes Then
                         Application.DoEvents()
                         ' The NumericUpDown limits the page to 1..1000, so a tagged check never
                         ' gets page 0.
@@ -490,7 +490,7 @@ Public Class frmBankRecon
         Try
             With DataGridViewCheck
                 idcheck_out = .CurrentRow.Cells("idcheck_out").Value & ""
-                If MsgBox("Change bank amount?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = vbYes Then
+                If MsgBox("Change bank amount?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = vbYes Then
                     Application.DoEvents()
                     check_amount = .CurrentRow.Cells("check_amount").Value
                     bank_amount = .CurrentRow.Cells("bank_amount").Value

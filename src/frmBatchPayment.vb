@@ -209,7 +209,7 @@ Public Class frmBatchPayment
         Try
             If gbAdminStatus = False Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 ' Deletion is saved to the database at once through the adapter's DeleteCommand.
                 Me.myBindingSourcePDC.RemoveCurrent()
                 Me.myBindingSourcePDC.EndEdit()

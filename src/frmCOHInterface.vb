@@ -96,7 +96,7 @@ Public Class frmCOHInterface
             ' Deleting needs admin status; the add right alone is not enough.
             If gbAdminStatus = False Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 ' The row is removed from the bound table first, then the adapter sends the delete
                 ' to the database.
                 myBindingSource.RemoveCurrent()

@@ -353,7 +353,7 @@ Partial Public Class frmChartofAccounts
 
             dbtitle = Text
 
-            If MsgBox("Do you want to DELETE this item?", vbQuestion + vbYesNo + vbCritical + vbDefaultButton2, dbtitle) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbYesNo + vbCritical + vbDefaultButton2, dbtitle) = vbYes Then
 
                 ' Removes the row and deletes it from the database at once. This delete is not
                 ' audited.
@@ -418,7 +418,7 @@ Partial Public Class frmChartofAccounts
 
             dbtitle = Text
 
-            If MsgBox("Do you want to DELETE this item?", vbQuestion + vbYesNo + vbCritical + vbDefaultButton2, dbtitle) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbYesNo + vbCritical + vbDefaultButton2, dbtitle) = vbYes Then
 
                 ' Removes the row and deletes it from the database at once. This delete is not
                 ' audited.
@@ -483,7 +483,7 @@ Partial Public Class frmChartofAccounts
 
             dbtitle = Text
 
-            If MsgBox("Do you want to DELETE this item?", vbQuestion + vbYesNo + vbCritical + vbDefaultButton2, dbtitle) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbYesNo + vbCritical + vbDefaultButton2, dbtitle) = vbYes Then
 
                 Dim code As String
                 Dim descs As String
@@ -604,7 +604,7 @@ Partial Public Class frmChartofAccounts
 
                     ' The prompt names the selected third-level account first, then the second
                     ' level chosen in the dialog.
-                    If MsgBox("Change the 2nd Level of " + vbNewLine + next_gl4_name + " To " + prev_gl4_name + vbNewLine + "Continue?", vbQuestion + vbYesNo + vbCritical + vbDefaultButton2, Text) = vbYes Then
+                    If MsgBox("Change the 2nd Level of " + vbNewLine + next_gl4_name + " To " + prev_gl4_name + vbNewLine + "Continue?", vbYesNo + vbCritical + vbDefaultButton2, Text) = vbYes Then
                         idgl4_back = fSelectGL_2ndLevel.Idgl4_return
 
                         ' Re-parents the third-level account by writing the chosen id into idgl21.
@@ -647,7 +647,7 @@ Partial Public Class frmChartofAccounts
 
                     ' The prompt names the selected detailed account first, then the third level
                     ' chosen in the dialog.
-                    If MsgBox("Change the 3rd Level of " + vbNewLine + next_gl4_name + " To " + prev_gl4_name + vbNewLine + "Continue?", vbQuestion + vbYesNo + vbCritical + vbDefaultButton2, Text) = vbYes Then
+                    If MsgBox("Change the 3rd Level of " + vbNewLine + next_gl4_name + " To " + prev_gl4_name + vbNewLine + "Continue?", vbYesNo + vbCritical + vbDefaultButton2, Text) = vbYes Then
                         idgl4_back = Nothing
                         idgl4_back = fSelectGL_3rdLevel.Idgl4_return
 

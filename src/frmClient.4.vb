@@ -367,7 +367,7 @@ Partial Public Class frmClient
             If Not gbAdminStatus Then Exit Sub
 
             ' DefaultButton2 makes No the default answer, so pressing Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 Dim ActionDone As String = ""
                 Dim modifieditem As String = ""
                 Dim item_description As String = ""
@@ -519,7 +519,7 @@ Partial Public Class frmClient
         Try
             If Not gbAdminStatus Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                 myBindingSourceBeneficiary.RemoveCurrent()
                 myBindingSourceBeneficiary.EndEdit()

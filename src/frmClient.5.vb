@@ -471,7 +471,7 @@ Partial Public Class frmClient
                 ' Lets the wait cursor paint before the modal prompt.
                 Application.DoEvents()
                 ' DefaultButton2 makes No the default answer.
-                If MsgBox("CLOSE this Account?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Closing Account") = vbYes Then
+                If MsgBox("CLOSE this Account?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Closing Account") = vbYes Then
                     ' The form works on a single loaded client row, Rows(0).
                     client_code = myDataSetClient.Tables(0).Rows(0).Item("client_code") & ""
                     client_name = myDataSetClient.Tables(0).Rows(0).Item("account_name") & ""
@@ -496,7 +496,7 @@ Partial Public Class frmClient
             Else
                 Me.Cursor = Cursors.WaitCursor
                 Application.DoEvents()
-                If MsgBox("UN-CLOSE this Account?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Closing Account") = vbYes Then
+                If MsgBox("UN-CLOSE this Account?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Closing Account") = vbYes Then
                     client_code = myDataSetClient.Tables(0).Rows(0).Item("client_code") & ""
                     client_name = myDataSetClient.Tables(0).Rows(0).Item("account_name") & ""
 

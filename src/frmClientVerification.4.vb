@@ -505,7 +505,7 @@ Partial Public Class frmClientVerification
     Private Sub ToolStripButtonTrandetDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             If gbAdminStatus = False Then Exit Sub
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
 
                 myBindingSourceBeneficiary.RemoveCurrent()
                 myBindingSourceBeneficiary.EndEdit()

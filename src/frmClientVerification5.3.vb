@@ -494,7 +494,7 @@ Partial Public Class frmClientVerification5
         Try
             ' Only admins can delete. Unlike adding, the deletion is sent to the database at once.
             If gbAdminStatus = False Then Exit Sub
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 myBindingSourceBeneficiary.RemoveCurrent()
                 myBindingSourceBeneficiary.EndEdit()
                 myAdapterBeneficiary.Update(myDataSetBeneficiary.Tables(0))

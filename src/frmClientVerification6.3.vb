@@ -541,7 +541,7 @@ Partial Public Class frmClientVerification6
             If gbAdminStatus = False Then
                 Exit Sub
             End If
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 myBindingSourceBeneficiary.RemoveCurrent()
                 myBindingSourceBeneficiary.EndEdit()
                 myAdapterBeneficiary.Update(myDataSetBeneficiary.Tables(0))

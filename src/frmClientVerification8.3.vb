@@ -484,7 +484,7 @@ Partial Public Class frmClientVerification8
         Try
             If gbAdminStatus = True Then
 
-                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
                     ' The removal is written to the database at once, not on the next save.
                     myBindingSourceBeneficiary.RemoveCurrent()
                     Me.myBindingSourceBeneficiary.EndEdit()

@@ -213,7 +213,7 @@ Public Class frmCoMaker
         Try
             If gbAdminStatus = False Then Return
             ' DefaultButton2 makes No the default, so pressing Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
                 myAdapter.Update(myDataSet.Tables(0))

@@ -174,7 +174,7 @@ Public Class frmInterestComputation
     Private Sub ToolStripButtonDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If Not gbAdminStatus Then Exit Sub
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()
                 myAdapter.Update(myDataSet.Tables(0))

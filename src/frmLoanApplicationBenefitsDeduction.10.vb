@@ -87,7 +87,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
             End If
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 ' RemoveCurrent marks the row as deleted, and Update sends that delete to the
                 ' database straight away. If the update fails, the error is shown in a message
                 ' box.

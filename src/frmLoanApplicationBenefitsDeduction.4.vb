@@ -466,7 +466,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             If gbAdminStatus Then
                 If CheckBoxPosted.Checked Then Exit Sub
 
-                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                     'retrieve current iddoc_num
                     Dim iddoc_num As String

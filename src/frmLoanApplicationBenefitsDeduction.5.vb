@@ -204,7 +204,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                 If gbInitial_Mode = False Then
                     If TransactionLock(DateTimePickerDocDate.Value) Then Exit Sub
                 End If
-                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     ' DoEvents lets the wait cursor show before the database work. Every Exit Sub
                     ' inside the Try still passes through Finally, which restores the cursor.
                     Cursor = Cursors.WaitCursor : Application.DoEvents()
@@ -218,7 +218,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Text)
                 End If
             Else
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     Cursor = Cursors.WaitCursor : Application.DoEvents()
 
                     ' A loan can only be posted once an amortization exists. Posting also clears

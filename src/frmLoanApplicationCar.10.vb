@@ -277,7 +277,7 @@ Partial Public Class frmLoanApplicationCar
 
         Try
             Dim myresult As MsgBoxResult
-            myresult = MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Me.Text)
+            myresult = MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, Me.Text)
             If myresult = MsgBoxResult.No Then
                 Exit Try
             End If

@@ -25,7 +25,7 @@ Partial Public Class frmLoanApplicationCar
                     If TransactionLock(DateTimePickerDocDate.Value) Then Exit Sub
                 End If
 
-                If MsgBox("Do you want to UN-POST this DOCUMENT?", vbQuestion + vbYesNo + vbCritical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-POST this DOCUMENT?", vbYesNo + vbCritical, Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 
@@ -42,7 +42,7 @@ Partial Public Class frmLoanApplicationCar
                     Exit Sub
                 End If
             Else
-                If MsgBox("Do you want to POST this DOCUMENT?", vbQuestion + vbYesNo + vbCritical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", vbYesNo + vbCritical, Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 

@@ -508,7 +508,7 @@ Partial Public Class frmLoanApplicationCar
             End If
 
             ' DefaultButton2 makes No the default answer.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 ' The removal reaches the database only through the Update below. Until then it
                 ' exists only in the DataSet.
                 Me.myBindingSourceTranDet.RemoveCurrent()

@@ -36,7 +36,7 @@ Partial Public Class frmLoanApplicationCar
     End If
 
     Try
-      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
         Exit Sub
       End If
       Dim count_existing_checks As Integer = 0
@@ -827,7 +827,7 @@ Partial Public Class frmLoanApplicationCar
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 Me.myBindingSourceComaker.RemoveCurrent()
                 Me.myBindingSourceComaker.EndEdit()
                 ' Update sends every pending change in the co-maker table, so co-makers added but

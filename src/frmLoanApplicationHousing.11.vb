@@ -301,7 +301,7 @@ Partial Public Class frmLoanApplicationHousing
 
         Dim myTransaction As MySqlTransaction = Nothing
         Try
-            If MsgBox("Create PDC. Continue?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            If MsgBox("Create PDC. Continue?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
 
             'CREATE PDC
             'DELETE EXISTING PDC

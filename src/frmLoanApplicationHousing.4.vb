@@ -27,7 +27,7 @@ Partial Public Class frmLoanApplicationHousing
                         Exit Sub
                     End If
                 End If
-                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     CheckBoxPosted.Checked = False
@@ -39,7 +39,7 @@ Partial Public Class frmLoanApplicationHousing
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Me.Text)
                 End If
             Else
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 

@@ -409,7 +409,7 @@ Partial Public Class frmLoanApplicationHousing
         Try
 
             If Me.CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", vbQuestion + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     Me.CheckBoxCancelled.Checked = False
                     If SaveDataTable() = True Then
                         Me.Cursor = Cursors.Default
@@ -417,7 +417,7 @@ Partial Public Class frmLoanApplicationHousing
                     End If
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", vbQuestion + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor paint before the save blocks the UI thread.
                     Application.DoEvents()
@@ -445,7 +445,7 @@ Partial Public Class frmLoanApplicationHousing
 
         Try
             If Me.CheckBoxReleased.Checked = True Then
-                If MsgBox("Do you want to UN-RELEASED this document?", vbQuestion + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Do you want to UN-RELEASED this document?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     Me.CheckBoxReleased.Checked = False
                     If SaveDataTable() = True Then
                         Me.Cursor = Cursors.Default
@@ -453,7 +453,7 @@ Partial Public Class frmLoanApplicationHousing
                     End If
                 End If
             Else
-                If MsgBox("Do you want to RELEASED this DOCUMENT?", vbQuestion + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Do you want to RELEASED this DOCUMENT?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     Me.CheckBoxReleased.Checked = True

@@ -82,7 +82,7 @@ Partial Public Class frmLoanApplicationHousing
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 Me.myBindingSourceComaker.RemoveCurrent()
                 Me.myBindingSourceComaker.EndEdit()
                 ' Update sends every pending change in the co-maker table, so co-makers added but

@@ -166,7 +166,7 @@ Partial Public Class frmLoanApplicationStraight
                 If CheckBoxPosted.Checked = True Then 'POSTED
                     If gbAdminStatus Then
 
-                        If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                        If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                             ' DoEvents lets the wait cursor paint before the work starts.
                             Me.Cursor = Cursors.WaitCursor : Application.DoEvents()
 
@@ -190,7 +190,7 @@ Partial Public Class frmLoanApplicationStraight
                     End If
                 Else
 
-                    If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                    If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                         Me.Cursor = Cursors.WaitCursor : Application.DoEvents()
 
                         CheckBoxPosted.Checked = True

@@ -414,7 +414,7 @@ Partial Public Class frmLoanApplicationStraight
             ' The checkbox is flipped before saving. If SaveDataTable returns False, the new state
             ' stays on screen with no message.
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
 
                     'save the update
@@ -427,7 +427,7 @@ Partial Public Class frmLoanApplicationStraight
                     Exit Sub
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor paint before the blocking save.
                     System.Windows.Forms.Application.DoEvents()
@@ -459,7 +459,7 @@ Partial Public Class frmLoanApplicationStraight
 
         Try
             If CheckBoxReleased.Checked = True Then
-                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxReleased.Checked = False
 
                     'save the update
@@ -472,7 +472,7 @@ Partial Public Class frmLoanApplicationStraight
                     Exit Sub
                 End If
             Else
-                If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     System.Windows.Forms.Application.DoEvents()
                     CheckBoxReleased.Checked = True

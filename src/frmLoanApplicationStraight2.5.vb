@@ -107,7 +107,7 @@ Partial Public Class frmLoanApplicationStraight2
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' DoEvents lets the wait cursor paint before the blocking save; the Finally
                     ' block restores it on every exit, including the Exit Sub inside the Try.
@@ -138,7 +138,7 @@ Partial Public Class frmLoanApplicationStraight2
                 End If
 
             Else
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()

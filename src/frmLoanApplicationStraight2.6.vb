@@ -58,7 +58,7 @@ Partial Public Class frmLoanApplicationStraight2
 
         Try
             If Me.CheckBoxCancelled.Checked = True Then
-                ad = MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text)
+                ad = MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If ad = vbYes Then
                     ' The checkbox is changed before SaveDataTable so that the save writes the new
                     ' cancelled state.
@@ -79,7 +79,7 @@ Partial Public Class frmLoanApplicationStraight2
                     End If
                 End If
             Else
-                ad = MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text)
+                ad = MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If ad = vbYes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
@@ -113,7 +113,7 @@ Partial Public Class frmLoanApplicationStraight2
         If Me.CheckBoxPosted.Checked = True Then Exit Sub
         Try
             If Me.CheckBoxReleased.Checked = True Then
-                ad = MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text)
+                ad = MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If ad = vbYes Then
                     Me.CheckBoxReleased.Checked = False
                     If SaveDataTable() = True Then
@@ -122,7 +122,7 @@ Partial Public Class frmLoanApplicationStraight2
                     End If
                 End If
             Else
-                ad = MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text)
+                ad = MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If ad = vbYes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
@@ -294,7 +294,7 @@ Partial Public Class frmLoanApplicationStraight2
 
 
             ' DefaultButton2 makes No the default answer, so pressing Enter does not delete.
-            aa = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text)
+            aa = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If aa = vbYes Then
 
                 ' The removal is sent to the database right away. There is no separate save step.

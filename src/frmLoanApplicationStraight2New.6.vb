@@ -187,7 +187,7 @@ Partial Public Class frmLoanApplicationStraight2New
                 Exit Sub
             End If
             Dim ans As Integer
-            ans = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = MsgBoxResult.Yes Then
 
                 ' RemoveCurrent marks the row deleted, and Update then sends the delete. With no

@@ -444,7 +444,7 @@ Partial Public Class frmLoanApplicationStraight3
 
             If CheckBoxPosted.Checked = True Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo + _
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + _
                       MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                 ' The document number is read before RemoveCurrent, because the row is in the

@@ -65,7 +65,7 @@ Partial Public Class frmLoanApplicationStraight3
 
             ' DefaultButton2 makes No the default, so pressing Enter does not delete.
             If MsgBox("Do you want to DELETE this item?", _
-                      MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+                      MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 ' RemoveCurrent marks the selected line deleted, and Update then removes it from
                 ' the database.
                 myBindingSourceTranDet.RemoveCurrent()

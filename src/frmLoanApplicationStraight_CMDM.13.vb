@@ -38,7 +38,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     Try
       ' A No answer leaves the stored checks untouched, since the delete comes after this prompt.
-      If MsgBox("Create PDC. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+      If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
         Exit Sub
       End If
       Dim mySqlCommand As New MySqlCommand()
@@ -265,7 +265,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
     End If
 
     Try
-      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
         Exit Sub
       End If
       Dim count_existing_checks As Integer = 0

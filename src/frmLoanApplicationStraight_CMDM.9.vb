@@ -464,7 +464,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         Try
             ''UNCANCEL
             If CheckBoxCancelled.Checked Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
@@ -476,7 +476,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
 
             ''CANCEL
-            If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Text) = MsgBoxResult.Yes Then
                 Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor show before the save runs.
                 Application.DoEvents()
@@ -500,7 +500,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
         Try
             If CheckBoxReleased.Checked = True Then
-                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Text) = MsgBoxResult.Yes Then
                     CheckBoxReleased.Checked = False
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
@@ -510,7 +510,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Text) = MsgBoxResult.Yes Then
                 Cursor = Cursors.WaitCursor
                 Application.DoEvents()
                 ' Set before saving so that the saved record carries the released state.

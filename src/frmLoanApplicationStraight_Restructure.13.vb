@@ -570,7 +570,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
         Try
 
-            If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.No Then
+            If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.No Then
                 Exit Sub
             End If
 

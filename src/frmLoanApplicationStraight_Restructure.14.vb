@@ -123,7 +123,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
         Dim principal, check_amount, interest As Double
         Dim newRow As DataRow
         Try
-            If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.No Then Exit Sub
+            If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.No Then Exit Sub
 
             pdc_number_of_rows = 0
             With Me.myDataSetPDC.Tables(0)

@@ -411,7 +411,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             ' Deleting needs admin status. AddRight alone is not enough.
             If Not gbAdminStatus = True Then Exit Sub
             If CheckBoxPosted.Checked = True Then Exit Sub
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 ' Read before RemoveCurrent, because a deleted row's current values can no longer
                 ' be read.
                 Dim iddoc_num As String = myDataSetLoan.Tables(0).Rows(0).Item("iddoc_num")

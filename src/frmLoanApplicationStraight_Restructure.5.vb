@@ -238,7 +238,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 ' Only administrators can un-post. For anyone else, clicking a posted loan does
                 ' nothing.
                 If gbAdminStatus = True Then
-                    If MsgBox("Do you want to UN-POST this DOCUMENT?", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                    If MsgBox("Do you want to UN-POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                         Me.Cursor = Cursors.WaitCursor
                         ' Lets the wait cursor paint before the save blocks the UI thread.
                         Application.DoEvents()
@@ -256,7 +256,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
             Else 'POSTED
 
-                If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     ' The schedule is built first, so that the check below can find it for this

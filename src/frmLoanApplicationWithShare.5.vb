@@ -233,7 +233,7 @@ Partial Public Class frmLoanApplicationWithShare
                         Exit Sub
                     End If
                 End If
-                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor show before the blocking update.
                     Application.DoEvents()
@@ -258,7 +258,7 @@ Partial Public Class frmLoanApplicationWithShare
 
                 End If
             Else
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     ' A loan can be posted only once its amortization exists. Checked is set only

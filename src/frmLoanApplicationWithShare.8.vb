@@ -657,7 +657,7 @@ Partial Public Class frmLoanApplicationWithShare
         Try
 
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Question + vbYesNo + vbCritical, Text) = vbYes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", vbYesNo + vbCritical, Text) = vbYes Then
 
                     CheckBoxCancelled.Checked = False
                     ' The audit entry is written only when the save reports success. It takes the
@@ -675,7 +675,7 @@ Partial Public Class frmLoanApplicationWithShare
 
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.Question + vbYesNo + vbCritical, Text) = vbYes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", vbYesNo + vbCritical, Text) = vbYes Then
                     Cursor = Cursors.WaitCursor
                     ' DoEvents lets the wait cursor appear before the save begins.
                     Application.DoEvents()

@@ -449,7 +449,7 @@ Partial Public Class frmLoanApplicationWithShare
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
 
             ' DefaultButton2 makes No the default, so pressing Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Text) <> MsgBoxResult.Yes Then Exit Sub
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Text) <> MsgBoxResult.Yes Then Exit Sub
 
             ' RemoveCurrent marks the row as deleted. EndEdit and Update must follow in this
             ' order, or the database row is not removed.

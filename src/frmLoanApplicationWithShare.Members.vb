@@ -32,7 +32,7 @@ Partial Public Class frmLoanApplicationWithShare
     End If
 
     Try
-      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
         Exit Sub
       End If
       Dim count_existing_checks As Integer = 0
@@ -810,7 +810,7 @@ Partial Public Class frmLoanApplicationWithShare
                 Exit Sub
             End If
             Dim ans As Integer
-            ans = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text)
+            ans = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If ans = MsgBoxResult.Yes Then
 
                 ' RemoveCurrent marks the row deleted, and Update then sends the delete. With no

@@ -175,7 +175,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                 ' stops it.
                 If Not gbAdminStatus Then Exit Sub
                 If Not gbInitial_Mode Then If TransactionLock(DateTimePickerDocDate.Value) Then Exit Sub
-                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor show before the database call.
                     Application.DoEvents()
@@ -194,7 +194,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
                 End If
             Else
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     ' Posting needs an amortization. Exiting here still resets the cursor through

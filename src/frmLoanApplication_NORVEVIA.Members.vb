@@ -105,7 +105,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         Try
             If CheckBoxCancelled.Checked = True Then
                 ' Check if user wanted to un-cancel the document.
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     ' Unchecked Cancel
                     CheckBoxCancelled.Checked = False
                     If SaveDataTable() = True Then
@@ -116,7 +116,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
             Else
                 ' if not cancelled
                 ' Check if user wanted to cancel the document.
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     ' Checked Cancel
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor show before the save starts.
@@ -148,7 +148,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
             If CheckBoxReleased.Checked = True Then
                 ' Check if user wanted to unrelease the loan.
-                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     ' Unchecked Released Loan
                     CheckBoxReleased.Checked = False
                     If SaveDataTable() = True Then
@@ -158,7 +158,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                 End If
             Else
                 ' Check if user wanted to release the loan.
-                If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     ' Checked Released Loan
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()

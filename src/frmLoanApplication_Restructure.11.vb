@@ -413,7 +413,7 @@ Partial Public Class frmLoanApplication_Restructure
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
 
             ' DefaultButton2 makes No the default answer.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
 
                 ' Removing through the binding source marks the current row deleted, and Update
                 ' then sends the delete to the database.

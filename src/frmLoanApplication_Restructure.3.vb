@@ -517,7 +517,7 @@ Partial Public Class frmLoanApplication_Restructure
 
             ' delete the record
             If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + _
-             MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+             MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                 Dim doc_num_remove As String
                 ' iddoc_num has to be read before RemoveCurrent, because once the row is marked

@@ -194,7 +194,7 @@ Partial Public Class frmLoanApplication_Restructure
             ' only administrators may do that.
             If CheckBoxPosted.Checked = True Then   'un post
                 If Not gbAdminStatus Then Exit Sub
-                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' This lets the wait cursor paint before the database work blocks the UI.
                     Application.DoEvents()
@@ -211,7 +211,7 @@ Partial Public Class frmLoanApplication_Restructure
                 End If
             Else
                 'Validate Amortization exist  4 PAyment
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     ' Posting needs an amortization schedule on record.

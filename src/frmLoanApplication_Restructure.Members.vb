@@ -31,7 +31,7 @@ Partial Public Class frmLoanApplication_Restructure
     End If
 
     Try
-      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
         Exit Sub
       End If
       Dim count_existing_checks As Integer = 0

@@ -406,7 +406,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
 
             ' DefaultButton2 makes No the default answer, so pressing Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                 ' RemoveCurrent marks the row deleted, and the Update below sends the DELETE.
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()

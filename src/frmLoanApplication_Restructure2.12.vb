@@ -315,7 +315,7 @@ Partial Public Class frmLoanApplication_Restructure2
         End If
 
         Try
-            If MsgBox("Create PDC. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+            If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
                 Exit Sub
             End If
 

@@ -98,7 +98,7 @@ Partial Public Class frmLoanApplication_Restructure2
             If myDataSetPDC.Tables(0).Rows.Count = 0 Then Exit Sub
 
             ' DefaultButton2 makes No the default answer.
-            If (MsgBox("Do you want to DELETE this item(s)?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Text)) = MsgBoxResult.Yes Then
+            If (MsgBox("Do you want to DELETE this item(s)?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text)) = MsgBoxResult.Yes Then
             Else
                 Exit Sub
             End If

@@ -539,7 +539,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
             End If
 
             Dim Answer As Integer
-            Answer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            Answer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If Answer = vbYes Then
                 ' Read the document id before RemoveCurrent, since the values of a deleted row can
                 ' no longer be read through Item.

@@ -163,7 +163,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
             If CheckBoxPosted.Checked = True Then
                 If Not gbAdminStatus Then Exit Sub
                 Dim msg_result As MsgBoxResult
-                msg_result = MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
+                msg_result = MsgBox("Do you want to UN-POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If msg_result = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor paint before the blocking database work.
@@ -178,7 +178,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 End If
             Else
                 Dim msg_result As MsgBoxResult
-                msg_result = MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
+                msg_result = MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If msg_result = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()

@@ -418,7 +418,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
             ' The cancelled flag is flipped on the form before saving, so SaveDataTable stores the
             ' new state.
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
@@ -426,7 +426,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                     End If
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor show before the save runs.
                     Application.DoEvents()
@@ -452,7 +452,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
             ' This works like cancelling: the flag is flipped, the document is saved, and success
             ' is reported only when SaveDataTable returns True.
             If CheckBoxReleased.Checked = True Then
-                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-RELEASED this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     CheckBoxReleased.Checked = False
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
@@ -460,7 +460,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                     End If
                 End If
             Else
-                If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to RELEASED this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     CheckBoxReleased.Checked = True

@@ -32,7 +32,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
     End If
 
     Try
-      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+      If MsgBox("Issue additional checks. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
         Exit Sub
       End If
       Dim count_existing_checks As Integer = 0
@@ -198,7 +198,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
         Try
 
-            If MsgBox("Create PDC. Continue?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.No Then
+            If MsgBox("Create PDC. Continue?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then
                 Exit Sub
             End If
 

@@ -176,7 +176,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Dim iddoc As String
 
             Dim msg_result As Microsoft.VisualBasic.MsgBoxResult
-            msg_result = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Text)
+            msg_result = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text)
 
             If msg_result = MsgBoxResult.Yes Then
 

@@ -328,7 +328,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
         Dim myTransaction As MySqlTransaction = Nothing
         Try
-            If MsgBox("Create PDC. Continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
+            If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
                 Exit Sub
             End If
 

@@ -170,7 +170,7 @@ Public Class frmLoanCharges
             With myDataSetLoanCharges_Type.Tables(0)
                 If .Rows.Count <= 0 Then Exit Sub
 
-                If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                     Application.DoEvents()
 
                     ' The delete reaches the database at once through Update. Save is not needed
@@ -809,7 +809,7 @@ Public Class frmLoanCharges
             With myDataSetLoanCharges.Tables(0)
                 If .Rows.Count <= 0 Then Exit Sub
 
-                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                     Application.DoEvents()
 
                     ' The item is deleted from the database immediately. RefreshData then reloads

@@ -109,7 +109,7 @@ Public Class frmMigrationClient2
     Private Sub ToolStripButtonDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             If gbAdminStatus = False Then Exit Sub
-            Dim iResponse As Integer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text)
+            Dim iResponse As Integer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If iResponse = vbYes Then
                 myBindingSource.RemoveCurrent()
                 myBindingSource.EndEdit()

@@ -134,7 +134,7 @@ Partial Public Class frmPatRefComputation
         Try
             If CheckBoxPosted.Checked = True Then
                 If MsgBox("Do you want to UNPOST this document?" _
-                     , MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                     , MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                     ' The flag changes before EndEdit and Update so the adapter writes the new
                     ' state. If Update throws, the checkbox keeps the new state while the buttons
@@ -148,7 +148,7 @@ Partial Public Class frmPatRefComputation
                 End If
             Else
                 If MsgBox("Do you want to POST this document?" _
-                     , MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                     , MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                     CheckBoxPosted.Checked = True
                     myBindingSourceTran.EndEdit()
@@ -171,7 +171,7 @@ Partial Public Class frmPatRefComputation
             If Me.IDTran = 0 Then Exit Sub
 
             If MsgBox("Do you want to DELETE this document?", _
-                      MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = vbYes Then
+                      MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = vbYes Then
 
                 ' Read before RemoveCurrent, because a deleted row's values can no longer be read.
                 Dim str_doc As String = CStr(myDataSetTran.Tables(0).Rows(0).Item("iddoc_num"))

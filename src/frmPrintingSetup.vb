@@ -319,7 +319,7 @@ Public Class frmPrintingSetup
         Try
             ' Delete checks admin status alone; AddRight is not consulted.
             If gbAdminStatus = False Then Exit Sub
-            Dim response = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            Dim response = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
             If response = MsgBoxResult.Yes Then
                 ' RemoveCurrent marks the row deleted, and Update sends the delete to the
                 ' database.

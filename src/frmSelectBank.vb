@@ -340,7 +340,7 @@ Public Class frmSelectBank
             If myDataSet.Tables(0).Rows.Count <= 0 Then Exit Sub
             Dim msg As MsgBoxResult
             ' DefaultButton2 makes No the default, so pressing Enter does not delete.
-            msg = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text)
+            msg = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text)
             If msg = MsgBoxResult.No Then
                 Exit Try
             End If

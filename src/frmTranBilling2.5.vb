@@ -424,7 +424,7 @@ Partial Public Class frmTranBilling2
             ' The removal is sent to the database at once.
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
             If MsgBox("Do you want to DELETE this item?", _
-            MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = _
+            MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = _
             MsgBoxResult.Yes Then
 
                 myBindingSourceBillingDetails.RemoveCurrent()

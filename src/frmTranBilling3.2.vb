@@ -392,7 +392,7 @@ Partial Public Class frmTranBilling3
             If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If CheckBoxPosted.Checked Then Exit Sub
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
-            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 lblStatus.ForeColor = Color.Green
                 lblStatus.Text = "Deleting record. Please wait..."
                 Application.DoEvents()

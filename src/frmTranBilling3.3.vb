@@ -358,7 +358,7 @@ Partial Public Class frmTranBilling3
                 ' This exit happens silently, with no message shown.
                 If Not Module1.gbAdminStatus Then Exit Sub
 
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     ' Only an admin can unpost, and only the header table is saved on this path. A
                     ' user with AddRight alone can post but not unpost.
                     CheckBoxPosted.Checked = False
@@ -385,7 +385,7 @@ Partial Public Class frmTranBilling3
 
             Dim i As Integer = 0
 
-            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                 ' DoEvents lets the status text and wait cursor repaint before the saves block the
                 ' UI thread.

@@ -11,7 +11,7 @@ Partial Public Class frmTranCashCollection
             ' when Posted is checked.
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
-            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 ' The audit values and the document ID are read before RemoveCurrent, because
                 ' removing the row moves the current position. This way they describe the deleted
                 ' document, not whichever record becomes current next.
@@ -64,7 +64,7 @@ Partial Public Class frmTranCashCollection
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 ' The check ID is read before the check row is removed, because the loop below
                 ' needs it.
                 Dim idcheck_in As String = myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position).Item("idcheck_in")

@@ -25,7 +25,7 @@ Partial Public Class frmTranCashCollection
 
             If CheckBoxSummary.Checked Then
                 Dim msgboxresp As DialogResult
-                msgboxresp = MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
+                msgboxresp = MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If msgboxresp = DialogResult.Yes Then
                     CheckBoxSummary.Checked = False
                     ' EndEdit commits pending bound edits to the row before the adapter writes the
@@ -38,7 +38,7 @@ Partial Public Class frmTranCashCollection
                 End If
             Else
                 Dim msgboxresp As DialogResult
-                msgboxresp = MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
+                msgboxresp = MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If msgboxresp = DialogResult.Yes Then
                     Cursor = Cursors.WaitCursor
                     ' DoEvents lets the wait cursor appear before the save blocks the form.

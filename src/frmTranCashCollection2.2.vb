@@ -624,7 +624,7 @@ out:
 
             Dim strIDcheck_in_ As String
             ' DefaultButton2 makes No the default, so Enter does not confirm the delete.
-            Dim Msg As Integer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text)
+            Dim Msg As Integer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text)
             If Msg = 6 Then
                 strIDcheck_in_ = ""
                 If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) = False Then

@@ -12,7 +12,7 @@ Partial Public Class frmTranCashCollection2
             If Not (gbAdminStatus Or AddRight) Then Exit Sub
             If CheckBoxPosted.Checked Then Exit Sub
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
-            If MsgBox("Do you want to DELETE this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 lblStatus.ForeColor = Color.Green
                 lblStatus.Text = "Deleting record. Please wait..."
                 ' DoEvents lets the status text paint before the blocking database update.
@@ -49,7 +49,7 @@ Partial Public Class frmTranCashCollection2
             If Not (gbAdminStatus Or AddRight) Then Exit Sub
             If CheckBoxPosted.Checked Then Exit Sub
             If myDataSetCheck.Tables(0).Rows.Count = 0 Then Exit Sub
-            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 ' The id is read before RemoveCurrent, which moves the position to another row.
                 Dim idcheck As String = myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position).Item("idcheck_in")
 

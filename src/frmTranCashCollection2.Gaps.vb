@@ -720,14 +720,14 @@ Partial Public Class frmTranCashCollection2
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
                     UpdateReadOnlyStatus()
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 
@@ -789,7 +789,7 @@ Partial Public Class frmTranCashCollection2
                 End If
 
 
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -825,7 +825,7 @@ Partial Public Class frmTranCashCollection2
             If Not SaveDataTable() Then Exit Try
 
 
-            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                 lblStatus.Text = "Posting transaction..."
                 Me.Cursor = Cursors.WaitCursor

@@ -19,7 +19,7 @@ Partial Public Class frmTranCashCollection3
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 lblStatus.ForeColor = Color.Green
                 lblStatus.Text = "Deleting record. Please wait..."
                 Application.DoEvents()
@@ -73,7 +73,7 @@ Partial Public Class frmTranCashCollection3
 
             Dim idcheck_in As String
 
-            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 idcheck_in = myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position)("idcheck_in")
 
                 ' Detail lines that point at this check are unlinked and saved before the check

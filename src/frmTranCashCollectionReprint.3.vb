@@ -667,7 +667,7 @@ Partial Public Class frmTranCashCollectionReprint
 
             ' DefaultButton2 makes No the default, so pressing Enter on the prompt does not
             ' delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = vbYes Then
                 Dim idcheck As String = ""
 
                 ' The check id is read before RemoveCurrent because a deleted row's current values

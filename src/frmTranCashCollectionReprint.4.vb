@@ -16,7 +16,7 @@ Partial Public Class frmTranCashCollectionReprint
 
             If myDataSetTran.Tables(0).Rows.Count > 0 Then
                 ' DefaultButton2 makes No the default, so pressing Enter does not delete.
-                If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
 
                     'audit trail
                     audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MM-dd")
@@ -68,7 +68,7 @@ Partial Public Class frmTranCashCollectionReprint
 
             If myDataSetCheck.Tables(0).Rows.Count = 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                 ' Detail lines that point to this check are unlinked and saved before the check
                 ' itself is deleted. This way no saved line keeps the id of a removed check.
                 Dim idcheck_in As String = myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position).Item("idcheck_in")

@@ -625,7 +625,7 @@ Partial Public Class frmTranCashCollectionReprint
 
         Try
             If Me.CheckBoxCancelled.Checked Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     ' Un-cancelling clears only the cancelled flag. The document stays posted.
                     Me.CheckBoxCancelled.Checked = False
 
@@ -642,7 +642,7 @@ Partial Public Class frmTranCashCollectionReprint
                     Add_Audit_Trail(audit_activity, "OR", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 
@@ -699,7 +699,7 @@ UpdateReadOnlyStatus()
                         MsgBox("Modification Not Allowed", MsgBoxStyle.Exclamation, "Post Transaction")
                         Exit Sub
                     End If
-                    If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                         ' Unposting changes only the header flag. The detail rows, including the
                         ' cash debit added at posting, stay saved. That is why posting removes an
                         ' existing cash row before recomputing.
@@ -761,7 +761,7 @@ UpdateReadOnlyStatus()
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                 ' DoEvents lets the status text and wait cursor paint before the saves block the
                 ' form.

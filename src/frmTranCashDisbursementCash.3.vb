@@ -399,7 +399,7 @@ Partial Public Class frmTranCashDisbursementCash
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
             Dim answer As Integer
-            answer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Text)
+            answer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Text)
             If answer = MsgBoxResult.Yes Then
 
                 Dim idcheck As String = ""
@@ -433,7 +433,7 @@ Partial Public Class frmTranCashDisbursementCash
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
             Dim answer As Integer
-            answer = MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Text)
+            answer = MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Text)
             If answer = MsgBoxResult.Yes Then
                 ' The audit values are taken before the voucher row is removed, so the trail
                 ' describes the deleted voucher. For document number 123, audit_str is "#123 / "
@@ -476,7 +476,7 @@ Partial Public Class frmTranCashDisbursementCash
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetCheck.Tables(0).Rows.Count = 0 Then Exit Sub
             Dim answer As Integer
-            answer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Text)
+            answer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Text)
             If answer = MsgBoxResult.Yes Then
                 ' The check number is released while the current row still exists, because
                 ' RemoveCurrent would lose its idcheck_num. The removal is then saved immediately.

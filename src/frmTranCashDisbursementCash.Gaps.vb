@@ -103,7 +103,7 @@ Partial Public Class frmTranCashDisbursementCash
 
             If CheckBoxSummary.Checked Then
                 Dim msgboxresp As DialogResult
-                msgboxresp = MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
+                msgboxresp = MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If msgboxresp = DialogResult.Yes Then
                     CheckBoxSummary.Checked = False
                     ' EndEdit commits pending bound edits to the row before the adapter writes the
@@ -116,7 +116,7 @@ Partial Public Class frmTranCashDisbursementCash
                 End If
             Else
                 Dim msgboxresp As DialogResult
-                msgboxresp = MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
+                msgboxresp = MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text)
                 If msgboxresp = DialogResult.Yes Then
                     Cursor = Cursors.WaitCursor
                     ' DoEvents lets the wait cursor appear before the save blocks the form.
@@ -748,7 +748,7 @@ Partial Public Class frmTranCashDisbursementCash
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
 
                     myBindingSourceTran.EndEdit()
@@ -764,7 +764,7 @@ Partial Public Class frmTranCashDisbursementCash
                     Add_Audit_Trail(audit_activity, "CV", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 
@@ -822,7 +822,7 @@ Partial Public Class frmTranCashDisbursementCash
                     End If
                 End If
 
-                If MsgBox("Do you want to UNPOST this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
 
                     myBindingSourceTran.EndEdit()
@@ -918,7 +918,7 @@ Partial Public Class frmTranCashDisbursementCash
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 MDIParent1.StatusInitial.Text = "Posting transaction..."
                 Me.Cursor = Cursors.WaitCursor
                 Application.DoEvents()

@@ -442,7 +442,7 @@ Partial Public Class frmTranCashDisbursementCheck
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Return
 
             ' DefaultButton2 makes No the default, so pressing Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
 
                 Dim temp_idcheck As String = ""
@@ -481,7 +481,7 @@ Partial Public Class frmTranCashDisbursementCheck
 
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
 
                 ' Audit values are taken from the bound controls before the row is removed,
@@ -531,7 +531,7 @@ Partial Public Class frmTranCashDisbursementCheck
             If CheckBoxPosted.Checked Then Return 'posted
             If myDataSetCheck.Tables(0).Rows.Count = 0 Then Return
 
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                 ' The check number is released before the row is removed, while its idcheck_num
                 ' can still be read.
                 ReSet_CheckUsed(myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position).Item("idcheck_num").ToString)

@@ -19,7 +19,7 @@ Partial Public Class frmTranCashDisbursementCheck
                     End If
                 End If
 
-                If MsgBox("Do you want to UNPOST this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
 
                     myBindingSourceTran.EndEdit()
@@ -115,7 +115,7 @@ Partial Public Class frmTranCashDisbursementCheck
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 MDIParent1.StatusInitial.Text = "Posting transaction..."
                 Me.Cursor = Cursors.WaitCursor
                 Application.DoEvents()
@@ -319,7 +319,7 @@ Partial Public Class frmTranCashDisbursementCheck
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
 
                     myBindingSourceTran.EndEdit()
@@ -335,7 +335,7 @@ Partial Public Class frmTranCashDisbursementCheck
                     Add_Audit_Trail(audit_activity, "CV", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 

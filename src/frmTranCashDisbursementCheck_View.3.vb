@@ -263,7 +263,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
 
             If MsgBox("Do you want to DELETE this item?", _
-            MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+            MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
 
                 ' idcheck is read before RemoveCurrent, because the row is gone afterwards.
                 Dim idcheck As String = ""
@@ -300,7 +300,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
 
             'Purpose is to delete current tran. and update dataset. updating dataset (capable pala pag sinusulat yung sa ID)
             If MsgBox("Do you want to DELETE this DOCUMENT?", _
-                                MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+                                MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
 
                 ' The header row is deleted in the database first. The document number is then
                 ' released through DocumentUnUsed.
@@ -334,7 +334,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
             If myDataSetCheck.Tables(0).Rows.Count = 0 Then Exit Sub
 
             If MsgBox("Do you want to DELETE this item?", _
-            MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+            MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
                 ' The check number is set back to unused before the row is removed, while its
                 ' idcheck_num can still be read.
                 ReSet_CheckUsed(myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position).Item("idcheck_num").ToString)

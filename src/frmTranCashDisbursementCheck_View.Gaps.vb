@@ -796,7 +796,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
                     End If
                 End If
 
-                If MsgBox("Do you want to UNPOST this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
 
                     myBindingSourceTran.EndEdit()
@@ -892,7 +892,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
                 Exit Sub
             End If
 
-            If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                 MDIParent1.StatusInitial.Text = "Posting transaction..."
                 Me.Cursor = Cursors.WaitCursor
                 Application.DoEvents()
@@ -1029,7 +1029,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
 
                     myBindingSourceTran.EndEdit()
@@ -1045,7 +1045,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
                     Add_Audit_Trail(audit_activity, "CV", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 

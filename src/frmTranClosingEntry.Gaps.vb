@@ -83,7 +83,7 @@ Partial Public Class frmTranClosingEntry
         If IDTran = 0 Then Exit Sub
         Try
             If CheckBoxSummary.Checked = True Then
-                If MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Uncheck SUMMARY for this document?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     CheckBoxSummary.Checked = False
                     ' EndEdit pushes the checkbox change into the bound row first, so the Update
                     ' that follows sends it to the database.
@@ -94,7 +94,7 @@ Partial Public Class frmTranClosingEntry
                 Else : Exit Sub
                 End If
             Else
-                If MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Check SUMMARY for this DOCUMENT?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor appear before the blocking Update starts.
                     Application.DoEvents()
@@ -229,7 +229,7 @@ Partial Public Class frmTranClosingEntry
             ' There is no document to delete when the header table is empty.
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                 ' The audit values are read before the row is removed, while the form still shows
                 ' the document being deleted.
@@ -278,7 +278,7 @@ Partial Public Class frmTranClosingEntry
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
             ' DefaultButton2 makes No the default answer, so Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 Dim idcheck As String = ""
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
                     idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")
@@ -855,7 +855,7 @@ Partial Public Class frmTranClosingEntry
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     ' Un-cancelling clears only the cancelled flag; the document stays posted.
                     CheckBoxCancelled.Checked = False
                     myBindingSourceTran.EndEdit()
@@ -870,7 +870,7 @@ Partial Public Class frmTranClosingEntry
                     Call Add_Audit_Trail(audit_activity, "JV", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 
@@ -925,7 +925,7 @@ Partial Public Class frmTranClosingEntry
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -984,7 +984,7 @@ Partial Public Class frmTranClosingEntry
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
 
                     MDIParent1.StatusInitial.Text = "Posting transaction..."

@@ -416,7 +416,7 @@ Partial Public Class frmTranForwardBalance
             Dim errflag As Integer = 0
 
 
-            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                 MDIParent1.StatusInitial.Text = "Posting transaction..."
                 Cursor = Cursors.WaitCursor
@@ -578,7 +578,7 @@ Partial Public Class frmTranForwardBalance
             If CheckBoxCancelled.Checked = True Then
                 'uncancel
 
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                     ' Un-cancel clears only the cancelled flag and saves the header. The posted
                     ' flag stays set, so the document stays locked.
@@ -591,7 +591,7 @@ Partial Public Class frmTranForwardBalance
 
             Else
                 'cancel
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()

@@ -563,7 +563,7 @@ Partial Public Class frmTranJournalVoucher
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
             ' DefaultButton2 makes No the default answer, so Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 Dim idcheck As String = ""
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
                     idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")

@@ -24,7 +24,7 @@ Partial Public Class frmTranJournalVoucher
             ' There is no document to delete when the header table is empty.
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                 ' The audit values are read before the row is removed, while the form still shows
                 ' the document being deleted.
@@ -292,7 +292,7 @@ Partial Public Class frmTranJournalVoucher
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -351,7 +351,7 @@ Partial Public Class frmTranJournalVoucher
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
 
                     MDIParent1.StatusInitial.Text = "Posting transaction..."
@@ -519,7 +519,7 @@ Partial Public Class frmTranJournalVoucher
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     ' Un-cancelling clears only the cancelled flag; the document stays posted.
                     CheckBoxCancelled.Checked = False
                     myBindingSourceTran.EndEdit()
@@ -534,7 +534,7 @@ Partial Public Class frmTranJournalVoucher
                     Call Add_Audit_Trail(audit_activity, "JV", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 

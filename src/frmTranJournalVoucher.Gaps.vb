@@ -21,7 +21,7 @@ Partial Public Class frmTranJournalVoucher
         If IDTran = 0 Then Exit Sub
         Try
             If CheckBoxSummary.Checked = True Then
-                If MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Uncheck SUMMARY for this document?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     CheckBoxSummary.Checked = False
                     ' EndEdit pushes the checkbox change into the bound row first, so the Update
                     ' that follows sends it to the database.
@@ -32,7 +32,7 @@ Partial Public Class frmTranJournalVoucher
                 Else : Exit Sub
                 End If
             Else
-                If MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Check SUMMARY for this DOCUMENT?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor appear before the blocking Update starts.
                     Application.DoEvents()

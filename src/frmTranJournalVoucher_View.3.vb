@@ -494,7 +494,7 @@ Partial Public Class frmTranJournalVoucher_View
                 End If
 
                 ' DefaultButton2 makes No the default answer, so pressing Enter does not delete.
-                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                     Dim idcheck As String = ""
                     If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
                         idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")
@@ -529,7 +529,7 @@ Partial Public Class frmTranJournalVoucher_View
                 If myDataSetTran.Tables(0).Rows.Count > 0 Then
                     ' DefaultButton2 makes No the default answer, so pressing Enter does not
                     ' delete the document.
-                    If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                         lblStatus.ForeColor = Color.Green
                         lblStatus.Text = "Deleting record. Please wait..."
                         Application.DoEvents()

@@ -108,7 +108,7 @@ Partial Public Class frmTranJournalVoucher_View
             If CheckBoxPosted.Checked = True Then
                 If gbAdminStatus = False Then Exit Sub
                 'UnPost
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -132,7 +132,7 @@ Partial Public Class frmTranJournalVoucher_View
             Dim loanGLID As Integer
             loanGLID = 0
 
-            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                 lblStatus.Text = "Posting transaction..."
                 Me.Cursor = Cursors.WaitCursor
@@ -330,14 +330,14 @@ Partial Public Class frmTranJournalVoucher_View
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxCancelled.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
                     UpdateReadOnlyStatus()
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
                     ' Cancelling also marks the voucher posted, which locks it. CancelTran exits
@@ -507,7 +507,7 @@ Partial Public Class frmTranJournalVoucher_View
             If CheckBoxPosted.Checked = False Then Exit Sub
 
             ' DefaultButton2 makes No the default answer, so pressing Enter does not un-post.
-            If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 CheckBoxPosted.Checked = False
                 myBindingSourceTran.EndEdit()
                 myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -526,7 +526,7 @@ Partial Public Class frmTranJournalVoucher_View
             If CheckBoxCancelled.Checked = False Then Exit Sub
 
             ' No is the default answer here as well.
-            If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 CheckBoxCancelled.Checked = False
                 myBindingSourceTran.EndEdit()
                 myAdapterTran.Update(myDataSetTran.Tables(0))

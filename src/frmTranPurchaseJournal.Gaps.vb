@@ -86,7 +86,7 @@ Partial Public Class frmTranPurchaseJournal
             ' There is no document to delete when the header table is empty.
             If myDataSetTran.Tables(0).Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
 
                 ' The audit values are read before the row is removed, while the form still shows
                 ' the document being deleted.
@@ -135,7 +135,7 @@ Partial Public Class frmTranPurchaseJournal
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
             ' DefaultButton2 makes No the default answer, so Enter does not delete.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 Dim idcheck As String = ""
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
                     idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")
@@ -751,7 +751,7 @@ Partial Public Class frmTranPurchaseJournal
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     ' Un-cancelling clears only the cancelled flag; the document stays posted.
                     CheckBoxCancelled.Checked = False
                     myBindingSourceTran.EndEdit()
@@ -766,7 +766,7 @@ Partial Public Class frmTranPurchaseJournal
                     Call Add_Audit_Trail(audit_activity, "JV", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 
@@ -821,7 +821,7 @@ Partial Public Class frmTranPurchaseJournal
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -880,7 +880,7 @@ Partial Public Class frmTranPurchaseJournal
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
 
                     MDIParent1.StatusInitial.Text = "Posting transaction..."

@@ -38,7 +38,7 @@ Partial Public Class frmTranSalesJournal
             If CheckBoxPosted.Checked = False Then
                 Exit Sub
             End If
-            If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                 ' The checkbox is bound, so EndEdit pushes the change into the row before Update
                 ' writes it.
@@ -70,7 +70,7 @@ Partial Public Class frmTranSalesJournal
             If CheckBoxCancelled.Checked = False Then
                 Exit Sub
             End If
-            If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
                 CheckBoxCancelled.Checked = False
                 myBindingSourceTran.EndEdit()

@@ -219,7 +219,7 @@ Partial Public Class frmTranSalesJournal
         If IDTran = 0 Then Exit Sub
         Try
             If CheckBoxSummary.Checked = True Then
-                If MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     CheckBoxSummary.Checked = False
                     ' EndEdit must come before Update. An edit still pending in the binding source
                     ' is not yet in the table the adapter writes.
@@ -229,7 +229,7 @@ Partial Public Class frmTranSalesJournal
                     MsgBox("Document was UN-SUMMARIZED.", MsgBoxStyle.Information, Text)
                 End If
             Else
-                If MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
+                If MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor paint before the save blocks the UI thread.
                     Application.DoEvents()

@@ -513,7 +513,7 @@ Partial Public Class frmTranSavingsInterest
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", vbQuestion + vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
                 Dim idcheck As String = ""
 
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
@@ -542,7 +542,7 @@ Partial Public Class frmTranSavingsInterest
             If CheckBoxPosted.Checked = True Then Exit Sub
             If Not myDataSetTran.Tables(0).Rows.Count > 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", vbQuestion + vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
                 ' The audit text is captured before the row is removed, because the bound controls
                 ' change once it is gone. Its form is "#<doc_num> / yyyy-MMM-dd".
                 audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")

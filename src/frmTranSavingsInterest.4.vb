@@ -35,7 +35,7 @@ Partial Public Class frmTranSavingsInterest
             If Not CheckBoxPosted.Checked Then Exit Sub
 
             Dim MyAnswer As MsgBoxResult
-            MyAnswer = MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, Me.Text)
+            MyAnswer = MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, Me.Text)
 
             If MyAnswer = MsgBoxResult.Yes Then
                 'Unpost
@@ -68,7 +68,7 @@ Partial Public Class frmTranSavingsInterest
             End If
 
             Dim MyAnswer As MsgBoxResult
-            MyAnswer = MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, Me.Text)
+            MyAnswer = MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, Me.Text)
 
             If MyAnswer = MsgBoxResult.Yes Then
                 'Uncancel

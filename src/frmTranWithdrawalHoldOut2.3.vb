@@ -570,7 +570,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
 
             ' DefaultButton2 makes No the default, so pressing Enter does not delete the line.
-            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
                 ' The delete is written to the database immediately through the adapter, without
                 ' waiting for Save.
                 myBindingSourceTranDet.RemoveCurrent()

@@ -31,7 +31,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 End If
                 ' Unposting only clears the header flag. The revolving fund line added at posting
                 ' stays in the details until the next post replaces it.
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
                     'Save
                     myBindingSourceTran.EndEdit()
@@ -63,7 +63,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
 
             rowcount = 0
 
-            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                 Me.Cursor = Cursors.WaitCursor
                 ' DoEvents lets the wait cursor show before the database saves start.
                 Application.DoEvents()
@@ -270,7 +270,7 @@ end_try:
         Try
             If CheckBoxCancelled.Checked = True Then
                 'UNCANCEL DOCUMENT
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                     ' Un-cancelling leaves the posted flag as it is.
                     CheckBoxCancelled.Checked = False
                     'Save
@@ -280,7 +280,7 @@ end_try:
                 End If
             Else
                 'CANCEL DOCUMENT
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 

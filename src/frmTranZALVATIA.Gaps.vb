@@ -273,7 +273,7 @@ Partial Public Class frmTranZALVATIA
             If CheckBoxPosted.Checked = True Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", vbQuestion + vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
                 Dim idcheck As String = ""
 
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
@@ -303,7 +303,7 @@ Partial Public Class frmTranZALVATIA
             If CheckBoxPosted.Checked = True Then Exit Sub
             If Not myDataSetTran.Tables(0).Rows.Count > 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this DOCUMENT?", vbQuestion + vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this DOCUMENT?", vbDefaultButton2 + vbYesNo + vbCritical, Text) = vbYes Then
                 ' The audit text is captured before the row is removed, because the bound controls
                 ' change once it is gone. Its form is "#<doc_num> / yyyy-MMM-dd".
                 audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
@@ -485,7 +485,7 @@ Partial Public Class frmTranZALVATIA
         If IDTran = 0 Then Exit Sub
         Try
             If CheckBoxSummary.Checked = True Then
-                If MsgBox("Uncheck SUMMARY for this document?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Uncheck SUMMARY for this document?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     CheckBoxSummary.Checked = False
                     ' EndEdit pushes the checkbox change into the bound row first, so the Update
                     ' that follows sends it to the database.
@@ -496,7 +496,7 @@ Partial Public Class frmTranZALVATIA
                 Else : Exit Sub
                 End If
             Else
-                If MsgBox("Check SUMMARY for this DOCUMENT?", MsgBoxStyle.Question + vbYesNo + vbCritical, Me.Text) = vbYes Then
+                If MsgBox("Check SUMMARY for this DOCUMENT?", vbYesNo + vbCritical, Me.Text) = vbYes Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Lets the wait cursor appear before the blocking Update starts.
                     Application.DoEvents()
@@ -959,7 +959,7 @@ Partial Public Class frmTranZALVATIA
 
         Try
             If CheckBoxCancelled.Checked = True Then
-                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     ' Un-cancelling clears only the cancelled flag; the document stays posted.
                     CheckBoxCancelled.Checked = False
                     myBindingSourceTran.EndEdit()
@@ -974,7 +974,7 @@ Partial Public Class frmTranZALVATIA
                     Call Add_Audit_Trail(audit_activity, "JV", audit_str)
                 End If
             Else
-                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to CANCEL this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
                     Application.DoEvents()
 
@@ -1029,7 +1029,7 @@ Partial Public Class frmTranZALVATIA
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to UNPOST this document?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
                     CheckBoxPosted.Checked = False
                     myBindingSourceTran.EndEdit()
                     myAdapterTran.Update(myDataSetTran.Tables(0))
@@ -1088,7 +1088,7 @@ Partial Public Class frmTranZALVATIA
                     Exit Sub
                 End If
 
-                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                If MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
 
                     MDIParent1.StatusInitial.Text = "Posting transaction..."

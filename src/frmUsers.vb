@@ -228,7 +228,7 @@ Public Class frmUsers
         Try
             If dgvUsers.Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", vbYesNo + vbCritical + vbQuestion + vbDefaultButton2, Me.Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbYesNo + vbCritical + vbDefaultButton2, Me.Text) = vbYes Then
                 ' Drop User
                 Dim myCommand As New MySqlCommand
                 myCommand.Connection = myConn
@@ -447,7 +447,7 @@ Public Class frmUsers
                 ' Block User
                 If .Cells("blocked").Selected Then
                     If CBool(.Cells("blocked").Value) Then
-                        If MsgBox("Un-Block this user? " & vbNewLine & "Continue?", vbYesNo + vbCritical + vbQuestion + vbDefaultButton2, Me.Text) = vbYes Then
+                        If MsgBox("Un-Block this user? " & vbNewLine & "Continue?", vbYesNo + vbCritical + vbDefaultButton2, Me.Text) = vbYes Then
                             .Cells("blocked").Value = False
                             ' Unblocking clears date_blocked. Blocking stamps it with the server
                             ' date.
@@ -459,7 +459,7 @@ Public Class frmUsers
                             Exit Sub
                         End If
                     Else
-                        If MsgBox("Block this user? " & vbNewLine & "Continue?", vbYesNo + vbCritical + vbQuestion + vbDefaultButton2, Me.Text) = vbYes Then
+                        If MsgBox("Block this user? " & vbNewLine & "Continue?", vbYesNo + vbCritical + vbDefaultButton2, Me.Text) = vbYes Then
                             .Cells("blocked").Value = True
                             .Cells("date_blocked").Value = GetServerDate()
                             myBindingSource.EndEdit()
@@ -575,7 +575,7 @@ Public Class frmUsers
         Try
             If dgvUserAccess.Rows.Count <= 0 Then Exit Sub
 
-            If MsgBox("Do you want to DELETE this item?", vbYesNo + vbCritical + vbQuestion + vbDefaultButton2, Me.Text) = vbYes Then
+            If MsgBox("Do you want to DELETE this item?", vbYesNo + vbCritical + vbDefaultButton2, Me.Text) = vbYes Then
                 ' The removal is sent as a DELETE keyed by project, access and user.
                 myBindingSourceAccess.RemoveCurrent()
                 'Save Changes - Deleting current row
