@@ -168,19 +168,19 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 ' AddMonths clamps the day. For example, Jan 31 goes to Feb 29,
                                 ' and a later AddMonths would then stay on the 29th. If the day
                                 ' does not exist in that month, the last day of the month is used.
-                                ' The strings are month first, so IsDate and CDate depend on a
-                                ' month-first current culture.
+                                ' The strings are month first and are read so whatever the
+                                ' regional format.
                                 str2 = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & day & "-" & Year(firstpayment).ToString
-                                If Not (IsDate(str2)) Then
+                                If Not (IsDateMdy(str2)) Then
                                     str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
-                                    mydate = CDate(str)
+                                    mydate = ToDateMdy(str)
                                     mydate = mydate.AddMonths(1)
                                     mydate = mydate.AddDays(-1)
 
                                     firstpayment = mydate
                                 Else
                                     str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & day & "-" & Year(firstpayment).ToString
-                                    firstpayment = CDate(str)
+                                    firstpayment = ToDateMdy(str)
                                 End If
 
                             Case "WEEKLY"
@@ -193,7 +193,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 If isExpired = True Then
 
                                     str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & firstpayment_format & "-" & Year(firstpayment).ToString
-                                    mydate = CDate(str)
+                                    mydate = ToDateMdy(str)
                                     If isFirstPay = False Then
                                         mydate = mydate.AddMonths(1)
                                     End If
@@ -204,9 +204,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                     ' When the month has no 31st, the 1st is moved forward one
                                     ' month and back one day to get the last day. For example, Feb
                                     ' gives Feb 28 or Feb 29.
-                                    If Not (IsDate(str)) Then
+                                    If Not (IsDateMdy(str)) Then
                                         Dim strDate As String = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
-                                        mydate = CDate(strDate)
+                                        mydate = ToDateMdy(strDate)
                                         If isFirstPay = False Then
                                             mydate = mydate.AddMonths(1)
                                         End If
@@ -215,7 +215,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                         firstpayment = mydate
                                     Else
                                         str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & maturity_format & "-" & Year(firstpayment).ToString
-                                        mydate = CDate(str)
+                                        mydate = ToDateMdy(str)
                                         firstpayment = mydate
                                     End If
 
@@ -296,16 +296,16 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                         Case "MONTHLY"
                             firstpayment = firstpayment.AddMonths(1)
                             str2 = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & day & "-" & Year(firstpayment).ToString
-                            If Not (IsDate(str2)) Then
+                            If Not (IsDateMdy(str2)) Then
                                 str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
-                                mydate = CDate(str)
+                                mydate = ToDateMdy(str)
                                 mydate = mydate.AddMonths(1)
                                 mydate = mydate.AddDays(-1)
 
                                 firstpayment = mydate
                             Else
                                 str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & day & "-" & Year(firstpayment).ToString
-                                firstpayment = CDate(str)
+                                firstpayment = ToDateMdy(str)
                             End If
 
                         Case "WEEKLY"
@@ -315,7 +315,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             If isExpired = True Then
 
                                 str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & firstpayment_format & "-" & Year(firstpayment).ToString
-                                mydate = CDate(str)
+                                mydate = ToDateMdy(str)
                                 If isFirstPay = False Then
                                     mydate = mydate.AddMonths(1)
                                 End If
@@ -323,9 +323,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 firstpayment = mydate
                             Else
                                 str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & maturity_format & "-" & Year(firstpayment).ToString
-                                If Not (IsDate(str)) Then
+                                If Not (IsDateMdy(str)) Then
                                     Dim strDate As String = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
-                                    mydate = CDate(strDate)
+                                    mydate = ToDateMdy(strDate)
 
                                     If isFirstPay = False Then
                                         mydate = mydate.AddMonths(1)
@@ -336,7 +336,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                     firstpayment = mydate
                                 Else
                                     str = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & maturity_format & "-" & Year(firstpayment).ToString
-                                    mydate = CDate(str)
+                                    mydate = ToDateMdy(str)
                                     firstpayment = mydate
                                 End If
 
