@@ -152,34 +152,34 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             Case "MONTHLY"
                                 firstPaymentDate = firstPaymentDate.AddMonths(1)
                                 strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
-                                If Not IsDate(strdatefpe) Then
+                                If Not IsDateMdy(strdatefpe) Then
                                     strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
-                                    fpeDate = CDate(strdatefpe)
+                                    fpeDate = ToDateMdy(strdatefpe)
                                     fpeDate = fpeDate.AddMonths(1)
                                     fpeDate = fpeDate.AddDays(-1)
                                     firstPaymentDate = fpeDate
                                 Else
                                     strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
-                                    firstPaymentDate = CDate(strdatefpe)
+                                    firstPaymentDate = ToDateMdy(strdatefpe)
                                 End If
                             Case "WEEKLY" : firstPaymentDate = firstPaymentDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If delFirstPayBy Then
                                     strdatefpb = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpb & "-" & Year(firstPaymentDate).ToString
-                                    fpbDate = CDate(strdatefpb)
+                                    fpbDate = ToDateMdy(strdatefpb)
                                     fpbDate = fpbDate.AddMonths(1)
                                     firstPaymentDate = fpbDate
                                 Else
                                     strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
-                                    If Not IsDate(strdatefpe) Then
+                                    If Not IsDateMdy(strdatefpe) Then
                                         strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
-                                        fpeDate = CDate(strdatefpe)
+                                        fpeDate = ToDateMdy(strdatefpe)
                                         fpeDate = fpeDate.AddMonths(1)
                                         fpeDate = fpeDate.AddDays(-1)
                                         firstPaymentDate = fpeDate
                                     Else
                                         strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
-                                        fpeDate = CDate(strdatefpe)
+                                        fpeDate = ToDateMdy(strdatefpe)
                                         firstPaymentDate = fpeDate
                                     End If
                                 End If
@@ -248,23 +248,23 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             If Not flag_initial_fpe Then
                                 firstPaymentDate = firstPaymentDate.AddMonths(1)
                             End If
-                            ' The string is month-day-year, and IsDate and CDate parse it with the
-                            ' current culture. pay_day is reapplied every month, so a day clipped
+                            ' The string is month-day-year, read month first whatever the regional
+                            ' format. pay_day is reapplied every month, so a day clipped
                             ' in a short month comes back later: pay_day 31 gives Apr 30, then May
                             ' 31.
                             strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
-                            If Not IsDate(strdatefpe) Then
+                            If Not IsDateMdy(strdatefpe) Then
                                 ' When the day does not exist in that month, take the 1st, add a
                                 ' month and step back a day to reach the month end, e.g. 04-01
                                 ' becomes 04-30.
                                 strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
-                                fpeDate = CDate(strdatefpe)
+                                fpeDate = ToDateMdy(strdatefpe)
                                 fpeDate = fpeDate.AddMonths(1)
                                 fpeDate = fpeDate.AddDays(-1)
                                 firstPaymentDate = fpeDate
                             Else
                                 strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & pay_day & "-" & Year(firstPaymentDate).ToString
-                                firstPaymentDate = CDate(strdatefpe)
+                                firstPaymentDate = ToDateMdy(strdatefpe)
                             End If
                         Case "WEEKLY" : firstPaymentDate = firstPaymentDate.AddDays(7)
                         Case "SEMI-MONTHLY"
@@ -273,7 +273,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             ' day of 20 starts at Jan 31, then Feb 15.
                             If delFirstPayBy Then
                                 strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpb & "-" & Year(firstPaymentDate).ToString
-                                fpeDate = CDate(strdatefpe)
+                                fpeDate = ToDateMdy(strdatefpe)
                                 ' The month is advanced only on 15th rows after the first, because
                                 ' the month-end row before them is already in the same month.
                                 If Not flag_initial_fpe Then
@@ -282,15 +282,15 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 firstPaymentDate = fpeDate
                             Else
                                 strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
-                                If Not IsDate(strdatefpe) Then
+                                If Not IsDateMdy(strdatefpe) Then
                                     strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & "01-" & Year(firstPaymentDate).ToString
-                                    fpeDate = CDate(strdatefpe)
+                                    fpeDate = ToDateMdy(strdatefpe)
                                     fpeDate = fpeDate.AddMonths(1)
                                     fpeDate = fpeDate.AddDays(-1)
                                     firstPaymentDate = fpeDate
                                 Else
                                     strdatefpe = Microsoft.VisualBasic.Right("00" & Month(firstPaymentDate).ToString, 2) & "-" & fpe & "-" & Year(firstPaymentDate).ToString
-                                    fpeDate = CDate(strdatefpe)
+                                    fpeDate = ToDateMdy(strdatefpe)
                                     firstPaymentDate = fpeDate
                                 End If
                             End If
