@@ -231,17 +231,17 @@ Partial Public Class frmLoanApplicationWithShare
 
 
                                 'If terms day is 29,30,31 then define it to last day of Month
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString) Then
                                     second_date = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-01-" & Year(mFirstPayment).ToString
-                                    tempDate_15_31 = second_date
+                                    tempDate_15_31 = ToDateMdy(second_date)
                                     tempDate_15_31 = tempDate_15_31.AddMonths(1)
                                     tempDate_15_31 = tempDate_15_31.AddDays(-1)
 
                                     mFirstPayment = tempDate_15_31
                                 Else
-                                    ' The text is built month first; IsDate and the conversion to
-                                    ' Date parse it using the current culture.
-                                    mFirstPayment = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString
+                                    ' The text is built month first and read so whatever the
+                                    ' regional format.
+                                    mFirstPayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString)
                                 End If
                             Case "WEEKLY"
                                 mFirstPayment = mFirstPayment.AddDays(7)
@@ -255,7 +255,7 @@ Partial Public Class frmLoanApplicationWithShare
                                 If firstdate_15_31 = True Then
                                     'FIRST DAY OF PAYMENT IS 15 and SCHEDULE IS 31
 
-                                    tempDate_15_31 = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_15_31 & "-" & Year(mFirstPayment).ToString
+                                    tempDate_15_31 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_15_31 & "-" & Year(mFirstPayment).ToString)
                                     If tempDay_first_schedule = False Then
                                         tempDate_15_31 = tempDate_15_31.AddMonths(1)
 
@@ -268,19 +268,19 @@ Partial Public Class frmLoanApplicationWithShare
 
 
 
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString) Then
                                         ' For months without a 31st, the 1st plus one month minus
                                         ' one day gives the month's last day. Example: from 15 Feb
                                         ' this gives 28 or 29 Feb.
                                         tempDate_end_month = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-01-" & Year(mFirstPayment).ToString
 
-                                        tempDate_15_31 = tempDate_end_month
+                                        tempDate_15_31 = ToDateMdy(tempDate_end_month)
                                         tempDate_15_31 = tempDate_15_31.AddMonths(1)
                                         tempDate_15_31 = tempDate_15_31.AddDays(-1)
 
                                         mFirstPayment = tempDate_15_31
                                     Else
-                                        tempDate_15_31 = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString
+                                        tempDate_15_31 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString)
                                         mFirstPayment = tempDate_15_31
                                     End If
                                 End If
@@ -360,15 +360,15 @@ Partial Public Class frmLoanApplicationWithShare
 
 
                                 'If terms day is 29,30,31 then define it to last day of Month
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString) Then
                                     second_date = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-01-" & Year(mFirstPayment).ToString
-                                    tempDate_15_31 = second_date
+                                    tempDate_15_31 = ToDateMdy(second_date)
                                     tempDate_15_31 = tempDate_15_31.AddMonths(1)
                                     tempDate_15_31 = tempDate_15_31.AddDays(-1)
 
                                     mFirstPayment = tempDate_15_31
                                 Else
-                                    mFirstPayment = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString
+                                    mFirstPayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & first_payment_day & "-" & Year(mFirstPayment).ToString)
                                 End If
                             Case "WEEKLY"
                                 mFirstPayment = mFirstPayment.AddDays(7)
@@ -379,7 +379,7 @@ Partial Public Class frmLoanApplicationWithShare
                                 If firstdate_15_31 = True Then
                                     'FIRST DAY OF PAYMENT IS 15 and SCHEDULE IS 31
 
-                                    tempDate_15_31 = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_15_31 & "-" & Year(mFirstPayment).ToString
+                                    tempDate_15_31 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_15_31 & "-" & Year(mFirstPayment).ToString)
                                     If tempDay_first_schedule = False Then
                                         tempDate_15_31 = tempDate_15_31.AddMonths(1)
 
@@ -392,16 +392,16 @@ Partial Public Class frmLoanApplicationWithShare
 
 
 
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString) Then
                                         tempDate_end_month = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-01-" & Year(mFirstPayment).ToString
 
-                                        tempDate_15_31 = tempDate_end_month
+                                        tempDate_15_31 = ToDateMdy(tempDate_end_month)
                                         tempDate_15_31 = tempDate_15_31.AddMonths(1)
                                         tempDate_15_31 = tempDate_15_31.AddDays(-1)
 
                                         mFirstPayment = tempDate_15_31
                                     Else
-                                        tempDate_15_31 = Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString
+                                        tempDate_15_31 = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(mFirstPayment).ToString, 2) & "-" & tempDay_end_month & "-" & Year(mFirstPayment).ToString)
                                         mFirstPayment = tempDate_15_31
                                     End If
                                 End If
