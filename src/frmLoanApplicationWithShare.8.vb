@@ -218,8 +218,8 @@ Partial Public Class frmLoanApplicationWithShare
                                 Case "MONTHLY"
                                     due_date = due_date.AddMonths(1)
 
-                                    ' The date is built month-first as text, so turning it into a
-                                    ' Date depends on the current culture reading MM-d-yyyy.
+                                    ' The date is built month-first as text and read so whatever
+                                    ' the regional format.
                                     newdate = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
                                         day_1_15 & "-" & _
                                         Year(due_date).ToString
@@ -228,20 +228,20 @@ Partial Public Class frmLoanApplicationWithShare
                                     ' falls on the month's last day. Example: day 31 in April
                                     ' becomes 04-01 plus one month minus one day, which is April
                                     ' 30.
-                                    If IsDate(newdate) = False Then
+                                    If IsDateMdy(newdate) = False Then
 
                                         LastLoopDate = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & _
                                         "-01-" & Year(due_date).ToString
-                                        temp_date = LastLoopDate
+                                        temp_date = ToDateMdy(LastLoopDate)
 
 
                                         temp_date = temp_date.AddMonths(1)
                                         temp_date = temp_date.AddDays(-1)
                                         due_date = temp_date
                                     Else
-                                        due_date = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
+                                        due_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
                                        day_1_15 & "-" & _
-                                       Year(due_date).ToString
+                                       Year(due_date).ToString)
                                     End If
 
                                 Case "WEEKLY"
@@ -253,7 +253,7 @@ Partial Public Class frmLoanApplicationWithShare
                                         LastLoopDate = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
                                          strUseDate1 & "-" & Year(due_date).ToString
 
-                                        temp_date = LastLoopDate
+                                        temp_date = ToDateMdy(LastLoopDate)
                                         temp_date = temp_date.AddMonths(1)
                                         due_date = temp_date
                                     Else
@@ -262,10 +262,10 @@ Partial Public Class frmLoanApplicationWithShare
                                        strUseDate2 & "-" & Year(due_date).ToString
 
 
-                                        If IsDate(LastLoopDate) = False Then
+                                        If IsDateMdy(LastLoopDate) = False Then
 
                                             newdate = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-01-" & Year(due_date).ToString
-                                            temp_date = newdate
+                                            temp_date = ToDateMdy(newdate)
 
 
                                             temp_date = temp_date.AddMonths(1)
@@ -274,9 +274,9 @@ Partial Public Class frmLoanApplicationWithShare
 
                                         Else
 
-                                            due_date = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
+                                            due_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
                                             strUseDate2 & "-" & _
-                                             Year(due_date).ToString
+                                             Year(due_date).ToString)
                                         End If
 
                                     End If
@@ -394,19 +394,19 @@ Partial Public Class frmLoanApplicationWithShare
                                       day_1_15 & "-" & _
                                       Year(due_date).ToString
 
-                                    If IsDate(newdate) = False Then
+                                    If IsDateMdy(newdate) = False Then
                                         LastLoopDate = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & _
                                         "-01-" & Year(due_date).ToString
-                                        temp_date = LastLoopDate
+                                        temp_date = ToDateMdy(LastLoopDate)
 
 
                                         temp_date = temp_date.AddMonths(1)
                                         temp_date = temp_date.AddDays(-1)
                                         due_date = temp_date
                                     Else
-                                        due_date = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
+                                        due_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
                                        day_1_15 & "-" & _
-                                       Year(due_date).ToString
+                                       Year(due_date).ToString)
                                     End If
                                 Case "WEEKLY"
                                     due_date = due_date.AddDays(7)
@@ -420,8 +420,8 @@ Partial Public Class frmLoanApplicationWithShare
                                         ' This branch has no month-end fallback. A first-half day
                                         ' that is missing from a month throws here, and the Catch
                                         ' reports it.
-                                        due_date = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
-                                        strUseDate1 & "-" & Year(due_date).ToString
+                                        due_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
+                                        strUseDate1 & "-" & Year(due_date).ToString)
                                         temp_date = due_date
                                         If useDate = False Then
                                             temp_date = temp_date.AddMonths(1)
@@ -434,17 +434,17 @@ Partial Public Class frmLoanApplicationWithShare
 
                                         ' A second-half day missing from the month, such as 31 in
                                         ' a 30-day month, falls back to the month's last day.
-                                        If IsDate(newdate) = False Then
+                                        If IsDateMdy(newdate) = False Then
                                             LastLoopDate = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & _
                                             "-01-" & Year(due_date).ToString
-                                            temp_date = LastLoopDate
+                                            temp_date = ToDateMdy(LastLoopDate)
 
                                             temp_date = temp_date.AddMonths(1)
                                             temp_date = temp_date.AddDays(-1)
                                             due_date = temp_date
                                         Else
-                                            due_date = Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
-                                            strUseDate2 & "-" & Year(due_date).ToString
+                                            due_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(due_date).ToString, 2) & "-" & _
+                                            strUseDate2 & "-" & Year(due_date).ToString)
                                             temp_date = due_date
                                             due_date = temp_date
                                         End If
