@@ -146,16 +146,16 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 DueDate = DueDate.AddMonths(1)
 
                                 NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayStart & "-" & Year(DueDate).ToString
-                                If Not IsDate(NoMonths) Then
+                                If Not IsDateMdy(NoMonths) Then
 
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & "01" & "-" & Year(DueDate).ToString
-                                    DueDate = NoMonths
+                                    DueDate = ToDateMdy(NoMonths)
                                     DueDate = DueDate.AddMonths(1)
                                     DueDate = DueDate.AddDays(-1)
 
                                 Else
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayStart & "-" & Year(DueDate).ToString
-                                    DueDate = NoMonths
+                                    DueDate = ToDateMdy(NoMonths)
 
                                 End If
 
@@ -165,23 +165,23 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 'Check if 15 || 30/31
                                 If DueFirstTime = True Then
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayToMonths & "-" & Year(DueDate).ToString
-                                    DueDate = NoMonths
+                                    DueDate = ToDateMdy(NoMonths)
                                     If Months = False Then
                                         DueDate = DueDate.AddMonths(1)
                                     End If
                                 Else
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayToMonthEnd & "-" & Year(DueDate).ToString
-                                    If Not IsDate(NoMonths) Then
+                                    If Not IsDateMdy(NoMonths) Then
 
                                         DayToMonthEnd = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & "01-" & Year(DueDate).ToString
-                                        DueDate = DayToMonthEnd
+                                        DueDate = ToDateMdy(DayToMonthEnd)
                                         If Months = False Then
                                             DueDate = DueDate.AddMonths(1)
                                         End If
                                         DueDate = DueDate.AddDays(-1)
                                     Else
                                         NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayToMonthEnd & "-" & Year(DueDate).ToString
-                                        DueDate = NoMonths
+                                        DueDate = ToDateMdy(NoMonths)
 
                                     End If
                                 End If
@@ -260,23 +260,23 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 ' the 31st instead of staying on the 28th.
                                 DueDate = DueDate.AddMonths(1)
 
-                                ' The month is padded to two digits, 3 becoming 03. IsDate and the
-                                ' Date assignment parse these month-day-year strings under the
-                                ' current culture, so that culture must read the month first.
+                                ' The month is padded to two digits, 3 becoming 03. These
+                                ' month-day-year strings are read month first whatever the
+                                ' regional format.
                                 NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayStart & "-" & Year(DueDate).ToString
                                 ' A day past the month's end, such as 31 in April, fails IsDate.
                                 ' The fallback takes the first of the month, adds a month and
                                 ' steps back a day to land on the last day.
-                                If Not IsDate(NoMonths) Then
+                                If Not IsDateMdy(NoMonths) Then
 
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & "01" & "-" & Year(DueDate).ToString
-                                    DueDate = NoMonths
+                                    DueDate = ToDateMdy(NoMonths)
                                     DueDate = DueDate.AddMonths(1)
                                     DueDate = DueDate.AddDays(-1)
 
                                 Else
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayStart & "-" & Year(DueDate).ToString
-                                    DueDate = NoMonths
+                                    DueDate = ToDateMdy(NoMonths)
                                 End If
                             Case "WEEKLY"
                                 DueDate = DueDate.AddDays(7)
@@ -287,23 +287,23 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                     ' A 15th here always follows a month-end date of the previous
                                     ' month, so the month is moved forward after the day is set.
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayToMonths & "-" & Year(DueDate).ToString
-                                    DueDate = NoMonths
+                                    DueDate = ToDateMdy(NoMonths)
                                     If Months = False Then
                                         DueDate = DueDate.AddMonths(1)
                                     End If
                                 Else
                                     NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayToMonthEnd & "-" & Year(DueDate).ToString
-                                    If Not IsDate(NoMonths) Then
+                                    If Not IsDateMdy(NoMonths) Then
 
                                         strAutoNo = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & "01-" & Year(DueDate).ToString
-                                        DueDate = strAutoNo
+                                        DueDate = ToDateMdy(strAutoNo)
                                         If Months = False Then
                                             DueDate = DueDate.AddMonths(1)
                                         End If
                                         DueDate = DueDate.AddDays(-1)
                                     Else
                                         NoMonths = Microsoft.VisualBasic.Right("00" + Month(DueDate).ToString, 2) & "-" & DayToMonthEnd & "-" & Year(DueDate).ToString
-                                        DueDate = NoMonths
+                                        DueDate = ToDateMdy(NoMonths)
                                     End If
                                 End If
                             Case "QUARTERLY"
