@@ -151,30 +151,30 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             Case "MONTHLY"
                                 PaymentDate = PaymentDate.AddMonths(1)
                                 D5 = Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & DefaultMaturity_Day & "-" & Year(PaymentDate).ToString
-                                If Not IsDate(D5) Then
+                                If Not IsDateMdy(D5) Then
                                     D4 = Strings.Right("00" & Month(PaymentDate).ToString, 2) & "-01-" & Year(PaymentDate).ToString
-                                    DateGrantedMaturity = CDate(D4).AddMonths(1)
+                                    DateGrantedMaturity = ToDateMdy(D4).AddMonths(1)
                                     DateGrantedMaturity = DateGrantedMaturity.AddDays(-1)
                                     PaymentDate = DateGrantedMaturity
                                 Else
-                                    PaymentDate = Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & DefaultMaturity_Day & "-" & Year(PaymentDate).ToString
+                                    PaymentDate = ToDateMdy(Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & DefaultMaturity_Day & "-" & Year(PaymentDate).ToString)
                                 End If
                             Case "WEEKLY"
                                 PaymentDate = PaymentDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If DaysInMonth Then
-                                    DateGrantedMaturity = CDate(Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_15 & "-" & Year(PaymentDate).ToString)
+                                    DateGrantedMaturity = ToDateMdy(Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_15 & "-" & Year(PaymentDate).ToString)
                                     DateGrantedMaturity = DateGrantedMaturity.AddMonths(1)
                                     PaymentDate = DateGrantedMaturity
                                 Else
                                     D5 = Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_31 & "-" & Year(PaymentDate).ToString
-                                    If Not IsDate(D5) Then
+                                    If Not IsDateMdy(D5) Then
                                         D4 = Strings.Right("00" & Month(PaymentDate).ToString, 2) & "-01-" & Year(PaymentDate).ToString
-                                        DateGrantedMaturity = CDate(D4).AddMonths(1)
+                                        DateGrantedMaturity = ToDateMdy(D4).AddMonths(1)
                                         DateGrantedMaturity = DateGrantedMaturity.AddDays(-1)
                                         PaymentDate = DateGrantedMaturity
                                     Else
-                                        DateGrantedMaturity = CDate((Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_31 & "-" & Year(PaymentDate).ToString))
+                                        DateGrantedMaturity = ToDateMdy((Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_31 & "-" & Year(PaymentDate).ToString))
                                         PaymentDate = DateGrantedMaturity
                                     End If
                                 End If
@@ -266,26 +266,26 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             If Not first_time Then
                                 PaymentDate = PaymentDate.AddMonths(1)
                             End If
-                            ' The date string is month-day-year, which relies on a culture that
-                            ' reads the month first. When that day does not exist in the month,
+                            ' The date string is month-day-year, read month first whatever the
+                            ' regional format. When that day does not exist in the month,
                             ' IsDate fails and the month's last day is used, found as the first of
                             ' the month plus one month minus one day. Example: day 31 in February
                             ' 2024 gives 29 Feb. March goes back to the 31st because the day comes
                             ' from the first payment date, not from the previous row.
                             D5 = Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & DefaultMaturity_Day & "-" & Year(PaymentDate).ToString
-                            If Not IsDate(D5) Then
+                            If Not IsDateMdy(D5) Then
                                 D4 = Strings.Right("00" & Month(PaymentDate).ToString, 2) & "-01-" & Year(PaymentDate).ToString
-                                DateGrantedMaturity = CDate(D4).AddMonths(1)
+                                DateGrantedMaturity = ToDateMdy(D4).AddMonths(1)
                                 DateGrantedMaturity = DateGrantedMaturity.AddDays(-1)
                                 PaymentDate = DateGrantedMaturity
                             Else
-                                PaymentDate = Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & DefaultMaturity_Day & "-" & Year(PaymentDate).ToString
+                                PaymentDate = ToDateMdy(Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & DefaultMaturity_Day & "-" & Year(PaymentDate).ToString)
                             End If
                         Case "WEEKLY"
                             PaymentDate = PaymentDate.AddDays(7)
                         Case "SEMI-MONTHLY"
                             If DaysInMonth Then
-                                DateGrantedMaturity = CDate(Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_15 & "-" & Year(PaymentDate).ToString)
+                                DateGrantedMaturity = ToDateMdy(Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_15 & "-" & Year(PaymentDate).ToString)
                                 ' Only rows after the first move the 15th into the next month. The
                                 ' month-end row that follows stays in the same month as the 15th
                                 ' before it. Example: 15 Jan, 31 Jan, 15 Feb.
@@ -297,13 +297,13 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 ' "31" is tried in every month; in shorter months IsDate fails and
                                 ' the month's last day is used instead.
                                 D5 = Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_31 & "-" & Year(PaymentDate).ToString
-                                If Not IsDate(D5) Then
+                                If Not IsDateMdy(D5) Then
                                     D4 = Strings.Right("00" & Month(PaymentDate).ToString, 2) & "-01-" & Year(PaymentDate).ToString
-                                    DateGrantedMaturity = CDate(D4).AddMonths(1)
+                                    DateGrantedMaturity = ToDateMdy(D4).AddMonths(1)
                                     DateGrantedMaturity = DateGrantedMaturity.AddDays(-1)
                                     PaymentDate = DateGrantedMaturity
                                 Else
-                                    DateGrantedMaturity = CDate((Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_31 & "-" & Year(PaymentDate).ToString))
+                                    DateGrantedMaturity = ToDateMdy((Strings.Right("00" & Month(PaymentDate).ToString(), 2) & "-" & maturity_semi_month_31 & "-" & Year(PaymentDate).ToString))
                                     PaymentDate = DateGrantedMaturity
                                 End If
                             End If
