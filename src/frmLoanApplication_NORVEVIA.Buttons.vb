@@ -1038,42 +1038,42 @@ Partial Public Class frmLoanApplication_NORVEVIA
                                 PymtDt = PymtDt.AddDays(1)
                             Case ("MONTHLY")
                                 PymtDt = PymtDt.AddMonths(1)
-                                ' The date string is built month-day-year, and IsDate and CDate
-                                ' read it with the current culture. Reapplying the original payday
+                                ' The date string is built month-day-year and read month first
+                                ' whatever the regional format. Reapplying the original payday
                                 ' stops a short month from dragging later dates earlier.
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                                If Not IsDate(days_actual) Then
+                                If Not IsDateMdy(days_actual) Then
                                     ' When the payday does not exist in this month, the date falls
                                     ' back to the month's last day. For example, payday 31 in
                                     ' February 2024: 02-01-2024 plus one month minus one day is
                                     ' 02-29-2024. The next month then returns to 03-31-2024.
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString
-                                    Dim tmp As Date = CDate(days_actual)
+                                    Dim tmp As Date = ToDateMdy(days_actual)
                                     tmp = tmp.AddMonths(1)
                                     tmp = tmp.AddDays(-1)
                                     PymtDt = tmp
                                 Else
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                                    PymtDt = CDate(days_actual)
+                                    PymtDt = ToDateMdy(days_actual)
                                 End If
                             Case ("WEEKLY")
                                 PymtDt = PymtDt.AddDays(7)
                             Case ("SEMI-MONTHLY")
                                 If normal_days Then
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & end_normal_days_half & "-" & Year(PymtDt).ToString
-                                    Dim tmp As Date = CDate(days_actual)
+                                    Dim tmp As Date = ToDateMdy(days_actual)
                                     If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                     PymtDt = tmp
                                 Else
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                    If Not IsDate(days_actual) Then
-                                        Dim tmp As Date = CDate(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString)
+                                    If Not IsDateMdy(days_actual) Then
+                                        Dim tmp As Date = ToDateMdy(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString)
                                         If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                         tmp = tmp.AddDays(-1)
                                         PymtDt = tmp
                                     Else
                                         days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                        Dim tmp As Date = CDate(days_actual)
+                                        Dim tmp As Date = ToDateMdy(days_actual)
                                         PymtDt = tmp
                                     End If
                                 End If
@@ -1157,15 +1157,15 @@ Partial Public Class frmLoanApplication_NORVEVIA
                         Case ("MONTHLY")
                             PymtDt = PymtDt.AddMonths(1)
                             days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                            If Not IsDate(days_actual) Then
+                            If Not IsDateMdy(days_actual) Then
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01-" & Year(PymtDt).ToString
-                                Dim tmp As Date = CDate(days_actual)
+                                Dim tmp As Date = ToDateMdy(days_actual)
                                 tmp = tmp.AddMonths(1)
                                 tmp = tmp.AddDays(-1)
                                 PymtDt = tmp
                             Else
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & payday & "-" & Year(PymtDt).ToString
-                                PymtDt = CDate(days_actual)
+                                PymtDt = ToDateMdy(days_actual)
                             End If
                         Case ("WEEKLY")
                             PymtDt = PymtDt.AddDays(7)
@@ -1174,21 +1174,21 @@ Partial Public Class frmLoanApplication_NORVEVIA
                             ' month-end date, the 15th is moved into the next month.
                             If normal_days Then
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & end_normal_days_half & "-" & Year(PymtDt).ToString
-                                Dim tmp As Date = CDate(days_actual)
+                                Dim tmp As Date = ToDateMdy(days_actual)
                                 If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                 PymtDt = tmp
                             Else
                                 ' This uses the 31st, or the month's last day when the 31st does
                                 ' not exist. For example, April gives 04-30.
                                 days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                If Not IsDate(days_actual) Then
-                                    Dim tmp As Date = CDate(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01" & "-" & Year(PymtDt).ToString)
+                                If Not IsDateMdy(days_actual) Then
+                                    Dim tmp As Date = ToDateMdy(Strings.Right("00" & Month(PymtDt).ToString, 2) & "-01" & "-" & Year(PymtDt).ToString)
                                     If Not longer_monthly Then tmp = tmp.AddMonths(1)
                                     tmp = tmp.AddDays(-1)
                                     PymtDt = tmp
                                 Else
                                     days_actual = Strings.Right("00" & Month(PymtDt).ToString, 2) & "-" & longer & "-" & Year(PymtDt).ToString
-                                    Dim tmp As Date = CDate(days_actual)
+                                    Dim tmp As Date = ToDateMdy(days_actual)
                                     PymtDt = tmp
                                 End If
                             End If
@@ -1475,14 +1475,14 @@ Partial Public Class frmLoanApplication_NORVEVIA
                             Case "MONTHLY"
                                 datepayment = datepayment.AddMonths(1)
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                                If Not IsDate(psql) Then
-                                    computed_end_date = CDate(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
+                                If Not IsDateMdy(psql) Then
+                                    computed_end_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
                                     computed_end_date = computed_end_date.AddMonths(1)
                                     computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                     datepayment = computed_end_date
                                 Else
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                                    datepayment = psql
+                                    datepayment = ToDateMdy(psql)
                                 End If
                             Case "WEEKLY"
                                 datepayment = datepayment.AddDays(7)
@@ -1490,21 +1490,21 @@ Partial Public Class frmLoanApplication_NORVEVIA
                                 ' 15, then end of month, then next month 15
                                 If sp15 = True Then
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsp15 & "-" & Year(datepayment).ToString()
-                                    computed_end_date = CDate(psql)
+                                    computed_end_date = ToDateMdy(psql)
                                     computed_end_date = computed_end_date.AddMonths(1)
                                     datepayment = computed_end_date
                                 Else
                                     ' if sp15 = False
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                    If Not IsDate(psql) Then
+                                    If Not IsDateMdy(psql) Then
                                         ' Check if month is diff to apply to end of each month
-                                        computed_end_date = CDate(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
+                                        computed_end_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
                                         computed_end_date = computed_end_date.AddMonths(1)
                                         computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                         datepayment = computed_end_date
                                     Else
                                         psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                        datepayment = CDate(psql)
+                                        datepayment = ToDateMdy(psql)
                                     End If
                                 End If
                             Case "QUARTERLY"
@@ -1595,16 +1595,16 @@ Partial Public Class frmLoanApplication_NORVEVIA
                             End If
                             ' Equal amounts on every month
                             psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                            If Not IsDate(psql) Then
+                            If Not IsDateMdy(psql) Then
                                 ' The first of the month plus one month minus one day is that
                                 ' month's last day, e.g. the 29th for February in a leap year.
-                                computed_end_date = CDate(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
+                                computed_end_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString())
                                 computed_end_date = computed_end_date.AddMonths(1)
                                 computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                 datepayment = computed_end_date
                             Else
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & dd & "-" & Year(datepayment).ToString()
-                                datepayment = psql
+                                datepayment = ToDateMdy(psql)
                             End If
                         Case "WEEKLY"
                             datepayment = datepayment.AddDays(7)
@@ -1619,7 +1619,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                             If sp15 = True Then
                                 ' loop 2 months. 1 for now that is 15, and 1 next month 15
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsp15 & "-" & Year(datepayment).ToString()
-                                computed_end_date = CDate(psql)
+                                computed_end_date = ToDateMdy(psql)
                                 ' Next month 15
                                 If firstLoop = False Then
                                     computed_end_date = computed_end_date.AddMonths(1)
@@ -1628,16 +1628,16 @@ Partial Public Class frmLoanApplication_NORVEVIA
                             Else
                                 ' if sp15 = False
                                 psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                If Not IsDate(psql) Then
+                                If Not IsDateMdy(psql) Then
                                     ' Check if month is diff to apply to end of each month
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-01-" & Year(datepayment).ToString()
-                                    computed_end_date = CDate(psql)
+                                    computed_end_date = ToDateMdy(psql)
                                     computed_end_date = computed_end_date.AddMonths(1)
                                     computed_end_date = computed_end_date.AddDays(-1) ' move to last day of the month.
                                     datepayment = computed_end_date
                                 Else
                                     psql = Microsoft.VisualBasic.Right("00" & Month(datepayment).ToString(), 2) & "-" & valsetEnd & "-" & Year(datepayment).ToString()
-                                    datepayment = CDate(psql)
+                                    datepayment = ToDateMdy(psql)
                                 End If
                             End If
                         Case "QUARTERLY"
