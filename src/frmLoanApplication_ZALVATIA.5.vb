@@ -150,9 +150,9 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 ' short month. For example, Jan 31 goes to Feb 28, then Mar 31. If
                                 ' that day does not exist in the month, the last day of the month
                                 ' is used.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString) Then
                                     str_date = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-01-" & Year(date_first_payment).ToString
-                                    date_maturity = str_date
+                                    date_maturity = ToDateMdy(str_date)
                                     ' The first of the month plus one month minus one day gives
                                     ' the month's last day. For example, Feb 1 becomes Mar 1, then
                                     ' Feb 28 or 29.
@@ -160,26 +160,26 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                     date_maturity = date_maturity.AddDays(-1)
                                     date_first_payment = date_maturity
                                 Else
-                                    date_first_payment = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString
+                                    date_first_payment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString)
                                 End If
                             Case "WEEKLY"
                                 date_first_payment = date_first_payment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If firstPaymentDay Then
-                                    date_maturity = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_15 & "-" & Year(date_first_payment).ToString
+                                    date_maturity = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_15 & "-" & Year(date_first_payment).ToString)
                                     ' This moves the 15th on to the next month, because the
                                     ' month-end row before it is still in the previous month.
                                     If Not firstPayment Then date_maturity = date_maturity.AddMonths(1)
                                     date_first_payment = date_maturity
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString) Then
                                         str_date = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-01-" & Year(date_first_payment).ToString
-                                        date_maturity = str_date
+                                        date_maturity = ToDateMdy(str_date)
                                         If Not firstPayment Then date_maturity = date_maturity.AddMonths(1)
                                         date_maturity = date_maturity.AddDays(-1)
                                         date_first_payment = date_maturity
                                     Else
-                                        date_maturity = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString
+                                        date_maturity = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString)
                                         date_first_payment = date_maturity
                                     End If
                                 End If
@@ -253,31 +253,31 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 date_first_payment = date_first_payment.AddDays(1)
                             Case "MONTHLY"
                                 date_first_payment = date_first_payment.AddMonths(1)
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString) Then
                                     str_date = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-01-" & Year(date_first_payment).ToString
-                                    date_maturity = str_date
+                                    date_maturity = ToDateMdy(str_date)
                                     date_maturity = date_maturity.AddMonths(1)
                                     date_maturity = date_maturity.AddDays(-1)
                                     date_first_payment = date_maturity
                                 Else
-                                    date_first_payment = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString
+                                    date_first_payment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & Day & "-" & Year(date_first_payment).ToString)
                                 End If
                             Case "WEEKLY"
                                 date_first_payment = date_first_payment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If firstPaymentDay Then
-                                    date_maturity = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_15 & "-" & Year(date_first_payment).ToString
+                                    date_maturity = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_15 & "-" & Year(date_first_payment).ToString)
                                     If Not firstPayment Then date_maturity = date_maturity.AddMonths(1)
                                     date_first_payment = date_maturity
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString) Then
                                         str_date = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-01-" & Year(date_first_payment).ToString
-                                        date_maturity = str_date
+                                        date_maturity = ToDateMdy(str_date)
                                         If Not firstPayment Then date_maturity = date_maturity.AddMonths(1)
                                         date_maturity = date_maturity.AddDays(-1)
                                         date_first_payment = date_maturity
                                     Else
-                                        date_maturity = Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString
+                                        date_maturity = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_first_payment).ToString, 2) & "-" & payorder_31 & "-" & Year(date_first_payment).ToString)
                                         date_first_payment = date_maturity
                                     End If
                                 End If
