@@ -143,30 +143,30 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 DateCome = DateCome.AddDays(1)
                             Case "MONTHLY"
                                 DateCome = DateCome.AddMonths(1)
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString) Then
-                                    Dim Semi As Date = Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString) Then
+                                    Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString)
                                     Semi = Semi.AddMonths(1)
                                     Semi = Semi.AddDays(-1)
                                     DateCome = Semi
                                 Else
-                                    DateCome = CDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString)
+                                    DateCome = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString)
                                 End If
 
                             Case "WEEKLY"
                                 DateCome = DateCome.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If qty_monthly Then
-                                    Dim Semi As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonth & "-" & Year(DateCome).ToString)
+                                    Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonth & "-" & Year(DateCome).ToString)
                                     Semi = Semi.AddMonths(1)
                                     DateCome = Semi
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString) Then
-                                        Dim Semi As Date = Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString) Then
+                                        Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString)
                                         Semi = Semi.AddMonths(1)
                                         Semi = Semi.AddDays(-1)
                                         DateCome = Semi
                                     Else
-                                        Dim Semi As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString)
+                                        Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString)
                                         DateCome = Semi
                                     End If
 
@@ -233,14 +233,14 @@ Partial Public Class frmLoanApplication_ZALVATIA
                             ' month end. A first payment on the 31st falls on the last day of
                             ' February, and the following month returns to the 31st because the
                             ' stored day is reapplied.
-                            If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString) Then
+                            If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString) Then
 
-                                Dim Semi As Date = Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString
+                                Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString)
                                 Semi = Semi.AddMonths(1)
                                 Semi = Semi.AddDays(-1)
                                 DateCome = Semi
                             Else
-                                DateCome = CDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString)
+                                DateCome = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & C_date & "-" & Year(DateCome).ToString)
                             End If
 
                         Case "WEEKLY"
@@ -251,20 +251,20 @@ Partial Public Class frmLoanApplication_ZALVATIA
                             ' first date of 10 Jan gives 15 Jan, 31 Jan, 15 Feb, then the last day
                             ' of February.
                             If qty_monthly Then
-                                Dim Semi As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonth & "-" & Year(DateCome).ToString)
+                                Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonth & "-" & Year(DateCome).ToString)
                                 If Not firstTime Then
                                     Semi = Semi.AddMonths(1)
                                 End If
                                 DateCome = Semi
                             Else
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString) Then
 
-                                    Dim Semi As Date = Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString
+                                    Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-01-" & Year(DateCome).ToString)
                                     Semi = Semi.AddMonths(1)
                                     Semi = Semi.AddDays(-1)
                                     DateCome = Semi
                                 Else
-                                    Dim Semi As Date = CDate(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString)
+                                    Dim Semi As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateCome).ToString, 2) & "-" & halfMonthLAST & "-" & Year(DateCome).ToString)
                                     DateCome = Semi
                                 End If
 
