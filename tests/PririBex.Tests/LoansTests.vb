@@ -562,7 +562,8 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Loan Application - Housing and - ZALVATIA 2 where dates are written day first (en-GB): a
+    ''' Loan Application - Housing, - ZALVATIA 2, - DM/CM Straight, - ZALVATIA, - Modified Interest,
+    ''' - With Benefits Deduction and - With Share where dates are written day first (en-GB): a
     ''' monthly schedule, straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
     ''' </summary>
     <Fact>
@@ -573,13 +574,25 @@ Public Class LoansTests
         Try
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
             For Each screen As String() In {New String() {"LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing"},
-                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2"}}
+                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2"},
+                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - DM/CM Straight"},
+                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA"},
+                                            New String() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest"},
+                                            New String() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction"},
+                                            New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
+                ' The DM/CM menu item opens the screen whose menu option is on, - ZALVATIA when neither is.
+                Exec("UPDATE menu_options SET accessibility=(menu_name=@p0) WHERE menu_name IN ('Loan Application - DM/CM Straight','Loan Application - ZALVATIA 2')", screen(1))
                 For Each diminishing As Boolean In {False, True}
                     Dim idloan As Integer = NewLoan(12000D)
                     Messages.Clear()
                     Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                    If screen(1).EndsWith("With Share") Then
+                        ' Its diminishing schedule adds these to each payment.
+                        CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
+                        CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
+                    End If
                     CreateSchedule(f, idloan, diminishing, Not diminishing)
-                    Dim dates As String = CStr(Scalar("SELECT GROUP_CONCAT(DATE_FORMAT(date_payment,'%Y-%m-%d') ORDER BY pay_order SEPARATOR ' ') FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
+                    Dim dates As String = CStr(Scalar("SELECT IFNULL(GROUP_CONCAT(DATE_FORMAT(date_payment,'%Y-%m-%d') ORDER BY pay_order SEPARATOR ' '),'') FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
                     Dim want As String = String.Join(" ", Enumerable.Range(0, 12).Select(Function(n) Format(#2/5/2026#.AddMonths(n), "yyyy-MM-dd")))
                     Assert.True(want = dates, screen(1) & " " & diminishing & ": " & dates & " " & MessagesText())
                     f.Close()
@@ -587,6 +600,7 @@ Public Class LoansTests
             Next
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
+            Exec("UPDATE menu_options SET accessibility=(menu_name='Loan Application - ZALVATIA 2') WHERE menu_name IN ('Loan Application - DM/CM Straight','Loan Application - ZALVATIA 2')")
             CloseChildren(main)
         End Try
     End Sub
