@@ -485,10 +485,18 @@ Partial Public Class frmLoanApplicationHousing
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
-                ' SEMI-ANNUAL and ANNUAL ignore terms_type, and LUMPSUM is always one payment.
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other as months; LUMPSUM is always one payment.
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
         End Select
