@@ -132,14 +132,22 @@ Partial Public Class frmLoanApplicationStraight
                     TextBoxNumberPayment.Text = Math.Round(CDbl(Val(TextBoxTerms.Text) / 3))
                 End If
 
-            ' SEMI-ANNUAL and ANNUAL ignore terms_type and read the term as a count of years.
+            ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other term as months.
             Case "SEMI-ANNUAL"
 
-                TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 2)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 2)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
 
             Case "ANNUAL"
 
-                TextBoxNumberPayment.Text = Math.Round(CDbl(Val(TextBoxTerms.Text)))
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(CDbl(Val(TextBoxTerms.Text)))
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 ' A lump sum is always one payment, whatever the term.
                 TextBoxNumberPayment.Text = 1
