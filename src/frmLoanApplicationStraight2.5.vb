@@ -68,11 +68,18 @@ Partial Public Class frmLoanApplicationStraight2
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
-                ' The term type is not checked, so a term of 3 gives 6 payments.
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
             Case "ANNUAL"
                 ' Math.Round rounds halves to the even number, so a term of 2.5 gives 2.
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
         End Select
