@@ -152,12 +152,20 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
 
-            ' SEMI-ANNUAL and ANNUAL ignore terms_type and use the term value as typed.
+            ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other term as months.
             Case "SEMI-ANNUAL"
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
 
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
 
             ' LUMPSUM is always a single payment, whatever the term.
             Case "LUMPSUM"
