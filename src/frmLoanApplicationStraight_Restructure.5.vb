@@ -203,12 +203,20 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
 
-            ' SEMI-ANNUAL and ANNUAL ignore terms_type, and LUMPSUM is always a single payment.
+            ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other as months; LUMPSUM is always a single payment.
             Case "SEMI-ANNUAL"
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
 
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
 
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
