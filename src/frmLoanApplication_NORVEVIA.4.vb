@@ -143,9 +143,17 @@ Partial Public Class frmLoanApplication_NORVEVIA
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
-                TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 2)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 2)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
             Case "LUMPSUM"
                 ' A lump sum is always one payment, whatever the term.
                 TextBoxNumberPayment.Text = 1
