@@ -501,14 +501,22 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 End If
 
 
-            ' SEMI-ANNUAL and ANNUAL do not look at terms_type. LUMPSUM is always a single
-            ' payment.
+            ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other term as months. LUMPSUM
+            ' is always a single payment.
             Case "SEMI-ANNUAL"
-                TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                End If
 
 
             Case "ANNUAL"
-                TextBoxNumberPayment.Text = Math.Round((Val(TextBoxTerms.Text)), 0)
+                If terms_type = "YEAR" Then
+                    TextBoxNumberPayment.Text = Math.Round((Val(TextBoxTerms.Text)), 0)
+                Else
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                End If
 
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
