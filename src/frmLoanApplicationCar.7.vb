@@ -280,7 +280,7 @@ Partial Public Class frmLoanApplicationCar
                     DialogResult = System.Windows.Forms.DialogResult.OK
                     Exit For
                 End If
-                If numpayment >= 1 Then
+                If numpayment > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             due_date = due_date.AddDays(1)
