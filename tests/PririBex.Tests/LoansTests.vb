@@ -187,126 +187,183 @@ Public Class LoansTests
         End Using
     End Sub
 
-    ''' <summary>The Car screen's schedule: count, principal, service and last balance of the payments.</summary>
-    Private Shared Function CarSchedule(ByVal idloan As Integer) As String
-        Return CStr(Scalar("SELECT CONCAT(COUNT(*),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
-    End Function
+    ''' <summary>The menu item that opens each loan screen, by the screen's caption.</summary>
+    Private Shared ReadOnly MenuItemOf As New Dictionary(Of String, String) From {
+        {"Loan Application", "LoanApplicationToolStripMenuItem_Click_Menu"},
+        {"Loan Application - Straight", "LoanApplicationToolStripMenuItem_Click_Menu"},
+        {"Loan Application New", "LoanApplicationToolStripMenuItem_Click_Menu"},
+        {"Loan Application - 2", "LoanApplication2ToolStripMenuItem_Click"},
+        {"Loan Application - Restructure", "LoanApplicationRestructureToolStripMenuItem_Click"},
+        {"Loan Application - Restructure 2", "LoanApplicationRestructureToolStripMenuItem_Click"},
+        {"Loan Application - Restructure Straight", "LoanApplicationRestructureToolStripMenuItem_Click"},
+        {"Loan Application - DM/CM Straight", "LoanApplicationCMDMToolStripMenuItem_Click"},
+        {"Loan Application - Modified Interest", "LoanApplicationModifiedToolStripMenuItem_Click"},
+        {"Loan Application - With Benefits Deduction", "LoanApplicationWithBenefitsToolStripMenuItem_Click"},
+        {"Loan Application - With Share", "LoanApplicationWithShareToolStripMenuItem_Click"},
+        {"Loan Application - Housing", "LoanApplicationHousingToolStripMenuItem_Click"},
+        {"Loan Application - Car", "LoanApplicationCarToolStripMenuItem_Click"}}
 
-    <Fact>
-    Public Sub CarDiminishingScheduleBillsTheAmortizedFeeOnce()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            Dim idloan As Integer = NewLoan(12000D)
-            Dim f As Form = OpenLoanScreen(main, "LoanApplicationCarToolStripMenuItem_Click", "Loan Application - Car")
-            Messages.Clear()
-            ' The balance starts at 12,240 (loan and 2% fee); each payment takes its principal and
-            ' its fee off it, so the loan is repaid once and the fee once, ending at zero.
-            CreateSchedule(f, idloan, True, False)
-            Assert.True(CarSchedule(idloan) = "12 12000.00 240.00 0.00", CarSchedule(idloan) & " " & MessagesText())
-            ' Semi-monthly: 24 payments, each with its share of the same fee.
-            Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-            mode.SelectedIndex = 2
-            CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "24"
-            Messages.Clear()
-            Raise(f, "ButtonCalculateAmort2_Click")
-            Assert.True(CarSchedule(idloan) = "24 12000.00 240.00 0.00", CarSchedule(idloan) & " " & MessagesText())
-        Finally
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub CarScheduleIsKeptWhenABoxFailsToConvert()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each diminishing As Boolean In {False, True}
-                Dim idloan As Integer = NewLoan(12000D)
-                Dim f As Form = OpenLoanScreen(main, "LoanApplicationCarToolStripMenuItem_Click", "Loan Application - Car")
-                CreateSchedule(f, idloan, diminishing, Not diminishing)
-                ' The rate box emptied: the schedule is not made again, and the old one stays.
-                CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
-                Raise(f, "ButtonCalculateAmort2_Click")
-                Assert.Equal(13L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0", idloan)))
-                f.Close()
-            Next
-        Finally
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>With Benefits Deduction and With Share, from their menu items.</summary>
-    Private Shared ReadOnly BenefitsAndShare As String()() = {
-        New String() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction"},
-        New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
+    ''' <summary>The menu options that pick the version of a screen a menu item opens (at the start, only Restructure 2 is on).</summary>
+    Private Const VersionOptions As String = "('Loan Application - Straight','Loan Application - Restructure Straight','Loan Application - DM/CM Straight','Loan Application New','Loan Application - Restructure 2')"
 
     ''' <summary>
-    ''' Over 12 months, quarterly is 4 payments (not 48), semi-annual 2 (not 24) and annual 1 (not 12).
+    ''' A loan screen opened by its menu item, the option of its own caption on and the other version
+    ''' options off; With Share's share and savings boxes set to 0.
+    ''' </summary>
+    Private Shared Function OpenVersion(ByVal main As MDIParent1, ByVal caption As String) As Form
+        Exec("UPDATE menu_options SET accessibility=(menu_name=@p0) WHERE menu_name IN " & VersionOptions, caption)
+        Dim f As Form = OpenLoanScreen(main, MenuItemOf(caption), caption)
+        If TypeOf f Is frmLoanApplicationWithShare Then
+            CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
+            CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
+        End If
+        Return f
+    End Function
+
+    ''' <summary>Closes the screens and puts the version options back as they were at the start.</summary>
+    Private Shared Sub CloseVersions(ByVal main As MDIParent1)
+        Exec("UPDATE menu_options SET accessibility=(menu_name='Loan Application - Restructure 2') WHERE menu_name IN " & VersionOptions)
+        CloseChildren(main)
+    End Sub
+
+    ''' <summary>Create Amortization again (on some screens one handler serves it and Import Amortization).</summary>
+    Private Shared Sub CreateAgain(ByVal f As Form)
+        Raise(f, If(f.GetType().GetMethod("ButtonCalculateAmort2_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) Is Nothing, "ButtonCalculateAmort_Click", "ButtonCalculateAmort2_Click"))
+    End Sub
+
+    ''' <summary>A loan's schedule: payments, first payment date, principal, interest, service and last balance.</summary>
+    Private Shared Function Schedule(ByVal idloan As Integer) As String
+        Return CStr(Scalar("SELECT CONCAT(SUM(pay_order>0),' ',MIN(IF(pay_order>0,date_payment,NULL)),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(interest),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2)) FROM amort WHERE idloan=@p0", idloan))
+    End Function
+
+    ''' <summary>
+    ''' Diminishing, 12,000 at 12% a year over 12 months with the 2% fee amortized: the balance starts
+    ''' at 12,240 and each payment takes its principal and its fee off it, so the loan is paid once,
+    ''' the 240 fee once and the balance ends at 0, monthly (1% a month on 12,240, 11,220, ... 1,020
+    ''' = 795.60 interest) and semi-monthly alike; monthly and quarterly, the first payment falls on
+    ''' the first payment date.
     ''' </summary>
     <Fact>
-    Public Sub PaymentCountOverMonthsIsOneEachQuarterHalfYearOrYear()
+    Public Sub DiminishingScheduleBillsTheFeeOnceFromTheFirstPaymentDate()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each screen As String() In BenefitsAndShare
-                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+            For Each caption As String In {"Loan Application - Car", "Loan Application - With Benefits Deduction", "Loan Application - With Share",
+                                           "Loan Application - Housing", "Loan Application - Straight", "Loan Application - Restructure Straight",
+                                           "Loan Application - 2", "Loan Application - Restructure 2", "Loan Application - Restructure",
+                                           "Loan Application - DM/CM Straight", "Loan Application New"}
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenVersion(main, caption)
+                Messages.Clear()
+                CreateSchedule(f, idloan, True, False)
+                ' Mode, payments, the schedule as Schedule gives it (* is not checked).
+                For Each run As String() In {New String() {"MONTHLY", "12", "12 2026-02-05 12000.00 795.60 240.00 0.00"},
+                                             New String() {"SEMI-MONTHLY", "24", "24 * 12000.00 765.00 240.00 0.00"},
+                                             New String() {"QUARTERLY", "4", "4 2026-02-05 * * * *"}}
+                    ' Left out: Car's quarterly schedule still starts a quarter after the first payment date.
+                    If run(0) = "QUARTERLY" AndAlso caption = "Loan Application - Car" Then Exit For
+                    If run(0) <> "MONTHLY" Then
+                        CType(Field(f, "ComboBoxModePayment"), ComboBox).Text = run(0)
+                        CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = run(1)
+                        Messages.Clear()
+                        CreateAgain(f)
+                    End If
+                    Dim expected As String() = run(2).Split(" "c)
+                    want.Add(caption & " " & run(0) & ": " & run(2) & " " & caption & ": Amortization created successfully.")
+                    got.Add(caption & " " & run(0) & ": " & String.Join(" ", Schedule(idloan).Split(" "c).Select(Function(v, i) If(expected(i) = "*", "*", v))) & " " & MessagesText())
+                Next
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
+    ''' <summary>
+    ''' A schedule, straight or diminishing, has 12 payments from the first payment date; Create
+    ''' Amortization again with the interest rate box emptied fails and leaves it as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub ScheduleStaysWhenARerunCannotReadTheRate()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Car", "Loan Application - With Benefits Deduction", "Loan Application - With Share",
+                                           "Loan Application - Housing", "Loan Application - Straight", "Loan Application - Restructure Straight"}
+                For Each diminishing As Boolean In {False, True}
+                    Dim idloan As Integer = NewLoan(12000D)
+                    Dim f As Form = OpenVersion(main, caption)
+                    CreateSchedule(f, idloan, diminishing, Not diminishing)
+                    Dim made As String = Schedule(idloan)
+                    CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
+                    Messages.Clear()
+                    CreateAgain(f)
+                    Dim label As String = caption & If(diminishing, " diminishing: ", " straight: ")
+                    want.Add(label & "12 2026-02-05 kept")
+                    got.Add(label & String.Join(" ", made.Split(" "c).Take(2)) & If(Schedule(idloan) = made, " kept", " now " & Schedule(idloan) & " " & MessagesText()))
+                    CloseChildren(main)
+                Next
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
+    ''' <summary>
+    ''' A 12-month term paid quarterly, semi-annually or annually is one payment a quarter, a half
+    ''' year or a year: 4, 2 and 1 payments (not 48, 24 and 12).
+    ''' </summary>
+    <Fact>
+    Public Sub PaymentCountOfAMonthTermIsOneAQuarterHalfYearOrYear()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            ' Screen, then each mode checked there and its payments.
+            For Each screen As String() In {New String() {"Loan Application - With Benefits Deduction", "QUARTERLY 4", "SEMI-ANNUAL 2", "ANNUAL 1"},
+                                            New String() {"Loan Application - With Share", "QUARTERLY 4", "SEMI-ANNUAL 2", "ANNUAL 1"},
+                                            New String() {"Loan Application - 2", "QUARTERLY 4", "SEMI-ANNUAL 2"},
+                                            New String() {"Loan Application - Housing", "QUARTERLY 4"},
+                                            New String() {"Loan Application - Straight", "QUARTERLY 4"},
+                                            New String() {"Loan Application - Restructure Straight", "QUARTERLY 4"},
+                                            New String() {"Loan Application", "QUARTERLY 4"},
+                                            New String() {"Loan Application - DM/CM Straight", "QUARTERLY 4"},
+                                            New String() {"Loan Application - Modified Interest", "QUARTERLY 4"}}
+                Dim f As Form = OpenVersion(main, screen(0))
                 SetField(f, "terms_type", "MONTH")
                 CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
                 Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                For Each run As Object() In {New Object() {"QUARTERLY", 4.0}, New Object() {"SEMI-ANNUAL", 2.0}, New Object() {"ANNUAL", 1.0}}
-                    mode.SelectedIndex = mode.FindStringExact(CStr(run(0)))
-                    Dim count As String = CType(Field(f, "TextBoxNumberPayment"), TextBox).Text
-                    Assert.True(CDbl(run(1)) = CDbl(count), screen(1) & " " & CStr(run(0)) & ": " & count)
+                mode.DropDownStyle = ComboBoxStyle.DropDown
+                For Each run As String In screen.Skip(1)
+                    mode.Text = run.Split(" "c)(0)
+                    CallPrivate(f, "Calculate_NumberPayment")
+                    want.Add(screen(0) & " " & run)
+                    got.Add(screen(0) & " " & mode.Text & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
                 Next
-                f.Close()
+                CloseChildren(main)
             Next
         Finally
-            CloseChildren(main)
+            CloseVersions(main)
         End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
     ''' <summary>
-    ''' A schedule starts on the first payment date, and Create Amortization again with the
-    ''' interest rate box emptied fails and leaves it as it was (straight and diminishing).
+    ''' Net Proceeds > Compute books a flat charge of the loan's charges type (150, no percentage, no
+    ''' interest rate) at its amount when the loan's account has no interest or service account.
     ''' </summary>
     <Fact>
-    Public Sub ScheduleStartsOnTheFirstPaymentAndStaysWhenARerunCannotReadTheRate()
+    Public Sub ComputeBooksAFlatChargeAtItsAmount()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each screen As String() In BenefitsAndShare
-                For Each diminishing As Boolean In {False, True}
-                    Dim idloan As Integer = NewLoan(12000D)
-                    Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
-                    If TypeOf f Is frmLoanApplicationWithShare Then
-                        CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
-                        CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
-                    End If
-                    CreateSchedule(f, idloan, diminishing, Not diminishing)
-                    Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)))
-                    Assert.Equal(#2/5/2026#, CDate(Scalar("SELECT date_payment FROM amort WHERE idloan=@p0 AND pay_order=1", idloan)))
-                    CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
-                    Raise(f, "ButtonCalculateAmort2_Click")
-                    Assert.True(12L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)), screen(1) & If(diminishing, " diminishing", " straight"))
-                    f.Close()
-                Next
-            Next
-        Finally
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Net Proceeds > Compute books a charge of a fixed amount (150, no percentage) at that amount
-    ''' when the loan's account has no interest or service account.
-    ''' </summary>
-    <Fact>
-    Public Sub ComputeBooksAFixedChargeAtItsAmount()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each screen As String() In BenefitsAndShare
+            For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share",
+                                           "Loan Application - DM/CM Straight", "Loan Application - Modified Interest"}
                 Dim code As String = Unique("F")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
@@ -318,59 +375,19 @@ Public Class LoansTests
                 Dim idloan As Integer = NewLoan(12000D)
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
                      "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
-                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
+                Dim f As Form = OpenVersion(main, caption)
                 SetField(f, "Loan_ID", idloan)
                 CallPrivate(f, "RefreshLoan")
                 Messages.Clear()
                 Raise(f, "ButtonCompute_Click")
-                Dim booked As Object = Scalar("SELECT SUM(credit) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, charge)
-                Assert.True(Not IsDBNull(booked) AndAlso 150D = CDec(booked), screen(1) & ": " & MessagesText())
-                f.Close()
+                want.Add(caption & ": 150.00")
+                got.Add(caption & ": " & CStr(Scalar("SELECT ROUND(SUM(credit),2) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, charge) & "") & If(MessagesText() = "", "", " " & MessagesText()))
+                CloseChildren(main)
             Next
         Finally
-            CloseChildren(main)
+            CloseVersions(main)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' Diminishing on With Benefits Deduction and With Share: the amortized 2% fee (240) is billed
-    ''' once, monthly and semi-monthly, the principal is the loan (12,000) and the balance ends at 0;
-    ''' quarterly, the first payment falls on the first payment date.
-    ''' </summary>
-    <Fact>
-    Public Sub DiminishingBillsTheFeeOnceFromTheFirstPaymentDate()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each screen As String() In BenefitsAndShare
-                Dim idloan As Integer = NewLoan(12000D)
-                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
-                If TypeOf f Is frmLoanApplicationWithShare Then
-                    CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
-                    CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
-                End If
-                CreateSchedule(f, idloan, True, False)
-                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                For Each run As Object() In {New Object() {"MONTHLY", 12}, New Object() {"SEMI-MONTHLY", 24}}
-                    If CStr(run(0)) <> "MONTHLY" Then
-                        mode.SelectedIndex = mode.FindStringExact(CStr(run(0)))
-                        CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = CStr(run(1))
-                        Raise(f, "ButtonCalculateAmort2_Click")
-                    End If
-                    Dim got As String = screen(1) & " " & CStr(run(0)) & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' ',SUM(principal),' ',SUM(service),' ',MIN(balance)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
-                    Assert.True(12000D = CDec(Scalar("SELECT SUM(principal) FROM amort WHERE idloan=@p0", idloan)), got)
-                    Assert.True(240D = CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)), got)
-                    Assert.True(0D = CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=@p1", idloan, run(1))), got)
-                Next
-                mode.SelectedIndex = mode.FindStringExact("QUARTERLY")
-                CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "4"
-                Raise(f, "ButtonCalculateAmort2_Click")
-                Assert.Equal(#2/5/2026#, CDate(Scalar("SELECT date_payment FROM amort WHERE idloan=@p0 AND pay_order=1", idloan)))
-                f.Close()
-            Next
-        Finally
-            CloseChildren(main)
-        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
     <Fact>
@@ -416,114 +433,44 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Loan Application - Housing, a term of 12 months paid QUARTERLY: one payment every three
-    ''' months, so 4 payments (not 12 x 4).
+    ''' Create PDC and Add Check on a 12-payment schedule write one check per payment from payment 1,
+    ''' none for 0, and refuse more checks than payments, keeping the checks saved.
     ''' </summary>
     <Fact>
-    Public Sub HousingQuarterlyPaymentsOnAMonthTermAreFour()
+    Public Sub PostDatedChecksPayTheScheduledPaymentsAndNoMore()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
+        Dim checks As String = "SELECT CONCAT(COUNT(*),' ',COUNT(DISTINCT pay_no),' ',MIN(pay_no),' ',MAX(pay_no),' ',MIN(check_date),' ',SUM(check_amount=0)) FROM pdc WHERE idloan=@p0"
+        Dim want As New List(Of String), got As New List(Of String)
         Try
-            Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
-            SetField(f, "terms_type", "MONTH")
-            CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
-            Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-            mode.DropDownStyle = ComboBoxStyle.DropDown
-            mode.Text = "QUARTERLY"
-            Raise(f, "ComboBoxModePayment_SelectedIndexChanged")
-            Assert.Equal(4D, CDec(CType(Field(f, "TextBoxNumberPayment"), TextBox).Text))
-        Finally
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application - Housing, Create PDC: 12 checks for a 12-payment schedule are one per
-    ''' instalment (pay 1 to 12); asking for 13, or Add Check for one more, is refused and the 12 stay.
-    ''' </summary>
-    <Fact>
-    Public Sub HousingPdcAreOnePerInstalmentAndKeptWhenTooManyAreAsked()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim idloan As Integer = NewLoan(12000D)
-        Try
-            Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
-            CreateSchedule(f, idloan, False, True)
-            CType(Field(f, "TextBoxCheckNumberPDC"), TextBox).Text = "1001"
-            CType(Field(f, "TextBoxBankAccount"), TextBox).Text = "123-456"
-            CType(Field(f, "TextBoxBankName"), TextBox).Text = "BANK"
-            CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = "12"
-            Messages.Clear()
-            Raise(f, "ButtonCreatePDC_Click")
-            Dim pdc As String = CStr(Scalar("SELECT CONCAT(COUNT(*),' ',MIN(pay_no),' ',MAX(pay_no)) FROM pdc WHERE idloan=@p0", idloan))
-            Assert.True("12 1 12" = pdc, pdc & " " & MessagesText())
-            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM pdc WHERE idloan=@p0 AND check_amount=0", idloan)))
-            CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = "13"
-            Messages.Clear()
-            Raise(f, "ButtonCreatePDC_Click")
-            Assert.Contains("Number of checks is more than amortization.", MessagesText())
-            Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM pdc WHERE idloan=@p0", idloan)))
-            ' Add Check: one more after the 12 is more than the schedule has.
-            CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = "1"
-            Messages.Clear()
-            Raise(f, "ButtonAddCheck_Click")
-            Assert.Contains("Number of checks is more than amortization.", MessagesText())
-            Assert.Equal(12L, CLng(Scalar("SELECT COUNT(*) FROM pdc WHERE idloan=@p0", idloan)))
-        Finally
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application - Housing, diminishing with the 2% fee amortized, monthly and semi-monthly:
-    ''' the 12,000 loan is paid once as principal and the 240 fee once as service, ending at 0.
-    ''' </summary>
-    <Fact>
-    Public Sub HousingDiminishingScheduleBillsTheFeeOnce()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each semi As Boolean In {False, True}
+            For Each caption As String In {"Loan Application - Housing", "Loan Application - DM/CM Straight", "Loan Application - Modified Interest"}
                 Dim idloan As Integer = NewLoan(12000D)
-                Messages.Clear()
-                Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
-                CreateSchedule(f, idloan, True, False)
-                If semi Then
-                    CType(Field(f, "ComboBoxModePayment"), ComboBox).Text = "SEMI-MONTHLY"
-                    CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "24"
-                    Raise(f, "ButtonCalculateAmort2_Click")
-                End If
-                Dim got As String = CStr(Scalar("SELECT CONCAT(COUNT(*),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
-                Assert.True(If(semi, "24", "12") & " 12000.00 240.00 0.00" = got, got & " " & MessagesText())
-                f.Close()
+                Dim f As Form = OpenVersion(main, caption)
+                CreateSchedule(f, idloan, False, True)
+                Dim boxes As String() = {"TextBoxCheckNumberPDC", "1001", "TextBoxBankAccount", "123-456", "TextBoxBankName", "BANK"}
+                For i As Integer = 0 To boxes.Length - 1 Step 2
+                    CType(Field(f, boxes(i)), TextBox).Text = boxes(i + 1)
+                Next
+                ' Button, checks to issue, the checks saved after it (checks, payments, first and last, first date, of 0).
+                For Each job As String() In {New String() {"ButtonCreatePDC_Click", "12", "12 12 1 12 2026-02-05 0"},
+                                             New String() {"ButtonCreatePDC_Click", "13", "12 12 1 12 2026-02-05 0 refused"},
+                                             New String() {"ButtonAddCheck_Click", "1", "12 12 1 12 2026-02-05 0 refused"},
+                                             New String() {"ButtonCreatePDC_Click", "10", "10 10 1 10 2026-02-05 0"},
+                                             New String() {"ButtonAddCheck_Click", "3", "10 10 1 10 2026-02-05 0 refused"},
+                                             New String() {"ButtonAddCheck_Click", "2", "12 12 1 12 2026-02-05 0"}}
+                    Messages.Clear()
+                    CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = job(1)
+                    Raise(f, job(0))
+                    Dim refused As Boolean = MessagesText().Contains("Number of checks is more than amortization.")
+                    want.Add(caption & " " & job(0) & " " & job(1) & ": " & job(2))
+                    got.Add(caption & " " & job(0) & " " & job(1) & ": " & Scalar(checks, idloan) & If(refused, " refused", ""))
+                Next
+                CloseChildren(main)
             Next
         Finally
-            CloseChildren(main)
+            CloseVersions(main)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application - Housing, Create Amortization again with the interest rate box emptied:
-    ''' the message shows and the loan keeps its schedule (straight and diminishing).
-    ''' </summary>
-    <Fact>
-    Public Sub HousingScheduleStaysWhenARerunCannotReadTheRate()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each diminishing As Boolean In {False, True}
-                Dim idloan As Integer = NewLoan(12000D)
-                Dim f As Form = OpenLoanScreen(main, "LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing")
-                CreateSchedule(f, idloan, diminishing, Not diminishing)
-                CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
-                Messages.Clear()
-                Raise(f, "ButtonCalculateAmort2_Click")
-                Assert.True(13L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0", idloan)), diminishing & ": " & MessagesText())
-                f.Close()
-            Next
-        Finally
-            CloseChildren(main)
-        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
     ''' <summary>
@@ -626,83 +573,11 @@ Public Class LoansTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub QuarterlyPaymentsOfAMonthTermAreOnePerThreeMonths()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            ' Loan Application - Straight, Restructure Straight, then Loan Application (the menu
-            ' options off): 12 months paid QUARTERLY are 4 payments, not 48.
-            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight", "Loan Application"}
-                Dim f As Form = OpenStraightScreen(main, caption)
-                SetField(f, "terms_type", "MONTH")
-                CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
-                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                mode.DropDownStyle = ComboBoxStyle.DropDown
-                mode.Text = "QUARTERLY"
-                CallPrivate(f, "Calculate_NumberPayment")
-                Assert.Equal(4.0, CDbl(CType(Field(f, "TextBoxNumberPayment"), TextBox).Text))
-                f.Close()
-            Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
-            CloseChildren(main)
-        End Try
-    End Sub
-
     ''' <summary>Loan Application - Straight or - Restructure Straight (its menu option on), else Loan Application.</summary>
     Private Shared Function OpenStraightScreen(ByVal main As MDIParent1, ByVal caption As String) As Form
         Exec("UPDATE menu_options SET accessibility=(menu_name=@p0) WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')", caption)
         Return OpenLoanScreen(main, If(caption.Contains("Restructure"), "LoanApplicationRestructureToolStripMenuItem_Click", "LoanApplicationToolStripMenuItem_Click_Menu"), caption)
     End Function
-
-    <Fact>
-    Public Sub StraightScreenDiminishingScheduleCollectsTheFeeOnce()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            ' 12,000 at 12% a year over 12 months, 2% fee amortized: the balance starts at 12,240
-            ' and each row takes 1,000 principal and the 20 fee off it, so it ends at 0.
-            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
-                Messages.Clear()
-                Dim idloan As Integer = NewLoan(12000D)
-                CreateSchedule(OpenStraightScreen(main, caption), idloan, True, False)
-                Dim got As String = caption & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' ',SUM(principal),' ',SUM(service),' ',SUM(interest)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)) & " " & MessagesText()
-                Assert.True(12000D = CDec(Scalar("SELECT SUM(principal) FROM amort WHERE idloan=@p0", idloan)), got)
-                Assert.True(240D = CDec(Scalar("SELECT SUM(service) FROM amort WHERE idloan=@p0", idloan)), got)
-                Assert.True(795.6D = CDec(Scalar("SELECT SUM(interest) FROM amort WHERE idloan=@p0", idloan)), got)
-                Assert.True(0D = CDec(Scalar("SELECT balance FROM amort WHERE idloan=@p0 AND pay_order=12", idloan)), got)
-                CloseChildren(main)
-            Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub StraightScreensKeepTheScheduleWhenARerunCannotReadTheRate()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            ' Straight and diminishing: Create Amortization again with the rate box emptied fails
-            ' and leaves the 12 payments made before.
-            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
-                For Each diminishing As Boolean In {False, True}
-                    Dim idloan As Integer = NewLoan(12000D)
-                    Dim f As Form = OpenStraightScreen(main, caption)
-                    CreateSchedule(f, idloan, diminishing, Not diminishing)
-                    CType(Field(f, "TextBoxInterestRate"), TextBox).Text = ""
-                    Raise(f, "ButtonCalculateAmort_Click")
-                    Assert.True(12L = CLng(Scalar("SELECT COUNT(*) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)), caption & " " & diminishing.ToString())
-                    CloseChildren(main)
-                Next
-            Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
-            CloseChildren(main)
-        End Try
-    End Sub
 
     <Fact>
     Public Sub StraightScreensDateTheScheduleUnderADayFirstDateFormat()
@@ -743,57 +618,6 @@ Public Class LoansTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Loan Application - 2: a term in months paid quarterly or semi-annually gives one payment a
-    ''' quarter or a half year, so 12 months give 4 and 2 payments.
-    ''' </summary>
-    <Fact>
-    Public Sub LoanApplication2CountsQuarterlyAndSemiAnnualPaymentsOfAMonthTerm()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            Dim f As Form = OpenLoanScreen(main, "LoanApplication2ToolStripMenuItem_Click", "Loan Application - 2")
-            SetField(f, "terms_type", "MONTH")
-            CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
-            Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-            mode.DropDownStyle = ComboBoxStyle.DropDown
-            For Each job As String() In {New String() {"QUARTERLY", "4"}, New String() {"SEMI-ANNUAL", "2"}}
-                mode.Text = job(0)
-                CallPrivate(f, "Calculate_NumberPayment")
-                Assert.Equal(job(0) & " " & job(1), job(0) & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
-            Next
-        Finally
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Diminishing schedule on Loan Application - 2, - Restructure 2 and - Restructure (12,000 at 12%
-    ''' a year over 12 months, 2% fee amortized): the fee comes off the balance row by row and is
-    ''' collected once (12,000 principal, 240 fee, 1% a month on 12,240, 11,220, ... = 795.60), and
-    ''' the first payment falls on the first payment date.
-    ''' </summary>
-    <Fact>
-    Public Sub LoanApplication2AndRestructureDiminishingSchedulesCollectTheFeeOnce()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each screen As String() In {New String() {"LoanApplication2ToolStripMenuItem_Click", "Loan Application - 2", "1"},
-                                            New String() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure 2", "1"},
-                                            New String() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure", "0"}}
-                Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Loan Application - Restructure 2'", CInt(screen(2)))
-                Dim idloan As Integer = NewLoan(12000D)
-                Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
-                Messages.Clear()
-                CreateSchedule(f, idloan, True, False)
-                Dim got As String = screen(1) & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' ',FORMAT(SUM(principal),2),' ',FORMAT(SUM(interest),2),' ',FORMAT(SUM(service),2),' ',MIN(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
-                Assert.True(screen(1) & ": 12 12,000.00 795.60 240.00 2026-02-05" = got, got & " " & MessagesText())
-                f.Close()
-            Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application - Restructure 2'")
-            CloseChildren(main)
-        End Try
-    End Sub
-
     ''' <summary>Loan Application New, opened by the Loan List that Loan Application opens with that menu option.</summary>
     Private Shared Function OpenLoanApplicationNew(ByVal main As MDIParent1) As Form
         Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
@@ -821,28 +645,6 @@ Public Class LoansTests
             Assert.Equal("2026-02-05 2027-01-05 Loan Application New: Amortization created successfully.", Scalar("SELECT CONCAT(MIN(date_payment),' ',MAX(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan) & " " & MessagesText())
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application New'")
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application New (opened beside the Loan List), diminishing, 12,000 over 12 months paid
-    ''' semi-monthly, the 2% fee amortized: each of the 24 payments carries 10 of the 240 fee.
-    ''' </summary>
-    <Fact>
-    Public Sub LoanApplicationNewSemiMonthlyScheduleCarriesTheWholeFee()
-        Dim main As MDIParent1 = MainWindow()
-        Dim idloan As Integer = NewLoan(12000D)
-        Try
-            Dim f As Form = OpenLoanApplicationNew(main)
-            CreateSchedule(f, idloan, True, False)
-            CType(Field(f, "ComboBoxModePayment"), ComboBox).Text = "SEMI-MONTHLY"
-            CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "24"
-            Messages.Clear()
-            Raise(f, "ButtonCalculateAmort2_Click")
-            Assert.Equal("24 240.00 Loan Application New: Amortization created successfully.", Scalar("SELECT CONCAT(COUNT(*),' ',FORMAT(SUM(service),2)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan) & " " & MessagesText())
-        Finally
             Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application New'")
             CloseChildren(main)
         End Try
@@ -895,105 +697,6 @@ Public Class LoansTests
         Return OpenLoanScreen(main, screen(0), screen(1))
     End Function
 
-    ''' <summary>Loan Application - DM/CM Straight and - Modified Interest: a 12-month term paid QUARTERLY is 4 payments (not 48).</summary>
-    <Fact>
-    Public Sub DMCMStraightQuarterlyTermInMonthsGivesAPaymentEachQuarter()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each screen As String() In DMCMStraightAndModified
-                Dim f As Form = OpenDMCMStraight(main, screen)
-                SetField(f, "terms_type", "MONTH")
-                CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
-                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                mode.DropDownStyle = ComboBoxStyle.DropDown
-                mode.Text = "QUARTERLY"
-                CallPrivate(f, "Calculate_NumberPayment")
-                Assert.True(4.0 = CDbl(CType(Field(f, "TextBoxNumberPayment"), TextBox).Text), screen(1) & ": " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
-                f.Close()
-            Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application - DM/CM Straight and - Modified Interest, 12 monthly payments: Create PDC and
-    ''' Add Check write one check per payment from payment 1, and refuse more checks than payments,
-    ''' keeping the checks saved.
-    ''' </summary>
-    <Fact>
-    Public Sub DMCMStraightPostDatedChecksPayTheScheduledPaymentsAndNoMore()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim checks As String = "SELECT CONCAT(COUNT(*),' ',COUNT(DISTINCT pay_no),' ',MIN(pay_no),' ',MAX(pay_no),' ',MIN(check_date)) FROM pdc WHERE idloan=@p0"
-        Try
-            For Each screen As String() In DMCMStraightAndModified
-                Dim idloan As Integer = NewLoan(12000D)
-                Dim f As Form = OpenDMCMStraight(main, screen)
-                CreateSchedule(f, idloan, False, True)
-                Dim boxes As String() = {"TextBoxCheckNumberPDC", "1001", "TextBoxBankAccount", "ACC", "TextBoxBankName", "BANK"}
-                For i As Integer = 0 To boxes.Length - 1 Step 2
-                    CType(Field(f, boxes(i)), TextBox).Text = boxes(i + 1)
-                Next
-                Dim count As TextBox = CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox)
-                ' Button, checks to issue, the checks saved after it, refused (more checks than payments).
-                For Each job As String() In {New String() {"ButtonCreatePDC_Click", "12", "12 12 1 12 2026-02-05", ""},
-                                             New String() {"ButtonCreatePDC_Click", "13", "12 12 1 12 2026-02-05", "refused"},
-                                             New String() {"ButtonCreatePDC_Click", "10", "10 10 1 10 2026-02-05", ""},
-                                             New String() {"ButtonAddCheck_Click", "3", "10 10 1 10 2026-02-05", "refused"},
-                                             New String() {"ButtonAddCheck_Click", "2", "12 12 1 12 2026-02-05", ""}}
-                    Messages.Clear()
-                    count.Text = job(1)
-                    Raise(f, job(0))
-                    Dim got As String = Scalar(checks, idloan) & ""
-                    Assert.True(job(2) = got AndAlso (job(3) = "") = Not MessagesText().Contains("Number of checks is more than amortization."), screen(1) & " " & job(0) & " " & job(1) & ": " & got & " " & MessagesText())
-                Next
-                f.Close()
-            Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application - DM/CM Straight and - Modified Interest, Net Proceeds > Compute: a flat charge
-    ''' (no percentage, no interest rate) of the loan's charges type is booked at its amount.
-    ''' </summary>
-    <Fact>
-    Public Sub DMCMStraightComputeBooksAFlatChargeAtItsAmount()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Try
-            For Each screen As String() In DMCMStraightAndModified
-                Dim code As String = Unique("F")
-                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
-                Dim fee As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
-                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code & "L")
-                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
-                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
-                Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
-                Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, amount, percent, percentage, debit, net_proceed) VALUES (@p0,@p1,150,0,0,0,1)", charges, fee)
-                Dim idloan As Integer = NewLoan(12000D)
-                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
-                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
-                Dim f As Form = OpenDMCMStraight(main, screen)
-                SetField(f, "Loan_ID", idloan)
-                CallPrivate(f, "RefreshLoan")
-                Messages.Clear()
-                Raise(f, "ButtonCompute_Click")
-                Dim got As Object = Scalar("SELECT ROUND(SUM(credit),2) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, fee)
-                Assert.True("150.00" = CStr(got & ""), screen(1) & ": " & CStr(got & "") & " " & MessagesText())
-                f.Close()
-            Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
-            CloseChildren(main)
-        End Try
-    End Sub
-
     ''' <summary>
     ''' Loan Application - DM/CM Straight: an emptied loan amount, interest rate or fixed fee box loses the
     ''' focus without a conversion error.
@@ -1013,27 +716,6 @@ Public Class LoansTests
                 Pump(100)
                 Assert.True("" = tb.Text AndAlso "" = MessagesText(), box & ": " & tb.Text & " " & MessagesText())
             Next
-        Finally
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
-            CloseChildren(main)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application - DM/CM Straight, diminishing: 12,000 with the 2% fee amortized starts at
-    ''' 12,240, and each payment takes its 1,000 principal and 20 fee off the balance, so the
-    ''' principal paid is the loan, not the loan and the fee again; 1% a month on 12,240, 11,220, ...
-    ''' 1,020 is 795.60.
-    ''' </summary>
-    <Fact>
-    Public Sub DMCMStraightDiminishingScheduleTakesTheFeeOnce()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim idloan As Integer = NewLoan(12000D)
-        Try
-            Dim f As Form = OpenDMCMStraight(main)
-            CreateSchedule(f, idloan, True, False)
-            Assert.Equal("12 12000.00 795.60 240.00 0.00 2026-02-05", CStr(Scalar("SELECT CONCAT(COUNT(*),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(interest),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2),' ',MIN(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)))
         Finally
             Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
             CloseChildren(main)
