@@ -231,9 +231,9 @@ Public Class LoansTests
         Raise(f, If(f.GetType().GetMethod("ButtonCalculateAmort2_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) Is Nothing, "ButtonCalculateAmort_Click", "ButtonCalculateAmort2_Click"))
     End Sub
 
-    ''' <summary>A loan's schedule: payments, first payment date, principal, interest, service and last balance.</summary>
+    ''' <summary>A loan's schedule: payments, first payment date, principal, interest, service and last balance ("" if none).</summary>
     Private Shared Function Schedule(ByVal idloan As Integer) As String
-        Return CStr(Scalar("SELECT CONCAT(SUM(pay_order>0),' ',MIN(IF(pay_order>0,date_payment,NULL)),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(interest),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2)) FROM amort WHERE idloan=@p0", idloan))
+        Return Scalar("SELECT CONCAT(SUM(pay_order>0),' ',MIN(IF(pay_order>0,date_payment,NULL)),' ',ROUND(SUM(principal),2),' ',ROUND(SUM(interest),2),' ',ROUND(SUM(service),2),' ',ROUND(MIN(balance),2)) FROM amort WHERE idloan=@p0", idloan) & ""
     End Function
 
     ''' <summary>
