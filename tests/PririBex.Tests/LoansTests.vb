@@ -197,14 +197,16 @@ Public Class LoansTests
         {"Loan Application - Restructure 2", "LoanApplicationRestructureToolStripMenuItem_Click"},
         {"Loan Application - Restructure Straight", "LoanApplicationRestructureToolStripMenuItem_Click"},
         {"Loan Application - DM/CM Straight", "LoanApplicationCMDMToolStripMenuItem_Click"},
+        {"Loan Application - ZALVATIA", "LoanApplicationCMDMToolStripMenuItem_Click"},
+        {"Loan Application - ZALVATIA 2", "LoanApplicationCMDMToolStripMenuItem_Click"},
         {"Loan Application - Modified Interest", "LoanApplicationModifiedToolStripMenuItem_Click"},
         {"Loan Application - With Benefits Deduction", "LoanApplicationWithBenefitsToolStripMenuItem_Click"},
         {"Loan Application - With Share", "LoanApplicationWithShareToolStripMenuItem_Click"},
         {"Loan Application - Housing", "LoanApplicationHousingToolStripMenuItem_Click"},
         {"Loan Application - Car", "LoanApplicationCarToolStripMenuItem_Click"}}
 
-    ''' <summary>The menu options that pick the version of a screen a menu item opens (at the start, only Restructure 2 is on).</summary>
-    Private Const VersionOptions As String = "('Loan Application - Straight','Loan Application - Restructure Straight','Loan Application - DM/CM Straight','Loan Application New','Loan Application - Restructure 2')"
+    ''' <summary>The menu options that pick the version of a screen a menu item opens (at the start, only Restructure 2 and ZALVATIA 2 are on).</summary>
+    Private Const VersionOptions As String = "('Loan Application - Straight','Loan Application - Restructure Straight','Loan Application - DM/CM Straight','Loan Application New','Loan Application - Restructure 2','Loan Application - ZALVATIA 2')"
 
     ''' <summary>
     ''' A loan screen opened by its menu item, the option of its own caption on and the other version
@@ -222,7 +224,7 @@ Public Class LoansTests
 
     ''' <summary>Closes the screens and puts the version options back as they were at the start.</summary>
     Private Shared Sub CloseVersions(ByVal main As MDIParent1)
-        Exec("UPDATE menu_options SET accessibility=(menu_name='Loan Application - Restructure 2') WHERE menu_name IN " & VersionOptions)
+        Exec("UPDATE menu_options SET accessibility=(menu_name IN ('Loan Application - Restructure 2','Loan Application - ZALVATIA 2')) WHERE menu_name IN " & VersionOptions)
         CloseChildren(main)
     End Sub
 
@@ -261,8 +263,6 @@ Public Class LoansTests
                 For Each run As String() In {New String() {"MONTHLY", "12", "12 2026-02-05 12000.00 795.60 240.00 0.00"},
                                              New String() {"SEMI-MONTHLY", "24", "24 * 12000.00 765.00 240.00 0.00"},
                                              New String() {"QUARTERLY", "4", "4 2026-02-05 * * * *"}}
-                    ' Left out: Car's quarterly schedule still starts a quarter after the first payment date.
-                    If run(0) = "QUARTERLY" AndAlso caption = "Loan Application - Car" Then Exit For
                     If run(0) <> "MONTHLY" Then
                         CType(Field(f, "ComboBoxModePayment"), ComboBox).Text = run(0)
                         CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = run(1)
@@ -323,26 +323,20 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            ' Screen, then each mode checked there and its payments.
-            For Each screen As String() In {New String() {"Loan Application - With Benefits Deduction", "QUARTERLY 4", "SEMI-ANNUAL 2", "ANNUAL 1"},
-                                            New String() {"Loan Application - With Share", "QUARTERLY 4", "SEMI-ANNUAL 2", "ANNUAL 1"},
-                                            New String() {"Loan Application - 2", "QUARTERLY 4", "SEMI-ANNUAL 2"},
-                                            New String() {"Loan Application - Housing", "QUARTERLY 4"},
-                                            New String() {"Loan Application - Straight", "QUARTERLY 4"},
-                                            New String() {"Loan Application - Restructure Straight", "QUARTERLY 4"},
-                                            New String() {"Loan Application", "QUARTERLY 4"},
-                                            New String() {"Loan Application - DM/CM Straight", "QUARTERLY 4"},
-                                            New String() {"Loan Application - Modified Interest", "QUARTERLY 4"}}
-                Dim f As Form = OpenVersion(main, screen(0))
+            For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share", "Loan Application - 2",
+                                           "Loan Application - Housing", "Loan Application - Straight", "Loan Application - Restructure Straight",
+                                           "Loan Application", "Loan Application - DM/CM Straight", "Loan Application - Modified Interest",
+                                           "Loan Application - Car", "Loan Application - ZALVATIA", "Loan Application - ZALVATIA 2"}
+                Dim f As Form = OpenVersion(main, caption)
                 SetField(f, "terms_type", "MONTH")
                 CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
                 Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
                 mode.DropDownStyle = ComboBoxStyle.DropDown
-                For Each run As String In screen.Skip(1)
+                For Each run As String In {"QUARTERLY 4", "SEMI-ANNUAL 2", "ANNUAL 1"}
                     mode.Text = run.Split(" "c)(0)
                     CallPrivate(f, "Calculate_NumberPayment")
-                    want.Add(screen(0) & " " & run)
-                    got.Add(screen(0) & " " & mode.Text & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
+                    want.Add(caption & " " & run)
+                    got.Add(caption & " " & mode.Text & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
                 Next
                 CloseChildren(main)
             Next
@@ -509,47 +503,37 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Loan Application - Housing, - ZALVATIA 2, - DM/CM Straight, - ZALVATIA, - Modified Interest,
-    ''' - With Benefits Deduction and - With Share where dates are written day first (en-GB): a
-    ''' monthly schedule, straight or diminishing, still falls on the 5th of each month from 5 Feb 2026.
+    ''' Where dates are written day first (en-GB): a monthly schedule, straight or diminishing, still
+    ''' falls on the 5th of each month from the first payment date, 5 Feb 2026, to 5 Jan 2027.
     ''' </summary>
     <Fact>
     Public Sub ScheduleDatesDoNotDependOnTheDateOrderOfTheCulture()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim want As New List(Of String), got As New List(Of String)
         Try
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            For Each screen As String() In {New String() {"LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing"},
-                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2"},
-                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - DM/CM Straight"},
-                                            New String() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA"},
-                                            New String() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest"},
-                                            New String() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction"},
-                                            New String() {"LoanApplicationWithShareToolStripMenuItem_Click", "Loan Application - With Share"}}
-                ' The DM/CM menu item opens the screen whose menu option is on, - ZALVATIA when neither is.
-                Exec("UPDATE menu_options SET accessibility=(menu_name=@p0) WHERE menu_name IN ('Loan Application - DM/CM Straight','Loan Application - ZALVATIA 2')", screen(1))
+            For Each caption As String In {"Loan Application - Housing", "Loan Application - ZALVATIA 2", "Loan Application - DM/CM Straight",
+                                           "Loan Application - ZALVATIA", "Loan Application - Modified Interest", "Loan Application - With Benefits Deduction",
+                                           "Loan Application - With Share", "Loan Application - Straight", "Loan Application - Restructure Straight",
+                                           "Loan Application New"}
                 For Each diminishing As Boolean In {False, True}
                     Dim idloan As Integer = NewLoan(12000D)
+                    Dim f As Form = OpenVersion(main, caption)
                     Messages.Clear()
-                    Dim f As Form = OpenLoanScreen(main, screen(0), screen(1))
-                    If screen(1).EndsWith("With Share") Then
-                        ' Its diminishing schedule adds these to each payment.
-                        CType(Field(f, "TextBoxShare"), TextBox).Text = "0"
-                        CType(Field(f, "TextBoxSavings"), TextBox).Text = "0"
-                    End If
                     CreateSchedule(f, idloan, diminishing, Not diminishing)
-                    Dim dates As String = CStr(Scalar("SELECT IFNULL(GROUP_CONCAT(DATE_FORMAT(date_payment,'%Y-%m-%d') ORDER BY pay_order SEPARATOR ' '),'') FROM amort WHERE idloan=@p0 AND pay_order>0", idloan))
-                    Dim want As String = String.Join(" ", Enumerable.Range(0, 12).Select(Function(n) Format(#2/5/2026#.AddMonths(n), "yyyy-MM-dd")))
-                    Assert.True(want = dates, screen(1) & " " & diminishing & ": " & dates & " " & MessagesText())
-                    f.Close()
+                    Dim label As String = caption & If(diminishing, " diminishing: ", " straight: ")
+                    want.Add(label & String.Join(" ", Enumerable.Range(0, 12).Select(Function(n) Format(#2/5/2026#.AddMonths(n), "yyyy-MM-dd"))) & " " & caption & ": Amortization created successfully.")
+                    got.Add(label & CStr(Scalar("SELECT IFNULL(GROUP_CONCAT(DATE_FORMAT(date_payment,'%Y-%m-%d') ORDER BY pay_order SEPARATOR ' '),'') FROM amort WHERE idloan=@p0 AND pay_order>0", idloan)) & " " & MessagesText())
+                    CloseChildren(main)
                 Next
             Next
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
-            Exec("UPDATE menu_options SET accessibility=(menu_name='Loan Application - ZALVATIA 2') WHERE menu_name IN ('Loan Application - DM/CM Straight','Loan Application - ZALVATIA 2')")
-            CloseChildren(main)
+            CloseVersions(main)
         End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
     <Fact>
@@ -573,35 +557,6 @@ Public Class LoansTests
         End Using
     End Sub
 
-    ''' <summary>Loan Application - Straight or - Restructure Straight (its menu option on), else Loan Application.</summary>
-    Private Shared Function OpenStraightScreen(ByVal main As MDIParent1, ByVal caption As String) As Form
-        Exec("UPDATE menu_options SET accessibility=(menu_name=@p0) WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')", caption)
-        Return OpenLoanScreen(main, If(caption.Contains("Restructure"), "LoanApplicationRestructureToolStripMenuItem_Click", "LoanApplicationToolStripMenuItem_Click_Menu"), caption)
-    End Function
-
-    <Fact>
-    Public Sub StraightScreensDateTheScheduleUnderADayFirstDateFormat()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Try
-            ' First payment 5 Feb 2026, monthly: the 5th of each month, under dd/MM/yyyy too.
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
-                For Each diminishing As Boolean In {False, True}
-                    Dim idloan As Integer = NewLoan(12000D)
-                    CreateSchedule(OpenStraightScreen(main, caption), idloan, diminishing, Not diminishing)
-                    Assert.Equal(caption & " 2026-03-05 2027-01-05", caption & " " & CStr(Scalar("SELECT CONCAT(MAX(IF(pay_order=2,date_payment,NULL)),' ',MAX(date_payment)) FROM amort WHERE idloan=@p0", idloan)))
-                    CloseChildren(main)
-                Next
-            Next
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name IN ('Loan Application - Straight','Loan Application - Restructure Straight')")
-            CloseChildren(main)
-        End Try
-    End Sub
-
     <Fact>
     Public Sub PrintedApplicationGetsTheLoanAndItsSchedule()
         EnsureAdmin()
@@ -616,38 +571,6 @@ Public Class LoansTests
             Assert.Equal(5300D, CDec(loan.Rows(0)("total_amort")))
             Assert.Equal(3, ds.Tables("Amortization").Rows.Count)
         End Using
-    End Sub
-
-    ''' <summary>Loan Application New, opened by the Loan List that Loan Application opens with that menu option.</summary>
-    Private Shared Function OpenLoanApplicationNew(ByVal main As MDIParent1) As Form
-        Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - Straight'")
-        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name='Loan Application New'")
-        Raise(main, "LoanApplicationToolStripMenuItem_Click_Menu")
-        Pump(1500)
-        Return main.MdiChildren.First(Function(c) c.Text = "Loan Application New")
-    End Function
-
-    ''' <summary>
-    ''' Loan Application New, straight, 12 monthly payments, on a day-first regional format: the
-    ''' first falls on the first payment date (Feb 5) and the last on Jan 5 a year later.
-    ''' </summary>
-    <Fact>
-    Public Sub LoanApplicationNewStraightScheduleStartsOnTheFirstPaymentDate()
-        Dim main As MDIParent1 = MainWindow()
-        Dim idloan As Integer = NewLoan(12000D)
-        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Try
-            Dim f As Form = OpenLoanApplicationNew(main)
-            Messages.Clear()
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            CreateSchedule(f, idloan, False, True)
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-            Assert.Equal("2026-02-05 2027-01-05 Loan Application New: Amortization created successfully.", Scalar("SELECT CONCAT(MIN(date_payment),' ',MAX(date_payment)) FROM amort WHERE idloan=@p0 AND pay_order>0", idloan) & " " & MessagesText())
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-            Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application New'")
-            CloseChildren(main)
-        End Try
     End Sub
 
     <Fact>
