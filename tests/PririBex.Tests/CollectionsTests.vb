@@ -344,31 +344,6 @@ Public Class CollectionsTests
         End Try
     End Sub
 
-    ''' <summary>The user types a file name into the program's open-file dialog and presses Open
-    ''' (Mono's own dialog: its name box and Open button).</summary>
-    Private Shared Sub OpenFile(ByVal dialog As FileDialog, ByVal path As String)
-        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim open As Button = CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button)
-        Dim ticks As Integer = 0, clicks As Integer = 0
-        Dim t As New Timer With {.Interval = 250}
-        ' Once the dialog is shown the path is typed and Open pressed, again while the dialog stays
-        ' open (a slow machine's folder listing may still be under way); a selected folder would take
-        ' the click, so none is selected.
-        AddHandler t.Tick, Sub()
-                               ticks += 1
-                               Dim shown As Boolean = open.FindForm() IsNot Nothing AndAlso open.FindForm().Visible
-                               If (Not shown AndAlso clicks > 0) OrElse ticks > 40 Then
-                                   t.Stop()
-                               ElseIf shown Then
-                                   clicks += 1
-                                   CType(GetType(FileDialog).GetField("mwfFileView", flags).GetValue(dialog), ListView).SelectedItems.Clear()
-                                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
-                                   open.PerformClick()
-                               End If
-                           End Sub
-        t.Start()
-    End Sub
-
     <Theory>
     <InlineData(1)>
     <InlineData(0)>

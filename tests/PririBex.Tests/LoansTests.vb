@@ -85,7 +85,7 @@ Public Class LoansTests
                                                    Next
                                                    d.CheckBoxIncludeDate.Checked = False
                                                    d.CheckBoxIncludeServiceFee.Checked = True
-                                                   OpenAmortFile(d.OpenFileDialog1, file)
+                                                   OpenFile(d.OpenFileDialog1, file)
                                                    d.ButtonImportAmortization.PerformClick()
                                                    If d.Visible Then d.Close()
                                                End Sub)
@@ -98,27 +98,6 @@ Public Class LoansTests
             CloseChildren(main)
             IO.File.Delete(file)
         End Try
-    End Sub
-
-    ''' <summary>The user types a file name into Mono's open-file dialog and presses Open.</summary>
-    Private Shared Sub OpenAmortFile(ByVal dialog As FileDialog, ByVal path As String)
-        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim open As Button = CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button)
-        Dim ticks As Integer = 0, clicks As Integer = 0
-        Dim t As New Timer With {.Interval = 250}
-        AddHandler t.Tick, Sub()
-                               ticks += 1
-                               Dim shown As Boolean = open.FindForm() IsNot Nothing AndAlso open.FindForm().Visible
-                               If (Not shown AndAlso clicks > 0) OrElse ticks > 40 Then
-                                   t.Stop()
-                               ElseIf shown Then
-                                   clicks += 1
-                                   CType(GetType(FileDialog).GetField("mwfFileView", flags).GetValue(dialog), ListView).SelectedItems.Clear()
-                                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
-                                   open.PerformClick()
-                               End If
-                           End Sub
-        t.Start()
     End Sub
 
     <Fact>
