@@ -130,7 +130,7 @@ Partial Public Class frmLoanApplicationStraight
                                 If CInt(day_payment) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                     Dim sDate As Date
                                     Dim orig As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                    sDate = New Date(date_payment.Year, date_payment.Month, 1)
+                                    sDate = ToDateMdy(orig)
                                     sDate = sDate.AddMonths(1)
                                     sDate = sDate.AddDays(-1)
                                     date_payment = sDate
@@ -150,7 +150,7 @@ Partial Public Class frmLoanApplicationStraight
                                 Else
                                     If CInt(day_pull) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                         Dim orig1 As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                        semidate = New Date(date_payment.Year, date_payment.Month, 1)
+                                        semidate = ToDateMdy(orig1)
                                         If Not isEnd Then
                                             semidate = semidate.AddMonths(1)
                                         End If
@@ -225,7 +225,7 @@ Partial Public Class frmLoanApplicationStraight
                                 If CInt(day_payment) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                     Dim sDate As Date
                                     Dim orig As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                    sDate = New Date(date_payment.Year, date_payment.Month, 1)
+                                    sDate = ToDateMdy(orig)
                                     sDate = sDate.AddMonths(1)
                                     sDate = sDate.AddDays(-1)
                                     date_payment = sDate
@@ -247,7 +247,7 @@ Partial Public Class frmLoanApplicationStraight
                                     ' month's last day: the 1st, plus one month, minus one day.
                                     If CInt(day_pull) > Date.DaysInMonth(date_payment.Year, date_payment.Month) Then
                                         Dim orig1 As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                        semidate = New Date(date_payment.Year, date_payment.Month, 1)
+                                        semidate = ToDateMdy(orig1)
                                         If Not isEnd Then
                                             semidate = semidate.AddMonths(1)
                                         End If
