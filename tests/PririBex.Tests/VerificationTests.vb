@@ -64,7 +64,7 @@ Public Class VerificationTests
              "VALUES (@p0,@p1,@p2,5000,5000,12,450,12,0,0,0,0,1,1,0,0,'2026-01-05','2027-01-05')", ProjectID, idclient, NewGL("LOAN", True))
         Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,(SELECT MAX(idloan) FROM loan))", NewLine(#1/5/2026#, Scalar("SELECT idgl4 FROM loan WHERE idloan=(SELECT MAX(idloan) FROM loan)"), idclient, 5000D, 0D))
         Dim zone As Object = Scalar("SELECT @@session.time_zone")
-        Exec("SET time_zone=@p0", If(DateTime.UtcNow.AddHours(14).Date <> Now.Date, "+14:00", "-12:00"))
+        Exec("SET time_zone=@p0", If(DateTime.UtcNow.AddHours(13).Date <> Now.Date, "+13:00", "-12:00"))
         Try
             Dim server As Date = CDate(Scalar("SELECT CURDATE()"))
             Assert.NotEqual(Now.Date, server)
