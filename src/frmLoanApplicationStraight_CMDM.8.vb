@@ -19,6 +19,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             Dim firstpayment As Date = DateTimePickerFirstPayment.Value
             dayPayment = firstpayment.Day
             cmd.Connection = myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             ' Deleting first means running this again replaces the schedule instead of adding a
             ' second set of rows under the same loan.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -50,7 +52,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             Dim dblservicefeePay As Double = 0
 
             ' Deducted in advance: interest is left out of the instalments (dblinterestAmort is
-            ' 0), and the balance starts at the face amount. dblInterestPay still carries interest
+            ' 0), and the balance starts at the face amount, plus the fee when it is amortized.
+            ' dblInterestPay still carries interest
             ' per payment for the loan record.
             If RadioButtonDeductedInAdvance1.Checked = True Then
                 Select Case ComboBoxModePayment.Text
@@ -90,6 +93,10 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 dblservicefeePay = dblservicefeeAmort
                 If servicefeeamortize = False Then
                     dblservicefeeAmort = 0
+                Else
+                    totalamort = Math.Round(dblprincipal + dblinterestAmort + dblservicefeeAmort, 2)
+                    dblamortPay = totalamort
+                    dbllnamt = Math.Round(dblprincipal_lnamt + (dblprincipal_lnamt * dblservicefeeRate), 2)
                 End If
             Else
                 ' Add-on mode uses the same interest formulas as the deducted branch.
@@ -173,17 +180,17 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 firstpayment = firstpayment.AddDays(1)
                             Case "MONTHLY"
                                 firstpayment = firstpayment.AddMonths(1)
-                                ' These dates are built as month-day-year strings and parsed with
-                                ' the current culture. The day is pulled back to the original
+                                ' These dates are built from year, month and day numbers. The
+                                ' day is pulled back to the original
                                 ' first-payment day when the month allows it. E.g. starting on Jan
                                 ' 31: Feb 28, then Mar 31.
-                                If Not IsDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & dayPayment & "-" & Year(firstpayment).ToString) Then
-                                    dtamort = Strings.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                If dayPayment > Date.DaysInMonth(Year(firstpayment), Month(firstpayment)) Then
+                                    dtamort = New Date(Year(firstpayment), Month(firstpayment), 1)
                                     dtamort = dtamort.AddMonths(1)
                                     dtamort = dtamort.AddDays(-1)
                                     firstpayment = dtamort
                                 Else
-                                    firstpayment = Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & dayPayment & "-" & Year(firstpayment).ToString
+                                    firstpayment = New Date(Year(firstpayment), Month(firstpayment), dayPayment)
                                 End If
                             Case "WEEKLY"
                                 firstpayment = firstpayment.AddDays(7)
@@ -193,21 +200,21 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                     ' 15th date moves into the month after the previous month-end.
                                     ' A month without a 31st gets its end as the day before the
                                     ' next month's 1st.
-                                    dtlastpayment = CDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & semimonth & "-" & Year(firstpayment).ToString)
+                                    dtlastpayment = New Date(Year(firstpayment), Month(firstpayment), CInt(semimonth))
                                     If semimonthEOM = False Then
                                         dtlastpayment = dtlastpayment.AddMonths(1)
                                     End If
                                     firstpayment = dtlastpayment
                                 Else
-                                    If Not IsDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & semimonthdate & "-" & Year(firstpayment).ToString) Then
-                                        dtlastpayment = CDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString)
+                                    If CInt(semimonthdate) > Date.DaysInMonth(Year(firstpayment), Month(firstpayment)) Then
+                                        dtlastpayment = New Date(Year(firstpayment), Month(firstpayment), 1)
                                         If semimonthEOM = False Then
                                             dtlastpayment = dtlastpayment.AddMonths(1)
                                         End If
                                         dtlastpayment = dtlastpayment.AddDays(-1)
                                         firstpayment = dtlastpayment
                                     Else
-                                        dtlastpayment = CDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & semimonthdate & "-" & Year(firstpayment).ToString)
+                                        dtlastpayment = New Date(Year(firstpayment), Month(firstpayment), CInt(semimonthdate))
                                         firstpayment = dtlastpayment
                                     End If
                                 End If
@@ -279,33 +286,31 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 firstpayment = firstpayment.AddDays(1)
                             Case "MONTHLY"
                                 firstpayment = firstpayment.AddMonths(1)
-                                If Not IsDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & dayPayment & "-" & Year(firstpayment).ToString) Then
-                                    dtamort = Strings.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                If dayPayment > Date.DaysInMonth(Year(firstpayment), Month(firstpayment)) Then
+                                    dtamort = New Date(Year(firstpayment), Month(firstpayment), 1)
                                     dtamort = dtamort.AddMonths(1)
                                     dtamort = dtamort.AddDays(-1)
                                     firstpayment = dtamort
                                 Else
-                                    firstpayment = Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & dayPayment & "-" & Year(firstpayment).ToString
+                                    firstpayment = New Date(Year(firstpayment), Month(firstpayment), dayPayment)
                                 End If
                             Case "WEEKLY"
                                 firstpayment = firstpayment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If dStopMonthLastDay = True Then
-                                    dtlastpayment = CDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & semimonth & "-" & Year(firstpayment).ToString)
+                                    dtlastpayment = New Date(Year(firstpayment), Month(firstpayment), CInt(semimonth))
                                     If semimonthEOM = False Then
                                         dtlastpayment = dtlastpayment.AddMonths(1)
                                     End If
                                     firstpayment = dtlastpayment
                                 Else
-                                    If Not IsDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & semimonthdate & "-" & Year(firstpayment).ToString) Then
-                                        dtlastpayment = CDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString)
-                                        If semimonthEOM = False Then
-                                            dtlastpayment = dtlastpayment.AddMonths(1)
-                                        End If
+                                    If CInt(semimonthdate) > Date.DaysInMonth(Year(firstpayment), Month(firstpayment)) Then
+                                        dtlastpayment = New Date(Year(firstpayment), Month(firstpayment), 1)
+                                        dtlastpayment = dtlastpayment.AddMonths(1)
                                         dtlastpayment = dtlastpayment.AddDays(-1)
                                         firstpayment = dtlastpayment
                                     Else
-                                        dtlastpayment = CDate(Strings.Right("00" & Month(firstpayment).ToString, 2) & "-" & semimonthdate & "-" & Year(firstpayment).ToString)
+                                        dtlastpayment = New Date(Year(firstpayment), Month(firstpayment), CInt(semimonthdate))
                                         firstpayment = dtlastpayment
                                     End If
                                 End If
@@ -358,8 +363,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             ' The grid is reloaded after the rows are written so it shows the new schedule.
             Call FillData_Amortization()
             ' totalamort now holds the last instalment, which can differ from the regular amount
-            ' by the rounding absorbed there. The other boxes show regular instalment figures.
-            TextBoxAmortization.Text = FormatNumber(totalamort, 2, TriState.True, TriState.True, TriState.UseDefault)
+            ' by the rounding absorbed there. The boxes show the regular instalment figures.
+            TextBoxAmortization.Text = FormatNumber(dblamortPay, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxPrincipal.Text = FormatNumber(dblprincipalPay, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxInterest.Text = FormatNumber(dblInterestPay, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxServiceFee.Text = FormatNumber(dblservicefeeAmort, 2, TriState.True, TriState.True, TriState.UseDefault)
@@ -368,6 +373,12 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             DateTimePickerMaturityDate.Value = firstpayment
             MsgBox("Amortization created successfully.", vbInformation, Text)
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             ' Only the command is disposed. myConn is shared and stays open. The cursor is
