@@ -41,6 +41,11 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Cursor = Cursors.WaitCursor
 
             cmd.Connection = myConn
+            Dim serviceFee As Double
+            ' CDbl throws on an empty or non-numeric fee box, and the Catch below reports it.
+            ' It is read before the existing rows are removed, so such a failure leaves them intact.
+            serviceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
+
             ' The schedule is rebuilt from scratch: existing rows for this loan and project are
             ' removed before the new ones are written.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -74,15 +79,12 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Dim pastDue As Double
             Dim pastInterest As Double
             pastInterest = 0
-            Dim serviceFee As Double
-            ' CDbl throws on an empty or non-numeric fee box, and the Catch below reports it.
-            serviceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
             pastDue = 0
             pastInterest = serviceFee
             If CheckBoxServiceFeeAmortize.Checked Then
-                ' The amortized fee is divided by the month count and stored on every row. For
-                ' example, 600 over 12 gives 50.00.
-                pastDue = Math.Round(pastInterest / myTerms, 2)
+                ' The amortized fee is divided by the installment count and stored on every row.
+                ' For example, 600 over 12 monthly rows gives 50.00, or 25.00 over 24 semi-monthly rows.
+                pastDue = Math.Round(pastInterest / If(myModePayment = "SEMI-MONTHLY", myTerms * 2, myTerms), 2)
             End If
 
             Dim principalPlusServiceFee As Double
@@ -124,12 +126,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
 
                 ' The final installment is tested first so it always takes the closing branch,
-                ' even on the first pass. With a single monthly installment, the due date is
-                ' therefore already one month past FirstPaymentDate.
+                ' even on the first pass. With a single monthly installment, the due date stays
+                ' in the first payment's month.
                 If months = myTerms Then
                     If myModePayment <> "SEMI-MONTHLY" Then
                         Dim stringTest2 As String
-                        DueDate = DueDate.AddMonths(1)
+                        If Not firstRow Then
+                            DueDate = DueDate.AddMonths(1)
+                        End If
                         stringTest2 = ""
                         If RadioButtonPayroll.Checked Then
                             stringTest2 = DueDate.Month & "/" & SecondHalfDate_Str & "/" & DueDate.Year
