@@ -274,7 +274,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                             computed_amount = Math.Round(CDbl(dt.Rows(row)("amount")), 2)
                                         End If
                                     Else
-                                        computed_amount = Math.Round(principal * proceed_decimal, 2)
+                                        If dt.Rows(row)("percentage") Then computed_amount = Math.Round(principal * proceed_decimal, 2)
                                     End If
                                 End If
 
