@@ -164,7 +164,22 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
         Catch ex As Exception
             MsgBox(ex.Message)
-            myDataSetTran.Tables(0).Rows.Remove(myrow)
+            If myrow.RowState = DataRowState.Unchanged Then
+                ' The header was already saved; its saved detail rows and their links go with it.
+                Dim cmd As New MySqlCommand("DELETE t, d, l, a FROM tran t LEFT JOIN trandet d ON d.idtran=t.idtran LEFT JOIN trandet_loan l ON l.idtrandet=d.idtrandet " &
+                    "LEFT JOIN trandet_account a ON a.idtrandet=d.idtrandet WHERE t.iddoc_num=@iddoc_num", myConn)
+                cmd.Parameters.AddWithValue("@iddoc_num", myrow("iddoc_num").ToString)
+                cmd.ExecuteNonQuery()
+                cmd.Dispose()
+                DocumentUnUsed(myrow("iddoc_num").ToString)
+                myDataSetLoan.Tables(0).Rows(0)("idtran") = System.DBNull.Value
+                IDTran = 0
+                CV_iddoc_num = ""
+                TextBoxCVDocNum.Text = ""
+            End If
+            If myrow.RowState <> DataRowState.Detached Then
+                myDataSetTran.Tables(0).Rows.Remove(myrow)
+            End If
         Finally
             Me.Cursor = Cursors.Default
 
@@ -558,7 +573,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Exit Sub
         End If
 
-        If myDataSetAmortization.Tables(0).Rows.Count < CType(TextBoxNumberCheckToIssue.Text, Double) Then
+        ' Row 0 of the amortization is the opening balance, not a payment.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < CType(TextBoxNumberCheckToIssue.Text, Double) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
@@ -696,7 +712,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             e.KeyChar = ""
         End If
         If (Asc(e.KeyChar) = 46) Then
-            If InStr(Me.TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(Me.TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) <> 0 Then
                 e.KeyChar = ""
             End If
         End If
