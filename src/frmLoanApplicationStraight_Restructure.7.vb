@@ -99,6 +99,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 LoanInterest = Math.Round(TotalLoanAmount_For_Ins_Interest / payment_value, 2)
                 ServiceFee = Math.Round(dblLoanAmount1 * ServiceFeeRate / payment_value, 2)
                 service_fee = ServiceFee
+                If variable_IsServiceDeducted = True Then
+                    dblTotalLoanAmount = Math.Round(dblLoanAmount1 + dblLoanAmount1 * ServiceFeeRate, 2)
+                End If
 
 
                 If variable_IsServiceDeducted = False Then
@@ -111,6 +114,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
+                            TotalLoanAmount_For_Ins_Interest = Math.Round(dblLoanAmount1 * InterestRate * terms_value, 2)
                         Case "MONTH"
                             ' Months become years rounded to 2 places: 18 becomes 1.5, so 12,000
                             ' at 2% gives 360 of add-on interest.
@@ -345,7 +349,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
                 End If
 
-                If i >= 1 Then
+                If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
 
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
@@ -475,7 +479,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             myCmd.ExecuteNonQuery()
 
             FillData_Amortization()
-            TextBoxAmortization.Text = FormatNumber(TotalAmount, 2, TriState.True, TriState.True, TriState.UseDefault)
+            TextBoxAmortization.Text = FormatNumber(Amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxPrincipal.Text = FormatNumber(LoanPrincipal, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxInterest.Text = FormatNumber(LoanInterest, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxServiceFee.Text = FormatNumber(ServiceFee, 2, TriState.True, TriState.True, TriState.UseDefault)
