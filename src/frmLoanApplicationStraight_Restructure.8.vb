@@ -41,12 +41,6 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             ' the Catch reports it.
             MyCommand.Connection = myConn
 
-            MyCommand.Parameters.Clear()
-            MyCommand.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-            MyCommand.Parameters.AddWithValue("@idloan", Loan_ID)
-            MyCommand.Parameters.AddWithValue("@idproject", ProjectID)
-            MyCommand.ExecuteNonQuery()
-
             ' The text boxes are converted to Double implicitly, so non-numeric input throws and
             ' ends up in the Catch before any row is inserted.
             Dim balance As Double = TextBoxLoanAmount.Text
@@ -70,8 +64,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Dim AccumulatedInterest As Double = 0.0
             Dim TotalServiceFeeAmt As Double = 0.0
 
+            MyCommand.Parameters.Clear()
+            MyCommand.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            MyCommand.Parameters.AddWithValue("@idloan", Loan_ID)
+            MyCommand.Parameters.AddWithValue("@idproject", ProjectID)
+            MyCommand.ExecuteNonQuery()
+
             ' Deducted in advance means interest is taken up front. Rows carry no interest and the
-            ' balance stays the plain loan amount.
+            ' balance is the loan amount plus any amortized fee.
             If RadioButtonDeductedInAdvance1.Checked = True Then
 
                 Select Case ComboBoxModePayment.Text
@@ -120,7 +120,10 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 ' rows, the loan's service_fee and the screen all show 0.
                 If amortFee = False Then
                     serviceFeeAmount = 0.0
+                Else
+                    balance = Math.Round(amt + (amt * serviceFeeRate), 2)
                 End If
+                AccumulatedAmort = Math.Round(principalPayment + interestPayment + serviceFeeAmount, 2)
 
             Else
 
@@ -298,7 +301,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    If ctr >= 1 Then
+                    If ctr > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 paymentDate = paymentDate.AddDays(1)
@@ -323,9 +326,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 Else
                                     If Not IsDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString) Then
                                         firstDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
-                                        If Mode15 = False Then
-                                            firstDate = firstDate.AddMonths(1)
-                                        End If
+                                        firstDate = firstDate.AddMonths(1)
                                         firstDate = firstDate.AddDays(-1)
                                         paymentDate = firstDate
                                     Else
