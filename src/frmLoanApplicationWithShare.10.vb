@@ -501,9 +501,9 @@ Partial Public Class frmLoanApplicationWithShare
 
     Private Sub TextBoxCheckNumberPDC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxCheckNumberPDC.KeyPress
         If CheckBoxPosted.Checked = True Then Exit Sub
-        ' Only digits, backspace (8) and the Delete key code get through; any other key is
+        ' Only digits and backspace (8) get through; any other key is
         ' blanked.
-        If Char.IsNumber(e.KeyChar) = False And Asc(e.KeyChar) <> 8 And Asc(e.KeyChar) <> Keys.Delete Then
+        If Char.IsNumber(e.KeyChar) = False And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
 
@@ -541,9 +541,9 @@ Partial Public Class frmLoanApplicationWithShare
         If dr.Cells("bankname").Selected = True Then
             If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Application.DoEvents()
-                With myDataSetPDC.Tables(0)
-                    .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                    .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                With CType(myBindingSourcePDC.Current, DataRowView).Row
+                    .Item("idbank") = fSelectBankPDC.Idbank_return
+                    .Item("bankname") = fSelectBankPDC.bankname_return
                 End With
                 Me.Validate()
                 myBindingSourcePDC.EndEdit()
