@@ -98,8 +98,8 @@ Partial Public Class frmLoanApplicationWithShare
                 End Select
 
                 ' Interest is taken up front, so installments carry no interest and the starting
-                ' balance stays the plain loan amount. interest1 only reports the per-period
-                ' share.
+                ' balance stays the plain loan amount plus, when amortized, the whole fee.
+                ' interest1 only reports the per-period share.
                 interest0 = 0.0
                 principal0 = Math.Round(loan_amount / TextBoxNumberPayment.Text, 2)
                 amortization0 = Math.Round(principal0 + interest0, 2)
@@ -118,6 +118,10 @@ Partial Public Class frmLoanApplicationWithShare
                 ' keeps the fee out of every installment and saves 0 as the loan's service fee.
                 If check_service_fee = False Then
                     service_fee_decimal = 0.0
+                Else
+                    amortization0 = Math.Round(principal0 + interest0 + service_fee_decimal, 2)
+                    loan_amount2 = Math.Round(loan_amount + loan_amount * service_fee_rate, 2)
+                    service_fee0 = amortization0
                 End If
             Else
 
@@ -173,8 +177,8 @@ Partial Public Class frmLoanApplicationWithShare
                     service_fee_decimal = 0.0
                 End If
             End If
-            ' Taken before the loop draws loan_amount2 down to zero. It includes interest and fee
-            ' only in add-on mode.
+            ' Taken before the loop draws loan_amount2 down to zero. It includes interest only in
+            ' add-on mode, and the fee whenever it is amortized.
             total_loan_amount = loan_amount2
 
             ' Row 0 holds the grant date and the starting balance with zero amounts, ahead of
@@ -372,10 +376,7 @@ Partial Public Class frmLoanApplicationWithShare
                             If Not IsDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString) Then
                                 d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
 
-                                If switch_cut_off = False Then
-                                    d_payment = d_payment.AddMonths(1)
-
-                                End If
+                                d_payment = d_payment.AddMonths(1)
 
                                 d_payment = d_payment.AddDays(-1)
 
@@ -441,9 +442,9 @@ Partial Public Class frmLoanApplicationWithShare
 
             FillData_Amortization()
 
-            ' amortization0 now holds the last installment's adjusted amount, while principal and
-            ' interest show first-period values.
-            TextBoxAmortization.Text = FormatNumber(amortization0, 2, TriState.True, TriState.True)
+            ' Amortization, principal and interest show the first-period values saved on the loan
+            ' record.
+            TextBoxAmortization.Text = FormatNumber(service_fee0, 2, TriState.True, TriState.True)
             TextBoxPrincipal.Text = FormatNumber(principal1, 2, TriState.True, TriState.True)
 
             TextBoxInterest.Text = FormatNumber(interest1, 2, TriState.True, TriState.True)
