@@ -33,7 +33,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
     End Sub
 
     Private Sub TextBoxInterestRateDefined_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxInterestRateDefined.LostFocus
-        If Not String.IsNullOrEmpty(TextBoxInterestRateDefined.Text) Then
+        If IsNumeric(TextBoxInterestRateDefined.Text) Then
             TextBoxInterestRateDefined.Text = FormatNumber(CDbl(TextBoxInterestRateDefined.Text), 10, True, True)
         End If
     End Sub
@@ -88,7 +88,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
     End Sub
 
     Private Sub TextBoxAmortizationDefined_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxAmortizationDefined.LostFocus
-        If Not String.IsNullOrEmpty(TextBoxAmortizationDefined.Text) Then
+        If IsNumeric(TextBoxAmortizationDefined.Text) Then
             TextBoxAmortizationDefined.Text = FormatNumber(CDbl(TextBoxAmortizationDefined.Text), 2, True, True)
         End If
     End Sub
