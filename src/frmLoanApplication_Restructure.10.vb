@@ -48,6 +48,11 @@ Partial Public Class frmLoanApplication_Restructure
             command.Parameters.AddWithValue("@idloan", LoanId)
             command.Parameters.AddWithValue("@idproject", ProjectID)
 
+            Dim fixServiceFee As Double
+            ' The fee is read before the DELETE, so a blank or non-numeric fee makes CDbl throw
+            ' while the old schedule is still in place.
+            fixServiceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
+
             'DROP THE CURRENT AMORTIZATION
             command.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             ' The old schedule is removed before any new rows are written, and no transaction
@@ -73,18 +78,16 @@ Partial Public Class frmLoanApplication_Restructure
 
             'compute principal, interest and service fee
             Dim serviceFee As Double = 0
-            Dim fixServiceFee As Double
-            ' This runs after the DELETE. A blank or non-numeric fee makes CDbl throw, and the
-            ' catch below reports it with the old schedule already removed.
-            fixServiceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
-
             Dim serviceFeeTotal As Double = 0
             serviceFee = fixServiceFee
             If CheckBoxServiceFeeAmortize.Checked Then
-                ' This divides by the month count before it is doubled for semi-monthly, so every
-                ' semi-monthly row carries a full month's share. A 600.00 fee over 12 months puts
-                ' 50.00 on each of the 24 rows.
-                serviceFeeTotal = Math.Round(serviceFee / myTerms, 2)
+                ' The fee is spread over the number of instalments: semi-monthly rows are twice
+                ' the month count. A 600.00 fee over 12 months puts 25.00 on each of the 24 rows.
+                If myModePayment = "SEMI-MONTHLY" Then
+                    serviceFeeTotal = Math.Round(serviceFee / (myTerms * 2), 2)
+                Else
+                    serviceFeeTotal = Math.Round(serviceFee / myTerms, 2)
+                End If
             End If
 
             Dim principalTotal As Double = 0
@@ -121,7 +124,9 @@ Partial Public Class frmLoanApplication_Restructure
                 ' balance plus interest and can differ from myAmort.
                 If x = myTerms Then
                     If myModePayment <> "SEMI-MONTHLY" Then
-                        myPaymentDate = myPaymentDate.AddMonths(1)
+                        If bCompute = False Then
+                            myPaymentDate = myPaymentDate.AddMonths(1)
+                        End If
                         Dim test As String = ""
                         If RadioButtonPayroll.Checked = True Then
                             test = myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year
