@@ -369,8 +369,14 @@ Partial Public Class frmLoanApplication_Restructure
             Exit Sub
         End If
 
-        ' The number of checks cannot be more than the number of amortization rows.
-        If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+        If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+
+        ' The number of checks cannot be more than the number of payments (row 0 of the
+        ' amortization is the opening balance).
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < CDbl(TextBoxNumberCheckToIssue.Text) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
@@ -535,7 +541,7 @@ Partial Public Class frmLoanApplication_Restructure
         End If
 
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) Then
+            If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) Then
                 e.KeyChar = ""
             End If
         End If
@@ -552,7 +558,7 @@ Partial Public Class frmLoanApplication_Restructure
             ' give 1000.13 + 50.50 + 25.00 = 1075.63.
             p = Math.Round(.CurrentRow.Cells("principal").Value, 2)
             i = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            s = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            If Not IsDBNull(.CurrentRow.Cells("service_fee").Value) Then s = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
 
             total = Math.Round(total + s, 2)
 
@@ -580,10 +586,10 @@ Partial Public Class frmLoanApplication_Restructure
 
                     With myDataSetPDC.Tables(0)
 
-                        ' Position indexes the table directly. This picks the edited row only
-                        ' while the binding source stays unsorted and unfiltered.
-                        .Rows(myBindingSourcePDC.Position).Item("idbank") = fSelectBankPDC.Idbank_return
-                        .Rows(myBindingSourcePDC.Position).Item("bankname") = fSelectBankPDC.bankname_return
+                        ' The binding source's current row is the edited row, even when the
+                        ' grid is sorted or filtered.
+                        CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
 
 
                     End With
@@ -608,6 +614,7 @@ Partial Public Class frmLoanApplication_Restructure
 
                 Dim eTextBox As TextBox = CType(e.Control, TextBox)
 
+                RemoveHandler eTextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 ' Only the service_fee and check_amount cells get the decimal-only key filter.
                 If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
                     AddHandler eTextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
@@ -635,8 +642,8 @@ Partial Public Class frmLoanApplication_Restructure
 
                             With myDataSetPDC.Tables(0)
 
-                                .Rows(myBindingSourcePDC.Position).Item("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position).Item("bankname") = fSelectBankPDC.bankname_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
 
 
                             End With
@@ -669,7 +676,7 @@ Partial Public Class frmLoanApplication_Restructure
         End If
 
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) Then
                 e.KeyChar = ""
             End If
         End If
