@@ -47,6 +47,8 @@ Partial Public Class frmLoanApplication_Restructure
             ' rebuilds the schedule rather than appending. The text conversions below run after
             ' this delete.
             cmd.Connection = myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -96,8 +98,8 @@ Partial Public Class frmLoanApplication_Restructure
                 End Select
 
                 InterestComputation = 0.0
-                ' Interest is taken up front here, so each instalment holds principal only. The
-                ' opening balance stays at the bare loan amount.
+                ' Interest is taken up front here, so each instalment holds no interest. The
+                ' opening balance is the bare loan amount, plus the fee when it is amortized.
                 PrincipalSimple = Math.Round(principal / Me.TextBoxNumberPayment.Text, 2)
                 amort = Math.Round(PrincipalSimple + InterestComputation, 2)
                 addon = "0"
@@ -111,6 +113,11 @@ Partial Public Class frmLoanApplication_Restructure
                 deducted_interest = Math.Round(TotalInterest / number_payment, 2)
                 deducted_service = Math.Round((principal * service_fee_decimal) / (number_payment), 2)
                 total_service_fee = deducted_service
+                If ringroute = True Then
+                    amort = Math.Round(PrincipalSimple + InterestComputation + deducted_service, 2)
+                    DeductedPrincipal = amort
+                    balance = Math.Round((principal) + ((principal * service_fee_decimal)), 2)
+                End If
 
                 ' total_service_fee keeps the per-payment fee. The schedule rows and the loan
                 ' record receive 0 service when the fee is not amortized.
@@ -252,9 +259,7 @@ Partial Public Class frmLoanApplication_Restructure
 
 
                                         Dim EndDateDate As Date = CDate(semi_first_date)
-                                        If semi_first = False Then 'first time to calculate second payment
-                                            EndDateDate = EndDateDate.AddMonths(1)
-                                        End If
+                                        EndDateDate = EndDateDate.AddMonths(1)
                                         EndDateDate = EndDateDate.AddDays(-1)
                                         first_payment = EndDateDate
 
@@ -338,7 +343,7 @@ Partial Public Class frmLoanApplication_Restructure
                     Exit For
 
                 Else
-                    If numPay >= 1 Then
+                    If numPay > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 first_payment = first_payment.AddDays(1)
@@ -377,9 +382,7 @@ Partial Public Class frmLoanApplication_Restructure
 
 
                                         Dim EndDateDate As Date = CDate(semi_first_date)
-                                        If semi_first = False Then 'first time to calculate second payment
-                                            EndDateDate = EndDateDate.AddMonths(1)
-                                        End If
+                                        EndDateDate = EndDateDate.AddMonths(1)
                                         EndDateDate = EndDateDate.AddDays(-1)
                                         first_payment = EndDateDate
                                     Else
@@ -460,6 +463,12 @@ Partial Public Class frmLoanApplication_Restructure
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandText = "ROLLBACK"
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
 
             MsgBox(ex.Message)
         Finally
