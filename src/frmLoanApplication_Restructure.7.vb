@@ -105,6 +105,8 @@ Partial Public Class frmLoanApplication_Restructure
                 serviceperpayment = Ser
                 If service = False Then
                     Ser = 0
+                Else
+                    Balance = Math.Round(Loanamount + (Loanamount * serfeerate), 2)
                 End If
             Else
                 ' Add-on: interest, and the service fee when amortized, are spread over the
@@ -192,16 +194,16 @@ Partial Public Class frmLoanApplication_Restructure
                                 ' The date is rebuilt with the original day so it does not drift
                                 ' after AddMonths clamps a short month. If that day does not
                                 ' exist, the month's last day is used instead. Example: day 31 in
-                                ' February gives Feb 28 or 29, and March returns to 31. The string
-                                ' is month-day-year, and CDate and IsDate read it with the current
-                                ' culture's date order.
-                                If Not IsDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & dayint & "-" & Year(startpayments).ToString) Then
-                                    maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-01-" & Year(startpayments).ToString)
+                                ' February gives Feb 28 or 29, and March returns to 31. The date
+                                ' is built from its year, month and day numbers, so the regional
+                                ' date order does not matter.
+                                If dayint > Date.DaysInMonth(Year(startpayments), Month(startpayments)) Then
+                                    maturitydate = New Date(Year(startpayments), Month(startpayments), 1)
                                     maturitydate = maturitydate.AddMonths(1)
                                     maturitydate = maturitydate.AddDays(-1)
                                     startpayments = maturitydate
                                 Else
-                                    startpayments = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & dayint & "-" & Year(startpayments).ToString)
+                                    startpayments = New Date(Year(startpayments), Month(startpayments), dayint)
                                 End If
                             Case "WEEKLY"
                                 startpayments = startpayments.AddDays(7)
@@ -211,7 +213,7 @@ Partial Public Class frmLoanApplication_Restructure
                                 ' payment, the 15th falls in the month after the previous
                                 ' month-end date.
                                 If flag10mo15th = True Then
-                                    maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & daypayment & "-" & Year(startpayments).ToString)
+                                    maturitydate = New Date(Year(startpayments), Month(startpayments), CInt(daypayment))
                                     If monthpayment = False Then
                                         maturitydate = maturitydate.AddMonths(1)
                                     End If
@@ -220,15 +222,15 @@ Partial Public Class frmLoanApplication_Restructure
                                     ' If day 31 does not exist, the month's last day is used. When
                                     ' monthpayment is False, this is the first of the month plus
                                     ' one month, minus one day.
-                                    If Not IsDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & daypaymentsecondHalf & "-" & Year(startpayments).ToString) Then
-                                        maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-01-" & Year(startpayments).ToString)
+                                    If CInt(daypaymentsecondHalf) > Date.DaysInMonth(Year(startpayments), Month(startpayments)) Then
+                                        maturitydate = New Date(Year(startpayments), Month(startpayments), 1)
                                         If monthpayment = False Then
                                             maturitydate = maturitydate.AddMonths(1)
                                         End If
                                         maturitydate = maturitydate.AddDays(-1)
                                         startpayments = maturitydate
                                     Else
-                                        maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & daypaymentsecondHalf & "-" & Year(startpayments).ToString)
+                                        maturitydate = New Date(Year(startpayments), Month(startpayments), CInt(daypaymentsecondHalf))
                                         startpayments = maturitydate
                                     End If
                                 End If
@@ -292,42 +294,40 @@ Partial Public Class frmLoanApplication_Restructure
                     ' Exit For is required. Without it, the code below would insert the final
                     ' payment a second time.
                     Exit For
-                ElseIf (i >= 1) Then
-                    ' Every payment except a single one is one period after the previous date. For
-                    ' modes other than SEMI-MONTHLY, this includes payment 1 after the
-                    ' first-payment date.
+                ElseIf (i > 1) OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
+                    ' Every payment after the first is one period after the previous date. Payment 1
+                    ' keeps the first-payment date, except SEMI-MONTHLY, which moves it to the 15th
+                    ' or month end.
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             startpayments = startpayments.AddDays(1)
                         Case "MONTHLY"
                             startpayments = startpayments.AddMonths(1)
-                            If Not IsDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & dayint & "-" & Year(startpayments).ToString) Then
-                                maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-01-" & Year(startpayments).ToString)
+                            If dayint > Date.DaysInMonth(Year(startpayments), Month(startpayments)) Then
+                                maturitydate = New Date(Year(startpayments), Month(startpayments), 1)
                                 maturitydate = maturitydate.AddMonths(1)
                                 maturitydate = maturitydate.AddDays(-1)
                                 startpayments = maturitydate
                             Else
-                                startpayments = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & dayint & "-" & Year(startpayments).ToString)
+                                startpayments = New Date(Year(startpayments), Month(startpayments), dayint)
                             End If
                         Case "WEEKLY"
                             startpayments = startpayments.AddDays(7)
                         Case "SEMI-MONTHLY"
                             If flag10mo15th = True Then
-                                maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & daypayment & "-" & Year(startpayments).ToString)
+                                maturitydate = New Date(Year(startpayments), Month(startpayments), CInt(daypayment))
                                 If monthpayment = False Then
                                     maturitydate = maturitydate.AddMonths(1)
                                 End If
                                 startpayments = maturitydate
                             Else
-                                If Not IsDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & daypaymentsecondHalf & "-" & Year(startpayments).ToString) Then
-                                    maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-01-" & Year(startpayments).ToString)
-                                    If monthpayment = False Then
-                                        maturitydate = maturitydate.AddMonths(1)
-                                    End If
+                                If CInt(daypaymentsecondHalf) > Date.DaysInMonth(Year(startpayments), Month(startpayments)) Then
+                                    maturitydate = New Date(Year(startpayments), Month(startpayments), 1)
+                                    maturitydate = maturitydate.AddMonths(1)
                                     maturitydate = maturitydate.AddDays(-1)
                                     startpayments = maturitydate
                                 Else
-                                    maturitydate = CDate(Strings.Right("00" & Month(startpayments).ToString, 2) & "-" & daypaymentsecondHalf & "-" & Year(startpayments).ToString)
+                                    maturitydate = New Date(Year(startpayments), Month(startpayments), CInt(daypaymentsecondHalf))
                                     startpayments = maturitydate
                                 End If
                             End If
@@ -382,7 +382,7 @@ Partial Public Class frmLoanApplication_Restructure
 
             ' Amortization now holds the last payment's amount after the rounding adjustment.
             ' Prin, Int and Ser hold the regular values.
-            TextBoxAmortization.Text = FormatNumber(Amortization, 2, TriState.True, TriState.True, TriState.UseDefault)
+            TextBoxAmortization.Text = FormatNumber(totalamortization, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxPrincipal.Text = FormatNumber(Prin, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxInterest.Text = FormatNumber(Int, 2, TriState.True, TriState.True, TriState.UseDefault)
             TextBoxServiceFee.Text = FormatNumber(Ser, 2, TriState.True, TriState.True, TriState.UseDefault)
