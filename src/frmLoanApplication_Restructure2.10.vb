@@ -38,6 +38,12 @@ Partial Public Class frmLoanApplication_Restructure2
 
             cmd.Connection = myConn
 
+            Dim myServiceFee, myServiceFee_org, myServiceFeeAmortize As Double
+
+            ' The fee text is converted before the DELETE below, so a non-numeric entry stops the
+            ' run while this loan's existing rows are still in place.
+            myServiceFee_org = CDbl(TextBoxServiceFeeFixAmt.Text)
+
             ' Clearing this loan's rows first lets the schedule be rebuilt on every run. Rows are
             ' then written one statement at a time with no transaction in this method, so an
             ' exception partway leaves the rows written so far.
@@ -68,20 +74,19 @@ Partial Public Class frmLoanApplication_Restructure2
             Dim currentDate As Date = FirstPaymentDate
             Dim asFirstPayment As Boolean = True
 
-            Dim myServiceFee, myServiceFee_org, myServiceFeeAmortize As Double
-
             myServiceFee = 0
-            ' This conversion runs after the DELETE above. If the fee text is not numeric, the
-            ' Catch reports it and the deleted rows are not restored here.
-            myServiceFee_org = CDbl(TextBoxServiceFeeFixAmt.Text)
             myServiceFeeAmortize = 0
             myServiceFee = myServiceFee_org
 
             'if amortization of service charge
             If CheckBoxServiceFeeAmortize.Checked = True Then
-                ' The fee is divided by myTerms as passed, before the semi-monthly doubling below.
-                ' 600 over 12 terms puts 50.00 on every row written.
-                myServiceFeeAmortize = Math.Round(myServiceFee / myTerms, 2)
+                ' The fee is divided by the number of rows written: myTerms, or twice myTerms for
+                ' semi-monthly. 600 over 12 monthly terms puts 50.00 on every row written.
+                If myModePayment = "SEMI-MONTHLY" Then
+                    myServiceFeeAmortize = Math.Round(myServiceFee / (myTerms * 2), 2)
+                Else
+                    myServiceFeeAmortize = Math.Round(myServiceFee / myTerms, 2)
+                End If
 
             End If
 
