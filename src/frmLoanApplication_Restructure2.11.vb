@@ -183,7 +183,7 @@ Partial Public Class frmLoanApplication_Restructure2
                                 If CBool(.Rows(x)("percentage")) = True Then
                                     Select Case terms_type
                                         Case "DAY"
-                                            amount = Math.Round((loan_amount * percentage * (terms / days_divisor)), 2)
+                                            amount = Math.Round((loan_amount * percentage * (terms / If(days_divisor > 0, days_divisor, 360))), 2)
                                         Case "MONTH"
                                             amount = Math.Round((loan_amount * percentage * (terms / 12)), 2)
                                         Case "YEAR"
