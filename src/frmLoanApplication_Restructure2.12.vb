@@ -303,8 +303,9 @@ Partial Public Class frmLoanApplication_Restructure2
             Exit Sub
         End If
 
-        ' The number of checks may not exceed the number of amortization rows.
-        If myDataSetAmortization.Tables(0).Rows.Count < TextBoxNumberCheckToIssue.Text Then
+        ' The number of checks may not exceed the number of payments (row 0 of the
+        ' amortization is the opening balance).
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < TextBoxNumberCheckToIssue.Text Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
             Exit Sub
         End If
@@ -441,7 +442,7 @@ Partial Public Class frmLoanApplication_Restructure2
         End If
 
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) <> 0 Then
                 e.KeyChar = Chr(0)
             End If
         End If
@@ -450,9 +451,9 @@ Partial Public Class frmLoanApplication_Restructure2
     Private Sub DataGridViewPDC_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPDC.CellEndEdit
         With DataGridViewPDC
             Dim total As Double = 0.0
-            Dim principal As Double = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            Dim interest As Double = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            Dim service_fee As Double = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            Dim principal As Double = Math.Round(CDbl(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value)), 2)
+            Dim interest As Double = Math.Round(CDbl(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value)), 2)
+            Dim service_fee As Double = Math.Round(CDbl(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value)), 2)
             total = Math.Round(total + service_fee, 2)
 
             ' Each part is rounded to 2 places before they are added. For example, 1000.123 +
@@ -470,10 +471,10 @@ Partial Public Class frmLoanApplication_Restructure2
             If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Application.DoEvents()
                 With myDataSetPDC.Tables(0)
-                    ' Position indexes the DataTable directly. This addresses the selected row
-                    ' only while the binding order matches the table's row order.
-                    .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                    .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                    ' The current binding item addresses the selected row whatever the sort
+                    ' order of the grid.
+                    CType(myBindingSourcePDC.Current, DataRowView)("idbank") = fSelectBankPDC.Idbank_return
+                    CType(myBindingSourcePDC.Current, DataRowView)("bankname") = fSelectBankPDC.bankname_return
                 End With
                 Validate()
                 myBindingSourcePDC.EndEdit()
@@ -487,6 +488,7 @@ Partial Public Class frmLoanApplication_Restructure2
             Dim tb As TextBox
             With DataGridViewPDC
                 tb = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 ' Decimal-only input is applied only when the edited cell is service_fee or
                 ' check_amount.
                 If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
@@ -508,10 +510,10 @@ Partial Public Class frmLoanApplication_Restructure2
                     If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Application.DoEvents()
                         With myDataSetPDC.Tables(0)
-                            ' Position indexes the DataTable directly, as in the double-click
-                            ' handler, so the same row-order rule applies.
-                            .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                            .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                            ' The current binding item is used, as in the double-click
+                            ' handler, so the sort order does not matter.
+                            CType(myBindingSourcePDC.Current, DataRowView)("idbank") = fSelectBankPDC.Idbank_return
+                            CType(myBindingSourcePDC.Current, DataRowView)("bankname") = fSelectBankPDC.bankname_return
                         End With
 
                         Validate()
@@ -534,7 +536,7 @@ Partial Public Class frmLoanApplication_Restructure2
         End If
 
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) <> 0 Then
                 e.KeyChar = Chr(0)
             End If
         End If
