@@ -33,7 +33,12 @@ Partial Public Class frmLoanApplication_Restructure2
         End If
 
         Dim currA As Integer = 0
-        currA = CInt(TextBox1stHalf.Text)
+        Try
+            currA = CInt(TextBox1stHalf.Text)
+        Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            e.Cancel = True
+            Exit Sub
+        End Try
 
         ' 28 is the highest day that every month has, so this day fits every month.
         If Not (currA >= 1 And currA <= 28) Then
@@ -61,7 +66,12 @@ Partial Public Class frmLoanApplication_Restructure2
         End If
 
         Dim currA As Integer = 0
-        currA = CInt(TextBox2ndHalf.Text)
+        Try
+            currA = CInt(TextBox2ndHalf.Text)
+        Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            e.Cancel = True
+            Exit Sub
+        End Try
 
         If Not (currA >= 1 And currA <= 31) Then
             e.Cancel = True
