@@ -6,6 +6,7 @@ Partial Public Class frmLoanApplication_Restructure2
         Dim xp As New MySqlCommand
         Dim Amortization_New As Double = 0
         Dim pay_date As Integer = 0
+        Dim userCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim TotalLoanAmount As Double
@@ -37,13 +38,6 @@ Partial Public Class frmLoanApplication_Restructure2
             ' rebuilding with day 31 restores Mar 31.
             pay_date = firstPayment.Day
             xp.Connection = myConn
-            ' Old rows are removed first so a rerun replaces the schedule instead of adding
-            ' duplicate pay_order rows. This runs before any input is parsed.
-            xp.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-            xp.Parameters.Clear()
-            xp.Parameters.AddWithValue("@idloan", Loan_ID)
-            xp.Parameters.AddWithValue("@idproject", ProjectID)
-            xp.ExecuteNonQuery()
 
             LoanAmount = CType(Me.TextBoxLoanAmount.Text, Double)
             TotalLoanAmount = 0
@@ -68,6 +62,14 @@ Partial Public Class frmLoanApplication_Restructure2
             TotalInterest = 0
             Total_Interest = 0
             periodic_servicefee = 0
+
+            ' Old rows are removed first so a rerun replaces the schedule instead of adding
+            ' duplicate pay_order rows. This runs after all input is parsed.
+            xp.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+            xp.Parameters.Clear()
+            xp.Parameters.AddWithValue("@idloan", Loan_ID)
+            xp.Parameters.AddWithValue("@idproject", ProjectID)
+            xp.ExecuteNonQuery()
 
             ' Interest deducted in advance: the total is computed, but per-row Interest stays 0,
             ' so rows carry principal only. It is stored as addon 0 and deducted 1.
@@ -127,6 +129,8 @@ Partial Public Class frmLoanApplication_Restructure2
                     ' The fee is computed first and zeroed afterwards, so rows and the loan record
                     ' carry 0 service when it is not amortized.
                     Total_ServiceFee = 0
+                Else
+                    LoanAmount = Math.Round(noPayments + (noPayments * Service_Fee_Rate), 2)
                 End If
 
             Else
@@ -136,10 +140,10 @@ Partial Public Class frmLoanApplication_Restructure2
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
+                            Total_Interest_NEW = Math.Round(noPayments * Interest_Rate * PayInterval, 2)
                         Case "MONTH"
-                            ' Months are turned into years rounded to 2 places, so 18 gives 1.5
-                            ' and 10 gives 0.83.
-                            PayInterval = Math.Round(PayInterval / 12, 2)
+                            ' Months are turned into years, so 18 gives 1.5 and 10 gives 0.8333.
+                            PayInterval = PayInterval / 12
                             Total_Interest_NEW = Math.Round(noPayments * Interest_Rate * PayInterval, 2)
                         Case "DAY"
                             PayInterval = Math.Round(PayInterval, 0)
@@ -148,6 +152,8 @@ Partial Public Class frmLoanApplication_Restructure2
                             Total_Interest_NEW = Math.Round(noPayments * Interest_Rate * (PayInterval / 360), 2)
                     End Select
 
+                Else
+                    Total_Interest_NEW = Math.Round(noPayments * Interest_Rate * PayInterval, 2)
                 End If
 
                 ' Interest is spread evenly, so 1200 over 3 payments gives 400 per row.
@@ -206,6 +212,7 @@ Partial Public Class frmLoanApplication_Restructure2
             Dim moneySksk As String = "15"
             Dim moneySksk2 As String = "31"
             Dim isFirstLoop As Boolean = True
+            System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
             ' The count is rounded to an Integer. Below 1 the loop never runs, so only the opening
             ' row is stored and the loan record is not updated.
@@ -343,10 +350,9 @@ Partial Public Class frmLoanApplication_Restructure2
                     Exit For
                 Else
 
-                    ' i is always at least 1, so the date advances before every row, the first one
-                    ' included. Only a single-payment schedule keeps the picked first-payment
-                    ' date.
-                    If i >= 1 Then
+                    ' The first row keeps the picked first-payment date and later rows advance
+                    ' from it. Semi-monthly rows always move to the 15th or the month end.
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY" 'for model payment as daily
                                 firstPayment = firstPayment.AddDays(1)
@@ -385,11 +391,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
                                         Dim holder_semi_Monthly As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString()
 
-                                        If isFirstLoop = False Then
-
-                                            holder_semi_Monthly = holder_semi_Monthly.AddMonths(1)
-
-                                        End If
+                                        holder_semi_Monthly = holder_semi_Monthly.AddMonths(1)
                                         holder_semi_Monthly = holder_semi_Monthly.AddDays(-1)
 
                                         firstPayment = holder_semi_Monthly
@@ -445,6 +447,7 @@ Partial Public Class frmLoanApplication_Restructure2
                 End If
 
             Next
+            System.Threading.Thread.CurrentThread.CurrentCulture = userCulture
 
             xp.CommandText = "COMMIT"
             xp.Parameters.Clear()
@@ -468,6 +471,7 @@ Partial Public Class frmLoanApplication_Restructure2
             ' reset in Finally either way.
             MsgBox(ex.Message)
         Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = userCulture
             xp.Dispose()
             Me.Cursor = Cursors.Default
         End Try
