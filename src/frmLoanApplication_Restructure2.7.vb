@@ -32,14 +32,6 @@ Partial Public Class frmLoanApplication_Restructure2
 
             With cmd
                 .Connection = myConn
-                ' The schedule is deleted first so a rerun replaces it instead of adding to it.
-                ' This runs before the text boxes are parsed, so a non-numeric entry that throws
-                ' at CDbl leaves the loan without schedule rows; the Catch only shows the message.
-                .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-                .Parameters.Clear()
-                .Parameters.AddWithValue("@idloan", Loan_ID)
-                .Parameters.AddWithValue("@idproject", ProjectID)
-                .ExecuteNonQuery()
 
                 Dim LoanAMT As Double = CDbl(TextBoxLoanAmount.Text)
                 Dim total_loan_amount As Double = 0
@@ -65,8 +57,17 @@ Partial Public Class frmLoanApplication_Restructure2
                 Dim ApplicationInterest As Double = 0
                 Dim ApplicationService_Fee As Double = 0
 
+                ' The schedule is deleted first so a rerun replaces it instead of adding to it.
+                ' This runs after the text boxes are parsed, so a non-numeric entry that throws
+                ' at CDbl leaves the existing schedule rows in place.
+                .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@idloan", Loan_ID)
+                .Parameters.AddWithValue("@idproject", ProjectID)
+                .ExecuteNonQuery()
+
                 ' Deducted in advance: installments carry no interest and the opening balance is
-                ' the bare loan amount. ApplicationInterest still records each installment's share
+                ' the loan amount, plus the whole fee when amortized. ApplicationInterest still records each installment's share
                 ' of the total interest for the loan row.
                 If RadioButtonDeductedInAdvance1.Checked Then
                     ' All modes treat the rate as per month. DAILY and LUMPSUM take terms as days
@@ -114,6 +115,8 @@ Partial Public Class frmLoanApplication_Restructure2
                     ' update and on screen.
                     If Not bServiceFeeAmortized Then
                         InitialService_Fee = 0
+                    Else
+                        LoanAMT = Math.Round(amount + amount * ServiceFeeRate, 2)
                     End If
                 Else
                     ' This is the same interest table as the deducted branch. Keep both in step.
@@ -302,8 +305,8 @@ Partial Public Class frmLoanApplication_Restructure2
                         Exit For
                     End If
                     ' For rows before the last, the due date moves one period before the row is
-                    ' written.
-                    If x >= 1 Then
+                    ' written, except the first row outside SEMI-MONTHLY, which keeps the chosen date.
+                    If x > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 Transdate = Transdate.AddDays(1)
@@ -334,15 +337,13 @@ Partial Public Class frmLoanApplication_Restructure2
                                     End If
                                     Transdate = dmmddyyyy
                                 Else
-                                    ' After the first pass, a month without a 31st falls back to
+                                    ' A month without a 31st falls back to
                                     ' the first of the month plus one month minus one day, which
                                     ' is the month's last day (30 Apr).
                                     If Not IsDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString) Then
                                         dbdaysFirstpayment = Strings.Right("00" & Month(Transdate).ToString, 2) & "-01-" & Year(Transdate).ToString
                                         Dim dmmddyyyy As Date = CDate(dbdaysFirstpayment)
-                                        If Not bFirstDaySFM Then
-                                            dmmddyyyy = dmmddyyyy.AddMonths(1)
-                                        End If
+                                        dmmddyyyy = dmmddyyyy.AddMonths(1)
                                         dmmddyyyy = dmmddyyyy.AddDays(-1)
                                         Transdate = dmmddyyyy
                                     Else
@@ -398,7 +399,7 @@ Partial Public Class frmLoanApplication_Restructure2
                 .Parameters.Clear()
                 .ExecuteNonQuery()
                 FillData_Amortization()
-                TextBoxAmortization.Text = FormatNumber(TotalPayment, 2, TriState.True, TriState.True)
+                TextBoxAmortization.Text = FormatNumber(ApplicationAmortization, 2, TriState.True, TriState.True)
                 TextBoxPrincipal.Text = FormatNumber(ApplicationPrincipal, 2, TriState.True, TriState.True)
                 TextBoxInterest.Text = FormatNumber(ApplicationInterest, 2, TriState.True, TriState.True)
                 TextBoxServiceFee.Text = FormatNumber(InitialService_Fee, 2, TriState.True, TriState.True)
