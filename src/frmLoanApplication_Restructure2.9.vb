@@ -117,10 +117,10 @@ Partial Public Class frmLoanApplication_Restructure2
                 patientRow("debit2") = 0
                 patientRow("credit2") = 0
                 myDataSetTranDet.Tables(0).Rows.Add(patientRow)
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 myBindingSourceTranDet.MoveLast()
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
 
                 dgvTranDet.Focus()
                 ' Reloads the ledger lines so the grid shows the stored rows.
