@@ -210,9 +210,10 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                             amount = Math.Round(CDbl(mytable.Rows(x)("amount")), 2)
                                         End If
                                     Else
-                                        ' A charge that is not interest-rate based is a flat
-                                        ' percentage of the loan amount, with no term scaling.
-                                        amount = Math.Round(loan_amount * percent2, 2)
+                                        ' A percentage charge that is not interest-rate based is a
+                                        ' flat percentage of the loan amount, with no term scaling.
+                                        ' A fixed-amount charge keeps its stored amount.
+                                        If CBool(mytable.Rows(x)("percentage")) Then amount = Math.Round(loan_amount * percent2, 2)
                                     End If
                                 End If
 
