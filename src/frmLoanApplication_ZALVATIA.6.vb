@@ -44,16 +44,9 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             With cmd
                 .Connection = myConn
-                ' Deleting first lets the schedule be regenerated without piling up rows for the
-                ' same loan and project.
-                .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-                .Parameters.Clear()
-                .Parameters.AddWithValue("@idloan", Loan_ID)
-                .Parameters.AddWithValue("@idproject", ProjectID)
-                .ExecuteNonQuery()
 
                 ' Text boxes are converted to numbers implicitly. Non-numeric input throws here,
-                ' after the old rows are already deleted, and the Catch below only shows the
+                ' before the old rows are deleted, and the Catch below only shows the
                 ' message.
                 TotalLoanAmount = TextBoxLoanAmount.Text
                 total_loan_amount_display = 0
@@ -187,6 +180,14 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 ' Kept aside because TotalLoanAmount is reduced as each installment is written.
                 total_loan_amount_display = TotalLoanAmount
 
+                ' Deleting first lets the schedule be regenerated without piling up rows for the
+                ' same loan and project.
+                .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@idloan", Loan_ID)
+                .Parameters.AddWithValue("@idproject", ProjectID)
+                .ExecuteNonQuery()
+
                 ' Row 0 is dated on the grant date with zero amounts and holds only the opening
                 ' balance. In the in-advance mode that balance is the loan amount alone.
                 .CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, principal, balance) values(@idproject, @idloan, '0', @date_payment, '0', '0', '0', @balance)"
@@ -224,15 +225,15 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 Case "MONTHLY"
                                     AmotizationDate = AmotizationDate.AddMonths(1)
                                     ' The month-first string reuses the original first-payment
-                                    ' day. It is read by IsDate and the implicit Date conversion
-                                    ' under the current culture. Example: from January 31,
-                                    ' AddMonths gives the end of February, "02-31" is not a date,
-                                    ' so the month end is used. In March, "03-31" is valid again,
+                                    ' day. The day is checked against the length of the month.
+                                    ' Example: from January 31,
+                                    ' AddMonths gives the end of February, which has no 31st,
+                                    ' so the month end is used. In March, the 31st is valid again,
                                     ' so the 31st comes back.
                                     sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & first_month_day & "-" & Year(AmotizationDate).ToString
-                                    If Not IsDate(sum_days) Then
+                                    If first_month_day > DateTime.DaysInMonth(Year(AmotizationDate), Month(AmotizationDate)) Then
                                         firstday_str = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-01-" & Year(AmotizationDate).ToString
-                                        firstday_date = firstday_str
+                                        firstday_date = New Date(Year(AmotizationDate), Month(AmotizationDate), 1)
                                         firstday_date = firstday_date.AddMonths(1)
                                         firstday_date = firstday_date.AddDays(-1)
                                         ' The first of the month plus one month minus one day
@@ -240,7 +241,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                         AmotizationDate = firstday_date
                                     Else
                                         sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & first_month_day & "-" & Year(AmotizationDate).ToString
-                                        AmotizationDate = sum_days
+                                        AmotizationDate = New Date(Year(AmotizationDate), Month(AmotizationDate), first_month_day)
                                     End If
                                 Case "WEEKLY"
                                     AmotizationDate = AmotizationDate.AddDays(7)
@@ -258,9 +259,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                         If Not IsDate(sum_days) Then
                                             firstday_str = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-01-" & Year(AmotizationDate).ToString
                                             firstday_date = firstday_str
-                                            If halfmonth = False Then
-                                                firstday_date = firstday_date.AddMonths(1)
-                                            End If
+                                            firstday_date = firstday_date.AddMonths(1)
                                             firstday_date = firstday_date.AddDays(-1)
                                             AmotizationDate = firstday_date
                                         Else
@@ -337,15 +336,15 @@ Partial Public Class frmLoanApplication_ZALVATIA
                             Case "MONTHLY"
                                 AmotizationDate = AmotizationDate.AddMonths(1)
                                 sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & first_month_day & "-" & Year(AmotizationDate).ToString
-                                If Not IsDate(sum_days) Then
+                                If first_month_day > DateTime.DaysInMonth(Year(AmotizationDate), Month(AmotizationDate)) Then
                                     firstday_str = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-01-" & Year(AmotizationDate).ToString
-                                    firstday_date = firstday_str
+                                    firstday_date = New Date(Year(AmotizationDate), Month(AmotizationDate), 1)
                                     firstday_date = firstday_date.AddMonths(1)
                                     firstday_date = firstday_date.AddDays(-1)
                                     AmotizationDate = firstday_date
                                 Else
                                     sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & first_month_day & "-" & Year(AmotizationDate).ToString
-                                    AmotizationDate = sum_days
+                                    AmotizationDate = New Date(Year(AmotizationDate), Month(AmotizationDate), first_month_day)
                                 End If
                             Case "WEEKLY"
                                 AmotizationDate = AmotizationDate.AddDays(7)
@@ -363,9 +362,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                     If Not IsDate(sum_days) Then
                                         firstday_str = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-01-" & Year(AmotizationDate).ToString
                                         firstday_date = firstday_str
-                                        If halfmonth = False Then
-                                            firstday_date = firstday_date.AddMonths(1)
-                                        End If
+                                        firstday_date = firstday_date.AddMonths(1)
                                         firstday_date = firstday_date.AddDays(-1)
                                         AmotizationDate = firstday_date
                                     Else
