@@ -118,8 +118,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 End Select
 
                 ' When interest is deducted in advance, the instalments carry no interest, and the
-                ' balance starts at the loan amount alone. forInterest still records each
-                ' payment's share on the loan.
+                ' balance starts at the loan amount, plus the service fee when the fee is amortized.
+                ' forInterest still records each payment's share on the loan.
                 Interest = 0
 
                 principal = Math.Round(addOnN / TextBoxNumberPayment.Text, 2)
@@ -141,6 +141,10 @@ Partial Public Class frmLoanApplication_ZALVATIA
                     ' When the fee is not amortized, it is zeroed after its per-payment value is
                     ' computed, so the instalments and the loan's service_fee store 0.
                     ServiceFeeAmortization = 0
+                Else
+                    amortization = Math.Round(principal + Interest + ServiceFeeAmortization, 2)
+                    forPayment = amortization
+                    LoanAmnt = Math.Round(addOnN + (addOnN * ServiceFeeRate), 2)
                 End If
 
             Else
@@ -356,10 +360,10 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
                 End If
 
-                ' This holds on every pass, so even the first instalment is dated one step after
-                ' the first-payment date. With a single payment the final branch keeps that date
-                ' unchanged.
-                If count >= 1 Then
+                ' From the second pass on, each instalment is dated one step after the previous
+                ' one, so the first keeps the first-payment date, as in the single-payment case.
+                ' Semi-monthly also runs it on the first pass to snap onto the 15th or month end.
+                If count > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
 
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
@@ -394,9 +398,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 If Not IsDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString) Then
                                     Dim convstr As String = Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-01-" & Year(dateFirstPayment).ToString
                                     Dim newDateConv As Date = CDate(convstr)
-                                    If pay = False Then
-                                        newDateConv = newDateConv.AddMonths(1)
-                                    End If
+                                    newDateConv = newDateConv.AddMonths(1)
                                     newDateConv = newDateConv.AddDays(-1)
                                     dateFirstPayment = newDateConv
                                 Else
