@@ -112,11 +112,11 @@ Partial Public Class frmLoanApplication_NORVEVIA
                 If terms_type = "YEAR" Then
                     TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
-                    If TextBoxTerms.Text = "" Then Exit Sub
-                    TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 30)
+                    If Not IsNumeric(TextBoxTerms.Text) Then Exit Sub
+                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 30
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text = "" Then Exit Sub
-                    TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text))
+                    If Not IsNumeric(TextBoxTerms.Text) Then Exit Sub
+                    TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text)
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
@@ -211,6 +211,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                         MsgBox("No Amortization. Please create it first!.", MsgBoxStyle.Information, Text)
                         Exit Sub
                     End If
+                    Dim was_released As Boolean = CheckBoxReleased.Checked
                     CheckBoxPosted.Checked = True
                     ' A posted loan is always saved with Released cleared.
                     CheckBoxReleased.Checked = False
@@ -224,6 +225,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
                     Else
                         CheckBoxPosted.Checked = False
+                        CheckBoxReleased.Checked = was_released
                     End If
                 End If
             End If
