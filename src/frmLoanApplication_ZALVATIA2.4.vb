@@ -416,7 +416,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        If TextBoxTerms.Text <> "" Then
+        If IsNumeric(TextBoxTerms.Text) Then
             TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
         End If
     End Sub
@@ -443,9 +443,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
     End Sub
 
     Private Sub TextBoxTerms_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxTerms.Validating
-        If TextBoxTerms.Text = "" Then
-            ' An empty term keeps focus in the box. The number of payments is only worked out from
-            ' a filled in term.
+        If Not IsNumeric(TextBoxTerms.Text) Then
+            ' An empty or non-numeric term (a lone ".") keeps focus in the box. The number of
+            ' payments is only worked out from a filled in term.
             e.Cancel = True
         Else
             Calculate_NumberPayment()
@@ -467,12 +467,12 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 If terms_type = "YEAR" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)          'added 20111309
                 ElseIf terms_type = "MONTH" Then
-                    If Not TextBoxTerms.Text = "" Then
-                        TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    If IsNumeric(TextBoxTerms.Text) Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 30
                     End If
                 ElseIf terms_type = "DAY" Then
-                    If Not TextBoxTerms.Text = "" Then
-                        TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If IsNumeric(TextBoxTerms.Text) Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text)
                     End If
                 End If
             Case "MONTHLY"
