@@ -5,8 +5,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
     ''' <summary>
     ''' Books one principal debit line, then one line per open charge of the loan's charges type,
-    ''' and saves them. Each call only appends lines, and existing lines are not removed first. So
-    ''' pressing Compute twice books a second principal line and a second set of charges.
+    ''' and saves them. Each call only appends lines, so a loan whose computed lines are already
+    ''' there gets none again.
     ''' </summary>
     Private Sub ComputeNetProceed()
         Dim dt As New DataTable
@@ -25,6 +25,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
             ' Nothing is computed until a loan id is set.
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
                 Me.Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor appear before the queries and saves block the UI thread.
                 Application.DoEvents()
@@ -126,9 +128,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                             End If
 
                             ' Reset for each charge. When the column is NULL it stays 0, and a
-                            ' DAY-term interest charge at 197 then throws on division by zero. The
-                            ' catch shows the message, but lines already saved by earlier
-                            ' iterations stay in the table.
+                            ' DAY-term interest charge below then uses the 360-day year.
                             days_divisor = 0
                             If IsDBNull(.Rows(i)("days_divisor")) = False Then
                                 days_divisor = CInt(.Rows(i)("days_divisor"))
@@ -199,7 +199,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                                 Case "DAY"
                                                     ' Unlike the 360 used above, this DAY case divides
                                                     ' by the charge's own days_divisor.
-                                                    charge_amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
                                                 Case "YEAR"
@@ -208,7 +208,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                         Else
                                             charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
                                         End If
-                                    Else
+                                    ElseIf CBool(.Rows(i)("percentage")) = True Then
                                         charge_amount = Math.Round(loan_amount * percent, 2)
                                     End If
                                 End If
