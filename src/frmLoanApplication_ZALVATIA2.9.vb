@@ -56,8 +56,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox1stHalf.Text)
+        Dim sdsd As Double = 0
+        sdsd = CDbl(TextBox1stHalf.Text)
         If Not (sdsd >= 1 And sdsd <= 28) Then e.Cancel = True
 
     End Sub
@@ -86,8 +86,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox2ndHalf.Text)
+        Dim sdsd As Double = 0
+        sdsd = CDbl(TextBox2ndHalf.Text)
         If Not (sdsd >= 1 And sdsd <= 31) Then e.Cancel = True
     End Sub
 
