@@ -134,9 +134,14 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                     Application.DoEvents()
                     CheckBoxPosted.Checked = False
                     ' EndEdit commits pending edits in the binding source before Update writes the
-                    ' table.
-                    myBindingSourceLoan.EndEdit()
-                    Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
+                    ' table. A failed save puts the box back.
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     RefreshLoan()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Text)
@@ -189,11 +194,12 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 If CheckBoxCancelled.Checked = True Then
                     If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                         CheckBoxCancelled.Checked = False
-                        ' If SaveDataTable returns False, the checkbox keeps its new state and no
-                        ' message is shown.
+                        ' If SaveDataTable returns False, the checkbox goes back to its stored state.
                         If SaveDataTable() = True Then
                             Me.Cursor = Cursors.Default
                             MsgBox("UN-Cancel successful.", MsgBoxStyle.Information, Me.Text)
+                        Else
+                            CheckBoxCancelled.Checked = True
                         End If
 
                     End If
@@ -209,6 +215,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                         If SaveDataTable() = True Then
                             Me.Cursor = Cursors.Default
                             MsgBox("Cancel successful.", MsgBoxStyle.Information, Me.Text)
+                        Else
+                            CheckBoxCancelled.Checked = False
                         End If
 
                     End If
@@ -372,10 +380,10 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 patientRow("debit2") = 0
                 patientRow("credit2") = 0
                 myDataSetTranDet.Tables(0).Rows.Add(patientRow)
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 myBindingSourceTranDet.MoveLast()
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
 
                 dgvTranDet.Focus()
                 ' Reloads the ledger lines so the grid shows the stored rows.
