@@ -326,6 +326,34 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' A daily term of 1,000 days, shown with its digit grouping ("1,000.00"), gives 1,000 daily
+    ''' payments, not 1.
+    ''' </summary>
+    <Fact>
+    Public Sub DailyPaymentCountReadsAGroupedTermOfDays()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Modified Interest", "Loan Application - ZALVATIA 2"}
+                Dim f As Form = OpenVersion(main, caption)
+                SetField(f, "terms_type", "DAY")
+                CType(Field(f, "TextBoxTerms"), TextBox).Text = "1,000.00"
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                mode.DropDownStyle = ComboBoxStyle.DropDown
+                mode.Text = "DAILY"
+                CallPrivate(f, "Calculate_NumberPayment")
+                want.Add(caption & " 1000")
+                got.Add(caption & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
+    ''' <summary>
     ''' Net Proceeds > Compute books a flat charge of the loan's charges type (150, no percentage, no
     ''' interest rate) at its amount when the loan's account has no interest or service account.
     ''' </summary>
@@ -336,7 +364,7 @@ Public Class LoansTests
         Dim want As New List(Of String), got As New List(Of String)
         Try
             For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share",
-                                           "Loan Application - DM/CM Straight", "Loan Application - Modified Interest"}
+                                           "Loan Application - DM/CM Straight", "Loan Application - Modified Interest", "Loan Application - ZALVATIA 2"}
                 Dim code As String = Unique("F")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
@@ -816,7 +844,8 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Net Proceeds > Compute on ZALVATIA 2 books the principal and the 2% fee of the loan's charges
-    ''' type, then reloads the screen (its dates, Created By and Salary boxes) without an error.
+    ''' type, then reloads the screen (its dates, Created By and Salary boxes) without an error; a
+    ''' second Compute books nothing again.
     ''' </summary>
     <Fact>
     Public Sub ComputeBooksTheNetProceedsAndReloadsTheLoan()
@@ -845,6 +874,11 @@ Public Class LoansTests
             Assert.Equal(13440D, CDec(Scalar("SELECT debit FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, account)))
             Assert.Equal(CStr(Scalar("SELECT user_name FROM users WHERE idusers=@p0", gsUserID)), CType(Field(f, "TextBoxCreatedBy"), TextBox).Text)
             Assert.Equal(#2/5/2026#, CType(Field(f, "DateTimePickerFirstPayment"), DateTimePicker).Value.Date)
+            ' A second Compute books nothing again.
+            Messages.Clear()
+            Raise(f, "ButtonCompute_Click")
+            Assert.Contains("already computed", MessagesText())
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM trandet_netproceed WHERE idloan=@p0", idloan)))
         Finally
             CloseChildren(main)
         End Try
