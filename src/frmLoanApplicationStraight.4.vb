@@ -78,25 +78,25 @@ Partial Public Class frmLoanApplicationStraight
                 ' becomes 182.
                 If terms_type = "YEAR" Then
                     '365 days in a year
-                    If TextBoxTerms.Text <> "" Then
+                    If IsNumeric(TextBoxTerms.Text) Then
                         TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365)
                     End If
                 ElseIf terms_type = "MONTH" Then
                     '30 days in a month
-                    If TextBoxTerms.Text <> "" Then
-                        TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text) * 30)
+                    If IsNumeric(TextBoxTerms.Text) Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 30
                     End If
                 ElseIf terms_type = "DAY" Then
                     '1 terms = 1 number
-                    If TextBoxTerms.Text <> "" Then
-                        TextBoxNumberPayment.Text = CDbl(Val(TextBoxTerms.Text))
+                    If IsNumeric(TextBoxTerms.Text) Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text)
                     End If
                 End If
 
             Case "MONTHLY"
 
                 If terms_type = "YEAR" Then
-                    If TextBoxTerms.Text <> "" Then
+                    If IsNumeric(TextBoxTerms.Text) Then
                         TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
                     End If
                 ElseIf terms_type = "MONTH" Then
@@ -106,7 +106,7 @@ Partial Public Class frmLoanApplicationStraight
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
 
-                    If TextBoxTerms.Text <> "" Then
+                    If IsNumeric(TextBoxTerms.Text) Then
                         TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
                     End If
                 Else
@@ -115,7 +115,7 @@ Partial Public Class frmLoanApplicationStraight
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
 
-                    If TextBoxTerms.Text <> "" Then
+                    If IsNumeric(TextBoxTerms.Text) Then
                         TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
                     End If
                 Else
@@ -125,7 +125,7 @@ Partial Public Class frmLoanApplicationStraight
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
 
-                    If TextBoxTerms.Text <> "" Then
+                    If IsNumeric(TextBoxTerms.Text) Then
                         TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
                     End If
                 Else
