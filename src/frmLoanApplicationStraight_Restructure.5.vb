@@ -164,41 +164,41 @@ Partial Public Class frmLoanApplicationStraight_Restructure
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 If terms_type = "YEAR" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
-                    If TextBoxTerms.Text <> "" Then
-                        TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    If IsNumeric(TextBoxTerms.Text) Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 30
                     End If
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text <> "" Then
-                        TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If IsNumeric(TextBoxTerms.Text) Then
+                        TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text)
                     End If
                 End If
 
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 12
                 ElseIf terms_type = "MONTH" Then
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
                 End If
 
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
 
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 52
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 End If
 
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 4
                 Else
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
