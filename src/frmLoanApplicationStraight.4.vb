@@ -203,7 +203,11 @@ Partial Public Class frmLoanApplicationStraight
 
                         CheckBoxPosted.Checked = True
                         CalculateAmortization()
-                        MsgBox("Post successful.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Text)
+                        If SaveDataTable() Then
+                            MsgBox("Post successful.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Text)
+                        Else
+                            CheckBoxPosted.Checked = False
+                        End If
                     End If
                 End If
             Catch ex As Exception
