@@ -629,9 +629,9 @@ Partial Public Class frmLoanApplicationStraight
 
                             bDebit = .Rows(i).Item("debit")
                             sIDGL4 = .Rows(i).Item("idgl4")
-                            ' The LEFT JOIN gives DBNull when a charge's idgl4 has no gl4 row.
-                            ' Assigning that to a String throws, and the Catch stops the run.
-                            gl4_name = .Rows(i).Item("gl4_name")
+                            ' The LEFT JOIN gives DBNull when a charge's idgl4 has no gl4 row;
+                            ' the name then stays empty.
+                            If Not IsDBNull(.Rows(i).Item("gl4_name")) Then gl4_name = .Rows(i).Item("gl4_name")
                             ' The percent is rounded to 4 places after scaling. Example: 1.5
                             ' becomes 0.015, and 1.23456 becomes 0.0123.
                             dPercent = Math.Round(CDec(.Rows(i).Item("percent")) / 100, 4)
@@ -729,12 +729,10 @@ Partial Public Class frmLoanApplicationStraight
                                             If CBool(dt.Rows(i).Item("percentage")) Then
                                                 Select Case terms_type
                                                     Case "DAY"
-                                                        ' days_divisor must be nonzero here. dTerms is
-                                                        ' Decimal, so a zero or missing divisor throws
-                                                        ' DivideByZeroException, the Catch shows it and no
-                                                        ' further charges are added. Example: 10000 x 0.015
-                                                        ' x (90/360) = 37.50.
-                                                        dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double) * CType(dTerms / days_divisor, Double), 2)
+                                                        ' A zero or missing days_divisor takes the 360-day
+                                                        ' year of the other DAY branches. Example: 10000 x
+                                                        ' 0.015 x (90/360) = 37.50.
+                                                        dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double) * CType(dTerms / If(days_divisor > 0, days_divisor, 360), Double), 2)
                                                     Case "MONTH"
                                                         dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double) * CType(dTerms / 12, Double), 2)
                                                     Case "YEAR"
