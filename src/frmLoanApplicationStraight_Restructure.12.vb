@@ -163,7 +163,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             gl4_name = ""
                             isDebit = dt.Rows(row)("debit")
                             idgl4_analysis = dt.Rows(row)("idgl4")
-                            gl4_name = dt.Rows(row)("gl4_name")
+                            If Not IsDBNull(dt.Rows(row)("gl4_name")) Then gl4_name = dt.Rows(row)("gl4_name")
                             ' The percent is turned into a fraction rounded to 4 places, so 2.5
                             ' gives 0.025 and 1.23456 gives 0.0123. Any digits past the fourth are
                             ' lost before the amount is computed.
@@ -259,11 +259,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                             Select Case terms_type
                                                 Case "DAY"
                                                     ' Outside a restructure, interest is scaled by the
-                                                    ' charge's own days_divisor rather than 360. A zero
-                                                    ' or missing days_divisor makes this Decimal
-                                                    ' division throw, the Catch below reports it, and
-                                                    ' lines already saved stay saved.
-                                                    computed_amount = Math.Round(principal * proceed_decimal * (terms_applied / days_divisor), 2)
+                                                    ' charge's own days_divisor rather than 360; a zero
+                                                    ' or missing days_divisor takes 360.
+                                                    computed_amount = Math.Round(principal * proceed_decimal * (terms_applied / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     computed_amount = Math.Round(principal * proceed_decimal * (terms_applied / 12), 2)
                                                 Case "YEAR"
