@@ -392,6 +392,43 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
+    ''' <summary>
+    ''' Net Proceeds > Compute a second time on Loan Application - Straight and - Restructure Straight
+    ''' books the principal and the flat charge of the loan's charges type once, not twice.
+    ''' </summary>
+    <Fact>
+    Public Sub ComputeAgainBooksTheNetProceedsOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
+                Dim code As String = Unique("W")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code & "L")
+                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
+                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
+                Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
+                Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, percent, percentage, amount, debit, net_proceed) SELECT @p0, idgl4, 0, 0, 150, 0, 1 FROM gl4 WHERE gl4_code=@p1", charges, code & "C")
+                Dim idloan As Integer = NewLoan(12000D)
+                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
+                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
+                Dim f As Form = OpenVersion(main, caption)
+                SetField(f, "Loan_ID", idloan)
+                CallPrivate(f, "RefreshLoan")
+                Messages.Clear()
+                Raise(f, "ButtonCompute_Click")
+                Raise(f, "ButtonCompute_Click")
+                want.Add(caption & ": 2 lines, 150.00 credit")
+                got.Add(caption & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' lines, ',ROUND(SUM(credit),2),' credit') FROM trandet_netproceed WHERE idloan=@p0", idloan)) & If(MessagesText() = "", "", " " & MessagesText()))
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
     <Fact>
     Public Sub TotalInterestFollowsTheRateAndTermUnits()
         EnsureAdmin()
