@@ -429,6 +429,46 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
+    ''' <summary>
+    ''' Loan Application - Straight and - Restructure Straight: a daily loan of 1,000 days (the term box
+    ''' shows 1,000.00) is 1,000 payments, not 1; a year term box holding only "." counts nothing and
+    ''' throws nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub DailyTermOfAThousandDaysIsAThousandPayments()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
+                Dim f As Form = OpenVersion(main, caption)
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                mode.DropDownStyle = ComboBoxStyle.DropDown
+                mode.Text = "DAILY"
+                Dim count As TextBox = CType(Field(f, "TextBoxNumberPayment"), TextBox)
+                For Each run As String() In {New String() {"DAY", "1,000.00", "1000"}, New String() {"YEAR", ".", "unchanged"}}
+                    SetField(f, "terms_type", run(0))
+                    CType(Field(f, "TextBoxTerms"), TextBox).Text = run(1)
+                    count.Text = "unchanged"
+                    Dim result As String
+                    Try
+                        CallPrivate(f, "Calculate_NumberPayment")
+                        result = count.Text
+                    Catch ex As Reflection.TargetInvocationException
+                        result = ex.InnerException.Message
+                    End Try
+                    want.Add(caption & " " & run(0) & " " & run(1) & ": " & run(2))
+                    got.Add(caption & " " & run(0) & " " & run(1) & ": " & result)
+                Next
+                CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
     <Fact>
     Public Sub TotalInterestFollowsTheRateAndTermUnits()
         EnsureAdmin()
