@@ -303,6 +303,11 @@ Partial Public Class frmLoanApplication_Restructure2
             Exit Sub
         End If
 
+        If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
         ' The number of checks may not exceed the number of payments (row 0 of the
         ' amortization is the opening balance).
         If myDataSetAmortization.Tables(0).Rows.Count - 1 < TextBoxNumberCheckToIssue.Text Then
