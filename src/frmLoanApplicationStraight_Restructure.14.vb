@@ -13,9 +13,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Dim current_service_fee As Double = 0
             ' Each part is rounded to 2 places before summing. 1000.004 + 50.126 + 10 gives
             ' 1000.00 + 50.13 + 10.00 = 1060.13.
-            current_principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            current_interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            current_service_fee = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            current_principal = Math.Round(CDbl(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value)), 2)
+            current_interest = Math.Round(CDbl(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value)), 2)
+            current_service_fee = Math.Round(CDbl(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value)), 2)
 
             sum_amount = Math.Round(sum_amount + current_service_fee, 2)
             .CurrentRow.Cells("check_amount").Value = current_principal + current_interest + current_service_fee
@@ -31,11 +31,11 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     ' Lets pending messages run so the form repaints after the dialog closes,
                     ' before the row is written.
                     System.Windows.Forms.Application.DoEvents()
-                    With Me.myDataSetPDC.Tables(0)
-                        ' Writes by binding position into the table's row index. These match only
-                        ' while the grid view is neither sorted nor filtered.
-                        .Rows(Me.myBindingSourcePDC.Position)("idbank") = Me.fSelectBankPDC.Idbank_return
-                        .Rows(Me.myBindingSourcePDC.Position)("bankname") = Me.fSelectBankPDC.bankname_return
+                    With CType(Me.myBindingSourcePDC.Current, DataRowView).Row
+                        ' Writes to the table row behind the binding's current item, so a sorted
+                        ' grid still writes the selected row.
+                        .Item("idbank") = Me.fSelectBankPDC.Idbank_return
+                        .Item("bankname") = Me.fSelectBankPDC.bankname_return
                     End With
                     Me.Validate()
                     Me.myBindingSourcePDC.EndEdit()
@@ -49,6 +49,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
         If TypeOf e.Control Is TextBox Then
             With Me.DataGridViewPDC
                 Dim tb As TextBox = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
 
                 ' Only the service-fee and check-amount cells get the decimal-only key filter.
                 If .CurrentRow.Cells("service_fee").Selected = True Or _
@@ -67,9 +68,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     If .Cells("bankname").Selected = True Then
                         If Me.fSelectBankPDC.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                             System.Windows.Forms.Application.DoEvents()
-                            With Me.myDataSetPDC.Tables(0)
-                                .Rows(Me.myBindingSourcePDC.Position)("idbank") = Me.fSelectBankPDC.Idbank_return
-                                .Rows(Me.myBindingSourcePDC.Position)("bankname") = Me.fSelectBankPDC.bankname_return
+                            With CType(Me.myBindingSourcePDC.Current, DataRowView).Row
+                                .Item("idbank") = Me.fSelectBankPDC.Idbank_return
+                                .Item("bankname") = Me.fSelectBankPDC.bankname_return
                             End With
                             Me.Validate()
                             Me.myBindingSourcePDC.EndEdit()
@@ -103,8 +104,13 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Exit Sub
         End If
 
-        ' The check count is limited by the total number of amortization rows.
-        If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+        If Not IsNumeric(Me.TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
+            Exit Sub
+        End If
+        ' The check count is limited by the payments (row 0 of the amortization is the opening
+        ' balance) not yet covered by checks.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < Me.myDataSetPDC.Tables(0).Rows.Count + CDbl(TextBoxNumberCheckToIssue.Text) Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
@@ -183,6 +189,12 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 End If
             End With
         Catch ex As Exception
+            ' The checks added before the failure are taken out again, unsaved.
+            With Me.myDataSetPDC.Tables(0)
+                For i As Integer = .Rows.Count - 1 To pdc_number_of_rows Step -1
+                    If .Rows(i).RowState = DataRowState.Added Then .Rows(i).Delete()
+                Next
+            End With
             MsgBox(ex.Message)
         End Try
     End Sub
