@@ -88,6 +88,11 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
             If fSelectBank.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Application.DoEvents()
+                ' A check picked for another bank does not belong to this one.
+                If IDBank <> fSelectBank.Idbank_return Then
+                    IDCheck = Nothing
+                    TextBoxCheckNumber.Text = ""
+                End If
                 IDBank = fSelectBank.Idbank_return
                 IDBankGL = fSelectBank.Idgl4_return
                 TextBoxBank.Text = fSelectBank.bankname_return
@@ -479,9 +484,9 @@ Partial Public Class frmLoanApplication_NORVEVIA
         With DataGridViewPDC
 
             Dim TotalCheck As Double = 0.0
-            Dim NewPrincipal As Double = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            Dim NewInterest As Double = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            Dim NewServiceFee As Double = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            Dim NewPrincipal As Double = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0.0, CDbl(.CurrentRow.Cells("principal").Value)), 2)
+            Dim NewInterest As Double = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0.0, CDbl(.CurrentRow.Cells("interest").Value)), 2)
+            Dim NewServiceFee As Double = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0.0, CDbl(.CurrentRow.Cells("service_fee").Value)), 2)
 
 
             TotalCheck = Math.Round((TotalCheck + NewServiceFee), 2)
@@ -493,7 +498,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
     ''' <summary>
     ''' Double-clicking the bank-name cell opens the bank picker. The choice is written to the row
-    ''' at the binding source position and saved at once.
+    ''' behind the binding source's current item (the selected row, sorted or not) and saved at once.
     ''' </summary>
     Private Sub DataGridViewPDC_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridViewPDC.DoubleClick
         If CheckBoxPosted.Checked Then Exit Sub
@@ -504,8 +509,8 @@ Partial Public Class frmLoanApplication_NORVEVIA
             If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Application.DoEvents()
                 With myDataSetPDC.Tables(0)
-                    .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                    .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                    CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                    CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                 End With
                 Me.Validate()
                 myBindingSourcePDC.EndEdit()
@@ -544,8 +549,8 @@ Partial Public Class frmLoanApplication_NORVEVIA
                     If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Application.DoEvents()
                         With myDataSetPDC.Tables(0)
-                            .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                            .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                            CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                            CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                         End With
                         Me.Validate()
                         myBindingSourcePDC.EndEdit()
