@@ -419,9 +419,9 @@ Partial Public Class frmLoanApplicationCar
             Dim thirdvalue As Double = 0
             Dim fourth_value As Double = 0
 
-            secondvalue = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            thirdvalue = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            fourth_value = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            secondvalue = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            thirdvalue = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
+            fourth_value = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
 
             firstvalue = Math.Round(firstvalue + fourth_value, 2)
 
@@ -438,8 +438,8 @@ Partial Public Class frmLoanApplicationCar
                 If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Application.DoEvents()
                     With myDataSetPDC.Tables(0)
-                        .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                        .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                     End With
                     Me.Validate()
                     myBindingSourcePDC.EndEdit()
@@ -472,8 +472,8 @@ Partial Public Class frmLoanApplicationCar
                         If fSelectBankPDC.ShowDialog = Windows.Forms.DialogResult.OK Then
                             Application.DoEvents()
                             With myDataSetPDC.Tables(0)
-                                .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                             End With
                             Me.Validate()
                             myBindingSourcePDC.EndEdit()

@@ -26,7 +26,13 @@ Partial Public Class frmLoanApplicationCar
       MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+    If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    ' Row 0 of the schedule is the opening balance; the new checks pay the rows after the
+    ' existing checks.
+    If myDataSetAmortization.Tables(0).Rows.Count - 1 < myDataSetPDC.Tables(0).Rows.Count + CDbl(TextBoxNumberCheckToIssue.Text) Then
       MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
