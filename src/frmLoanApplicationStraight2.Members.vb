@@ -21,7 +21,13 @@ Partial Public Class frmLoanApplicationStraight2
       MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+    If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    ' Row 0 of the schedule is the opening balance; the new checks pay the rows after the
+    ' existing checks.
+    If myDataSetAmortization.Tables(0).Rows.Count - 1 < myDataSetPDC.Tables(0).Rows.Count + CDbl(TextBoxNumberCheckToIssue.Text) Then
       MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
@@ -218,9 +224,14 @@ Partial Public Class frmLoanApplicationStraight2
             Exit Sub
         End If
 
-        ' The text is compared with the row count as a number, so this check runs before the empty
-        ' and zero checks below.
-        If myDataSetAmortization.Tables(0).Rows.Count < TextBoxNumberCheckToIssue.Text Then
+        If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        ' The text is compared with the payments (row 0 of the schedule is the opening balance)
+        ' as a number, so this check runs before the empty and zero checks below.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < TextBoxNumberCheckToIssue.Text Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
             Exit Sub
         End If
@@ -542,9 +553,9 @@ Partial Public Class frmLoanApplicationStraight2
 
             ' Each part is rounded to 2 places before summing. For example, 1000.004 + 85.5 + 10
             ' gives a check amount of 1095.5.
-            principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            service_fee = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            principal = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            interest = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
+            service_fee = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
 
             interest_sum = Math.Round(interest_sum + service_fee, 2)
 
@@ -567,8 +578,8 @@ Partial Public Class frmLoanApplicationStraight2
                     With myDataSetPDC.Tables(0)
                         ' The row is found by the binding source position. That index matches the
                         ' DataTable row only while the grid is neither sorted nor filtered.
-                        .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                        .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                     End With
 
                     Me.Validate()
@@ -584,6 +595,7 @@ Partial Public Class frmLoanApplicationStraight2
         If TypeOf e.Control Is TextBox Then
             With Me.DataGridViewPDC
                 Dim tb As TextBox = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
@@ -608,8 +620,8 @@ Partial Public Class frmLoanApplicationStraight2
                                 ' The row is found by the binding source position. That index
                                 ' matches the DataTable row only while the grid is neither sorted
                                 ' nor filtered.
-                                .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                             End With
 
                             Me.Validate()
@@ -736,7 +748,7 @@ Partial Public Class frmLoanApplicationStraight2
             e.KeyChar = ""
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) <> 0 Then
 
                 e.KeyChar = ""
 
@@ -863,7 +875,7 @@ Partial Public Class frmLoanApplicationStraight2
             e.KeyChar = ""
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) <> 0 Then
 
                 e.KeyChar = ""
 
