@@ -21,7 +21,13 @@ Partial Public Class frmLoanApplicationStraight2New
       MsgBox("Please complete all parameters. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
-    If myDataSetAmortization.Tables(0).Rows.Count < CDbl(TextBoxNumberCheckToIssue.Text) Then
+    If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+      MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+      Exit Sub
+    End If
+    ' Row 0 of the schedule is the opening balance; the new checks pay the rows after the
+    ' existing checks.
+    If myDataSetAmortization.Tables(0).Rows.Count - 1 < myDataSetPDC.Tables(0).Rows.Count + CDbl(TextBoxNumberCheckToIssue.Text) Then
       MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
       Exit Sub
     End If
@@ -218,9 +224,14 @@ Partial Public Class frmLoanApplicationStraight2New
             Exit Sub
         End If
 
-        ' The text is compared with the row count as a number, so this check runs before the empty
-        ' and zero checks below.
-        If myDataSetAmortization.Tables(0).Rows.Count < TextBoxNumberCheckToIssue.Text Then
+        If Not IsNumeric(TextBoxNumberCheckToIssue.Text) Then
+            MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+
+        ' The text is compared with the payments (row 0 of the schedule is the opening balance)
+        ' as a number, so this check runs before the empty and zero checks below.
+        If myDataSetAmortization.Tables(0).Rows.Count - 1 < TextBoxNumberCheckToIssue.Text Then
             MsgBox("Number of checks is more than amortization. ", MsgBoxStyle.Information, Text)
             Exit Sub
         End If
@@ -550,9 +561,9 @@ Partial Public Class frmLoanApplicationStraight2New
 
             ' Each part is rounded to 2 places before summing. For example, 1000.004 + 85.5 + 10
             ' gives a check amount of 1095.5.
-            principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            service_fee = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            principal = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            interest = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
+            service_fee = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
 
             interest_sum = Math.Round(interest_sum + service_fee, 2)
 
@@ -575,8 +586,8 @@ Partial Public Class frmLoanApplicationStraight2New
                     With myDataSetPDC.Tables(0)
                         ' The row is found by the binding source position. That index matches the
                         ' DataTable row only while the grid is neither sorted nor filtered.
-                        .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                        .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                     End With
 
                     Me.Validate()
@@ -592,6 +603,7 @@ Partial Public Class frmLoanApplicationStraight2New
         If TypeOf e.Control Is TextBox Then
             With Me.DataGridViewPDC
                 Dim tb As TextBox = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
@@ -616,8 +628,8 @@ Partial Public Class frmLoanApplicationStraight2New
                                 ' The row is found by the binding source position. That index
                                 ' matches the DataTable row only while the grid is neither sorted
                                 ' nor filtered.
-                                .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                             End With
 
                             Me.Validate()
@@ -727,7 +739,7 @@ Partial Public Class frmLoanApplicationStraight2New
             e.KeyChar = ""
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) <> 0 Then
 
                 e.KeyChar = ""
 
@@ -821,7 +833,7 @@ Partial Public Class frmLoanApplicationStraight2New
             e.KeyChar = ""
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) <> 0 Then
 
                 e.KeyChar = ""
 
