@@ -492,9 +492,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
             ' Each part is rounded to 2 places before summing. For example, 1000.126, 50.5 and 25
             ' give 1000.13 + 50.50 + 25.00 = 1075.63.
-            p = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            i = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            s = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            p = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            i = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
+            s = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
 
             total = Math.Round(total + s, 2)
 
@@ -525,8 +525,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                         ' Position indexes the table directly. This picks the edited row only
                         ' while the binding source stays unsorted and unfiltered.
-                        .Rows(myBindingSourcePDC.Position).Item("idbank") = fSelectBankPDC.Idbank_return
-                        .Rows(myBindingSourcePDC.Position).Item("bankname") = fSelectBankPDC.bankname_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
+                        CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
 
 
                     End With
@@ -551,6 +551,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             With DataGridViewPDC
 
                 Dim eTextBox As TextBox = CType(e.Control, TextBox)
+                RemoveHandler eTextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
 
                 ' Only the service_fee and check_amount cells get the decimal-only key filter.
                 If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
@@ -580,8 +581,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                             With myDataSetPDC.Tables(0)
 
-                                .Rows(myBindingSourcePDC.Position).Item("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position).Item("bankname") = fSelectBankPDC.bankname_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
 
 
                             End With
@@ -641,7 +642,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         End If
 
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) Then
+            If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) Then
                 e.KeyChar = ""
             End If
         End If
@@ -733,7 +734,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         End If
 
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) Then
                 e.KeyChar = ""
             End If
         End If
