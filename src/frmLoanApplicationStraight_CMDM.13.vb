@@ -162,9 +162,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
       Dim amount_interest As Double = 0
       Dim amount_service_fee As Double = 0
 
-      amount_principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-      amount_interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-      amount_service_fee = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+      amount_principal = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+      amount_interest = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
+      amount_service_fee = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
       total_check = Math.Round(total_check + amount_service_fee, 2)
 
       ' Each part is rounded to 2 places first, e.g. 833.33 + 125.004 + 50 gives 833.33 + 125.00 +
@@ -182,8 +182,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
           With myDataSetPDC.Tables(0)
             ' The binding source Position indexes the table rows directly. This only lines up
             ' while the binding source is neither sorted nor filtered.
-            .Rows(myBindingSourcePDC.Position).Item("idbank") = fSelectBankPDC.Idbank_return
-            .Rows(myBindingSourcePDC.Position).Item("bankname") = fSelectBankPDC.bankname_return
+            CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
+            CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
           End With
           Validate()
           myBindingSourcePDC.EndEdit()
@@ -219,8 +219,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             If fSelectBankPDC.ShowDialog() = Windows.Forms.DialogResult.OK Then
               Application.DoEvents()
               With myDataSetPDC.Tables(0)
-                .Rows(myBindingSourcePDC.Position).Item("idbank") = fSelectBankPDC.Idbank_return
-                .Rows(myBindingSourcePDC.Position).Item("bankname") = fSelectBankPDC.bankname_return
+                CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
+                CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
               End With
               Validate()
               myBindingSourcePDC.EndEdit()
