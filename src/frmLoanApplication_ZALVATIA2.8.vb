@@ -448,7 +448,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             e.KeyChar = ""
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxCheckNumberPDC.Text, ".", CompareMethod.Text) <> 0 Then
 
                 e.KeyChar = ""
 
@@ -465,8 +465,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
             ' Each part is rounded to 2 places before summing. For example, 1000.004 + 85.5 + 10
             ' gives a check amount of 1095.5.
-            principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
+            principal = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            interest = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
             service_fee = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
 
             interest_sum = Math.Round(interest_sum + service_fee, 2)
@@ -505,6 +505,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         If TypeOf e.Control Is TextBox Then
             With Me.DataGridViewPDC
                 Dim tb As TextBox = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("service_fee").Selected = True Or .CurrentRow.Cells("check_amount").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
@@ -556,7 +557,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             e.KeyChar = ""
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) <> 0 Then
 
                 e.KeyChar = ""
 
