@@ -436,8 +436,8 @@ Partial Public Class frmLoanApplicationHousing
             Dim _service_fee As Double = 0
             ' Each part is rounded to cents before the sum, e.g. 1000.00 + 125.50 + 20.00 gives a
             ' check amount of 1145.50.
-            principal = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            interest = Math.Round(.CurrentRow.Cells("interest").Value, 2)
+            principal = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            interest = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
             _service_fee = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
             total = Math.Round(total + _service_fee, 2)
             .CurrentRow.Cells("check_amount").Value = principal + interest + _service_fee
