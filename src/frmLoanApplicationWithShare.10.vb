@@ -525,9 +525,9 @@ Partial Public Class frmLoanApplicationWithShare
             Dim interest_temp As Double = 0
             Dim service_fee_temp As Double = 0
 
-            principal_temp = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            interest_temp = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            service_fee_temp = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            principal_temp = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            interest_temp = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
+            service_fee_temp = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
             sum = Math.Round(sum + service_fee_temp, 2)
             .CurrentRow.Cells("check_amount").Value = principal_temp + interest_temp + service_fee_temp
         End With

@@ -398,8 +398,8 @@ Partial Public Class frmLoanApplicationWithShare
                                 ' The row is found by the binding source position. That index
                                 ' matches the DataTable row only while the grid is neither sorted
                                 ' nor filtered.
-                                .Rows(myBindingSourcePDC.Position)("idbank") = fSelectBankPDC.Idbank_return
-                                .Rows(myBindingSourcePDC.Position)("bankname") = fSelectBankPDC.bankname_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
+                                CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                             End With
 
                             Me.Validate()
@@ -600,7 +600,7 @@ Partial Public Class frmLoanApplicationWithShare
             e.KeyChar = ""
         End If
         If Asc(e.KeyChar) = 46 Then
-            If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
+            If InStr(TextBoxNumberCheckToIssue.Text, ".", CompareMethod.Text) <> 0 Then
 
                 e.KeyChar = ""
 
