@@ -556,9 +556,9 @@ Partial Public Class frmLoanApplication_Restructure
 
             ' Each part is rounded to 2 places before summing. For example, 1000.126, 50.5 and 25
             ' give 1000.13 + 50.50 + 25.00 = 1075.63.
-            p = Math.Round(.CurrentRow.Cells("principal").Value, 2)
-            i = Math.Round(.CurrentRow.Cells("interest").Value, 2)
-            If Not IsDBNull(.CurrentRow.Cells("service_fee").Value) Then s = Math.Round(.CurrentRow.Cells("service_fee").Value, 2)
+            p = Math.Round(If(IsDBNull(.CurrentRow.Cells("principal").Value), 0, .CurrentRow.Cells("principal").Value), 2)
+            i = Math.Round(If(IsDBNull(.CurrentRow.Cells("interest").Value), 0, .CurrentRow.Cells("interest").Value), 2)
+            If Not IsDBNull(.CurrentRow.Cells("service_fee").Value) Then s = Math.Round(If(IsDBNull(.CurrentRow.Cells("service_fee").Value), 0, .CurrentRow.Cells("service_fee").Value), 2)
 
             total = Math.Round(total + s, 2)
 
