@@ -522,7 +522,9 @@ Public Class LoansTests
         Dim checks As String = "SELECT CONCAT(COUNT(*),' ',COUNT(DISTINCT pay_no),' ',MIN(pay_no),' ',MAX(pay_no),' ',MIN(check_date),' ',SUM(check_amount=0)) FROM pdc WHERE idloan=@p0"
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - Housing", "Loan Application - DM/CM Straight", "Loan Application - Modified Interest"}
+            For Each caption As String In {"Loan Application - Housing", "Loan Application - DM/CM Straight", "Loan Application - Modified Interest",
+                                            "Loan Application - Restructure Straight", "Loan Application - Restructure", "Loan Application - Restructure 2",
+                                            "Loan Application - With Share", "Loan Application - Car", "Loan Application", "Loan Application New"}
                 Dim idloan As Integer = NewLoan(12000D)
                 Dim f As Form = OpenVersion(main, caption)
                 CreateSchedule(f, idloan, False, True)
