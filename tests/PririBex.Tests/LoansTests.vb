@@ -555,6 +555,47 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' A post-dated check's principal cell cleared in the grid and left counts as 0: the check
+    ''' amount is the 120 interest of the payment (12,000 at 1% a month, no fee), no error.
+    ''' </summary>
+    <Fact>
+    Public Sub ClearedPostDatedCheckCellCountsAsZero()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Housing", "Loan Application - DM/CM Straight", "Loan Application - Modified Interest",
+                                            "Loan Application - Restructure Straight", "Loan Application - Restructure", "Loan Application - Restructure 2",
+                                            "Loan Application - With Share", "Loan Application - Car", "Loan Application", "Loan Application New",
+                                            "Loan Application - With Benefits Deduction", "Loan Application - ZALVATIA 2", "Loan Application - ZALVATIA"}
+                Dim f As Form = OpenVersion(main, caption)
+                CreateSchedule(f, NewLoan(12000D), False, True)
+                Dim boxes As String() = {"TextBoxCheckNumberPDC", "1001", "TextBoxBankAccount", "123-456", "TextBoxBankName", "BANK", "TextBoxNumberCheckToIssue", "12"}
+                For i As Integer = 0 To boxes.Length - 1 Step 2
+                    CType(Field(f, boxes(i)), TextBox).Text = boxes(i + 1)
+                Next
+                Raise(f, "ButtonCreatePDC_Click")
+                Dim grid As DataGridView = CType(Field(f, "DataGridViewPDC"), DataGridView)
+                Dim result As String
+                Try
+                    grid.CurrentCell = grid.Rows(0).Cells("principal")
+                    grid.CurrentCell.Value = DBNull.Value
+                    Raise(f, "DataGridViewPDC_CellEndEdit", New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, 0))
+                    result = CDec(grid.Rows(0).Cells("check_amount").Value).ToString("0.00")
+                Catch ex As Exception
+                    result = If(ex.InnerException, ex).Message
+                End Try
+                want.Add(caption & ": 120.00")
+                got.Add(caption & ": " & result)
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
+    ''' <summary>
     ''' Loan Application - Housing, Compute: a charge to an account the client already has a register
     ''' for is booked on that register, at its amount.
     ''' </summary>
