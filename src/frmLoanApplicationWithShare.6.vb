@@ -130,6 +130,7 @@ Partial Public Class frmLoanApplicationWithShare
                 Else
                     ' The rows pay the fee, so the balance starts at the loan plus the fee.
                     total_balance = System.Math.Round((orig_balance + (orig_balance * service_fee_rate)), 2)
+                    total_amortization = System.Math.Round((principal + total_service_fee), 2)
                 End If
             Else
                 'interest on arrears
