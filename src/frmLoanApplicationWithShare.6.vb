@@ -143,11 +143,9 @@ Partial Public Class frmLoanApplicationWithShare
 
                             'no changes
                         Case "MONTH"
-                            ' Months become years rounded to 2 places, e.g. 7 months gives 0.58,
-                            ' and 10,000 at 12% gives 696. terms keeps this value, and LUMPSUM
-                            ' dates later add it as days.
-                            terms = System.Math.Round(terms / 12, 2)
-                            interest_amount = System.Math.Round((orig_balance * interest_rate * terms), 2)
+                            ' Months become years, e.g. 7 months gives 7/12, and 10,000 at 12%
+                            ' gives 700. terms stays in months.
+                            interest_amount = System.Math.Round((orig_balance * interest_rate * (terms / 12)), 2)
                         Case "DAY"
                             ' A 360-day year is used: 10,000 at 12% for 90 days gives 300.
                             terms = System.Math.Round(terms, 0)
