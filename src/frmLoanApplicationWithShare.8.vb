@@ -144,11 +144,10 @@ Partial Public Class frmLoanApplicationWithShare
                 'should be reg loan amount
                 total_loan_amount = principal_temp
 
-                ' In add-on mode the total interest is part of the amount owed. In deducted mode
-                ' only the principal is carried, and the per-payment interest starts at zero.
-                If RadioButtonAddOn1.Checked Then
-                    total_loan_amount = principal_temp + total_interest
-                Else
+                ' Only the principal is carried, in add-on mode too: every row pays interest on
+                ' the balance, so the add-on total in it would be billed again as principal. In
+                ' deducted mode the per-payment interest starts at zero.
+                If Not RadioButtonAddOn1.Checked Then
                     condi_interest = 0.0
                 End If
 
@@ -165,8 +164,8 @@ Partial Public Class frmLoanApplicationWithShare
                 End If
 
 
-                ' The declining balance starts from the full amount owed, so any add-on interest
-                ' and the amortized fee also earn interest each period.
+                ' The declining balance starts from the loan plus the amortized fee, and each row
+                ' takes its principal and its fee share off it.
                 balance_loan_amount = total_loan_amount
 
                 With cmd
