@@ -670,6 +670,8 @@ Partial Public Class frmLoanApplicationWithShare
                         Add_Audit_Trail(audit_activity, "LOAN", audit_str)
 
                         MsgBox("UN-Cancel successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxCancelled.Checked = True
                     End If
 
                 End If
@@ -689,6 +691,8 @@ Partial Public Class frmLoanApplicationWithShare
                         Add_Audit_Trail(audit_activity, "LOAN", audit_str)
 
                         MsgBox("Cancel successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxCancelled.Checked = False
                     End If
 
                 End If
