@@ -17,6 +17,8 @@ Partial Public Class frmLoanApplicationWithShare
             If Not (gbAdminStatus Or AddRight) Then Exit Sub
             If CheckBoxPosted.Checked = True Then Exit Sub
             If Loan_ID <= 0 Then Exit Sub
+            ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+            If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
 
             Cursor = Cursors.WaitCursor
             ' Lets the wait cursor paint before the database work blocks the UI thread.
