@@ -101,11 +101,10 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             total_int = Compute_TotalInterest()
             int = Math.Round(total_int / noofpayment_amount, 2)
             total_loan_amount = loan_amount
-            ' Add-on folds the whole interest into the opening balance. With deducted interest the
-            ' balance starts at the loan amount.
-            If RadioButtonAddOn1.Checked Then
-                total_loan_amount = loan_amount + total_int
-            Else
+            ' The balance starts at the loan amount, with add-on interest too: every instalment
+            ' pays interest on the balance, so the add-on total in it would be billed again as
+            ' principal.
+            If Not RadioButtonAddOn1.Checked Then
                 int = 0
             End If
             ' service_fee_amount is the whole fee added to the opening balance, and
