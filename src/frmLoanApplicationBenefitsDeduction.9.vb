@@ -433,12 +433,13 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             If CheckBoxCancelled.Checked Then
                 If MsgBox("Do you want to UN-CANCEL this document?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                     ' The box is set before SaveDataTable so the save carries the new state. When
-                    ' the save returns False, no message is shown and the box keeps the new value
-                    ' on screen.
+                    ' the save returns False, the box is set back.
                     CheckBoxCancelled.Checked = False
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
                         MsgBox("UN-Cancel successful.", MsgBoxStyle.Information, Me.Text)
+                    Else
+                        CheckBoxCancelled.Checked = True
                     End If
                 End If
             Else
@@ -450,6 +451,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
                         MsgBox("Cancel successful.", MsgBoxStyle.Information, Me.Text)
+                    Else
+                        CheckBoxCancelled.Checked = False
                     End If
                 End If
             End If
