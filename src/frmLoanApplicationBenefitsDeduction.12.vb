@@ -178,13 +178,13 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 Else
                                     ' With no interest or service code, only interest_rate charges
                                     ' are prorated, and DAY terms divide by this charge's
-                                    ' days_divisor instead of 360. Example: 10,000 at 3% for 90
-                                    ' days with a divisor of 360 gives 75.00.
+                                    ' days_divisor instead of 360 (360 when it has none). Example:
+                                    ' 10,000 at 3% for 90 days with a divisor of 360 gives 75.00.
                                     If interest_rate = True Then
                                         If .Rows(i)("percentage") Then
                                             Select Case terms_type
                                                 Case "DAY"
-                                                    amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                    amount = Math.Round(loan_amount * percent * (terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     amount = Math.Round(loan_amount * percent * (terms / 12), 2)
                                                 Case "YEAR"
