@@ -5,7 +5,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     ''' <summary>
     ''' Adds one principal debit line, then one line per open charge of the loan's charge type, and
-    ''' saves them. Running it again adds another full set of lines.
+    ''' saves them. A loan that already has its computed lines gets none again (Delete All clears them).
     ''' </summary>
     Private Sub ComputeNetProceed()
         Dim myDataTable As New DataTable
@@ -22,6 +22,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
             ' A Loan_ID of zero means no loan is loaded, so nothing is computed.
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
                 Me.Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor show before the queries and saves start.
                 Application.DoEvents()
