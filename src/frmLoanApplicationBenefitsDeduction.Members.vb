@@ -658,7 +658,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     ' TextBoxInterestRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
-    If TextBoxInterestRate.Text <> "" Then TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxInterestRate.Text) Then TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxInterestRate.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -691,7 +691,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     ' TextBoxLoanAmount.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxLoanAmount_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.LostFocus
-    If TextBoxLoanAmount.Text <> "" Then TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxLoanAmount.Text) Then TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxLoanAmount.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -842,7 +842,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     ' TextBoxServiceFeeFixAmt.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeFixAmt_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
-    If TextBoxServiceFeeFixAmt.Text <> "" Then TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeFixAmt.Text) Then TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeFixAmt.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -874,7 +874,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
     ' TextBoxServiceFeeRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
     ' Rates keep four decimal places and amounts keep two, matching the TextChanged handlers.
-    If TextBoxServiceFeeRate.Text <> "" Then TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeRate.Text) Then TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeRate.TextChanged: as in frmLoanApplicationStraight_CMDM
