@@ -213,7 +213,12 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     ' EndEdit commits the changed checkbox value to the bound row, so Update
                     ' writes the un-posted state.
                     myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Try
+                        myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Text)
                 End If
@@ -227,6 +232,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                         MsgBox("No Amortization. Please create it first!.", MsgBoxStyle.Information, Text)
                         Exit Sub
                     End If
+                    Dim was_released As Boolean = CheckBoxReleased.Checked
                     CheckBoxPosted.Checked = True
                     CheckBoxReleased.Checked = False
 
@@ -237,6 +243,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
                     Else
                         CheckBoxPosted.Checked = False
+                        CheckBoxReleased.Checked = was_released
                     End If
                 End If
             End If
