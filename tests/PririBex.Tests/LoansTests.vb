@@ -882,6 +882,45 @@ Public Class LoansTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 12,000 at 12% a year with the 2% fee amortized bills the loan, its interest and the fee once:
+    ''' diminishing with add-on interest as diminishing alone (the add-on total is not in the
+    ''' balance again), straight deducted with the 20 fee in the 1,020 amortization, straight add-on
+    ''' over 7 months 840 interest (not 835.20 from 0.58 of a year).
+    ''' </summary>
+    <Fact>
+    Public Sub SchedulesBillTheLoanItsInterestAndTheFeeOnce()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share"}
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenVersion(main, caption)
+                Messages.Clear()
+                CreateSchedule(f, idloan, True, True)
+                want.Add(caption & " diminishing add-on: 12 2026-02-05 12000.00 795.60 240.00 0.00 " & caption & ": Amortization created successfully.")
+                got.Add(caption & " diminishing add-on: " & Schedule(idloan) & " " & MessagesText())
+                idloan = NewLoan(12000D)
+                Messages.Clear()
+                CreateSchedule(f, idloan, False, False)
+                want.Add(caption & " straight deducted: 12 2026-02-05 12000.00 0.00 240.00 0.00 1020.00")
+                got.Add(caption & " straight deducted: " & Schedule(idloan) & " " & CStr(Scalar("SELECT ROUND(amortization,2) FROM loan WHERE idloan=@p0", idloan)))
+                CType(Field(f, "RadioButtonAddOn1"), RadioButton).Checked = True
+                CType(Field(f, "TextBoxTerms"), TextBox).Text = "7"
+                CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "7"
+                CreateAgain(f)
+                want.Add(caption & " straight add-on 7 months: 7 840.00 0.00")
+                Dim made As String() = Schedule(idloan).Split(" "c)
+                got.Add(caption & " straight add-on 7 months: " & made(0) & " " & made(3) & " " & made(5))
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
     <Fact>
     Public Sub ReleaseMonitorReleasesOnlyAPostedLoan()
         EnsureAdmin()
