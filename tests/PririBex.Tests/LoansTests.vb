@@ -382,6 +382,8 @@ Public Class LoansTests
                 CallPrivate(f, "RefreshLoan")
                 Messages.Clear()
                 Raise(f, "ButtonCompute_Click")
+                ' There, a second Compute adds no second set of lines.
+                If TypeOf f Is frmLoanApplicationWithShare OrElse TypeOf f Is frmLoanApplicationBenefitsDeduction Then Raise(f, "ButtonCompute_Click")
                 want.Add(caption & ": 150.00")
                 got.Add(caption & ": " & CStr(Scalar("SELECT ROUND(SUM(credit),2) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, charge) & "") & If(MessagesText() = "", "", " " & MessagesText()))
                 CloseChildren(main)
