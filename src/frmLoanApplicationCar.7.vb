@@ -49,6 +49,8 @@ Partial Public Class frmLoanApplicationCar
             termdays = CDbl(TextBoxTerms.Text)
             number_payment = CDbl(TextBoxNumberPayment.Text)
             comm.Connection = myConn
+            comm.CommandText = "START TRANSACTION"
+            comm.ExecuteNonQuery()
             comm.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             comm.Parameters.AddWithValue("@idloan", CStr(Loan_ID))
             comm.Parameters.AddWithValue("@idproject", ProjectID)
@@ -397,6 +399,12 @@ Partial Public Class frmLoanApplicationCar
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
 
         Catch ex As Exception
+            Try
+                comm.Parameters.Clear()
+                comm.CommandText = "ROLLBACK"
+                comm.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             comm.Dispose()
