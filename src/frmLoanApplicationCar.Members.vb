@@ -461,7 +461,7 @@ Partial Public Class frmLoanApplicationCar
 
     ' TextBoxInterestRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
-    TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxInterestRate.Text) Then TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxInterestRate.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -778,7 +778,7 @@ Partial Public Class frmLoanApplicationCar
 
     ' TextBoxTerms.LostFocus: as in frmLoanApplicationHousing
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        If IsNumeric(TextBoxTerms.Text) Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
 
     End Sub
 
