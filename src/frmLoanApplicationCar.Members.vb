@@ -1178,15 +1178,15 @@ Partial Public Class frmLoanApplicationCar
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Math.Round(TextBoxTerms.Text * 365, 0)
+                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 30
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text)
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 12
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 12
                 ElseIf terms_type = "MONTH" Then
                     ' Math.Round rounds halves to even by default, so 12.5 months gives 12
                     ' payments and 13.5 gives 14.
@@ -1194,19 +1194,19 @@ Partial Public Class frmLoanApplicationCar
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 24
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 24
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 52
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 52
                 Else
                     TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
+                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
                 Else
                     TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
                 End If
