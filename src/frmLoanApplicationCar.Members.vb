@@ -511,8 +511,9 @@ Partial Public Class frmLoanApplicationCar
                 End If
 
                 ' A period is suppressed when the text already has one. For a formatted amount
-                ' like "1,234.00", this selects "00" so the next digits overwrite the cents.
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                ' like "1,234.00", this selects "00" so the next digits overwrite the cents. Text
+                ' without a point keeps its digits.
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
