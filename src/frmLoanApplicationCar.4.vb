@@ -34,7 +34,13 @@ Partial Public Class frmLoanApplicationCar
                     ' Pending edits are pushed into the table before the adapter writes them, so
                     ' the cleared posted flag is saved.
                     myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Try
+                        myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Catch
+                        ' Nothing was saved, so the box shows the stored state again.
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
 
                     'enable all edit
                     TableLayout_Enable()
@@ -52,6 +58,7 @@ Partial Public Class frmLoanApplicationCar
                         Exit Sub
                     End If
 
+                    Dim released_before As Boolean = CheckBoxReleased.Checked
                     CheckBoxPosted.Checked = True
                     ' Posting also clears the released flag.
                     CheckBoxReleased.Checked = False
@@ -62,6 +69,10 @@ Partial Public Class frmLoanApplicationCar
 
                         Me.Cursor = Cursors.Default
                         MsgBox("Post successful.", vbInformation + vbOKOnly, Text)
+                    Else
+                        ' Nothing was saved, so the boxes show the stored state again.
+                        CheckBoxPosted.Checked = False
+                        CheckBoxReleased.Checked = released_before
                     End If
                 End If
             End If
