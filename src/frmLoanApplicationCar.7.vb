@@ -515,6 +515,8 @@ Partial Public Class frmLoanApplicationCar
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
                         MsgBox("UN-Cancel successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxCancelled.Checked = True
                     End If
                 Else
                     ' Finally still runs on Exit Sub, so the cursor is reset on every path.
@@ -531,6 +533,8 @@ Partial Public Class frmLoanApplicationCar
                     If SaveDataTable() Then
                         Cursor = Cursors.Default
                         MsgBox("Cancel successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxCancelled.Checked = False
                     End If
                 Else
                     Exit Sub
