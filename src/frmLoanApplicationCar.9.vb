@@ -38,6 +38,8 @@ Partial Public Class frmLoanApplicationCar
             '*****************************************************************************
 
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
 
                 Me.Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor paint before the queries run.
@@ -127,7 +129,7 @@ Partial Public Class frmLoanApplicationCar
 
                             debit = .Rows(i).Item("debit")
                             idgl4 = .Rows(i).Item("idgl4")
-                            gl4_name = .Rows(i).Item("gl4_name")
+                            gl4_name = .Rows(i).Item("gl4_name") & ""
 
                             ' Stored percent is a whole-number rate, cut to 4 places after
                             ' scaling. Example: 1.23456 gives 0.0123456, rounded to 0.0123.
@@ -235,9 +237,8 @@ Partial Public Class frmLoanApplicationCar
                                             Case "DAY"
                                                 ' DAY terms here divide by the charge's own
                                                 ' days_divisor rather than 360. A null or zero
-                                                ' days_divisor leaves this at 0, so the Decimal
-                                                ' division throws and the Catch shows the message.
-                                                amount = System.Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                ' days_divisor falls back to the 360-day year.
+                                                amount = System.Math.Round(loan_amount * percent * (terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                             Case "MONTH"
                                                 amount = System.Math.Round(loan_amount * percent * (terms / 12), 2)
                                             Case "YEAR"
@@ -248,7 +249,11 @@ Partial Public Class frmLoanApplicationCar
                                     End If
 
                                 Else
-                                    amount = System.Math.Round(loan_amount * percent, 2)
+                                    If CBool(.Rows(i).Item("percentage")) = True Then
+                                        amount = System.Math.Round(loan_amount * percent, 2)
+                                    Else
+                                        amount = System.Math.Round(CDbl(.Rows(i).Item("amount")), 2)
+                                    End If
                                 End If
 
                                 If CBool(.Rows(i).Item("debit")) = True Then
