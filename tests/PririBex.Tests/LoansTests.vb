@@ -365,7 +365,8 @@ Public Class LoansTests
         Try
             For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share",
                                            "Loan Application - DM/CM Straight", "Loan Application - Modified Interest", "Loan Application - ZALVATIA 2",
-                                           "Loan Application - Restructure Straight"}
+                                           "Loan Application - Restructure Straight",
+                                           "Loan Application - Car"}
                 Dim code As String = Unique("F")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
@@ -773,6 +774,46 @@ Public Class LoansTests
             Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
             CloseChildren(main)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A term box left empty or holding only a point loses the focus without a conversion error,
+    ''' and a day term shown grouped (1,000.00) paid daily is 1,000 payments, not 1.
+    ''' </summary>
+    <Fact>
+    Public Sub TermsBoxTakesAnEmptyAPointOrAGroupedTerm()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Restructure", "Loan Application - Car"}
+                Dim f As Form = OpenVersion(main, caption)
+                Dim terms As TextBox = CType(Field(f, "TextBoxTerms"), TextBox)
+                For Each text As String In {"", "."}
+                    SetField(f, "decimal_point", True)
+                    terms.Text = text
+                    want.Add(caption & " [" & text & "]")
+                    Try
+                        Raise(f, "TextBoxTerms_LostFocus")
+                        got.Add(caption & " [" & text & "]")
+                    Catch ex As Exception
+                        got.Add(caption & " [" & text & "] " & ex.GetBaseException().Message)
+                    End Try
+                Next
+                SetField(f, "terms_type", "DAY")
+                terms.Text = "1,000.00"
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                mode.DropDownStyle = ComboBoxStyle.DropDown
+                mode.Text = "DAILY"
+                CallPrivate(f, "Calculate_NumberPayment")
+                want.Add(caption & " DAILY 1000")
+                got.Add(caption & " DAILY " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
     <Fact>
