@@ -816,6 +816,34 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
+    ''' <summary>
+    ''' A point typed after a loan amount of 1500 goes after its digits: 1500. (not 15. with the 00
+    ''' replaced).
+    ''' </summary>
+    <Fact>
+    Public Sub PointTypedIntoAWholeLoanAmountKeepsItsDigits()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Restructure", "Loan Application - Car"}
+                Dim f As Form = OpenVersion(main, caption)
+                Dim amount As TextBox = CType(Field(f, "TextBoxLoanAmount"), TextBox)
+                SetField(f, "decimal_point", True)
+                amount.Text = "1500"
+                amount.SelectionStart = amount.Text.Length
+                Dim key As New KeyPressEventArgs("."c)
+                Raise(f, "TextBoxLoanAmount_KeyPress", key)
+                want.Add(caption & " 1500.")
+                got.Add(caption & " " & amount.Text.Remove(amount.SelectionStart, amount.SelectionLength).Insert(amount.SelectionStart, key.KeyChar))
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
     <Fact>
     Public Sub LoansMenuOpensEachScreenOnce()
         EnsureAdmin()
