@@ -412,7 +412,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
     Private Sub TextBoxTerms_LostFocus(sender As Object, e As EventArgs) Handles TextBoxTerms.LostFocus
 
-        TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        If IsNumeric(TextBoxTerms.Text) Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
 
     End Sub
 
@@ -460,20 +460,22 @@ Partial Public Class frmLoanApplication_Restructure2
     ''' </summary>
     Private Sub Calculate_NumberPayment()
 
+        ' Day counts of 1,000 or more show a grouping comma, where Val would stop.
+        Dim terms As Double = If(IsNumeric(TextBoxTerms.Text), CDbl(TextBoxTerms.Text), 0)
         Select Case ComboBoxModePayment.Text
             Case "DAILY"
                 ''''
                 If terms_type = "YEAR" Then
                     ' Math.Round rounds halves to even: 1.5 years gives 547.5, which becomes 548.
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) * 365, 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms * 365, 0)
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then
                         ' Months count as 30 days here, so 6 months gives 180 daily payments.
-                        TextBoxNumberPayment.Text = (Val(TextBoxTerms.Text) * 30)
+                        TextBoxNumberPayment.Text = (terms * 30)
                     End If
                 ElseIf terms_type = "DAY" Then
                     If TextBoxTerms.Text <> "" Then
-                        TextBoxNumberPayment.Text = (Val(TextBoxTerms.Text))
+                        TextBoxNumberPayment.Text = (terms)
                     End If
                 End If
             Case "MONTHLY"
