@@ -676,8 +676,8 @@ Partial Public Class frmLoanApplication_Restructure2
 
     ''' <summary>
     ''' Add-on interest of the whole loan: amount x rate x term. The rate is per year when the loan
-    ''' type's interest is "YEAR" (MONTH terms count as years rounded to two places, DAY terms over a
-    ''' 360-day year, as in the amortization routines), else per term unit.
+    ''' type's interest is "YEAR" (MONTH terms count as twelfths of a year, so 10 months is 10/12,
+    ''' DAY terms over a 360-day year), else per term unit.
     ''' </summary>
     Private Function Compute_TotalInterest() As Double
         Dim loan As Double = 0
@@ -689,7 +689,7 @@ Partial Public Class frmLoanApplication_Restructure2
         If interest_type = "YEAR" Then
             Select Case terms_type
                 Case "MONTH"
-                    terms = Math.Round(terms / 12, 2)
+                    terms = terms / 12
                 Case "DAY"
                     terms = terms / 360
             End Select
