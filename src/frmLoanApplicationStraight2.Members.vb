@@ -1940,23 +1940,9 @@ Partial Public Class frmLoanApplicationStraight2
                 If a_sf_added = False Then my_sf_amount = 0
             Else
 
-                ' Only the MONTH and DAY term types compute interest here. Any other combination
-                ' leaves deducted_int at 0.
-                If interest_type = "YEAR" Then
-                    Select Case terms_type
-                        Case "YEAR"
-
-                        Case "MONTH"
-                            ' a_terms is overwritten with years, e.g. 7 months becomes 0.58. The
-                            ' LUMPSUM date step below adds this converted value as days.
-                            a_terms = Math.Round(a_terms / 12, 2)
-                            deducted_int = Math.Round(loanamount * addon_int * a_terms, 2)
-                        Case "DAY"
-                            a_terms = Math.Round(a_terms, 0)
-                            deducted_int = Math.Round(loanamount * addon_int * (a_terms / 360), 2)
-                    End Select
-
-                End If
+                ' Total add-on interest in the rate and term units of the loan type (a yearly rate
+                ' over YEAR terms, or a monthly rate, included).
+                deducted_int = Compute_TotalInterest()
 
                 interest_rate = Math.Round(deducted_int / a_no_payment, 2)           'rate per payment
                 principal_amount = Math.Round(loanamount / a_no_payment, 2)  'principal amount
