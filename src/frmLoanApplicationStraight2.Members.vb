@@ -1936,8 +1936,10 @@ Partial Public Class frmLoanApplicationStraight2
                 total_service_fee = my_sf_amount
 
                 ' my_sf_amount is zeroed so the rows and the header show no service fee when it is
-                ' not amortized.
+                ' not amortized. An amortized fee is in the opening balance and in each payment.
                 If a_sf_added = False Then my_sf_amount = 0
+                If a_sf_added Then total_loan_amount = Math.Round(loanamount + (loanamount * amortzero), 2)
+                my_amortization = Math.Round(amortization + my_sf_amount, 2)
             Else
 
                 ' Total add-on interest in the rate and term units of the loan type (a yearly rate
