@@ -22,6 +22,8 @@ Partial Public Class frmLoanApplicationStraight2
     ''' </summary>
     Private Sub Calculate_NumberPayment()
         Dim mode_payment As String = ComboBoxModePayment.Text
+        ' Day counts of 1,000 or more show a grouping comma, where Val would stop.
+        Dim terms As Double = If(IsNumeric(TextBoxTerms.Text), CDbl(TextBoxTerms.Text), 0)
         Select Case mode_payment
             Case "DAILY"
                 If terms_type = "YEAR" Then
@@ -31,11 +33,11 @@ Partial Public Class frmLoanApplicationStraight2
                     TextBoxNumberPayment.Text = Math.Round((TextBoxTerms.Text * 365), 0)
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then
-                        TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                        TextBoxNumberPayment.Text = terms * 30
                     End If
                 ElseIf terms_type = "DAY" Then
                     If TextBoxTerms.Text <> "" Then
-                        TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                        TextBoxNumberPayment.Text = terms
                     End If
                 End If
             Case "MONTHLY"
