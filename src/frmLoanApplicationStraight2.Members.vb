@@ -1471,8 +1471,8 @@ Partial Public Class frmLoanApplicationStraight2
                             debit = .Rows(i)("debit")
                             idgl4 = .Rows(i)("idgl4")
                             ' The query uses a LEFT JOIN. A charge whose idgl4 has no gl4 row
-                            ' gives a NULL gl4_name, and this assignment then throws.
-                            gl4_name = .Rows(i)("gl4_name")
+                            ' gives a NULL gl4_name, which leaves the name empty.
+                            If Not IsDBNull(.Rows(i)("gl4_name")) Then gl4_name = .Rows(i)("gl4_name")
 
                             ' Stored percent becomes a fraction rounded to 4 places. For example,
                             ' 1.5 gives 0.015, and 1.23456 gives 0.0123, so any precision beyond
