@@ -1581,7 +1581,7 @@ Partial Public Class frmLoanApplicationStraight2
                                         Else
                                             charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
                                         End If
-                                    Else
+                                    ElseIf CBool(.Rows(i)("percentage")) = True Then
                                         charge_amount = Math.Round(loan_amount * percent, 2)
                                     End If
                                 End If
