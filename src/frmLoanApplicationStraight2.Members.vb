@@ -1499,9 +1499,7 @@ Partial Public Class frmLoanApplicationStraight2
                             End If
 
                             ' Reset for each charge. When the column is NULL it stays 0, and a
-                            ' DAY-term interest charge at 197 then throws on division by zero. The
-                            ' catch shows the message, but lines already saved by earlier
-                            ' iterations stay in the table.
+                            ' DAY-term interest charge then keeps its flat percentage of the loan.
                             days_divisor = 0
                             If IsDBNull(.Rows(i)("days_divisor")) = False Then
                                 days_divisor = CInt(.Rows(i)("days_divisor"))
@@ -1572,7 +1570,7 @@ Partial Public Class frmLoanApplicationStraight2
                                                 Case "DAY"
                                                     ' Unlike the 360 used above, this DAY case divides
                                                     ' by the charge's own days_divisor.
-                                                    charge_amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                    If days_divisor <> 0 Then charge_amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
                                                 Case "MONTH"
                                                     charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
                                                 Case "YEAR"
