@@ -76,6 +76,8 @@ Partial Public Class frmLoanApplicationStraight2
                         Add_Audit_Trail(audit_activity, "LOAN", audit_str)
 
                         MsgBox("UN-Cancel successful.", vbInformation, Me.Text)
+                    Else
+                        Me.CheckBoxCancelled.Checked = True
                     End If
                 End If
             Else
@@ -95,6 +97,8 @@ Partial Public Class frmLoanApplicationStraight2
                         Add_Audit_Trail(audit_activity, "LOAN", audit_str)
 
                         MsgBox("Cancel successful.", vbInformation, Me.Text)
+                    Else
+                        Me.CheckBoxCancelled.Checked = False
                     End If
                 End If
             End If
