@@ -702,8 +702,9 @@ Partial Public Class frmLoanApplicationStraight2
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox1stHalf.Text)
+        ' Read as Double, so a long digit string is refused rather than overflowing.
+        Dim sdsd As Double = 0
+        sdsd = CDbl(TextBox1stHalf.Text)
         If Not (sdsd >= 1 And sdsd <= 28) Then e.Cancel = True
 
     End Sub
@@ -731,8 +732,9 @@ Partial Public Class frmLoanApplicationStraight2
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox2ndHalf.Text)
+        ' Read as Double, so a long digit string is refused rather than overflowing.
+        Dim sdsd As Double = 0
+        sdsd = CDbl(TextBox2ndHalf.Text)
         If Not (sdsd >= 1 And sdsd <= 31) Then e.Cancel = True
     End Sub
 
