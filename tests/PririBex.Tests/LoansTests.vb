@@ -909,12 +909,15 @@ Public Class LoansTests
         ' menu item, screen, diminishing, add-on interest, total principal and interest. Diminishing:
         ' the balance starts at 12,240 (the 2% fee amortized), each payment takes 1,000 and its 20 fee
         ' off it, so the principal is the loan; 1% a month on 12,240 + 11,220 + ... + 1,020 = 795.60.
+        ' Straight with the interest deducted in advance: the balance starts at 12,240 as well, so
+        ' the last payment's principal is not cut by the fee.
         Dim jobs As New List(Of Object()) From {
             New Object() {"LoanApplicationCMDMToolStripMenuItem_Click", "Loan Application - ZALVATIA 2", True, False, 12000D, 795.6D},
             New Object() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure 2", False, True, 12000D, 1440D},
             New Object() {"LoanApplicationModifiedToolStripMenuItem_Click", "Loan Application - Modified Interest", True, False, 12000D, 795.6D},
             New Object() {"LoanApplicationWithBenefitsToolStripMenuItem_Click", "Loan Application - With Benefits Deduction", False, True, 12000D, 1440D},
-            New Object() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", True, False, 12000D, 795.6D}}
+            New Object() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", True, False, 12000D, 795.6D},
+            New Object() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", False, False, 12000D, 0D}}
         Try
             For Each job As Object() In jobs
                 Messages.Clear()
