@@ -335,7 +335,7 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - Modified Interest", "Loan Application - ZALVATIA 2"}
+            For Each caption As String In {"Loan Application - Modified Interest", "Loan Application - ZALVATIA 2", "Loan Application - Restructure 2", "Loan Application"}
                 Dim f As Form = OpenVersion(main, caption)
                 SetField(f, "terms_type", "DAY")
                 CType(Field(f, "TextBoxTerms"), TextBox).Text = "1,000.00"
@@ -345,6 +345,44 @@ Public Class LoansTests
                 CallPrivate(f, "Calculate_NumberPayment")
                 want.Add(caption & " 1000")
                 got.Add(caption & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
+    ''' <summary>
+    ''' A straight add-on schedule of 12,000 carries the interest of its rate and term units: 12% a
+    ''' year over 10 months is 1,200 (10/12 of a year, not 0.83 years), 1% a month over 12 months and
+    ''' 12% a year over 1 year are 1,440 each (not 0).
+    ''' </summary>
+    <Fact>
+    Public Sub StraightAddOnInterestFollowsTheRateAndTermUnits()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Restructure 2", "Loan Application"}
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenVersion(main, caption)
+                CreateSchedule(f, idloan, False, True)
+                ' Interest type, terms type, rate, terms, payments, total interest.
+                For Each run As String() In {New String() {"YEAR", "MONTH", "12", "10", "10", "1200.00"},
+                                             New String() {"MONTH", "MONTH", "1", "12", "12", "1440.00"},
+                                             New String() {"YEAR", "YEAR", "12", "1", "12", "1440.00"}}
+                    SetField(f, "interest_type", run(0))
+                    SetField(f, "terms_type", run(1))
+                    CType(Field(f, "TextBoxInterestRate"), TextBox).Text = run(2)
+                    CType(Field(f, "TextBoxTerms"), TextBox).Text = run(3)
+                    CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = run(4)
+                    Messages.Clear()
+                    CreateAgain(f)
+                    Dim label As String = caption & " " & run(2) & "% a " & run(0) & " over " & run(3) & " " & run(1) & ": "
+                    want.Add(label & run(5) & " " & caption & ": Amortization created successfully.")
+                    got.Add(label & CStr(Scalar("SELECT ROUND(SUM(interest),2) FROM amort WHERE idloan=@p0", idloan)) & " " & MessagesText())
+                Next
                 CloseChildren(main)
             Next
         Finally
