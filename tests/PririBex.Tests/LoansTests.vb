@@ -354,6 +354,37 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' An emptied terms box loses the focus (clicked away from) without a conversion error.
+    ''' </summary>
+    <Fact>
+    Public Sub EmptiedTermsBoxLosesTheFocusQuietly()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Restructure 2", "Loan Application"}
+                Dim f As Form = OpenVersion(main, caption)
+                Dim tb As TextBox = CType(Field(f, "TextBoxTerms"), TextBox)
+                tb.Focus()
+                tb.Text = ""
+                Messages.Clear()
+                Dim errorText As String = ""
+                Try
+                    Raise(f, "TextBoxTerms_LostFocus")
+                Catch ex As Exception
+                    errorText = " " & If(ex.InnerException, ex).Message
+                End Try
+                want.Add(caption & ": ")
+                got.Add(caption & ": " & tb.Text & MessagesText() & errorText)
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
+    ''' <summary>
     ''' A straight add-on schedule of 12,000 carries the interest of its rate and term units: 12% a
     ''' year over 10 months is 1,200 (10/12 of a year, not 0.83 years), 1% a month over 12 months and
     ''' 12% a year over 1 year are 1,440 each (not 0).
