@@ -195,7 +195,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
                             Else
                                 ''not including interest code or service code
-                                amount = Math.Round(loan_amount * percentage, 2)
+                                If CBool(.Rows(x)("percentage")) = True Then amount = Math.Round(loan_amount * percentage, 2)
                             End If
 
                             'debit Is True
