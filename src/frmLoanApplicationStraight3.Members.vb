@@ -664,7 +664,7 @@ Partial Public Class frmLoanApplicationStraight3
                                             computed_amount = Math.Round(CDbl(dt.Rows(row)("amount")), 2)
                                         End If
                                     Else
-                                        computed_amount = Math.Round(principal * proceed_decimal, 2)
+                                        If dt.Rows(row)("percentage") Then computed_amount = Math.Round(principal * proceed_decimal, 2)
                                     End If
                                 End If
 
