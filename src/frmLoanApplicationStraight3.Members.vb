@@ -650,10 +650,8 @@ Partial Public Class frmLoanApplicationStraight3
                                                 Case "DAY"
                                                     ' Outside a restructure, interest is scaled by the
                                                     ' charge's own days_divisor rather than 360. A zero
-                                                    ' or missing days_divisor makes this Decimal
-                                                    ' division throw, the Catch below reports it, and
-                                                    ' lines already saved stay saved.
-                                                    computed_amount = Math.Round(principal * proceed_decimal * (terms_applied / days_divisor), 2)
+                                                    ' or missing days_divisor uses the 360-day year.
+                                                    computed_amount = Math.Round(principal * proceed_decimal * (terms_applied / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     computed_amount = Math.Round(principal * proceed_decimal * (terms_applied / 12), 2)
                                                 Case "YEAR"
