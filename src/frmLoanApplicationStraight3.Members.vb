@@ -553,7 +553,7 @@ Partial Public Class frmLoanApplicationStraight3
                             gl4_name = ""
                             isDebit = dt.Rows(row)("debit")
                             idgl4_analysis = dt.Rows(row)("idgl4")
-                            gl4_name = dt.Rows(row)("gl4_name")
+                            gl4_name = dt.Rows(row)("gl4_name") & ""
                             ' The percent is turned into a fraction rounded to 4 places, so 2.5
                             ' gives 0.025 and 1.23456 gives 0.0123. Any digits past the fourth are
                             ' lost before the amount is computed.
