@@ -197,10 +197,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                                 Case "DAY"
                                                     ' DAY terms here divide by the charge's own
                                                     ' days_divisor, not 360. A null or zero days_divisor
-                                                    ' leaves it at 0, so this division throws and the
-                                                    ' Catch below reports it. Charges saved earlier in
-                                                    ' the loop stay saved.
-                                                    amount = Math.Round(loan_amount * percent2 * CDec(terms / days_divisor), 2)
+                                                    ' uses the 360-day year.
+                                                    amount = Math.Round(loan_amount * percent2 * CDec(terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     amount = Math.Round(loan_amount * percent2 * CDec(terms / 12), 2)
                                                 Case "YEAR"
