@@ -60,7 +60,7 @@ Partial Public Class frmLoanApplicationStraight3
                 ElseIf terms_type = "MONTH" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text)
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
