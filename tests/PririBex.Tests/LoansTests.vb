@@ -436,7 +436,8 @@ Public Class LoansTests
                                            "Loan Application - DM/CM Straight", "Loan Application - Modified Interest", "Loan Application - ZALVATIA 2",
                                            "Loan Application - Restructure Straight",
                                            "Loan Application - Car",
-                                           "Loan Application"}
+                                           "Loan Application",
+                                           "Loan Application - ZALVATIA", "Loan Application - Restructure 2", "Loan Application - 2"}
                 Dim code As String = Unique("F")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
