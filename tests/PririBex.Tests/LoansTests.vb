@@ -1646,4 +1646,42 @@ Public Class LoansTests
             CloseChildren(main)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Net Proceeds > Compute on a 90-day loan books a 12% interest-rate charge that has no days
+    ''' divisor (0, the column default) over a 360-day year, 360.00, instead of dividing by zero.
+    ''' </summary>
+    <Fact>
+    Public Sub ComputeProratesADayRateChargeWithNoDaysDivisorOver360Days()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Restructure", "Loan Application - Restructure 2", "Loan Application - ZALVATIA", "Loan Application - 2"}
+                Dim code As String = Unique("D")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
+                Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code & "L")
+                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
+                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',90,'DAY',0)", code, account)
+                Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
+                Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, percent, percentage, interest_rate, amount, debit, net_proceed) VALUES (@p0,@p1,12,1,1,0,0,1)", charges, charge)
+                Dim idloan As Integer = NewLoan(12000D)
+                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, terms=90, idusers=@p3, " &
+                     "first_paydate='2026-02-05', maturity='2026-04-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
+                Dim f As Form = OpenVersion(main, caption)
+                SetField(f, "Loan_ID", idloan)
+                CallPrivate(f, "RefreshLoan")
+                SetField(f, "terms_type", "DAY")
+                Messages.Clear()
+                Raise(f, "ButtonCompute_Click")
+                want.Add(caption & ": 360.00")
+                got.Add(caption & ": " & CStr(Scalar("SELECT ROUND(SUM(credit),2) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, charge) & "") & If(MessagesText() = "", "", " " & MessagesText()))
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
 End Class
