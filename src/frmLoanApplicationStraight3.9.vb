@@ -370,6 +370,8 @@ Partial Public Class frmLoanApplicationStraight3
                     If blnSave Then
                         Me.Cursor = Cursors.Default
                         MsgBox("UN-Cancel successful.", vbInformation, Me.Text)
+                    Else
+                        CheckBoxCancelled.Checked = True
                     End If
                 End If
             Else
@@ -382,6 +384,8 @@ Partial Public Class frmLoanApplicationStraight3
                     If blnSave Then
                         Me.Cursor = Cursors.Default
                         MsgBox("Cancel successful.", vbInformation, Me.Text)
+                    Else
+                        CheckBoxCancelled.Checked = False
                     End If
                 End If
             End If
