@@ -1684,4 +1684,44 @@ Public Class LoansTests
         End Try
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
+
+    ''' <summary>
+    ''' On a term in years, picking a payment mode while the terms box is blank or holds only a point,
+    ''' and leaving the box then, keep the payment count instead of throwing.
+    ''' </summary>
+    <Fact>
+    Public Sub BlankOrPointTermsOfAYearTermKeepThePaymentCount()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - ZALVATIA"}
+                Dim f As Form = OpenVersion(main, caption)
+                SetField(f, "terms_type", "YEAR")
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                mode.DropDownStyle = ComboBoxStyle.DropDown
+                For Each terms As String In {"", "."}
+                    For Each m As String In {"DAILY", "MONTHLY", "SEMI-MONTHLY", "WEEKLY", "QUARTERLY"}
+                        CType(Field(f, "TextBoxTerms"), TextBox).Text = terms
+                        CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "12"
+                        mode.Text = m
+                        Dim result As String
+                        Try
+                            Raise(f, "ComboBoxModePayment_SelectedIndexChanged")
+                            Raise(f, "TextBoxTerms_LostFocus")
+                            result = CType(Field(f, "TextBoxNumberPayment"), TextBox).Text
+                        Catch ex As Exception
+                            result = If(ex.InnerException, ex).GetType().Name
+                        End Try
+                        want.Add(caption & " '" & terms & "' " & m & ": 12")
+                        got.Add(caption & " '" & terms & "' " & m & ": " & result)
+                    Next
+                Next
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
 End Class
