@@ -1969,8 +1969,13 @@ Partial Public Class frmLoanApplicationStraight2New
                 total_service_fee = my_sf_amount
 
                 ' my_sf_amount is zeroed so the rows and the header show no service fee when it is
-                ' not amortized.
+                ' not amortized. When it is, the balance starts at loan + fee, which the rows pay off,
+                ' and the regular amortization includes the fee.
                 If a_sf_added = False Then my_sf_amount = 0
+                If a_sf_added Then
+                    my_amortization = Math.Round(principal_amount + my_sf_amount, 2)
+                    total_loan_amount = Math.Round(loanamount + (loanamount * amortzero), 2)
+                End If
             Else
 
                 ' Only the MONTH and DAY term types compute interest here. Any other combination
