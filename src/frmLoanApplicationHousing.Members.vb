@@ -849,7 +849,7 @@ Partial Public Class frmLoanApplicationHousing
         If interest_type = "YEAR" Then
             Select Case terms_type
                 Case "MONTH"
-                    terms = Math.Round(terms / 12, 2)
+                    terms = terms / 12
                 Case "DAY"
                     terms = terms / 360
             End Select

@@ -1304,7 +1304,7 @@ Partial Public Class frmLoanApplicationStraight2New
         If interest_type = "YEAR" Then
             Select Case terms_type
                 Case "MONTH"
-                    terms = Math.Round(terms / 12, 2)
+                    terms = terms / 12
                 Case "DAY"
                     terms = terms / 360
             End Select
@@ -1978,23 +1978,9 @@ Partial Public Class frmLoanApplicationStraight2New
                 End If
             Else
 
-                ' Only the MONTH and DAY term types compute interest here. Any other combination
-                ' leaves deducted_int at 0.
-                If interest_type = "YEAR" Then
-                    Select Case terms_type
-                        Case "YEAR"
-
-                        Case "MONTH"
-                            ' a_terms is overwritten with years, e.g. 7 months becomes 0.58. The
-                            ' LUMPSUM date step below adds this converted value as days.
-                            a_terms = Math.Round(a_terms / 12, 2)
-                            deducted_int = Math.Round(loanamount * addon_int * a_terms, 2)
-                        Case "DAY"
-                            a_terms = Math.Round(a_terms, 0)
-                            deducted_int = Math.Round(loanamount * addon_int * (a_terms / 360), 2)
-                    End Select
-
-                End If
+                ' The add-on interest follows the rate and term units (a yearly rate over months or
+                ' days, or a rate per term unit), as Compute_TotalInterest gives it.
+                deducted_int = Compute_TotalInterest()
 
                 interest_rate = Math.Round(deducted_int / a_no_payment, 2)           'rate per payment
                 principal_amount = Math.Round(loanamount / a_no_payment, 2)  'principal amount
