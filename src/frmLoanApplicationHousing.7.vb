@@ -95,6 +95,10 @@ Partial Public Class frmLoanApplicationHousing
             LoanAmount = total_payment
 
             cmd.Connection = myConn
+            ' The delete and the new rows form one transaction, committed below, so an error
+            ' rolls back to the old schedule.
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             ' Existing rows are removed once every box has been read, so running this again
             ' replaces the schedule instead of adding a second set of pay_order rows, and a box
             ' that does not convert leaves the old schedule in place.
@@ -303,7 +307,7 @@ Partial Public Class frmLoanApplicationHousing
             Next
 
             cmd.Parameters.Clear()
-            ' Ends any transaction left open on myConn. None of the statements above begins one.
+            ' Ends the transaction started above.
             cmd.CommandText = "COMMIT"
             cmd.ExecuteNonQuery()
 
@@ -318,6 +322,12 @@ Partial Public Class frmLoanApplicationHousing
 
             MsgBox("Amortization created successfully.", vbInformation + vbOKOnly, Me.Text)
         Catch ex As Exception
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandText = "ROLLBACK"
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
