@@ -409,7 +409,7 @@ Partial Public Class frmLoanApplicationHousing
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        If TextBoxTerms.Text <> "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+        If IsNumeric(TextBoxTerms.Text) Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
 
     End Sub
     Private Sub TextBoxTerms_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.TextChanged
@@ -435,7 +435,7 @@ Partial Public Class frmLoanApplicationHousing
     End Sub
 
     Private Sub TextBoxTerms_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxTerms.Validating
-        If TextBoxTerms.Text = "" Then
+        If Not IsNumeric(TextBoxTerms.Text) Then
             ' An empty term keeps focus in the box. Otherwise the number of payments is recomputed
             ' from the new term.
             e.Cancel = True

@@ -472,7 +472,7 @@ Partial Public Class frmLoanApplicationHousing
 
     ' TextBoxInterestRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxInterestRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxInterestRate.LostFocus
-    TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxInterestRate.Text) Then TextBoxInterestRate.Text = FormatNumber(CDbl(TextBoxInterestRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxInterestRate.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -505,7 +505,7 @@ Partial Public Class frmLoanApplicationHousing
 
     ' TextBoxLoanAmount.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxLoanAmount_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxLoanAmount.LostFocus
-    TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxLoanAmount.Text) Then TextBoxLoanAmount.Text = FormatNumber(CDbl(TextBoxLoanAmount.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxLoanAmount.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -630,7 +630,7 @@ Partial Public Class frmLoanApplicationHousing
 
     ' TextBoxServiceFeeFixAmt.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeFixAmt_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeFixAmt.LostFocus
-    TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeFixAmt.Text) Then TextBoxServiceFeeFixAmt.Text = FormatNumber(CDbl(TextBoxServiceFeeFixAmt.Text), 2, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeFixAmt.TextChanged: as in frmLoanApplicationStraight_CMDM
@@ -662,7 +662,7 @@ Partial Public Class frmLoanApplicationHousing
     ' TextBoxServiceFeeRate.LostFocus: as in frmLoanApplicationStraight_CMDM
   Private Sub TextBoxServiceFeeRate_LostFocus(sender As Object, e As System.EventArgs) Handles TextBoxServiceFeeRate.LostFocus
     ' Rates keep four decimal places and amounts keep two, matching the TextChanged handlers.
-    TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
+    If IsNumeric(TextBoxServiceFeeRate.Text) Then TextBoxServiceFeeRate.Text = FormatNumber(CDbl(TextBoxServiceFeeRate.Text), 4, TriState.True, TriState.True, TriState.UseDefault)
   End Sub
 
     ' TextBoxServiceFeeRate.TextChanged: as in frmLoanApplicationStraight_CMDM

@@ -384,7 +384,7 @@ Partial Public Class frmLoanApplicationStraight2New
     End Sub
 
     Private Sub TextBoxTerms_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.LostFocus
-        If TextBoxTerms.Text <> "" Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
+        If IsNumeric(TextBoxTerms.Text) Then TextBoxTerms.Text = FormatNumber(CDbl(TextBoxTerms.Text), 2, TriState.True, TriState.True)
     End Sub
 
     Private Sub TextBoxTerms_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTerms.TextChanged
@@ -412,7 +412,7 @@ Partial Public Class frmLoanApplicationStraight2New
     Private Sub TextBoxTerms_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxTerms.Validating
         ' Cancelling keeps focus in the box until a term is entered, so the payment count is never
         ' worked out from an empty term here.
-        If TextBoxTerms.Text = "" Then
+        If Not IsNumeric(TextBoxTerms.Text) Then
             e.Cancel = True
             Exit Sub
         End If
