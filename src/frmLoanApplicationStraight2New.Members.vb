@@ -693,8 +693,8 @@ Partial Public Class frmLoanApplicationStraight2New
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox1stHalf.Text)
+        Dim sdsd As Double = 0
+        sdsd = CDbl(TextBox1stHalf.Text)
         If Not (sdsd >= 1 And sdsd <= 28) Then e.Cancel = True
 
     End Sub
@@ -722,8 +722,8 @@ Partial Public Class frmLoanApplicationStraight2New
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox2ndHalf.Text)
+        Dim sdsd As Double = 0
+        sdsd = CDbl(TextBox2ndHalf.Text)
         If Not (sdsd >= 1 And sdsd <= 31) Then e.Cancel = True
     End Sub
 
