@@ -447,6 +447,8 @@ Partial Public Class frmLoanApplicationHousing
 
     End Sub
     Private Sub Calculate_NumberPayment()
+        ' The term as the box shows it (Val would stop at a grouping comma: 1,000 read as 1).
+        Dim terms_value As Double = If(IsNumeric(TextBoxTerms.Text), CDbl(TextBoxTerms.Text), 0)
         ' An unlisted mode leaves the number of payments unchanged. For example, MONTHLY with a
         ' term of 2.5 YEAR gives 30, and DAILY with a term of 3 MONTH gives 90.
         Select Case ComboBoxModePayment.Text
@@ -454,9 +456,9 @@ Partial Public Class frmLoanApplicationHousing
                 If terms_type = "YEAR" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Math.Round(TextBoxTerms.Text * 365, 0)
                 ElseIf terms_type = "MONTH" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = terms_value * 30
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = terms_value
                 End If
             Case "MONTHLY"
                 If terms_type = "YEAR" Then
@@ -464,38 +466,38 @@ Partial Public Class frmLoanApplicationHousing
                 ElseIf terms_type = "MONTH" Then
                     ' Math.Round rounds halves to even by default, so 12.5 months gives 12
                     ' payments and 13.5 gives 14.
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value, 0)
                 End If
             Case "SEMI-MONTHLY"
                 If terms_type = "YEAR" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TextBoxTerms.Text * 24
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                    TextBoxNumberPayment.Text = terms_value * 2
                 End If
             Case "WEEKLY"
                 If terms_type = "YEAR" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TextBoxTerms.Text * 52
                 Else
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = terms_value * 4
                 End If
             Case "QUARTERLY"
                 If terms_type = "YEAR" Then
                     If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
                 Else
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value / 3, 0)
                 End If
             Case "SEMI-ANNUAL"
                 ' SEMI-ANNUAL and ANNUAL read a YEAR term as years and any other as months; LUMPSUM is always one payment.
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                    TextBoxNumberPayment.Text = terms_value * 2
                 Else
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value / 6, 0)
                 End If
             Case "ANNUAL"
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value, 0)
                 Else
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value / 12, 0)
                 End If
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1

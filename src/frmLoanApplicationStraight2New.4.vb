@@ -425,6 +425,8 @@ Partial Public Class frmLoanApplicationStraight2New
     ''' YEAR DAILY gives 730, 6 MONTH DAILY gives 180, and LUMPSUM always gives 1.
     ''' </summary>
     Private Sub Calculate_NumberPayment()
+        ' The term as the box shows it (Val would stop at a grouping comma: 1,000 read as 1).
+        Dim terms_value As Double = If(IsNumeric(TextBoxTerms.Text), CDbl(TextBoxTerms.Text), 0)
         Dim modeofpayment As String = ComboBoxModePayment.Text
 
         Select Case modeofpayment
@@ -439,10 +441,10 @@ Partial Public Class frmLoanApplicationStraight2New
                 ElseIf terms_type = "MONTH" Then
                     ' An empty term leaves the payment count as it was rather than writing zero.
                     If TextBoxTerms.Text = "" Then Exit Select
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    TextBoxNumberPayment.Text = terms_value * 30
                 ElseIf terms_type = "DAY" Then
                     If TextBoxTerms.Text = "" Then Exit Select
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    TextBoxNumberPayment.Text = terms_value
                 End If
             Case "MONTHLY"
                 '//12 MONTHS/YEAR
@@ -450,7 +452,7 @@ Partial Public Class frmLoanApplicationStraight2New
                     If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 12
                 ElseIf terms_type = "MONTH" Then
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value, 0)
                 End If
             Case "SEMI-MONTHLY"
                 '//24 CHECKS/YEAR
@@ -460,7 +462,7 @@ Partial Public Class frmLoanApplicationStraight2New
                 Else
                     ' Any terms_type other than YEAR is counted as months, two payments each, so 6
                     ' gives 12.
-                    TextBoxNumberPayment.Text = (Val(TextBoxTerms.Text)) * 2
+                    TextBoxNumberPayment.Text = (terms_value) * 2
                 End If
             Case "WEEKLY"
                 '//52 weeks PER YEAR
@@ -470,7 +472,7 @@ Partial Public Class frmLoanApplicationStraight2New
                 Else
                     ' Any terms_type other than YEAR is counted as months at four weeks each, so 6
                     ' gives 24.
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 4
+                    TextBoxNumberPayment.Text = terms_value * 4
                 End If
             Case "QUARTERLY"
                 '//4
@@ -478,22 +480,22 @@ Partial Public Class frmLoanApplicationStraight2New
                     If TextBoxTerms.Text = "" Then Exit Select
                     TextBoxNumberPayment.Text = TextBoxTerms.Text * 4
                 Else
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 3, 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value / 3, 0)
                 End If
 
             Case "SEMI-ANNUAL"
                 ' A YEAR term is read as years and any other term as months.
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 2
+                    TextBoxNumberPayment.Text = terms_value * 2
                 Else
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 6, 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value / 6, 0)
                 End If
             Case "ANNUAL"
                 ' Rounded to a whole count; a term in months gives one payment a year.
                 If terms_type = "YEAR" Then
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text), 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value, 0)
                 Else
-                    TextBoxNumberPayment.Text = Math.Round(Val(TextBoxTerms.Text) / 12, 0)
+                    TextBoxNumberPayment.Text = Math.Round(terms_value / 12, 0)
                 End If
             Case "LUMPSUM"
                 TextBoxNumberPayment.Text = 1
