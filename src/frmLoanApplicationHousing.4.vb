@@ -32,9 +32,14 @@ Partial Public Class frmLoanApplicationHousing
                     Application.DoEvents()
                     CheckBoxPosted.Checked = False
                     ' EndEdit pushes the checkbox change into the bound row, so the adapter's
-                    ' Update writes it.
-                    myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    ' Update writes it. A failed save shows the loan posted again.
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Me.Text)
                 End If

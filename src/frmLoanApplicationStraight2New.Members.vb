@@ -1103,9 +1103,14 @@ Partial Public Class frmLoanApplicationStraight2New
                     Application.DoEvents()
                     CheckBoxPosted.Checked = False
                     ' EndEdit commits pending edits in the binding source before Update writes the
-                    ' table.
-                    myBindingSourceLoan.EndEdit()
-                    Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
+                    ' table. A failed save shows the loan posted again.
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     RefreshLoan()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Text)
