@@ -424,6 +424,8 @@ Partial Public Class frmLoanApplicationHousing
                     If SaveDataTable() = True Then
                         Me.Cursor = Cursors.Default
                         MsgBox("UN-Cancel successful.", vbInformation + vbOKOnly, Me.Text)
+                    Else
+                        Me.CheckBoxCancelled.Checked = True
                     End If
                 End If
             Else
@@ -435,6 +437,8 @@ Partial Public Class frmLoanApplicationHousing
                     If SaveDataTable() = True Then
                         Me.Cursor = Cursors.Default
                         MsgBox("Cancel successful.", vbInformation + vbOKOnly, Me.Text)
+                    Else
+                        Me.CheckBoxCancelled.Checked = False
                     End If
                 End If
             End If

@@ -500,6 +500,8 @@ Partial Public Class frmLoanApplicationStraight2New
                         audit_str = audit_reference & " / " & audit_doc_date
                         Add_Audit_Trail(audit_activity, "LOAN", audit_str)
                         MsgBox("UN-Cancel successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxCancelled.Checked = True
                     End If
                     Exit Sub
                 End If
@@ -520,6 +522,8 @@ Partial Public Class frmLoanApplicationStraight2New
                         audit_str = audit_reference & " / " & audit_doc_date
                         Add_Audit_Trail(audit_activity, "LOAN", audit_str)
                         MsgBox("Cancel successful.", MsgBoxStyle.Information, Text)
+                    Else
+                        CheckBoxCancelled.Checked = False
                     End If
                 End If
             End If
