@@ -187,8 +187,9 @@ Partial Public Class frmLoanApplicationHousing
                                             Select Case terms_type
                                                 Case "DAY"
                                                     ' This path divides day terms by the charge's own
-                                                    ' days_divisor rather than by 360.
-                                                    amount = Math.Round(amount_original * percent * (loan_terms / days_divisor), 2)
+                                                    ' days_divisor rather than by 360; without one,
+                                                    ' the 360-day year is used.
+                                                    amount = Math.Round(amount_original * percent * (loan_terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     amount = Math.Round(amount_original * percent * (loan_terms / 12), 2)
                                                 Case "YEAR"
@@ -199,9 +200,9 @@ Partial Public Class frmLoanApplicationHousing
                                             amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
                                         End If
                                     Else
-                                        ' Here the amount is always the loan amount times the
-                                        ' percent, whatever the percentage flag says.
-                                        amount = Math.Round(amount_original * percent, 2)
+                                        ' A percentage charge is the loan amount times the
+                                        ' percent; a fixed-amount charge keeps its stored amount.
+                                        If .Rows(i)("percentage") Then amount = Math.Round(amount_original * percent, 2)
                                     End If
                                 End If
 

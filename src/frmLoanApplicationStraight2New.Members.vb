@@ -1503,8 +1503,8 @@ Partial Public Class frmLoanApplicationStraight2New
                             debit = .Rows(i)("debit")
                             idgl4 = .Rows(i)("idgl4")
                             ' The query uses a LEFT JOIN. A charge whose idgl4 has no gl4 row
-                            ' gives a NULL gl4_name, and this assignment then throws.
-                            gl4_name = .Rows(i)("gl4_name")
+                            ' gives a NULL gl4_name, which leaves the name empty.
+                            If Not IsDBNull(.Rows(i)("gl4_name")) Then gl4_name = .Rows(i)("gl4_name")
 
                             ' Stored percent becomes a fraction rounded to 4 places. For example,
                             ' 1.5 gives 0.015, and 1.23456 gives 0.0123, so any precision beyond
@@ -1603,8 +1603,8 @@ Partial Public Class frmLoanApplicationStraight2New
                                             Select Case terms_type
                                                 Case "DAY"
                                                     ' Unlike the 360 used above, this DAY case divides
-                                                    ' by the charge's own days_divisor.
-                                                    charge_amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                    ' by the charge's own days_divisor (360 without one).
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
                                                 Case "YEAR"
@@ -1614,7 +1614,7 @@ Partial Public Class frmLoanApplicationStraight2New
                                             charge_amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
                                         End If
                                     Else
-                                        charge_amount = Math.Round(loan_amount * percent, 2)
+                                        If CBool(.Rows(i)("percentage")) Then charge_amount = Math.Round(loan_amount * percent, 2)
                                     End If
                                 End If
 
