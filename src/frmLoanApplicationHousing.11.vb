@@ -76,6 +76,8 @@ Partial Public Class frmLoanApplicationHousing
                 ' Lets pending UI messages run after the dialog closes, before its results are
                 ' read.
                 Application.DoEvents()
+                ' A check number picked for another bank is dropped; it is picked again for this one.
+                If IDBank <> fSelectBank.Idbank_return Then IDCheck = 0 : TextBoxCheckNumber.Text = ""
                 IDBank = fSelectBank.Idbank_return
                 IDBankGL = fSelectBank.Idgl4_return
                 TextBoxBank.Text = fSelectBank.bankname_return
