@@ -158,12 +158,11 @@ Partial Public Class frmLoanApplicationStraight2New
 
                 myDataSetTranDet.Tables(0).Rows.Add(myRow)
 
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
-
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                 myBindingSourceTranDet.MoveLast()
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
 
 
                 dgvTranDet.Focus()
