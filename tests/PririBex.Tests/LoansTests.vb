@@ -293,6 +293,46 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' Straight, 12,000 with the 2% fee amortized: deducted in advance over 12 months the rows pay the
+    ''' loan and the 240 fee once (the balance starts at 12,240); added on at 12% a year, 10 months
+    ''' bill 1,200 interest (10/12 of a year, not 0.83) and a 1-year term paid monthly bills 1,440.
+    ''' </summary>
+    <Fact>
+    Public Sub StraightScheduleBillsTheFeeOnceAndTheInterestOfItsTerm()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application - Housing", "Loan Application New"}
+                Dim idloan As Integer = NewLoan(12000D)
+                Dim f As Form = OpenVersion(main, caption)
+                Messages.Clear()
+                CreateSchedule(f, idloan, False, False)
+                ' Interest, terms type, terms, payments, the schedule as Schedule gives it.
+                For Each run As String() In {New String() {"deducted", "MONTH", "12", "12", "12 2026-02-05 12000.00 0.00 240.00 0.00"},
+                                             New String() {"add-on", "MONTH", "10", "10", "10 2026-02-05 12000.00 1200.00 240.00 0.00"},
+                                             New String() {"add-on", "YEAR", "1", "12", "12 2026-02-05 12000.00 1440.00 240.00 0.00"}}
+                    If run(0) = "add-on" Then
+                        CType(Field(f, "RadioButtonAddOn1"), RadioButton).Checked = True
+                        SetField(f, "terms_type", run(1))
+                        CType(Field(f, "TextBoxTerms"), TextBox).Text = run(2)
+                        CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = run(3)
+                        Messages.Clear()
+                        CreateAgain(f)
+                    End If
+                    Dim label As String = caption & " " & run(0) & " " & run(2) & " " & run(1) & ": "
+                    want.Add(label & run(4) & " " & caption & ": Amortization created successfully.")
+                    got.Add(label & Schedule(idloan) & " " & MessagesText())
+                Next
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
+    ''' <summary>
     ''' A 12-month term paid quarterly, semi-annually or annually is one payment a quarter, a half
     ''' year or a year: 4, 2 and 1 payments (not 48, 24 and 12).
     ''' </summary>
@@ -437,7 +477,8 @@ Public Class LoansTests
                                            "Loan Application - Restructure Straight",
                                            "Loan Application - Car",
                                            "Loan Application",
-                                           "Loan Application - ZALVATIA", "Loan Application - Restructure 2", "Loan Application - 2"}
+                                           "Loan Application - ZALVATIA", "Loan Application - Restructure 2", "Loan Application - 2",
+                                           "Loan Application - Housing", "Loan Application New"}
                 Dim code As String = Unique("F")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
@@ -450,7 +491,7 @@ Public Class LoansTests
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
                      "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
                 Dim f As Form = OpenVersion(main, caption)
-                SetField(f, "Loan_ID", idloan)
+                SetField(f, "Loan_ID", Convert.ChangeType(idloan, f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).FieldType))
                 CallPrivate(f, "RefreshLoan")
                 Messages.Clear()
                 Raise(f, "ButtonCompute_Click")
