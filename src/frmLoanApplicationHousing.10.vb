@@ -14,8 +14,9 @@ Partial Public Class frmLoanApplicationHousing
             ' changed. Exit Sub inside Try still runs the Finally block.
             If gbAdminStatus = False And AddRight = False Then Exit Sub
             If CheckBoxPosted.Checked Then Exit Sub
-
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
                 Me.Cursor = Cursors.WaitCursor
                 ' DoEvents lets the wait cursor show before the database work starts.
                 Application.DoEvents()

@@ -1427,9 +1427,10 @@ Partial Public Class frmLoanApplicationStraight2New
             If CheckBoxPosted.Checked = True Then
                 Exit Sub
             End If
-
             ' Nothing is computed until a loan id is set.
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
                 Me.Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor appear before the queries and saves block the UI thread.
                 Application.DoEvents()
