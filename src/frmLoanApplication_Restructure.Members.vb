@@ -649,7 +649,7 @@ Partial Public Class frmLoanApplication_Restructure
 
     ''' <summary>
     ''' Add-on interest of the whole loan: amount x rate x term. The rate is per year when the loan
-    ''' type's interest is "YEAR" (MONTH terms count as years rounded to two places, DAY terms over a
+    ''' type's interest is "YEAR" (MONTH terms count as months / 12 of a year, DAY terms over a
     ''' 360-day year, as in the amortization routines), else per term unit.
     ''' </summary>
     Private Function Compute_TotalInterest() As Double
@@ -662,7 +662,7 @@ Partial Public Class frmLoanApplication_Restructure
         If interest_type = "YEAR" Then
             Select Case terms_type
                 Case "MONTH"
-                    terms = Math.Round(terms / 12, 2)
+                    terms = terms / 12
                 Case "DAY"
                     terms = terms / 360
             End Select

@@ -591,7 +591,7 @@ Public Class LoansTests
             ' A yearly rate over days uses a 360-day year: 100,000 x 12% x 90/360.
             SetField(f, "terms_type", "DAY")
             Assert.Equal(3000.0, CDbl(CallPrivate(f, "Compute_TotalInterest")), 2)
-            ' Months count as years rounded to two places: 18 months = 1.5 years.
+            ' Months count as twelfths of a year: 18 months = 1.5 years.
             SetField(f, "terms_type", "MONTH")
             f.TextBoxTerms.Text = "18"
             Assert.Equal(18000.0, CDbl(CallPrivate(f, "Compute_TotalInterest")), 2)
