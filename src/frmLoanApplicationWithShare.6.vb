@@ -135,13 +135,12 @@ Partial Public Class frmLoanApplicationWithShare
             Else
                 'interest on arrears
                 If interest_type = "YEAR" Then
-                    ' Only MONTH and DAY set interest_amount here; for any other combination it
-                    ' stays 0 and the rows carry no interest.
+                    ' A yearly rate over YEAR, MONTH or DAY terms; any other rate is per term unit.
                     Select Case terms_type
 
                         Case "YEAR"
 
-                            'no changes
+                            interest_amount = System.Math.Round((orig_balance * interest_rate * terms), 2)
                         Case "MONTH"
                             ' Months become years, e.g. 7 months gives 7/12, and 10,000 at 12%
                             ' gives 700. terms stays in months.
@@ -152,6 +151,8 @@ Partial Public Class frmLoanApplicationWithShare
                             interest_amount = System.Math.Round((orig_balance * interest_rate * (terms / 360)), 2)
                     End Select
 
+                Else
+                    interest_amount = System.Math.Round((orig_balance * interest_rate * terms), 2)
                 End If
 
 
