@@ -295,7 +295,8 @@ Public Class LoansTests
     ''' <summary>
     ''' Straight, 12,000 with the 2% fee amortized: deducted in advance over 12 months the rows pay the
     ''' loan and the 240 fee once (the balance starts at 12,240); added on at 12% a year, 10 months
-    ''' bill 1,200 interest (10/12 of a year, not 0.83) and a 1-year term paid monthly bills 1,440.
+    ''' bill 1,200 interest (10/12 of a year, not 0.83) and a 1-year term paid monthly bills 1,440,
+    ''' as 1% a month over 12 months does; on every loan screen.
     ''' </summary>
     <Fact>
     Public Sub StraightScheduleBillsTheFeeOnceAndTheInterestOfItsTerm()
@@ -303,24 +304,30 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - Housing", "Loan Application New"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim idloan As Integer = NewLoan(12000D)
                 Dim f As Form = OpenVersion(main, caption)
                 Messages.Clear()
                 CreateSchedule(f, idloan, False, False)
-                ' Interest, terms type, terms, payments, the schedule as Schedule gives it.
-                For Each run As String() In {New String() {"deducted", "MONTH", "12", "12", "12 2026-02-05 12000.00 0.00 240.00 0.00"},
-                                             New String() {"add-on", "MONTH", "10", "10", "10 2026-02-05 12000.00 1200.00 240.00 0.00"},
-                                             New String() {"add-on", "YEAR", "1", "12", "12 2026-02-05 12000.00 1440.00 240.00 0.00"}}
+                ' Interest, terms type, terms, payments, the schedule as Schedule gives it, rate a month
+                ' (1%) instead of a year (12%).
+                For Each run As String() In {New String() {"deducted", "MONTH", "12", "12", "12 2026-02-05 12000.00 0.00 240.00 0.00", ""},
+                                             New String() {"add-on", "MONTH", "10", "10", "10 2026-02-05 12000.00 1200.00 240.00 0.00", ""},
+                                             New String() {"add-on", "YEAR", "1", "12", "12 2026-02-05 12000.00 1440.00 240.00 0.00", ""},
+                                             New String() {"add-on", "MONTH", "12", "12", "12 2026-02-05 12000.00 1440.00 240.00 0.00", "MONTH"}}
                     If run(0) = "add-on" Then
                         CType(Field(f, "RadioButtonAddOn1"), RadioButton).Checked = True
                         SetField(f, "terms_type", run(1))
                         CType(Field(f, "TextBoxTerms"), TextBox).Text = run(2)
                         CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = run(3)
+                        If run(5) = "MONTH" Then
+                            SetField(f, "interest_type", "MONTH")
+                            CType(Field(f, "TextBoxInterestRate"), TextBox).Text = "1"
+                        End If
                         Messages.Clear()
                         CreateAgain(f)
                     End If
-                    Dim label As String = caption & " " & run(0) & " " & run(2) & " " & run(1) & ": "
+                    Dim label As String = caption & " " & run(0) & " " & run(2) & " " & run(1) & If(run(5) = "", ": ", " at 1% a month: ")
                     want.Add(label & run(4) & " " & caption & ": Amortization created successfully.")
                     got.Add(label & Schedule(idloan) & " " & MessagesText())
                 Next
@@ -416,44 +423,6 @@ Public Class LoansTests
                 End Try
                 want.Add(caption & ": ")
                 got.Add(caption & ": " & tb.Text & MessagesText() & errorText)
-                CloseChildren(main)
-            Next
-        Finally
-            CloseVersions(main)
-        End Try
-        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
-    End Sub
-
-    ''' <summary>
-    ''' A straight add-on schedule of 12,000 carries the interest of its rate and term units: 12% a
-    ''' year over 10 months is 1,200 (10/12 of a year, not 0.83 years), 1% a month over 12 months and
-    ''' 12% a year over 1 year are 1,440 each (not 0).
-    ''' </summary>
-    <Fact>
-    Public Sub StraightAddOnInterestFollowsTheRateAndTermUnits()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim want As New List(Of String), got As New List(Of String)
-        Try
-            For Each caption As String In {"Loan Application - Restructure 2", "Loan Application"}
-                Dim idloan As Integer = NewLoan(12000D)
-                Dim f As Form = OpenVersion(main, caption)
-                CreateSchedule(f, idloan, False, True)
-                ' Interest type, terms type, rate, terms, payments, total interest.
-                For Each run As String() In {New String() {"YEAR", "MONTH", "12", "10", "10", "1200.00"},
-                                             New String() {"MONTH", "MONTH", "1", "12", "12", "1440.00"},
-                                             New String() {"YEAR", "YEAR", "12", "1", "12", "1440.00"}}
-                    SetField(f, "interest_type", run(0))
-                    SetField(f, "terms_type", run(1))
-                    CType(Field(f, "TextBoxInterestRate"), TextBox).Text = run(2)
-                    CType(Field(f, "TextBoxTerms"), TextBox).Text = run(3)
-                    CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = run(4)
-                    Messages.Clear()
-                    CreateAgain(f)
-                    Dim label As String = caption & " " & run(2) & "% a " & run(0) & " over " & run(3) & " " & run(1) & ": "
-                    want.Add(label & run(5) & " " & caption & ": Amortization created successfully.")
-                    got.Add(label & CStr(Scalar("SELECT ROUND(SUM(interest),2) FROM amort WHERE idloan=@p0", idloan)) & " " & MessagesText())
-                Next
                 CloseChildren(main)
             Next
         Finally
