@@ -118,9 +118,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 If terms_type = "YEAR" Then
                     TextBoxNumberPayment.Text = Math.Round(CDbl(TextBoxTerms.Text) * 365, 0)
                 ElseIf terms_type = "MONTH" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text) * 30
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text) * 30
                 ElseIf terms_type = "DAY" Then
-                    If TextBoxTerms.Text <> "" Then TextBoxNumberPayment.Text = Val(TextBoxTerms.Text)
+                    If IsNumeric(TextBoxTerms.Text) Then TextBoxNumberPayment.Text = CDbl(TextBoxTerms.Text)
                 End If
 
             Case "MONTHLY"
