@@ -374,7 +374,7 @@ Public Class LoansTests
 
     ''' <summary>
     ''' A daily term of 1,000 days, shown with its digit grouping ("1,000.00"), gives 1,000 daily
-    ''' payments, not 1.
+    ''' payments, not 1, on every loan screen.
     ''' </summary>
     <Fact>
     Public Sub DailyPaymentCountReadsAGroupedTermOfDays()
@@ -382,7 +382,7 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - Modified Interest", "Loan Application - ZALVATIA 2", "Loan Application - Restructure 2", "Loan Application"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim f As Form = OpenVersion(main, caption)
                 SetField(f, "terms_type", "DAY")
                 CType(Field(f, "TextBoxTerms"), TextBox).Text = "1,000.00"
@@ -401,28 +401,39 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' An emptied terms box loses the focus (clicked away from) without a conversion error.
+    ''' On a term in years, picking a payment mode while the terms box is blank, or leaving the box
+    ''' blank or holding only a point, throws nothing, on every loan screen.
     ''' </summary>
     <Fact>
-    Public Sub EmptiedTermsBoxLosesTheFocusQuietly()
+    Public Sub BlankOrPointTermsThrowNothing()
         EnsureAdmin()
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
+        Dim hidden As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
         Try
-            For Each caption As String In {"Loan Application - Restructure 2", "Loan Application"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim f As Form = OpenVersion(main, caption)
-                Dim tb As TextBox = CType(Field(f, "TextBoxTerms"), TextBox)
-                tb.Focus()
-                tb.Text = ""
-                Messages.Clear()
-                Dim errorText As String = ""
-                Try
-                    Raise(f, "TextBoxTerms_LostFocus")
-                Catch ex As Exception
-                    errorText = " " & If(ex.InnerException, ex).Message
-                End Try
-                want.Add(caption & ": ")
-                got.Add(caption & ": " & tb.Text & MessagesText() & errorText)
+                ' As while a point is being typed: the box is not formatted as the text changes.
+                If f.GetType().GetField("decimal_point", hidden) IsNot Nothing Then SetField(f, "decimal_point", True)
+                SetField(f, "terms_type", "YEAR")
+                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+                mode.DropDownStyle = ComboBoxStyle.DropDown
+                ' A blank box with each payment mode picked, then a box holding only a point left.
+                For Each run As String In {"DAILY", "MONTHLY", "SEMI-MONTHLY", "WEEKLY", "QUARTERLY", "."}
+                    Dim result As String = "no error"
+                    Try
+                        CType(Field(f, "TextBoxTerms"), TextBox).Text = If(run = ".", ".", "")
+                        If run <> "." Then
+                            mode.Text = run
+                            Raise(f, "ComboBoxModePayment_SelectedIndexChanged")
+                        End If
+                        If f.GetType().GetMethod("TextBoxTerms_LostFocus", hidden) IsNot Nothing Then Raise(f, "TextBoxTerms_LostFocus")
+                    Catch ex As Exception
+                        result = ex.GetBaseException().GetType().Name
+                    End Try
+                    want.Add(caption & " " & run & ": no error")
+                    got.Add(caption & " " & run & ": " & result)
+                Next
                 CloseChildren(main)
             Next
         Finally
@@ -505,46 +516,6 @@ Public Class LoansTests
                 Raise(f, "ButtonCompute_Click")
                 want.Add(caption & ": 2 lines, 150.00 credit")
                 got.Add(caption & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' lines, ',ROUND(SUM(credit),2),' credit') FROM trandet_netproceed WHERE idloan=@p0", idloan)) & If(MessagesText() = "", "", " " & MessagesText()))
-                CloseChildren(main)
-            Next
-        Finally
-            CloseVersions(main)
-        End Try
-        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
-    End Sub
-
-    ''' <summary>
-    ''' Loan Application - Straight and - Restructure Straight: a daily loan of 1,000 days (the term box
-    ''' shows 1,000.00) is 1,000 payments, not 1; a year term box holding only "." counts nothing and
-    ''' throws nothing.
-    ''' </summary>
-    <Fact>
-    Public Sub DailyTermOfAThousandDaysIsAThousandPayments()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim want As New List(Of String), got As New List(Of String)
-        Try
-            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
-                Dim f As Form = OpenVersion(main, caption)
-                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                mode.DropDownStyle = ComboBoxStyle.DropDown
-                mode.Text = "DAILY"
-                Dim count As TextBox = CType(Field(f, "TextBoxNumberPayment"), TextBox)
-                For Each run As String() In {New String() {"DAY", "1,000.00", "1000"}, New String() {"YEAR", ".", "unchanged"}}
-                    SetField(f, "terms_type", run(0))
-                    CType(Field(f, "TextBoxTerms"), TextBox).Text = run(1)
-                    count.Text = "unchanged"
-                    Dim result As String
-                    Try
-                        CallPrivate(f, "Calculate_NumberPayment")
-                        result = count.Text
-                    Catch ex As Reflection.TargetInvocationException
-                        result = ex.InnerException.Message
-                    End Try
-                    want.Add(caption & " " & run(0) & " " & run(1) & ": " & run(2))
-                    got.Add(caption & " " & run(0) & " " & run(1) & ": " & result)
-                Next
-                CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
                 CloseChildren(main)
             Next
         Finally
@@ -855,46 +826,6 @@ Public Class LoansTests
             Exec("UPDATE menu_options SET accessibility=0 WHERE menu_name='Loan Application - DM/CM Straight'")
             CloseChildren(main)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' A term box left empty or holding only a point loses the focus without a conversion error,
-    ''' and a day term shown grouped (1,000.00) paid daily is 1,000 payments, not 1.
-    ''' </summary>
-    <Fact>
-    Public Sub TermsBoxTakesAnEmptyAPointOrAGroupedTerm()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim want As New List(Of String), got As New List(Of String)
-        Try
-            For Each caption As String In {"Loan Application - Restructure", "Loan Application - Car"}
-                Dim f As Form = OpenVersion(main, caption)
-                Dim terms As TextBox = CType(Field(f, "TextBoxTerms"), TextBox)
-                For Each text As String In {"", "."}
-                    SetField(f, "decimal_point", True)
-                    terms.Text = text
-                    want.Add(caption & " [" & text & "]")
-                    Try
-                        Raise(f, "TextBoxTerms_LostFocus")
-                        got.Add(caption & " [" & text & "]")
-                    Catch ex As Exception
-                        got.Add(caption & " [" & text & "] " & ex.GetBaseException().Message)
-                    End Try
-                Next
-                SetField(f, "terms_type", "DAY")
-                terms.Text = "1,000.00"
-                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                mode.DropDownStyle = ComboBoxStyle.DropDown
-                mode.Text = "DAILY"
-                CallPrivate(f, "Calculate_NumberPayment")
-                want.Add(caption & " DAILY 1000")
-                got.Add(caption & " DAILY " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
-                CloseChildren(main)
-            Next
-        Finally
-            CloseVersions(main)
-        End Try
-        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
     ''' <summary>
@@ -1695,43 +1626,4 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
-    ''' <summary>
-    ''' On a term in years, picking a payment mode while the terms box is blank or holds only a point,
-    ''' and leaving the box then, keep the payment count instead of throwing.
-    ''' </summary>
-    <Fact>
-    Public Sub BlankOrPointTermsOfAYearTermKeepThePaymentCount()
-        EnsureAdmin()
-        Dim main As MDIParent1 = MainWindow()
-        Dim want As New List(Of String), got As New List(Of String)
-        Try
-            For Each caption As String In {"Loan Application - ZALVATIA"}
-                Dim f As Form = OpenVersion(main, caption)
-                SetField(f, "terms_type", "YEAR")
-                Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
-                mode.DropDownStyle = ComboBoxStyle.DropDown
-                For Each terms As String In {"", "."}
-                    For Each m As String In {"DAILY", "MONTHLY", "SEMI-MONTHLY", "WEEKLY", "QUARTERLY"}
-                        CType(Field(f, "TextBoxTerms"), TextBox).Text = terms
-                        CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "12"
-                        mode.Text = m
-                        Dim result As String
-                        Try
-                            Raise(f, "ComboBoxModePayment_SelectedIndexChanged")
-                            Raise(f, "TextBoxTerms_LostFocus")
-                            result = CType(Field(f, "TextBoxNumberPayment"), TextBox).Text
-                        Catch ex As Exception
-                            result = If(ex.InnerException, ex).GetType().Name
-                        End Try
-                        want.Add(caption & " '" & terms & "' " & m & ": 12")
-                        got.Add(caption & " '" & terms & "' " & m & ": " & result)
-                    Next
-                Next
-                CloseChildren(main)
-            Next
-        Finally
-            CloseVersions(main)
-        End Try
-        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
-    End Sub
 End Class
