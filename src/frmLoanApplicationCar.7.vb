@@ -111,10 +111,9 @@ Partial Public Class frmLoanApplicationCar
             total_interest = Compute_TotalInterest() 'this is computed based on period, terms and interst rate is monthly or none regular
             interest = Math.Round(total_interest / number_payment, 2)
             total_loan_amount = loan_amount_with_service_fee
-            ' Only add-on loans carry the total interest in the opening balance.
-            If RadioButtonAddOn1.Checked Then
-                total_loan_amount = loan_amount_with_service_fee + total_interest
-            Else
+            ' Add-on loans too leave the total interest out of the opening balance: every row pays
+            ' interest on the balance, so the add-on total in it would be billed again as principal.
+            If Not RadioButtonAddOn1.Checked Then
                 interest = 0
             End If
             If CheckBoxServiceFeeAmortize.Checked Then
