@@ -75,10 +75,10 @@ Partial Public Class frmLoanApplicationHousing
 
             ' Get the remaining balance of the loan per payment
             total_payment = loan
-            If RadioButtonAddOn1.Checked = True Then 'Use Add-On Method
-                ' With the add-on method, the total interest is added to the amount owed up front.
-                total_payment = loan + total_interest
-            Else
+            ' The add-on method too leaves the total interest out of the amount owed: every payment
+            ' pays interest on the balance, so the add-on total in it would be billed again as
+            ' principal.
+            If RadioButtonAddOn1.Checked = False Then
                 interest_payment = 0.0
             End If
             If CheckBoxServiceFeeAmortize.Checked = True Then
@@ -90,8 +90,8 @@ Partial Public Class frmLoanApplicationHousing
             Else
                 total_service_fee_amortize = 0.0
             End If
-            ' The declining balance starts from the total owed, including add-on interest and the
-            ' whole service fee. Later interest is charged on that figure, not on the bare loan.
+            ' The declining balance starts from the loan plus the whole amortized service fee.
+            ' Later interest is charged on that figure, not on the bare loan.
             LoanAmount = total_payment
 
             cmd.Connection = myConn
