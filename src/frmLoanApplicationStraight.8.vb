@@ -89,14 +89,13 @@ Partial Public Class frmLoanApplicationStraight
             principal_amort_result = Math.Round(loanAmount / number_payment, 2)
             comp_interest_result = Compute_TotalInterest()
             interest_due = Math.Round(comp_interest_result / number_payment, 2)
-            ' Amortization becomes the total loan amount: the loan, plus total interest in add-on
-            ' mode, plus the full service fee when amortized. Example: 10,000 + 1,200 interest +
-            ' 2% fee of 200 = 11,400.
+            ' Amortization becomes the total loan amount: the loan plus the full service fee when
+            ' amortized, in add-on mode too (every row pays interest on the balance, so the add-on
+            ' total in it would be billed again as principal). Example: 10,000 + 2% fee of 200 =
+            ' 10,200.
             Amortization = loanAmount
 
-            If RadioButtonAddOn1.Checked = True Then 'IDEAL FOR LOAN DEPT USE
-                Amortization = loanAmount + comp_interest_result
-            Else
+            If RadioButtonAddOn1.Checked = False Then
                 ' The loop recomputes interest_due for every row. This value only survives to the
                 ' display if no rows are written.
                 interest_due = 0.0 'this is for principal : straight
