@@ -123,12 +123,10 @@ Partial Public Class frmLoanApplicationStraight2New
             'total loan amount
             TotalLoanAmount = PrincipalPayment
 
-            ' With add-on, total interest joins the opening balance, while FixedPrincipal stays
-            ' principal divided by the payment count. The last row then absorbs what remains:
-            ' 10,000 plus 1,200 interest over 12 leaves 2,033.37 for it.
-            If RadioButtonAddOn1.Checked = True Then
-                TotalLoanAmount = PrincipalPayment + TotalInterest
-            Else
+            ' With add-on too, total interest stays out of the opening balance: every row pays
+            ' interest on the balance, so the add-on total in it would be billed again as the last
+            ' row's principal.
+            If RadioButtonAddOn1.Checked = False Then
                 InterestPayment = 0
             End If
 
