@@ -76,11 +76,10 @@ Partial Public Class frmLoanApplicationStraight3
             TotalInterest = Compute_TotalInterest()
             MPR_Interest = Math.Round(TotalInterest / _PaymentNumbers, 2)
             TotalLoanAmount = _LoanAmount
-            ' Add-on puts the whole interest into the opening balance. Otherwise the balance
-            ' starts at the loan amount plus any amortized service.
-            If RadioButtonAddOn1.Checked Then
-                TotalLoanAmount = _LoanAmount + TotalInterest
-            Else
+            ' The balance starts at the loan amount plus any amortized service, with add-on
+            ' interest too: every row pays interest on the balance, so the add-on total in it
+            ' would be billed again as principal.
+            If Not RadioButtonAddOn1.Checked Then
                 MPR_Interest = 0
             End If
 
