@@ -97,10 +97,10 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             interestRateYear = Compute_TotalInterest()
             total_interest = Math.Round(interestRateYear / TotalPayments, 2)
             Total_Loan_Amount = LoanAmount2
-            ' Only add-on loans carry the total interest into the total loan amount.
-            If RadioButtonAddOn1.Checked = True Then
-                Total_Loan_Amount = LoanAmount2 + interestRateYear
-            Else
+            ' Add-on loans too leave the total interest out of the total loan amount: every row
+            ' pays interest on the balance, so the add-on total in it would be billed again as
+            ' principal.
+            If RadioButtonAddOn1.Checked = False Then
                 total_interest = 0
             End If
             If CheckBoxServiceFeeAmortize.Checked = True Then
@@ -112,9 +112,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             Else
                 total_service_fee = 0
             End If
-            ' The running balance starts from the total loan amount, so add-on interest and an
-            ' amortized fee are part of the balance that interest is charged on. Each row takes its
-            ' principal and its fee off the balance.
+            ' The running balance starts from the total loan amount, so an amortized fee is part
+            ' of the balance that interest is charged on. Each row takes its principal and its fee
+            ' off the balance.
             LoanAmount = Total_Loan_Amount
 
             ' Pay order 0 is the opening row, dated on the grant date, with zero amounts and the
