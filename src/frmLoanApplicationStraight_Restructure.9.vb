@@ -77,12 +77,11 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             interest = Math.Round(total_interest / number_of_payments, 2)
 
 
+            ' The balance that payments reduce is the loan amount alone, with add-on too: every
+            ' row pays interest on the balance, so the add-on total in it would be billed again
+            ' as principal.
             TotalSubTotalLoanAmount = InputtedTotalLoanAmount
-            If RadioButtonAddOn1.Checked Then
-                ' With add-on, the whole interest is added to the balance that payments reduce.
-                ' With deduct, the balance is the loan amount alone.
-                TotalSubTotalLoanAmount = InputtedTotalLoanAmount + total_interest
-            Else
+            If Not RadioButtonAddOn1.Checked Then
                 interest = 0
             End If
 
