@@ -138,15 +138,12 @@ Partial Public Class frmLoanApplication_Restructure
             Interest = Math.Round((_Total_Interest / term_number), 2)
             ' Initial setup for Loan Amount
             Total_Loan_Amt = dbl_LoanAmount ' Initialize Loan Amount
-            ' Principal per row comes from the loan amount alone, so add-on interest raises the
-            ' balance without raising the regular principal, and that extra is paid in the last
-            ' row's principal. An amortized service fee is in the balance too and comes off row by
-            ' row with each row's fee. Example: 12,000.00 over 12 payments with deducted interest
-            ' and a 10% amortized fee starts at 13,200.00 and takes 1,000.00 + 100.00 a row.
-            If RadioButtonAddOn1.Checked = True Then
-                ' Initial setup for Loan Amount
-                Total_Loan_Amt = dbl_LoanAmount + _Total_Interest
-            Else
+            ' Principal per row comes from the loan amount alone, and add-on interest stays out of
+            ' the balance: every row pays interest on the balance, so the add-on total in it would
+            ' be paid again in the last row's principal. An amortized service fee is in the balance
+            ' and comes off row by row with each row's fee. Example: 12,000.00 over 12 payments
+            ' with a 10% amortized fee starts at 13,200.00 and takes 1,000.00 + 100.00 a row.
+            If RadioButtonAddOn1.Checked = False Then
                 ' if Unchecked, Reset to Zero, because Deducted as one lump sum when loan granted.
                 Interest = 0.0
             End If
@@ -168,8 +165,7 @@ Partial Public Class frmLoanApplication_Restructure
             End If
 
             ' Taken before the loop starts reducing Total_Loan_Amt. This opening total, including
-            ' add-on interest and amortized fee, is what is stored as total_loan_amount and shown
-            ' as the total.
+            ' the amortized fee, is what is stored as total_loan_amount and shown as the total.
             Total_Amortization = Total_Loan_Amt
 
             ' Insert Payment Record into Amortization SQL table
