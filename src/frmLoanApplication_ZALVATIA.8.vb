@@ -93,11 +93,9 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             'monthly amort
             TotalWithInterest = loan_amount
-            ' Add-on interest is added to the total to be repaid.
-            If RadioButtonAddOn1.Checked = True Then
-                TotalWithInterest = loan_amount + TotalInterest
-
-            Else
+            ' Add-on interest stays out of the total to be repaid: every row pays interest on the
+            ' balance, so the add-on total in it would be billed again as principal.
+            If RadioButtonAddOn1.Checked = False Then
                 InterestPerPayment = 0
 
             End If
@@ -112,8 +110,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 AmountServiceFeeValue = 0
             End If
 
-            ' The running balance starts from the total, which includes the add-on interest and
-            ' the amortized service fee when those options are set.
+            ' The running balance starts from the total, which includes the amortized service fee
+            ' when that option is set.
             balance = TotalWithInterest
             'first Payment
 
