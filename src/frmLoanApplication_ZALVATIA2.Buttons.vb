@@ -589,11 +589,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 amort_principal = Math.Round(amort_loan_amount / amort_total_number, 2)
                 amort_total_interest = Compute_TotalInterest()
                 amort_interest = Math.Round(amort_total_interest / amort_total_number, 2)
+                ' The balance starts at the principal, with add-on interest too: every period pays
+                ' interest on the balance, so the add-on total in it would be billed again as
+                ' principal.
                 amort_total_loan_amount = amort_loan_amount ' principal
-                If RadioButtonAddOn1.Checked Then
-                    'principal + interest
-                    amort_total_loan_amount = amort_loan_amount + amort_total_interest
-                Else
+                If Not RadioButtonAddOn1.Checked Then
                     ' Overwritten in the loop, where each period's interest comes from the running
                     ' balance.
                     amort_interest = 0
@@ -611,8 +611,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                 End If
 
-                ' The running balance starts at the total, including add-on interest and any
-                ' amortized fee. Each period's interest is charged on this balance.
+                ' The running balance starts at the total, including any amortized fee. Each
+                ' period's interest is charged on this balance.
                 amort_loan = amort_total_loan_amount
                 ' Pay order 0 records the opening balance on the grant date with no payment.
                 .CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, principal, balance) values(@idproject,@idloan,'0',@date_payment,'0','0','0',@balance)"
@@ -718,9 +718,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                         If amort_interestAmortize Then
                             ' The final principal is the remaining balance less this row's fee,
                             ' so the balance ends at zero without collecting the fee again. This
-                            ' includes rounding residue and any add-on interest folded into the
-                            ' opening balance. Example: 10,000 over 3 payments of 3,333.33 leaves
-                            ' 3,333.34 here.
+                            ' includes rounding residue. Example: 10,000 over 3 payments of
+                            ' 3,333.33 leaves 3,333.34 here.
                             amort_principal = Math.Round(amort_loan - amort_service_fee, 2)
                             amort_interest = Math.Round(amort_loan * amort_rate, 2)
                             If Me.ComboBoxModePayment.SelectedIndex = 2 Then amort_interest = Math.Round(amort_interest / 2, 2)
