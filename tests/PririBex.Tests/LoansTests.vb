@@ -980,13 +980,21 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share"}
+            For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share", "Loan Application - Car",
+                                           "Loan Application - Housing", "Loan Application - Straight", "Loan Application", "Loan Application - 2",
+                                           "Loan Application New", "Loan Application - DM/CM Straight", "Loan Application - Restructure Straight",
+                                           "Loan Application - Restructure", "Loan Application - Restructure 2", "Loan Application - ZALVATIA",
+                                           "Loan Application - ZALVATIA 2", "Loan Application - Modified Interest"}
                 Dim idloan As Integer = NewLoan(12000D)
                 Dim f As Form = OpenVersion(main, caption)
                 Messages.Clear()
                 CreateSchedule(f, idloan, True, True)
                 want.Add(caption & " diminishing add-on: 12 2026-02-05 12000.00 795.60 240.00 0.00 " & caption & ": Amortization created successfully.")
                 got.Add(caption & " diminishing add-on: " & Schedule(idloan) & " " & MessagesText())
+                If Not caption.EndsWith("Deduction") AndAlso Not caption.EndsWith("Share") Then
+                    CloseChildren(main)
+                    Continue For
+                End If
                 idloan = NewLoan(12000D)
                 Messages.Clear()
                 CreateSchedule(f, idloan, False, False)
