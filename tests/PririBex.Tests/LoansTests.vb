@@ -294,7 +294,8 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Straight, 12,000 with the 2% fee amortized: deducted in advance over 12 months the rows pay the
-    ''' loan and the 240 fee once (the balance starts at 12,240); added on at 12% a year, 10 months
+    ''' loan and the 240 fee once (the balance starts at 12,240) and the loan's amortization is 1,020
+    ''' with its 20 fee; added on at 12% a year, 10 months
     ''' bill 1,200 interest (10/12 of a year, not 0.83) and a 1-year term paid monthly bills 1,440,
     ''' as 1% a month over 12 months does; on every loan screen.
     ''' </summary>
@@ -311,7 +312,7 @@ Public Class LoansTests
                 CreateSchedule(f, idloan, False, False)
                 ' Interest, terms type, terms, payments, the schedule as Schedule gives it, rate a month
                 ' (1%) instead of a year (12%).
-                For Each run As String() In {New String() {"deducted", "MONTH", "12", "12", "12 2026-02-05 12000.00 0.00 240.00 0.00", ""},
+                For Each run As String() In {New String() {"deducted", "MONTH", "12", "12", "12 2026-02-05 12000.00 0.00 240.00 0.00 1020.00", ""},
                                              New String() {"add-on", "MONTH", "10", "10", "10 2026-02-05 12000.00 1200.00 240.00 0.00", ""},
                                              New String() {"add-on", "YEAR", "1", "12", "12 2026-02-05 12000.00 1440.00 240.00 0.00", ""},
                                              New String() {"add-on", "MONTH", "12", "12", "12 2026-02-05 12000.00 1440.00 240.00 0.00", "MONTH"}}
@@ -329,7 +330,7 @@ Public Class LoansTests
                     End If
                     Dim label As String = caption & " " & run(0) & " " & run(2) & " " & run(1) & If(run(5) = "", ": ", " at 1% a month: ")
                     want.Add(label & run(4) & " " & caption & ": Amortization created successfully.")
-                    got.Add(label & Schedule(idloan) & " " & MessagesText())
+                    got.Add(label & Schedule(idloan) & If(run(0) = "deducted", " " & CStr(Scalar("SELECT ROUND(amortization,2) FROM loan WHERE idloan=@p0", idloan)), "") & " " & MessagesText())
                 Next
                 CloseChildren(main)
             Next
@@ -969,10 +970,9 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' 12,000 at 12% a year with the 2% fee amortized bills the loan, its interest and the fee once:
-    ''' diminishing with add-on interest as diminishing alone (the add-on total is not in the
-    ''' balance again), straight deducted with the 20 fee in the 1,020 amortization, straight add-on
-    ''' over 7 months 840 interest (not 835.20 from 0.58 of a year).
+    ''' 12,000 at 12% a year with the 2% fee amortized, diminishing with add-on interest, bills the
+    ''' loan, its interest and the fee once, as diminishing alone (the add-on total is not in the
+    ''' balance again), on every loan screen.
     ''' </summary>
     <Fact>
     Public Sub SchedulesBillTheLoanItsInterestAndTheFeeOnce()
@@ -980,33 +980,13 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share", "Loan Application - Car",
-                                           "Loan Application - Housing", "Loan Application - Straight", "Loan Application", "Loan Application - 2",
-                                           "Loan Application New", "Loan Application - DM/CM Straight", "Loan Application - Restructure Straight",
-                                           "Loan Application - Restructure", "Loan Application - Restructure 2", "Loan Application - ZALVATIA",
-                                           "Loan Application - ZALVATIA 2", "Loan Application - Modified Interest"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim idloan As Integer = NewLoan(12000D)
                 Dim f As Form = OpenVersion(main, caption)
                 Messages.Clear()
                 CreateSchedule(f, idloan, True, True)
                 want.Add(caption & " diminishing add-on: 12 2026-02-05 12000.00 795.60 240.00 0.00 " & caption & ": Amortization created successfully.")
                 got.Add(caption & " diminishing add-on: " & Schedule(idloan) & " " & MessagesText())
-                If Not caption.EndsWith("Deduction") AndAlso Not caption.EndsWith("Share") Then
-                    CloseChildren(main)
-                    Continue For
-                End If
-                idloan = NewLoan(12000D)
-                Messages.Clear()
-                CreateSchedule(f, idloan, False, False)
-                want.Add(caption & " straight deducted: 12 2026-02-05 12000.00 0.00 240.00 0.00 1020.00")
-                got.Add(caption & " straight deducted: " & Schedule(idloan) & " " & CStr(Scalar("SELECT ROUND(amortization,2) FROM loan WHERE idloan=@p0", idloan)))
-                CType(Field(f, "RadioButtonAddOn1"), RadioButton).Checked = True
-                CType(Field(f, "TextBoxTerms"), TextBox).Text = "7"
-                CType(Field(f, "TextBoxNumberPayment"), TextBox).Text = "7"
-                CreateAgain(f)
-                want.Add(caption & " straight add-on 7 months: 7 840.00 0.00")
-                Dim made As String() = Schedule(idloan).Split(" "c)
-                got.Add(caption & " straight add-on 7 months: " & made(0) & " " & made(3) & " " & made(5))
                 CloseChildren(main)
             Next
         Finally
