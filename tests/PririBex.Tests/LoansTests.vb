@@ -1281,6 +1281,37 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
+    ''' Create Voucher on Loan Application, - Housing and - Restructure 2, a Net Proceeds line with no
+    ''' client (the cash line): the voucher fails after its header and first line were saved, and
+    ''' leaves no tran, line or loan link on its number, which is free again.
+    ''' </summary>
+    <Fact>
+    Public Sub AVoucherThatFailsAfterItsHeaderLeavesNothingAndFreesItsNumber()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            For Each screen As String() In {New String() {"LoanApplicationToolStripMenuItem_Click_Menu", "Loan Application", "DM/CM"},
+                                            New String() {"LoanApplicationHousingToolStripMenuItem_Click", "Loan Application - Housing", "CASH DISBURSEMENT"},
+                                            New String() {"LoanApplicationRestructureToolStripMenuItem_Click", "Loan Application - Restructure 2", "DM/CM"}}
+                Dim code As String = Unique("F")
+                Exec("UPDATE doc_num SET used=1 WHERE iddoc_type=@p0", GetDocTypeID(screen(2)))
+                Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, GetDocTypeID(screen(2)), code)
+                Dim f As Form = LoanApplicationWithNetProceeds(main, code, 400D, screen(0), screen(1))
+                Dim idloan As Integer = CInt(Field(f, "Loan_ID"))
+                Exec("UPDATE trandet_netproceed SET idclient=NULL WHERE idgl4=(SELECT idgl4 FROM gl4 WHERE gl4_code=@p0)", code & "C")
+                CallPrivate(f, "RefreshLoan")
+                Dim lastLine As Object = Scalar("SELECT IFNULL(MAX(idtrandet),0) FROM trandet")
+                Messages.Clear()
+                Raise(f, "ButtonCheckVoucher_Click")
+                Assert.True("0 0 0 0" = CStr(Scalar("SELECT CONCAT((SELECT COUNT(*) FROM tran t JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE d.doc_num=@p0), ' ', " &
+                    "(SELECT used FROM doc_num WHERE doc_num=@p0), ' ', (SELECT COUNT(*) FROM trandet WHERE idtrandet>@p2), ' ', (SELECT COUNT(*) FROM trandet_loan WHERE idloan=@p1))", code, idloan, lastLine)), screen(1) & ": " & MessagesText())
+                f.Close()
+            Next
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The Close button closes Loan Application - ZALVATIA, - ZALVATIA 2 (a loan shown, its Salary box
     ''' empty), - Modified Interest (its defined rate and amortization boxes empty) and the other loan
     ''' screens as they open, with no message on the way: the first loan type has a charges type with
