@@ -155,7 +155,11 @@ Partial Public Class frmLoanApplicationStraight3
                             ' worked out.
                             Me.CheckBoxReleased.Checked = False
                             Call CalculateAmortization()
-                            MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                            If SaveDataTable() Then
+                                MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                            Else
+                                CheckBoxPosted.Checked = False
+                            End If
                         End If
                     End If
                 Catch ex As Exception
