@@ -634,15 +634,15 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 e.KeyChar = ""
             End If
 
-            ' A second "." is swallowed. With more than two characters, the last two are selected
-            ' first, so the typed point replaces them. For example, "1250" becomes "12.".
+            ' A second "." is swallowed, and then the last two characters, the cents of a formatted
+            ' amount such as "1,250.00", are selected so the next digits overwrite them.
             If AscW(e.KeyChar) = 46 Then
 
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) Then
                     e.KeyChar = ""
                 End If
 
-                If TextBoxLoanAmount.Text.Length > 2 Then
+                If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And TextBoxLoanAmount.Text.Length > 2 Then
                     TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
                     TextBoxLoanAmount.SelectionLength = 2
                 End If
