@@ -205,12 +205,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                             If CBool(dt.Rows(i).Item("percentage")) Then
                                                 Select Case terms_type
                                                     Case "DAY"
-                                                        ' days_divisor must be nonzero here. dTerms is
-                                                        ' Decimal, so a zero or missing divisor throws
-                                                        ' DivideByZeroException, the Catch shows it and no
-                                                        ' further charges are added. Example: 10000 x 0.015
-                                                        ' x (90/360) = 37.50.
-                                                        dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double) * CType(dTerms / days_divisor, Double), 2)
+                                                        ' A zero or missing days_divisor uses the 360-day
+                                                        ' year. Example: 10000 x 0.015 x (90/360) = 37.50.
+                                                        dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double) * CType(dTerms / If(days_divisor > 0, days_divisor, 360), Double), 2)
                                                     Case "MONTH"
                                                         dAmount = Math.Round(dLoanAmount1 * CType(dPercent, Double) * CType(dTerms / 12, Double), 2)
                                                     Case "YEAR"

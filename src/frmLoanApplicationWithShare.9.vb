@@ -189,11 +189,10 @@ Partial Public Class frmLoanApplicationWithShare
                                     If .Rows(i)("percentage") = True Then
                                         Select Case terms_type
                                             Case "DAY"
-                                                ' The divisor comes from the charge row, so a null
-                                                ' or zero divisor makes this division throw, and the
-                                                ' catch reports it. For example 10,000 at 0.05 for
-                                                ' 90 days with divisor 365 gives 61.64.
-                                                amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                ' The divisor comes from the charge row; a null or
+                                                ' zero divisor uses the 360-day year. For example
+                                                ' 10,000 at 0.05 for 90 days with divisor 365 gives 61.64.
+                                                amount = Math.Round(loan_amount * percent * (terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                             Case "MONTH"
                                                 amount = Math.Round(loan_amount * percent * (terms / 12), 2)
                                             Case "YEAR"

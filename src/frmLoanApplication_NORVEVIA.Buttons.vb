@@ -694,10 +694,8 @@ Partial Public Class frmLoanApplication_NORVEVIA
                                             Select Case terms_type
                                                 Case "DAY"
                                                     ' Here the day basis is the charge's own
-                                                    ' days_divisor instead of 360. If a charge has none,
-                                                    ' it stays 0, the Decimal division throws, and the
-                                                    ' run stops at the message box.
-                                                    tran_amount = Math.Round(loan_amount * percent_value * (terms / days_divisor), 2)
+                                                    ' days_divisor; a charge with none uses 360.
+                                                    tran_amount = Math.Round(loan_amount * percent_value * (terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     tran_amount = Math.Round(loan_amount * percent_value * (terms / 12), 2)
                                                 Case "YEAR"
