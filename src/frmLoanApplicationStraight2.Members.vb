@@ -1503,7 +1503,7 @@ Partial Public Class frmLoanApplicationStraight2
                             End If
 
                             ' Reset for each charge. When the column is NULL it stays 0, and a
-                            ' DAY-term interest charge then keeps its flat percentage of the loan.
+                            ' DAY-term interest charge then uses the 360-day year.
                             days_divisor = 0
                             If IsDBNull(.Rows(i)("days_divisor")) = False Then
                                 days_divisor = CInt(.Rows(i)("days_divisor"))
@@ -1574,7 +1574,7 @@ Partial Public Class frmLoanApplicationStraight2
                                                 Case "DAY"
                                                     ' Unlike the 360 used above, this DAY case divides
                                                     ' by the charge's own days_divisor.
-                                                    If days_divisor <> 0 Then charge_amount = Math.Round(loan_amount * percent * (terms / days_divisor), 2)
+                                                    charge_amount = Math.Round(loan_amount * percent * (terms / If(days_divisor > 0, days_divisor, 360)), 2)
                                                 Case "MONTH"
                                                     charge_amount = Math.Round(loan_amount * percent * (terms / 12), 2)
                                                 Case "YEAR"
