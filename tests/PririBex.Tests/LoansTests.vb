@@ -831,7 +831,7 @@ Public Class LoansTests
 
     ''' <summary>
     ''' A point typed after a loan amount of 1500 goes after its digits: 1500. (not 15. with the 00
-    ''' replaced).
+    ''' replaced), on every loan screen.
     ''' </summary>
     <Fact>
     Public Sub PointTypedIntoAWholeLoanAmountKeepsItsDigits()
@@ -839,10 +839,10 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - Restructure", "Loan Application - Car"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim f As Form = OpenVersion(main, caption)
                 Dim amount As TextBox = CType(Field(f, "TextBoxLoanAmount"), TextBox)
-                SetField(f, "decimal_point", True)
+                If f.GetType().GetField("decimal_point", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) IsNot Nothing Then SetField(f, "decimal_point", True)
                 amount.Text = "1500"
                 amount.SelectionStart = amount.Text.Length
                 Dim key As New KeyPressEventArgs("."c)
@@ -1653,7 +1653,7 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - Restructure", "Loan Application - Restructure 2", "Loan Application - ZALVATIA", "Loan Application - 2"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim code As String = Unique("D")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
@@ -1666,7 +1666,7 @@ Public Class LoansTests
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, terms=90, idusers=@p3, " &
                      "first_paydate='2026-02-05', maturity='2026-04-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
                 Dim f As Form = OpenVersion(main, caption)
-                SetField(f, "Loan_ID", idloan)
+                SetField(f, "Loan_ID", Convert.ChangeType(idloan, f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).FieldType))
                 CallPrivate(f, "RefreshLoan")
                 SetField(f, "terms_type", "DAY")
                 Messages.Clear()
