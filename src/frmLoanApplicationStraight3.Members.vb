@@ -435,6 +435,8 @@ Partial Public Class frmLoanApplicationStraight3
 
             ' Nothing is computed until a loan is loaded. Loan_ID must be positive.
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
 
                 Me.Cursor = Cursors.WaitCursor
                 ' DoEvents lets the wait cursor show before the queries start.

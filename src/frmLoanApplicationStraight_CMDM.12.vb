@@ -28,6 +28,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             ' Needs a saved loan. myDataSetLoan must hold that loan in row 0, since every field
             ' below reads Rows(0).
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
                 Me.Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor paint before the blocking queries run.
                 Application.DoEvents()

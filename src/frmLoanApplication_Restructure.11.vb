@@ -23,6 +23,8 @@ Partial Public Class frmLoanApplication_Restructure
             If CheckBoxPosted.Checked = True Then Exit Sub
 
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
                 Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor paint before the queries block the UI thread.
                 Application.DoEvents()

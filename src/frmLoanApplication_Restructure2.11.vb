@@ -22,6 +22,8 @@ Partial Public Class frmLoanApplication_Restructure2
             If CheckBoxPosted.Checked = True Then Exit Sub
             ' A loan must be loaded; every value below is read from Rows(0) of the loan dataset.
             If Loan_ID <= 0 Then Exit Sub
+            ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+            If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
 
             Cursor = Cursors.WaitCursor
             ' Lets the wait cursor paint before the queries run.

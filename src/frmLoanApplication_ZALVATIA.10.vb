@@ -25,6 +25,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             ' Nothing is computed until the loan has been saved and has an id.
             If Loan_ID > 0 Then
+                ' Computed once: the lines of this loan (idloan_previous = Loan_ID) are already there.
+                If myDataSetTranDet.Tables(0).Select("idloan_previous=" & Loan_ID).Length > 0 Then Exit Sub
                 Me.Cursor = Cursors.WaitCursor
                 ' Lets the wait cursor appear before the database work starts.
                 Application.DoEvents()
