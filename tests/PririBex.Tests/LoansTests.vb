@@ -476,8 +476,6 @@ Public Class LoansTests
                 CallPrivate(f, "RefreshLoan")
                 Messages.Clear()
                 Raise(f, "ButtonCompute_Click")
-                ' There, a second Compute adds no second set of lines.
-                If TypeOf f Is frmLoanApplicationWithShare OrElse TypeOf f Is frmLoanApplicationBenefitsDeduction Then Raise(f, "ButtonCompute_Click")
                 want.Add(caption & ": 150.00")
                 got.Add(caption & ": " & CStr(Scalar("SELECT ROUND(SUM(credit),2) FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, charge) & "") & If(MessagesText() = "", "", " " & MessagesText()))
                 CloseChildren(main)
@@ -489,8 +487,10 @@ Public Class LoansTests
     End Sub
 
     ''' <summary>
-    ''' Net Proceeds > Compute a second time on Loan Application - Straight and - Restructure Straight
-    ''' books the principal and the flat charge of the loan's charges type once, not twice.
+    ''' Net Proceeds > Compute a second time, on every screen with Compute, books the principal and the
+    ''' flat charge of the loan's charges type once, not twice, and says nothing; a line of another
+    ''' loan booked before with Outstanding Loan does not stop the first Compute; after Delete All,
+    ''' Compute books the lines again.
     ''' </summary>
     <Fact>
     Public Sub ComputeAgainBooksTheNetProceedsOnce()
@@ -498,7 +498,7 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - Straight", "Loan Application - Restructure Straight"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim code As String = Unique("W")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code & "L")
@@ -509,14 +509,20 @@ Public Class LoansTests
                 Dim idloan As Integer = NewLoan(12000D)
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
                      "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
+                ' Outstanding Loan: the client's released loan on the same account is paid out of these proceeds.
+                Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idloan_previous, credit) VALUES (@p0,@p1,@p2,500)", idloan, account, NewLoan(500D, True, 500D))
+                Dim lines As String = "SELECT CONCAT(COUNT(*),' lines') FROM trandet_netproceed WHERE idloan=@p0"
                 Dim f As Form = OpenVersion(main, caption)
-                SetField(f, "Loan_ID", idloan)
+                SetField(f, "Loan_ID", Convert.ChangeType(idloan, f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).FieldType))
                 CallPrivate(f, "RefreshLoan")
                 Messages.Clear()
                 Raise(f, "ButtonCompute_Click")
                 Raise(f, "ButtonCompute_Click")
-                want.Add(caption & ": 2 lines, 150.00 credit")
-                got.Add(caption & ": " & CStr(Scalar("SELECT CONCAT(COUNT(*),' lines, ',ROUND(SUM(credit),2),' credit') FROM trandet_netproceed WHERE idloan=@p0", idloan)) & If(MessagesText() = "", "", " " & MessagesText()))
+                Dim twice As String = CStr(Scalar(lines, idloan)) & If(MessagesText() = "", "", " " & MessagesText())
+                Raise(f, "ButtonDeleteAll_Click")
+                Raise(f, "ButtonCompute_Click")
+                want.Add(caption & ": 3 lines; after Delete All: 2 lines")
+                got.Add(caption & ": " & twice & "; after Delete All: " & CStr(Scalar(lines, idloan)))
                 CloseChildren(main)
             Next
         Finally
@@ -1114,8 +1120,7 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Net Proceeds > Compute on ZALVATIA 2 books the principal and the 2% fee of the loan's charges
-    ''' type, then reloads the screen (its dates, Created By and Salary boxes) without an error; a
-    ''' second Compute books nothing again.
+    ''' type, then reloads the screen (its dates, Created By and Salary boxes) without an error.
     ''' </summary>
     <Fact>
     Public Sub ComputeBooksTheNetProceedsAndReloadsTheLoan()
@@ -1144,11 +1149,6 @@ Public Class LoansTests
             Assert.Equal(13440D, CDec(Scalar("SELECT debit FROM trandet_netproceed WHERE idloan=@p0 AND idgl4=@p1", idloan, account)))
             Assert.Equal(CStr(Scalar("SELECT user_name FROM users WHERE idusers=@p0", gsUserID)), CType(Field(f, "TextBoxCreatedBy"), TextBox).Text)
             Assert.Equal(#2/5/2026#, CType(Field(f, "DateTimePickerFirstPayment"), DateTimePicker).Value.Date)
-            ' A second Compute books nothing again.
-            Messages.Clear()
-            Raise(f, "ButtonCompute_Click")
-            Assert.Contains("already computed", MessagesText())
-            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM trandet_netproceed WHERE idloan=@p0", idloan)))
         Finally
             CloseChildren(main)
         End Try
