@@ -201,10 +201,10 @@ Partial Public Class frmLoanApplication_Restructure
                                             tran_amount = Math.Round(CDbl(.Rows(j).Item("amount")), 2)
                                         End If
                                     Else
-                                        ' Charges without the interest_rate flag always take a
-                                        ' percentage of the loan here, even when the percentage
-                                        ' flag is off.
-                                        tran_amount = Math.Round(loan_amount * percent_value, 2)
+                                        ' Charges without the interest_rate flag take a percentage
+                                        ' of the loan here when the percentage flag is on; a flat
+                                        ' charge keeps its amount.
+                                        If CBool(.Rows(j).Item("percentage")) = True Then tran_amount = Math.Round(loan_amount * percent_value, 2)
                                     End If
                                 End If
                                 'END RESTRUCTURE
