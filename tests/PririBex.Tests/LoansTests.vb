@@ -453,13 +453,7 @@ Public Class LoansTests
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
-            For Each caption As String In {"Loan Application - With Benefits Deduction", "Loan Application - With Share",
-                                           "Loan Application - DM/CM Straight", "Loan Application - Modified Interest", "Loan Application - ZALVATIA 2",
-                                           "Loan Application - Restructure Straight",
-                                           "Loan Application - Car",
-                                           "Loan Application",
-                                           "Loan Application - ZALVATIA", "Loan Application - Restructure 2", "Loan Application - 2",
-                                           "Loan Application - Housing", "Loan Application New"}
+            For Each caption As String In MenuItemOf.Keys
                 Dim code As String = Unique("F")
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,1)", ProjectID, code & "C")
                 Dim charge As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
