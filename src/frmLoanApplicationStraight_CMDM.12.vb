@@ -107,9 +107,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
                             bDebit = .Rows(i).Item("debit")
                             sIDGL4 = .Rows(i).Item("idgl4")
-                            ' The LEFT JOIN gives DBNull when a charge's idgl4 has no gl4 row.
-                            ' Assigning that to a String throws, and the Catch stops the run.
-                            gl4_name = .Rows(i).Item("gl4_name")
+                            ' The LEFT JOIN gives DBNull when a charge's idgl4 has no gl4 row; it is
+                            ' read as an empty name.
+                            gl4_name = .Rows(i).Item("gl4_name") & ""
                             ' The percent is rounded to 4 places after scaling. Example: 1.5
                             ' becomes 0.015, and 1.23456 becomes 0.0123.
                             dPercent = Math.Round(CDec(.Rows(i).Item("percent")) / 100, 4)

@@ -610,7 +610,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                             'get charge info
                             debit = CBool(.Rows(j).Item("debit"))
                             idgl_temp = CStr(.Rows(j).Item("idgl4"))
-                            gl4_name = CStr(.Rows(j).Item("gl4_name"))
+                            gl4_name = .Rows(j).Item("gl4_name") & ""
                             ' Percent is stored as a whole number and cut to four places: 2.5
                             ' gives 0.025, and 1.23456 gives 0.0123.
                             percent_value = Math.Round(CDec(.Rows(j).Item("percent")) / 100, 4)

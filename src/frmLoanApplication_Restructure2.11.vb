@@ -96,9 +96,9 @@ Partial Public Class frmLoanApplication_Restructure2
                         Dim gl4_name As String = ""
                         debit = .Rows(x)("debit")
                         idgl4 = .Rows(x)("idgl4")
-                        ' gl4_name is read without a null check, so every charge's idgl4 must
-                        ' match a gl4 row despite the LEFT JOIN.
-                        gl4_name = .Rows(x)("gl4_name")
+                        ' The LEFT JOIN gives DBNull when a charge's idgl4 has no gl4 row; it is
+                        ' read as an empty name.
+                        gl4_name = .Rows(x)("gl4_name") & ""
                         ' percent is stored as a whole number. 3 becomes 0.03, and the value is
                         ' rounded to 4 places, so 1.23456 becomes 0.0123.
                         percentage = Math.Round(CDec(.Rows(x)("percent")) / 100, 4)

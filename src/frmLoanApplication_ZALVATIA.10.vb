@@ -108,7 +108,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
                             debit_bool = mytable.Rows(x)("debit")
                             idgl4 = mytable.Rows(x)("idgl4")
-                            gl4_name = mytable.Rows(x)("gl4_name")
+                            gl4_name = mytable.Rows(x)("gl4_name") & ""
                             ' The stored percent becomes a fraction rounded to 4 places, e.g. 2.5
                             ' becomes 0.025.
                             percent2 = Math.Round(CDec(mytable.Rows(x)("percent")) / 100, 4)
