@@ -445,7 +445,8 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Net Proceeds > Compute books a flat charge of the loan's charges type (150, no percentage, no
-    ''' interest rate) at its amount when the loan's account has no interest or service account.
+    ''' interest rate) at its amount when the loan's account has no interest or service account, after
+    ''' a charge whose account has no name, on every loan screen.
     ''' </summary>
     <Fact>
     Public Sub ComputeBooksAFlatChargeAtItsAmount()
@@ -461,6 +462,8 @@ Public Class LoansTests
                 Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "L")
                 Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
                 Dim charges As Object = Scalar("SELECT MAX(idloan_charges_type) FROM loan_charges_type")
+                ' First a charge whose account is gone (no gl4 row, so no account name): it stops nothing.
+                Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, percent, percentage, amount, debit, net_proceed) SELECT @p0, MAX(idgl4) + 1000, 0, 0, 0, 0, 1 FROM gl4", charges)
                 Exec("INSERT INTO loan_charges (idloan_charges_type, idgl4, percent, percentage, amount, debit, net_proceed) VALUES (@p0,@p1,0,0,150,0,1)", charges, charge)
                 Dim idloan As Integer = NewLoan(12000D)
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
