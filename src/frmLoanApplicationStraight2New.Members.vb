@@ -1125,6 +1125,7 @@ Partial Public Class frmLoanApplicationStraight2New
                         MsgBox("No Amortization. Please create it first!.", MsgBoxStyle.Information, Text)
                         Exit Try
                     End If
+                    Dim was_released As Boolean = CheckBoxReleased.Checked
                     CheckBoxPosted.Checked = True
                     ' A posted loan is saved as not released.
                     CheckBoxReleased.Checked = False
@@ -1136,6 +1137,7 @@ Partial Public Class frmLoanApplicationStraight2New
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
                     Else
                         CheckBoxPosted.Checked = False
+                        CheckBoxReleased.Checked = was_released
                     End If
                 End If
             End If

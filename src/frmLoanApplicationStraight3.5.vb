@@ -150,6 +150,7 @@ Partial Public Class frmLoanApplicationStraight3
                         If (MsgBox("Do you want to POST this DOCUMENT?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1, Me.Text) = MsgBoxResult.Yes) Then
                             Me.Cursor = Cursors.WaitCursor
                             Application.DoEvents()
+                            Dim was_released As Boolean = CheckBoxReleased.Checked
                             CheckBoxPosted.Checked = True
                             ' Posting always clears the released flag before the amortization is
                             ' worked out.
@@ -159,6 +160,7 @@ Partial Public Class frmLoanApplicationStraight3
                                 MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
                             Else
                                 CheckBoxPosted.Checked = False
+                                CheckBoxReleased.Checked = was_released
                             End If
                         End If
                     End If

@@ -52,6 +52,7 @@ Partial Public Class frmLoanApplication_Restructure2
                         MsgBox("No Amortization. Please create it first!.", MsgBoxStyle.Information, Text)
                         Exit Try
                     End If
+                    Dim was_released As Boolean = CheckBoxReleased.Checked
                     CheckBoxPosted.Checked = True
                     ' A posted loan is saved as not released.
                     CheckBoxReleased.Checked = False
@@ -63,6 +64,7 @@ Partial Public Class frmLoanApplication_Restructure2
                         MsgBox("Post successful.", MsgBoxStyle.Information, Text)
                     Else
                         CheckBoxPosted.Checked = False
+                        CheckBoxReleased.Checked = was_released
                     End If
                 End If
             End If
