@@ -370,6 +370,17 @@ Public Module ModuleCommands
     End Sub
 
     ''' <summary>
+    ''' Takes back a voucher whose save stopped after its header was written: the header of the
+    ''' document number, its saved lines and their loan and account links go, and the number is
+    ''' given back.
+    ''' </summary>
+    Public Sub DeleteUnfinishedVoucher(ByVal iddoc_num As String)
+        ExecuteWithId("DELETE t, d, l, a FROM tran t LEFT JOIN trandet d ON d.idtran=t.idtran LEFT JOIN trandet_loan l ON l.idtrandet=d.idtrandet " &
+            "LEFT JOIN trandet_account a ON a.idtrandet=d.idtrandet WHERE t.iddoc_num=@id", iddoc_num)
+        DocumentUnUsed(iddoc_num)
+    End Sub
+
+    ''' <summary>
     ''' Marks a check number used (check_num.used).
     ''' </summary>
     Public Sub Set_CheckUsed(ByVal idcheck_num As String)

@@ -1411,12 +1411,7 @@ Partial Public Class frmLoanApplicationHousing
             MsgBox(ex.Message)
             If myrow.RowState = DataRowState.Unchanged Then
                 ' The header was already saved; its saved detail rows and their links go with it.
-                Dim cmd As New MySqlCommand("DELETE t, d, l, a FROM tran t LEFT JOIN trandet d ON d.idtran=t.idtran LEFT JOIN trandet_loan l ON l.idtrandet=d.idtrandet " &
-                    "LEFT JOIN trandet_account a ON a.idtrandet=d.idtrandet WHERE t.iddoc_num=@iddoc_num", myConn)
-                cmd.Parameters.AddWithValue("@iddoc_num", myrow("iddoc_num").ToString)
-                cmd.ExecuteNonQuery()
-                cmd.Dispose()
-                DocumentUnUsed(myrow("iddoc_num").ToString)
+                DeleteUnfinishedVoucher(myrow("iddoc_num").ToString)
                 myDataSetLoan.Tables(0).Rows(0)("idtran") = System.DBNull.Value
                 IDTran = 0
                 CV_iddoc_num = ""
