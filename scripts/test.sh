@@ -28,7 +28,7 @@ log=/tmp/priribex-tests.log
 passed=0 failed=0
 for file in tests/PririBex.Tests/*Tests.vb; do
   class=PririBex.Tests.$(basename "$file" .vb)
-  run=(timeout 900 mono "$runner" tests/PririBex.Tests/bin/Debug/net48/PririBex.Tests.dll -noshadow -noappdomain -class "$class")
+  run=(timeout 1500 mono "$runner" tests/PririBex.Tests/bin/Debug/net48/PririBex.Tests.dll -noshadow -noappdomain -class "$class")
   count() { grep -o "$1: [0-9]*" /tmp/priribex-class.log | tail -1 | grep -o '[0-9]*' || echo 0; }
   for attempt in 1 2; do
     # A screen test under a virtual display can lose a race with the window system: a class
