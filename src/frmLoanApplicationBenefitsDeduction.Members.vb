@@ -523,8 +523,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                     With myDataSetPDC.Tables(0)
 
-                        ' Position indexes the table directly. This picks the edited row only
-                        ' while the binding source stays unsorted and unfiltered.
+                        ' The selected row's own DataRow, whether the grid is sorted or not.
                         CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
                         CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
 

@@ -180,8 +180,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         If fSelectBankPDC.ShowDialog() = Windows.Forms.DialogResult.OK Then
           Application.DoEvents()
           With myDataSetPDC.Tables(0)
-            ' The binding source Position indexes the table rows directly. This only lines up
-            ' while the binding source is neither sorted nor filtered.
+            ' The selected row's own DataRow, whether the grid is sorted or not.
             CType(myBindingSourcePDC.Current, DataRowView).Row.Item("idbank") = fSelectBankPDC.Idbank_return
             CType(myBindingSourcePDC.Current, DataRowView).Row.Item("bankname") = fSelectBankPDC.bankname_return
           End With

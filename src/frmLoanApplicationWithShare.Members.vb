@@ -395,9 +395,7 @@ Partial Public Class frmLoanApplicationWithShare
                             Application.DoEvents()
 
                             With myDataSetPDC.Tables(0)
-                                ' The row is found by the binding source position. That index
-                                ' matches the DataTable row only while the grid is neither sorted
-                                ' nor filtered.
+                                ' The selected row's own DataRow, whether the grid is sorted or not.
                                 CType(myBindingSourcePDC.Current, DataRowView).Row("idbank") = fSelectBankPDC.Idbank_return
                                 CType(myBindingSourcePDC.Current, DataRowView).Row("bankname") = fSelectBankPDC.bankname_return
                             End With
