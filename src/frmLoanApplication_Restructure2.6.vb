@@ -6,7 +6,6 @@ Partial Public Class frmLoanApplication_Restructure2
         Dim xp As New MySqlCommand
         Dim Amortization_New As Double = 0
         Dim pay_date As Integer = 0
-        Dim userCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim TotalLoanAmount As Double
@@ -212,7 +211,6 @@ Partial Public Class frmLoanApplication_Restructure2
             Dim moneySksk As String = "15"
             Dim moneySksk2 As String = "31"
             Dim isFirstLoop As Boolean = True
-            System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
             ' The count is rounded to an Integer. Below 1 the loop never runs, so only the opening
             ' row is stored and the loan record is not updated.
@@ -232,14 +230,14 @@ Partial Public Class frmLoanApplication_Restructure2
                                 ' month minus one day gives the month's last day. For example,
                                 ' 02-30-2024 becomes Feb 29.
                                 Dim asd As String = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + pay_date.ToString() + "-" + Year(firstPayment).ToString()
-                                If Not IsDate(asd) Then
+                                If Not IsDateMdy(asd) Then
 
-                                    Dim korek As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString()
+                                    Dim korek As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString())
                                     korek = korek.AddMonths(1)
                                     korek = korek.AddDays(-1)
                                     firstPayment = korek
                                 Else
-                                    firstPayment = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + pay_date.ToString() + "-" + Year(firstPayment).ToString()
+                                    firstPayment = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + pay_date.ToString() + "-" + Year(firstPayment).ToString())
 
                                 End If
 
@@ -253,7 +251,7 @@ Partial Public Class frmLoanApplication_Restructure2
                                 ' Feb 15, Feb 29, Mar 15 and Mar 31. The 15th side moves a month
                                 ' ahead on every pass except the first.
                                 If isUpdated Then
-                                    Dim holder_semi_Monthly As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk + "-" + Year(firstPayment).ToString()
+                                    Dim holder_semi_Monthly As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk + "-" + Year(firstPayment).ToString())
 
                                     If isFirstLoop = False Then
 
@@ -266,9 +264,9 @@ Partial Public Class frmLoanApplication_Restructure2
                                 Else
                                     Dim asd As String = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk2 + "-" + Year(firstPayment).ToString()
 
-                                    If Not IsDate(asd) Then
+                                    If Not IsDateMdy(asd) Then
 
-                                        Dim holder_semi_Monthly As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString()
+                                        Dim holder_semi_Monthly As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString())
 
                                         If isFirstLoop = False Then
 
@@ -279,7 +277,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
                                         firstPayment = holder_semi_Monthly
                                     Else
-                                        Dim holder_semi_Monthly As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk2 + "-" + Year(firstPayment).ToString()
+                                        Dim holder_semi_Monthly As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk2 + "-" + Year(firstPayment).ToString())
 
 
                                         firstPayment = holder_semi_Monthly
@@ -360,21 +358,21 @@ Partial Public Class frmLoanApplication_Restructure2
                                 firstPayment = firstPayment.AddMonths(1)
                                 'Added IsDate()
                                 Dim asd As String = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + pay_date.ToString() + "-" + Year(firstPayment).ToString()
-                                If Not IsDate(asd) Then
-                                    Dim korek As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString()
+                                If Not IsDateMdy(asd) Then
+                                    Dim korek As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString())
                                     korek = korek.AddMonths(1)
                                     korek = korek.AddDays(-1)
                                     firstPayment = korek
 
                                 Else
-                                    firstPayment = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + pay_date.ToString() + "-" + Year(firstPayment).ToString()
+                                    firstPayment = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + pay_date.ToString() + "-" + Year(firstPayment).ToString())
                                 End If
                             Case "WEEKLY" 'Added 20180516 - change to 7 days instead of days parse to codes 2018-01-28 00:26:36
                                 firstPayment = firstPayment.AddDays(7)
                             Case "SEMI-MONTHLY" 'added 20180516
 
                                 If isUpdated Then
-                                    Dim holder_semi_Monthly As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk + "-" + Year(firstPayment).ToString()
+                                    Dim holder_semi_Monthly As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk + "-" + Year(firstPayment).ToString())
 
                                     If isFirstLoop = False Then
 
@@ -387,16 +385,16 @@ Partial Public Class frmLoanApplication_Restructure2
                                 Else
                                     Dim asd As String = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk2 + "-" + Year(firstPayment).ToString()
 
-                                    If Not IsDate(asd) Then
+                                    If Not IsDateMdy(asd) Then
 
-                                        Dim holder_semi_Monthly As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString()
+                                        Dim holder_semi_Monthly As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + "01" + "-" + Year(firstPayment).ToString())
 
                                         holder_semi_Monthly = holder_semi_Monthly.AddMonths(1)
                                         holder_semi_Monthly = holder_semi_Monthly.AddDays(-1)
 
                                         firstPayment = holder_semi_Monthly
                                     Else
-                                        Dim holder_semi_Monthly As Date = Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk2 + "-" + Year(firstPayment).ToString()
+                                        Dim holder_semi_Monthly As Date = ToDateMdy(Strings.Right("00" + Month(firstPayment).ToString(), 2) + "-" + moneySksk2 + "-" + Year(firstPayment).ToString())
 
 
                                         firstPayment = holder_semi_Monthly
@@ -447,7 +445,6 @@ Partial Public Class frmLoanApplication_Restructure2
                 End If
 
             Next
-            System.Threading.Thread.CurrentThread.CurrentCulture = userCulture
 
             xp.CommandText = "COMMIT"
             xp.Parameters.Clear()
@@ -471,7 +468,6 @@ Partial Public Class frmLoanApplication_Restructure2
             ' reset in Finally either way.
             MsgBox(ex.Message)
         Finally
-            System.Threading.Thread.CurrentThread.CurrentCulture = userCulture
             xp.Dispose()
             Me.Cursor = Cursors.Default
         End Try
