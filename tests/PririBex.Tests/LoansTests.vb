@@ -469,7 +469,7 @@ Public Class LoansTests
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, idusers=@p3, " &
                      "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
                 Dim f As Form = OpenVersion(main, caption)
-                SetField(f, "Loan_ID", Convert.ChangeType(idloan, f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).FieldType))
+                SetLoanID(f, idloan)
                 CallPrivate(f, "RefreshLoan")
                 Messages.Clear()
                 Raise(f, "ButtonCompute_Click")
@@ -510,7 +510,7 @@ Public Class LoansTests
                 Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idloan_previous, credit) VALUES (@p0,@p1,@p2,500)", idloan, account, NewLoan(500D, True, 500D))
                 Dim lines As String = "SELECT CONCAT(COUNT(*),' lines') FROM trandet_netproceed WHERE idloan=@p0"
                 Dim f As Form = OpenVersion(main, caption)
-                SetField(f, "Loan_ID", Convert.ChangeType(idloan, f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).FieldType))
+                SetLoanID(f, idloan)
                 CallPrivate(f, "RefreshLoan")
                 Messages.Clear()
                 Raise(f, "ButtonCompute_Click")
@@ -888,14 +888,19 @@ Public Class LoansTests
         Return main.MdiChildren.First(Function(c) c.Text = caption)
     End Function
 
+    ''' <summary>Sets a loan screen's Loan_ID, an Integer on most screens and a String on Loan Application New.</summary>
+    Private Shared Sub SetLoanID(ByVal f As Form, ByVal idloan As Integer)
+        Dim fi As Reflection.FieldInfo = f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        fi.SetValue(f, Convert.ChangeType(idloan, fi.FieldType))
+    End Sub
+
     ''' <summary>
     ''' A loan entered on an opened screen as the user types it (12,000 at 12% a year over 12
     ''' months, 2% fee amortized), then Create Amortization. The rate and term units are set here
     ''' unless the test picked a loan type whose charges type gives them (units False).
     ''' </summary>
     Private Shared Sub CreateSchedule(ByVal f As Form, ByVal idloan As Integer, ByVal diminishing As Boolean, ByVal addOn As Boolean, Optional ByVal units As Boolean = True)
-        Dim fi As Reflection.FieldInfo = f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
-        fi.SetValue(f, Convert.ChangeType(idloan, fi.FieldType))
+        SetLoanID(f, idloan)
         If units Then
             SetField(f, "interest_type", "YEAR")
             SetField(f, "terms_type", "MONTH")
@@ -1663,7 +1668,7 @@ Public Class LoansTests
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=@p2, interest_rate=12, service_rate=0, service_amount=0, terms=90, idusers=@p3, " &
                      "first_paydate='2026-02-05', maturity='2026-04-05', date_created=NOW() WHERE idloan=@p0", idloan, account, charges, gsUserID)
                 Dim f As Form = OpenVersion(main, caption)
-                SetField(f, "Loan_ID", Convert.ChangeType(idloan, f.GetType().GetField("Loan_ID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).FieldType))
+                SetLoanID(f, idloan)
                 CallPrivate(f, "RefreshLoan")
                 SetField(f, "terms_type", "DAY")
                 Messages.Clear()
