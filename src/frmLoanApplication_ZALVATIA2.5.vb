@@ -22,6 +22,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
             c.Connection = myConn
 
+            c.CommandText = "START TRANSACTION"
+            c.ExecuteNonQuery()
 
             ' Clearing the old rows first means running this again replaces the schedule instead
             ' of adding a second set of pay_order rows.
@@ -99,6 +101,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 ' my_sf_amount is zeroed so the rows and the header show no service fee when it is
                 ' not amortized.
                 If a_sf_added = False Then my_sf_amount = 0
+                If a_sf_added = True Then total_loan_amount = Math.Round(loanamount + (loanamount * amortzero), 2)
             Else
 
                 ' Only the MONTH and DAY term types compute interest here. Any other combination
@@ -291,7 +294,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                 Else
                                     If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
                                         Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
-                                        If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
+                                        tempDateFP = tempDateFP.AddMonths(1)
                                         tempDateFP = tempDateFP.AddDays(-1)
                                         firstpayment = tempDateFP
                                     Else
@@ -362,6 +365,12 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                c.CommandText = "ROLLBACK"
+                c.Parameters.Clear()
+                c.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             c.Dispose()
