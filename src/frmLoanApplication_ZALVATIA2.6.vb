@@ -72,8 +72,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Dim TotalInterest As Double = 0
 
 
-            ' When interest is deducted in advance, the balance stays at the original amount and
-            ' each row's interest is zero. The per-payment interest computed here is stored only
+            ' When interest is deducted in advance, the balance starts at the original amount, plus
+            ' the full fee when the fee is amortized, and each row's interest is zero. The
+            ' per-payment interest computed here is stored only
             ' on the loan record.
             If Me.RadioButtonDeductedInAdvance1.Checked = True Then
                 'interest deducted in advance
@@ -114,6 +115,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 PerPaymentServiceFee = Math.Round(OriginalLoanAmount * ServiceFeeRatio / NumberPayment, 2)
 
                 TotalInterest = PerPaymentServiceFee
+                If ServiceFeeAmortize = True Then
+                    LoanAmount = Math.Round(OriginalLoanAmount + (OriginalLoanAmount * ServiceFeeRatio), 2)
+                End If
 
                 ' The fee is zeroed after its value has been used, so a fee that is not amortized
                 ' is stored as 0 on both the rows and the loan.
@@ -220,16 +224,15 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                 ' The date moves one month, then goes back to the original pay day
                                 ' if that month has it, or to the month's last day if not.
                                 ' Example: a pay day of 31 gives Jan 31, Feb 28, then Mar 31
-                                ' rather than staying on the 28th. The month-day-year strings are
-                                ' parsed with the current culture, so this assumes a culture that
-                                ' reads the month first.
-                                If IsDate(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & PayDayLoanDay & "-" & Year(Payment_Date).ToString()) = False Then
-                                    Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & "01" & "-" & Year(Payment_Date).ToString()
+                                ' rather than staying on the 28th. The dates are built from year,
+                                ' month and day numbers, so the current culture does not matter.
+                                If PayDayLoanDay > Date.DaysInMonth(Year(Payment_Date), Month(Payment_Date)) Then
+                                    Dim NXtgoodDate As Date = New Date(Year(Payment_Date), Month(Payment_Date), 1)
                                     NXtgoodDate = NXtgoodDate.AddMonths(1)
                                     NXtgoodDate = NXtgoodDate.AddDays(-1)
                                     Payment_Date = NXtgoodDate
                                 Else
-                                    Payment_Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & PayDayLoanDay & "-" & Year(Payment_Date).ToString()
+                                    Payment_Date = New Date(Year(Payment_Date), Month(Payment_Date), PayDayLoanDay)
                                 End If
 
                             Case "WEEKLY"
@@ -325,10 +328,10 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                     Exit For
                 End If
 
-                ' This is always true, so the date advances before every regular row is written.
-                ' Row 1 therefore falls one period after the first-payment date picked on the
-                ' form.
-                If i >= 1 Then
+                ' The date advances before every regular row after the first, so row 1 keeps the
+                ' first-payment date picked on the form. Semi-monthly rows always advance, so
+                ' row 1 snaps to the 15th or the month end.
+                If i > 1 OrElse Me.ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case Me.ComboBoxModePayment.Text
 
                         Case "DAILY"
@@ -336,15 +339,15 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                         Case "MONTHLY"
                             Payment_Date = Payment_Date.AddMonths(1)
-                            ' This uses the same pay-day pinning and the same month-first parsing
-                            ' as the final-row branch. Keep the two copies in step.
-                            If IsDate(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & PayDayLoanDay & "-" & Year(Payment_Date).ToString()) = False Then
-                                Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & "01" & "-" & Year(Payment_Date).ToString()
+                            ' This uses the same pay-day pinning and the same culture-free date
+                            ' building as the final-row branch. Keep the two copies in step.
+                            If PayDayLoanDay > Date.DaysInMonth(Year(Payment_Date), Month(Payment_Date)) Then
+                                Dim NXtgoodDate As Date = New Date(Year(Payment_Date), Month(Payment_Date), 1)
                                 NXtgoodDate = NXtgoodDate.AddMonths(1)
                                 NXtgoodDate = NXtgoodDate.AddDays(-1)
                                 Payment_Date = NXtgoodDate
                             Else
-                                Payment_Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & PayDayLoanDay & "-" & Year(Payment_Date).ToString()
+                                Payment_Date = New Date(Year(Payment_Date), Month(Payment_Date), PayDayLoanDay)
                             End If
                         Case "WEEKLY"
                             Payment_Date = Payment_Date.AddDays(7)
@@ -361,13 +364,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                 Payment_Date = NXtgoodDate
                             Else
                                 ' A month without a 31st falls back to the first of the month,
-                                ' plus a month after the first row, minus one day. This gives that
+                                ' plus a month, minus one day. This gives that
                                 ' month's last day.
                                 If IsDate(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString()) = False Then
                                     Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & "01" & "-" & Year(Payment_Date).ToString()
-                                    If FirstHalf = False Then
-                                        NXtgoodDate = NXtgoodDate.AddMonths(1)
-                                    End If
+                                    NXtgoodDate = NXtgoodDate.AddMonths(1)
                                     NXtgoodDate = NXtgoodDate.AddDays(-1)
                                     Payment_Date = NXtgoodDate
                                 Else
@@ -427,9 +428,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
             FillData_Amortization()
 
-            ' After the loop this holds the final row's amount, while the other boxes show the
-            ' per-payment figures.
-            Me.TextBoxAmortization.Text = FormatNumber(Amortization, 2, TriState.True, TriState.True)
+            ' All boxes show the per-payment figures stored on the loan.
+            Me.TextBoxAmortization.Text = FormatNumber(PerPaymentAmortization, 2, TriState.True, TriState.True)
             Me.TextBoxPrincipal.Text = FormatNumber(PerPaymentPrincipal, 2, TriState.True, TriState.True)
             Me.TextBoxInterest.Text = FormatNumber(PerPaymentInterest, 2, TriState.True, TriState.True)
             Me.TextBoxServiceFee.Text = FormatNumber(PerPaymentServiceFee, 2, TriState.True, TriState.True)
