@@ -485,7 +485,7 @@ Public Class frmLoanCharges
 
                 If fSelectLoanType.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim i = DataGridViewLoanCharges_Type.Rows.Count - 1
-                    With myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)
+                    With CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row
                         .Item("idgl4") = fSelectLoanType.Idgl4_return
                         .Item("loan_type") = fSelectLoanType.short_name_return
                         .Item("gl4_code") = fSelectLoanType.gl4_code_return
@@ -498,10 +498,11 @@ Public Class frmLoanCharges
                         .Item("service_rate") = 0
                         .Item("terms") = 1
 
+                        Dim wasAdded As Boolean = (.RowState = DataRowState.Added)
                         myBindingSourceLoanCharges_Type.EndEdit()
                         myAdapterLoanCharges_Type.Update(myDataSetLoanCharges_Type.Tables(0))
 
-                        .Item("idloan_charges_type") = GetLastID()
+                        If wasAdded Then .Item("idloan_charges_type") = GetLastID()
 
                     End With
 
@@ -623,6 +624,7 @@ Public Class frmLoanCharges
             IDMaster = 0
 
             With myDataSetLoanCharges_Type.Tables(0)
+                If myBindingSourceLoanCharges_Type.Position < 0 Then Exit Sub
                 Dim row_state = .Rows(myBindingSourceLoanCharges_Type.Position).RowState
                 'if row state is new, disregard this it will generate context error
                 If row_state <> DataRowState.Added Then
@@ -788,6 +790,7 @@ Public Class frmLoanCharges
             If TypeOf e.Control Is TextBox Then
                 With DataGridViewLoanCharges
                     Dim tb As TextBox = e.Control
+                    RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                     If .CurrentRow.Cells("percent").Selected Or .CurrentRow.Cells("amount").Selected Then
                         AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                     End If
@@ -872,7 +875,9 @@ Public Class frmLoanCharges
                 ' account.
                 Case Keys.Down
                     i = myDataSetLoanCharges.Tables(0).Rows.Count - 1
-                    If myBindingSourceLoanCharges.Position = i Then
+                    If i < 0 Then
+                        AddLoanCharges_Items()
+                    ElseIf myBindingSourceLoanCharges.Position = i Then
 
                         With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
                             If Not IsDBNull(.Item("idgl4")) Then
