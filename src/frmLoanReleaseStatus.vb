@@ -28,8 +28,12 @@ Public Class frmLoanReleaseStatus
     End Sub
 
     Private Sub BasicForm_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
-        Me.myAdapter = CreateAdapterCommands_LoanClosing()
-        FillData()
+        Try
+            Me.myAdapter = CreateAdapterCommands_LoanClosing()
+            FillData()
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+        End Try
     End Sub
     Private Sub FillData()
         Try
@@ -41,7 +45,7 @@ Public Class frmLoanReleaseStatus
             DataGridView1.DataSource = myBindingSource
             BindingNavigator1.BindingSource = myBindingSource
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
     Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
@@ -69,7 +73,7 @@ Public Class frmLoanReleaseStatus
         adp.SelectCommand.CommandTimeout = 600
         adp.UpdateCommand = New MySqlCommand("UPDATE loan SET released=@released " & _
                     "WHERE idloan=@idloan", myConn)
-        adp.UpdateCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan") '0
+        adp.UpdateCommand.Parameters.Add("@idloan", MySqlDbType.Int32, 4, "idloan") '0
         adp.UpdateCommand.Parameters.Add("@released", MySqlDbType.Bit, 1, "released") '1
         Return adp
     End Function
