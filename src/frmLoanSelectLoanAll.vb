@@ -180,9 +180,10 @@ Public Class frmLoanSelectLoanAll
         For Each F As Form In MDIParent1.MdiChildren
 
             ' The MDI child is matched by its caption, but the values go to the window this form
-            ' created. If no child has that caption, the chosen loan is not handed on.
-            If F.Text = "Loan Application New" Then
-
+            ' created, or to the matched one when that window has been closed. If no child has
+            ' that caption, the chosen loan is not handed on.
+            If F.Text = "Loan Application New" AndAlso TypeOf F Is frmLoanApplicationStraight2New Then
+                If fLoanApplicationStraight.IsDisposed Then fLoanApplicationStraight = CType(F, frmLoanApplicationStraight2New)
 
                 fLoanApplicationStraight.Client_ID_pass = Client_ID
                 fLoanApplicationStraight.Loan_ID_pass = Loan_ID
