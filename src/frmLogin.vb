@@ -134,6 +134,10 @@ Public Class frmLogin
             Exit Sub
 
         Catch ex As Exception
+            myConn.Close()
+            Cursor = Cursors.Default
+            OK.Enabled = True
+            Cancel.Enabled = True
             MsgBox(ErrorDisplay(ex.Message), MsgBoxStyle.Exclamation, "Error Message")
         End Try
 
@@ -219,6 +223,9 @@ Public Class frmLogin
                 .CommandText = "KILL " & threadid
                 .ExecuteNonQuery()
             End With
+        Catch ex As MySql.Data.MySqlClient.MySqlException When ex.Number = 1042
+            ' The server cannot be reached (wrong server, network): its own error is shown.
+            Throw
         Catch ex As Exception
         Finally
             myConn.Dispose()
