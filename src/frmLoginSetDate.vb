@@ -21,9 +21,11 @@ Public Class frmLoginSetDate
 
         Dim sPortNumber As String = ""
         sPortNumber = ";port=" & My.Settings.PortNumber
-        consectSQL = "server=" & My.Settings.Server & sPortNumber & ";User Id=" & UsernameTextBox.Text & _
-            ";password=" & PasswordTextBox.Text & gsPw & ";database=" & _
-            "pellebexdb"
+        Dim csb As New MySqlConnectionStringBuilder("server=" & My.Settings.Server & sPortNumber & ";database=" & _
+            "pellebexdb")
+        csb.UserID = UsernameTextBox.Text
+        csb.Password = PasswordTextBox.Text & gsPw
+        consectSQL = csb.ConnectionString
 
         cn.ConnectionString = consectSQL
 
