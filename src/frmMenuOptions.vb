@@ -9,6 +9,7 @@ Public Class frmMenuOptions
     Private loaded As Boolean = False
     Private AddRight As Boolean = False
     Private fSelectGL_All As New frmSelectGL_All
+    Private closeSaveFailed As Boolean = False
 #End Region
 
 #Region "Form Handling"
@@ -25,6 +26,9 @@ Public Class frmMenuOptions
 
     Private Sub BasicForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Call CheckforChanges()
+        If closeSaveFailed Then
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub frmLoanSetup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -82,8 +86,9 @@ Public Class frmMenuOptions
         Try
 
             ' Validate and EndEdit commit a cell still in edit, so HasChanges also sees the last
-            ' change. Only Yes saves, and e.Cancel is never set, so the form closes even when the
-            ' save fails.
+            ' change. Only Yes saves; when that save fails, closing is cancelled so the edits
+            ' stay on the form.
+            closeSaveFailed = False
             Me.Validate()
             myBindingSource.EndEdit()
 
@@ -91,7 +96,9 @@ Public Class frmMenuOptions
                 Dim result As DialogResult = MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Me.Text)
                 Select Case result
                     Case MsgBoxResult.Yes
+                        closeSaveFailed = True
                         myAdapter.Update(myDataSet.Tables(0))
+                        closeSaveFailed = False
                         MsgBox("Save successful.", MsgBoxStyle.Information, Me.Text)
                 End Select
             End If
