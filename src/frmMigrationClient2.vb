@@ -8,6 +8,7 @@ Public Class frmMigrationClient2
     Dim myBindingSource As New BindingSource
     Dim myBindingSourceCSV As New BindingSource
     Dim AddRight As Boolean = False
+    Dim bSaveFailed As Boolean = False
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
@@ -51,6 +52,7 @@ Public Class frmMigrationClient2
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         CheckforChanges()
+        If bSaveFailed Then e.Cancel = True
     End Sub
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -125,6 +127,7 @@ Public Class frmMigrationClient2
 
 #Region "Save"
     Private Sub CheckforChanges()
+        bSaveFailed = False
         Try
             Me.Validate()
             myBindingSource.EndEdit()
@@ -139,6 +142,7 @@ Public Class frmMigrationClient2
                 End If
             End If
         Catch ex As Exception
+            bSaveFailed = True
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
             ElseIf ex.Message Like "*Duplicate*" Then
@@ -277,6 +281,8 @@ Public Class frmMigrationClient2
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 Finally
+                    If oAdapterCSV IsNot Nothing Then oAdapterCSV.Dispose()
+                    oConnectionCSV.Dispose()
                     Me.Cursor = Cursors.Default
                 End Try
             End If
@@ -290,6 +296,7 @@ Public Class frmMigrationClient2
         Dim iCurrentRecord As Integer = 0
         Dim mySQLCmd As New MySqlCommand
         Try
+            If (gbAdminStatus Or AddRight) = False Then Exit Sub
             mySQLCmd.Connection = myConn
             Me.Cursor = Cursors.WaitCursor
             With DataGridViewCSV
@@ -318,6 +325,7 @@ Public Class frmMigrationClient2
                     ProgressBar1.Value = 0
                     iMaxRecords = .RowCount
                     For iX = 0 To .RowCount - 1
+                        If .Rows(iX).IsNewRow Then Continue For
                         'initialize values
                         sCode = ""
                         sName = ""
@@ -500,6 +508,7 @@ Public Class frmMigrationClient2
     Private Sub ButtonTruncate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTruncate.Click
         Dim mySQLCmd As New MySqlCommand
         Try
+            If (gbAdminStatus Or AddRight) = False Then Exit Sub
             Dim MsgResult As Integer
             MsgResult = MsgBox("Do you want to delete all client records?", MsgBoxStyle.YesNo, Me.Text)
             If MsgResult = vbYes Then
