@@ -93,7 +93,7 @@ Public Class frmOtherAssetSetup
 
             With myTable
                 If .Rows.Count > 0 Then
-                    For x As Integer = 0 To .Rows.Count - 1
+                    For x As Integer = 0 To Math.Min(.Rows.Count, Project_Name_Array.Length) - 1
                         Project_Name_Array(x) = .Rows(x).Item("project_name")
                         Project_ID_Array(x) = .Rows(x).Item("idproject")
 
@@ -455,6 +455,7 @@ Public Class frmOtherAssetSetup
         Select Case e.KeyCode
 
             Case Keys.Enter
+                If DataGridViewAccount.CurrentRow Is Nothing Then Exit Sub
                 With DataGridViewAccount.CurrentRow
                     If .Cells("other_assets_title").Selected = True Then
                         Exit Sub
