@@ -58,6 +58,10 @@ Public Class frmOtherLiabilitiesSetup
         If gbAdminStatus = False Then
             If AddRight = False Then
                 DataGridViewAccount.ReadOnly = True
+                ButtonAddTitle.Enabled = False
+                ButtonRemove.Enabled = False
+                ButtonSelectGL.Enabled = False
+                ButtonResetGL.Enabled = False
             End If
         End If
         'set mycommand
@@ -88,7 +92,7 @@ Public Class frmOtherLiabilitiesSetup
                 If .Rows.Count > 0 Then
                     ' Projects are taken in idproject order. The n-th project fills slot n - 1 and
                     ' names the header of column account n.
-                    For i As Integer = 0 To .Rows.Count - 1
+                    For i As Integer = 0 To Math.Min(.Rows.Count, Project_ID_Array.Length) - 1
                         Project_Name_Array(i) = .Rows(i).Item("project_name")
                         Project_ID_Array(i) = .Rows(i).Item("idproject")
                         With DataGridViewAccount
@@ -244,12 +248,12 @@ Public Class frmOtherLiabilitiesSetup
                 myAdapter.Update(myDataSet.Tables(0))
             End If
         Catch ex As Exception
-            ' Every failure while adding is reported as a duplicate. The failed row is still the
-            ' last one, so it is removed from the table. No Update follows, so nothing is sent to
-            ' the database for it.
-            MsgBox("Duplicate Entry", MsgBoxStyle.Exclamation, Me.Text)
+            ' The failure is reported with its own message. The failed row is still the last one.
+            ' It is removed from the table only if its INSERT was not saved, so a row already in
+            ' the database stays in the grid.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
             myBindingSource.MoveLast()
-            myBindingSource.RemoveCurrent()
+            If CType(myBindingSource.Current, DataRowView).Row.RowState = DataRowState.Added Then myBindingSource.RemoveCurrent()
             ' Validate, end edit and update.
             Me.Validate()
             myBindingSource.EndEdit()
@@ -347,48 +351,47 @@ Public Class frmOtherLiabilitiesSetup
                 Dim account As String = Microsoft.VisualBasic.Left(fSelectGL_All.gl4_code_return & " - " & fSelectGL_All.gl4_name_return, 100)
                 With DataGridViewAccount.CurrentRow
                     If .Cells("account1").Selected Then
-                        ' The binding source position is used directly as an index into the
-                        ' table's rows. That holds only while the binding source has no sort or
-                        ' filter. Each check is separate, so every selected account cell in the
-                        ' row receives the same account.
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project1_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account1") = account
+                        ' The row is taken from the binding source's current item, so a sort or
+                        ' filter does not change which row is written. Each check is separate, so
+                        ' every selected account cell in the row receives the same account.
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project1_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account1") = account
                     End If
                     If .Cells("account2").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project2_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account2") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project2_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account2") = account
                     End If
                     If .Cells("account3").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project3_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account3") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project3_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account3") = account
                     End If
                     If .Cells("account4").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project4_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account4") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project4_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account4") = account
                     End If
                     If .Cells("account5").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project5_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account5") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project5_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account5") = account
                     End If
                     If .Cells("account6").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project6_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account6") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project6_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account6") = account
                     End If
                     If .Cells("account7").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project7_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account7") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project7_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account7") = account
                     End If
                     If .Cells("account8").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project8_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account8") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project8_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account8") = account
                     End If
                     If .Cells("account9").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project9_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account9") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project9_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account9") = account
                     End If
                     If .Cells("account10").Selected Then
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project10_idgl4") = idgl4
-                        myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account10") = account
+                        CType(myBindingSource.Current, DataRowView).Row.Item("project10_idgl4") = idgl4
+                        CType(myBindingSource.Current, DataRowView).Row.Item("account10") = account
                     End If
                 End With
                 ' update daataset
@@ -424,49 +427,49 @@ Public Class frmOtherLiabilitiesSetup
         Try
             ' Cancel leaves the row unchanged. OK clears only the selected account cells of the
             ' current row.
-            If MsgBox("Reset GL Code/Name?", MsgBoxStyle.OkCancel, MsgBoxStyle.OkOnly) = MsgBoxResult.Cancel Then Exit Sub
+            If MsgBox("Reset GL Code/Name?", MsgBoxStyle.OkCancel, Me.Text) = MsgBoxResult.Cancel Then Exit Sub
             With DataGridViewAccount.CurrentRow
                 If .Cells("account1").Selected Then
                     ' The hidden id and the shown text are cleared together so the two stay in
                     ' step.
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project1_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account1") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project1_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account1") = DBNull.Value
                 End If
                 If .Cells("account2").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project2_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account2") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project2_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account2") = DBNull.Value
                 End If
                 If .Cells("account3").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project3_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account3") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project3_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account3") = DBNull.Value
                 End If
                 If .Cells("account4").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project4_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project4_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account4") = DBNull.Value
                 End If
                 If .Cells("account5").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project5_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account5") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project5_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account5") = DBNull.Value
                 End If
                 If .Cells("account6").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project6_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account6") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project6_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account6") = DBNull.Value
                 End If
                 If .Cells("account7").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project7_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account7") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project7_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account7") = DBNull.Value
                 End If
                 If .Cells("account8").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project8_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account8") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project8_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account8") = DBNull.Value
                 End If
                 If .Cells("account9").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project9_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account9") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project9_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account9") = DBNull.Value
                 End If
                 If .Cells("account10").Selected Then
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("project10_idgl4") = DBNull.Value
-                    myDataSet.Tables(0).Rows(myBindingSource.Position).Item("account10") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("project10_idgl4") = DBNull.Value
+                    CType(myBindingSource.Current, DataRowView).Row.Item("account10") = DBNull.Value
                 End If
             End With
             ' update daataset
