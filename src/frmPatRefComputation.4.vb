@@ -535,7 +535,7 @@ Partial Public Class frmPatRefComputation
                     dividend = myDataSetDividend.Tables(0).Compute("sum(patref)", "")
                 End If
 
-                If Not IsDBNull(myDataSetDividend.Tables(0).Compute("sum(average)", "")) Then
+                If Not IsDBNull(myDataSetDividend.Tables(0).Compute("sum(average)", "excluded=0")) Then
                     average = myDataSetDividend.Tables(0).Compute("sum(average)", "excluded=0")
                 End If
 
