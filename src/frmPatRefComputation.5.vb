@@ -86,8 +86,8 @@ Partial Public Class frmPatRefComputation
         Call SaveDocument()
     End Sub
     ''' <summary>
-    ''' Removes every div_det row for the given id. Any exception is caught and discarded, so the
-    ''' caller cannot tell whether rows were deleted.
+    ''' Removes every div_det row for the given id. Any exception is passed on to the caller, so
+    ''' the caller can tell whether rows were deleted.
     ''' </summary>
     Private Sub Delete_Dividend_Details(ByVal iddividend As String)
         Dim myCommand As New MySqlCommand
@@ -97,6 +97,7 @@ Partial Public Class frmPatRefComputation
             myCommand.Parameters.AddWithValue("@iddividend", iddividend)
             myCommand.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         Finally
         End Try
     End Sub
