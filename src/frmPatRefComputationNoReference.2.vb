@@ -217,6 +217,7 @@ Partial Public Class frmPatRefComputationNoReference
                                 If ClientClosed Then
                                     NewRow("excluded") = True
                                     NewRow("average") = 0
+                                    average = 0
                                 End If
                             End If
 
