@@ -175,7 +175,7 @@ Partial Public Class frmPatRefComputationNoReference
                         ' calendar day. The opening balance itself is not one of the samples. With
                         ' an opening balance of 100 and lines of +50 and -30, the samples are 150
                         ' and 120, so the result is 135.
-                        account_balance = total_sum / total_days
+                        If total_days > 0 Then account_balance = total_sum / total_days
 
                     End If
                 End With
