@@ -103,7 +103,7 @@ Partial Public Class frmPatRefComputationNoReference
 
                 ' The average total and the item count include only rows with excluded=0. The
                 ' refund total and the closed count cover all rows.
-                If IsDBNull(myDataSetDividend.Tables(0).Compute("sum(average)", "")) = False Then
+                If IsDBNull(myDataSetDividend.Tables(0).Compute("sum(average)", "excluded=0")) = False Then
                     taverage = myDataSetDividend.Tables(0).Compute("sum(average)", "excluded=0")
                 End If
 
@@ -238,7 +238,7 @@ Partial Public Class frmPatRefComputationNoReference
             sqlCom_Dividend_Detail.Parameters.AddWithValue("@iddividend", iddividend)
             sqlCom_Dividend_Detail.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         Finally
 
         End Try
