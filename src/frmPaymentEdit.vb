@@ -14,9 +14,15 @@ Public Class frmPaymentEdit
     End Property
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Empty text makes CDbl throw. Grouped text such as "1,234.50" converts when the locale
-        ' uses those separators.
-        Payment_new = CDbl(TextBoxNewPayment.Text)
+        ' Empty or unconvertible text is refused and the dialog stays open. Grouped text such as
+        ' "1,234.50" converts when the locale uses those separators.
+        Try
+            Payment_new = CDbl(TextBoxNewPayment.Text)
+        Catch ex As InvalidCastException
+            TextBoxNewPayment.Focus()
+            TextBoxNewPayment.SelectAll()
+            Return
+        End Try
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
