@@ -76,8 +76,8 @@ Public Class frmPettyCashFund
                 ButtonGoRight.Enabled = False
                 ButtonGoLeft.Enabled = False
             Else
-                ButtonGoRight.Enabled = True
-                ButtonGoLeft.Enabled = True
+                ButtonGoRight.Enabled = gbAdminStatus OrElse AddRight
+                ButtonGoLeft.Enabled = gbAdminStatus OrElse AddRight
             End If
             ' Both document type ids must be resolved before the first fill, because the query
             ' filters on them.
@@ -129,7 +129,7 @@ Public Class frmPettyCashFund
                                    "WHERE (t.iddoc_type=@iddoc_type OR t.iddoc_type=@iddoc_type2) AND t.posted=1 AND t.cancelled=0 " & _
                                    "AND t.idproject=@idproject " & _
                                    Condition & _
-                                   "GROUP BY td.idtran " & _
+                                   "GROUP BY t.idtran " & _
                                    "ORDER BY d.doc_num"
             myCommand.Parameters.AddWithValue("@iddoc_type", DocType_ID)
             myCommand.Parameters.AddWithValue("@iddoc_type2", DocType_ID2)
@@ -170,11 +170,11 @@ Public Class frmPettyCashFund
         adapter.SelectCommand = New MySqlCommand( _
             "SELECT p.idpettycash, p.idtran, p.idtran_pettycash, d.doc_num, t.doc_date, sum(td.debit) as total_amount FROM pettycash p LEFT JOIN tran t ON p.idtran_pettycash=t.idtran LEFT JOIN trandet td ON t.idtran=td.idtran LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
             "WHERE p.idtran=@idtran " & _
-            "GROUP BY td.idtran " & _
+            "GROUP BY p.idpettycash " & _
             "ORDER BY d.doc_num", myConn)
         ' add params
         adapter.SelectCommand.Parameters.Add( _
-            "@idtran", MySqlDbType.Int16, 2, "idtran")
+            "@idtran", MySqlDbType.Int32, 4, "idtran")
 
         ' INSERT COMMAND
         adapter.InsertCommand = New MySqlCommand( _
@@ -182,11 +182,11 @@ Public Class frmPettyCashFund
             "SET idtran=@idtran, " & _
             "idtran_pettycash=@idtran_pettycash", myConn)
 
-        ' Int16 parameters carry ids only up to 32767.
+        ' Int32 parameters carry ids up to 2147483647.
         adapter.InsertCommand.Parameters.Add( _
-            "@idtran", MySqlDbType.Int16, 2, "idtran")
+            "@idtran", MySqlDbType.Int32, 4, "idtran")
         adapter.InsertCommand.Parameters.Add( _
-            "@idtran_pettycash", MySqlDbType.Int16, 2, "idtran_pettycash")
+            "@idtran_pettycash", MySqlDbType.Int32, 4, "idtran_pettycash")
 
         ' UPDATE COMMAND
         adapter.UpdateCommand = New MySqlCommand( _
@@ -195,19 +195,19 @@ Public Class frmPettyCashFund
             "WHERE idpettycash=@idpettycash", myConn)
 
         adapter.UpdateCommand.Parameters.Add( _
-            "@idpettycash", MySqlDbType.Int16, 2, "idpettycash")
+            "@idpettycash", MySqlDbType.Int32, 4, "idpettycash")
 
         adapter.UpdateCommand.Parameters.Add( _
-            "@idtran", MySqlDbType.Int16, 2, "idtran")
+            "@idtran", MySqlDbType.Int32, 4, "idtran")
         adapter.UpdateCommand.Parameters.Add( _
-            "@idtran_pettycash", MySqlDbType.Int16, 2, "idtran_pettycash")
+            "@idtran_pettycash", MySqlDbType.Int32, 4, "idtran_pettycash")
 
         'DELETE COMMAND
         adapter.DeleteCommand = New MySqlCommand( _
             "DELETE FROM pettycash WHERE idpettycash=@idpettycash", myConn)
 
         adapter.DeleteCommand.Parameters.Add( _
-            "@idpettycash", MySqlDbType.Int16, 2, "idpettycash")
+            "@idpettycash", MySqlDbType.Int32, 4, "idpettycash")
 
         Return adapter
     End Function
