@@ -73,6 +73,8 @@ Public Class frmPettyCashFund_
         If Not gbAdminStatus Then
             If AddRight = False Then
                 DataGridViewPettyCashDocs.ReadOnly = True
+                ButtonGoRight.Enabled = False
+                ButtonGoLeft.Enabled = False
             End If
         End If
     End Sub
@@ -98,7 +100,7 @@ Public Class frmPettyCashFund_
             DocType_ID = GetDocTypeID("CASH DISBURSEMENT-CASH")
             ' total_amount is the sum of a voucher's debit lines, e.g. lines of 150.00 and 50.00
             ' give 200.00.
-            myCommand.CommandText = "SELECT t.idtran, d.doc_num , t.doc_date, sum(td.debit) as total_amount FROM tran t LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num LEFT JOIN trandet td ON t.idtran=td.idtran WHERE t.iddoc_type=@iddoc_type GROUP BY td.idtran ORDER BY d.doc_num"
+            myCommand.CommandText = "SELECT t.idtran, d.doc_num , t.doc_date, sum(td.debit) as total_amount FROM tran t LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num LEFT JOIN trandet td ON t.idtran=td.idtran WHERE t.iddoc_type=@iddoc_type GROUP BY t.idtran ORDER BY d.doc_num"
             myCommand.Parameters.Clear()
             myCommand.Parameters.AddWithValue("@iddoc_type", DocType_ID)
             myAdapter.SelectCommand = myCommand
@@ -122,18 +124,19 @@ Public Class frmPettyCashFund_
     Private Function CreateAdapterCommands_PettyCash() As MySqlDataAdapter
         Dim adapter As New MySqlDataAdapter
         adapter.SelectCommand = New MySqlCommand("SELECT p.idpettycash, p.idtran, p.idtran_pettycash, d.doc_num, t.doc_date, sum(td.debit) as total_amount FROM pettycash p LEFT JOIN tran t ON p.idtran_pettycash=t.idtran LEFT JOIN trandet td ON t.idtran=td.idtran LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE p.idtran=@idtran GROUP BY td.idtran ", myConn)
-        adapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
+        adapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
 
-        adapter.InsertCommand = New MySqlCommand("INSERT INTO pettycash SET idtran=@idtran, idtran_pettycash=@idtran_pettycash", myConn)
-        adapter.InsertCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
-        adapter.InsertCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int16, 2, "idtran_pettycash")
+        adapter.InsertCommand = New MySqlCommand("INSERT INTO pettycash SET idtran=@idtran, idtran_pettycash=@idtran_pettycash; SELECT LAST_INSERT_ID() AS idpettycash", myConn)
+        adapter.InsertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord
+        adapter.InsertCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
+        adapter.InsertCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int32, 4, "idtran_pettycash")
 
         adapter.UpdateCommand = New MySqlCommand("UPDATE pettycash SET idtran=@idtran, idtran_pettycash=@idtran_pettycash WHERE idpettycash=@idpettycash", myConn)
-        adapter.UpdateCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
-        adapter.UpdateCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int16, 2, "idtran_pettycash")
+        adapter.UpdateCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
+        adapter.UpdateCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int32, 4, "idtran_pettycash")
 
         adapter.DeleteCommand = New MySqlCommand("DELETE FROM pettycash WHERE idpettycash=@idpettycash", myConn)
-        adapter.DeleteCommand.Parameters.Add("@idpettycash", MySqlDbType.Int16, 2, "idpettycash")
+        adapter.DeleteCommand.Parameters.Add("@idpettycash", MySqlDbType.Int32, 4, "idpettycash")
         Return adapter
     End Function
     Private Sub ButtonGoRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoRight.Click
@@ -152,12 +155,12 @@ Public Class frmPettyCashFund_
             tbl = dtForReplenishment
             newRow = tbl.NewRow
             newRow("idtran") = ID_Tran
-            ' The binding position indexes dtPCFDocs.Rows directly, so it points at the selected
-            ' voucher only while that source is neither sorted nor filtered.
-            newRow("idtran_pettycash") = dtPCFDocs.Rows(nPosition)("idtran")
-            newRow("doc_num") = dtPCFDocs.Rows(nPosition)("doc_num")
-            newRow("doc_date") = dtPCFDocs.Rows(nPosition)("doc_date")
-            newRow("total_amount") = dtPCFDocs.Rows(nPosition)("total_amount")
+            ' The binding source's current item is the selected voucher, whether or not the
+            ' source is sorted or filtered.
+            newRow("idtran_pettycash") = CType(myBindingSource.Current, DataRowView)("idtran")
+            newRow("doc_num") = CType(myBindingSource.Current, DataRowView)("doc_num")
+            newRow("doc_date") = CType(myBindingSource.Current, DataRowView)("doc_date")
+            newRow("total_amount") = CType(myBindingSource.Current, DataRowView)("total_amount")
             tbl.Rows.Add(newRow)
 
             myBindingSource_PettyCash.EndEdit()
