@@ -188,7 +188,8 @@ Public Class frmPrintingCustomPassbookLoans
         Try
             Dim bolIDTranDetStartPrinting As Boolean = False
             Dim total_balance As Double = 0
-            ' A non-numeric line_number throws here, and the catch below only shows the message.
+            ' A non-numeric line_number throws here, and the catch below shows the message and
+            ' empties the table.
             Dim i_line_number As Integer = CInt(line_number)
             Dim i As Integer
             ' Reset per build so a repeated Refresh does not skip the fold gap.
@@ -271,7 +272,7 @@ Public Class frmPrintingCustomPassbookLoans
                         Dim doc_type As String = .Rows(i).Cells("doc_type_loan").Value
                         Dim doc_num As String = Trim(.Rows(i).Cells("doc_num_loan").Value)
                         ' These cells must hold numbers. An empty cell throws, and the rows added
-                        ' so far stay in the table.
+                        ' so far are removed from the table.
                         Dim debit_loan As Double = Math.Round(.Rows(i).Cells("debit_loan").Value, 2)
                         Dim credit_loan As Double = Math.Round(.Rows(i).Cells("credit_loan").Value, 2)
                         Dim check_in As String = "" 'initialize ... this is not transfered at the datasource; appended here.
@@ -353,6 +354,7 @@ Public Class frmPrintingCustomPassbookLoans
             End With
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookLoans").Clear()
         Finally
         End Try
 
