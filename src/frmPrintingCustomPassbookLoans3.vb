@@ -235,7 +235,7 @@ Public Class frmPrintingCustomPassbookLoans3
             Dim balance As Double = 0
             ' line_number is the first free line on the passbook and comes from the caller;
             ' RefreshReport does not overwrite it. A non-numeric value throws here and is shown by
-            ' the catch below.
+            ' the catch in RefreshReport.
             Dim current_line As Integer = line_number
             ' Reset on every run so the centre fold is inserted once per build, including after
             ' Refresh.
@@ -422,7 +422,8 @@ Public Class frmPrintingCustomPassbookLoans3
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookLoans").Clear()
+            Throw
         End Try
     End Sub
 
