@@ -506,8 +506,8 @@ Public Class frmPrintingLedgerAccounts
 
         Catch ex As Exception
             ' Any exception stops the build, but rows already added stay in the table.
-            ' RefreshReport still renders them, because the error does not leave this method.
-            MsgBox(ex.Message)
+            ' The error is passed on, so RefreshReport shows it and does not render them.
+            Throw
         End Try
     End Sub
 
