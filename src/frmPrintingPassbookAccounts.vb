@@ -310,9 +310,12 @@ Public Class frmPrintingPassbookAccounts
             MsgBox("Can't find printer")
             Exit Sub
         End If
-        Export()
-        Me.PDPrintDocument.Print()
-        RemoveStreams()
+        Try
+            Export()
+            Me.PDPrintDocument.Print()
+        Finally
+            RemoveStreams()
+        End Try
     End Sub
 
     Sub SetPrintParameters()
@@ -348,7 +351,7 @@ Public Class frmPrintingPassbookAccounts
         ' Uses the printer's own PaperSize entry of the matching kind, so the driver gets a size
         ' it lists.
         For Each PS In Me.PDPrintDocument.PrinterSettings.PaperSizes
-            If PS.Kind = PaperSizeSetting Then
+            If PS.Kind = PaperSizeSetting AndAlso PaperSizeSetting <> PaperKind.Custom Then
                 ' Set paper size. 
                 Me.PDPrintDocument.DefaultPageSettings.PaperSize = PS
             End If
@@ -425,9 +428,10 @@ Public Class frmPrintingPassbookAccounts
         Try
             ' Each call draws the next page; HasMorePages stays True until every stream has been
             ' used.
-            Dim pageImage As New Metafile(m_streams(m_currentPageIndex))
+            Using pageImage As New Metafile(m_streams(m_currentPageIndex))
 
-            e.Graphics.DrawImage(pageImage, e.PageBounds)
+                e.Graphics.DrawImage(pageImage, e.PageBounds)
+            End Using
 
             m_currentPageIndex += 1
             e.HasMorePages = (m_currentPageIndex < m_streams.Count)
