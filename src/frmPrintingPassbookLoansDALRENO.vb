@@ -616,11 +616,12 @@ Public Class frmPrintingPassbookLoansDALRENO
         ' if everything OK?
         Try
             'declare
-            Dim metaFile As System.Drawing.Imaging.Metafile =
+            Using metaFile As System.Drawing.Imaging.Metafile =
                 New System.Drawing.Imaging.Metafile(m_streams(m_currentPageIndex))
 
-            ' draw rendered report image to graphic device
-            e.Graphics.DrawImage(metaFile, e.PageBounds)
+                ' draw rendered report image to graphic device
+                e.Graphics.DrawImage(metaFile, e.PageBounds)
+            End Using
 
             ' increment the current index page
             m_currentPageIndex += 1
