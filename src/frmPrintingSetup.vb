@@ -38,7 +38,7 @@ Public Class frmPrintingSetup
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview lets the form see Ctrl+Down and Ctrl+S before the grid does.
-        If e.KeyCode = Keys.Down AndAlso e.Modifiers = Keys.Control Then
+        If e.KeyCode = Keys.Down AndAlso e.Modifiers = Keys.Control AndAlso DataGridView1.RowCount = 0 Then
             AddNewRecord()
         End If
         If e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -246,6 +246,7 @@ Public Class frmPrintingSetup
         ' Load sets SelectedIndex, which raises this event before Shown has built myAdapter. This
         ' flag stops FillData from running on an adapter that has no @doc_type parameter yet.
         If Loaded_Data = False Then Exit Sub
+        CheckforChanges()
         FillData()
     End Sub
     Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
