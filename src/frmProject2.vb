@@ -668,7 +668,7 @@ Public Class frmProject2
         If TypeOf e.Control Is TextBox Then
             With DataGridView1
                 'Select selected data grid cell to convert value to uppercase
-                If .CurrentRow.Cells("project_name").Selected Then CType(e.Control, TextBox).CharacterCasing = CharacterCasing.Upper
+                If .CurrentRow.Cells("project_name").Selected Then CType(e.Control, TextBox).CharacterCasing = CharacterCasing.Upper Else CType(e.Control, TextBox).CharacterCasing = CharacterCasing.Normal
             End With
         End If
     End Sub
