@@ -18,8 +18,8 @@ Public Class frmReportCashDisbursementJournal
     Dim myDataSetProcessed As New dsCashDisbursementJournal
     Dim DocType_ID As String = ""
     ''' <summary>
-    ''' Column settings stay in these fields between runs. A later run with fewer configured columns
-    ''' keeps the earlier values for the rest.
+    ''' Column settings stay in these fields between runs. Each run clears them before loading, so
+    ''' columns not configured in a later run stay empty.
     ''' </summary>
     Dim Col1_Heading As String
     Dim Col2_Heading As String
@@ -424,9 +424,9 @@ Public Class frmReportCashDisbursementJournal
                                         Continue For
                                     End If
                                 Else
-                                    ' With no client code the amount goes onto row 0, so a row
-                                    ' must already exist for this transaction. An empty dtData
-                                    ' makes Rows(0) throw, and the Catch below ends the whole run.
+                                    ' With no client code the amount goes onto row 0. When no row
+                                    ' exists yet for this transaction, a new row is started.
+                                    If dtData.Rows.Count = 0 Then GoTo AddNewRow
                                     If debit_Col1_Amt <> 0 Then
                                         tmp1_colHead = dtData.Rows(0)("col1") & ""
                                         If tmp1_colHead = "0" Or tmp1_colHead = "" Then
@@ -564,9 +564,9 @@ AddNewRow:
                 End With
             End If
         Catch ex As Exception
-            ' The message is shown and control returns to FillData, which still renders whatever
-            ' rows were added before the error.
-            MsgBox(ex.Message)
+            ' The error is passed on to FillData, which shows the message and does not render
+            ' the report.
+            Throw
         End Try
     End Sub
 
@@ -594,6 +594,10 @@ AddNewRow:
 
             dt = ds.Tables(0)
             If dt.Rows.Count > 0 Then
+                Col1_idgl4 = Nothing : Col2_idgl4 = Nothing : Col3_idgl4 = Nothing : Col4_idgl4 = Nothing
+                Col1_Heading = Nothing : Col2_Heading = Nothing : Col3_Heading = Nothing : Col4_Heading = Nothing
+                Col1_Code = Nothing : Col2_Code = Nothing : Col3_Code = Nothing : Col4_Code = Nothing
+                Col1_Debit = Nothing : Col2_Debit = Nothing : Col3_Debit = Nothing : Col4_Debit = Nothing
                 For i = 0 To dt.Rows.Count - 1
                     Select Case i
                         Case 0
