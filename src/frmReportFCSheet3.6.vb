@@ -167,7 +167,8 @@ Partial Public Class frmReportFCSheet3
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message)
+            ' RefreshReport shows the message and renders nothing.
+            Throw
         End Try
     End Sub
 
