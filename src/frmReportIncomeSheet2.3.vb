@@ -76,8 +76,8 @@ Partial Public Class frmReportIncomeSheet2
         Dim start_date As DateTime
         Dim end_month_date As DateTime
         Dim end_month_day As String
-        ' One Try covers all ten projects. A failure for one project shows a message and stops the
-        ' loop, so every later project keeps whatever its arrays held before.
+        ' Each project has its own Try inside the loop. A failure for one project shows a message,
+        ' sets that project's figures to zero and moves on to the next project.
         Try
             year = 0
             month = 0
@@ -115,8 +115,9 @@ Partial Public Class frmReportIncomeSheet2
 
             Dim project_idx_array As Integer
             ' Exactly ten projects are read. project_id_array and every per-project array must
-            ' hold at least ten slots, or indexing throws into the Catch above.
+            ' hold at least ten slots, or indexing throws into a Catch.
             For project_idx_array = 0 To 9
+                Try
                 ' Sums debit and credit per gl4 account for one project. Only posted, uncancelled
                 ' transactions count, and document types 5, 6 and 12 are excluded. There is no
                 ' lower date bound: everything dated up to and including @doc_date is summed.
@@ -189,9 +190,18 @@ Partial Public Class frmReportIncomeSheet2
 
                 ' Annualizes the net after the reserve, before unrealized balances are added.
                 ' Example: 225,000 with NumberOfMonths = 9 gives 225,000 × 12 / 9 = 300,000. A
-                ' NumberOfMonths of zero throws here, and the Catch stops this and every later
-                ' project.
+                ' NumberOfMonths of zero throws here, and the Catch below zeroes this project's
+                ' figures.
                 Annualized(project_idx_array) = (NetAfterGRF(project_idx_array) * 12) / NumberOfMonths
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                    ProjectNetSurplus(project_idx_array) = 0
+                    GRF_Current_YTD_Balance(project_idx_array) = 0
+                    NetAfterGRF(project_idx_array) = 0
+                    Net_Unrealized_Current_YTD_Balance(project_idx_array) = 0
+                    NetAfterUnrealized(project_idx_array) = 0
+                    Annualized(project_idx_array) = 0
+                End Try
             Next
         Catch ex As Exception
             MsgBox(ex.Message)
