@@ -522,6 +522,10 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             ReportViewer1.LocalReport.SetParameters(New ReportParameter() {ds_project_program_header_param(6)})
             ds_project_program_header_param(7) = New ReportParameter("header_project8", ProjectNameHeader(7))
             ReportViewer1.LocalReport.SetParameters(New ReportParameter() {ds_project_program_header_param(7)})
+            ds_project_program_header_param(8) = New ReportParameter("header_project9", ProjectNameHeader(8))
+            ReportViewer1.LocalReport.SetParameters(New ReportParameter() {ds_project_program_header_param(8)})
+            ds_project_program_header_param(9) = New ReportParameter("header_project10", ProjectNameHeader(9))
+            ReportViewer1.LocalReport.SetParameters(New ReportParameter() {ds_project_program_header_param(9)})
 
 
             ReportViewer1.ShowProgress = True
