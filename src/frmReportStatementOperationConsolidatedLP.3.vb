@@ -61,6 +61,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             dsProject6.Tables.Clear()
             dsProject7.Tables.Clear()
             dsProject8.Tables.Clear()
+            dsProject9.Tables.Clear()
+            dsProject10.Tables.Clear()
             myDataSetProcessed.Tables("BalanceSheet").Clear()
 
             Dim i As Integer = 0
@@ -149,6 +151,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             dsProject6_Last.Tables.Clear()
             dsProject7_Last.Tables.Clear()
             dsProject8_Last.Tables.Clear()
+            dsProject9_Last.Tables.Clear()
+            dsProject10_Last.Tables.Clear()
 
             Dim i As Integer = 0
             Dim Additional_Where As String
@@ -301,9 +305,9 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 NetSurplus_After_Unrealized(0) = NetSurplus_After_GRF(0) + Net_Unrealized_Current_YTD_Balance(0)
                 NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(0)
 
-                ' Multiplying by 12 and dividing by 2 is the same as multiplying by 6, e.g. 36,000
-                ' after GRF gives 216,000. The unrealized adjustment is not part of this figure.
-                Annualized_Net(0) = (NetSurplus_After_GRF(0) * 12) / 2
+                ' Multiplying by 12 and dividing by the months elapsed, e.g. 36,000 after GRF through
+                ' June gives 72,000. The unrealized adjustment is not part of this figure.
+                Annualized_Net(0) = (NetSurplus_After_GRF(0) * 12) / Month(DateTimePicker1.Value)
                 Annualized_Net_Total += Annualized_Net(0)
             End If
             myTable = Nothing
@@ -397,8 +401,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 NetSurplus_After_Unrealized(1) = NetSurplus_After_GRF(1) + Net_Unrealized_Current_YTD_Balance(1)
                 NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(1)
 
-                ' Same times-six figure as slot 0, built from the surplus after GRF.
-                Annualized_Net(1) = (NetSurplus_After_GRF(1) * 12) / 2
+                ' Same annualized figure as slot 0, built from the surplus after GRF.
+                Annualized_Net(1) = (NetSurplus_After_GRF(1) * 12) / Month(DateTimePicker1.Value)
                 Annualized_Net_Total += Annualized_Net(1)
             End If
             myTable = Nothing
@@ -488,8 +492,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 NetSurplus_After_Unrealized(2) = NetSurplus_After_GRF(2) + Net_Unrealized_Current_YTD_Balance(2)
                 NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(2)
 
-                ' Same times-six figure as the other slots.
-                Annualized_Net(2) = (NetSurplus_After_GRF(2) * 12) / 2
+                ' Same annualized figure as the other slots.
+                Annualized_Net(2) = (NetSurplus_After_GRF(2) * 12) / Month(DateTimePicker1.Value)
                 Annualized_Net_Total += Annualized_Net(2)
             End If
             myTable = Nothing
