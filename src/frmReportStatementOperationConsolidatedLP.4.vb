@@ -32,6 +32,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             With dsProject4.Tables(0)
                 ' An empty table adds no rows and leaves every grand total unchanged.
                 If .Rows.Count > 0 Then
+                    Dim pendingRows As New System.Collections.Generic.List(Of DataRow)
 
                     Dim my_IDD As Boolean
                     Dim my_total_debit, my_total_credit As Double
@@ -103,8 +104,11 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                             ' A row whose gl1_name is neither INCOME nor EXPENSES is still added,
                             ' with only its names and codes filled. It has no amount set here and
                             ' does not change either total.
-                            myDataSetProcessed.BalanceSheet.Rows.Add(dr)
+                            pendingRows.Add(dr)
                         End If
+                    Next
+                    For Each pendingRow As DataRow In pendingRows
+                        myDataSetProcessed.BalanceSheet.Rows.Add(pendingRow)
                     Next
 
                     NetSurplus(3) = my_Total_Income - my_Total_Expenses
@@ -146,10 +150,10 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End With
 
         Catch ex As Exception
-            ' Any failure, such as a DBNull in debit, total_debit or total_credit that cannot
-            ' convert, skips the rest of this unit and only shows a message. Rows already added to
-            ' BalanceSheet and any grand totals already increased stay in place.
-            MsgBox(ex.Message)
+            ' Rows are only added to BalanceSheet after every source row has converted, so a failure
+            ' adds no rows and no grand totals for this unit; the error goes on to RefreshReport,
+            ' which shows it and renders no report.
+            Throw
         End Try
     End Sub
 
