@@ -57,6 +57,7 @@ Partial Public Class frmSavingsInterest
             DisableButtons()
 
             Dim credit As Double = 0
+            Dim totalCredit As Double = 0
             Dim dgvRow As Integer = 0
             Dim counter As Integer = 0
             Dim numrow As Integer = 0
@@ -83,6 +84,7 @@ Partial Public Class frmSavingsInterest
                     ' Rows whose rounded interest is zero or less get no trandet line and no
                     ' register link.
                     If credit > 0 Then
+                        totalCredit += credit
                         ' Concatenating with "" turns a DBNull cell into "". This makes an empty
                         ' register id skip the link below.
                         Dim client As String = .Rows(dgvRow).Cells("idclient").Value & ""
@@ -121,14 +123,9 @@ Partial Public Class frmSavingsInterest
                 Next
 
                 'ADD Expense to TRANDET
-                Dim expense As Double = 0
-                If rbAverageDailyBalance.Checked = True Then
-                    ' The single debit is parsed from the total label. RefreshTotals must have run
-                    ' on the current data, or the debit will not match the credits posted above.
-                    expense = Math.Round(CDbl(lblTotalInterestAverage.Text), 2)
-                Else
-                    expense = Math.Round(CDbl(lblTotalLowestInterest.Text), 2)
-                End If
+                ' The single debit is the sum of the rounded credits posted above, so the entry
+                ' balances.
+                Dim expense As Double = Math.Round(totalCredit, 2)
                 ' The expense line carries no client. Its credit is fixed at zero.
                 myCommand.CommandText = "INSERT INTO trandet(idtran, idgl4, debit, credit) VALUES(@idtran,@idgl4,@debit," & _
                                         "'0')"
