@@ -119,7 +119,11 @@ Partial Public Class frmSavingsInterest3
 
                     Next
                     ' When the month has no entries, Balance keeps the opening balance.
-                    Balance = Average / Ctr
+                    If Ctr > 0 Then
+                        Balance = Average / Ctr
+                    Else
+                        Balance = 0.0
+                    End If
                 End If
             End With
         Catch ex As Exception
@@ -307,8 +311,8 @@ Partial Public Class frmSavingsInterest3
             myCommand.Parameters.Clear()
             myCommand.Parameters.AddWithValue("@idaccount_register", idaccount_register)
             myCommand.Parameters.AddWithValue("@idgl4", idgl4)
-            ' Month and year are tested as separate bounds. An entry qualifies when its month lies
-            ' between firstMonth and lastMonth and its year lies between firstYear and lastYear.
+            ' Year and month are combined into one month count. An entry qualifies when its year
+            ' and month lie between firstYear/firstMonth and lastYear/lastMonth.
             myCommand.Parameters.AddWithValue("@firstMonth", Month(FirstMonth_EndDate))
             myCommand.Parameters.AddWithValue("@firstYear", Year(FirstMonth_EndDate))
             myCommand.Parameters.AddWithValue("@lastMonth", Month(Quarterly_EndDate))
@@ -320,10 +324,8 @@ Partial Public Class frmSavingsInterest3
                                   "WHERE tl.idaccount_register=@idaccount_register " &
                                   "AND td.idgl4=@idgl4 " &
                                   "AND t.posted='1' " &
-                                  "AND month(t.doc_date) >=@firstMonth " &
-                                  "AND year(t.doc_date) >=@firstYear " &
-                                  "AND month(t.doc_date) <=@lastMonth " &
-                                  "AND year(t.doc_date) <=@lastYear " &
+                                  "AND (year(t.doc_date)*12+month(t.doc_date)) >=(@firstYear*12+@firstMonth) " &
+                                  "AND (year(t.doc_date)*12+month(t.doc_date)) <=(@lastYear*12+@lastMonth) " &
                                   "ORDER BY t.doc_date, t.last_update "
             myDataFunction.Clear()
             myAdapter.SelectCommand = myCommand
@@ -349,7 +351,11 @@ Partial Public Class frmSavingsInterest3
                         End If
 
                     Next
-                    Balance = Average / Ctr
+                    If Ctr > 0 Then
+                        Balance = Average / Ctr
+                    Else
+                        Balance = 0.0
+                    End If
                 End If
             End With
         Catch ex As Exception
