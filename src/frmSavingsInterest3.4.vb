@@ -248,6 +248,7 @@ Partial Public Class frmSavingsInterest3
         ' id is the transaction header that every detail and explanation row is attached to.
         ' Without it nothing is posted.
         If id = "" Then Exit Sub
+        Dim trans As MySqlTransaction = Nothing
         Try
             Dim myConfirm As Integer
             ' DefaultButton2 makes No the default, so pressing Enter does not start posting.
@@ -256,6 +257,9 @@ Partial Public Class frmSavingsInterest3
                 Exit Sub
             Else
                 DisableButtons()
+                trans = myCommand.Connection.BeginTransaction()
+                myCommand.Transaction = trans
+                Dim totalCredit As Double = 0
                 Dim idclient As String
                 Dim idgl4 As String
                 Dim idAccountRegister As String
@@ -297,6 +301,7 @@ Partial Public Class frmSavingsInterest3
                             myCommand.Parameters.AddWithValue("@credit", amount)
                             myCommand.CommandText = "INSERT INTO trandet(idtran, idgl4, idclient, debit, credit) VALUES(@idtran,@idgl4,@idclient,'0',@credit)"
                             myCommand.ExecuteNonQuery()
+                            totalCredit = totalCredit + amount
                             ' This id becomes the trandet_account link for the credit line just
                             ' inserted, so no other insert should run between the two.
                             idtrandet = GetLastID()
@@ -324,14 +329,8 @@ Partial Public Class frmSavingsInterest3
                     Next
                     'Debit Interest Expense
                     Dim creditINT As Double = 0
-                    If rbAverageDailyBalance.Checked = True Then
-                        ' The expense debit is read back from the total label instead of being
-                        ' summed here. CDbl parses the grouped text, such as "1,234.56", under the
-                        ' current culture.
-                        creditINT = Math.Round(CDbl(lblTotalInterestAverage.Text), 2)
-                    Else
-                        creditINT = Math.Round(CDbl(lblTotalLowestInterest.Text), 2)
-                    End If
+                    ' The expense debit is the sum of the credit lines posted above.
+                    creditINT = Math.Round(totalCredit, 2)
                     myCommand.Parameters.Clear()
                     myCommand.Parameters.AddWithValue("@idtran", id)
                     myCommand.Parameters.AddWithValue("@idgl4", cboInterestExpense.SelectedValue)
@@ -362,11 +361,20 @@ Partial Public Class frmSavingsInterest3
                 myDataSetTran.Tables(0).Rows(0).Item("posted") = True
                 myBindingSourceTran.EndEdit()
                 myAdapterTran.Update(myDataSetTran.Tables(0))
+                trans.Commit()
+                trans = Nothing
                 lblMode.Text = "Posting successful"
             End If
         Catch ex As Exception
+            If trans IsNot Nothing Then
+                Try
+                    trans.Rollback()
+                Catch
+                End Try
+            End If
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
+            myCommand.Transaction = Nothing
             Me.Cursor = Cursors.Default
             ' Runs whether posting succeeds, is cancelled by an error, or throws, so the form is
             ' never left locked.
@@ -413,8 +421,8 @@ Partial Public Class frmSavingsInterest3
 
             End If
 
-            ' These labels are the source PostInterest reads its expense debit from, so they must
-            ' be refreshed after any change to the rows.
+            ' These labels show the totals for the current rows, so they must be refreshed after
+            ' any change to the rows.
             lblTotalLowestInterest.Text = FormatNumber(totalLowestInterest, 2, TriState.True, TriState.True, TriState.UseDefault)
             lblTotalInterestAverage.Text = FormatNumber(totalAverageInterest, 2, TriState.True, TriState.True, TriState.UseDefault)
             lblTotalLowest.Text = FormatNumber(totalLowest, 2, TriState.True, TriState.True, TriState.UseDefault)
