@@ -86,6 +86,7 @@ Partial Public Class frmSavingsInterestNew
                         ' No other insert may run between this one and GetLastID below, because
                         ' the account link needs this detail's ID.
                         myCommand.ExecuteNonQuery()
+                        total_interest_current += amount
 
                         ' Get the ID of the inserted detail
                         idtrandet = GetLastID()
@@ -115,15 +116,8 @@ Partial Public Class frmSavingsInterestNew
                 ' INTEREST EXPENSE
                 Dim interest_expense_amount As Double = 0
 
-                If rbAverageDailyBalance.Checked Then
-                    ' The debit is read back from the total label that RefreshTotals fills, not
-                    ' summed from the credits above. Totals must be refreshed after the grid
-                    ' changes and before posting. CDbl parses the group separators that
-                    ' FormatNumber added, as in "1,234.57".
-                    interest_expense_amount = Math.Round(CDbl(lblTotalInterestAverage.Text), 2)
-                Else
-                    interest_expense_amount = Math.Round(CDbl(lblTotalLowestInterest.Text), 2)
-                End If
+                ' The debit is the sum of the credits posted above, so the entry balances.
+                interest_expense_amount = Math.Round(total_interest_current, 2)
 
                 myCommand.CommandText = "INSERT INTO trandet(idtran, idgl4, debit, credit) VALUES(@idtran,@idgl4,@debit," & _
                 "'0')"
@@ -227,8 +221,7 @@ Partial Public Class frmSavingsInterestNew
                 If Not IsDBNull(myDataSetSavings.Tables(0).Compute("count(client_code)", "")) Then total_rows = myDataSetSavings.Tables(0).Compute("count(client_code)", "")
             End If
 
-            ' Two decimals with group separators. PostInterest parses these two interest labels
-            ' back with CDbl.
+            ' Two decimals with group separators.
             lblTotalLowestInterest.Text = FormatNumber(totalLowestInterest, 2, TriState.True, TriState.True)
             lblTotalInterestAverage.Text = FormatNumber(totalAverageInterest, 2, TriState.True, TriState.True)
 
