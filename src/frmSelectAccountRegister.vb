@@ -148,6 +148,7 @@ Public Class frmSelectAccountRegister
             gl4_code = DataGridView.CurrentRow.Cells("gl4_code1").Value
             gl4_name = DataGridView.CurrentRow.Cells("gl4_name1").Value
             doc_num = DataGridView.CurrentRow.Cells("doc_num1").Value
+            sched_payment = DataGridView.CurrentRow.Cells("sched_payment1").Value
             ' Setting DialogResult closes the dialog; the caller should read the *_return
             ' properties only after OK.
             Me.DialogResult = Windows.Forms.DialogResult.OK
