@@ -172,6 +172,7 @@ Public Class frmSelectAccountRegisterBillingEdit
 
             With DataGridView
                 TextBox = CType(e.Control, System.Windows.Forms.TextBox)
+                RemoveHandler TextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 ' Only edits in the Schedule column get the decimal-only key filter.
                 If .CurrentRow.Cells("sched_payment1").Selected Then
                     AddHandler TextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
