@@ -173,6 +173,7 @@ Public Class frmSelectBank
 
         If e.KeyCode = Keys.Down AndAlso e.Modifiers = Keys.Control Then
             AddNewRecord()
+            e.Handled = True
         End If
 
         If e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -180,7 +181,7 @@ Public Class frmSelectBank
         End If
 
         ' Setting DialogResult to OK closes the modal dialog with the current row's id and name.
-        If e.KeyCode = Keys.Enter AndAlso myDataSet.Tables(0).Rows.Count > 0 Then
+        If e.KeyCode = Keys.Enter AndAlso myDataSet.Tables(0).Rows.Count > 0 AndAlso ButtonSelect.Enabled Then
             idbank = datagridview.CurrentRow.Cells("idbank").Value
             bankname = datagridview.CurrentRow.Cells("bankname").Value
             Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -311,15 +312,16 @@ Public Class frmSelectBank
     Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
 
         Try
-            ' SaveDataTable has already shown its own message. The controls are unlocked whatever
-            ' the result.
+            ' SaveDataTable has already shown its own message. The controls are unlocked only
+            ' when the save succeeds.
             If SaveDataTable() = False Then
                 MsgBox("Save not successful.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Text)
+            Else
+                BindingNavigator.Enabled = True
+                btnClose.Text = "Close"
+                TextBoxSearch.Enabled = True
+                buttonSelect.Enabled = True
             End If
-            BindingNavigator.Enabled = True
-            btnClose.Text = "Close"
-            TextBoxSearch.Enabled = True
-            buttonSelect.Enabled = True
         Catch ex As Exception
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Text)
