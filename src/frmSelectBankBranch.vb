@@ -120,7 +120,7 @@ Public Class frmSelectBankBranch
             ButtonSave.PerformClick()
         End If
         ' Enter is ignored when the list is empty.
-        If e.KeyCode = Keys.Enter AndAlso myDataSet.Tables(0).Rows.Count > 0 Then
+        If e.KeyCode = Keys.Enter AndAlso ButtonSelect.Enabled AndAlso myDataSet.Tables(0).Rows.Count > 0 Then
             idbank_branch = DataGridView.CurrentRow.Cells("idbank_branch").Value
             branch = DataGridView.CurrentRow.Cells("branch").Value
             check_type = DataGridView.CurrentRow.Cells("check_type").Value
@@ -188,6 +188,7 @@ Public Class frmSelectBankBranch
                 ' The grid reuses one TextBox editing control for all text cells. The numeric-only
                 ' filter is attached for clearing_days and removed for every other column.
                 If Me.DataGridView.CurrentRow.Cells("clearing_days").Selected Then
+                    RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                     AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 Else
                     RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
@@ -254,7 +255,10 @@ Public Class frmSelectBankBranch
 
     Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
         Try
-            If Not SaveDataTable() Then MsgBox("Save not successful.", MsgBoxStyle.Information, Me.Text)
+            If Not SaveDataTable() Then
+                MsgBox("Save not successful.", MsgBoxStyle.Information, Me.Text)
+                Exit Sub
+            End If
             BindingNavigator.Enabled = True
             btnClose.Text = "Close"
             TextBoxSearch.Enabled = True
