@@ -200,6 +200,10 @@ Public Class frmSelectBankCompany
             End If
         Catch ex As Exception
 
+            If myDataSet.Tables.Count > 0 Then
+                myDataSet.Tables(0).RejectChanges()
+            End If
+
             ' Errors are sorted by matching their message text, and "Column" is checked first.
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Text)
