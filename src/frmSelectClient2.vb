@@ -128,6 +128,10 @@ Public Class frmSelectClient2
 
     Private Sub TextBoxSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxSearch.TextChanged
         FillData()
+        If myDataSet.Tables.Count = 0 Then
+            ButtonSelect.Enabled = False
+            Exit Sub
+        End If
         With myDataSet.Tables(0)
             ' Select is enabled only when the prefix matched at least one client.
             If .Rows.Count > 0 Then
