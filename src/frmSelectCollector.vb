@@ -104,8 +104,10 @@ Public Class frmSelectCollector
 
     Private Sub ButtonSelectLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSelect.Click
         If DataGridView.RowCount > 0 Then
-            idcollector1 = DataGridView.CurrentRow.Cells("idcollector").Value
-            collector_name = DataGridView.CurrentRow.Cells("surname").Value
+            ' A collector just added has no id until it is saved.
+            If IsDBNull(DataGridView.CurrentRow.Cells("idcollector").Value) AndAlso Not SaveDataTable() Then Exit Sub
+            idcollector1 = Convert.ToString(DataGridView.CurrentRow.Cells("idcollector").Value)
+            collector_name = Convert.ToString(DataGridView.CurrentRow.Cells("surname").Value)
             ' The name is returned as "Surname, Firstname", for example "Cruz, Ana".
             collector_name = collector_name & ", " & DataGridView.CurrentRow.Cells("firstname").Value
             ' Setting DialogResult closes the modal form.
@@ -202,6 +204,7 @@ Public Class frmSelectCollector
     Private Sub CheckforChanges()
         SaveFailed = False
         Try
+            If Not (gbAdminStatus Or AddRight) Then Exit Sub
             Me.Validate()
             myBindingSource.EndEdit()
             If myDataSet.HasChanges Then
