@@ -178,11 +178,11 @@ Public Class frmSelectDocumentUnused
 
 
         With Adapter.SelectCommand.Parameters
-            ' All three values are sent as 16-bit integers, so each must lie between -32768 and
-            ' 32767.
+            ' The project and type values are sent as 16-bit integers, so each must lie between
+            ' -32768 and 32767. The document number id is sent as a 32-bit integer.
             .Add("@idproject", MySql.Data.MySqlClient.MySqlDbType.Int16, 2, "idproject")
             .Add("@iddoc_type", MySql.Data.MySqlClient.MySqlDbType.Int16, 2, "iddoc_type")
-            .Add("@iddoc_num", MySql.Data.MySqlClient.MySqlDbType.Int16, 2, "iddoc_num")
+            .Add("@iddoc_num", MySql.Data.MySqlClient.MySqlDbType.Int32, 4, "iddoc_num")
         End With
         Return Adapter
     End Function
