@@ -178,6 +178,12 @@ Public Class frmSelectDocumentUnused2
 
         FillData()
 
+        If String.IsNullOrEmpty(Me.TextBoxSearch.Text) Then
+            Me.myBindingSource.RemoveFilter()
+        Else
+            Me.myBindingSource.Filter = "CONVERT(doc_num, 'System.String') LIKE '%" & EscapeLikeValue(Me.TextBoxSearch.Text).Replace("'", "''") & "%'"
+        End If
+
     End Sub
     Private Sub ButtonSelectLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSelect.Click
 
@@ -234,7 +240,7 @@ Public Class frmSelectDocumentUnused2
 
         myAdapter2.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int16, 2, "idproject")
         myAdapter2.SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int16, 2, "iddoc_type")
-        myAdapter2.SelectCommand.Parameters.Add("@iddoc_num", MySqlDbType.Int16, 2, "iddoc_num")
+        myAdapter2.SelectCommand.Parameters.Add("@iddoc_num", MySqlDbType.Int32, 4, "iddoc_num")
 
         Return myAdapter2
 
