@@ -184,7 +184,7 @@ Public Class frmSelectDocumentUnusedLoan
         ' FillData sets these parameters by name, so the names here must match the ones it uses.
         myAdapter.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int16, 2, "idproject")
         myAdapter.SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int16, 2, "iddoc_type")
-        myAdapter.SelectCommand.Parameters.Add("@iddoc_num", MySqlDbType.Int16, 2, "iddoc_num")
+        myAdapter.SelectCommand.Parameters.Add("@iddoc_num", MySqlDbType.Int32, 4, "iddoc_num")
 
         '*** Return Adapter ***
         Return myAdapter
