@@ -197,7 +197,7 @@ Public Class frmSelectDocumentUnusedWithSearch
         ' refresh.
         myAdapter.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int16, 2, "idproject")
         myAdapter.SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int16, 2, "iddoc_type")
-        myAdapter.SelectCommand.Parameters.Add("@doc_num", MySqlDbType.Text, 10, "doc_num")
+        myAdapter.SelectCommand.Parameters.Add("@doc_num", MySqlDbType.Text, 0, "doc_num")
 
         Return myAdapter
     End Function
