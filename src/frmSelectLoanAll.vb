@@ -157,6 +157,7 @@ Public Class frmSelectLoanAll
             idloan = DataGridViewLoan.CurrentRow.Cells("idloan1").Value
             doc_num = DataGridViewLoan.CurrentRow.Cells("doc_num1").Value
             idgl4 = DataGridViewLoan.CurrentRow.Cells("idgl41").Value
+            gl4_name = DataGridViewLoan.CurrentRow.Cells("gl4_name1").Value & ""
             idclient = DataGridViewLoan.CurrentRow.Cells("idclient1").Value
             client_code = DataGridViewLoan.CurrentRow.Cells("client_code1").Value
             client_name = DataGridViewLoan.CurrentRow.Cells("client_name1").Value
