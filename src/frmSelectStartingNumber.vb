@@ -189,7 +189,7 @@ Public Class frmSelectStartingNumber
                                                             & "LIMIT 0,1000", myConn)
         SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int16, 2, "idproject")
         SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int16, 2, "iddoc_type")
-        SelectCommand.Parameters.Add("@doc_num", MySqlDbType.VarChar, 10, "doc_num")
+        SelectCommand.Parameters.Add("@doc_num", MySqlDbType.VarChar, 0, "doc_num")
 
         adapter.SelectCommand = SelectCommand
 
