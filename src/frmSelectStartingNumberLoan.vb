@@ -132,8 +132,8 @@ Public Class frmSelectStartingNumberLoan
             myAdapter.SelectCommand.Parameters("@idproject").Value = ProjectID
             myAdapter.SelectCommand.Parameters("@iddoc_type").Value = iddoc_type1
             ' Wrapping the text in % makes this a substring match, and an empty box lists every
-            ' unused number. The 10-character parameter size matches the search box's MaxLength of
-            ' 10.
+            ' unused number. The 12-character parameter size fits the search box's MaxLength of
+            ' 10 plus the two % characters.
             myAdapter.SelectCommand.Parameters("@doc_num").Value = "%" + TextBoxSearch.Text + "%"
             myAdapter.Fill(myDataSet, "doc_num")
             myBindingSource.DataSource = myDataSet.Tables(0)
@@ -182,7 +182,7 @@ Public Class frmSelectStartingNumberLoan
         nAdapter.SelectCommand = New MySqlCommand("SELECT d.iddoc_num, d.idproject, d.iddoc_type, d.doc_num, d.used FROM doc_num d LEFT JOIN loan t ON d.iddoc_num=t.iddoc_num WHERE d.idproject=@idproject AND d.iddoc_type=@iddoc_type AND d.doc_num like @doc_num AND isnull(t.idloan) ORDER BY d.iddoc_num", myConn)
         nAdapter.SelectCommand.Parameters.Add("@idproject", MySqlDbType.Int16, 2, "idproject")
         nAdapter.SelectCommand.Parameters.Add("@iddoc_type", MySqlDbType.Int16, 2, "iddoc_type")
-        nAdapter.SelectCommand.Parameters.Add("@doc_num", MySqlDbType.VarChar, 10, "doc_num")
+        nAdapter.SelectCommand.Parameters.Add("@doc_num", MySqlDbType.VarChar, 12, "doc_num")
         Return nAdapter
     End Function
 
