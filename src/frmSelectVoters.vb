@@ -167,10 +167,10 @@ Public Class frmSelectVoters
 
         ' Cells are looked up by the designer column Name, not DataPropertyName, so renaming a
         ' grid column breaks these reads. The id comes from the hidden column.
-        idclient = CStr(DataGridView.CurrentRow.Cells("idevents_attendance").Value)
-        client_code = CStr(DataGridView.CurrentRow.Cells("client_code1").Value)
-        client_name = CStr(DataGridView.CurrentRow.Cells("account_name").Value)
-        precinct = CStr(DataGridView.CurrentRow.Cells("precinct1").Value)
+        idclient = Convert.ToString(DataGridView.CurrentRow.Cells("idevents_attendance").Value)
+        client_code = Convert.ToString(DataGridView.CurrentRow.Cells("client_code1").Value)
+        client_name = Convert.ToString(DataGridView.CurrentRow.Cells("account_name").Value)
+        precinct = Convert.ToString(DataGridView.CurrentRow.Cells("precinct1").Value)
 
         ' On a modal dialog this closes it with OK. It is set only after the return values are
         ' copied.
