@@ -468,6 +468,7 @@ Partial Public Class frmTranBilling2
                 FillData_Explanation(IDTran)
 
             Else
+                IDTran = 0
                 myDataSetTranDet.Tables(0).Clear()
                 myDataSetExp.Tables(0).Clear()
             End If
