@@ -137,9 +137,9 @@ Partial Public Class frmTranBilling2
 
             ' NewRow is created before the Try so this handler can reach it; removing it and
             ' calling DocumentUnUsed undoes the local insert and the DocumentUsed mark made above,
-            ' so the number can be offered again.
-            myDataSetTran.Tables(0).Rows.Remove(NewRow)
-            DocumentUnUsed(iddoc_num_return)
+            ' so the number can be offered again. A header already saved keeps its number.
+            If NewRow.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(NewRow)
+            If NewRow.RowState = DataRowState.Detached Then DocumentUnUsed(iddoc_num_return)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -247,6 +247,8 @@ Partial Public Class frmTranBilling2
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            If NewRow.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(NewRow)
+            If NewRow.RowState = DataRowState.Detached Then DocumentUnUsed(iddoc_num_return)
         End Try
     End Sub
 
@@ -295,7 +297,7 @@ Partial Public Class frmTranBilling2
             If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
             ' GL can only be set on a blank line: one with a check, an AR or loan document, or a
             ' GL code already set is left as is.
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub
+            If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")) = False Then Exit Sub
             If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
             If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
             If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
@@ -306,7 +308,7 @@ Partial Public Class frmTranBilling2
                 ' inserted line.
                 totalrec = dgvTranDet.Rows.Count - 1
 
-                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                With CType(myBindingSourceTranDet.Current, DataRowView).Row
                     If IsDBNull(.Item("doc_num_loan")) = False Then
                         TrandetLoanDelete(.Item("idtrandet"))
                         .Item("doc_num_loan") = Nothing
