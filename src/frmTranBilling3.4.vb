@@ -111,9 +111,9 @@ Partial Public Class frmTranBilling3
                 MsgBox(ex.Message)
             End If
             ' Drop the unsaved header row so a later Update on this table does not try to insert
-            ' it again.
-            myDataSetTran.Tables(0).Rows.Remove(mrRowTran)
-            DocumentUnUsed(iddoc_num)
+            ' it again. A header already saved keeps its number.
+            If mrRowTran.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(mrRowTran)
+            If mrRowTran.RowState = DataRowState.Detached Then DocumentUnUsed(iddoc_num)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -199,6 +199,8 @@ Partial Public Class frmTranBilling3
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            If mrRowTran.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(mrRowTran)
+            If mrRowTran.RowState = DataRowState.Detached AndAlso iddoc_num IsNot Nothing Then DocumentUnUsed(iddoc_num)
         End Try
     End Sub
 
@@ -243,7 +245,7 @@ Partial Public Class frmTranBilling3
             If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
             ' Only a line with no check, no AR or loan document number and no GL code yet can be
             ' given a GL account. An assigned GL code cannot be replaced here.
-            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then Exit Sub
+            If Not IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row.Item("idcheck")) Then Exit Sub
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) Then Exit Sub
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) Then Exit Sub
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) Then Exit Sub
@@ -251,7 +253,7 @@ Partial Public Class frmTranBilling3
                 ' endrow is taken before the save. Only when the current position is that last row
                 ' is the line treated as new and given the id from GetLastID.
                 Dim endrow As Integer = dgvTranDet.Rows.Count - 1
-                Dim mrRow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                Dim mrRow As DataRow = CType(myBindingSourceTranDet.Current, DataRowView).Row
                 If Not IsDBNull(mrRow.Item("doc_num_loan")) Then
                     TrandetLoanDelete(CStr(mrRow.Item("idtrandet")))
                     mrRow.Item("doc_num_loan") = Nothing
