@@ -73,11 +73,11 @@ Partial Public Class frmTranBilling3
                     myCmd.CommandText = "truncate trandet_billing_adb"
                     myCmd.ExecuteNonQuery()
 
-                    ' This first pass only counts the non-empty CRLF-separated lines to size the
+                    ' This first pass only counts the non-empty lines to size the
                     ' progress bar. The file is then opened again for the real read.
                     FileReaderRecCtr = System.IO.File.OpenText(OpenFileDialog1.FileName)   ' input data from textfile
                     MyFile = FileReaderRecCtr.ReadToEnd
-                    myString = MyFile.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                    myString = MyFile.Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
                     RecTot = myString.Length
                     FileReaderRecCtr.Close()
 
@@ -259,7 +259,7 @@ Partial Public Class frmTranBilling3
 
                     FileReaderRecCtr = System.IO.File.OpenText(OpenFileDialog1.FileName)   ' input data from textfile
                     MyFile = FileReaderRecCtr.ReadToEnd
-                    myString = MyFile.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                    myString = MyFile.Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
                     RecTot = myString.Length
                     FileReaderRecCtr.Close()
 
@@ -394,6 +394,7 @@ Partial Public Class frmTranBilling3
 
                     With myDataSetTranDet.Tables(0)
                         If .Rows.Count > 0 Then
+                            RecTot = .Rows.Count
                             For currCtr = 0 To .Rows.Count - 1
                                 ' idtrandet_billing is read from these rows, so this loop must
                                 ' come after the client rows are saved and RefreshData has run.
@@ -641,6 +642,7 @@ Partial Public Class frmTranBilling3
             MsgBox(ex.Message)
             Exit Sub
         Finally
+            If FileReader IsNot Nothing Then FileReader.Close()
             lDisplay_Details = True
             Cursor = Cursors.Default
             TableLayoutPanel2.Enabled = True
