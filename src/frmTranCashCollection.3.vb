@@ -548,6 +548,7 @@ Partial Public Class frmTranCashCollection
                 Dim tb As TextBox = CType(e.Control, TextBox)
 
                 'add handler for keypress for decimal numbers
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
@@ -657,7 +658,7 @@ Partial Public Class frmTranCashCollection
 
                 ' The check id is read before the row is removed, since the row is no longer
                 ' current afterwards.
-                Dim idcheck As String = ""
+                Dim idcheck As String = Nothing
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then
                     idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")
                 End If
