@@ -102,7 +102,7 @@ Partial Public Class frmTranCashCollection
                 ' Any cash-on-hand debit already in the detail is removed first so that it is not
                 ' counted in sum(debit) below. Without this, reposting an unposted document would
                 ' shrink the net cash and add a second cash row.
-                If result_cash > 0 Then
+                If result_cash >= 0 Then
                     myBindingSourceTranDet.Position = result_cash
                     myBindingSourceTranDet.RemoveCurrent()
                     myBindingSourceTranDet.EndEdit()
@@ -114,7 +114,7 @@ Partial Public Class frmTranCashCollection
                 If CheckBoxSelectOtherCash.Checked Then
                     cash_info = GetCashOnHand_Other(ComboBoxOtherCash.SelectedValue)
                     Dim result_cash_other As Integer = myBindingSourceTranDet.Find("idgl4", cash_info.idgl4)
-                    If result_cash_other > 0 Then
+                    If result_cash_other >= 0 Then
                         myBindingSourceTranDet.Position = result_cash_other
                         myBindingSourceTranDet.RemoveCurrent()
                         myBindingSourceTranDet.EndEdit()
@@ -448,7 +448,9 @@ UpdateReadOnlyStatus()
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
             ' On failure, only the in-memory header row is removed.
-            myDataSetTran.Tables(0).Rows.Remove(dbrowTran)
+            If dbrowTran.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(dbrowTran)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -505,7 +507,7 @@ UpdateReadOnlyStatus()
         Try
             ' With no collector chosen, the total is 0.
             If CollectorID > 0 Then
-                doc_date_today = Format(GetServerDate(), "yyyy-MMM-dd")
+                doc_date_today = Format(GetServerDate(), "yyyy-MM-dd")
 
                 myCommand.Connection = myConn
                 ' Only posted, non-cancelled documents of this collector dated on the server's
