@@ -32,7 +32,7 @@ Partial Public Class frmTranCashCollection
             End If
 
             'save TranDet
-            If dgvTranDet.Rows.Count > 0 Then
+            If dgvTranDet.Rows.Count > 0 OrElse myDataSetTranDet.HasChanges Then
                 If myDataSetTranDet.HasChanges Then
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
