@@ -45,6 +45,11 @@ Partial Public Class frmTranCashCollection2
     Dim IDTran As Integer = 0
 
     ''' <summary>
+    ''' Set by CheckforChanges when the user chose to save and the save did not succeed.
+    ''' </summary>
+    Private SaveFailed As Boolean = False
+
+    ''' <summary>
     ''' Picker and printing forms are created once per form instance and reused on each call.
     ''' </summary>
     Dim fSelectLoanPostedRelease As New frmSelectLoanPostedRelease
@@ -369,6 +374,7 @@ out:
             ' FillData_Tran and the detail loads below reload the tables and would replace those
             ' edits.
             Call CheckforChanges()
+            If SaveFailed = True Then Exit Sub
             lblStatus.Text = "Loading. Please wait..."
             Cursor = Cursors.WaitCursor
             Application.DoEvents()
@@ -518,6 +524,7 @@ out:
                 tb = CType(e.Control, TextBox)
                 ' While a debit or credit cell is being edited, only decimal-number keystrokes are
                 ' accepted.
+                RemoveHandler tb.KeyPress, AddressOf Module1.TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf Module1.TextBox_DecimalNumberOnly_KeyPress
                 End If
@@ -584,6 +591,7 @@ out:
         Try
             ' Without admin status or the add right, or on a posted document, the prompt is
             ' skipped. Any edits are then lost silently on reload.
+            SaveFailed = False
             If gbAdminStatus = False And AddRight = False Then Exit Sub
             If CheckBoxPosted.Checked = True Then Exit Sub
 
@@ -599,7 +607,10 @@ out:
                 Dim Msg As Integer = MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Me.Text)
                 ' 6 is the Yes result of MsgBox. On No the edits are left as they are, and the
                 ' caller's reload replaces them.
-                If Msg = 6 Then Call SaveDataTable()
+                If Msg = 6 Then
+                    SaveFailed = True
+                    If SaveDataTable() = True Then SaveFailed = False
+                End If
             End If
 
         Catch ex As Exception
