@@ -131,6 +131,7 @@ Partial Public Class frmTranCashCollection2
     Private Sub dgvCheck_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles dgvCheck.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
+                If dgvCheck.CurrentRow Is Nothing Then Exit Sub
                 If dgvCheck.CurrentRow.Cells("bankname").Selected Then
                     ToolStripButtonBankCheck.PerformClick()
                 ElseIf dgvCheck.CurrentRow.Cells("branch").Selected Then
@@ -196,13 +197,20 @@ Partial Public Class frmTranCashCollection2
                     .Cells("check_type").Value = fSelectBankBranch.check_type_return
                     ' The check row is saved first so it gets a database id that the detail lines
                     ' can reference.
+                    Dim saved_checkin As Boolean = Not IsDBNull(.Cells("idcheck_in").Value)
                     myBindingSourceCheck.EndEdit()
                     myAdapterCheck.Update(myDataSetCheck.Tables(0))
 
-                    ' The id is read right after that save. A value of 0 leaves idcheck_in unset.
-                    Dim lastid_checkin As String = GetLastID()
-                    If lastid_checkin <> 0 Then
-                        .Cells("idcheck_in").Value = lastid_checkin
+                    ' For a new row the id is read right after that save. A value of 0 leaves
+                    ' idcheck_in unset. A row saved earlier keeps its own id.
+                    Dim lastid_checkin As String
+                    If saved_checkin Then
+                        lastid_checkin = .Cells("idcheck_in").Value.ToString
+                    Else
+                        lastid_checkin = GetLastID()
+                        If lastid_checkin <> 0 Then
+                            .Cells("idcheck_in").Value = lastid_checkin
+                        End If
                     End If
                     Dim total_check As Double = 0
                     ' Every credit line not yet tied to a check is attached to this check. Lines
