@@ -235,7 +235,7 @@ Partial Public Class frmTranCashCollection2
 
 
 
-                If (orow.Service_Fee_code <> "") = True Or (orow.Service_Fee_code <> "") = True Then
+                If (orow.Service_Fee_code <> "" And Not mDim) = True Or (orow.Service_Fee_code_dim <> "" And mDim) = True Then
 
                     Dim myrow As DataRow
                     myrow = myDataSetTranDet.Tables(0).NewRow
@@ -591,7 +591,9 @@ Partial Public Class frmTranCashCollection2
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    .Item("idtrandet") = GetLastID()
+                    If IsDBNull(.Item("idtrandet")) Then
+                        .Item("idtrandet") = GetLastID()
+                    End If
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
