@@ -270,17 +270,22 @@ Partial Public Class frmTranCashCollection3
                     .Cells("idbank_branch").Value = fSelectBankBranch.idbank_branch_return
                     .Cells("branch").Value = fSelectBankBranch.branch_return
                     .Cells("check_type").Value = fSelectBankBranch.check_type_return
-                    ' The check row is saved before GetLastID is called; the value read afterwards
-                    ' becomes this check's idcheck_in and the idcheck of the lines gathered below.
+                    ' The check row is saved before GetLastID is called; for a row that had no
+                    ' idcheck_in, the value read afterwards becomes this check's idcheck_in and the
+                    ' idcheck of the lines gathered below. A row already saved keeps its own id.
                     myBindingSourceCheck.EndEdit()
                     myAdapterCheck.Update(myDataSetCheck.Tables(0))
 
                     Dim idcheckstring As String
-                    idcheckstring = GetLastID()
+                    If IsDBNull(.Cells("idcheck_in").Value) = True Then
+                        idcheckstring = GetLastID()
+                    Else
+                        idcheckstring = .Cells("idcheck_in").Value.ToString
+                    End If
                     Dim check_amount As Double
 
-                    ' A zero id leaves idcheck_in as it was on the check row, but the loop below
-                    ' still writes the read value into each gathered line.
+                    ' A zero id leaves idcheck_in as it was on the check row, and the loop below
+                    ' then gathers no lines.
                     If CDbl(idcheckstring) <> 0 Then
                         .Cells("idcheck_in").Value = idcheckstring
                     End If
@@ -291,7 +296,7 @@ Partial Public Class frmTranCashCollection3
                     ' 49.75 give a check of 200.00.
                     For Each dgvrow As DataGridViewRow In dgvTranDet.Rows
                         Dim creditvalue As Double = dgvrow.Cells("credit").Value
-                        If IsDBNull(dgvrow.Cells("idcheck").Value) = True AndAlso creditvalue > 0 Then
+                        If IsDBNull(dgvrow.Cells("idcheck").Value) = True AndAlso creditvalue > 0 AndAlso CDbl(idcheckstring) <> 0 Then
                             dgvrow.Cells("check_in").Value = fSelectBankBranch.check_type_return
                             dgvrow.Cells("idcheck").Value = idcheckstring
                             check_amount = check_amount + dgvrow.Cells("credit").Value
