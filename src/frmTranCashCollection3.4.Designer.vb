@@ -428,6 +428,7 @@ Partial Class frmTranCashCollection3
             Dim editTextBox As TextBox
             With dgvTranDet
                 editTextBox = DirectCast(e.Control, TextBox)
+                RemoveHandler editTextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler editTextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
@@ -509,7 +510,7 @@ Partial Class frmTranCashCollection3
 
             If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 'Check charges
-                Dim idcheck As String = ""
+                Dim idcheck As String = Nothing
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then
                     idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")
                 End If
