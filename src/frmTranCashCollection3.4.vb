@@ -323,7 +323,7 @@ Partial Public Class frmTranCashCollection3
                 Dim val As LOAN_PAYMENTS_ITEMS
                 val = GetLoanInterest_ServiceFee(idgl4)
 
-                If val.Interest_code <> "" Or val.Interest_code_dim <> "" Then
+                If val.Interest_code <> "" Then
 
                     Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
 
@@ -454,9 +454,12 @@ Partial Public Class frmTranCashCollection3
                     .Item("gl4_name") = fSelectGL.gl4_name_return
 
                     myBindingSourceTranDet.EndEdit()
-                    ' The row is saved, then the id read back is stored on it and saved again.
+                    Dim IsNewRow As Boolean = (.RowState = DataRowState.Added)
+                    ' The row is saved. For a new row, the id read back is stored on it and saved again.
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    .Item("idtrandet") = GetLastID()
+                    If IsNewRow Then
+                        .Item("idtrandet") = GetLastID()
+                    End If
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
