@@ -165,7 +165,7 @@ Partial Public Class frmTranCashCollection3
                 ' sums below. This keeps an earlier balancing line out of the new total.
                 BRStat = GetCashOnHand()
                 position = myBindingSourceTranDet.Find("idgl4", BRStat.idgl4)
-                If position > 0 Then
+                If position >= 0 Then
                     myBindingSourceTranDet.Position = position
                     myBindingSourceTranDet.RemoveCurrent()
                     myBindingSourceTranDet.EndEdit()
@@ -398,6 +398,7 @@ Partial Public Class frmTranCashCollection3
         Dim doc_num_new As String = Nothing 'so that it wont require to be initialized
         ' The row is created before the Try so the Catch can remove it.
         Dim row As DataRow = myDataSetTran.Tables(0).NewRow
+        Dim header_saved As Boolean = False
         Try
             If Not (gbAdminStatus = True Or AddRight = True) Then Exit Try
 
@@ -425,7 +426,7 @@ Partial Public Class frmTranCashCollection3
             End If
 
             ' The number is marked used before the header is saved. The Catch marks it unused
-            ' again if any later step fails.
+            ' again if a step fails before the header is saved.
             DocumentUsed(iddoc_num_new)
 
             DateTimePickerDocDate.Value = GetServerDate()
@@ -446,6 +447,7 @@ Partial Public Class frmTranCashCollection3
 
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            header_saved = True
             ' The id of the header row just inserted links the document to the current collector.
             Dim newidtran As String = GetLastID()
 
@@ -476,8 +478,10 @@ Partial Public Class frmTranCashCollection3
             Else
                 MsgBox(ex.Message)
             End If
-            myDataSetTran.Tables(0).Rows.Remove(row)
-            DocumentUnUsed(iddoc_num_new)
+            If Not header_saved Then
+                If row.RowState <> DataRowState.Detached Then myDataSetTran.Tables(0).Rows.Remove(row)
+                DocumentUnUsed(iddoc_num_new)
+            End If
         Finally
             Me.Cursor = Cursors.Default
 
