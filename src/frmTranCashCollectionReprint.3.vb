@@ -342,6 +342,8 @@ Partial Public Class frmTranCashCollectionReprint
 
         Try
 
+            CheckforChanges()
+
             MDIParent1.StatusInitial.Text = "Loading. Please wait..."
             Me.Cursor = Cursors.WaitCursor
             ' DoEvents lets the status text and wait cursor paint before the blocking loads.
@@ -357,8 +359,10 @@ Partial Public Class frmTranCashCollectionReprint
             ' IDTran falls back to 0 when the search finds nothing, and the loads below then run
             ' with 0. The row is picked by the binding source's current position.
             IDTran = 0
+            Reprint_Status = False
             If myDataSetTran.Tables(0).Rows.Count > 0 Then
                 IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position).Item("idtran").ToString
+                Reprint_Status = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position).Item("reprint")
             End If
 
             FillData_TranDet(IDTran)
@@ -682,7 +686,7 @@ Partial Public Class frmTranCashCollectionReprint
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                If Not idcheck Is Nothing Then
+                If idcheck <> "" Then
                     UpdateChecksSearch(idcheck)
                     myBindingSourceCheck.EndEdit()
                     myAdapterCheck.Update(myDataSetCheck.Tables(0))
