@@ -76,8 +76,9 @@ Partial Public Class frmTranCashCollectionReprint
             End If
 
         Catch ex As Exception
-            ' If a later table throws after an earlier one saved, the result stays True, but the
+            ' If a later table throws after an earlier one saved, the result is False, and the
             ' audit trail and success message are skipped.
+            SaveDataTable = False
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
             Me.Cursor = Cursors.Default
@@ -573,7 +574,7 @@ Partial Public Class frmTranCashCollectionReprint
             Dim bank_name As String = dgvCheck.Rows(0).Cells("bankname").Value & ""
             Dim bank_branch As String = dgvCheck.Rows(0).Cells("branch").Value & ""
             Dim check_number As String = dgvCheck.Rows(0).Cells("check_number").Value & ""
-            Dim check_date As String = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy")
+            Dim check_date As String = If(dgvCheck.Rows(0).Cells("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy"))
 
             fPrintingCustomOR.bank_name_pass = bank_name
             fPrintingCustomOR.bank_branch_pass = bank_branch
