@@ -297,6 +297,7 @@ Partial Public Class frmTranCashDisbursementCash
             With dgvTranDet
                 Dim tb As TextBox = CType(e.Control, TextBox)
                 ' Only the debit and credit editors are limited to decimal input.
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
@@ -511,7 +512,7 @@ Partial Public Class frmTranCashDisbursementCash
                     Case "check_amount"
                         ' The edited text is compared with 0 through implicit conversion; the
                         ' amount must be greater than zero.
-                        If editedText <= 0 Then
+                        If editedText = "" OrElse editedText <= 0 Then
                             MsgBox("Must have an amount.", vbInformation, Text)
                             e.Cancel = True
                         Else
@@ -547,6 +548,7 @@ Partial Public Class frmTranCashDisbursementCash
             With dgvCheck
                 Dim tb As TextBox = CType(e.Control, TextBox)
                 ' Only the check amount editor is limited to decimal input.
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("check_amount").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
