@@ -112,8 +112,12 @@ Partial Public Class frmTranCashDisbursementCash
 
             ' Debit and credit are rounded before the difference is taken, e.g. 100.004 and 99.996
             ' both round to 100.00, giving a difference of 0.00.
-            TotalDebit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(debit)", ""), 2)
-            TotalCredit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(credit)", ""), 2)
+            If IsDBNull(myDataSetTranDet.Tables(0).Compute("sum(debit)", "")) = False Then
+                TotalDebit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(debit)", ""), 2)
+            End If
+            If IsDBNull(myDataSetTranDet.Tables(0).Compute("sum(credit)", "")) = False Then
+                TotalCredit = Math.Round(myDataSetTranDet.Tables(0).Compute("sum(credit)", ""), 2)
+            End If
 
             TextBoxTotalDebit.Text = FormatNumber(TotalDebit, 2)
             TextBoxTotalCredit.Text = FormatNumber(TotalCredit, 2)
@@ -124,7 +128,9 @@ Partial Public Class frmTranCashDisbursementCash
 
         If myDataSetCheck.Tables(0).Rows.Count > 0 Then
             ' The check total is not rounded; only FormatNumber rounds it for display.
-            TotalChecks = myDataSetCheck.Tables(0).Compute("sum(check_amount)", "")
+            If IsDBNull(myDataSetCheck.Tables(0).Compute("sum(check_amount)", "")) = False Then
+                TotalChecks = myDataSetCheck.Tables(0).Compute("sum(check_amount)", "")
+            End If
             ToolStripTextBoxTotalChecks.Text = FormatNumber(TotalChecks, 2)
         End If
     End Sub
@@ -240,10 +246,11 @@ Partial Public Class frmTranCashDisbursementCash
             myBindingSourceCheck.EndEdit()
             myAdapterCheck.Update(myDataSetCheck.Tables(0))
 
-            ' The id read after the save becomes the check's idcheck_in only when it is nonzero.
+            ' The id read after the save becomes the check's idcheck_in only when the check had
+            ' none yet and the id is nonzero.
             idcheck_in_last_id = GetLastID()
 
-            If idcheck_in_last_id <> 0 Then
+            If idcheck_in = Nothing AndAlso idcheck_in_last_id <> 0 Then
                 .Item("idcheck_in") = idcheck_in_last_id
                 idcheck_in = idcheck_in_last_id
             End If
