@@ -222,9 +222,8 @@ Partial Public Class frmTranCashDisbursementCheck
         Try
 
 
-            ' Reads the bound row by binding position, so it relies on the grid's order matching
-            ' the table's row order.
-            Dim row_tranDet As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            ' Reads the row bound to the edited grid line, so it follows the grid's current order.
+            Dim row_tranDet As DataRow = CType(dgvTranDet.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
             Dim is_credit As String = dgvTranDet.Columns(e.ColumnIndex).Name
             'purpose is to let only one column allowed in each row of debit and credit
             If is_credit = "debit" Then
@@ -445,7 +444,7 @@ Partial Public Class frmTranCashDisbursementCheck
             If MsgBox("Do you want to DELETE this item?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
 
 
-                Dim temp_idcheck As String = ""
+                Dim temp_idcheck As String = Nothing
                 ' The check id must be read before RemoveCurrent, since the row is gone
                 ' afterwards.
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then
@@ -609,6 +608,7 @@ Partial Public Class frmTranCashDisbursementCheck
             With dgvCheck
                 Dim tb As TextBox
                 tb = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("check_amount").Selected Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
