@@ -158,7 +158,7 @@ Partial Public Class frmTranCashDisbursementCheck
             Exit Sub
         End If
         ' The current detail line must have a positive credit before it can be linked to a check.
-        If Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("credit") > 0 Then
+        If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("credit")) OrElse Not myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("credit") > 0 Then
             MsgBox("No amount. Fill-up the credit value.", MsgBoxStyle.Information, Text)
             Exit Sub
         End If
