@@ -78,6 +78,10 @@ Partial Public Class frmTranCashDisbursementCheck
             If rowsDebit.Count > 0 Then
                 Dim y As Integer
                 For y = 0 To rowsDebit.Count - 1
+                    If IsDBNull(rowsDebit(y)("idtrandet")) = True Then
+                        rowsDebit(y).Delete()
+                        Continue For
+                    End If
                     Dim idtrandet As String = rowsDebit(y)("idtrandet")
                     Dim n As Integer = myBindingSourceTranDet.Find("idtrandet", idtrandet)
                     If n >= 0 Then
@@ -110,7 +114,7 @@ Partial Public Class frmTranCashDisbursementCheck
                 Next
             End If
 
-            If TotalDebitCheckAmount <> TotalCreditCheckAmount Then
+            If TotalDebitCheckAmount <> Math.Round(TotalCreditCheckAmount, 2) Then
                 MsgBox("Not Balanced.", MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
             End If
@@ -216,6 +220,7 @@ Partial Public Class frmTranCashDisbursementCheck
                 myBindingSourceExp.EndEdit()
 
                 myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 myAdapterCheck.Update(myDataSetCheck.Tables(0))
                 myAdapterExp.Update(myDataSetExp.Tables(0))
 
@@ -453,7 +458,9 @@ Partial Public Class frmTranCashDisbursementCheck
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            myDataSetTran.Tables(0).Rows.Remove(row)
+            If row.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(row)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try
