@@ -165,6 +165,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
         If TypeOf e.Control Is TextBox Then
             With dgvTranDet
                 Dim tb = DirectCast(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 ' Debit and credit editors accept only decimal-number keystrokes.
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
@@ -266,7 +267,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
             MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.Yes Then
 
                 ' idcheck is read before RemoveCurrent, because the row is gone afterwards.
-                Dim idcheck As String = ""
+                Dim idcheck As String = Nothing
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then
                     idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")
                 End If
@@ -369,7 +370,8 @@ Partial Public Class frmTranCashDisbursementCheck_View
 
                 Select Case dgvCheck.Columns(e.ColumnIndex).Name
                     Case "check_amount"
-                        Dim amount As Double = FormattedValue
+                        Dim amount As Double = 0
+                        Double.TryParse(FormattedValue, amount)
                         ' Zero and negative amounts are refused.
                         If Not amount > 0 Then
                             MsgBox("Must have an amount.", MsgBoxStyle.Information, Text)
