@@ -452,6 +452,7 @@ Partial Public Class frmTranForwardBalance
         If TypeOf e.Control Is TextBox Then
             With dgvTranDet
                 Dim myTextBox As TextBox = CType(e.Control, TextBox)
+                RemoveHandler myTextBox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
 
                 If .CurrentRow.Cells("debit").Selected = True _
                 Or .CurrentRow.Cells("credit").Selected = True Then
@@ -583,6 +584,10 @@ Partial Public Class frmTranForwardBalance
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                If idcheck <> "" Then
+                    UpdateChecksSearch(idcheck)
+                End If
 
                 RefreshTotals()
 
