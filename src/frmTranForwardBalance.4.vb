@@ -204,6 +204,7 @@ Partial Public Class frmTranForwardBalance
 
                 If fSelectLoanPostedRelease.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim rowcount As Integer = dgvTranDet.Rows.Count - 1
+                    Dim loanPosition As Integer = myBindingSourceTranDet.Position
 
                     With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position())
                         ' If the dialog returns no loan, the sub exits before any field of the row
@@ -334,6 +335,7 @@ Partial Public Class frmTranForwardBalance
                     End If
 
                     ' Focus moves to debit so the amount can be entered for the loan line.
+                    myBindingSourceTranDet.Position = loanPosition
                     dgvTranDet.CurrentCell = dgvTranDet.Item("debit", dgvTranDet.CurrentRow.Index)
 
 
@@ -431,6 +433,7 @@ Partial Public Class frmTranForwardBalance
                     Dim error_rowID As String
                     Dim error_rowIndex As Integer
                     For i As Integer = 0 To error_msg.Count - 1
+                        If IsDBNull(error_msg(i).Item("idtrandet")) Then Continue For
                         error_rowID = error_msg(i).Item("idtrandet")
                         error_rowIndex = myBindingSourceTranDet.Find("idtrandet", error_rowID)
                         ' Find returns -1 when no bound row has that idtrandet, and such lines are
