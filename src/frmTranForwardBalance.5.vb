@@ -74,7 +74,7 @@ Partial Public Class frmTranForwardBalance
             MsgBox(ex.Message)
             ' This undoes the local insert, so the table does not keep a row the error
             ' interrupted.
-            myDataSetTran.Tables(0).Rows.Remove(newRow)
+            If newRow.RowState <> DataRowState.Detached Then myDataSetTran.Tables(0).Rows.Remove(newRow)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -262,7 +262,7 @@ Partial Public Class frmTranForwardBalance
 
         Dim fChild As Form
         For Each fChild In MDIParent1.MdiChildren
-            If fChild.Text = "Collection Hot Keys" Then
+            If fChild.Text = "How to Enter Forward Balance" Then
                 fChild.BringToFront()
                 Exit Sub
             End If
