@@ -130,10 +130,9 @@ Partial Public Class frmTranForwardBalance
                                 TrandetLoanAdd(trandet, .Rows(intcurrentrow)("idloan"))
                             End If
 
-                            ' Copies the new database id into the local row, which is taken to be
-                            ' the last position in the binding source.
+                            ' Copies the new database id into the local row that was just added.
                             myBindingSourceTranDet.MoveLast()
-                            myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet") = trandet
+                            drTrandet("idtrandet") = trandet
 
                         End If
 
@@ -146,9 +145,9 @@ Partial Public Class frmTranForwardBalance
                             LoanItem = GetLoanInterest_ServiceFee(strgl4)
 
                             If LoanItem.Interest_id = "" Then
-                                ' Jumping to nxt also skips the service fee line for this loan,
-                                ' but the loan still counts toward the progress bar.
-                                GoTo nxt
+                                ' Jumping to svc skips only the interest line for this loan,
+                                ' and the loan still counts toward the progress bar.
+                                GoTo svc
                             End If
 
                             Dim drTrandet As DataRow = myDataSetTranDet.Tables(0).NewRow
@@ -176,10 +175,11 @@ Partial Public Class frmTranForwardBalance
                             End If
 
                             myBindingSourceTranDet.MoveLast()
-                            myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet") = trandet
+                            drTrandet("idtrandet") = trandet
 
                         End If
 
+svc:
                         Dim service_fwd As Double = 0
                         service_fwd = Math.Round(.Rows(intcurrentrow)("service_forward"), 2)
 
@@ -222,7 +222,7 @@ Partial Public Class frmTranForwardBalance
                                 End If
 
                                 myBindingSourceTranDet.MoveLast()
-                                myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet") = trandet
+                                drTrandet("idtrandet") = trandet
 
                             End If
                         End If
@@ -270,7 +270,7 @@ nxt:
             myDataSetAccount.Tables.Clear()
 
             'Load GL Accounts
-            sql.CommandText = "SELECT idgl4, gl4_code, IF(short_name='',gl4_name,short_name) as gl_name FROM gl4 " _
+            sql.CommandText = "SELECT idgl4, gl4_code, IF(IFNULL(short_name,'')='',gl4_name,short_name) as gl_name FROM gl4 " _
                 & "WHERE idproject=@idproject AND subsidiary='1' AND debit='1' ORDER BY gl4_code"
             sql.Parameters.AddWithValue("@idproject", ProjectID)
 
@@ -307,7 +307,8 @@ nxt:
 
     ''' <summary>
     ''' Creates the transaction header, records the document number as used, then adds a detail
-    ''' item. If an exception occurs, the header row is removed from the local table.
+    ''' item. If an exception occurs before the header is saved, the header row is removed from
+    ''' the local table.
     ''' </summary>
     Private Sub AddNewDocument_Auto(ByVal iddoc_num_pass As String, ByVal doc_num_pass As String)
         Dim drTran As DataRow = myDataSetTran.Tables(0).NewRow
@@ -378,7 +379,9 @@ nxt:
 
         Catch ex As Exception
             MsgBox(ex.Message)
-            myDataSetTran.Tables(0).Rows.Remove(drTran)
+            If drTran.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(drTran)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try
