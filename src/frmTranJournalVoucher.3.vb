@@ -468,6 +468,7 @@ Partial Public Class frmTranJournalVoucher
     Private Sub dgvTranDet_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvTranDet.EditingControlShowing
         Dim tb As TextBox = TryCast(e.Control, TextBox)
         If tb IsNot Nothing Then
+            RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
             With dgvTranDet
                 ' Routes keystrokes of the debit and credit editors through
                 ' TextBox_DecimalNumberOnly_KeyPress.
@@ -573,6 +574,9 @@ Partial Public Class frmTranJournalVoucher
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                If idcheck <> "" Then
+                    UpdateChecksSearch(idcheck)
+                End If
 
                 RefreshTotals()
                 MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)
