@@ -189,7 +189,7 @@ Partial Public Class frmTranJournalVoucher
 
             ' A line is linked only once. Any line that already carries a check, register, loan or
             ' GL account is left alone.
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then Exit Sub
+            If IsDBNull(dgvTranDet.CurrentRow.Cells("idcheck").Value) = False Then Exit Sub
 
             If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
             If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
@@ -252,7 +252,7 @@ Partial Public Class frmTranJournalVoucher
             ' unlinked line is pending at a time.
             If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
                 myBindingSourceTranDet.MoveLast()
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idgl4")) = True Then
+                If IsDBNull(CType(myBindingSourceTranDet.Current, System.Data.DataRowView)("idgl4")) = True Then
                     Exit Sub
                 End If
             End If
@@ -539,6 +539,14 @@ Partial Public Class frmTranJournalVoucher
                     Application.DoEvents()
 
                     CheckBoxCancelled.Checked = True
+                    'update to zero amount and clear released
+                    For i As Integer = 0 To dgvTranDet.RowCount - 1
+                        dgvTranDet.Rows(i).Cells("debit").Value = 0
+                        dgvTranDet.Rows(i).Cells("credit").Value = 0
+                    Next
+                    If dgvTranDet.RowCount > 0 AndAlso Not (dgvTranDet.Rows(0).Cells("idloan").Value & "") = "" Then
+                        LoanReleased_UnSet(dgvTranDet.Rows(0).Cells("idloan").Value & "")
+                    End If
                     ' Cancelling also marks the document posted, which makes it read-only.
                     CheckBoxPosted.Checked = True
                     'save
