@@ -79,7 +79,9 @@ Partial Public Class frmTranJournalVoucher
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            myDataSetTran.Tables(0).Rows.Remove(r)
+            If r.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(r)
+            End If
         Finally
             Cursor = Cursors.Default
         End Try
@@ -225,7 +227,7 @@ Partial Public Class frmTranJournalVoucher
             End If
 
             'exit loan release
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then
+            If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")) = False Then
                 Exit Sub
             End If
 
@@ -244,7 +246,7 @@ Partial Public Class frmTranJournalVoucher
 
             If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                Dim myCurrentRow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                Dim myCurrentRow As DataRow = CType(myBindingSourceTranDet.Current, DataRowView).Row
 
                 'DELETE RECORD IN TABLE TRANDET_ACCOUNT AND TRANDET_LOAN IF ANY
                 If IsDBNull(myCurrentRow("doc_num_loan")) = False Then
@@ -266,14 +268,15 @@ Partial Public Class frmTranJournalVoucher
                     .Item("gl4_name") = fSelectGL.gl4_name_return
                 End With
 
-                ' The first Update inserts the line. GetLastID then supplies the new idtrandet,
+                ' The first Update inserts a new line. GetLastID then supplies its idtrandet,
                 ' and the second Update writes the row again with that key stored in it.
+                Dim isNewLine As Boolean = IsDBNull(myCurrentRow("idtrandet"))
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                With myCurrentRow
-                    .Item("idtrandet") = GetLastID()
-                End With
+                If isNewLine Then
+                    myCurrentRow.Item("idtrandet") = GetLastID()
+                End If
 
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
