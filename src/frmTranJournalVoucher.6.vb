@@ -182,10 +182,10 @@ Partial Public Class frmTranJournalVoucher
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                                ' MoveLast puts Position on the row just added. Position is then
-                                ' used as an index into the table's Rows.
+                                ' MoveLast puts Position on the row just added. The id is then
+                                ' written into that added row itself.
                                 myBindingSourceTranDet.MoveLast()
-                                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                                With newRow
                                     Dim last_id1 As String
                                     last_id1 = GetLastID()
                                     If last_id1 <> 0 Then
@@ -221,13 +221,13 @@ Partial Public Class frmTranJournalVoucher
                                         If doc_num = interest_code Then
                                             newRow("idloan") = fSelectLoanNewRelease.Idloan_return
                                             newRow("doc_num_loan") = fSelectLoanNewRelease.doc_num_return
-                                        End If
 
 
-                                        If .Rows(i).Item("percentage") Then
-                                            credit = Math.Round(loan_amount * credit_percent * terms, 2)
-                                        Else
-                                            credit = Math.Round(CDbl(.Rows(i).Item("amount")), 2)
+                                            If .Rows(i).Item("percentage") Then
+                                                credit = Math.Round(loan_amount * credit_percent * terms, 2)
+                                            Else
+                                                credit = Math.Round(CDbl(.Rows(i).Item("amount")), 2)
+                                            End If
                                         End If
                                     End If
                                     If service_code <> "" Then
