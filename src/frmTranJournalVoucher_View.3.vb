@@ -236,6 +236,7 @@ Partial Public Class frmTranJournalVoucher_View
             Application.DoEvents()
 
             FillData_Tran()
+            IDTran = 0
             If myDataSetTran.Tables(0).Rows.Count > 0 Then
                 IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position).Item("idtran").ToString
                 FillData_TranDet(IDTran)
@@ -379,6 +380,7 @@ Partial Public Class frmTranJournalVoucher_View
         If TypeOf e.Control Is TextBox Then
             With dgvTranDet
                 Dim txt As TextBox = e.Control
+                RemoveHandler txt.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 ' Only debit and credit cells get the decimal-only key filter.
                 If .CurrentRow.Cells("debit").Selected Or .CurrentRow.Cells("credit").Selected Then
                     AddHandler txt.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
@@ -505,7 +507,10 @@ Partial Public Class frmTranJournalVoucher_View
                     myBindingSourceTranDet.RemoveCurrent()
 
                     myBindingSourceTranDet.EndEdit()
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
+                    If idcheck <> "" Then
+                        UpdateChecksSearch(idcheck)
+                    End If
                     RefreshTotals()
 
                     MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)
