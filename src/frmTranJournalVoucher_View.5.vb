@@ -12,12 +12,12 @@ Partial Public Class frmTranJournalVoucher_View
             ' A line tied to a check is never reassigned here. Neither is a line already carrying
             ' an AR or loan document number, or one that already has a GL code, so only blank
             ' lines get an account.
-            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then Exit Sub
+            If Not IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row.Item("idcheck")) Then Exit Sub
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_loan").Value) Then Exit Sub
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("gl4_code").Value) Then Exit Sub
             If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
-                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                With CType(myBindingSourceTranDet.Current, DataRowView).Row
                     If Not IsDBNull(.Item("doc_num_loan")) Then
                         TrandetLoanDelete(.Item("idtrandet"))
                         .Item("doc_num_loan") = Nothing
@@ -238,15 +238,16 @@ Partial Public Class frmTranJournalVoucher_View
                 With dtLoan
                     If .Rows.Count > 0 Then
                         Dim i As Integer
-                        Dim idgl4, idclient, idloan_previous, idaccount_register As String
-                        Dim gl4_code, gl4_name, client_code, account_name, doc_num_loan, doc_num_ar As String
-                        Dim debit, credit As Double
+                        Dim idloan_previous, idaccount_register As String
+                        Dim idgl4, idclient As Object
+                        Dim doc_num_loan, doc_num_ar As String
+                        Dim gl4_code, gl4_name, client_code, account_name As Object
+                        Dim debit, credit As Object
 
                         For i = 0 To .Rows.Count - 1
 
-                            ' These fields are read without the & "" guard, so a null GL, client,
-                            ' debit or credit in a net-proceeds row raises an error and stops the
-                            ' import at that row. Rows saved before it stay saved.
+                            ' These fields are read as Object, so a null GL, client, debit or
+                            ' credit in a net-proceeds row is carried into the new line as DBNull.
                             idgl4 = .Rows(i).Item("idgl4")
                             gl4_code = .Rows(i).Item("gl4_code")
                             gl4_name = .Rows(i).Item("gl4_name")
