@@ -197,12 +197,12 @@ Partial Public Class frmTranJournalVoucher_View
                                         If idgl4 = idGLInterest Then
                                             drNewRow.Item("idloan") = fSelectLoanNewRelease.Idloan_return
                                             drNewRow.Item("doc_num_loan") = fSelectLoanNewRelease.doc_num_return
-                                        End If
 
-                                        If .Rows(i).Item("percentage") Then
-                                            amount = Math.Round((amount_base * rate) * terms, 2)
-                                        Else
-                                            amount = Math.Round(CDbl(.Rows(i).Item("amount")), 2)
+                                            If .Rows(i).Item("percentage") Then
+                                                amount = Math.Round((amount_base * rate) * terms, 2)
+                                            Else
+                                                amount = Math.Round(CDbl(.Rows(i).Item("amount")), 2)
+                                            End If
                                         End If
 
                                     End If
@@ -321,6 +321,7 @@ Partial Public Class frmTranJournalVoucher_View
             fhelp.MdiParent = MDIParent1
             fhelp.Show()
             fhelp.Focus()
+            Return
 
         Catch ex As Exception
             MsgBox(ex.Message)
