@@ -84,6 +84,7 @@ Partial Public Class frmTranPurchaseJournal
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 End With
 
+                Dim releaseRowIndex As Integer = dgvTranDet.CurrentRow.Index
                 Dim data As New ModuleStructures.GL_INFO
                 data = GetGLCodeName(fSelectLoanNewRelease.Idgl4_return)
 
@@ -236,11 +237,11 @@ Partial Public Class frmTranPurchaseJournal
                                         If charges_idgl4 = interest_code Then
                                             newRow2("idloan") = fSelectLoanNewRelease.Idloan_return
                                             newRow2("doc_num_loan") = fSelectLoanNewRelease.doc_num_return
-                                        End If
-                                        If CBool(.Rows(iRow)("percentage")) Then
-                                            charge_amount = Math.Round(charges_percent * CDbl(charges_percentagedec) * terms, 2)
-                                        Else
-                                            charge_amount = Math.Round(CDbl(.Rows(iRow)("amount")), 2)
+                                            If CBool(.Rows(iRow)("percentage")) Then
+                                                charge_amount = Math.Round(charges_percent * CDbl(charges_percentagedec) * terms, 2)
+                                            Else
+                                                charge_amount = Math.Round(CDbl(.Rows(iRow)("amount")), 2)
+                                            End If
                                         End If
                                     End If
 
@@ -330,7 +331,7 @@ Partial Public Class frmTranPurchaseJournal
                 End With
 
                 ' Focus returns to the credit cell of the line that held the loan release.
-                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", dgvTranDet.CurrentRow.Index)
+                dgvTranDet.CurrentCell = dgvTranDet.Item("credit", releaseRowIndex)
 
                 ' Totals are recalculated once, after all charge lines are added.
                 RefreshTotals()
