@@ -217,11 +217,11 @@ Partial Public Class frmTranSalesJournal
                                         If idgl4 = interest_code Then
                                             myRowTranDet("idloan") = fSelectLoanNewRelease.Idloan_return
                                             myRowTranDet("doc_num_loan") = fSelectLoanNewRelease.doc_num_return
-                                        End If
-                                        If .Rows(i)("percentage") Then
-                                            amount = Math.Round(percentage * percent * terms, 2)
-                                        Else
-                                            amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                            If .Rows(i)("percentage") Then
+                                                amount = Math.Round(percentage * percent * terms, 2)
+                                            Else
+                                                amount = Math.Round(CDbl(.Rows(i)("amount")), 2)
+                                            End If
                                         End If
                                     End If
 
