@@ -15,8 +15,12 @@ Public Class frmLoanClosingStatus
     End Sub
 
     Private Sub BasicForm_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
-        Me.myAdapter = CreateAdapterCommands_LoanClosing()
-        FillData()
+        Try
+            Me.myAdapter = CreateAdapterCommands_LoanClosing()
+            FillData()
+        Catch ex As Exception
+            MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
+        End Try
     End Sub
 
     Private Sub FillData()
@@ -27,7 +31,7 @@ Public Class frmLoanClosingStatus
             DataGridView1.DataSource = myBindingSource
             BindingNavigator1.BindingSource = myBindingSource
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
