@@ -78,7 +78,7 @@ Public Class frmLoanCharges
 
             IDMaster = 0
             If myDataSetLoanCharges_Type.Tables(0).Rows.Count > 0 Then
-                IDMaster = myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)("idloan_charges_type").ToString
+                IDMaster = CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row("idloan_charges_type").ToString
             End If
 
             FillData_LoanCharges(IDMaster)
@@ -259,7 +259,7 @@ Public Class frmLoanCharges
     Private Sub AddLoanCharges_Items()
 
         Try
-            Dim row_state As Integer = myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position).RowState
+            Dim row_state As Integer = CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row.RowState
 
             If row_state = DataRowState.Added Then
                 Exit Sub
@@ -274,7 +274,7 @@ Public Class frmLoanCharges
                 End With
             End If
 
-            With myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)
+            With CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row
                 IDMaster = .Item("idloan_charges_type")
             End With
 
@@ -305,7 +305,7 @@ Public Class frmLoanCharges
     End Sub
 
     Private Sub DataGridViewLoanCharges_Type_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles DataGridViewLoanCharges_Type.CellBeginEdit
-        With myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)
+        With CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row
             If IsDBNull(.Item("idgl4")) Then
                 MsgBox("No Loan Type. Fill it up first.", MsgBoxStyle.Information, Me.Text)
                 e.Cancel = True
@@ -349,7 +349,7 @@ Public Class frmLoanCharges
 
                 i = myDataSetLoanCharges_Type.Tables(0).Rows.Count - 1
                 If i = myBindingSourceLoanCharges_Type.Position Then
-                    With myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)
+                    With CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row
                         If IsDBNull(.Item("loan_charges_type")) And IsDBNull(.Item("idgl4")) Then
                             Exit Sub
                         End If
@@ -443,7 +443,7 @@ Public Class frmLoanCharges
                         i = myDataSetLoanCharges_Type.Tables(0).Rows.Count - 1
 
                         If myBindingSourceLoanCharges_Type.Position = i Then
-                            With myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)
+                            With CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row
                                 If .RowState <> DataRowState.Added Then
                                     'if current row is added do not add again.
                                     AddLoanCharges_Type_Items()
@@ -460,7 +460,7 @@ Public Class frmLoanCharges
 
                     With myDataSetLoanCharges_Type.Tables(0)
                         If .Rows.Count > 0 Then
-                            If .Rows(myBindingSourceLoanCharges_Type.Position).RowState = DataRowState.Added Then
+                            If CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row.RowState = DataRowState.Added Then
                                 myBindingSourceLoanCharges_Type.RemoveCurrent()
                             End If
 
@@ -625,12 +625,12 @@ Public Class frmLoanCharges
 
             With myDataSetLoanCharges_Type.Tables(0)
                 If myBindingSourceLoanCharges_Type.Position < 0 Then Exit Sub
-                Dim row_state = .Rows(myBindingSourceLoanCharges_Type.Position).RowState
+                Dim row_state = CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row.RowState
                 'if row state is new, disregard this it will generate context error
                 If row_state <> DataRowState.Added Then
                     If .Rows.Count > 0 Then
-                        If Not IsDBNull(.Rows(myBindingSourceLoanCharges_Type.Position)("idloan_charges_type")) Then
-                            IDMaster = .Rows(myBindingSourceLoanCharges_Type.Position)("idloan_charges_type")
+                        If Not IsDBNull(CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row("idloan_charges_type")) Then
+                            IDMaster = CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row("idloan_charges_type")
                             FillData_LoanCharges(IDMaster)
                         End If
                     End If
@@ -657,7 +657,7 @@ Public Class frmLoanCharges
             With myDataSetLoanCharges_Type.Tables(0)
                 If .Rows.Count <= 0 Then Exit Sub
 
-                With .Rows(myBindingSourceLoanCharges_Type.Position)
+                With CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row
                     If .RowState = DataRowState.Added Then Exit Sub
                 End With
 
@@ -668,7 +668,7 @@ Public Class frmLoanCharges
                 If .Rows.Count <= 0 Then Exit Sub
 
                 If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    With .Rows(myBindingSourceLoanCharges.Position)
+                    With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
                         .Item("idgl4") = fSelectGL.Idgl4_return
                         .Item("gl4_code") = fSelectGL.gl4_code_return
                         .Item("gl4_name") = fSelectGL.gl4_name_return
@@ -676,7 +676,7 @@ Public Class frmLoanCharges
 
                     myBindingSourceLoanCharges.EndEdit()
                     myAdapterLoanCharges.Update(myDataSetLoanCharges.Tables(0))
-                    With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
+                    With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
                         ' Only a row that has just been inserted gets its key and server date read
                         ' back. Setting them afterwards marks the row Modified again.
                         If IsDBNull(.Item("idloan_charges")) Then
@@ -701,7 +701,7 @@ Public Class frmLoanCharges
     Private Sub DataGridViewLoanCharges_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles DataGridViewLoanCharges.CellBeginEdit
         With DataGridViewLoanCharges.CurrentRow
             If .Cells("percent").Selected Then
-                With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
+                With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
                     If .Item("percentage") = False Then
                         MsgBox("Amount only", MsgBoxStyle.Information, Me.Text)
                         e.Cancel = True
@@ -709,7 +709,7 @@ Public Class frmLoanCharges
                 End With
             End If
             If .Cells("amount").Selected Then
-                With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
+                With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
                     If .Item("percentage") = True Then
                         MsgBox("Percent only", MsgBoxStyle.Information, Me.Text)
                         e.Cancel = True
@@ -752,7 +752,7 @@ Public Class frmLoanCharges
             End If
             With DataGridViewLoanCharges.CurrentRow
                 If .Cells("percentage").Selected Then
-                    With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
+                    With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
 
                         ' Toggling keeps only one basis active. Switching to percent sets percent
                         ' 1.0 and amount 0. Switching to amount sets amount 1.00 and percent 0.
@@ -851,7 +851,7 @@ Public Class frmLoanCharges
 
                         If .Cells("percentage").Selected Then
 
-                            With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
+                            With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
                                 If .Item("percentage") = True Then
                                     .Item("percentage") = False
                                     .Item("percent") = "0.0"
@@ -879,7 +879,7 @@ Public Class frmLoanCharges
                         AddLoanCharges_Items()
                     ElseIf myBindingSourceLoanCharges.Position = i Then
 
-                        With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
+                        With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
                             If Not IsDBNull(.Item("idgl4")) Then
                                 AddLoanCharges_Items()
                             End If
@@ -892,7 +892,7 @@ Public Class frmLoanCharges
                 ' Only an unsaved item without a ledger account is discarded, and the database is
                 ' never touched.
                 Case Keys.Up
-                    With myDataSetLoanCharges.Tables(0).Rows(myBindingSourceLoanCharges.Position)
+                    With CType(myBindingSourceLoanCharges.Current, DataRowView).Row
                         If IsDBNull(.Item("idgl4")) And .RowState = DataRowState.Added Then
                             myBindingSourceLoanCharges.RemoveCurrent()
                         End If
@@ -956,8 +956,8 @@ Public Class frmLoanCharges
                 IDMaster = 0
 
                 If myDataSetLoanCharges_Type.Tables(0).Rows.Count > 0 Then
-                    If Not IsDBNull(myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)("idloan_charges_type")) Then
-                        IDMaster = myDataSetLoanCharges_Type.Tables(0).Rows(myBindingSourceLoanCharges_Type.Position)("idloan_charges_type")
+                    If Not IsDBNull(CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row("idloan_charges_type")) Then
+                        IDMaster = CType(myBindingSourceLoanCharges_Type.Current, DataRowView).Row("idloan_charges_type")
                     End If
                 End If
                 FillData_LoanCharges(IDMaster)
