@@ -728,4 +728,39 @@ Public Class MasterTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Loan Charges: a saved profile given another loan type (Loan Type button) keeps its key, so
+    ''' Save writes it to that profile, not over the profile added last.
+    ''' </summary>
+    <Fact>
+    Public Sub LoanChargesProfileGivenAnotherLoanTypeKeepsItsKey()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("7")
+        ' C, with an interest account, is listed by the loan type picker.
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account, interest) VALUES (@p0,@p1,@p1,1,1,0,NULL),(@p0,@p2,@p2,1,1,0,NULL),(@p0,@p3,@p3,1,1,0,1)", ProjectID, code & "A", code & "B", code & "C")
+        Dim a As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "A")
+        Dim b As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "B")
+        Dim c As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code & "C")
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_type, terms_type) VALUES (@p0,@p1,'YEAR','MONTH')", code, b)
+        Raise(main, "LoanChargesToolStripMenuItem1_Click")
+        Dim f As frmLoanCharges = main.MdiChildren.OfType(Of frmLoanCharges)().First()
+        Try
+            For i As Integer = 1 To 100
+                If CBool(Field(f, "loaded")) Then Exit For
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Next
+            ' A profile added under A, then the saved profile of B given loan type C.
+            f.ComboBoxLoanType.SelectedValue = a
+            f.ToolStripButtonAddLoanCharges_Type.PerformClick()
+            f.ComboBoxLoanType.SelectedValue = b
+            AnswerPicker(Of frmSelectLoanType)(code & "C")
+            Raise(f, "ToolStripButtonLoanType_Click")
+            Raise(f, "ButtonSave_Click")
+            Assert.Equal("1 1", CStr(Scalar("SELECT CONCAT(SUM(idgl4=@p0), ' ', SUM(idgl4=@p1)) FROM loan_charges_type WHERE idgl4 IN (@p0,@p1)", a, c)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
