@@ -344,6 +344,7 @@ Partial Public Class frmTranBilling3
             Else
                 ' Only the rows are removed and the tables are kept, so the grid and the
                 ' explanation box stay bound to an empty statement.
+                IDTran = 0
                 myDataSetTranDet.Tables(0).Clear()
                 myDataSetExp.Tables(0).Clear()
             End If
