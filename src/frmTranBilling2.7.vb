@@ -83,7 +83,7 @@ Partial Public Class frmTranBilling2
                     ' This first pass only counts the lines, so the progress bar has something to
                     ' divide by. The data itself is read in the second pass below. Empty lines are
                     ' not counted here.
-                    str_array = str2.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                    str_array = str2.Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
 
                     total_record = str_array.Length()
                     myReader2.Close()
@@ -211,6 +211,7 @@ Partial Public Class frmTranBilling2
         Dim cntr As Integer = 0
         Dim cntr_ctrl As Integer = 0
         Dim total_record As Double = 0
+        Dim myReader As IO.StreamReader = Nothing
 
         Try
             lDisplay_Details = False
@@ -228,7 +229,6 @@ Partial Public Class frmTranBilling2
 
                     '========== Variable Recast of the datatables
                     Dim str As String
-                    Dim myReader As IO.StreamReader
                     Dim myReader2 As IO.StreamReader
                     Dim str2 As String
                     Dim str_array() As String
@@ -277,7 +277,7 @@ Partial Public Class frmTranBilling2
 
                     myReader2 = IO.File.OpenText(.FileName)
                     str2 = myReader2.ReadToEnd()
-                    str_array = str2.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                    str_array = str2.Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
 
                     total_record = str_array.Length()
                     myReader2.Close()
@@ -420,10 +420,11 @@ Partial Public Class frmTranBilling2
                     Application.DoEvents()
                     FillData_Billing()
 
-                    ' This loops over every row now in myDataSetTranDet. Progress still divides by
-                    ' the grouped client count taken above.
+                    ' This loops over every row now in myDataSetTranDet, so progress divides by
+                    ' that row count.
                     With myDataSetTranDet.Tables(0)
                         If .Rows.Count > 0 Then
+                            total_record = .Rows.Count
                             For i = 0 To .Rows.Count - 1
                                 idtrandet_billing = .Rows(i)("idtrandet_billing")
                                 idclient = .Rows(i)("idclient")
@@ -721,6 +722,7 @@ Partial Public Class frmTranBilling2
             lDisplay_Details = True
             Me.Cursor = Cursors.Default
             TableLayoutPanel2.Enabled = True
+            If myReader IsNot Nothing Then myReader.Close()
             rsTranDet.Dispose()
             adp.Dispose()
             cmd.Dispose()
