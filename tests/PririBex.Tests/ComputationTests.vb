@@ -510,4 +510,24 @@ Public Class ComputationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SavingsInterestDocumentPickerListsOnlyTheSearchedNumber()
+        EnsureAdmin()
+        Dim code As String = Unique("Q")
+        ' An unused voucher number before the one searched for.
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code & "A")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code & "B")
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "SavingsInterest3ToolStripMenuItem_Click")
+        Dim f As frmSavingsInterest3 = main.MdiChildren.OfType(Of frmSavingsInterest3)().First()
+        Try
+            ' The user types the number into the picker's search box and takes the first line.
+            AnswerPicker(Of frmSelectDocumentUnused2)(code & "B")
+            Raise(f, "btnSelectDocument_Click")
+            Assert.Equal(code & "B", CType(Field(f, "lblDocNumber"), Label).Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
