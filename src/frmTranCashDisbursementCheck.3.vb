@@ -339,6 +339,7 @@ Partial Public Class frmTranCashDisbursementCheck
             With dgvTranDet
                 Dim tb As TextBox
                 tb = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected Or _
                     .CurrentRow.Cells("credit").Selected Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress

@@ -415,6 +415,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
         If TypeOf e.Control Is TextBox Then
             With dgvCheck
                 Dim tb = DirectCast(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("check_amount").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If

@@ -307,6 +307,7 @@ Partial Public Class frmTranSalesJournal
     Private Sub dgvTranDet_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvTranDet.EditingControlShowing
         Dim tb As TextBox = TryCast(e.Control, TextBox)
         If tb IsNot Nothing Then
+            RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
             With dgvTranDet
                 ' Routes keystrokes of the debit and credit editors through
                 ' TextBox_DecimalNumberOnly_KeyPress.
