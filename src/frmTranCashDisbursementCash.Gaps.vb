@@ -913,7 +913,7 @@ Partial Public Class frmTranCashDisbursementCash
                 Next
             End If
 
-            If TotalDebitCheckAmount <> TotalCreditCheckAmount Then
+            If TotalDebitCheckAmount <> Math.Round(TotalCreditCheckAmount, 2) Then
                 MsgBox("Not Balanced.", MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
             End If
@@ -1019,6 +1019,7 @@ Partial Public Class frmTranCashDisbursementCash
                 myBindingSourceExp.EndEdit()
 
                 myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 myAdapterCheck.Update(myDataSetCheck.Tables(0))
                 myAdapterExp.Update(myDataSetExp.Tables(0))
 

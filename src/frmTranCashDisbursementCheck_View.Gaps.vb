@@ -887,7 +887,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
                 Next
             End If
 
-            If TotalDebitCheckAmount <> TotalCreditCheckAmount Then
+            If TotalDebitCheckAmount <> Math.Round(TotalCreditCheckAmount, 2) Then
                 MsgBox("Not Balanced.", MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
             End If
@@ -993,6 +993,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
                 myBindingSourceExp.EndEdit()
 
                 myAdapterTran.Update(myDataSetTran.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 myAdapterCheck.Update(myDataSetCheck.Tables(0))
                 myAdapterExp.Update(myDataSetExp.Tables(0))
 
