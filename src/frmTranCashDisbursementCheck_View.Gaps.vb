@@ -334,7 +334,9 @@ Partial Public Class frmTranCashDisbursementCheck_View
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            myDataSetTran.Tables(0).Rows.Remove(row)
+            If row.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(row)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try

@@ -165,7 +165,9 @@ Partial Public Class frmTranJournalVoucher
 
         Catch ex As Exception
             MsgBox(ex.Message)
-            myDataSetTran.Tables(0).Rows.Remove(drTran)
+            If drTran.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(drTran)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try

@@ -1231,7 +1231,9 @@ Partial Public Class frmTranPurchaseJournal
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            myDataSetTran.Tables(0).Rows.Remove(r)
+            If r.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(r)
+            End If
         Finally
             Cursor = Cursors.Default
         End Try
@@ -1578,7 +1580,9 @@ Partial Public Class frmTranPurchaseJournal
 
         Catch ex As Exception
             MsgBox(ex.Message)
-            myDataSetTran.Tables(0).Rows.Remove(drTran)
+            If drTran.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(drTran)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try

@@ -1038,7 +1038,9 @@ Partial Public Class frmTranSalesJournal
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            myDataSetTran.Tables(0).Rows.Remove(r)
+            If r.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(r)
+            End If
         Finally
             Cursor = Cursors.Default
         End Try
