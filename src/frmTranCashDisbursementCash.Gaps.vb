@@ -1648,9 +1648,9 @@ Partial Public Class frmTranCashDisbursementCash
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                With myCurrentRow
-                    .Item("idtrandet") = GetLastID()
-                End With
+                If IsDBNull(myCurrentRow("idtrandet")) = True Then
+                    myCurrentRow("idtrandet") = GetLastID()
+                End If
 
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))

@@ -1589,7 +1589,9 @@ Partial Public Class frmTranCashDisbursementCheck_View
                     ' later edits and link deletions on this row would have no idtrandet.
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    .Item("idtrandet") = GetLastID()
+                    If IsDBNull(.Item("idtrandet")) = True Then
+                        .Item("idtrandet") = GetLastID()
+                    End If
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 End With

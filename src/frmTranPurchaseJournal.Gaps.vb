@@ -1851,9 +1851,9 @@ Partial Public Class frmTranPurchaseJournal
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                With myCurrentRow
-                    .Item("idtrandet") = GetLastID()
-                End With
+                If IsDBNull(myCurrentRow("idtrandet")) = True Then
+                    myCurrentRow("idtrandet") = GetLastID()
+                End If
 
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
