@@ -194,11 +194,9 @@ Partial Public Class frmTranPurchaseJournal
 
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                                ' This assumes the new row sorts last, so MoveLast and Position
-                                ' together give back the row just added.
+                                ' newRow stays the row just added, wherever a sorted grid shows it.
                                 myBindingSourceTranDet.MoveLast()
 
-                                newRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
                                 ' GET FIRST trandetID 
                                 _Loan_idtrandet1 = GetLastID()
 
@@ -275,7 +273,6 @@ Partial Public Class frmTranPurchaseJournal
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                                 myBindingSourceTranDet.MoveLast()
 
-                                newRow2 = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
                                 _Loan_idtrandet2 = GetLastID()
 
                                 ' A register link takes precedence. Otherwise only interest and
@@ -289,7 +286,7 @@ Partial Public Class frmTranPurchaseJournal
                                 Else
                                     If interest_code <> "" Then
                                         If charges_idgl4 = interest_code Then
-                                            Dim newRow3 As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                                            Dim newRow3 As DataRow = newRow2
                                             ' UPDATE idtrandet
                                             If _Loan_idtrandet2 <> 0 Then
                                                 TrandetLoanAdd(_Loan_idtrandet2, fSelectLoanNewRelease.Idloan_return)
@@ -303,7 +300,7 @@ Partial Public Class frmTranPurchaseJournal
 
                                     If service_code <> "" Then
                                         If charges_idgl4 = service_code Then
-                                            Dim newRow3 As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                                            Dim newRow3 As DataRow = newRow2
                                             ' UPDATE idtrandet
                                             If _Loan_idtrandet2 <> 0 Then
                                                 TrandetLoanAdd(_Loan_idtrandet2, fSelectLoanNewRelease.Idloan_return)

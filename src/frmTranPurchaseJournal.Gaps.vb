@@ -1805,7 +1805,7 @@ Partial Public Class frmTranPurchaseJournal
             End If
 
             'exit loan release
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then
+            If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")) = False Then
                 Exit Sub
             End If
 
@@ -1824,7 +1824,7 @@ Partial Public Class frmTranPurchaseJournal
 
             If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                Dim myCurrentRow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                Dim myCurrentRow As DataRow = CType(myBindingSourceTranDet.Current, DataRowView).Row
 
                 'DELETE RECORD IN TABLE TRANDET_ACCOUNT AND TRANDET_LOAN IF ANY
                 If IsDBNull(myCurrentRow("doc_num_loan")) = False Then

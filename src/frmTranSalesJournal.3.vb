@@ -183,10 +183,10 @@ Partial Public Class frmTranSalesJournal
                                 myBindingSourceTranDet.EndEdit()
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                                ' This relies on the row just added being last in the binding
-                                ' order. The id read next is then written to that row.
+                                ' The id read next is written to the row just added, wherever a
+                                ' sorted grid shows it.
                                 myBindingSourceTranDet.MoveLast()
-                                With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                                With myRowTranDet
 
                                     Dim IDTrandet1 As String = GetLastID()
                                     If CDbl(IDTrandet1) <> 0 Then TrandetLoanAdd(IDTrandet1, fSelectLoanNewRelease.Idloan_return)
@@ -256,7 +256,7 @@ Partial Public Class frmTranSalesJournal
                                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                                 myBindingSourceTranDet.MoveLast()
-                                Dim myRowTranDet1 As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                                Dim myRowTranDet1 As DataRow = myRowTranDet
 
                                 Dim IDTrandet1 As String = GetLastID()
                                 ' A register link takes priority. Without one, a loan link is made
@@ -266,7 +266,7 @@ Partial Public Class frmTranSalesJournal
                                 Else
                                     If interest_code <> "" Then
                                         If idgl4 = interest_code Then
-                                            Dim myRowTranDet2 As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                                            Dim myRowTranDet2 As DataRow = myRowTranDet
 
                                             If CDbl(IDTrandet1) <> 0 Then TrandetLoanAdd(IDTrandet1, fSelectLoanNewRelease.Idloan_return)
                                             myRowTranDet2("idtrandet") = IDTrandet1
@@ -277,7 +277,7 @@ Partial Public Class frmTranSalesJournal
 
                                     If service_code <> "" Then
                                         If idgl4 = service_code Then
-                                            Dim myRowTranDet2 As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                                            Dim myRowTranDet2 As DataRow = myRowTranDet
 
                                             If CDbl(IDTrandet1) <> 0 Then TrandetLoanAdd(IDTrandet1, fSelectLoanNewRelease.Idloan_return)
                                             myRowTranDet2("idtrandet") = IDTrandet1
