@@ -32,10 +32,9 @@ Partial Public Class frmTranPurchaseJournal
             If IDTran = 0 Then Exit Sub
             If CheckBoxPosted.Checked Then Exit Sub
             If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
-            ' The binding position and the grid's current row are taken to be the same row. The
-            ' line must be wholly blank (no check, AR document, loan document or GL code), so a
-            ' linked line is never overwritten.
-            If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) = False Then Exit Sub
+            ' The selected line must be wholly blank (no check, AR document, loan document or GL
+            ' code), so a linked line is never overwritten.
+            If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row.Item("idcheck")) = False Then Exit Sub
             If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) = False Then Exit Sub
             If IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) = False Then Exit Sub
             If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub

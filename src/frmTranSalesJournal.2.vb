@@ -106,7 +106,7 @@ Partial Public Class frmTranSalesJournal
 
             ' The row is looked up by the binding-source position, so this relies on the grid
             ' showing table rows in their stored order, unsorted and unfiltered.
-            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then
+            If Not IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")) Then
                 Exit Sub
             End If
 
@@ -308,7 +308,7 @@ Partial Public Class frmTranSalesJournal
             'delete empty row
             If myDataSetTranDet.Tables(0).Rows.Count > 0 Then
                 myBindingSourceTranDet.MoveLast()
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) = True Then
+                If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idtrandet")) = True Then
                     myBindingSourceTranDet.RemoveCurrent()
                     dgvTranDet.Refresh()
                 End If

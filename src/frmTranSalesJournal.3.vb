@@ -24,7 +24,7 @@ Partial Public Class frmTranSalesJournal
             If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
 
             'Check for loan release
-            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) Then Exit Sub
+            If Not IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")) Then Exit Sub
             ' Together with the idcheck check, only a line with no check, AR document, loan or GL
             ' code can take a loan.
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_ar").Value) Then Exit Sub
