@@ -158,6 +158,7 @@ Partial Public Class frmTranCashDisbursementCash
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
             FillData_Tran()
+            IDTran = 0
             If myDataSetTran.Tables(0).Rows.Count > 0 Then
                 IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position).Item("idtran").ToString
                 FillData_TranDet(IDTran)

@@ -186,6 +186,7 @@ Partial Public Class frmTranCashDisbursementCheck
 
 
             FillData_Tran()
+            IDTran = 0
             If myDataSetTran.Tables(0).Rows.Count > 0 Then
 
                 IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position).Item("idtran").ToString

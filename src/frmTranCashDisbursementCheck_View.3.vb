@@ -20,6 +20,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
             Cursor = Cursors.WaitCursor : Application.DoEvents()
 
             FillData_Tran()
+            IDTran = 0
             If myDataSetTran.Tables(0).Rows.Count > 0 Then
                 ' IDTran is read from the row at the binding source's current position, not simply
                 ' the first row.
