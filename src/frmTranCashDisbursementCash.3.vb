@@ -404,7 +404,7 @@ Partial Public Class frmTranCashDisbursementCash
             answer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, Text)
             If answer = MsgBoxResult.Yes Then
 
-                Dim idcheck As String = ""
+                Dim idcheck As String = Nothing
                 If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then
                     idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")
                 End If

@@ -181,7 +181,7 @@ Partial Public Class frmTranCashDisbursementCash
 
         ' The check amount is derived from credit lines, so a line without a positive credit
         ' cannot be tied.
-        If Not (myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("credit") > 0) Then
+        If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("credit")) OrElse Not (myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("credit") > 0) Then
             MsgBox("No amount. Fill-up the credit value.", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
