@@ -218,7 +218,7 @@ Partial Public Class frmTranCashDisbursementCheck
             myAdapterCheck.Update(myDataSetCheck.Tables(0))
             'get the join check
             i_idcheck = GetLastID()
-            If i_idcheck <> 0 Then
+            If idcheck_in = Nothing AndAlso i_idcheck <> 0 Then
                 .Item("idcheck_in") = i_idcheck
                 idcheck_in = i_idcheck
             End If
