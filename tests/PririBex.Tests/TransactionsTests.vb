@@ -621,4 +621,78 @@ Public Class TransactionsTests
             f.Close()
         End Try
     End Sub
+
+    ''' <summary>A voucher's two saved lines, the first still without an account: picking one for it leaves the second line as it was.</summary>
+    Private Shared Sub AccountPickedForTheFirstLineOnly(Of T As {Form, New})(ByVal doc_type As String)
+        Dim picked As String = NewAccount("PICKED")
+        Dim other As String = NewAccount("OTHER")
+        Dim f As T = NewVoucher(Of T)(doc_type)
+        Try
+            SetLines(f, {New Object() {DBNull.Value, 250, 0}, New Object() {other, 0, 250}})
+            Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            g.CurrentCell = g("gl4_code", 0)
+            Dim code As String = CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", picked))
+            OnDialog(Of frmSelectGL_All)(Sub(d)
+                                             d.TextBoxSearch.Text = code
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            Raise(f, "ToolStripButtonGL_Click")
+            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND idgl4=@p1 AND debit=250", Field(f, "IDTran"), picked)), doc_type & ": " & MessagesText())
+            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND idgl4=@p1 AND credit=250", Field(f, "IDTran"), other)), doc_type & ": " & MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PickingAnAccountForASavedLineWritesThatLineOnly()
+        EnsureAdmin()
+        AccountPickedForTheFirstLineOnly(Of frmTranJournalVoucher)("JOURNAL VOUCHER")
+        AccountPickedForTheFirstLineOnly(Of frmTranCashDisbursementCheck)("CASH DISBURSEMENT")
+        AccountPickedForTheFirstLineOnly(Of frmTranCashDisbursementCash)("CASH DISBURSEMENT-CASH")
+        AccountPickedForTheFirstLineOnly(Of frmTranPurchaseJournal)("PURCHASE JOURNAL")
+    End Sub
+
+    <Fact>
+    Public Sub DisbursementCheckPostsChecksWhoseCentsMakeTheNetAndDropsItsZeroLines()
+        EnsureAdmin()
+        Dim expense As String = NewAccount("EXPENSE")
+        Dim cash As String = NewAccount("CASH")
+        Dim bank_gl As String = NewAccount("BANK")
+        Exec("INSERT INTO bank_our (idproject, bankname, idgl4) VALUES (@p0,@p1,@p2)", ProjectID, "CV BANK " & bank_gl, bank_gl)
+        Dim idbank As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        MessageAnswer = DialogResult.Yes
+        ' Lines that balance by themselves, and a line left at zero: posted without it.
+        Dim f As frmTranCashDisbursementCheck = NewVoucher(Of frmTranCashDisbursementCheck)("CASH DISBURSEMENT")
+        Try
+            SetLines(f, {New Object() {expense, 100, 0}, New Object() {cash, 0, 100}, New Object() {expense, 0, 0}})
+            Raise(f, "CheckBoxPosted_Click")
+            Assert.True(Posted(f), MessagesText())
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND debit=0 AND credit=0", Field(f, "IDTran"))))
+        Finally
+            f.Close()
+        End Try
+        ' Two checks of 0.10 and 0.20 pay a line of 0.30.
+        f = NewVoucher(Of frmTranCashDisbursementCheck)("CASH DISBURSEMENT")
+        Try
+            SetLines(f, {New Object() {expense, 0.3D, 0}})
+            Exec("INSERT INTO client (idproject, client_code, account_name) VALUES (@p0,@p1,'SUPPLIER')", ProjectID, Unique("P"))
+            CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0).Rows(0)("idclient") = Scalar("SELECT LAST_INSERT_ID()")
+            Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            Dim checks As DataTable = CType(Field(f, "myDataSetCheck"), DataSet).Tables(0)
+            For Each amount As Decimal In {0.1D, 0.2D}
+                g.CurrentCell = g("debit", 0)
+                Raise(f, "ToolStripButtonAddCheck_Click")
+                Dim c As DataRow = checks.Rows(checks.Rows.Count - 1)
+                c("idbank_our") = idbank : c("idgl4") = bank_gl : c("bankname") = "CV BANK" : c("check_amount") = amount
+            Next
+            Assert.True(2 = checks.Rows.Count, MessagesText())
+            Messages.Clear()
+            Raise(f, "CheckBoxPosted_Click")
+            Assert.True(Posted(f), MessagesText())
+            Assert.Equal(0.3D, CDec(Scalar("SELECT SUM(credit) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", Field(f, "IDTran"), bank_gl)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
