@@ -489,15 +489,14 @@ Partial Public Class frmTranJournalVoucher
 
                         For i = 0 To .Rows.Count - 1
 
-                            ' The gl4 and client columns are cast straight to String. Every net
-                            ' proceeds line must have them non-null, or the loop stops with an
-                            ' exception and the remaining lines are not imported.
-                            idgl4 = .Rows(i)("idgl4")
-                            bgl4code = .Rows(i)("gl4_code")
-                            bgl4name = .Rows(i)("gl4_name")
-                            idclient = .Rows(i)("idclient")
-                            bclient_code = .Rows(i)("client_code")
-                            baccount_name = .Rows(i)("account_name")
+                            ' The gl4 and client columns may be NULL from the LEFT JOINs, so
+                            ' appending "" reads an absent value as an empty string.
+                            idgl4 = .Rows(i)("idgl4") & ""
+                            bgl4code = .Rows(i)("gl4_code") & ""
+                            bgl4name = .Rows(i)("gl4_name") & ""
+                            idclient = .Rows(i)("idclient") & ""
+                            bclient_code = .Rows(i)("client_code") & ""
+                            baccount_name = .Rows(i)("account_name") & ""
                             bdebit = .Rows(i)("debit")
                             bcredit = .Rows(i)("credit")
                             ' Appending "" turns DBNull from the LEFT JOINs into an empty string.
@@ -523,10 +522,10 @@ Partial Public Class frmTranJournalVoucher
                                 myDataRow("doc_num_ar") = doc_num_ar
                             End If
 
-                            myDataRow("idgl4") = idgl4
+                            If idgl4 <> "" Then myDataRow("idgl4") = idgl4
                             myDataRow("gl4_code") = bgl4code
                             myDataRow("gl4_name") = bgl4name
-                            myDataRow("idclient") = idclient
+                            If idclient <> "" Then myDataRow("idclient") = idclient
                             myDataRow("client_code") = bclient_code
                             myDataRow("account_name") = baccount_name
                             myDataRow("debit") = bdebit

@@ -456,15 +456,14 @@ Partial Public Class frmTranPurchaseJournal
                 With dt
                     If .Rows.Count > 0 Then
                         For intCounter = 0 To .Rows.Count - 1
-                            ' These fields are assigned straight to String and Double, so a NULL
-                            ' from the LEFT JOINs throws here. That ends the copy and leaves lines
-                            ' saved in earlier passes in place.
-                            strIdgl4 = .Rows(intCounter)("idgl4")
-                            gl4_code = .Rows(intCounter)("gl4_code")
-                            gl4_name = .Rows(intCounter)("gl4_name")
-                            strIdclient = .Rows(intCounter)("idclient")
-                            strClientCode = .Rows(intCounter)("client_code")
-                            Client_name = .Rows(intCounter)("account_name")
+                            ' The GL and client fields may be NULL from the LEFT JOINs, so
+                            ' appending "" reads an absent value as an empty string.
+                            strIdgl4 = .Rows(intCounter)("idgl4") & ""
+                            gl4_code = .Rows(intCounter)("gl4_code") & ""
+                            gl4_name = .Rows(intCounter)("gl4_name") & ""
+                            strIdclient = .Rows(intCounter)("idclient") & ""
+                            strClientCode = .Rows(intCounter)("client_code") & ""
+                            Client_name = .Rows(intCounter)("account_name") & ""
                             dblDebit = .Rows(intCounter)("debit")
                             dblCredit = .Rows(intCounter)("credit")
 
@@ -488,11 +487,11 @@ Partial Public Class frmTranPurchaseJournal
                                 drTranDetNew("doc_num_ar") = doc_num_ar
                             End If
 
-                            drTranDetNew("idgl4") = strIdgl4
+                            If strIdgl4 <> "" Then drTranDetNew("idgl4") = strIdgl4
                             drTranDetNew("gl4_code") = gl4_code
                             drTranDetNew("gl4_name") = gl4_name
 
-                            drTranDetNew("idclient") = strIdclient
+                            If strIdclient <> "" Then drTranDetNew("idclient") = strIdclient
                             drTranDetNew("client_code") = strClientCode
                             drTranDetNew("account_name") = Client_name
 
