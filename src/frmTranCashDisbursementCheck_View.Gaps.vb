@@ -392,15 +392,16 @@ Partial Public Class frmTranCashDisbursementCheck_View
                 With dtLoan
                     If .Rows.Count > 0 Then
                         Dim i As Integer
-                        Dim idgl4, idclient, idloan_previous, idaccount_register As String
-                        Dim gl4_code, gl4_name, client_code, account_name, doc_num_loan, doc_num_ar As String
-                        Dim debit, credit As Double
+                        Dim idloan_previous, idaccount_register As String
+                        Dim idgl4, idclient As Object
+                        Dim doc_num_loan, doc_num_ar As String
+                        Dim gl4_code, gl4_name, client_code, account_name As Object
+                        Dim debit, credit As Object
 
                         For i = 0 To .Rows.Count - 1
 
-                            ' These fields are read without the & "" guard, so a null GL, client,
-                            ' debit or credit in a net-proceeds row raises an error and stops the
-                            ' import at that row. Rows saved before it stay saved.
+                            ' These fields are read as Object, so a null GL, client, debit or
+                            ' credit in a net-proceeds row is carried into the new line as DBNull.
                             idgl4 = .Rows(i).Item("idgl4")
                             gl4_code = .Rows(i).Item("gl4_code")
                             gl4_name = .Rows(i).Item("gl4_name")
