@@ -410,7 +410,7 @@ Partial Public Class frmTranCashDisbursementCash
                 End If
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
                 If Not idcheck Is Nothing Then
                     UpdateChecksSearch(idcheck)
                     myBindingSourceCheck.EndEdit()

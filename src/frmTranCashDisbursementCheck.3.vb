@@ -456,7 +456,7 @@ Partial Public Class frmTranCashDisbursementCheck
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
                 ' The line deletion is written to the database at once, not held for Save.
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
 
                 If Not temp_idcheck Is Nothing Then
                     ' The check is recomputed without the deleted line and its table is saved as

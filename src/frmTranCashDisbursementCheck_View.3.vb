@@ -277,7 +277,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
                 myBindingSourceTranDet.EndEdit()
                 ' The deletion is written to the database at once and does not wait for
                 ' SaveDocument.
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
 
                 ' After the line is gone, the check search is refreshed and the check table is
                 ' written as well.

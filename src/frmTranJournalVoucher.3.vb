@@ -573,7 +573,7 @@ Partial Public Class frmTranJournalVoucher
                 ' for Save.
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
                 If idcheck <> "" Then
                     UpdateChecksSearch(idcheck)
                 End If

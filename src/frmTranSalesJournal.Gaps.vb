@@ -133,7 +133,7 @@ Partial Public Class frmTranSalesJournal
                 ' for Save.
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
 
                 RefreshTotals()
                 MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)
