@@ -724,4 +724,26 @@ Public Class TransactionsTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub JournalVoucherLineDeleteLeavesTheOtherLinesEditsUnsaved()
+        EnsureAdmin()
+        Dim expense As String = NewAccount("EXPENSE")
+        Dim cash As String = NewAccount("CASH")
+        Dim f As frmTranJournalVoucher = NewVoucher(Of frmTranJournalVoucher)("JOURNAL VOUCHER")
+        Try
+            SetLines(f, {New Object() {expense, 100, 0}, New Object() {cash, 0, 100}})
+            Dim t As DataTable = CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0)
+            t.Rows(1)("credit") = 999
+            Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            g.CurrentCell = g("debit", 0)
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "ToolStripButtonTrandetDelete_Click")
+            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", Field(f, "IDTran"))), MessagesText())
+            Assert.Equal(100D, CDec(Scalar("SELECT credit FROM trandet WHERE idtran=@p0 AND idgl4=@p1", Field(f, "IDTran"), cash)))
+            Assert.True(CType(Field(f, "myDataSetTranDet"), DataSet).HasChanges())
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
