@@ -142,8 +142,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(3)
 
                     ' This is based on the surplus after the reserve and excludes unrealized
-                    ' gains. It multiplies by 12/2, which is 6: 45,000 becomes 270,000.
-                    Annualized_Net(3) = NetSurplus_After_GRF(3) * 12 / 2
+                    ' gains. It is scaled to twelve months: 45,000 through June becomes 90,000.
+                    Annualized_Net(3) = NetSurplus_After_GRF(3) * 12 / Month(DateTimePicker1.Value)
                     Annualized_Net_Total += Annualized_Net(3)
 
                 End If
@@ -250,7 +250,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_Unrealized(4) = NetSurplus_After_GRF(4) + Net_Unrealized_Current_YTD_Balance(4)
                     NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(4)
 
-                    Annualized_Net(4) = NetSurplus_After_GRF(4) * 12 / 2
+                    Annualized_Net(4) = NetSurplus_After_GRF(4) * 12 / Month(DateTimePicker1.Value)
                     Annualized_Net_Total += Annualized_Net(4)
 
                 End If
@@ -351,7 +351,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_Unrealized(5) = NetSurplus_After_GRF(5) + Net_Unrealized_Current_YTD_Balance(5)
                     NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(5)
 
-                    Annualized_Net(5) = NetSurplus_After_GRF(5) * 12 / 2
+                    Annualized_Net(5) = NetSurplus_After_GRF(5) * 12 / Month(DateTimePicker1.Value)
                     Annualized_Net_Total += Annualized_Net(5)
 
                 End If
@@ -452,7 +452,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_Unrealized(6) = NetSurplus_After_GRF(6) + Net_Unrealized_Current_YTD_Balance(6)
                     NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(6)
 
-                    Annualized_Net(6) = NetSurplus_After_GRF(6) * 12 / 2
+                    Annualized_Net(6) = NetSurplus_After_GRF(6) * 12 / Month(DateTimePicker1.Value)
                     Annualized_Net_Total += Annualized_Net(6)
 
                 End If
@@ -556,7 +556,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_Unrealized(7) = NetSurplus_After_GRF(7) + Net_Unrealized_Current_YTD_Balance(7)
                     NetSurplus_After_Unrealized_Total += NetSurplus_After_Unrealized(7)
 
-                    Annualized_Net(7) = NetSurplus_After_GRF(7) * 12 / 2
+                    Annualized_Net(7) = NetSurplus_After_GRF(7) * 12 / Month(DateTimePicker1.Value)
                     Annualized_Net_Total += Annualized_Net(7)
 
                 End If

@@ -142,11 +142,11 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
 
                 ' The after-unrealized figure adds the project's unrealized entry, so 360 plus 50
                 ' gives 410. The annualized figure below is built from the after-reserve figure,
-                ' not this one: 360 * 12 / 2 = 2,160.
+                ' not this one: 360 through June gives 360 * 12 / 6 = 720.
                 NetSurplus_After_Unrealized_Total = NetSurplus_After_Unrealized_Total + NetSurplus_After_Unrealized(8)
 
                 ' Annualized Net Surplus (Deficit)
-                Annualized_Net(8) = (NetSurplus_After_GRF(8) * 12) / 2
+                Annualized_Net(8) = (NetSurplus_After_GRF(8) * 12) / Month(DateTimePicker1.Value)
 
                 ' Count Annualized_Net_Total here
                 Annualized_Net_Total = Annualized_Net_Total + Annualized_Net(8)
@@ -275,7 +275,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 NetSurplus_After_Unrealized_Total = NetSurplus_After_Unrealized_Total + NetSurplus_After_Unrealized(9)
 
                 ' Annualized Net Surplus (Deficit)
-                Annualized_Net(9) = (NetSurplus_After_GRF(9) * 12) / 2
+                Annualized_Net(9) = (NetSurplus_After_GRF(9) * 12) / Month(DateTimePicker1.Value)
 
                 ' Count Annualized_Net_Total here
                 Annualized_Net_Total = Annualized_Net_Total + Annualized_Net(9)
@@ -406,7 +406,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 NetSurplus_After_Unrealized_Total_Last = NetSurplus_After_Unrealized_Total_Last + NetSurplus_After_Unrealized_Last(0)
 
                 ' Annualized Net Surplus (Deficit)
-                Annualized_Net_Last(0) = (NetSurplus_After_GRF_Last(0) * 12) / 2
+                Annualized_Net_Last(0) = (NetSurplus_After_GRF_Last(0) * 12) / Month(DateTimePicker1.Value)
 
                 ' Count Annualized_Net_Total here
                 Annualized_Net_Total_Last = Annualized_Net_Total_Last + Annualized_Net_Last(0)
@@ -525,7 +525,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 NetSurplus_After_Unrealized_Total_Last = NetSurplus_After_Unrealized_Total_Last + NetSurplus_After_Unrealized_Last(1)
 
                 ' Annualized Net Surplus (Deficit)
-                Annualized_Net_Last(1) = (NetSurplus_After_GRF_Last(1) * 12) / 2
+                Annualized_Net_Last(1) = (NetSurplus_After_GRF_Last(1) * 12) / Month(DateTimePicker1.Value)
 
                 ' Count Annualized_Net_Total here
                 Annualized_Net_Total_Last = Annualized_Net_Total_Last + Annualized_Net_Last(1)
@@ -644,7 +644,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 NetSurplus_After_Unrealized_Total_Last = NetSurplus_After_Unrealized_Total_Last + NetSurplus_After_Unrealized_Last(2)
 
                 ' Annualized Net Surplus (Deficit)
-                Annualized_Net_Last(2) = (NetSurplus_After_GRF_Last(2) * 12) / 2
+                Annualized_Net_Last(2) = (NetSurplus_After_GRF_Last(2) * 12) / Month(DateTimePicker1.Value)
 
                 ' Count Annualized_Net_Total here
                 Annualized_Net_Total_Last = Annualized_Net_Total_Last + Annualized_Net_Last(2)

@@ -96,8 +96,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_Unrealized_Last(3) = NetSurplus_After_GRF_Last(3) + Net_Unrealized_Current_YTD_Balance_Last(3)
                     NetSurplus_After_Unrealized_Total_Last += NetSurplus_After_Unrealized_Last(3)
                     ' This is built from the after-reserve figure, not the after-unrealized one.
-                    ' (x * 12) / 2 equals six times x, so 45,000 gives 270,000.
-                    Annualized_Net_Last(3) = (NetSurplus_After_GRF_Last(3) * 12) / 2
+                    ' It is scaled to twelve months, so 45,000 through June gives 90,000.
+                    Annualized_Net_Last(3) = (NetSurplus_After_GRF_Last(3) * 12) / Month(DateTimePicker1.Value)
                     Annualized_Net_Total_Last += Annualized_Net_Last(3)
                 End If
             End With
@@ -174,7 +174,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_GRF_Total_Last += NetSurplus_After_GRF_Last(4)
                     NetSurplus_After_Unrealized_Last(4) = NetSurplus_After_GRF_Last(4) + Net_Unrealized_Current_YTD_Balance_Last(4)
                     NetSurplus_After_Unrealized_Total_Last += NetSurplus_After_Unrealized_Last(4)
-                    Annualized_Net_Last(4) = (NetSurplus_After_GRF_Last(4) * 12) / 2
+                    Annualized_Net_Last(4) = (NetSurplus_After_GRF_Last(4) * 12) / Month(DateTimePicker1.Value)
                     Annualized_Net_Total_Last += Annualized_Net_Last(4)
                 End If
             End With
@@ -250,7 +250,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_GRF_Total_Last += NetSurplus_After_GRF_Last(5)
                     NetSurplus_After_Unrealized_Last(5) = NetSurplus_After_GRF_Last(5) + Net_Unrealized_Current_YTD_Balance_Last(5)
                     NetSurplus_After_Unrealized_Total_Last += NetSurplus_After_Unrealized_Last(5)
-                    Annualized_Net_Last(5) = (NetSurplus_After_GRF_Last(5) * 12) / 2
+                    Annualized_Net_Last(5) = (NetSurplus_After_GRF_Last(5) * 12) / Month(DateTimePicker1.Value)
                     Annualized_Net_Total_Last += Annualized_Net_Last(5)
                 End If
             End With
@@ -326,7 +326,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_GRF_Total_Last += NetSurplus_After_GRF_Last(6)
                     NetSurplus_After_Unrealized_Last(6) = NetSurplus_After_GRF_Last(6) + Net_Unrealized_Current_YTD_Balance_Last(6)
                     NetSurplus_After_Unrealized_Total_Last += NetSurplus_After_Unrealized_Last(6)
-                    Annualized_Net_Last(6) = (NetSurplus_After_GRF_Last(6) * 12) / 2
+                    Annualized_Net_Last(6) = (NetSurplus_After_GRF_Last(6) * 12) / Month(DateTimePicker1.Value)
                     Annualized_Net_Total_Last += Annualized_Net_Last(6)
                 End If
             End With
@@ -402,7 +402,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_GRF_Total_Last += NetSurplus_After_GRF_Last(7)
                     NetSurplus_After_Unrealized_Last(7) = NetSurplus_After_GRF_Last(7) + Net_Unrealized_Current_YTD_Balance_Last(7)
                     NetSurplus_After_Unrealized_Total_Last += NetSurplus_After_Unrealized_Last(7)
-                    Annualized_Net_Last(7) = (NetSurplus_After_GRF_Last(7) * 12) / 2
+                    Annualized_Net_Last(7) = (NetSurplus_After_GRF_Last(7) * 12) / Month(DateTimePicker1.Value)
                     Annualized_Net_Total_Last += Annualized_Net_Last(7)
                 End If
             End With

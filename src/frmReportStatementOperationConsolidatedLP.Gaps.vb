@@ -145,7 +145,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_GRF_Total_Last += NetSurplus_After_GRF_Last(8)
                     NetSurplus_After_Unrealized_Last(8) = NetSurplus_After_GRF_Last(8) + Net_Unrealized_Current_YTD_Balance_Last(8)
                     NetSurplus_After_Unrealized_Total_Last += NetSurplus_After_Unrealized_Last(8)
-                    Annualized_Net_Last(8) = (NetSurplus_After_GRF_Last(8) * 12) / 2
+                    Annualized_Net_Last(8) = (NetSurplus_After_GRF_Last(8) * 12) / Month(DateTimePicker1.Value)
                     Annualized_Net_Total_Last += Annualized_Net_Last(8)
                 End If
             End With
@@ -221,7 +221,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     NetSurplus_After_GRF_Total_Last += NetSurplus_After_GRF_Last(9)
                     NetSurplus_After_Unrealized_Last(9) = NetSurplus_After_GRF_Last(9) + Net_Unrealized_Current_YTD_Balance_Last(9)
                     NetSurplus_After_Unrealized_Total_Last += NetSurplus_After_Unrealized_Last(9)
-                    Annualized_Net_Last(9) = (NetSurplus_After_GRF_Last(9) * 12) / 2
+                    Annualized_Net_Last(9) = (NetSurplus_After_GRF_Last(9) * 12) / Month(DateTimePicker1.Value)
                     Annualized_Net_Total_Last += Annualized_Net_Last(9)
                 End If
             End With
