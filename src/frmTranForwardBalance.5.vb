@@ -73,8 +73,8 @@ Partial Public Class frmTranForwardBalance
         Catch ex As Exception
             MsgBox(ex.Message)
             ' This undoes the local insert, so the table does not keep a row the error
-            ' interrupted.
-            If newRow.RowState <> DataRowState.Detached Then myDataSetTran.Tables(0).Rows.Remove(newRow)
+            ' interrupted. A header already saved stays, as it is in the database.
+            If newRow.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(newRow)
         Finally
             Cursor = Cursors.Default
         End Try
