@@ -492,4 +492,38 @@ Public Class ReportsTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Cash Disbursement Journal - Daily: a voucher whose first line is a column account without a
+    ''' client (the cash credit) gets its own row; the same screen refreshed after a column was
+    ''' taken out of the setup lists that account's line instead of putting it in the old column.
+    ''' </summary>
+    <Fact>
+    Public Sub CashDisbursementJournalStartsARowForAColumnLineWithoutClientAndFollowsTheSetup()
+        EnsureEntries()
+        Dim main As MDIParent1 = MainWindow()
+        Dim day As New Date(2027, 4, 5)
+        Exec("DELETE FROM column_interface WHERE idjournal_type=1")
+        Exec("INSERT INTO column_interface (idproject, idjournal_type, idgl4, debit) VALUES (@p0,1,@p1,0),(@p0,1,@p2,1)", Project, Cash, Salaries)
+        Dim cv As Integer = Post("CV", day, True, {Cash, 0D, 150D}, {Salaries, 150D, 0D})
+        Exec("UPDATE trandet SET idclient=NULL WHERE idtran=@p0 AND idgl4=@p1", cv, Cash)
+        Raise(main, "CDJDailyToolStripMenuItem_Click")
+        Dim saved As String = ProjectID
+        ProjectID = Project
+        Using f As Form = main.MdiChildren.Single(Function(c) c.Text = "Cash Disbursement Journal")
+            Dim viewer As Microsoft.Reporting.WinForms.ReportViewer = CType(Field(f, "ReportViewer1"), Microsoft.Reporting.WinForms.ReportViewer)
+            Dim source = Function(name As String) CType(viewer.LocalReport.DataSources("dsCashDisbursementJournal_" & name).Value, DataTable)
+            Try
+                CType(Field(f, "DateTimePickerDocDate"), DateTimePicker).Value = day
+                CType(Field(f, "ButtonRefresh"), Button).PerformClick()
+                Assert.Equal({150D, 150D}, {ReportSum(source("CashDisbursement"), "col1"), ReportSum(source("CashDisbursement"), "col2")})
+                Exec("DELETE FROM column_interface WHERE idjournal_type=1 AND idgl4=@p0", Salaries)
+                CType(Field(f, "ButtonRefresh"), Button).PerformClick()
+                Assert.Equal({150D, 0D}, {ReportSum(source("CashDisbursement"), "col1"), ReportSum(source("CashDisbursement"), "col2")})
+                Assert.Equal(150D, ReportSum(source("Summary"), "debit"))
+            Finally
+                ProjectID = saved
+            End Try
+        End Using
+    End Sub
+
 End Class
