@@ -526,4 +526,33 @@ Public Class ReportsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Statement of Income and Expenses - Consolidated for June: the annualized surplus is the
+    ''' January-to-June surplus (after GRF) times 12 / 6, this year and the year before.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsolidatedIncomeStatementAnnualizesByTheMonthsElapsed()
+        Dim main As MDIParent1 = MainWindow()
+        Exec("INSERT INTO gl2 (idgl1, gl2_code, gl2_name) VALUES (5,@p0,@p0)", Unique("R"))
+        Exec("INSERT INTO gl3 (idgl2, gl3_code, gl3_code_level, gl3_name) VALUES (LAST_INSERT_ID(),@p0,@p0,@p0)", Unique("R"))
+        Exec("INSERT INTO gl4 (idproject, idgl3, gl4_code, gl4_name, debit) VALUES (@p0,LAST_INSERT_ID(),@p1,@p1,1)", ProjectID, Unique("RENT "))
+        Dim idgl4 As Integer = NewId()
+        For Each day As String In {"2026-06-10", "2025-06-10"}
+            Exec("INSERT INTO tran (idproject, iddoc_type, doc_date, posted, cancelled, idusers) VALUES (@p0,4,@p1,1,0,1)", ProjectID, day)
+            Exec("INSERT INTO trandet (idtran, idgl4, debit, credit) VALUES (LAST_INSERT_ID(),@p0,120,0)", idgl4)
+        Next
+        SetVariableValues("report_consolidated_included_1", True)
+        CType(Field(main, "StatementOfIncomeAndExpensesConsolidatedToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+        Using f As Form = main.MdiChildren.Single(Function(c) c.Text = "Statement of Income and Expenses Consolidated Report")
+            CType(Field(f, "DateTimePicker1"), DateTimePicker).Value = #6/30/2026#
+            CType(Field(f, "ButtonRefresh"), Button).PerformClick()
+            Dim viewer As Microsoft.Reporting.WinForms.ReportViewer = CType(Field(f, "ReportViewer1"), Microsoft.Reporting.WinForms.ReportViewer)
+            Dim value = Function(name As String) CDec(viewer.LocalReport.Parameters.Single(Function(p) p.Name = name).Values(0))
+            For Each period As String In {"", "_last"}
+                Assert.NotEqual(0D, value("netsurplus_after_grf_total" & period))
+                Assert.Equal(value("netsurplus_after_grf_total" & period) * 2, value("annualized_net_total" & period))
+            Next
+        End Using
+    End Sub
+
 End Class
