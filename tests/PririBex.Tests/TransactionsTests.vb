@@ -746,4 +746,40 @@ Public Class TransactionsTests
             f.Close()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Forward Balance, Get Loans while the lines are searched by the client's code: a loan with
+    ''' an interest and a service fee forward, whose loan type has a service fee account but no
+    ''' interest account, gets its balance and service fee lines, each with its own saved id; the
+    ''' loan type list names the type by its name when it has no short name.
+    ''' </summary>
+    <Fact>
+    Public Sub ForwardBalanceGetLoansKeepsTheServiceFeeAndEachLinesId()
+        EnsureAdmin()
+        Dim loanType As String = NewAccount("LOANS")
+        Dim fee As String = NewAccount("SERVICE FEE")
+        Exec("UPDATE gl4 SET subsidiary=1, debit=1, short_name=NULL, interest=NULL, service=@p1 WHERE idgl4=@p0", loanType, fee)
+        Dim client_code As String = Unique("FB")
+        Exec("INSERT INTO client (idproject, client_code, account_name) VALUES (@p0,@p1,@p2)", ProjectID, client_code, "BORROWER " & client_code)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, date_granted, released, posted, closed, cancelled, loan_balance, interest_forward, service_forward) " &
+             "VALUES (@p0,LAST_INSERT_ID(),@p1,1000,'2000-01-01',1,1,0,0,700,40,30)", ProjectID, loanType)
+        Dim f As frmTranForwardBalance = NewVoucher(Of frmTranForwardBalance)("FORWARD BALANCE LOAN")
+        Try
+            Dim types As DataTable = CType(f.ComboBoxLoanType.DataSource, DataTable)
+            Assert.Equal(CStr(Scalar("SELECT gl4_name FROM gl4 WHERE idgl4=@p0", loanType)), CStr(types.Select("idgl4=" & loanType).Single()("gl_name")))
+            f.CheckBoxAllClient.Checked = True
+            f.ToolStripTextBoxSearch.Text = client_code
+            MessageAnswer = DialogResult.Yes
+            Raise(f, "ButtonGetLoans_Click")
+            Dim idtran As Object = Field(f, "IDTran")
+            Assert.Equal({700D, 30D}, {CDec(Scalar("SELECT IFNULL(SUM(debit),0) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, loanType)),
+                                      CDec(Scalar("SELECT IFNULL(SUM(debit),0) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, fee))})
+            For Each r As DataRow In CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0).Select("client_code='" & client_code & "'")
+                Assert.Equal(CStr(r("idgl4")), CStr(Scalar("SELECT idgl4 FROM trandet WHERE idtrandet=@p0", r("idtrandet"))))
+            Next
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
