@@ -476,7 +476,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -612,7 +612,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

@@ -201,9 +201,8 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch ex As Exception
-            ' Errors are only shown. Processing carries on from the caller with whatever rows and
-            ' partial totals were built before the failure.
-            MsgBox(ex.Message)
+            ' The error goes on to RefreshReport, which shows it and renders no report.
+            Throw
         End Try
 
 
@@ -334,7 +333,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub
@@ -504,7 +503,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
 
 
@@ -628,7 +627,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub

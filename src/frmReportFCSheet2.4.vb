@@ -222,9 +222,8 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch myEx As Exception
-            ' Any failure only shows the message. Rows and totals already added before it stay in
-            ' place.
-            MsgBox(myEx.Message)
+            ' The error goes on to RefreshReport, which shows it and renders no report.
+            Throw
         End Try
     End Sub
 
@@ -372,7 +371,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch myEx As Exception
-            MsgBox(myEx.Message)
+            Throw
         End Try
     End Sub
 
@@ -562,7 +561,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch myEx As Exception
-            MsgBox(myEx.Message)
+            Throw
         End Try
     End Sub
 
@@ -698,7 +697,7 @@ Partial Public Class frmReportFCSheet2
             End With
 
         Catch myEx As Exception
-            MsgBox(myEx.Message)
+            Throw
         End Try
     End Sub
 

@@ -129,9 +129,7 @@ Partial Public Class frmReportFCSheet2
                     idgl4_profit = dt2.Rows(0).Item("project6_idgl4") & ""
                     ' dtUndividedProfits must have at least two rows. Row 0 names this project's
                     ' profit account and row 1 its contribution account. With only one row this
-                    ' index throws, the Catch shows the message, and the project gets no UNDIVIDED
-                    ' PROFITS row, though its account rows from the first loop stay in
-                    ' BalanceSheet.
+                    ' index throws and the report is not shown.
                     idgl4_contribution = dt2.Rows(1).Item("project6_idgl4") & ""
                 End If
 
@@ -385,7 +383,7 @@ Partial Public Class frmReportFCSheet2
                 Total_Equity_Last += total_sub
             End If
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
     Private Sub ProcessData_Project7(ByVal column_position As Integer)
@@ -579,7 +577,7 @@ Partial Public Class frmReportFCSheet2
 
             End If
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -727,7 +725,7 @@ Partial Public Class frmReportFCSheet2
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub

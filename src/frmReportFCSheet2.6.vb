@@ -216,7 +216,7 @@ Partial Public Class frmReportFCSheet2
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -362,7 +362,7 @@ Partial Public Class frmReportFCSheet2
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 #End Region
@@ -549,7 +549,7 @@ Partial Public Class frmReportFCSheet2
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -690,7 +690,7 @@ Partial Public Class frmReportFCSheet2
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

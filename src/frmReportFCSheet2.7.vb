@@ -197,7 +197,7 @@ Partial Public Class frmReportFCSheet2
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub
@@ -323,7 +323,7 @@ Partial Public Class frmReportFCSheet2
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub

@@ -376,8 +376,8 @@ Partial Public Class frmReportFCSheet3
                         If .Rows.Count > 0 Then
 
                             ' Row 0 holds the revenue account and row 1 the expense account for
-                            ' this project's column. A table with exactly one row throws here; the
-                            ' catch below only shows the message.
+                            ' this project's column. A table with exactly one row throws here and
+                            ' the report is not shown.
                             ProjectRevenue = .Rows(0).Item("project1_idgl4") & ""
                             ProjectExpense = .Rows(1).Item("project1_idgl4") & ""
 
@@ -468,7 +468,7 @@ Partial Public Class frmReportFCSheet3
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -620,7 +620,7 @@ Partial Public Class frmReportFCSheet3
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

@@ -242,9 +242,8 @@ Partial Public Class frmReportFCSheet3
             End If
 
         Catch ex As Exception
-            ' Any error shows its message and stops here. Rows already added and amounts already
-            ' summed stay in the dataset and the totals.
-            MsgBox(ex.Message)
+            ' The error goes on to RefreshReport, which shows it and renders no report.
+            Throw
         End Try
     End Sub
 
@@ -403,7 +402,7 @@ Partial Public Class frmReportFCSheet3
                 Equity_Last(1) = Equity_Last(1) + undivided_profits
             End If
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -604,7 +603,7 @@ Partial Public Class frmReportFCSheet3
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

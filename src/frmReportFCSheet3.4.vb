@@ -203,10 +203,8 @@ Partial Public Class frmReportFCSheet3
 
 
         Catch ex As Exception
-            ' Rows already added to BalanceSheet and amounts already added to the totals stay in
-            ' place, so a failure partway leaves a partial report. The only sign of it is the
-            ' message box.
-            MsgBox(ex.Message)
+            ' The error goes on to RefreshReport, which shows it and renders no report.
+            Throw
         End Try
     End Sub
 
@@ -436,8 +434,8 @@ Partial Public Class frmReportFCSheet3
             End With
 
         Catch ex As Exception
-            ' Partial rows and totals remain after a failure here too.
-            MsgBox(ex.Message)
+            ' The error goes on to RefreshReport here too.
+            Throw
         End Try
     End Sub
 
@@ -621,8 +619,8 @@ Partial Public Class frmReportFCSheet3
 
 
         Catch ex As Exception
-            ' Rows and totals added before an exception are kept.
-            MsgBox(ex.Message)
+            ' The error goes on to RefreshReport.
+            Throw
         End Try
     End Sub
 

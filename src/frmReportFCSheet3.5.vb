@@ -220,11 +220,10 @@ Partial Public Class frmReportFCSheet3
                 Liabilities_Equity(4) = Liabilities_Equity(4) + current_surplus
                 Equity(4) = Equity(4) + current_surplus
             End If
-            ' If an exception is raised, the message box shows it and the method stops. Totals
-            ' already added before that point stay in place.
+            ' An exception goes on to RefreshReport, which shows it and renders no report.
             dt = Nothing
         Catch myerror As Exception
-            MsgBox(myerror.Message)
+            Throw
         End Try
     End Sub
 
@@ -374,11 +373,10 @@ Partial Public Class frmReportFCSheet3
                 Liabilities_Equity_Previous = Liabilities_Equity_Previous + current_surplus
                 Equity_Last(4) = Equity_Last(4) + current_surplus
             End If
-            ' If an exception is raised, the message box shows it, and any prior-period totals
-            ' already added stay in place.
+            ' An exception goes on to RefreshReport, which shows it and renders no report.
             dt = Nothing
         Catch myerror As Exception
-            MsgBox(myerror.Message)
+            Throw
         End Try
     End Sub
 
@@ -570,11 +568,10 @@ Partial Public Class frmReportFCSheet3
                 Liabilities_Equity(5) = Liabilities_Equity(5) + current_surplus
                 Equity(5) = Equity(5) + current_surplus
             End If
-            ' If an exception is raised, the message box shows it, and totals added before it stay
-            ' in place.
+            ' An exception goes on to RefreshReport, which shows it and renders no report.
             dt = Nothing
         Catch myerror As Exception
-            MsgBox(myerror.Message)
+            Throw
         End Try
     End Sub
 

@@ -345,7 +345,7 @@ Partial Public Class frmReportFCSheet3
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -493,7 +493,7 @@ Partial Public Class frmReportFCSheet3
 
             End With
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 #End Region

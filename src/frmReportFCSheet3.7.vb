@@ -364,7 +364,7 @@ Partial Public Class frmReportFCSheet3
             End If
             dt = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
     Private Sub ProcessData_Project9(ByVal column_position As Integer)
@@ -542,7 +542,7 @@ Partial Public Class frmReportFCSheet3
             End If
             dt = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

@@ -102,9 +102,8 @@ Partial Public Class frmReportFCSheet3
                     With dtUndividedProfits
                         If .Rows.Count > 0 Then
                             ' Row 0 of dtUndividedProfits must hold the surplus account and row 1
-                            ' the deficit account. With a single row the second read throws, the
-                            ' Catch shows the message after the account rows were already added,
-                            ' and no undivided profits row is written.
+                            ' the deficit account. With a single row the second read throws and
+                            ' the report is not shown.
                             idgl4Surplus = .Rows(0).Item("project9_idgl4") & ""
                             idgl4Deficit = .Rows(1).Item("project9_idgl4") & ""
                         End If
@@ -176,9 +175,8 @@ Partial Public Class frmReportFCSheet3
                 End If
             End With
         Catch ex As Exception
-            ' An exception only shows its message. Rows already added to BalanceSheet and amounts
-            ' already added to the totals stay in place, so the report can show a partial project.
-            MsgBox(ex.Message)
+            ' The error goes on to RefreshReport, which shows it and renders no report.
+            Throw
         End Try
     End Sub
 
@@ -345,7 +343,7 @@ Partial Public Class frmReportFCSheet3
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -483,7 +481,7 @@ Partial Public Class frmReportFCSheet3
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
