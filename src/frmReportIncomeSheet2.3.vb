@@ -246,7 +246,9 @@ Partial Public Class frmReportIncomeSheet2
             dsProject10_Last.Tables.Clear()
 
             Dim project_idx_array As Integer
+            ' As in FillData, each project has its own Try: a failure zeroes that project only.
             For project_idx_array = 0 To 9
+                Try
                 myCommand.CommandText = "select g.idgl4, g1.gl1_name,g2.gl2_name,g3.gl3_name, g.gl4_code,g.gl4_name,sum(td.debit) as total_debit, sum(td.credit) as total_credit, " & _
                         "g2.nolevel as gl2_nolevel, g3.nolevel as gl3_nolevel, g.debit " & _
                         "from trandet td left join tran t on td.idtran=t.idtran " & _
@@ -305,6 +307,15 @@ Partial Public Class frmReportIncomeSheet2
                 NetAfterUnrealized_Last(project_idx_array) = NetAfterGRF_Last(project_idx_array) + Net_Unrealized_Current_YTD_Balance_Last(project_idx_array)
 
                 Annualized_Last(project_idx_array) = (NetAfterGRF_Last(project_idx_array) * 12) / NumberOfMonths
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                    ProjectNetSurplus_Last(project_idx_array) = 0
+                    GRF_Current_YTD_Balance_Last(project_idx_array) = 0
+                    NetAfterGRF_Last(project_idx_array) = 0
+                    Net_Unrealized_Current_YTD_Balance_Last(project_idx_array) = 0
+                    NetAfterUnrealized_Last(project_idx_array) = 0
+                    Annualized_Last(project_idx_array) = 0
+                End Try
             Next
         Catch ex As Exception
             MsgBox(ex.Message)
