@@ -312,7 +312,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End If
             myTable = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -407,7 +407,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End If
             myTable = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -498,7 +498,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End If
             myTable = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

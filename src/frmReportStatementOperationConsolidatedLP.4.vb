@@ -257,7 +257,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -358,7 +358,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -459,7 +459,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -563,7 +563,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

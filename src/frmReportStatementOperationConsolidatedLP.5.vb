@@ -156,9 +156,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             dt = Nothing
 
         Catch ex As Exception
-            ' Any failure is only shown to the user. Rows and totals added before it stay in
-            ' place, so the report can come out partly filled.
-            MsgBox(ex.Message)
+            ' The error goes on to RefreshReport, which shows it and renders no report.
+            Throw
         End Try
     End Sub
 
@@ -284,9 +283,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             dt = Nothing
 
         Catch ex As Exception
-            ' As in ProcessData9, rows added before a failure are kept and the totals may be only
-            ' partly updated.
-            MsgBox(ex.Message)
+            ' As in ProcessData9, the error goes on to RefreshReport.
+            Throw
         End Try
     End Sub
 
@@ -415,7 +413,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -534,7 +532,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -654,7 +652,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             dt = Nothing
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

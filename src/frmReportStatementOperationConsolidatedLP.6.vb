@@ -102,8 +102,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 End If
             End With
         Catch ex As Exception
-            ' Only the message is shown. Rows and totals added before the failure stay in place.
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            ' The error goes on to RefreshReport, which shows it and renders no report.
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -179,7 +179,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -255,7 +255,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -331,7 +331,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -407,7 +407,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Throw
         End Try
     End Sub
 

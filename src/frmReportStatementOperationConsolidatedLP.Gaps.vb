@@ -150,7 +150,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -226,7 +226,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Throw
         End Try
     End Sub
 
