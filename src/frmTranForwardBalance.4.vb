@@ -279,11 +279,11 @@ Partial Public Class frmTranForwardBalance
                         myBindingSourceTranDet.EndEdit()
                         myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                        ' MoveLast makes Position point at the row just added, which is the row
-                        ' whose id GetLastID returns after the Update above.
+                        ' The id GetLastID returns after the Update above goes into the row just
+                        ' added (a sorted or searched grid's last position may be another row).
                         myBindingSourceTranDet.MoveLast()
 
-                        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position())
+                        With newrow2
                             Dim idtrandet As String = GetLastID()
                             If idtrandet <> 0 Then
                                 ' Interest and service fee lines are linked to the same loan
@@ -321,7 +321,7 @@ Partial Public Class frmTranForwardBalance
 
                         myBindingSourceTranDet.MoveLast()
 
-                        With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position())
+                        With newrow2
                             Dim idtrandet As String = GetLastID()
                             If idtrandet <> 0 Then
                                 Call TrandetLoanAdd(idtrandet, fSelectLoanPostedRelease.Idloan_return)
