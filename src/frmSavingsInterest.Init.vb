@@ -801,7 +801,7 @@ Partial Public Class frmSavingsInterest
 
             'month for the month
             myCommand.CommandText = "" _
-                  & "SELECT t.doc_date, td.credit, td.debit FROM trandet td " _
+                  & "SELECT t.doc_date, sum(td.credit) as credit, sum(td.debit) as debit FROM trandet td " _
                   & "LEFT JOIN tran t on t.idtran=td.idtran " _
                   & "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " _
                   & "WHERE tl.idaccount_register=@idaccount_register " _
