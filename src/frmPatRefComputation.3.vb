@@ -244,6 +244,7 @@ Partial Public Class frmPatRefComputation
                                 If client_closed = True Then
                                     dRow.Item("excluded") = True
                                     dRow.Item("average") = 0
+                                    total_average_daily_balance = 0
                                 End If
                             End If
                             dRow.Item("closed") = (client_closed)
