@@ -602,7 +602,7 @@ Partial Public Class frmTranCashCollectionReprint
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
             ' On failure, only the in-memory header row is removed.
-            myDataSetTran.Tables(0).Rows.Remove(dbrowTran)
+            If dbrowTran.RowState <> DataRowState.Detached Then myDataSetTran.Tables(0).Rows.Remove(dbrowTran)
         Finally
             Me.Cursor = Cursors.Default
         End Try
