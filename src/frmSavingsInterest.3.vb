@@ -50,11 +50,14 @@ Partial Public Class frmSavingsInterest
         If dgvData.RowCount = 0 Then Exit Sub
         If id = "" Then Exit Sub
 
+        Dim trans As MySqlTransaction = Nothing
         Try
             ' vbDefaultButton2 makes "No" the default button, so pressing Enter cancels the
             ' posting.
             If MsgBox("Continue posting the Savings Interest?", vbDefaultButton2 + vbYesNo, Me.Text) = vbNo Then Exit Sub
             DisableButtons()
+            trans = myCommand.Connection.BeginTransaction()
+            myCommand.Transaction = trans
 
             Dim credit As Double = 0
             Dim totalCredit As Double = 0
@@ -160,6 +163,8 @@ Partial Public Class frmSavingsInterest
             myDataSetTran.Tables(0).Rows(0).Item("posted") = True
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            trans.Commit()
+            trans = Nothing
 
             'Add to Audit Trail
             audit_doc_date = Format(dtPostingDate.Value, "yyyy-MM-dd")
@@ -170,8 +175,15 @@ Partial Public Class frmSavingsInterest
 
             lblMode.Text = "Posting successful"
         Catch ex As Exception
+            If trans IsNot Nothing Then
+                Try
+                    trans.Rollback()
+                Catch
+                End Try
+            End If
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
+            myCommand.Transaction = Nothing
             ' Cursor and buttons are restored on every exit, including when the user answers "No".
             Me.Cursor = Cursors.Default
             EnableButtons()

@@ -10,6 +10,7 @@ Partial Public Class frmSavingsInterestNew
         If dgvData.RowCount = 0 Then Exit Sub
         If id = "" Then Exit Sub
 
+        Dim trans As MySqlTransaction = Nothing
         Try
 
             ' Check with the user define to proceed
@@ -19,6 +20,8 @@ Partial Public Class frmSavingsInterestNew
 
             ' DoEvents runs inside the loop below, and the buttons are re-enabled only in Finally.
             DisableButtons()
+            trans = myCommand.Connection.BeginTransaction()
+            myCommand.Transaction = trans
 
             Dim cnt As Integer
             Dim item_count As Integer
@@ -151,6 +154,8 @@ Partial Public Class frmSavingsInterestNew
             ' EndEdit commits the pending row edit, so Update sees the posted flag and writes it.
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            trans.Commit()
+            trans = Nothing
 
 
             audit_doc_date = Format(dtPostingDate.Value, "yyyy-MM-dd")
@@ -165,9 +170,16 @@ Partial Public Class frmSavingsInterestNew
 
         Catch ex As Exception
 
+            If trans IsNot Nothing Then
+                Try
+                    trans.Rollback()
+                Catch
+                End Try
+            End If
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
 
         Finally
+            myCommand.Transaction = Nothing
 
             ' Finally also runs when the user answers No. In that case EnableButtons is called
             ' although DisableButtons was not.
