@@ -244,10 +244,8 @@ Partial Public Class frmSavingsInterestNew
             "WHERE tl.idaccount_register=@idaccount_register " & _
             "AND td.idgl4=@idgl4 " & _
             "AND t.posted='1' " & _
-            "AND month(t.doc_date) >=@start_month " & _
-            "AND year(t.doc_date) >=@start_year " & _
-            "AND month(t.doc_date) <=@end_month " & _
-            "AND year(t.doc_date) <=@end_year " & _
+            "AND (year(t.doc_date)*12+month(t.doc_date)) >=(@start_year*12+@start_month) " & _
+            "AND (year(t.doc_date)*12+month(t.doc_date)) <=(@end_year*12+@end_month) " & _
             "ORDER BY t.doc_date, t.last_update "
             myCommand.Parameters.Clear()
             myCommand.Parameters.AddWithValue("@idaccount_register", idaccount_register)
