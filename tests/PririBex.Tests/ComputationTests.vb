@@ -530,4 +530,81 @@ Public Class ComputationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SavingsInterestCountsEveryPostingOfADay()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient(False)
+        Dim code As String = Unique("D")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        ' 1,000 before January, then 100 and 200 on 21 January: 20 days at 1,000 and 11 at 1,300.
+        For Each line As Object() In {New Object() {#12/15/2025#, 1000D}, New Object() {#1/21/2026#, 100D}, New Object() {#1/21/2026#, 200D}}
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,0)", ProjectID, line(0))
+            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,@p2)", idgl4, idclient, line(1))
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", idaccount)
+        Next
+
+        Dim main As MDIParent1 = MainWindow()
+        ' Savings Interest and Savings Interest - 2.
+        For Each screen As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("SavingsInterestToolStripMenuItem_Click", GetType(frmSavingsInterestNew)),
+                                                             New KeyValuePair(Of String, Type)("SavingsInterest2ToolStripMenuItem_Click", GetType(frmSavingsInterest))}
+            Raise(main, screen.Key)
+            Dim f As Form = main.MdiChildren.First(Function(c) c.GetType() Is screen.Value)
+            Try
+                ShowAccounts(idgl4, code, CType(Field(f, "ComboBoxSavingsDeposit"), ComboBox), CType(Field(f, "cboAccountRegister"), ComboBox), CType(Field(f, "cboInterestExpense"), ComboBox))
+                ProcessMonthAt12(f)
+                Dim r As DataRow = CType(Field(f, "myDataSetSavings"), DataSet).Tables(0).Select("idaccount_register='" & idaccount.ToString() & "'")(0)
+                Assert.Equal(1106.45, CDbl(r("average")))
+            Finally
+                f.Close()
+            End Try
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PatronageRefundLeavesOutAClosedMember()
+        EnsureAdmin()
+        Dim member As Object = NewClient(False)
+        Exec("UPDATE client SET closed=1 WHERE idclient=@p0", member)
+        Dim code As String = Unique("X")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idint As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, interest, interest_dim) VALUES (@p0,@p1,@p1,1,1,@p2,@p2)", ProjectID, code & "L", idint)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, posted, released, closed) VALUES (@p0,@p1,(SELECT idgl4 FROM gl4 WHERE gl4_code=@p2),1,1,0)", ProjectID, member, code & "L")
+        ' Interest paid in June 2019 by a closed member only.
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2019-06-10',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,150)", idint, member)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='PATRONAGE REFUND'", ProjectID, code & "A")
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='PATRONAGE REFUND'", ProjectID, code & "B")
+
+        Dim main As MDIParent1 = MainWindow()
+        ' Patronage Refund Computation, and its No Reference screen.
+        For Each screen As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("PatronageRefundComputationToolStripMenuItem_Click", GetType(frmPatRefComputation)),
+                                                             New KeyValuePair(Of String, Type)("PatronageRefundComputationNoReferenceToolStripMenuItem_Click", GetType(frmPatRefComputationNoReference))}
+            Raise(main, screen.Key)
+            Dim f As Form = main.MdiChildren.First(Function(c) c.GetType() Is screen.Value)
+            Try
+                CType(Field(f, "dtMonthEndDate"), DateTimePicker).Value = #6/1/2019#
+                CType(Field(f, "NumericUpDownNumberMonths"), NumericUpDown).Value = 1
+                CType(Field(f, "CheckBoxExcludeclosed"), CheckBox).Checked = True
+                PickDocument(Of frmSelectDocumentUnused)(code & If(screen.Value Is GetType(frmPatRefComputation), "A", "B"))
+                Raise(f, "btnSelectDocument_Click")
+                CType(Field(f, "TextBoxAllocatedIncome"), TextBox).Text = "300"
+                Raise(f, "btnProcess_Click")
+                ' The closed member is listed, excluded, with no average and no refund; the totals count
+                ' the closed members (those of earlier runs too: all of that month's are closed).
+                Dim rows As DataTable = CType(Field(f, "myDataSetDividend"), DataSet).Tables(0)
+                Dim r As DataRow = rows.Select("idclient='" & member.ToString() & "'")(0)
+                Assert.True(CBool(r("excluded")))
+                Assert.Equal(0.0, CDbl(r("average")))
+                Assert.Equal(0.0, CDbl(r("patref")))
+                Assert.True(CStr(rows.Rows.Count) = CType(Field(f, "TextBoxClosedItems"), TextBox).Text, MessagesText())
+            Finally
+                f.Close()
+            End Try
+        Next
+    End Sub
+
 End Class
