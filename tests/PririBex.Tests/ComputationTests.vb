@@ -607,4 +607,43 @@ Public Class ComputationTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub SavingsInterestQuarterOverAYearEndFindsItsLowestBalance()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient(False)
+        Dim code As String = Unique("Y")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        ' 1,000 before the quarter November to January, 600 withdrawn on 10 December.
+        For Each line As Object() In {New Object() {#10/10/2025#, 0D, 1000D}, New Object() {#12/10/2025#, 600D, 0D}}
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,0)", ProjectID, line(0))
+            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,@p2,@p3)", idgl4, idclient, line(1), line(2))
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", idaccount)
+        Next
+
+        Dim main As MDIParent1 = MainWindow()
+        For Each screen As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("SavingsInterestToolStripMenuItem_Click", GetType(frmSavingsInterestNew)),
+                                                             New KeyValuePair(Of String, Type)("SavingsInterest2ToolStripMenuItem_Click", GetType(frmSavingsInterest)),
+                                                             New KeyValuePair(Of String, Type)("SavingsInterest3ToolStripMenuItem_Click", GetType(frmSavingsInterest3))}
+            Raise(main, screen.Key)
+            Dim f As Form = main.MdiChildren.First(Function(c) c.GetType() Is screen.Value)
+            Try
+                ShowAccounts(idgl4, code, CType(Field(f, "ComboBoxSavingsDeposit"), ComboBox), CType(Field(f, "cboAccountRegister"), ComboBox), CType(Field(f, "cboInterestExpense"), ComboBox))
+                CType(Field(f, "RadioButtonQuarterly"), RadioButton).Checked = True
+                CType(Field(f, "rbLowestBalance"), RadioButton).Checked = True
+                CType(Field(f, "dtMonthEndDate"), DateTimePicker).Value = #11/15/2025#
+                CType(Field(f, "txtInterestPerAnnum"), TextBox).Text = "12"
+                CType(Field(f, "txtMinimumBalanceToCompute"), TextBox).Text = "100"
+                CType(Field(f, "chkComputeDormant"), CheckBox).Checked = True
+                CType(Field(f, "btnProcess"), Button).PerformClick()
+                Dim r As DataRow = CType(Field(f, "myDataSetSavings"), DataSet).Tables(0).Select("idaccount_register='" & idaccount.ToString() & "'")(0)
+                Assert.Equal(400.0, CDbl(r("lowest")))
+            Finally
+                f.Close()
+            End Try
+        Next
+    End Sub
+
 End Class
