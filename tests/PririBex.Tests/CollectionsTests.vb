@@ -63,9 +63,9 @@ Public Class CollectionsTests
         Return NewCollection(Of frmTranCashCollection3)(main)
     End Function
 
-    Private Shared Function NewCollection(Of T As Form)(ByVal main As MDIParent1) As T
+    Private Shared Function NewCollection(Of T As Form)(ByVal main As MDIParent1, Optional ByVal item As String = "CashCollectionToolStripMenuItem_Click") As T
         EnsureSystemDate()
-        Raise(main, "CashCollectionToolStripMenuItem_Click")
+        Raise(main, item)
         Application.DoEvents()
         Dim f As T = main.MdiChildren.OfType(Of T)().First()
         Exec("INSERT INTO collector (surname, firstname, closed) VALUES ('COLLECTOR',@p0,0)", Unique("C"))
@@ -437,6 +437,26 @@ Public Class CollectionsTests
             Messages.Clear()
             Raise(f, "ButtonCustomPrint_Click")
             Assert.Contains("Not Activated.", MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CashCollectionWithReprintOffersToSaveBeforeItRefreshes()
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        Dim f As frmTranCashCollectionReprint = NewCollection(Of frmTranCashCollectionReprint)(main, "CashCollectionWithReprintToolStripMenuItem_Click")
+        Try
+            Dim idtran As Integer = CInt(Field(f, "IDTran"))
+            Assert.True(idtran > 0, MessagesText())
+            ' The account's payment typed, not saved, and Refresh pressed: the screen offers to save it.
+            PayLoanAndAccount(f, m, 70)
+            MessageAnswer = DialogResult.Yes
+            Messages.Clear()
+            Raise(f, "btnRefreshData_Click")
+            Assert.Contains("haven't been saved", MessagesText())
+            Assert.Equal(70D, CDec(Scalar("SELECT credit FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, m.account_gl)))
         Finally
             f.Close()
         End Try
