@@ -439,6 +439,7 @@ Partial Public Class frmBalanceEdit
 
             ' The decimal-only key filter is attached only when the debit or credit cell is the
             ' one being edited. Other cells accept any key.
+            RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
             If dataGrid.CurrentRow.Cells("debit").Selected Or _
                 dataGrid.CurrentRow.Cells("credit").Selected Then
                 AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress

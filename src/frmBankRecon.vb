@@ -524,6 +524,7 @@ Public Class frmBankRecon
                 tb = CType(e.Control, TextBox)
                 ' The decimal-only key filter is attached only when editing starts on the
                 ' bank_amount cell.
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("bank_amount").Selected Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If

@@ -308,6 +308,7 @@ Partial Public Class frmTranBilling2
                 Dim tb As TextBox = CType(e.Control, TextBox)
 
                 ' Only the three amount columns get the decimal-only key filter.
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("arrears").Selected Or .CurrentRow.Cells("current_billing").Selected Or .CurrentRow.Cells("billing").Selected Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If

@@ -307,6 +307,7 @@ Partial Public Class frmTranBilling3
             With DataGridViewBillDetails
                 tb = CType(e.Control, TextBox)
                 ' Only amount cells get the numeric-only key filter.
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("arrears").Selected = True Or _
                     .CurrentRow.Cells("current_billing").Selected = True Or _
                     .CurrentRow.Cells("billing").Selected = True Then

@@ -549,6 +549,7 @@ Partial Public Class frmTranCashCollectionReprint
 
                 ' The decimal-only key filter is attached when editing starts in a debit or credit
                 ' cell.
+                RemoveHandler dgvtxtbox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected Or .CurrentRow.Cells("credit").Selected Then
                     AddHandler dgvtxtbox.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If

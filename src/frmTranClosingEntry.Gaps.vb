@@ -455,6 +455,7 @@ Partial Public Class frmTranClosingEntry
             With dgvTranDet
                 ' Routes keystrokes of the debit and credit editors through
                 ' TextBox_DecimalNumberOnly_KeyPress.
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If

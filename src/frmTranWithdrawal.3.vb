@@ -505,6 +505,7 @@ Partial Public Class frmTranWithdrawal
         If TypeOf e.Control Is TextBox Then
             With dgvTranDet
                 Dim tb As TextBox = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected Or .CurrentRow.Cells("credit").Selected Then
                     ' Only the debit and credit cells get the decimal-only key filter.
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress

@@ -464,6 +464,7 @@ Partial Public Class frmTranWithdrawalHoldOut
                 Dim tb As TextBox = CType(e.Control, TextBox)
 
                 ' Debit and credit cells are limited to decimal number keys while being edited.
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected Or .CurrentRow.Cells("credit").Selected Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If

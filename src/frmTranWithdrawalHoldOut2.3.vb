@@ -503,6 +503,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
             Dim tb As TextBox
             With dgvTranDet
                 tb = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected Or .CurrentRow.Cells("credit").Selected Then
                     ' Digit-only key filtering is attached only when the edit starts in the debit
                     ' or credit column.

@@ -197,6 +197,7 @@ Partial Public Class frmTranZALVATIA
             With dgvTranDet
                 Dim tb As TextBox = e.Control
                 ' Digit filtering is hooked only when the debit or credit cell is being edited.
+                RemoveHandler tb.KeyPress, AddressOf Module1.TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf Module1.TextBox_DecimalNumberOnly_KeyPress
                 End If

@@ -337,6 +337,7 @@ Partial Public Class frmTranZALVATIA_View
             With dgvTranDet
                 Dim tb As TextBox = CType(e.Control, TextBox)
                 ' Attach the KeyPress event handler and specify the condition as shown below
+                RemoveHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 If .CurrentRow.Cells("debit").Selected = True Or .CurrentRow.Cells("credit").Selected = True Then
                     AddHandler tb.KeyPress, AddressOf TextBox_DecimalNumberOnly_KeyPress
                 End If
