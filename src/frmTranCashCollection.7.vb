@@ -145,8 +145,10 @@ Partial Public Class frmTranCashCollection
 
         Catch myException As Exception
             MsgBox(ErrorMessage(myException), vbExclamation + MsgBoxStyle.OkOnly, Me.Text)
-            ' On any failure the new row is dropped from the local table.
-            myDataSetTran.Tables(0).Rows.Remove(newRow)
+            ' On failure a new row that was added but not yet saved is dropped from the local table.
+            If newRow.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(newRow)
+            End If
         Finally
             Cursor = Cursors.Default
         End Try
