@@ -863,7 +863,7 @@ Partial Public Class frmTranCashCollection2
                 ' sums below. This keeps an earlier balancing line out of the new total.
                 BRStat = GetCashOnHand()
                 position = myBindingSourceTranDet.Find("idgl4", BRStat.idgl4)
-                If position > 0 Then
+                If position >= 0 Then
                     myBindingSourceTranDet.Position = position
                     myBindingSourceTranDet.RemoveCurrent()
                     myBindingSourceTranDet.EndEdit()
@@ -875,7 +875,7 @@ Partial Public Class frmTranCashCollection2
                 If CheckBoxSelectOtherCash.Checked = True Then
                     BRStat = GetCashOnHand_Other(ComboBoxOtherCash.SelectedValue)
                     position_other_cash = myBindingSourceTranDet.Find("idgl4", BRStat.idgl4)
-                    If position_other_cash > 0 Then
+                    If position_other_cash >= 0 Then
                         myBindingSourceTranDet.Position = position_other_cash
                         myBindingSourceTranDet.RemoveCurrent()
                         myBindingSourceTranDet.EndEdit()

@@ -177,7 +177,7 @@ Partial Public Class frmTranCashCollection3
                 If CheckBoxSelectOtherCash.Checked = True Then
                     BRStat = GetCashOnHand_Other(ComboBoxOtherCash.SelectedValue)
                     position_other_cash = myBindingSourceTranDet.Find("idgl4", BRStat.idgl4)
-                    If position_other_cash > 0 Then
+                    If position_other_cash >= 0 Then
                         myBindingSourceTranDet.Position = position_other_cash
                         myBindingSourceTranDet.RemoveCurrent()
                         myBindingSourceTranDet.EndEdit()
