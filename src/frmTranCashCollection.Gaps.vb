@@ -434,7 +434,9 @@ Partial Public Class frmTranCashCollection
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    .Item("idtrandet") = GetLastID()
+                    If IsDBNull(.Item("idtrandet")) Then
+                        .Item("idtrandet") = GetLastID()
+                    End If
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
