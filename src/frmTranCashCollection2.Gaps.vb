@@ -562,6 +562,7 @@ Partial Public Class frmTranCashCollection2
         Dim doc_num_new As String = Nothing 'so that it wont require to be initialized
         ' The row is created before the Try so the Catch can remove it.
         Dim row As DataRow = myDataSetTran.Tables(0).NewRow
+        Dim header_saved As Boolean = False
         Try
             If Not (gbAdminStatus = True Or AddRight = True) Then Exit Try
 
@@ -610,6 +611,7 @@ Partial Public Class frmTranCashCollection2
 
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            header_saved = True
             ' The id of the header row just inserted links the document to the current collector.
             Dim newidtran As String = GetLastID()
 
@@ -640,8 +642,10 @@ Partial Public Class frmTranCashCollection2
             Else
                 MsgBox(ex.Message)
             End If
-            myDataSetTran.Tables(0).Rows.Remove(row)
-            DocumentUnUsed(iddoc_num_new)
+            If Not header_saved Then
+                If row.RowState <> DataRowState.Detached Then myDataSetTran.Tables(0).Rows.Remove(row)
+                DocumentUnUsed(iddoc_num_new)
+            End If
         Finally
             Me.Cursor = Cursors.Default
 
