@@ -174,7 +174,7 @@ Partial Public Class frmTranCashCollection2
 
                 ' An interest line is added when either the regular or the declining interest code
                 ' is set.
-                If (orow.Interest_code <> "") = True Or (orow.Interest_code_dim <> "") = True Then
+                If (orow.Interest_code <> "" And Not mDim) = True Or (orow.Interest_code_dim <> "" And mDim) = True Then
 
                     Dim myrow As DataRow
                     myrow = myDataSetTranDet.Tables(0).NewRow
@@ -406,7 +406,7 @@ Partial Public Class frmTranCashCollection2
                 Dim orow As LOAN_PAYMENTS_ITEMS
                 orow = GetLoanInterest_ServiceFee(mIdGl)
 
-                If (orow.Interest_code <> "") = True Or (orow.Interest_code_dim <> "") = True Then
+                If (orow.Interest_code <> "") = True Then
 
                     Dim myrow As DataRow
                     myrow = myDataSetTranDet.Tables(0).NewRow

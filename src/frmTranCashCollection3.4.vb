@@ -131,7 +131,7 @@ Partial Public Class frmTranCashCollection3
 
                 ' An interest line is added when either the normal or the diminishing interest
                 ' account exists for the loan's GL account.
-                If val.Interest_code <> "" Or val.Interest_code_dim <> "" Then
+                If (val.Interest_code <> "" And Not diminishing_return) Or (val.Interest_code_dim <> "" And diminishing_return) Then
 
                     Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
 
@@ -188,7 +188,7 @@ Partial Public Class frmTranCashCollection3
                 End If
 
                 'If add on = true then there is no data
-                If val.Service_Fee_code <> "" Or val.Service_Fee_code_dim <> "" Then
+                If (val.Service_Fee_code <> "" And Not diminishing_return) Or (val.Service_Fee_code_dim <> "" And diminishing_return) Then
                     Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
                     newrowInterest = myDataSetTranDet.Tables(0).NewRow()
                     newrowInterest.Item("idtran") = IDTran
