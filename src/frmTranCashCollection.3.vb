@@ -45,6 +45,8 @@ Partial Public Class frmTranCashCollection
     Dim CollectorID As Integer = 0
     Dim Client_INFO As New ModuleStructures.CLIENT_INFO
     Dim IDTran As Integer = 0
+    ' Set by CheckforChanges when the user chose to save and the save did not succeed.
+    Private SaveFailed As Boolean = False
 
     ''' <summary>
     ''' Picker forms are created once with the screen and reused for every lookup.
@@ -382,6 +384,7 @@ Partial Public Class frmTranCashCollection
         Try
 
             CheckforChanges()
+            If SaveFailed = True Then Exit Sub
 
             MDIParent1.StatusInitial.Text = "Loading. Please wait..."
             Me.Cursor = Cursors.WaitCursor
@@ -613,6 +616,7 @@ Partial Public Class frmTranCashCollection
     ''' </summary>
     Private Sub CheckforChanges()
         Try
+            SaveFailed = False
 
             If Not (gbAdminStatus Or AddRight) Then Exit Sub
 
@@ -626,6 +630,7 @@ Partial Public Class frmTranCashCollection
             If myDataSetExp.HasChanges = True Or myDataSetTran.HasChanges = True Or myDataSetTranDet.HasChanges = True Or myDataSetCheck.HasChanges = True Then
                 If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Text) = MsgBoxResult.Yes Then
                     SaveDataTable()
+                    SaveFailed = myDataSetExp.HasChanges Or myDataSetTran.HasChanges Or myDataSetTranDet.HasChanges Or myDataSetCheck.HasChanges
                 End If
             End If
 

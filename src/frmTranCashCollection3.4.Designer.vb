@@ -25,6 +25,8 @@ Partial Class frmTranCashCollection3
 
     Dim DocType_ID As String = ""
     Dim CollectorID As Integer = 0 'user idusers
+    ' Set by CheckforChanges when the user chose to save and the save did not succeed.
+    Private SaveFailed As Boolean = False
     Dim Client_INFO As New ModuleStructures.CLIENT_INFO
     Dim IDTran As Integer = 0
 
@@ -309,6 +311,7 @@ Partial Class frmTranCashCollection3
     Private Sub TextBoxDocNumID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxDocNumID.TextChanged
         Try
             CheckforChanges()
+            If SaveFailed = True Then Exit Sub
             lblStatus.Text = "Loading. Please wait..."
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
@@ -481,6 +484,7 @@ Partial Class frmTranCashCollection3
 
     Private Sub CheckforChanges()
         Try
+            SaveFailed = False
             If gbAdminStatus = False And AddRight = False Then Exit Sub
             If CheckBoxPosted.Checked = True Then Exit Sub 'prevents modification of datagridview 
 
@@ -491,7 +495,7 @@ Partial Class frmTranCashCollection3
             If myDataSetExp.HasChanges() Or myDataSetTran.HasChanges() Or myDataSetTranDet.HasChanges() Or myDataSetCheck.HasChanges() Then
                 Dim response As Integer = MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, Me.Text)
                 If response = vbYes Then
-                    SaveDataTable()
+                    SaveFailed = Not SaveDataTable()
                 End If
             End If
 
