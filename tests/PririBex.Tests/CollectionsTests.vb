@@ -461,4 +461,50 @@ Public Class CollectionsTests
             f.Close()
         End Try
     End Sub
+
+    ''' <summary>Changing the account of a line already saved keeps that line's own id: its
+    ''' second save must not go to the line saved last (GetLastID after an update).</summary>
+    <Theory>
+    <InlineData(1, 1)>
+    <InlineData(0, 1)>
+    <InlineData(0, 0)>
+    Public Sub CashCollectionChangesTheAccountOfASavedLineOnly(ByVal collection_3 As Integer, ByVal collection_2 As Integer)
+        Dim main As MDIParent1 = MainWindow()
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
+        Dim f As Form
+        If collection_3 = 1 Then
+            f = NewCollection(Of frmTranCashCollection3)(main)
+        ElseIf collection_2 = 1 Then
+            f = NewCollection(Of frmTranCashCollection2)(main)
+        Else
+            f = NewCollection(Of frmTranCashCollection)(main)
+        End If
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
+        Try
+            Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            Dim gl_a As String = NewGL("FEES"), gl_b As String = NewGL("FINES"), gl_c As String = NewGL("OTHER INCOME")
+            Dim setGL = Sub(idgl4 As String)
+                            Dim code As String = CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", idgl4))
+                            OnDialog(Of frmSelectGL)(Sub(d) Later(Sub() SearchAndSelect(d, code, "FillData", "ButtonSelect")))
+                            Raise(f, "ToolStripButtonGL_Click")
+                        End Sub
+            ' Line A, then line B: each is saved when its account is picked.
+            ClickLastLine(grid)
+            setGL(gl_a)
+            Raise(f, "ToolStripButtonAddTranDet_Click")
+            ClickLastLine(grid)
+            setGL(gl_b)
+            Dim id_a As String = CStr(Lines(f).Select("idgl4=" & gl_a)(0)("idtrandet"))
+            Dim id_b As String = CStr(Lines(f).Select("idgl4=" & gl_b)(0)("idtrandet"))
+            ' Line A is given another account.
+            grid.CurrentCell = grid.Rows(Lines(f).Rows.IndexOf(Lines(f).Select("idgl4=" & gl_a)(0))).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            setGL(gl_c)
+            Assert.Equal(id_a, CStr(Lines(f).Select("idgl4=" & gl_c)(0)("idtrandet")))
+            Assert.Equal(CInt(gl_c), CInt(Scalar("SELECT idgl4 FROM trandet WHERE idtrandet=@p0", id_a)))
+            Assert.Equal(CInt(gl_b), CInt(Scalar("SELECT idgl4 FROM trandet WHERE idtrandet=@p0", id_b)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
