@@ -224,7 +224,12 @@ Partial Public Class frmTranCashCollection
                 myBindingSourceCheck.EndEdit()
                 myAdapterCheck.Update(myDataSetCheck.Tables(0))
 
-                Dim idcheck_in As String = GetLastID()
+                Dim idcheck_in As String
+                If IsDBNull(row.Cells("idcheck_in").Value) Then
+                    idcheck_in = GetLastID()
+                Else
+                    idcheck_in = row.Cells("idcheck_in").Value.ToString
+                End If
                 If Not idcheck_in = 0 Then
                     row.Cells("idcheck_in").Value = idcheck_in
                 End If
@@ -236,7 +241,7 @@ Partial Public Class frmTranCashCollection
                 ' For example, credits of 1,250.50 and 300.25 give 1,550.75.
                 For Each row_trandet As DataGridViewRow In dgvTranDet.Rows
                     amount = row_trandet.Cells("credit").Value
-                    If IsDBNull(row_trandet.Cells("idcheck").Value) AndAlso amount > 0 Then
+                    If IsDBNull(row_trandet.Cells("idcheck").Value) AndAlso amount > 0 AndAlso CDbl(idcheck_in) <> 0 Then
                         row_trandet.Cells("check_in").Value = fSelectBankBranch.check_type_return
                         row_trandet.Cells("idcheck").Value = idcheck_in
                         total += row_trandet.Cells("credit").Value

@@ -219,7 +219,7 @@ Partial Public Class frmTranCashCollection2
                     ' of 200.00.
                     For Each dgvrow As DataGridViewRow In dgvTranDet.Rows
                         Dim credit As Double = dgvrow.Cells("credit").Value
-                        If IsDBNull(dgvrow.Cells("idcheck").Value) AndAlso credit > 0 Then
+                        If IsDBNull(dgvrow.Cells("idcheck").Value) AndAlso credit > 0 AndAlso CDbl(lastid_checkin) <> 0 Then
                             dgvrow.Cells("check_in").Value = fSelectBankBranch.check_type_return
                             dgvrow.Cells("idcheck").Value = lastid_checkin
                             total_check = total_check + dgvrow.Cells("credit").Value
