@@ -507,4 +507,53 @@ Public Class CollectionsTests
             f.Close()
         End Try
     End Sub
+
+    ''' <summary>A check whose branch is picked again (a new branch added in the picker) keeps its
+    ''' own id: the last id read after its update is the new branch's, not the check's.</summary>
+    <Theory>
+    <InlineData(1, 1)>
+    <InlineData(0, 1)>
+    <InlineData(0, 0)>
+    Public Sub CheckPaymentKeepsItsIdWhenItsBranchIsPickedAgain(ByVal collection_3 As Integer, ByVal collection_2 As Integer)
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
+        Dim f As Form
+        If collection_3 = 1 Then
+            f = NewCollection(Of frmTranCashCollection3)(main)
+        ElseIf collection_2 = 1 Then
+            f = NewCollection(Of frmTranCashCollection2)(main)
+        Else
+            f = NewCollection(Of frmTranCashCollection)(main)
+        End If
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
+        Try
+            PayLoanAndAccount(f, m, 50)
+            Dim checks As DataGridView = CType(Field(f, "dgvCheck"), DataGridView)
+            Raise(f, "ToolStripButtonAddCheck_Click")
+            ' In each picker: Add, the new row's name, Save, Select.
+            Dim addNew = Sub(picker As Type, name As String)
+                             Dim column As String = If(picker Is GetType(frmSelectBank), "bankname", "branch")
+                             Dim add As Action(Of Form) = Sub(d) Later(Sub()
+                                                                           CType(Field(d, "ToolStripButtonAddNewBank"), ToolStripButton).PerformClick()
+                                                                           CType(CType(Field(d, "myBindingSource"), BindingSource).Current, DataRowView)(column) = name
+                                                                           CType(Field(d, "ButtonSave"), Button).PerformClick()
+                                                                           CType(Field(d, "ButtonSelect"), Button).PerformClick()
+                                                                       End Sub)
+                             If picker Is GetType(frmSelectBank) Then OnDialog(Of frmSelectBank)(add) Else OnDialog(Of frmSelectBankBranch)(add)
+                             Raise(f, If(picker Is GetType(frmSelectBank), "ToolStripButtonBankCheck_Click", "ToolStripButtonBankBranchCheck_Click"))
+                             Assert.True(name.Equals(checks.CurrentRow.Cells(column).Value), MessagesText())
+                         End Sub
+            addNew(GetType(frmSelectBank), m.code & "BANK")
+            addNew(GetType(frmSelectBankBranch), m.code & "FIRST")
+            Dim idcheck_in As String = CStr(checks.CurrentRow.Cells("idcheck_in").Value)
+            addNew(GetType(frmSelectBankBranch), m.code & "SECOND")
+            Assert.Equal(idcheck_in, CStr(checks.CurrentRow.Cells("idcheck_in").Value))
+            Assert.Equal(m.code & "SECOND", CStr(Scalar("SELECT b.branch FROM check_in c JOIN bank_branch b ON c.idbank_branch=b.idbank_branch WHERE c.idcheck_in=@p0", idcheck_in)))
+            Assert.Equal(2, Lines(f).Select("idcheck=" & idcheck_in).Length)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
