@@ -637,7 +637,7 @@ out:
             ' DefaultButton2 makes No the default, so Enter does not confirm the delete.
             Dim Msg As Integer = MsgBox("Do you want to DELETE this item?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text)
             If Msg = 6 Then
-                strIDcheck_in_ = ""
+                strIDcheck_in_ = Nothing
                 If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) = False Then
                     strIDcheck_in_ = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")
                 End If
