@@ -485,6 +485,8 @@ Public Class CollectionsTests
             Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
             Dim gl_a As String = NewGL("FEES"), gl_b As String = NewGL("FINES"), gl_c As String = NewGL("OTHER INCOME")
             Dim setGL = Sub(idgl4 As String)
+                            ' A picker opened again is answered once the watcher has seen it closed.
+                            Threading.Thread.Sleep(200)
                             Dim code As String = CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", idgl4))
                             OnDialog(Of frmSelectGL)(Sub(d) Later(Sub() SearchAndSelect(d, code, "FillData", "ButtonSelect")))
                             Raise(f, "ToolStripButtonGL_Click")
@@ -534,6 +536,8 @@ Public Class CollectionsTests
             Raise(f, "ToolStripButtonAddCheck_Click")
             ' In each picker: Add, the new row's name, Save, Select.
             Dim addNew = Sub(picker As Type, name As String)
+                             ' A picker opened again is answered once the watcher has seen it closed.
+                             Threading.Thread.Sleep(200)
                              Dim column As String = If(picker Is GetType(frmSelectBank), "bankname", "branch")
                              Dim add As Action(Of Form) = Sub(d) Later(Sub()
                                                                            CType(Field(d, "ToolStripButtonAddNewBank"), ToolStripButton).PerformClick()
