@@ -118,8 +118,8 @@ Public Class frmPrintingCustomPassbookAccounts
             page_2_line = printing_para.page_2
             center_fold = printing_para.center_fold
             starting_line = printing_para.starting_line
-            ' ProcessData2 catches its own errors. A failure part way through leaves the rows
-            ' already added, and the report still shows them.
+            ' ProcessData2 catches its own errors. A failure part way through empties the table,
+            ' so the report shows no partial passbook.
             ProcessData2()
 
             header_line = False ' reset
@@ -455,6 +455,7 @@ Public Class frmPrintingCustomPassbookAccounts
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookAccounts").Clear()
         End Try
 
 

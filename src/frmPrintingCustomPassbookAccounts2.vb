@@ -533,6 +533,7 @@ Public Class frmPrintingCustomPassbookAccounts2
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookAccounts").Clear()
         End Try
     End Sub
     ''' <summary>

@@ -418,6 +418,7 @@ Public Class frmPrintingCustomPassbookLoans3h
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookLoans").Clear()
         End Try
 
 

@@ -401,6 +401,7 @@ Public Class frmPrintingCustomPassbookLoansDALRENO
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables(0).Clear()
         End Try
     End Sub
 

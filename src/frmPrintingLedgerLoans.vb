@@ -328,7 +328,7 @@ Public Class frmPrintingLedgerLoans
             Dim balance As Double = 0
 
             ' The passbook line the first printed transaction lands on. A non-numeric value makes
-            ' CInt throw, and only the message box results.
+            ' CInt throw; the message is shown and the table emptied.
             Dim counter As Int32 = CInt(line_number)
             Dim bGo As Boolean
             bGo = False
@@ -523,6 +523,7 @@ Public Class frmPrintingLedgerLoans
             End With
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookLoans").Clear()
         End Try
     End Sub
 
@@ -766,6 +767,7 @@ Public Class frmPrintingLedgerLoans
             End With
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookLoans").Clear()
         End Try
     End Sub
     Private Sub ProcessData2_original()

@@ -863,9 +863,10 @@ Public Class frmPrintingPassbookAccounts
             End With
 
         Catch ex As Exception
-            ' Any failure, such as a null debit or credit, ends processing; rows added so far stay
-            ' in the report.
+            ' Any failure, such as a null debit or credit, ends processing; rows added so far are
+            ' removed, so no partial passbook is printed.
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables("PassbookAccounts").Clear()
 
         End Try
     End Sub

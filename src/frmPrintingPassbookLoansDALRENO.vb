@@ -824,6 +824,7 @@ Public Class frmPrintingPassbookLoansDALRENO
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            myDataSetProcessed.Tables(0).Clear()
 
         End Try
     End Sub
