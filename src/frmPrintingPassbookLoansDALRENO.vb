@@ -427,15 +427,17 @@ Public Class frmPrintingPassbookLoansDALRENO
         ' if valid printer found
         If PDPrintDocument.PrinterSettings.IsValid Then
 
-            ' let's export the report
-            Export()
+            Try
+                ' let's export the report
+                Export()
 
-            ' start the printing process
-            PDPrintDocument.Print()
-
-            ' let's release all resource
-            '-- see the comment RemoveStreams
-            RemoveStreams()
+                ' start the printing process
+                PDPrintDocument.Print()
+            Finally
+                ' let's release all resource
+                '-- see the comment RemoveStreams
+                RemoveStreams()
+            End Try
 
         Else
 
@@ -489,7 +491,7 @@ Public Class frmPrintingPassbookLoansDALRENO
         ' For standard kinds the last printer paper of the matching Kind wins. If the printer
         ' lists none, its default size stays.
         For Each objPaperSize2 In PDPrintDocument.PrinterSettings.PaperSizes
-            If objPaperSize2.Kind = nPaperSetSize Then
+            If objPaperSize2.Kind = nPaperSetSize AndAlso nPaperSetSize <> PaperKind.Custom Then
                 PDPrintDocument.DefaultPageSettings.PaperSize = objPaperSize2
             End If
         Next
