@@ -229,4 +229,22 @@ Public Class EventsTests
         End Try
     End Sub
 
+    ''' <summary>An attendee with no precinct is picked for a ballot: the name is shown, the precinct blank.</summary>
+    <Fact>
+    Public Sub BallotTakesAVoterWithNoPrecinct()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Dim title As String = NewEvent()
+            Dim voter As String = NewClient()
+            Exec("INSERT INTO events_attendance (idevents, idclient) SELECT (SELECT idevents FROM events WHERE events_desc=@p0), idclient FROM client WHERE client_code=@p1", title, voter)
+            Dim f As frmEventsBallot = Open(Of frmEventsBallot)(main, "ElectionBallotToolStripMenuItem_Click")
+            Choose(Of frmSelectVoters)(voter)
+            Raise(f, "ButtonVoter_Click")
+            Assert.Equal(voter & " VOTER " & voter, f.TextBoxClientName.Text)
+            Assert.Equal("", f.TextBoxPrecinct.Text)
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class

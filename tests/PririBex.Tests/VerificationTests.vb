@@ -466,4 +466,43 @@ Public Class VerificationTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A line the ledger cannot build (a posted line with no document number) stops the build; the
+    ''' page printed then holds none of the lines built before it, not a part of the ledger.
+    ''' </summary>
+    <Fact>
+    Public Sub LedgerPrintsNoPartOfThePageWhenALineCannotBeBuilt()
+        Dim main As MDIParent1 = MainWindow()
+        Dim idaccount As Object = Nothing, lines As Object() = Nothing
+        Dim idclient As Object = NewSaver(idaccount, lines)
+        Dim savings As Object = Scalar("SELECT idgl4 FROM account_register WHERE idaccount_register=@p0", idaccount)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES (@p0,@p1)", NewLine(#3/10/2026#, savings, idclient, 0D, 50D), idaccount)
+        Try
+            Raise(main, "AccountVerification3ToolStripMenuItem_Click")
+            Dim f As frmClientVerification = main.MdiChildren.OfType(Of frmClientVerification)().Single()
+            Application.DoEvents()
+            AnswerPicker(Of frmSelectClient)(CStr(Scalar("SELECT account_name FROM client WHERE idclient=@p0", idclient)))
+            f.ButtonSearch.PerformClick()
+            f.TabControl1.SelectedTab = f.TabPageAccounts
+            Application.DoEvents()
+            Assert.Equal(3, f.DataGridViewAccountsDetails.Rows.Count)
+            Using ledger As New frmPrintingLedgerAccounts
+                ledger.idaccount_register_pass = idaccount
+                ledger.idtrandet_pass = lines(0)
+                ledger.line_number_pass = "1"
+                ledger.dgvTrandet_pass = f.DataGridViewAccountsDetails
+                ledger.Show()
+                Exec("INSERT IGNORE INTO printerset (doc_type, description, font, font_size, page1, page2, centerfold, starting_line) VALUES ('ACCOUNT LEDGER','ACCOUNT LEDGER','Courier New',9,20,20,2,0)")
+                Raise(ledger, "ButtonRefresh_Click")
+                Dim before As String() = IO.Directory.GetFiles(Global.PririBex.Stubs.PrinterOutput.OutputFolder())
+                Raise(ledger, "ButtonPrint_Click")
+                Dim printed As String = IO.File.ReadAllText(IO.Directory.GetFiles(Global.PririBex.Stubs.PrinterOutput.OutputFolder()).Except(before).Single())
+                Assert.DoesNotContain("1,000.00", printed)
+                Assert.DoesNotContain("750.00", printed)
+            End Using
+        Finally
+            CloseChildren(main)
+        End Try
+    End Sub
+
 End Class
