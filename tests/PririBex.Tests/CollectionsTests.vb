@@ -560,4 +560,42 @@ Public Class CollectionsTests
             f.Close()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' In the bank and branch pickers a new row not yet saved is not selected by Enter, and a save that
+    ''' fails (a name already listed) keeps the add mode: Select stays off and Cancel still discards it.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckPickersKeepAnUnsavedBankUntilItIsSaved()
+        Dim main As MDIParent1 = MainWindow()
+        Dim m As Member = NewMember()
+        Dim f As frmTranCashCollection3 = NewCollection(main)
+        Try
+            PayLoanAndAccount(f, m, 50)
+            Raise(f, "ToolStripButtonAddCheck_Click")
+            For Each picker As Type In {GetType(frmSelectBank), GetType(frmSelectBankBranch)}
+                Dim column As String = If(picker Is GetType(frmSelectBank), "bankname", "branch")
+                Dim name As String = m.code & picker.Name
+                Dim states As New List(Of String)
+                Dim add As Action(Of Form) = Sub(d) Later(Sub()
+                                                              If picker Is GetType(frmSelectBank) Then Exec("INSERT INTO bank (bankname) VALUES (@p0)", name & "X") Else Exec("INSERT INTO bank_branch (idbank, branch) VALUES (@p0,@p1)", Field(d, "idBank"), name & "X")
+                                                              CType(Field(d, "ToolStripButtonAddNewBank"), ToolStripButton).PerformClick()
+                                                              Raise(d, "frmSelectBank_KeyDown", New KeyEventArgs(Keys.Enter))
+                                                              states.Add(d.DialogResult.ToString())
+                                                              CType(CType(Field(d, "myBindingSource"), BindingSource).Current, DataRowView)(column) = name & "X"
+                                                              CType(Field(d, "ButtonSave"), Button).PerformClick()
+                                                              states.Add(CType(Field(d, "ButtonSelect"), Button).Enabled & " " & CType(Field(d, "btnClose"), Button).Text)
+                                                              CType(CType(Field(d, "myBindingSource"), BindingSource).Current, DataRowView)(column) = name
+                                                              CType(Field(d, "ButtonSave"), Button).PerformClick()
+                                                              CType(Field(d, "ButtonSelect"), Button).PerformClick()
+                                                          End Sub)
+                If picker Is GetType(frmSelectBank) Then OnDialog(Of frmSelectBank)(add) Else OnDialog(Of frmSelectBankBranch)(add)
+                Raise(f, If(picker Is GetType(frmSelectBank), "ToolStripButtonBankCheck_Click", "ToolStripButtonBankBranchCheck_Click"))
+                Assert.True(String.Join("/", states) = "None/False Cancel", picker.Name & " " & String.Join("/", states) & " " & MessagesText())
+                Assert.True(name.Equals(f.dgvCheck.CurrentRow.Cells(column).Value), MessagesText())
+            Next
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
