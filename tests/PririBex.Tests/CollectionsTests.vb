@@ -598,4 +598,26 @@ Public Class CollectionsTests
             f.Close()
         End Try
     End Sub
+
+    ''' <summary>A collector just added in the collector picker and selected is saved and becomes the screen's collector.</summary>
+    <Fact>
+    Public Sub CollectorPickerSelectsACollectorJustAdded()
+        Dim main As MDIParent1 = MainWindow()
+        Dim f As frmTranCashCollection3 = NewCollection(main)
+        Try
+            Dim surname As String = Unique("NEW")
+            OnDialog(Of frmSelectCollector)(Sub(d) Later(Sub()
+                                                             CType(Field(d, "ToolStripButtonAddCollector"), ToolStripButton).PerformClick()
+                                                             Dim row As DataRowView = CType(CType(Field(d, "myBindingSource"), BindingSource).Current, DataRowView)
+                                                             row("surname") = surname
+                                                             row("firstname") = "ANA"
+                                                             CType(Field(d, "ButtonSelect"), Button).PerformClick()
+                                                         End Sub))
+            Raise(f, "ButtonCollectorSetting_Click")
+            Assert.Equal(CStr(Scalar("SELECT idcollector FROM collector WHERE surname=@p0", surname)), CStr(Field(f, "CollectorID")))
+            Assert.Equal(surname & ", ANA", f.TextBoxCollectorSetting.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
