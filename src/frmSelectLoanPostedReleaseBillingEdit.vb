@@ -109,7 +109,7 @@ Public Class frmSelectLoanPostedReleaseBillingEdit
         ' A diminishing-rate loan bills its interest and service fee to the loan type's
         ' diminishing accounts.
         Dim glInfo As GL_INFO = GetGLCodeName(idgl4)
-        Dim diminishing As Object = myDataSet.Tables(0).Rows(myBindingSource.Position).Item("diminishing")
+        Dim diminishing As Object = CType(myBindingSource.Current, DataRowView).Item("diminishing")
         If Not IsDBNull(diminishing) AndAlso CBool(diminishing) Then
             interest_id = glInfo.interest_code_dim
             service_id = glInfo.service_code_dim
