@@ -168,4 +168,25 @@ Public Class StartTests
         Next
         Return login
     End Function
+    <Fact>
+    Public Sub AServerThatCannotBeReachedIsReportedAndTheLoginCanBeTriedAgain()
+        ' A mistyped server (nothing listens there): its own error, not "System Corrupted" and the end of the program.
+        EnsureAdmin()
+        myConn.Close()
+        Messages.Clear()
+        Using f As New frmLogin
+            f.txtServer.Text = "127.0.0.254"
+            f.TextBoxPortNumber.Text = "3306"
+            f.UsernameTextBox.Text = "admin"
+            f.PasswordTextBox.Text = "admin"
+            f.Show()
+            f.OK.PerformClick()
+            Assert.Equal(DialogResult.None, f.DialogResult)
+            Assert.Contains("Unable to connect", MessagesText())
+            Assert.DoesNotContain("Corrupted", MessagesText())
+            f.txtServer.Text = Server
+            f.OK.PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+    End Sub
 End Class
