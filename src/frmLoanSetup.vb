@@ -216,18 +216,17 @@ Public Class frmLoanSetup
             FillData()
 
             ' Tables(0) exists only if FillData succeeded, and an exception here is shown by the
-            ' catch below. The detail bindings are added only when rows exist.
-            If myDataSet.Tables(0).Rows.Count > 0 Then
-                loaded = True
-                'binding details
-                TextBoxLoanCode.DataBindings.Add("Text", myBindingSource, "gl4_code")
-                TextBoxLoanTitle.DataBindings.Add("Text", myBindingSource, "gl4_name")
-                ' These bindings are two-way, so rates typed here are written into the current
-                ' row.
-                TextBoxFinesRate.DataBindings.Add("Text", myBindingSource, "fines_rate")
-                TextBoxFinesRateAfter.DataBindings.Add("Text", myBindingSource, "fines_rate_after")
-                ShowInterestServiceCodeName()
-            End If
+            ' catch below. The detail bindings are added even with no rows, so a loan added
+            ' later shows and saves its rates.
+            loaded = myDataSet.Tables(0).Rows.Count > 0
+            'binding details
+            TextBoxLoanCode.DataBindings.Add("Text", myBindingSource, "gl4_code")
+            TextBoxLoanTitle.DataBindings.Add("Text", myBindingSource, "gl4_name")
+            ' These bindings are two-way, so rates typed here are written into the current
+            ' row.
+            TextBoxFinesRate.DataBindings.Add("Text", myBindingSource, "fines_rate")
+            TextBoxFinesRateAfter.DataBindings.Add("Text", myBindingSource, "fines_rate_after")
+            If loaded Then ShowInterestServiceCodeName()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -255,6 +254,8 @@ Public Class frmLoanSetup
     Private Sub CheckforChanges()
         ' Check for changes - then send to datatable.
         SaveFailed = False
+        ' As Save: without rights nothing is written.
+        If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
         Try
             ' Validate pushes the focused text box into the bound row, and EndEdit commits the
             ' current row edit. Without both steps, the last typed value would not count in
@@ -527,6 +528,7 @@ Public Class frmLoanSetup
                 loaded = False
                 FillData()
                 loaded = True
+                If DataGridViewLoan.Rows.Count > 0 Then ShowInterestServiceCodeName()
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -542,6 +544,7 @@ Public Class frmLoanSetup
     Private Sub ToolStripButtonRemoveLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonRemoveLoan.Click
 
         Try
+            If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Are you sure to remove this loan?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 With DataGridViewLoan
                     If .Rows.Count > 0 Then
@@ -556,6 +559,7 @@ Public Class frmLoanSetup
                         loaded = False
                         FillData()
                         loaded = True
+                        If .Rows.Count > 0 Then ShowInterestServiceCodeName()
                     End If
                 End With
             End If
@@ -568,6 +572,7 @@ Public Class frmLoanSetup
 
         Dim com As New MySqlCommand
         Try
+            If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset service fee code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
 
             com.Connection = myConn
@@ -600,6 +605,7 @@ Public Class frmLoanSetup
 
         Dim com As New MySqlCommand
         Try
+            If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset interest code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
 
             com.Connection = myConn
@@ -626,6 +632,7 @@ Public Class frmLoanSetup
 
         Dim com As New MySqlCommand
         Try
+            If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset Fines code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
             com.Connection = myConn
             Dim qstring As String = ""
@@ -672,6 +679,7 @@ Public Class frmLoanSetup
     Private Sub ButtonResetInterestDim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonResetInterestDim.Click
         Dim com As New MySqlCommand
         Try
+            If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset interest code-diminishing. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
             com.Connection = myConn
             Dim qstring As String = ""
@@ -696,6 +704,7 @@ Public Class frmLoanSetup
     Private Sub ButtonResetServiceDim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonResetServiceDim.Click
         Dim com As New MySqlCommand
         Try
+            If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset service fee-diminishing code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
             com.Connection = myConn
             Dim qstring As String = ""
