@@ -265,6 +265,9 @@ Public Class frmRank
                 MsgBox("Save not successful.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Me.Text)
                 Exit Sub
             End If
+            ' Only a save that went through ends the pending row's Cancel mode.
+            Me.BindingNavigator.Enabled = True
+            btnClose.Text = "Close"
 
         Catch ex As Exception
             If ex.Message Like "*Column*" Then
@@ -276,12 +279,6 @@ Public Class frmRank
                 MsgBox(ex.Message)
             End If
             Exit Sub
-        Finally
-            ' This runs even when the save fails, so the navigator is re-enabled with a row still
-            ' pending.
-            Me.BindingNavigator.Enabled = True
-            btnClose.Text = "Close"
-
         End Try
     End Sub
     
