@@ -49,14 +49,18 @@ Public Class frmOtherAssetSetup
 
     Private Sub BasicForm_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        ' Admins keep an editable grid whatever this right says. For others without it, only cell
-        ' editing in the grid is turned off.
+        ' Admins keep an editable grid whatever this right says. For others without it, cell
+        ' editing in the grid and the add, remove, select and reset buttons are turned off.
         AddRight = GetAddRight(gsUserID, "FILE-CHART OF ACCOUNTS")
 
         If gbAdminStatus = False Then
 
             If AddRight = False Then
                 DataGridViewAccount.ReadOnly = True
+                ButtonAddTitle.Enabled = False
+                ButtonRemove.Enabled = False
+                ButtonSelectGL.Enabled = False
+                ButtonResetGL.Enabled = False
             End If
 
         End If
@@ -266,11 +270,12 @@ Public Class frmOtherAssetSetup
             End If
 
         Catch ex As Exception
-            ' Any exception in the add steps lands here. MoveLast then RemoveCurrent drops the
-            ' last row, which is the one just added.
-            MsgBox("Duplicate Entry", MsgBoxStyle.Exclamation, Me.Text)
+            ' Any exception in the add steps lands here, with its own message. The last row is the
+            ' one just added.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
             myBindingSource.MoveLast()
-            myBindingSource.RemoveCurrent()
+            ' Only a row whose INSERT was not saved is removed.
+            If CType(myBindingSource.Current, DataRowView).Row.RowState = DataRowState.Added Then myBindingSource.RemoveCurrent()
             Me.Validate()
             Me.myBindingSource.EndEdit()
 

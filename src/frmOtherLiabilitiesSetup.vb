@@ -406,6 +406,7 @@ Public Class frmOtherLiabilitiesSetup
     Private Sub DataGridViewAccount_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles DataGridViewAccount.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
+                If DataGridViewAccount.CurrentRow Is Nothing Then Exit Sub
                 With DataGridViewAccount.CurrentRow
                     ' Enter on the title cell keeps the grid's usual Enter handling, so no GL
                     ' dialog opens there.

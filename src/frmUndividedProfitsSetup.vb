@@ -44,10 +44,14 @@ Public Class frmUndividedProfitsSetup
 
     Private Sub BasicForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Editing is allowed only for admins or for users with the chart-of-accounts add right.
-        ' Everyone else gets a read-only grid, although the buttons stay enabled.
+        ' Everyone else gets a read-only grid and no add, remove, select or reset buttons.
         AddRight = GetAddRight(gsUserID, "FILE-CHART OF ACCOUNTS")
         If gbAdminStatus = False And AddRight = False Then
             DataGridViewAccount.ReadOnly = True
+            ButtonAddTitle.Enabled = False
+            ButtonRemove.Enabled = False
+            ButtonSelectGL.Enabled = False
+            ButtonResetGL.Enabled = False
         End If
 
         ' Shown reuses myCommand, so its connection must be set here, and Load runs before Shown.
@@ -74,7 +78,7 @@ Public Class frmUndividedProfitsSetup
                     ' Row i, in idproject order, fills slot i of both arrays and names column
                     ' account(i+1). For example, the third project by id heads "account3", and its
                     ' id is what Select_GL passes for that column.
-                    For i = 0 To .Rows.Count - 1
+                    For i = 0 To Math.Min(.Rows.Count, Project_ID_Array.Length) - 1
                         Project_Name_Array(i) = .Rows(i).Item("project_name")
                         Project_ID_Array(i) = .Rows(i).Item("idproject")
                         With DataGridViewAccount
@@ -216,9 +220,10 @@ Public Class frmUndividedProfitsSetup
                 myAdapter.Update(myDataSet.Tables(0))
             End If
         Catch ex As Exception
-            MsgBox("Duplicate Entry", MsgBoxStyle.Exclamation, Me.Text)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
             myBindingSource.MoveLast()
-            myBindingSource.RemoveCurrent()
+            ' Only a row whose INSERT was not saved is removed.
+            If CType(myBindingSource.Current, DataRowView).Row.RowState = DataRowState.Added Then myBindingSource.RemoveCurrent()
             Me.Validate()
             myBindingSource.EndEdit()
         End Try
@@ -377,6 +382,7 @@ Public Class frmUndividedProfitsSetup
             ' normal Enter behaviour there. On an account cell, Enter opens the picker, and the
             ' key is then swallowed so the grid does not move to the next row.
             Case Keys.Enter
+                If DataGridViewAccount.CurrentRow Is Nothing Then Exit Sub
                 With DataGridViewAccount.CurrentRow
                     If .Cells("undivided_profits_title").Selected = True Then
                         Exit Sub
