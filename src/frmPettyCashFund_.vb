@@ -123,7 +123,7 @@ Public Class frmPettyCashFund_
     End Sub
     Private Function CreateAdapterCommands_PettyCash() As MySqlDataAdapter
         Dim adapter As New MySqlDataAdapter
-        adapter.SelectCommand = New MySqlCommand("SELECT p.idpettycash, p.idtran, p.idtran_pettycash, d.doc_num, t.doc_date, sum(td.debit) as total_amount FROM pettycash p LEFT JOIN tran t ON p.idtran_pettycash=t.idtran LEFT JOIN trandet td ON t.idtran=td.idtran LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE p.idtran=@idtran GROUP BY td.idtran ", myConn)
+        adapter.SelectCommand = New MySqlCommand("SELECT p.idpettycash, p.idtran, p.idtran_pettycash, d.doc_num, t.doc_date, sum(td.debit) as total_amount FROM pettycash p LEFT JOIN tran t ON p.idtran_pettycash=t.idtran LEFT JOIN trandet td ON t.idtran=td.idtran LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num WHERE p.idtran=@idtran GROUP BY p.idpettycash ", myConn)
         adapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
 
         adapter.InsertCommand = New MySqlCommand("INSERT INTO pettycash SET idtran=@idtran, idtran_pettycash=@idtran_pettycash; SELECT LAST_INSERT_ID() AS idpettycash", myConn)
