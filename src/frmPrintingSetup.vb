@@ -15,6 +15,7 @@ Public Class frmPrintingSetup
     Private myBindingSource As New BindingSource
     Private AddRight As Boolean = False 'ADD USER RIGHT FOR No-ADMIN
     Private Loaded_Data As Boolean = False
+    Private SaveFailed As Boolean = False
 #Region "FORM EVENTS"
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
@@ -30,10 +31,11 @@ Public Class frmPrintingSetup
     End Sub
 
     ''' <summary>
-    ''' The close always goes ahead: e.Cancel is never set, whatever the answer or outcome.
+    ''' The close goes ahead whatever the answer, unless the save fails.
     ''' </summary>
     Private Sub BasicForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CheckforChanges()
+        e.Cancel = SaveFailed
     End Sub
 
     Private Sub BasicForm_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
@@ -125,6 +127,7 @@ Public Class frmPrintingSetup
     End Sub
 
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
             ' Validate and EndEdit push the cell being edited into the DataSet, so HasChanges can
             ' see it.
@@ -139,6 +142,7 @@ Public Class frmPrintingSetup
                 End If
             End If
         Catch ex As Exception
+            SaveFailed = True
             ' The provider's error text is mapped to short messages by case-sensitive substring
             ' match.
             If ex.Message Like "*Column*" Then
