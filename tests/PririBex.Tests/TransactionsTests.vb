@@ -782,4 +782,27 @@ Public Class TransactionsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PettyCashFundListsEachVoucherWithoutLinesAndSavesTheOneMovedRight()
+        ' Disbursement's Petty Cash Fund: two posted cash vouchers of this month that have no lines
+        ' yet are listed each, and one moved right is saved to the replenishment.
+        EnsureAdmin()
+        Dim cash As String = GetDocTypeID("CASH DISBURSEMENT-CASH")
+        Exec("INSERT INTO tran (idproject, iddoc_type, doc_date, posted) VALUES (@p0, @p1, CURDATE(), 0), (@p0, @p1, CURDATE(), 1), (@p0, @p1, CURDATE(), 1)", ProjectID, cash)
+        Dim voucher As Long = CLng(Scalar("SELECT MAX(idtran) FROM tran"))
+        Using f As New frmPettyCashFund
+            f.ID_Tran_pass = voucher - 2
+            f.CV_Number_pass = ""
+            f.posted_pass = False
+            f.Show()
+            Listed(f.DataGridViewForReplenishment)
+            Dim docs As DataGridView = f.DataGridViewPettyCashDocs
+            Dim rows As DataGridViewRow() = docs.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CLng(r.Cells("idtran").Value) >= voucher - 1).ToArray()
+            Assert.Equal(2, rows.Length)
+            docs.CurrentCell = rows.First(Function(r) CLng(r.Cells("idtran").Value) = voucher).Cells("doc_date")
+            f.ButtonGoRight.PerformClick()
+            Assert.Equal(voucher, CLng(Scalar("SELECT idtran_pettycash FROM pettycash WHERE idtran=@p0", voucher - 2)))
+            f.Close()
+        End Using
+    End Sub
 End Class
