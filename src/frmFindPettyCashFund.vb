@@ -144,15 +144,15 @@ Public Class frmFindPettyCashFund
                                         "LEFT JOIN trandet td ON t.idtran=td.idtran LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
                                         "WHERE p.idtran=@idtran GROUP BY td.idtran " & _
                                         "ORDER BY d.doc_num", myConn)
-        local_adapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
+        local_adapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
 
 
         local_adapter.InsertCommand = New MySqlCommand("INSERT INTO pettycash SET " & _
                                           "idtran=@idtran, " & _
                                           "idtran_pettycash=@idtran_pettycash", myConn)
 
-        local_adapter.InsertCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
-        local_adapter.InsertCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int16, 2, "idtran_pettycash")
+        local_adapter.InsertCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
+        local_adapter.InsertCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int32, 4, "idtran_pettycash")
 
 
         local_adapter.UpdateCommand = New MySqlCommand("UPDATE pettycash SET " & _
@@ -160,13 +160,13 @@ Public Class frmFindPettyCashFund
                                        "idtran_pettycash=@idtran_pettycash " & _
                                        "WHERE idpettycash=@idpettycash", myConn)
 
-        local_adapter.UpdateCommand.Parameters.Add("@idpettycash", MySqlDbType.Int16, 2, "idpettycash")
-        local_adapter.UpdateCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
-        local_adapter.UpdateCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int16, 2, "idtran_pettycash")
+        local_adapter.UpdateCommand.Parameters.Add("@idpettycash", MySqlDbType.Int32, 4, "idpettycash")
+        local_adapter.UpdateCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
+        local_adapter.UpdateCommand.Parameters.Add("@idtran_pettycash", MySqlDbType.Int32, 4, "idtran_pettycash")
 
 
         local_adapter.DeleteCommand = New MySqlCommand("DELETE FROM pettycash WHERE idpettycash=@idpettycash", myConn)
-        local_adapter.DeleteCommand.Parameters.Add("@idpettycash", MySqlDbType.Int16, 2, "idpettycash")
+        local_adapter.DeleteCommand.Parameters.Add("@idpettycash", MySqlDbType.Int32, 4, "idpettycash")
 
         Return local_adapter
 
