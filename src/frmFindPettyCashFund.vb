@@ -137,12 +137,12 @@ Public Class frmFindPettyCashFund
 
         Dim local_adapter As New MySqlDataAdapter
 
-        ' GROUP BY td.idtran gives one row per fund document, with total_amount as the sum of its
+        ' GROUP BY p.idpettycash gives one row per replenishment line, with total_amount as the sum of its
         ' debit lines.
         local_adapter.SelectCommand = New MySqlCommand("SELECT p.idpettycash, p.idtran, p.idtran_pettycash, d.doc_num, t.doc_date, sum(td.debit) as total_amount " & _
                                         "FROM pettycash p LEFT JOIN tran t ON p.idtran_pettycash=t.idtran " & _
                                         "LEFT JOIN trandet td ON t.idtran=td.idtran LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
-                                        "WHERE p.idtran=@idtran GROUP BY td.idtran " & _
+                                        "WHERE p.idtran=@idtran GROUP BY p.idpettycash " & _
                                         "ORDER BY d.doc_num", myConn)
         local_adapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
 
