@@ -763,4 +763,25 @@ Public Class MasterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub MenuOptionsStaysOpenWhenTheSaveOnCloseFails()
+        ' Setup > Menu Options: a menu given the name of another, then the screen closed and the
+        ' save accepted. The save fails, so the screen stays open with the edit.
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "MenuOptionsToolStripMenuItem_Click")
+        Dim f As frmMenuOptions = main.MdiChildren.OfType(Of frmMenuOptions)().First()
+        Dim options As DataSet = Nothing
+        Try
+            Listed(f.DataGridViewAccount)
+            options = CType(Field(f, "myDataSet"), DataSet)
+            options.Tables(0).Rows(1)("menu_name") = options.Tables(0).Rows(0)("menu_name")
+            Messages.Clear()
+            f.Close()
+            Assert.Contains("Duplicate", MessagesText())
+            Assert.Contains(f, main.MdiChildren)
+        Finally
+            If options IsNot Nothing Then options.RejectChanges()
+            If Not f.IsDisposed Then f.Close()
+        End Try
+    End Sub
 End Class
