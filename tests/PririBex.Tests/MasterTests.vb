@@ -784,4 +784,31 @@ Public Class MasterTests
             If Not f.IsDisposed Then f.Close()
         End Try
     End Sub
+    <Fact>
+    Public Sub LoanSetupOpenedWithoutLoansShowsTheLoanAddedThen()
+        ' Setup > Loan Setup in a project with no loan accounts yet: the loan added shows in the
+        ' detail boxes (the fines rates are bound with them).
+        Dim main As MDIParent1 = MainWindow()
+        Dim saved As String = ProjectID
+        Exec("INSERT INTO project (project_name) VALUES (@p0)", Unique("NO LOANS "))
+        ProjectID = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Dim code As String = Unique("8")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p2,1,0,0)", ProjectID, code, "LOAN " & code)
+        Raise(main, "LoanSetupToolStripMenuItem_Click")
+        Dim f As frmLoanSetup = main.MdiChildren.OfType(Of frmLoanSetup)().First()
+        Try
+            Listed(f.DataGridViewLoan)
+            Assert.Equal(0, f.DataGridViewLoan.Rows.Count)
+            OnDialog(Of frmSelectGL_All)(Sub(d)
+                                              Listed(d.DataGridView)
+                                              d.TextBoxSearch.Text = code
+                                              d.ButtonSelect.PerformClick()
+                                          End Sub)
+            f.ToolStripButtonAddLoan.PerformClick()
+            Assert.Equal(code, f.TextBoxLoanCode.Text)
+        Finally
+            f.Close()
+            ProjectID = saved
+        End Try
+    End Sub
 End Class
