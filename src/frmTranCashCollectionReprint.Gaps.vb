@@ -48,7 +48,7 @@ Partial Public Class frmTranCashCollectionReprint
         Try
             ' With no collector chosen, the total is 0.
             If CollectorID > 0 Then
-                doc_date_today = Format(GetServerDate(), "yyyy-MMM-dd")
+                doc_date_today = Format(GetServerDate(), "yyyy-MM-dd")
 
                 myCommand.Connection = myConn
                 ' Only posted, non-cancelled documents of this collector dated on the server's
