@@ -783,7 +783,7 @@ UpdateReadOnlyStatus()
                 ' Any cash-on-hand debit already in the detail is removed first so that it is not
                 ' counted in sum(debit) below. Without this, reposting an unposted document would
                 ' shrink the net cash and add a second cash row.
-                If result_cash > 0 Then
+                If result_cash >= 0 Then
                     myBindingSourceTranDet.Position = result_cash
                     myBindingSourceTranDet.RemoveCurrent()
                     myBindingSourceTranDet.EndEdit()
@@ -795,7 +795,7 @@ UpdateReadOnlyStatus()
                 If CheckBoxSelectOtherCash.Checked Then
                     cash_info = GetCashOnHand_Other(ComboBoxOtherCash.SelectedValue)
                     Dim result_cash_other As Integer = myBindingSourceTranDet.Find("idgl4", cash_info.idgl4)
-                    If result_cash_other > 0 Then
+                    If result_cash_other >= 0 Then
                         myBindingSourceTranDet.Position = result_cash_other
                         myBindingSourceTranDet.RemoveCurrent()
                         myBindingSourceTranDet.EndEdit()
