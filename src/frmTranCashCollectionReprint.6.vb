@@ -130,7 +130,7 @@ Partial Public Class frmTranCashCollectionReprint
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            If MynewRow.RowState <> DataRowState.Detached Then myDataSetTran.Tables(0).Rows.Remove(MynewRow)
+            If MynewRow.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(MynewRow)
         Finally
             Me.Cursor = Cursors.Default
         End Try

@@ -601,8 +601,8 @@ Partial Public Class frmTranCashCollectionReprint
 
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
-            ' On failure, only the in-memory header row is removed.
-            If dbrowTran.RowState <> DataRowState.Detached Then myDataSetTran.Tables(0).Rows.Remove(dbrowTran)
+            ' On failure, only an in-memory header row that was added and not saved is removed.
+            If dbrowTran.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(dbrowTran)
         Finally
             Me.Cursor = Cursors.Default
         End Try
