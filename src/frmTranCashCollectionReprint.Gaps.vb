@@ -1026,7 +1026,9 @@ UpdateReadOnlyStatus()
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    .Item("idtrandet") = GetLastID()
+                    If IsDBNull(.Item("idtrandet")) Then
+                        .Item("idtrandet") = GetLastID()
+                    End If
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
