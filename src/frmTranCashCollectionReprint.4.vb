@@ -237,9 +237,15 @@ Partial Public Class frmTranCashCollectionReprint
                     myBindingSourceCheck.EndEdit()
                     myAdapterCheck.Update(myDataSetCheck.Tables(0))
 
-                    ' GetLastID runs right after the check insert, so it reads the new check's id.
-                    ' A zero result leaves idcheck_in unset.
-                    Dim CheckID As String = GetLastID()
+                    ' GetLastID runs right after the check insert, so it reads the new check's id;
+                    ' a check saved before keeps its own id. A zero result leaves idcheck_in unset
+                    ' and ties no lines.
+                    Dim CheckID As String
+                    If IsDBNull(.Cells("idcheck_in").Value) Then
+                        CheckID = GetLastID()
+                    Else
+                        CheckID = .Cells("idcheck_in").Value.ToString
+                    End If
                     If CheckID <> 0 Then
                         .Cells("idcheck_in").Value = CheckID
                     End If
@@ -253,7 +259,7 @@ Partial Public Class frmTranCashCollectionReprint
                     For Each row As DataGridViewRow In dgvTranDet.Rows
                         credit_amount = row.Cells("credit").Value
                         If IsDBNull(row.Cells("idcheck").Value) Then
-                            If credit_amount > 0 Then
+                            If credit_amount > 0 AndAlso CDbl(CheckID) <> 0 Then
                                 row.Cells("check_in").Value = fSelectBankBranch.check_type_return
                                 row.Cells("idcheck").Value = CheckID
                                 TotalSumCheck = TotalSumCheck + CDbl(row.Cells("credit").Value)
