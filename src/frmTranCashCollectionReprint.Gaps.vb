@@ -299,7 +299,7 @@ Partial Public Class frmTranCashCollectionReprint
 
                 ' An interest line is added when either the normal or the diminishing interest
                 ' account exists for the loan's GL account.
-                If val.Interest_code <> "" Or val.Interest_code_dim <> "" Then
+                If (val.Interest_code <> "" And Not diminishing_return) Or (val.Interest_code_dim <> "" And diminishing_return) Then
 
                     Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
 
@@ -356,7 +356,7 @@ Partial Public Class frmTranCashCollectionReprint
                 End If
 
                 'If add on = true then there is no data
-                If val.Service_Fee_code <> "" Or val.Service_Fee_code_dim <> "" Then
+                If (val.Service_Fee_code <> "" And Not diminishing_return) Or (val.Service_Fee_code_dim <> "" And diminishing_return) Then
                     Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
                     newrowInterest = myDataSetTranDet.Tables(0).NewRow()
                     newrowInterest.Item("idtran") = IDTran
