@@ -405,6 +405,9 @@ out:
     End Sub
 
     Private Sub btnRefreshData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshData.Click
+        ' Unsaved edits are offered for saving first, as when switching documents; the reload would drop them.
+        Call CheckforChanges()
+        If SaveFailed = True Then Exit Sub
         Call RefreshData()
 
     End Sub

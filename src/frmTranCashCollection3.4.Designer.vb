@@ -338,6 +338,9 @@ Partial Class frmTranCashCollection3
     End Sub
 
     Private Sub btnRefreshData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshData.Click
+        ' Unsaved edits are offered for saving first, as when switching documents; the reload would drop them.
+        CheckforChanges()
+        If SaveFailed = True Then Exit Sub
         RefreshData()
     End Sub
 
