@@ -442,11 +442,28 @@ Public Class CollectionsTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub CashCollectionWithReprintOffersToSaveBeforeItRefreshes()
+    ''' <summary>Cash Collection - With Reprint (reprint 1) and the three Cash Collection screens.</summary>
+    <Theory>
+    <InlineData(1, 1, 1)>
+    <InlineData(1, 1, 0)>
+    <InlineData(0, 1, 0)>
+    <InlineData(0, 0, 0)>
+    Public Sub CashCollectionOffersToSaveBeforeItRefreshes(ByVal collection_3 As Integer, ByVal collection_2 As Integer, ByVal reprint As Integer)
         Dim main As MDIParent1 = MainWindow()
         Dim m As Member = NewMember()
-        Dim f As frmTranCashCollectionReprint = NewCollection(Of frmTranCashCollectionReprint)(main, "CashCollectionWithReprintToolStripMenuItem_Click")
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
+        Dim f As Form
+        If reprint = 1 Then
+            f = NewCollection(Of frmTranCashCollectionReprint)(main, "CashCollectionWithReprintToolStripMenuItem_Click")
+        ElseIf collection_3 = 1 Then
+            f = NewCollection(Of frmTranCashCollection3)(main)
+        ElseIf collection_2 = 1 Then
+            f = NewCollection(Of frmTranCashCollection2)(main)
+        Else
+            f = NewCollection(Of frmTranCashCollection)(main)
+        End If
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
         Try
             Dim idtran As Integer = CInt(Field(f, "IDTran"))
             Assert.True(idtran > 0, MessagesText())
