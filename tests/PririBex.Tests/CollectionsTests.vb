@@ -79,6 +79,25 @@ Public Class CollectionsTests
         Return f
     End Function
 
+    ''' <summary>The screen that the Cash Collection item opens under the two menu options, or Cash
+    ''' Collection - With Reprint (reprint 1).</summary>
+    Private Shared Function CollectionScreen(ByVal main As MDIParent1, ByVal collection_3 As Integer, ByVal collection_2 As Integer, ByVal reprint As Integer) As Form
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
+        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
+        Dim f As Form
+        If reprint = 1 Then
+            f = NewCollection(Of frmTranCashCollectionReprint)(main, "CashCollectionWithReprintToolStripMenuItem_Click")
+        ElseIf collection_3 = 1 Then
+            f = NewCollection(Of frmTranCashCollection3)(main)
+        ElseIf collection_2 = 1 Then
+            f = NewCollection(Of frmTranCashCollection2)(main)
+        Else
+            f = NewCollection(Of frmTranCashCollection)(main)
+        End If
+        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
+        Return f
+    End Function
+
     Private Shared Function Lines(ByVal f As Form) As DataTable
         Return CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0)
     End Function
@@ -111,17 +130,7 @@ Public Class CollectionsTests
         Dim main As MDIParent1 = MainWindow()
         Dim m As Member = NewMember()
         ' The menu options choose Cash Collection - 3, - 2, or the first one.
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
-        Dim f As Form
-        If collection_3 = 1 Then
-            f = NewCollection(Of frmTranCashCollection3)(main)
-        ElseIf collection_2 = 1 Then
-            f = NewCollection(Of frmTranCashCollection2)(main)
-        Else
-            f = NewCollection(Of frmTranCashCollection)(main)
-        End If
-        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
+        Dim f As Form = CollectionScreen(main, collection_3, collection_2, 0)
         Try
             Dim idtran As Integer = CInt(Field(f, "IDTran"))
             Assert.True(idtran > 0, MessagesText())
@@ -451,19 +460,7 @@ Public Class CollectionsTests
     Public Sub CashCollectionOffersToSaveBeforeItRefreshes(ByVal collection_3 As Integer, ByVal collection_2 As Integer, ByVal reprint As Integer)
         Dim main As MDIParent1 = MainWindow()
         Dim m As Member = NewMember()
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
-        Dim f As Form
-        If reprint = 1 Then
-            f = NewCollection(Of frmTranCashCollectionReprint)(main, "CashCollectionWithReprintToolStripMenuItem_Click")
-        ElseIf collection_3 = 1 Then
-            f = NewCollection(Of frmTranCashCollection3)(main)
-        ElseIf collection_2 = 1 Then
-            f = NewCollection(Of frmTranCashCollection2)(main)
-        Else
-            f = NewCollection(Of frmTranCashCollection)(main)
-        End If
-        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
+        Dim f As Form = CollectionScreen(main, collection_3, collection_2, reprint)
         Try
             Dim idtran As Integer = CInt(Field(f, "IDTran"))
             Assert.True(idtran > 0, MessagesText())
@@ -482,22 +479,13 @@ Public Class CollectionsTests
     ''' <summary>Changing the account of a line already saved keeps that line's own id: its
     ''' second save must not go to the line saved last (GetLastID after an update).</summary>
     <Theory>
-    <InlineData(1, 1)>
-    <InlineData(0, 1)>
-    <InlineData(0, 0)>
-    Public Sub CashCollectionChangesTheAccountOfASavedLineOnly(ByVal collection_3 As Integer, ByVal collection_2 As Integer)
+    <InlineData(1, 1, 1)>
+    <InlineData(1, 1, 0)>
+    <InlineData(0, 1, 0)>
+    <InlineData(0, 0, 0)>
+    Public Sub CashCollectionChangesTheAccountOfASavedLineOnly(ByVal collection_3 As Integer, ByVal collection_2 As Integer, ByVal reprint As Integer)
         Dim main As MDIParent1 = MainWindow()
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
-        Dim f As Form
-        If collection_3 = 1 Then
-            f = NewCollection(Of frmTranCashCollection3)(main)
-        ElseIf collection_2 = 1 Then
-            f = NewCollection(Of frmTranCashCollection2)(main)
-        Else
-            f = NewCollection(Of frmTranCashCollection)(main)
-        End If
-        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
+        Dim f As Form = CollectionScreen(main, collection_3, collection_2, reprint)
         Try
             Dim grid As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
             Dim gl_a As String = NewGL("FEES"), gl_b As String = NewGL("FINES"), gl_c As String = NewGL("OTHER INCOME")
@@ -530,23 +518,14 @@ Public Class CollectionsTests
     ''' <summary>A check whose branch is picked again (a new branch added in the picker) keeps its
     ''' own id: the last id read after its update is the new branch's, not the check's.</summary>
     <Theory>
-    <InlineData(1, 1)>
-    <InlineData(0, 1)>
-    <InlineData(0, 0)>
-    Public Sub CheckPaymentKeepsItsIdWhenItsBranchIsPickedAgain(ByVal collection_3 As Integer, ByVal collection_2 As Integer)
+    <InlineData(1, 1, 1)>
+    <InlineData(1, 1, 0)>
+    <InlineData(0, 1, 0)>
+    <InlineData(0, 0, 0)>
+    Public Sub CheckPaymentKeepsItsIdWhenItsBranchIsPickedAgain(ByVal collection_3 As Integer, ByVal collection_2 As Integer, ByVal reprint As Integer)
         Dim main As MDIParent1 = MainWindow()
         Dim m As Member = NewMember()
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 3'", collection_3)
-        Exec("UPDATE menu_options SET accessibility=@p0 WHERE menu_name='Cash Collection - 2'", collection_2)
-        Dim f As Form
-        If collection_3 = 1 Then
-            f = NewCollection(Of frmTranCashCollection3)(main)
-        ElseIf collection_2 = 1 Then
-            f = NewCollection(Of frmTranCashCollection2)(main)
-        Else
-            f = NewCollection(Of frmTranCashCollection)(main)
-        End If
-        Exec("UPDATE menu_options SET accessibility=1 WHERE menu_name IN ('Cash Collection - 3','Cash Collection - 2')")
+        Dim f As Form = CollectionScreen(main, collection_3, collection_2, reprint)
         Try
             PayLoanAndAccount(f, m, 50)
             Dim checks As DataGridView = CType(Field(f, "dgvCheck"), DataGridView)
