@@ -331,9 +331,8 @@ Partial Public Class frmTranForwardBalance
     Private Sub dgvTranDet_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTranDet.CellEndEdit
         Try
 
-            ' The row is located through the binding source position. This matches the table row
-            ' index only while the view keeps table order.
-            Dim myRow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+            ' The row is the binding source's current one, also while the lines are searched.
+            Dim myRow As DataRow = CType(myBindingSourceTranDet.Current, DataRowView).Row
             Dim column As String = dgvTranDet.Columns(e.ColumnIndex).Name
 
             ' A line carries either a debit or a credit. A non-zero amount in one column zeroes
@@ -390,8 +389,8 @@ Partial Public Class frmTranForwardBalance
 
                 Dim idtrandet As Integer = 0
 
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) = False Then
-                    idtrandet = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")
+                If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idtrandet")) = False Then
+                    idtrandet = CType(myBindingSourceTranDet.Current, DataRowView).Row("idtrandet")
                 End If
 
                 Dim newValue As String = Trim(cell.EditedFormattedValue)
@@ -501,7 +500,7 @@ Partial Public Class frmTranForwardBalance
                 ' Pressing Up on the last row removes it again, but only if it was never saved,
                 ' meaning its idtrandet is still null.
                 If LastRowIndex = myBindingSourceTranDet.Position Then
-                    If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) = True Then
+                    If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idtrandet")) = True Then
                         myBindingSourceTranDet.RemoveCurrent()
                         e.SuppressKeyPress = True
                         dgvTranDet.Refresh()
@@ -575,8 +574,8 @@ Partial Public Class frmTranForwardBalance
 
                 Dim idcheck As String = ""
 
-                If IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")) = False Then
-                    idcheck = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idcheck")
+                If IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")) = False Then
+                    idcheck = CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")
                 End If
 
                 ' The deletion is written to the database at once, not on Save. Update also sends
