@@ -809,8 +809,8 @@ Public Class frmProject2
             myData.Tables.Clear()
 
             ' Lists only rows of the current ProjectID flagged subsidiary='1' and account='1',
-            ' showing short_name unless it is empty.
-            myConn.CommandText = "SELECT idgl4, gl4_code, IF(short_name='',gl4_name,short_name) as gl_name " & _
+            ' showing short_name unless it is empty or NULL.
+            myConn.CommandText = "SELECT idgl4, gl4_code, IF(IFNULL(short_name,'')='',gl4_name,short_name) as gl_name " & _
                 "FROM gl4 WHERE idproject=@idproject AND subsidiary='1' AND account='1' ORDER BY gl4_name"
             myConn.Parameters.AddWithValue("@idproject", ProjectID)
             myData.Tables.Clear()
@@ -859,7 +859,7 @@ Public Class frmProject2
         Try
             myConn.Connection = Module1.myConn
             myData.Tables.Clear()
-            myConn.CommandText = "SELECT idgl4, gl4_code, IF(short_name='',gl4_name,short_name) as gl_name " & _
+            myConn.CommandText = "SELECT idgl4, gl4_code, IF(IFNULL(short_name,'')='',gl4_name,short_name) as gl_name " & _
                 "FROM gl4 WHERE idproject=@idproject AND subsidiary='1' AND account='1' ORDER BY gl4_name"
             myConn.Parameters.AddWithValue("@idproject", ProjectID)
             myData.Tables.Clear()
@@ -886,7 +886,7 @@ Public Class frmProject2
         Try
             myConn.Connection = Module1.myConn
             myData.Tables.Clear()
-            myConn.CommandText = "SELECT idgl4, gl4_code, IF(short_name='',gl4_name,short_name) as gl_name " & _
+            myConn.CommandText = "SELECT idgl4, gl4_code, IF(IFNULL(short_name,'')='',gl4_name,short_name) as gl_name " & _
                 "FROM gl4 WHERE idproject=@idproject AND subsidiary='1' AND account='1' ORDER BY gl4_name"
             myConn.Parameters.AddWithValue("@idproject", ProjectID)
             myData.Tables.Clear()
