@@ -251,6 +251,7 @@ Public Class frmPrintingSetup
         ' flag stops FillData from running on an adapter that has no @doc_type parameter yet.
         If Loaded_Data = False Then Exit Sub
         CheckforChanges()
+        If SaveFailed Then Exit Sub
         FillData()
     End Sub
     Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
