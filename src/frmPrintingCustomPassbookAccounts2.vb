@@ -424,7 +424,7 @@ Public Class frmPrintingCustomPassbookAccounts2
                         doc_ref_no = Trim(CStr(.Rows(ii).Cells("doc_num").Value))
 
                         ' A DBNull in debit, credit, interest or balance makes this conversion
-                        ' throw. The catch then ends processing, keeping the rows added so far.
+                        ' throw. The catch then ends processing and empties the table.
                         withdraw_amount = Math.Round(.Rows(ii).Cells("debit").Value, 2)
                         deposit_amount = Math.Round(.Rows(ii).Cells("credit").Value, 2)
                         interest_amount = Math.Round(.Rows(ii).Cells("interest").Value, 2)

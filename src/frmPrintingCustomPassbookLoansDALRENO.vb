@@ -355,8 +355,8 @@ Public Class frmPrintingCustomPassbookLoansDALRENO
                             doc_date = Format(dgv_capconloan.Rows(iloop).Cells("doc_date").Value, "MM/dd/yy")
                             ' Amounts get two decimals with negatives in parentheses, e.g. -1234.5
                             ' gives (1,234.50) where the regional setting groups digits. A DBNull
-                            ' cell fails the conversion; the catch shows the message and the table
-                            ' keeps only the rows added so far.
+                            ' cell fails the conversion; the catch shows the message and empties the
+                            ' table.
                             capcon = FormatNumber(dgv_capconloan.Rows(iloop).Cells("capcon").Value, 2, TriState.True, TriState.True)
                             withdrawal = FormatNumber(dgv_capconloan.Rows(iloop).Cells("withdrawal").Value, 2, TriState.True, TriState.True)
                             balance_capcon = FormatNumber(dgv_capconloan.Rows(iloop).Cells("balance_capcon").Value, 2, TriState.True, TriState.True)

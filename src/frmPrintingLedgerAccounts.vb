@@ -505,8 +505,8 @@ Public Class frmPrintingLedgerAccounts
             End With
 
         Catch ex As Exception
-            ' Any exception stops the build, but rows already added stay in the table.
-            ' The error is passed on, so RefreshReport shows it and does not render them.
+            ' Any exception stops the build. The error is passed on, so RefreshReport shows it
+            ' and renders nothing.
             Throw
         End Try
     End Sub

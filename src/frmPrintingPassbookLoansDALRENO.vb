@@ -643,7 +643,7 @@ Public Class frmPrintingPassbookLoansDALRENO
     ''' for each passbook line already used. When line page_1_line + 1 is reached it inserts
     ''' center_fold blank rows. Transaction rows follow from the doc_date_capcon row on and stop
     ''' after the last line of page 2. An empty grid leaves the table empty. Any conversion error
-    ''' shows a message and keeps only the rows added so far.
+    ''' shows a message and empties the table, so no partial page is printed.
     ''' </summary>
     Private Sub ProcessData2()
 

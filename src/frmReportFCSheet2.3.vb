@@ -28,7 +28,7 @@ Partial Public Class frmReportFCSheet2
                     Dim amount As Double
                     For j As Integer = 0 To .Rows.Count - 1
                         ' A null in idgl4, debit, total_debit or total_credit fails the conversion
-                        ' and jumps to the Catch, leaving any rows already added in place.
+                        ' and jumps to the Catch, which passes the error on to RefreshReport.
                         Dim idgl4 As String = .Rows(j)("idgl4")
                         Dim debit As Boolean = .Rows(j)("debit")
                         Dim total_debit As Double = .Rows(j)("total_debit")

@@ -226,8 +226,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     ' The account's debit flag sets its normal side: debit-normal balances are
                     ' debit minus credit, credit-normal ones credit minus debit.
                     Debit = myTable.Rows(i).Item("debit")
-                    ' A DBNull in these columns fails the conversion; the Catch shows the message
-                    ' and the remaining rows of this project are not processed.
+                    ' A DBNull in these columns fails the conversion; the Catch passes the error on
+                    ' to RefreshReport and the remaining rows of this project are not processed.
                     TotalDebit = myTable.Rows(i).Item("total_debit")
                     TotalCredit = myTable.Rows(i).Item("total_credit")
                     TotalAmount = 0
@@ -336,7 +336,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             Dim myRow As DataRow
             Dim myTable As DataTable
             ' dsProject2 must already hold the table filled by FillData, otherwise Tables(0) fails
-            ' and the Catch shows the message.
+            ' and the Catch passes the error on to RefreshReport.
             myTable = dsProject2.Tables(0)
             If myTable.Rows.Count > 0 Then
                 For i = 0 To myTable.Rows.Count - 1

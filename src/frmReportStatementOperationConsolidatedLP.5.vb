@@ -45,8 +45,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                     ' Ambil data
                     debit = dt.Rows(i).Item("debit")
                     ' A DBNull in debit, total_debit or total_credit fails the conversion and ends
-                    ' the routine. Rows already added stay in the dataset, and every total below
-                    ' is skipped.
+                    ' the routine; the error goes on to RefreshReport, which renders no report.
                     total_debit = dt.Rows(i).Item("total_debit")
                     total_credit = dt.Rows(i).Item("total_credit")
 
