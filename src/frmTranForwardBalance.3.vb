@@ -301,7 +301,7 @@ Partial Public Class frmTranForwardBalance
             Application.DoEvents()
 
             FillData_Tran()
-
+            IDTran = 0
             If myDataSetTran.Tables(0).Rows.Count > 0 Then
                 IDTran = myDataSetTran.Tables(0).Rows(myBindingSourceTran.Position)("idtran").ToString
                 FillData_TranDet(IDTran)
