@@ -390,8 +390,7 @@ Partial Public Class frmTranCashDisbursementCash
 
     ''' <summary>
     ''' The check id is read before RemoveCurrent because the row is gone afterwards. The deletion
-    ''' is written to the database at once rather than waiting for Save. When the line has no check,
-    ''' idcheck stays "" rather than Nothing, so the check update below runs for every deleted line.
+    ''' is written to the database at once rather than waiting for Save.
     ''' </summary>
     Private Sub ToolStripButtonTrandetDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonTrandetDelete.Click
         Try

@@ -104,8 +104,6 @@ Partial Public Class frmTranSalesJournal
                 Exit Sub
             End If
 
-            ' The row is looked up by the binding-source position, so this relies on the grid
-            ' showing table rows in their stored order, unsorted and unfiltered.
             If Not IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")) Then
                 Exit Sub
             End If
