@@ -579,6 +579,14 @@ Partial Public Class frmTranSalesJournal
                     Application.DoEvents()
 
                     CheckBoxCancelled.Checked = True
+                    'update to zero amount and clear released
+                    For i As Integer = 0 To dgvTranDet.RowCount - 1
+                        dgvTranDet.Rows(i).Cells("debit").Value = 0
+                        dgvTranDet.Rows(i).Cells("credit").Value = 0
+                    Next
+                    If dgvTranDet.RowCount > 0 AndAlso Not (dgvTranDet.Rows(0).Cells("idloan").Value & "") = "" Then
+                        LoanReleased_UnSet(dgvTranDet.Rows(0).Cells("idloan").Value & "")
+                    End If
                     ' Cancelling also marks the document posted, which makes it read-only.
                     CheckBoxPosted.Checked = True
                     'save
