@@ -58,6 +58,8 @@ Partial Public Class frmTranCashCollectionReprint
     Private fItemExplanation As New frmItemExplanation
 
     Dim AddRight As Boolean = False
+    ' Set by CheckforChanges when the user chose to save and the save did not succeed.
+    Private SaveFailed As Boolean = False
     Dim Collector_Change As Boolean = False
 
     Dim audit_activity As String = ""
@@ -342,8 +344,6 @@ Partial Public Class frmTranCashCollectionReprint
 
         Try
 
-            CheckforChanges()
-
             MDIParent1.StatusInitial.Text = "Loading. Please wait..."
             Me.Cursor = Cursors.WaitCursor
             ' DoEvents lets the status text and wait cursor paint before the blocking loads.
@@ -393,6 +393,7 @@ Partial Public Class frmTranCashCollectionReprint
             ' Unsaved edits on the current receipt are offered for saving before the datasets are
             ' refilled for the new document number, because refilling would drop them.
             CheckforChanges()
+            If SaveFailed = True Then Exit Sub
 
             MDIParent1.StatusInitial.Text = "Loading. Please wait..."
             Me.Cursor = Cursors.WaitCursor
@@ -431,6 +432,9 @@ Partial Public Class frmTranCashCollectionReprint
     End Sub
 
     Private Sub btnRefreshData_Click(sender As Object, e As EventArgs) Handles btnRefreshData.Click
+        ' Unsaved edits are offered for saving first, as when switching documents; the reload would drop them.
+        CheckforChanges()
+        If SaveFailed = True Then Exit Sub
         RefreshData()
     End Sub
 
@@ -612,6 +616,7 @@ Partial Public Class frmTranCashCollectionReprint
 
     Private Sub CheckforChanges()
         Try
+            SaveFailed = False
             ' Users without admin status or add rights are never prompted, and neither are posted
             ' receipts.
             If (gbAdminStatus = False) And (AddRight = False) Then
@@ -637,7 +642,7 @@ Partial Public Class frmTranCashCollectionReprint
 
                 If MsgBox("Your changes haven't been saved yet. Do you want to save them?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Me.Text) = vbYes Then
 
-                    SaveDataTable()
+                    SaveFailed = Not SaveDataTable()
                 End If
             End If
         Catch ex As Exception
