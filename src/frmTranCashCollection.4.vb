@@ -146,6 +146,7 @@ Partial Public Class frmTranCashCollection
     Private Sub dgvCheck_KeyDown(sender As Object, e As KeyEventArgs) Handles dgvCheck.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
+                If dgvCheck.CurrentRow Is Nothing Then Exit Sub
                 If dgvCheck.CurrentRow.Cells("bankname").Selected = True Then
                     ToolStripButtonBankCheck.PerformClick()
                 ElseIf dgvCheck.CurrentRow.Cells("branch").Selected = True Then

@@ -154,6 +154,7 @@ Partial Public Class frmTranCashCollectionReprint
     Private Sub dgvCheck_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvCheck.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
+                If dgvCheck.CurrentRow Is Nothing Then Exit Sub
                 If dgvCheck.CurrentRow.Cells("bankname").Selected = True Then
                     ToolStripButtonBankCheck.PerformClick()
                 ElseIf dgvCheck.CurrentRow.Cells("branch").Selected = True Then
