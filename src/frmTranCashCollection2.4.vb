@@ -172,8 +172,8 @@ Partial Public Class frmTranCashCollection2
                 ' picked in the dialog, not from the loan id.
                 orow = GetLoanInterest_ServiceFee(mIdGl)
 
-                ' An interest line is added when either the regular or the declining interest code
-                ' is set.
+                ' An interest line is added when the interest code of the loan's method is set: the
+                ' declining one for a declining loan, else the regular one.
                 If (orow.Interest_code <> "" And Not mDim) = True Or (orow.Interest_code_dim <> "" And mDim) = True Then
 
                     Dim myrow As DataRow

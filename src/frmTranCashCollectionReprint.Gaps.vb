@@ -297,8 +297,8 @@ Partial Public Class frmTranCashCollectionReprint
                 Dim val As LOAN_PAYMENTS_ITEMS
                 val = GetLoanInterest_ServiceFee(idgl4_st)
 
-                ' An interest line is added when either the normal or the diminishing interest
-                ' account exists for the loan's GL account.
+                ' An interest line is added when the loan's GL account has the interest account of
+                ' the loan's method: the diminishing one for a diminishing loan, else the normal one.
                 If (val.Interest_code <> "" And Not diminishing_return) Or (val.Interest_code_dim <> "" And diminishing_return) Then
 
                     Dim newrowInterest As DataRow = myDataSetTranDet.Tables(0).NewRow()
