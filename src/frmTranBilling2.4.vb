@@ -75,7 +75,7 @@ Partial Public Class frmTranBilling2
 
 
                 ' The number is marked used before the header row is saved; the Catch below
-                ' reverses this mark if any later step throws.
+                ' reverses this mark only if a step throws before the header is saved.
                 DocumentUsed(iddoc_num_return)
 
                 NewRow("idproject") = ProjectID

@@ -590,7 +590,7 @@ Partial Public Class frmTranCashCollection2
             End If
 
             ' The number is marked used before the header is saved. The Catch marks it unused
-            ' again if any later step fails.
+            ' again only if a step fails before the header is saved.
             DocumentUsed(iddoc_num_new)
 
             DateTimePickerDocDate.Value = GetServerDate()
