@@ -303,11 +303,6 @@ Partial Public Class frmTranBilling2
             If IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) = False Then Exit Sub
 
             If fSelectGL.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim totalrec As Integer
-                ' Rows.Count - 1 is the highest grid index, used below to detect the newly
-                ' inserted line.
-                totalrec = dgvTranDet.Rows.Count - 1
-
                 With CType(myBindingSourceTranDet.Current, DataRowView).Row
                     If IsDBNull(.Item("doc_num_loan")) = False Then
                         TrandetLoanDelete(.Item("idtrandet"))
@@ -342,10 +337,9 @@ Partial Public Class frmTranBilling2
 
                     Dim LastId As String = Nothing
                     LastId = GetLastID()
-                    ' Only a line at the last grid index takes the id from GetLastID, on the view
-                    ' that it is the line just inserted. Example: 4 grid rows give totalrec 3, so
-                    ' only position 3 gets LastId, and the second Update saves it.
-                    If totalrec = myBindingSourceTranDet.Position Then
+                    ' Only a line not saved before (no idtrandet) takes the id from GetLastID, and
+                    ' the second Update saves it.
+                    If IsDBNull(.Item("idtrandet")) Then
                         .Item("idtrandet") = LastId
                     End If
                     myBindingSourceTranDet.EndEdit()

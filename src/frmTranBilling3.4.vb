@@ -250,9 +250,6 @@ Partial Public Class frmTranBilling3
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells("doc_num_loan").Value) Then Exit Sub
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells("gl4_code").Value) Then Exit Sub
             If fSelectGL.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' endrow is taken before the save. Only when the current position is that last row
-                ' is the line treated as new and given the id from GetLastID.
-                Dim endrow As Integer = dgvTranDet.Rows.Count - 1
                 Dim mrRow As DataRow = CType(myBindingSourceTranDet.Current, DataRowView).Row
                 If Not IsDBNull(mrRow.Item("doc_num_loan")) Then
                     TrandetLoanDelete(CStr(mrRow.Item("idtrandet")))
@@ -274,7 +271,8 @@ Partial Public Class frmTranBilling3
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 Dim idtrandet As String = GetLastID()
-                If endrow = myBindingSourceTranDet.Position Then
+                ' Only a line not saved before (no idtrandet) is given the id from GetLastID.
+                If IsDBNull(mrRow.Item("idtrandet")) Then
                     mrRow.Item("idtrandet") = idtrandet
                 End If
                 myBindingSourceTranDet.EndEdit()
