@@ -398,6 +398,7 @@ Partial Public Class frmTranCashCollection
                 FillData_Check(IDTran)
                 FillData_Explanation(IDTran)
             Else
+                IDTran = 0
                 myDataSetTranDet.Tables(0).Clear()
                 myDataSetCheck.Tables(0).Clear()
                 myDataSetExp.Tables(0).Clear()

@@ -387,6 +387,7 @@ out:
                 Call FillData_Check(IDTran)
                 Call FillData_Explanation(IDTran)
             Else
+                IDTran = 0
                 ' With no matching transaction, the child tables are emptied rather than reloaded.
                 myDataSetTranDet.Tables(0).Clear()
                 myDataSetCheck.Tables(0).Clear()

@@ -322,6 +322,7 @@ Partial Class frmTranCashCollection3
                 FillData_Check(IDTran)
                 FillData_Explanation(IDTran)
             Else
+                IDTran = 0
                 myDataSetTranDet.Tables(0).Clear()
                 myDataSetCheck.Tables(0).Clear()
                 myDataSetExp.Tables(0).Clear()

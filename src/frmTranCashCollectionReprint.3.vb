@@ -415,6 +415,7 @@ Partial Public Class frmTranCashCollectionReprint
                 FillData_Explanation(IDTran)
 
             Else
+                IDTran = 0
                 ' With no matching receipt, the detail, check and explanation tables are emptied
                 ' so rows of the previous receipt are not shown.
                 myDataSetTranDet.Tables(0).Clear()
