@@ -549,7 +549,7 @@ Partial Public Class frmTranCashCollection
             bank_name = dgvCheck.Rows(0).Cells("bankname").Value & ""
             bank_branch = dgvCheck.Rows(0).Cells("branch").Value & ""
             check_number = dgvCheck.Rows(0).Cells("check_number").Value & ""
-            check_date = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy")
+            check_date = If(dgvCheck.Rows(0).Cells("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy"))
             fPrintingCustomOR.bank_name_pass = bank_name
             fPrintingCustomOR.bank_branch_pass = bank_branch
             fPrintingCustomOR.check_number_pass = check_number

@@ -213,7 +213,7 @@ Partial Public Class frmTranCashCollection3
             If dgvCheck.Rows.Count > 0 Then
                 Dim bankname As String = dgvCheck.Rows(0).Cells("bankname").Value & ""
                 Dim check_number As String = dgvCheck.Rows(0).Cells("check_number").Value & ""
-                Dim check_date As String = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy")
+                Dim check_date As String = If(dgvCheck.Rows(0).Cells("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy"))
 
                 .bank_name_pass = bankname
                 .check_number_pass = check_number
