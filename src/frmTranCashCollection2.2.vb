@@ -273,7 +273,7 @@ Partial Public Class frmTranCashCollection2
                     Dim strBankcode As String = dgvCheck.Rows(0).Cells("bankname").Value & ""
                     Dim strBranch As String = dgvCheck.Rows(0).Cells("branch").Value & ""
                     Dim strCheck_Number As String = dgvCheck.Rows(0).Cells("check_number").Value & ""
-                    Dim strCheck_Date As String = Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy")
+                    Dim strCheck_Date As String = If(dgvCheck.Rows(0).Cells("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy"))
                     TextBoxExplanation.Text = strBankcode & "-" & strBranch & " #" & strCheck_Number
 
                 End If
