@@ -438,7 +438,7 @@ Partial Public Class frmTranCashCollection2
             End If
 
             'Save Detail Data
-            If dgvTranDet.Rows.Count > 0 Then
+            If dgvTranDet.Rows.Count > 0 OrElse myDataSetTranDet.HasChanges Then
                 If myDataSetTranDet.HasChanges Then
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 

@@ -26,7 +26,7 @@ Partial Public Class frmTranCashCollection3
             End If
 
             'Save Detail Data
-            If dgvTranDet.Rows.Count > 0 Then
+            If dgvTranDet.Rows.Count > 0 OrElse myDataSetTranDet.HasChanges Then
                 If myDataSetTranDet.HasChanges Then
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 

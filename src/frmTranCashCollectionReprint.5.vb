@@ -31,7 +31,7 @@ Partial Public Class frmTranCashCollectionReprint
                 SaveDataTable = True
             End If
 
-            If dgvTranDet.Rows.Count > 0 Then
+            If dgvTranDet.Rows.Count > 0 OrElse myDataSetTranDet.HasChanges Then
                 If myDataSetTranDet.HasChanges Then
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
