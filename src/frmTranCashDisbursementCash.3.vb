@@ -413,7 +413,9 @@ Partial Public Class frmTranCashDisbursementCash
                 If Not idcheck Is Nothing Then
                     UpdateChecksSearch(idcheck)
                     myBindingSourceCheck.EndEdit()
-                    myAdapterCheck.Update(myDataSetCheck.Tables(0))
+                    ' Only the check recomputed for the deleted line is written: another check's amount may
+                    ' hold an unsaved line edit, which waits for Save.
+                    If myBindingSourceCheck.Find("idcheck_in", idcheck) >= 0 Then myAdapterCheck.Update(New DataRow() {myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position)})
 
                 End If
                 RefreshTotals()

@@ -459,11 +459,12 @@ Partial Public Class frmTranCashDisbursementCheck
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
 
                 If Not temp_idcheck Is Nothing Then
-                    ' The check is recomputed without the deleted line and its table is saved as
-                    ' well.
+                    ' The check is recomputed without the deleted line.
                     UpdateChecksSearch(temp_idcheck)
                     myBindingSourceCheck.EndEdit()
-                    myAdapterCheck.Update(myDataSetCheck.Tables(0))
+                    ' Only the check recomputed for the deleted line is written: another check's amount may
+                    ' hold an unsaved line edit, which waits for Save.
+                    If myBindingSourceCheck.Find("idcheck_in", temp_idcheck) >= 0 Then myAdapterCheck.Update(New DataRow() {myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position)})
                 End If
                 RefreshTotals()
 

@@ -279,12 +279,13 @@ Partial Public Class frmTranCashDisbursementCheck_View
                 ' SaveDocument.
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
 
-                ' After the line is gone, the check search is refreshed and the check table is
-                ' written as well.
+                ' After the line is gone, its check's amount is recomputed.
                 If Not idcheck Is Nothing Then
                     UpdateChecksSearch(idcheck)
                     myBindingSourceCheck.EndEdit()
-                    myAdapterCheck.Update(myDataSetCheck.Tables(0))
+                    ' Only the check recomputed for the deleted line is written: another check's amount may
+                    ' hold an unsaved line edit, which waits for Save.
+                    If myBindingSourceCheck.Find("idcheck_in", idcheck) >= 0 Then myAdapterCheck.Update(New DataRow() {myDataSetCheck.Tables(0).Rows(myBindingSourceCheck.Position)})
                 End If
 
                 RefreshTotals()
