@@ -578,11 +578,11 @@ Partial Public Class frmTranForwardBalance
                     idcheck = CType(myBindingSourceTranDet.Current, DataRowView).Row("idcheck")
                 End If
 
-                ' The deletion is written to the database at once, not on Save. Update also sends
-                ' any other pending changes in the lines table.
+                ' The deletion is written to the database at once, not on Save. Only the deletion:
+                ' other lines' pending edits wait for Save.
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
-                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
 
                 If idcheck <> "" Then
                     UpdateChecksSearch(idcheck)
