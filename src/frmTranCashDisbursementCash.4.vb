@@ -393,11 +393,13 @@ Partial Public Class frmTranCashDisbursementCash
                     '------------
                     .Item("idcheck") = DBNull.Value
                     .Item("doc_num_loan") = Nothing 'reset
+                    Dim isNewLine As Boolean = IsDBNull(.Item("idtrandet"))
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    ' GetLastID must follow the save so it returns the new line's key.
-                    idtrandet_last = GetLastID()
+                    ' GetLastID must follow the save so it returns the new line's key. A line saved before
+                    ' keeps its own idtrandet: its save was an UPDATE and the last insert id is stale.
+                    If isNewLine Then idtrandet_last = GetLastID() Else idtrandet_last = .Item("idtrandet")
                     If idtrandet_last <> 0 Then
                         TrandetAccountAdd(idtrandet_last, fSelectAccountRegister.idaccount_register_return)
                     End If

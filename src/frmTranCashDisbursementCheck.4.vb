@@ -304,10 +304,12 @@ Partial Public Class frmTranCashDisbursementCheck
                     'just renew
                     .Item("idcheck") = DBNull.Value
                     .Item("doc_num_loan") = Nothing
+                    Dim isNewLine As Boolean = IsDBNull(.Item("idtrandet"))
                     myBindingSourceTranDet.EndEdit()
                     'must:
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    lastID = GetLastID() 'IDENTITY row inserted
+                    ' A line saved before keeps its own idtrandet: its save was an UPDATE, the last insert id is stale.
+                    If isNewLine Then lastID = GetLastID() Else lastID = .Item("idtrandet") 'IDENTITY row inserted
                     '
                     If lastID <> 0 Then
                         ' A zero id means nothing was inserted, so no account register link is

@@ -144,11 +144,12 @@ Partial Public Class frmTranForwardBalance
                 newrow.Cells("doc_num_loan").Value = Nothing
                 ' The row is saved before GetLastID is read so that the database has assigned the
                 ' new line's id; the id is then linked to the chosen account register entry and
-                ' written back with a second save.
+                ' written back with a second save. A line saved before keeps its own idtrandet.
+                Dim isNewLine As Boolean = IsDBNull(newrow.Cells("idtrandet").Value)
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 'update id
-                Dim idtrandet As String = GetLastID()
+                Dim idtrandet As String = If(isNewLine, GetLastID(), newrow.Cells("idtrandet").Value.ToString)
                 If idtrandet <> 0 Then
                     Call TrandetAccountAdd(idtrandet, fSelectAccountRegister.idaccount_register_return)
                 End If
@@ -225,11 +226,13 @@ Partial Public Class frmTranForwardBalance
                         .Item("debit") = 0
                         .Item("credit") = 0
 
+                        Dim isNewLine As Boolean = IsDBNull(.Item("idtrandet"))
                         myBindingSourceTranDet.EndEdit()
                         myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                         ' Same save-then-read order as for receivables: the line must be stored
-                        ' before GetLastID can return its id for the loan link.
-                        Dim idtrandet As String = GetLastID()
+                        ' before GetLastID can return its id for the loan link. A line saved before
+                        ' keeps its own idtrandet: its save was an UPDATE and the last insert id is stale.
+                        Dim idtrandet As String = If(isNewLine, GetLastID(), .Item("idtrandet").ToString)
                         If idtrandet <> 0 Then
                             Call TrandetLoanAdd(idtrandet, fSelectLoanPostedRelease.Idloan_return)
                         End If

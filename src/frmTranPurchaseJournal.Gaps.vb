@@ -644,11 +644,13 @@ Partial Public Class frmTranPurchaseJournal
                     .Cells("idcheck").Value = DBNull.Value
                     .Cells("doc_num_loan").Value = Nothing
 
-                    ' The first save inserts the line so the database assigns its id. GetLastID
+                    ' The first save inserts a new line so the database assigns its id. GetLastID
                     ' reads that id back, and only then can the account register link be written.
+                    ' A line saved before keeps its own idtrandet (its save was an UPDATE).
+                    Dim isNewLine As Boolean = IsDBNull(.Cells("idtrandet").Value)
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    myReturnStr = GetLastID()
+                    If isNewLine Then myReturnStr = GetLastID() Else myReturnStr = .Cells("idtrandet").Value
                     ' A zero id means no insert id came back, so no link row is written.
                     If Not myReturnStr = 0 Then
                         'TRANDETACC ADD
@@ -1660,13 +1662,15 @@ Partial Public Class frmTranPurchaseJournal
                     .Item("debit") = 0
                     .Item("credit") = 0
 
+                    Dim isNewLine As Boolean = IsDBNull(.Item("idtrandet"))
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                     ' The line is saved above, before this call, so a new line already has its
                     ' database id when the loan posting is linked. A nonzero lastId is used;
-                    ' otherwise the line's own idtrandet is used.
-                    lastId = GetLastID()
+                    ' otherwise the line's own idtrandet is used. A line saved before keeps its own
+                    ' idtrandet: its save was an UPDATE and the last insert id is stale.
+                    If isNewLine Then lastId = GetLastID() Else lastId = .Item("idtrandet")
                     If lastId <> 0 Then
                         TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
                     Else
