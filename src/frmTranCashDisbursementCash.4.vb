@@ -246,9 +246,10 @@ Partial Public Class frmTranCashDisbursementCash
             myBindingSourceCheck.EndEdit()
             myAdapterCheck.Update(myDataSetCheck.Tables(0))
 
-            ' The id read after the save becomes the check's idcheck_in only when the check had
-            ' none yet and the id is nonzero.
-            idcheck_in_last_id = GetLastID()
+            ' The check's own key (idcheck_out), read after the save, becomes its idcheck_in only
+            ' when the check had none yet and the id is nonzero. The lines' idcheck holds that key; the
+            ' check adapter loads idcheck_in as NULL, and after an UPDATE the last insert id is stale.
+            If IsDBNull(.Item("idcheck_out")) Then idcheck_in_last_id = GetLastID() Else idcheck_in_last_id = .Item("idcheck_out")
 
             If idcheck_in = Nothing AndAlso idcheck_in_last_id <> 0 Then
                 .Item("idcheck_in") = idcheck_in_last_id

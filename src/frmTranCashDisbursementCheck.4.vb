@@ -216,8 +216,10 @@ Partial Public Class frmTranCashDisbursementCheck
             '
             myBindingSourceCheck.EndEdit()
             myAdapterCheck.Update(myDataSetCheck.Tables(0))
-            'get the join check
-            i_idcheck = GetLastID()
+            'get the join check: the check's own key (idcheck_out), which the lines' idcheck holds. The
+            'check adapter loads idcheck_in as NULL, so a check saved earlier has none yet, and after its
+            'UPDATE the last insert id is stale.
+            If IsDBNull(.Item("idcheck_out")) Then i_idcheck = GetLastID() Else i_idcheck = .Item("idcheck_out")
             If idcheck_in = Nothing AndAlso i_idcheck <> 0 Then
                 .Item("idcheck_in") = i_idcheck
                 idcheck_in = i_idcheck
