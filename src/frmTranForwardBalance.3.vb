@@ -584,10 +584,6 @@ Partial Public Class frmTranForwardBalance
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
 
-                If idcheck <> "" Then
-                    UpdateChecksSearch(idcheck)
-                End If
-
                 RefreshTotals()
 
                 MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)

@@ -574,9 +574,6 @@ Partial Public Class frmTranJournalVoucher
                 myBindingSourceTranDet.RemoveCurrent()
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
-                If idcheck <> "" Then
-                    UpdateChecksSearch(idcheck)
-                End If
 
                 RefreshTotals()
                 MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)

@@ -508,9 +508,6 @@ Partial Public Class frmTranJournalVoucher_View
 
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0).Select(Nothing, Nothing, DataViewRowState.Deleted))
-                    If idcheck <> "" Then
-                        UpdateChecksSearch(idcheck)
-                    End If
                     RefreshTotals()
 
                     MsgBox("Delete successful.", MsgBoxStyle.Information, Me.Text)
