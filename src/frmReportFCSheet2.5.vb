@@ -2,7 +2,6 @@ Partial Public Class frmReportFCSheet2
     Inherits Form
 
     Private Sub ProcessData_Project6(ByVal column_position As Integer)
-        Dim first_new_row As Integer = myDataSetProcessed.BalanceSheet.Rows.Count
         Try
             ' Index 5 is project 6's slot in the zero-based per-project arrays, which must be
             ' sized before this call. Resetting this slot means a rerun replaces its figures
@@ -226,15 +225,8 @@ Partial Public Class frmReportFCSheet2
             End If
         Catch ex As Exception
             ' Any exception, such as a null debit or credit cell or a missing column, stops the
-            ' rest of this project. Rows and totals added for this project are removed and the
-            ' exception is passed on to RefreshReport, which shows the message and renders nothing.
-            Do While myDataSetProcessed.BalanceSheet.Rows.Count > first_new_row
-                myDataSetProcessed.BalanceSheet.Rows.RemoveAt(first_new_row)
-            Loop
-            Total_Liabilities_Equity -= Liabilities_Equity(5)
-            Total_Equity -= Equity(5)
-            Liabilities_Equity(5) = 0
-            Equity(5) = 0
+            ' rest of this project. The exception is passed on to RefreshReport, which shows the
+            ' message and renders nothing.
             Throw
         End Try
     End Sub

@@ -6,8 +6,6 @@ Partial Public Class frmReportFCSheet3
 
 
     Private Sub ProcessData_Project8(ByVal column_position As Integer)
-        Dim saved_totals() As Object = {Total_Liabilities_Equity, Total_Liabilities_Equity_Other, Total_Equity, Total_Equity_Other}
-        Dim rows_before As Integer = -1
         Try
             ' Assigning Nothing sets these Decimal slots to 0. Index 7 holds project 8. The Total_
             ' fields are not reset here, so they keep adding across calls until something else
@@ -16,7 +14,6 @@ Partial Public Class frmReportFCSheet3
             Equity(7) = Nothing
             Dim dt As DataTable
 
-            rows_before = myDataSetProcessed.BalanceSheet.Rows.Count
             dt = dsProject8.Tables(0)
             If dt.Rows.Count > 0 Then
                 Dim i As Integer
@@ -213,17 +210,6 @@ Partial Public Class frmReportFCSheet3
             End If
             dt = Nothing
         Catch ex As Exception
-            If rows_before >= 0 Then
-                For r As Integer = myDataSetProcessed.BalanceSheet.Rows.Count - 1 To rows_before Step -1
-                    myDataSetProcessed.BalanceSheet.Rows.RemoveAt(r)
-                Next
-                Total_Liabilities_Equity = saved_totals(0)
-                Total_Liabilities_Equity_Other = saved_totals(1)
-                Total_Equity = saved_totals(2)
-                Total_Equity_Other = saved_totals(3)
-                Liabilities_Equity(7) = Nothing
-                Equity(7) = Nothing
-            End If
             Throw
         End Try
     End Sub

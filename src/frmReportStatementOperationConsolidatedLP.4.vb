@@ -32,7 +32,6 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             With dsProject4.Tables(0)
                 ' An empty table adds no rows and leaves every grand total unchanged.
                 If .Rows.Count > 0 Then
-                    Dim pendingRows As New System.Collections.Generic.List(Of DataRow)
 
                     Dim my_IDD As Boolean
                     Dim my_total_debit, my_total_credit As Double
@@ -104,11 +103,8 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
                             ' A row whose gl1_name is neither INCOME nor EXPENSES is still added,
                             ' with only its names and codes filled. It has no amount set here and
                             ' does not change either total.
-                            pendingRows.Add(dr)
+                            myDataSetProcessed.BalanceSheet.Rows.Add(dr)
                         End If
-                    Next
-                    For Each pendingRow As DataRow In pendingRows
-                        myDataSetProcessed.BalanceSheet.Rows.Add(pendingRow)
                     Next
 
                     NetSurplus(3) = my_Total_Income - my_Total_Expenses
@@ -150,9 +146,7 @@ Partial Public Class frmReportStatementOperationConsolidatedLP
             End With
 
         Catch ex As Exception
-            ' Rows are only added to BalanceSheet after every source row has converted, so a failure
-            ' adds no rows and no grand totals for this unit; the error goes on to RefreshReport,
-            ' which shows it and renders no report.
+            ' The error goes on to RefreshReport, which shows it and renders no report.
             Throw
         End Try
     End Sub
