@@ -6,6 +6,9 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 server=${PRIRIBEX_DB_SERVER:-127.0.0.1}
 bash db/start-db.sh "$server" "${PRIRIBEX_DB_DIR:-/tmp/priribex-mysql}"
+# Each run starts with no pellebexdb, which the first test's root login makes from the blank
+# database: an earlier run's projects would shift the ten project slots of the consolidated setups.
+mariadb --no-defaults -h"$server" -uroot -p'<root-password>' -e "DROP DATABASE IF EXISTS pellebexdb"
 dotnet build tests/PririBex.Tests/PririBex.Tests.vbproj -nologo -v q
 export MONO_IOMAP=all PRIRIBEX_DB_SERVER="$server"
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
