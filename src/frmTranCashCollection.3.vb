@@ -306,7 +306,6 @@ Partial Public Class frmTranCashCollection
                     Dim branch As String = dgvCheck.Rows(0).Cells("branch").Value & ""
 
                     Dim check_number As String = dgvCheck.Rows(0).Cells("check_number").Value & ""
-                    Dim check_date As String = If(dgvCheck.Rows(0).Cells("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy"))
 
                     ' Prefills from the first check. For example, bank "BankA", branch "North" and
                     ' number "004512" give "BankA-North #004512".

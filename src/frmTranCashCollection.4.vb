@@ -220,8 +220,9 @@ Partial Public Class frmTranCashCollection
                 row.Cells("branch").Value = fSelectBankBranch.branch_return
                 row.Cells("check_type").Value = fSelectBankBranch.check_type_return
 
-                ' The check is saved first so the database assigns its ID. GetLastID then reads
-                ' that ID back, and a result of 0 is not written into the row.
+                ' The check is saved first so the database assigns its ID. For a new check GetLastID
+                ' reads that ID back, and a result of 0 is not written into the row. A check saved
+                ' earlier keeps its own idcheck_in.
                 myBindingSourceCheck.EndEdit()
                 myAdapterCheck.Update(myDataSetCheck.Tables(0))
 

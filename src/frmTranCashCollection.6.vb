@@ -32,22 +32,20 @@ Partial Public Class frmTranCashCollection
             End If
 
             'save TranDet
-            If dgvTranDet.Rows.Count > 0 OrElse myDataSetTranDet.HasChanges Then
-                If myDataSetTranDet.HasChanges Then
-                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+            If myDataSetTranDet.HasChanges Then
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    'find and set id
-                    Dim i As Integer = myBindingSourceTranDet.Find("idtrandet", System.DBNull.Value)
-                    If i >= 0 Then
-                        Dim idtrandet As String = GetLastID()
-                        ' This uses the binding-source index as a grid row index, so it relies on
-                        ' the grid showing rows in the same order as myBindingSourceTranDet.
-                        dgvTranDet.Rows.Item(i).Cells("idtrandet").Value = idtrandet
-                        myBindingSourceTranDet.EndEdit()
-                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    End If
-                    bReturn = True
+                'find and set id
+                Dim i As Integer = myBindingSourceTranDet.Find("idtrandet", System.DBNull.Value)
+                If i >= 0 Then
+                    Dim idtrandet As String = GetLastID()
+                    ' This uses the binding-source index as a grid row index, so it relies on
+                    ' the grid showing rows in the same order as myBindingSourceTranDet.
+                    dgvTranDet.Rows.Item(i).Cells("idtrandet").Value = idtrandet
+                    myBindingSourceTranDet.EndEdit()
+                    myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 End If
+                bReturn = True
             End If
             'save Check
             If myDataSetCheck.HasChanges Then

@@ -273,7 +273,6 @@ Partial Public Class frmTranCashCollection2
                     Dim strBankcode As String = dgvCheck.Rows(0).Cells("bankname").Value & ""
                     Dim strBranch As String = dgvCheck.Rows(0).Cells("branch").Value & ""
                     Dim strCheck_Number As String = dgvCheck.Rows(0).Cells("check_number").Value & ""
-                    Dim strCheck_Date As String = If(dgvCheck.Rows(0).Cells("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy"))
                     TextBoxExplanation.Text = strBankcode & "-" & strBranch & " #" & strCheck_Number
 
                 End If
@@ -612,8 +611,7 @@ out:
                 ' 6 is the Yes result of MsgBox. On No the edits are left as they are, and the
                 ' caller's reload replaces them.
                 If Msg = 6 Then
-                    SaveFailed = True
-                    If SaveDataTable() = True Then SaveFailed = False
+                    SaveFailed = Not SaveDataTable()
                 End If
             End If
 

@@ -438,23 +438,21 @@ Partial Public Class frmTranCashCollection2
             End If
 
             'Save Detail Data
-            If dgvTranDet.Rows.Count > 0 OrElse myDataSetTranDet.HasChanges Then
-                If myDataSetTranDet.HasChanges Then
+            If myDataSetTranDet.HasChanges Then
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                Dim rowIdx As Integer
+                ' Only the first row whose idtrandet is still empty is found. After the first
+                ' Update that row holds no id in the grid, so it gets the last generated id.
+                ' Setting the id marks the row as modified, so the second Update sends it as a
+                ' change, not as a new insert.
+                rowIdx = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
+                If rowIdx >= 0 Then
+                    Dim newLastID As String = GetLastID()
+                    dgvTranDet.Rows(rowIdx).Cells("idtrandet").Value = newLastID
+
+                    myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                    Dim rowIdx As Integer
-                    ' Only the first row whose idtrandet is still empty is found. After the first
-                    ' Update that row holds no id in the grid, so it gets the last generated id.
-                    ' Setting the id marks the row as modified, so the second Update sends it as a
-                    ' change, not as a new insert.
-                    rowIdx = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
-                    If rowIdx >= 0 Then
-                        Dim newLastID As String = GetLastID()
-                        dgvTranDet.Rows(rowIdx).Cells("idtrandet").Value = newLastID
-
-                        myBindingSourceTranDet.EndEdit()
-                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    End If
                 End If
             End If
 

@@ -236,7 +236,6 @@ Partial Class frmTranCashCollection3
                     Dim bankname As String = dgvCheck.Rows(0).Cells.Item("bankname").Value & ""
                     Dim branch As String = dgvCheck.Rows(0).Cells.Item("branch").Value & ""
                     Dim check_no As String = dgvCheck.Rows(0).Cells.Item("check_number").Value & ""
-                    Dim check_date As String = If(dgvCheck.Rows(0).Cells.Item("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells.Item("check_date").Value & ""), "MM-dd-yyyy"))
                     TextBoxExplanation.Text = bankname & "-" & branch & " #" & check_no
                 End If
             Else

@@ -304,7 +304,6 @@ Partial Public Class frmTranCashCollectionReprint
                     Dim Bank As String = dgvCheck.Rows(0).Cells("bankname").Value & ""
                     Dim Branch As String = dgvCheck.Rows(0).Cells("branch").Value & ""
                     Dim CheckNumber As String = dgvCheck.Rows(0).Cells("check_number").Value & ""
-                    Dim CheckDate As String = If(dgvCheck.Rows(0).Cells("check_date").Value & "" = "", "", Format(CDate(dgvCheck.Rows(0).Cells("check_date").Value & ""), "MM-dd-yyyy"))
 
                     Me.TextBoxExplanation.Text = Bank & "-" & Branch & " #" & CheckNumber
                 End If

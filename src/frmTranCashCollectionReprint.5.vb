@@ -31,23 +31,21 @@ Partial Public Class frmTranCashCollectionReprint
                 SaveDataTable = True
             End If
 
-            If dgvTranDet.Rows.Count > 0 OrElse myDataSetTranDet.HasChanges Then
-                If myDataSetTranDet.HasChanges Then
+            If myDataSetTranDet.HasChanges Then
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
+
+                ' A new detail row can still have a null idtrandet after the first update.
+                ' GetLastID supplies the key, which is written into the grid and saved again.
+                ' Find returns only the first such row.
+                Dim rind As Integer = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
+                If rind >= 0 Then
+                    Dim IDTrandet As String = GetLastID()
+                    dgvTranDet.Rows(rind).Cells("idtrandet").Value = IDTrandet
+                    myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-
-                    ' A new detail row can still have a null idtrandet after the first update.
-                    ' GetLastID supplies the key, which is written into the grid and saved again.
-                    ' Find returns only the first such row.
-                    Dim rind As Integer = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
-                    If rind >= 0 Then
-                        Dim IDTrandet As String = GetLastID()
-                        dgvTranDet.Rows(rind).Cells("idtrandet").Value = IDTrandet
-                        myBindingSourceTranDet.EndEdit()
-                        myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    End If
-
-                    SaveDataTable = True
                 End If
+
+                SaveDataTable = True
             End If
 
             If myDataSetCheck.HasChanges Then
