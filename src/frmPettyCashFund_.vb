@@ -144,23 +144,23 @@ Public Class frmPettyCashFund_
     End Sub
     Private Sub Add_Rec_ForReplenishment()
         Try
-            Dim nPosition As Integer
+            Dim current As DataRowView
 
             Dim newRow As DataRow
             Dim tbl As DataTable
 
             'get current row
-            nPosition = myBindingSource.Position
+            current = CType(myBindingSource.Current, DataRowView)
 
             tbl = dtForReplenishment
             newRow = tbl.NewRow
             newRow("idtran") = ID_Tran
             ' The binding source's current item is the selected voucher, whether or not the
             ' source is sorted or filtered.
-            newRow("idtran_pettycash") = CType(myBindingSource.Current, DataRowView)("idtran")
-            newRow("doc_num") = CType(myBindingSource.Current, DataRowView)("doc_num")
-            newRow("doc_date") = CType(myBindingSource.Current, DataRowView)("doc_date")
-            newRow("total_amount") = CType(myBindingSource.Current, DataRowView)("total_amount")
+            newRow("idtran_pettycash") = current("idtran")
+            newRow("doc_num") = current("doc_num")
+            newRow("doc_date") = current("doc_date")
+            newRow("total_amount") = current("total_amount")
             tbl.Rows.Add(newRow)
 
             myBindingSource_PettyCash.EndEdit()

@@ -372,8 +372,8 @@ Public Class frmPrintingCustomPassbookAccounts
                         ' credit, interest, balance, check_in and idtrandet.
                         doc_type = .Rows(i).Cells("doc_type").Value
                         ref_num = Trim(.Rows(i).Cells("doc_num").Value)
-                        ' Math.Round on a DBNull cell throws. That ends the loop and keeps only
-                        ' the lines built so far.
+                        ' Math.Round on a DBNull cell throws. That ends the loop, and the catch
+                        ' empties the table.
                         debit = Math.Round(.Rows(i).Cells("debit").Value, 2)
                         credit = Math.Round(.Rows(i).Cells("credit").Value, 2)
                         interest = Math.Round(.Rows(i).Cells("interest").Value, 2)

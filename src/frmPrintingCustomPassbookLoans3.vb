@@ -422,7 +422,6 @@ Public Class frmPrintingCustomPassbookLoans3
             End With
 
         Catch ex As Exception
-            myDataSetProcessed.Tables("PassbookLoans").Clear()
             Throw
         End Try
     End Sub

@@ -262,8 +262,8 @@ Public Class frmPrintingLedgerAccounts
             Dim lineover_lineflag As Boolean = False
             Dim runningbalance As Double = 0
             ' line_number is text from line_number_pass and is converted to Integer here.
-            ' Non-numeric text throws before the table is cleared below, so the report would still
-            ' show the rows from the previous run.
+            ' Non-numeric text throws, and the catch below passes the error on, so RefreshReport
+            ' renders nothing.
             line_counter = line_number
             center_fold_done = False
             Dim total_page_lines As Integer
