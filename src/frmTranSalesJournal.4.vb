@@ -252,29 +252,29 @@ Partial Public Class frmTranSalesJournal
         Dim MyAdapter As New MySqlDataAdapter
         'SELECT
         MyAdapter.SelectCommand = New MySqlCommand("SELECT dar.doc_num as doc_num_ar, dl.doc_num as doc_num_loan, c.client_code, c.account_name, g.gl4_code,IF((isnull(g.short_name) or g.short_name='') ,g.gl4_name,g.short_name) as gl4_name, td.idtrandet, td.idtran, td.idgl4, td.idclient, td.debit, td.credit,td.check_in, td.idcheck, l.idloan, ar.idaccount_register, tds.charge_num FROM trandet td LEFT JOIN client c ON td.idclient=c.idclient LEFT JOIN gl4 g ON td.idgl4=g.idgl4 LEFT JOIN trandet_account tda ON td.idtrandet = tda.idtrandet LEFT JOIN account_register ar ON tda.idaccount_register = ar.idaccount_register LEFT JOIN doc_num dar ON ar.iddoc_num = dar.iddoc_num LEFT JOIN trandet_loan tdl ON td.idtrandet = tdl.idtrandet LEFT JOIN loan l ON tdl.idloan = l.idloan LEFT JOIN doc_num dl ON l.iddoc_num = dl.iddoc_num LEFT JOIN trandet_sales tds ON td.idtrandet = tds.idtrandet WHERE td.idtran=@idtran", myConn)
-        MyAdapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
+        MyAdapter.SelectCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
         'INSERT
         MyAdapter.InsertCommand = New MySqlCommand("INSERT INTO trandet SET idtran=@idtran, idgl4=@idgl4, idclient=@idclient, debit=@debit, credit=@credit, check_in=@check_in, idcheck=@idcheck", myConn)
-        MyAdapter.InsertCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
-        MyAdapter.InsertCommand.Parameters.Add("@idgl4", MySqlDbType.Int16, 2, "idgl4")
-        MyAdapter.InsertCommand.Parameters.Add("@idclient", MySqlDbType.Int16, 2, "idclient")
+        MyAdapter.InsertCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
+        MyAdapter.InsertCommand.Parameters.Add("@idgl4", MySqlDbType.Int32, 4, "idgl4")
+        MyAdapter.InsertCommand.Parameters.Add("@idclient", MySqlDbType.Int32, 4, "idclient")
         MyAdapter.InsertCommand.Parameters.Add("@debit", MySqlDbType.Decimal, 14, "debit")
         MyAdapter.InsertCommand.Parameters.Add("@credit", MySqlDbType.Decimal, 14, "credit")
         MyAdapter.InsertCommand.Parameters.Add("@check_in", MySqlDbType.String, 1, "check_in")
         MyAdapter.InsertCommand.Parameters.Add("@idcheck", MySqlDbType.VarChar, 10, "idcheck")
         'UPDATE
         MyAdapter.UpdateCommand = New MySqlCommand("UPDATE trandet SET idtran=@idtran, idgl4=@idgl4, idclient=@idclient, debit=@debit, credit=@credit, check_in=@check_in, idcheck=@idcheck WHERE idtrandet=@idtrandet", myConn)
-        MyAdapter.UpdateCommand.Parameters.Add("@idtrandet", MySqlDbType.Int16, 2, "idtrandet")
-        MyAdapter.UpdateCommand.Parameters.Add("@idtran", MySqlDbType.Int16, 2, "idtran")
-        MyAdapter.UpdateCommand.Parameters.Add("@idgl4", MySqlDbType.Int16, 2, "idgl4")
-        MyAdapter.UpdateCommand.Parameters.Add("@idclient", MySqlDbType.Int16, 2, "idclient")
+        MyAdapter.UpdateCommand.Parameters.Add("@idtrandet", MySqlDbType.Int32, 4, "idtrandet")
+        MyAdapter.UpdateCommand.Parameters.Add("@idtran", MySqlDbType.Int32, 4, "idtran")
+        MyAdapter.UpdateCommand.Parameters.Add("@idgl4", MySqlDbType.Int32, 4, "idgl4")
+        MyAdapter.UpdateCommand.Parameters.Add("@idclient", MySqlDbType.Int32, 4, "idclient")
         MyAdapter.UpdateCommand.Parameters.Add("@debit", MySqlDbType.Decimal, 14, "debit")
         MyAdapter.UpdateCommand.Parameters.Add("@credit", MySqlDbType.Decimal, 14, "credit")
         MyAdapter.UpdateCommand.Parameters.Add("@check_in", MySqlDbType.String, 1, "check_in")
         MyAdapter.UpdateCommand.Parameters.Add("@idcheck", MySqlDbType.VarChar, 10, "idcheck")
         'DELETE
         MyAdapter.DeleteCommand = New MySqlCommand("DELETE FROM trandet WHERE idtrandet=@idtrandet", myConn)
-        MyAdapter.DeleteCommand.Parameters.Add("@idtrandet", MySqlDbType.Int16, 2, "idtrandet")
+        MyAdapter.DeleteCommand.Parameters.Add("@idtrandet", MySqlDbType.Int32, 4, "idtrandet")
 
         Return MyAdapter
     End Function
