@@ -252,13 +252,12 @@ Partial Public Class frmTranSavingsInterest
                                             row("idloan") = fSelectLoanNewRelease.Idloan_return
                                             row("doc_num_loan") = fSelectLoanNewRelease.doc_num_return
 
-                                        End If
+                                            If .Rows(i)("percentage") Then
+                                                AmountCharge = Math.Round(PrincipalAmount * Percent * iTerms, 2)
+                                            Else
+                                                AmountCharge = Math.Round(CDbl(.Rows(i)("amount")), 2)
 
-                                        If .Rows(i)("percentage") Then
-                                            AmountCharge = Math.Round(PrincipalAmount * Percent * iTerms, 2)
-                                        Else
-                                            AmountCharge = Math.Round(CDbl(.Rows(i)("amount")), 2)
-
+                                            End If
                                         End If
                                     End If
 
