@@ -173,6 +173,9 @@ Partial Public Class frmTranWithdrawal
                         .Cells("doc_num_loan").Value = Nothing
                     End If
 
+                    ' An account picked again replaces the line's old account link.
+                    If IsDBNull(.Cells("doc_num_ar").Value) = False Then TrandetAccountDelete(.Cells("idtrandet").Value)
+
                     .Cells("idtran1").Value = IDTran
                     .Cells("doc_num_ar").Value = fSelectAccountRegister.doc_num_return
                     .Cells("idaccount_register").Value = fSelectAccountRegister.idaccount_register_return
@@ -201,15 +204,15 @@ Partial Public Class frmTranWithdrawal
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                     ' Runs after the save above, so a line added by AddTrandetItem has an id to
-                    ' link the account posting to. A nonzero lastId takes precedence over the
-                    ' line's own idtrandet.
+                    ' link the account posting to. A nonzero lastId is used only for a line that
+                    ' has no idtrandet yet; a saved line keeps its own idtrandet.
                     lastId = GetLastID()
-                    If lastId <> 0 Then
+                    If lastId <> 0 AndAlso IsDBNull(.Cells("idtrandet").Value) Then
                         TrandetAccountAdd(lastId, fSelectAccountRegister.idaccount_register_return)
+                        .Cells("idtrandet").Value = lastId
                     Else
                         TrandetAccountAdd(.Cells("idtrandet").Value, fSelectAccountRegister.idaccount_register_return)
                     End If
-                    .Cells("idtrandet").Value = lastId
 
 
                     ' The second save sends the idtrandet written back above, so the row is no
