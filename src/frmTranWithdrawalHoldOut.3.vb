@@ -265,22 +265,8 @@ Partial Public Class frmTranWithdrawalHoldOut
                 Client_ID = myDataSetTranDet.Tables(0).Rows(0)("idclient")
 
                 FillDataClientImage()
-
-                Dim client_balance As Double = 0
-                ' The balance comes from the account register of the first detail line.
-                client_balance = Get_Client_Account_Balance(myDataSetTranDet.Tables(0).Rows(0)("idaccount_register"))
-                LabelBalance.Text = FormatNumber(client_balance, 2, True, True)
-
-                ' The hold-out amount is looked up from the account-register selector's
-                ' Idgl4_return, not from the loaded detail row.
-                hold_out_amount = Get_HoldOutAmount(fSelectAccountRegister.Idgl4_return)
-                ' Available balance is the account balance less both hold-outs, rounded to cents.
-                ' For example, a balance of 1,500.00 with a hold-out of 500.00 and an individual
-                ' hold-out of 0 gives 1,000.00. Debit validation compares against this figure.
-                available_balance = Math.Round(client_balance - (hold_out_amount + individual_hold_out_amount), 2)
-
-                LabelAvailableBalance.Text = FormatNumber(available_balance, 2, True, True)
             End If
+            ShowFirstLineBalance()
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -288,6 +274,34 @@ Partial Public Class frmTranWithdrawalHoldOut
             Cursor = Cursors.Default
             dgvTranDet.Focus()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the balance and available balance of the account on the loaded document's first
+    ''' line, 0.00 without one. Debit entries in the grid are checked against available_balance.
+    ''' </summary>
+    Private Sub ShowFirstLineBalance()
+        LabelBalance.Text = "0.00"
+        LabelAvailableBalance.Text = "0.00"
+        available_balance = 0
+        If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+        Dim rowFirst As DataRow = myDataSetTranDet.Tables(0).Rows(0)
+        If IsDBNull(rowFirst("idaccount_register")) Then Exit Sub
+
+        Dim client_balance As Double = Get_Client_Account_Balance(rowFirst("idaccount_register"))
+        LabelBalance.Text = FormatNumber(client_balance, 2, True, True)
+
+        ' Both hold-outs are the loaded account's: its GL's and its own (account_register).
+        hold_out_amount = Get_HoldOutAmount(rowFirst("idgl4"))
+        Using cmd As New MySqlCommand("SELECT holdout FROM account_register WHERE idaccount_register=@idaccount_register", myConn)
+            cmd.Parameters.AddWithValue("@idaccount_register", rowFirst("idaccount_register"))
+            individual_hold_out_amount = CDec(cmd.ExecuteScalar())
+        End Using
+        ' Available balance is the account balance less both hold-outs, rounded to cents.
+        ' For example, a balance of 1,500.00 with a hold-out of 500.00 and an individual
+        ' hold-out of 0 gives 1,000.00.
+        available_balance = Math.Round(client_balance - (hold_out_amount + individual_hold_out_amount), 2)
+        LabelAvailableBalance.Text = FormatNumber(available_balance, 2, True, True)
     End Sub
 #End Region
 
@@ -334,16 +348,14 @@ Partial Public Class frmTranWithdrawalHoldOut
                     FillDataClientImage()
                 End If
             Else
+                IDTran = 0
                 ' Only the rows are cleared. Tables(0) is kept so later code that indexes it still
                 ' works when the document has no transaction.
                 myDataSetTranDet.Tables(0).Clear()
                 myDataSetExp.Tables(0).Clear()
             End If
 
-            ' The balance labels go back to 0.00 on every navigation. Only RefreshData recomputes
-            ' and shows them.
-            LabelBalance.Text = "0.00"
-            LabelAvailableBalance.Text = "0.00"
+            ShowFirstLineBalance()
 
 
             RefreshTotals()
