@@ -96,6 +96,9 @@ Partial Public Class frmTranWithdrawalHoldOut
                         .Cells("doc_num_loan").Value = Nothing
                     End If
 
+                    ' An account picked again replaces the line's old account link.
+                    If Not IsDBNull(.Cells("doc_num_ar").Value) Then TrandetAccountDelete(.Cells("idtrandet").Value)
+
                     .Cells("idtran1").Value = IDTran
                     .Cells("doc_num_ar").Value = fSelectAccountRegister.doc_num_return
                     .Cells("idaccount_register").Value = fSelectAccountRegister.idaccount_register_return
@@ -121,16 +124,17 @@ Partial Public Class frmTranWithdrawalHoldOut
                     FillDataClientImage()
 
                     myBindingSourceTranDet.EndEdit()
-                    ' The row is saved first so a new line gets its database id. A last_id of 0
-                    ' means no new id was issued, and the row's own idtrandet is linked instead.
+                    ' The row is saved first so a new line gets its database id. A nonzero last_id
+                    ' is used only for a line that has no idtrandet yet; a saved line keeps its own
+                    ' idtrandet.
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                     last_id = GetLastID()
-                    If Not last_id = 0 Then
+                    If Not last_id = 0 AndAlso IsDBNull(.Cells("idtrandet").Value) Then
                         TrandetAccountAdd(last_id, fSelectAccountRegister.idaccount_register_return)
+                        .Cells("idtrandet").Value = last_id
                     Else
                         TrandetAccountAdd(.Cells("idtrandet").Value, fSelectAccountRegister.idaccount_register_return)
                     End If
-                    .Cells("idtrandet").Value = last_id
 
                     ' Saved a second time so the idtrandet written back above reaches the
                     ' database.
@@ -223,7 +227,7 @@ Partial Public Class frmTranWithdrawalHoldOut
                             TrandetLoanAdd(.Item("idtrandet"), fSelectLoanPostedRelease.Idloan_return)
                         End If
 
-                        If last_position = myBindingSourceTranDet.Position Then
+                        If last_position = myBindingSourceTranDet.Position And Not last_id = 0 Then
                             .Item("idtrandet") = last_id
                         End If
 
@@ -422,7 +426,7 @@ Partial Public Class frmTranWithdrawalHoldOut
                     ' An existing revolving-fund line is removed before the totals are taken, so
                     ' the offset is not counted in its own amount and a fresh one is added below.
                     Dim position As Integer = myBindingSourceTranDet.Find("idgl4", rev_fund.idgl4)
-                    If position > 0 Then
+                    If position >= 0 Then
                         myBindingSourceTranDet.Position = position
                         myBindingSourceTranDet.RemoveCurrent()
                         myBindingSourceTranDet.EndEdit()
@@ -465,8 +469,9 @@ Partial Public Class frmTranWithdrawalHoldOut
                             rowTranDet.Item("credit") = total_withdrawal
                             myDataSetTranDet.Tables(0).Rows.Add(rowTranDet)
 
-                            ' The fund line has not been saved yet at this point, so this id comes
-                            ' from the last save before it.
+                            ' The fund line is saved first, so this id is the one issued for it.
+                            myBindingSourceTranDet.EndEdit()
+                            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                             idtrandet = GetLastID()
                             myBindingSourceTranDet.MoveLast()
                             myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idtrandet") = idtrandet
@@ -490,9 +495,10 @@ Partial Public Class frmTranWithdrawalHoldOut
                             balance = Get_Client_Account_Balance(fSelectAccountRegister.idaccount_register_return)
                             LabelBalance.Text = FormatNumber(balance, 2)
 
-                            ' Here only the account-type hold-out is subtracted, using the account
-                            ' chosen last on this form.
-                            available_balance = Math.Round(balance - hold_out_amount, 2)
+                            ' Both hold-outs are subtracted, using the account chosen last on this
+                            ' form.
+                            available_balance = Math.Round(balance - (hold_out_amount + individual_hold_out_amount), 2)
+                            If available_balance < 0 Then available_balance = 0
                             LabelAvailableBalance.Text = FormatNumber(available_balance, 2)
 
                             audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
