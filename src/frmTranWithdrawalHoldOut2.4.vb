@@ -195,6 +195,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 TextBoxClientNameHead.Text = fSelectAccountRegister.client_name_return
                 Client_ID = fSelectAccountRegister.idclient_return
 
+                Dim bNewTranDet As Boolean = IsDBNull(iRow.Cells("idtrandet").Value)
                 myBindingSourceTranDet.EndEdit()
                 ' The row is saved first so the database assigns its idtrandet. GetLastID is read
                 ' right after, before any other insert can change it.
@@ -202,15 +203,16 @@ Partial Public Class frmTranWithdrawalHoldOut2
 
                 'get last trandet id
                 Dim strLastIDTranDet As String = GetLastID()
-                ' A last id of 0 falls back to the id already on the row when linking the account
-                ' register.
-                If Not strLastIDTranDet = 0 Then
+                ' A saved line, or a last id of 0, links the account register to the id already on
+                ' the row; a saved line gives up its old link first.
+                If bNewTranDet AndAlso Not strLastIDTranDet = 0 Then
                     TrandetAccountAdd(strLastIDTranDet, fSelectAccountRegister.idaccount_register_return)
                 Else
+                    If Not bNewTranDet Then TrandetAccountDelete(iRow.Cells("idtrandet").Value)
                     TrandetAccountAdd(iRow.Cells("idtrandet").Value, fSelectAccountRegister.idaccount_register_return)
                 End If
 
-                iRow.Cells("idtrandet").Value = strLastIDTranDet
+                If bNewTranDet Then iRow.Cells("idtrandet").Value = strLastIDTranDet
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
@@ -244,8 +246,10 @@ Partial Public Class frmTranWithdrawalHoldOut2
 
                 'ADD ADMIN FEE
                 Dim rowAdminFee As ModuleStructures.GL_INFO = GetAdminFee()
-                ' No admin-fee line until an admin-fee account is set (Admin Fee button).
+                ' No admin-fee line until an admin-fee account is set (Admin Fee button), and none
+                ' when the document already has one.
                 If rowAdminFee.idgl4 = "" Then Exit Sub
+                If myBindingSourceTranDet.Find("idgl4", rowAdminFee.idgl4) >= 0 Then Exit Sub
                 ' The admin-fee line starts at zero with no client. It is saved at once so it gets
                 ' its own idtrandet.
                 Dim rowNew As DataRow = myDataSetTranDet.Tables(0).NewRow
