@@ -137,6 +137,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 rowTrandet("debit") = 0
                 rowTrandet("credit") = balance
                 myDataSetTranDet.Tables(0).Rows.Add(rowTrandet)
+                myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                 idtrandet = GetLastID()
 
@@ -389,9 +390,11 @@ end_try:
             dgvTranDet.Focus()
         Catch ex As Exception
             MsgBox(ex.Message)
-            ' Only the in-memory header row is removed. A header already inserted by the update
-            ' above stays in the database.
-            myDataSetTran.Tables(0).Rows.Remove(rowTran)
+            ' Only a header row not yet saved is removed from memory. A header already inserted
+            ' by the update above stays, in memory and in the database.
+            If rowTran.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(rowTran)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -460,7 +463,9 @@ end_try:
             dgvTranDet.Focus()
         Catch ex As Exception
             MsgBox(ex.Message)
-            myDataSetTran.Tables(0).Rows.Remove(rowTran)
+            If rowTran.RowState = DataRowState.Added Then
+                myDataSetTran.Tables(0).Rows.Remove(rowTran)
+            End If
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -511,11 +516,10 @@ end_try:
             If fSelectStartingNumber.ShowDialog = Windows.Forms.DialogResult.OK Then
                 TextBoxStartingNumber.Text = fSelectStartingNumber.doc_num_return
                 StartingNumber_iddoc_num = fSelectStartingNumber.iddoc_num_return
-            End If
 
-            ' This also runs when the dialog is cancelled. It then uses the starting number chosen
-            ' earlier.
-            AddNewDocument_NoForm(StartingNumber_iddoc_num, TextBoxStartingNumber.Text)
+                ' This runs only when a starting number is chosen in the dialog.
+                AddNewDocument_NoForm(StartingNumber_iddoc_num, TextBoxStartingNumber.Text)
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -574,11 +578,13 @@ end_try:
                 row("gl4_name") = fSelectGL.gl4_name_return
 
                 myBindingSourceTranDet.EndEdit()
-                ' The row is saved, given the id from the last insert, and then saved again.
+                ' The row is saved; a newly inserted row is given the id from the last insert, and
+                ' then saved again.
+                Dim wasAdded As Boolean = (row.RowState = DataRowState.Added)
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                 'added 20Aug2012
-                row("idtrandet") = GetLastID()
+                If wasAdded Then row("idtrandet") = GetLastID()
 
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
