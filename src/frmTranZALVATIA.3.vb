@@ -248,11 +248,11 @@ Partial Public Class frmTranZALVATIA
                                         If GL4_code_current = intrst_cod Then
                                             newRow.Item("idloan") = fSelectLoanNewRelease.Idloan_return
                                             newRow.Item("doc_num_loan") = fSelectLoanNewRelease.doc_num_return
-                                        End If
-                                        If .Rows(x).Item("percentage") Then
-                                            DmAmount = Math.Round((newTotalAmount * perc * AY_conTerm), 2)
-                                        Else
-                                            DmAmount = Math.Round(CDbl(.Rows(x).Item("amount")), 2)
+                                            If .Rows(x).Item("percentage") Then
+                                                DmAmount = Math.Round((newTotalAmount * perc * AY_conTerm), 2)
+                                            Else
+                                                DmAmount = Math.Round(CDbl(.Rows(x).Item("amount")), 2)
+                                            End If
                                         End If
 
                                     End If
@@ -391,6 +391,7 @@ Partial Public Class frmTranZALVATIA
             frmHelp.MdiParent = MDIParent1
             frmHelp.Show()
             frmHelp.Focus()
+            Exit Sub
 
         Catch ex As Exception
             MsgBox(ex.Message)
