@@ -265,6 +265,8 @@ Public Class frmTransactionCheck
                 myBindingSourceDetailed.DataSource = myDataSetDetailed.Tables(0)
                 DataGridViewDetailedTran.DataSource = myBindingSourceDetailed
                 BindingNavigatorDetailedTran.BindingSource = myBindingSourceDetailed
+            Else
+                myBindingSourceDetailed.DataSource = Nothing
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
