@@ -351,7 +351,7 @@ Public Class frmUsers
                 If .CurrentRow.Cells("user_name").Selected Then
                     ' A blank or all-space name becomes DBNull, so the required-field check treats
                     ' it as missing.
-                    Dim UserName As String = Trim(CStr(.CurrentRow.Cells(e.ColumnIndex).Value))
+                    Dim UserName As String = Trim(Convert.ToString(.CurrentRow.Cells(e.ColumnIndex).Value))
                     If UserName = "" Then
                         .CurrentRow.Cells(e.ColumnIndex).Value = DBNull.Value
                     Else
@@ -639,7 +639,7 @@ Public Class frmUsers
                     Dim myRow As DataRow = myDataSet.Tables(0).Rows(LastRowIndex)
                     If myRow.RowState = DataRowState.Added Then
                         If IsDBNull(myRow("idusers")) Then
-                            myBindingSource.RemoveAt(LastRowIndex)
+                            myDataSet.Tables(0).Rows.Remove(myRow)
                         End If
                     End If
 
