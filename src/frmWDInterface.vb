@@ -328,10 +328,11 @@ Public Class frmWDInterface
 
 
   Private Sub ToolStripTextBoxSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripTextBoxSearch.TextChanged
-    Dim mysearchtext As String = Trim(ToolStripTextBoxSearch.Text)
+    Dim mysearchtext As String = Trim(ToolStripTextBoxSearch.Text).Replace("'", "''")
     mysearchtext = EscapeLikeValue(mysearchtext)
     ' This filters the rows already loaded; typing "cash" keeps rows whose code or title contains
-    ' "cash", without a new query. *, %, [ and ] are put in brackets so they match as plain text.
+    ' "cash", without a new query. Single quotes are doubled, and *, %, [ and ] are put in brackets
+    ' so they match as plain text.
     myBindingSource.Filter = "gl4_code LIKE '%" & Trim(mysearchtext) & "%' OR gl4_name LIKE '%" & Trim(mysearchtext) & "%'"
   End Sub
 
