@@ -100,7 +100,7 @@ Partial Public Class frmTranSavingsInterest
             If myDataSetTranDet.Tables(0).Rows.Count <= 0 Then Exit Sub
 
             'No update is allowed if transaction is from other modules
-            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then Exit Sub
+            If Not IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Item("idcheck")) Then Exit Sub
 
             'Do not update if created by Account Register
             If Not IsDBNull(dgvTranDet.CurrentRow.Cells.Item("doc_num_ar").Value) Then Exit Sub
@@ -115,9 +115,7 @@ Partial Public Class frmTranSavingsInterest
             If fSelectGL.ShowDialog() = DialogResult.OK Then
 
                 Dim drTranDet As DataRow
-                ' This indexes Rows by the binding source position. The two only match while the
-                ' binding source is neither sorted nor filtered.
-                drTranDet = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                drTranDet = CType(myBindingSourceTranDet.Current, DataRowView).Row
 
                 'If this was created by a loan then delete the related entries in trandet_loan
                 If Not IsDBNull(drTranDet.Item("doc_num_loan")) Then
@@ -141,12 +139,13 @@ Partial Public Class frmTranSavingsInterest
 
                 'Save the row
                 myBindingSourceTranDet.EndEdit() 'must end edit because some value is assigned programatically
-                ' The first save stores the row. The id from GetLastID is then put in the row and
-                ' saved again below, so the row carries its stored id.
+                ' The first save stores the row. A new row then takes its id from GetLastID, saved
+                ' again below; a line saved before keeps its own id.
+                Dim isNewLine As Boolean = IsDBNull(drTranDet.Item("idtrandet"))
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                 'Update new row with primary id
-                drTranDet.Item("idtrandet") = GetLastID()
+                If isNewLine Then drTranDet.Item("idtrandet") = GetLastID()
 
                 'Save the primary id
                 myBindingSourceTranDet.EndEdit()
