@@ -206,6 +206,7 @@ Partial Public Class frmTranZALVATIA_View
                 FillData_TranDet(IDTran)
                 FillData_Explanation(IDTran)
             Else
+                IDTran = 0
                 ' The empty tables from an earlier load are reused; this branch needs those tables
                 ' to exist and only empties them.
                 myDataSetTranDet.Tables(0).Clear()
