@@ -678,6 +678,7 @@ Public Class frmAccountRegister
             myhelp.MdiParent = MDIParent1
             myhelp.Show()
             myhelp.Focus()
+            Exit Sub
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -430,6 +430,7 @@ Public Class frmAccountRegister_Holdout
             f.MdiParent = My.Forms.MDIParent1
             f.Show()
             f.Focus()
+            Exit Sub
 
         Catch ex As Exception
             MsgBox(ex.Message)

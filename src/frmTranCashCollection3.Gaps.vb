@@ -228,12 +228,13 @@ Partial Public Class frmTranCashCollection3
             f2.MdiParent = MDIParent1
             f2.Show()
             f2.Focus()
+            Exit Sub
 
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        ' This is reached only when a new help window was opened or opening failed. An already
-        ' open hot-keys window is then brought above it.
+        ' This is reached only when opening the help window failed. An already open hot-keys
+        ' window is then brought forward.
         For Each ChildForm As Form In MDIParent1.MdiChildren
             If ChildForm.Text = "Collection Hot Keys" Then
                 ChildForm.BringToFront()

@@ -472,12 +472,13 @@ Partial Public Class frmTranCashCollectionReprint
             fHelp.MdiParent = MDIParent1
             fHelp.Show()
             fHelp.Focus()
+            Exit Sub
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
 
-        ' This runs only when the help window was newly opened or an error occurred. An open
-        ' hot-keys window is then brought in front of it.
+        ' This runs only when opening the help window failed. An open hot-keys window is then
+        ' brought forward.
         For Each f As Form In MDIParent1.MdiChildren
             If f.Text = "Collection Hot Keys" Then
                 f.BringToFront()

@@ -1349,6 +1349,7 @@ Partial Public Class frmTranCashDisbursementCash
             frmHelp.MdiParent = MDIParent1
             frmHelp.Show()
             frmHelp.Focus()
+            Exit Sub
 
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -431,6 +431,7 @@ Partial Public Class frmTranCashDisbursementCheck
             frmHelp.MdiParent = MDIParent1
             frmHelp.Show()
             frmHelp.Focus()
+            Exit Sub
 
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -513,6 +513,7 @@ Partial Public Class frmTranCashDisbursementCheck_View
             fhelp.MdiParent = MDIParent1
             fhelp.Show()
             fhelp.Focus()
+            Return
 
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -359,6 +359,7 @@ Partial Public Class frmTranWithdrawal
             fHelp.MdiParent = MDIParent1
             fHelp.Show()
             fHelp.Focus()
+            Exit Sub
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -110,6 +110,7 @@ Partial Public Class frmTranWithdrawalHoldOut2
             fHelp.MdiParent = MDIParent1
             fHelp.Show()
             fHelp.Focus()
+            Exit Sub
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

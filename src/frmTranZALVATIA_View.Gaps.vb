@@ -284,6 +284,7 @@ Partial Public Class frmTranZALVATIA_View
             fhelp.MdiParent = MDIParent1
             fhelp.Show()
             fhelp.Focus()
+            Return
 
         Catch ex As Exception
             MsgBox(ex.Message)
