@@ -364,6 +364,16 @@ Public Class TransactionsTests
         Dim f As frmTranSavingsInterest = NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST")
         Try
             SetLines(f, {New Object() {expense, 12.5D, 0}, New Object() {savings, 0, 12.5D}})
+            ' GL in a grid sorted by credit changes the line shown first, the second saved.
+            Dim payable As String = NewAccount("INTEREST PAYABLE")
+            CType(Field(f, "myBindingSourceTranDet"), BindingSource).Sort = "credit DESC"
+            Dim code As String = CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", payable))
+            OnDialog(Of frmSelectGL_All)(Sub(d)
+                                             d.TextBoxSearch.Text = code
+                                             d.ButtonSelect.PerformClick()
+                                         End Sub)
+            Raise(f, "ToolStripButtonGL_Click")
+            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND idgl4=@p1 AND credit=12.5", Field(f, "IDTran"), payable)), MessagesText())
             MessageAnswer = DialogResult.Yes
             Raise(f, "ButtonPost_Click")
             Assert.True(Posted(f), MessagesText())
@@ -651,6 +661,7 @@ Public Class TransactionsTests
         AccountPickedForTheFirstLineOnly(Of frmTranCashDisbursementCheck)("CASH DISBURSEMENT")
         AccountPickedForTheFirstLineOnly(Of frmTranCashDisbursementCash)("CASH DISBURSEMENT-CASH")
         AccountPickedForTheFirstLineOnly(Of frmTranPurchaseJournal)("PURCHASE JOURNAL")
+        AccountPickedForTheFirstLineOnly(Of frmTranSavingsInterest)("SAVINGS INTEREST")
     End Sub
 
     <Fact>
