@@ -381,6 +381,7 @@ Partial Public Class frmTranWithdrawal
 
                 End If
             Else
+                IDTran = 0
                 ' The tables are emptied in place so the grid and the explanation box stay bound
                 ' to them.
                 myDataSetTranDet.Tables(0).Clear()
