@@ -578,7 +578,7 @@ Partial Public Class frmTranWithdrawal
                     ' An existing revolving-fund line is removed before the totals are taken, so
                     ' the offset is not counted in its own amount and a fresh one is added below.
                     Dim position As Integer = myBindingSourceTranDet.Find("idgl4", rev_fund.idgl4)
-                    If position > 0 Then
+                    If position >= 0 Then
                         myBindingSourceTranDet.Position = position
                         myBindingSourceTranDet.RemoveCurrent()
                         myBindingSourceTranDet.EndEdit()
@@ -621,8 +621,9 @@ Partial Public Class frmTranWithdrawal
                             rowTranDet.Item("credit") = total_withdrawal
                             myDataSetTranDet.Tables(0).Rows.Add(rowTranDet)
 
-                            ' The fund line has not been saved yet at this point, so this id comes
-                            ' from the last save before it.
+                            ' The fund line is saved first, so this id is the one issued for it.
+                            myBindingSourceTranDet.EndEdit()
+                            myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                             idtrandet = GetLastID()
                             myBindingSourceTranDet.MoveLast()
                             myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idtrandet") = idtrandet
@@ -1137,11 +1138,12 @@ Partial Public Class frmTranWithdrawal
 
                 myBindingSourceTranDet.EndEdit()
 
+                Dim wasAdded As Boolean = (selectedRow.RowState = DataRowState.Added)
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                ' The first Update inserts the line. The id from GetLastID is then written to
-                ' idtrandet and saved again, so later loan and account deletes keyed on idtrandet
-                ' find this line.
-                selectedRow.Item("idtrandet") = GetLastID()
+                ' For a new line the first Update inserts it. The id from GetLastID is then
+                ' written to idtrandet and saved again, so later loan and account deletes keyed on
+                ' idtrandet find this line. A saved line keeps its own idtrandet.
+                If wasAdded Then selectedRow.Item("idtrandet") = GetLastID()
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
