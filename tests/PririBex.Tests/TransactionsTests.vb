@@ -536,6 +536,31 @@ Public Class TransactionsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub WithdrawalPickingTheAccountAgainKeepsTheLinesId()
+        EnsureAdmin()
+        Dim idgl4 As String = Nothing, client_code As String = Nothing
+        NewSavings(1000, 0, idgl4, client_code)
+        For Each open As Func(Of Form) In New Func(Of Form)() {Function() NewVoucher(Of frmTranWithdrawal)("SAVINGS WITHDRAWAL"), Function() NewVoucher(Of frmTranWithdrawalHoldOut)("SAVINGS WITHDRAWAL")}
+            Dim f As Form = open()
+            Try
+                PickSavingsAccount(f, client_code)
+                Dim line As DataRow = CType(Field(f, "myDataSetTranDet"), DataSet).Tables(0).Rows(0)
+                Dim id As Object = line("idtrandet")
+                Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtrandet=@p0 AND idtran=@p1", id, Field(f, "IDTran"))))
+                ' The saved line keeps its id, and gives no message, when its account is picked
+                ' again (a picker opened again is answered once the watcher has seen it closed).
+                Threading.Thread.Sleep(200)
+                Messages.Clear()
+                PickSavingsAccount(f, client_code)
+                Assert.Equal(id, line("idtrandet"))
+                Assert.True("" = MessagesText(), MessagesText())
+            Finally
+                f.Close()
+            End Try
+        Next
+    End Sub
+
     ''' <summary>The first line's account picked in the withdrawal screen's account dialog.</summary>
     Private Shared Sub PickSavingsAccount(ByVal f As Form, ByVal client_code As String)
         OnDialog(Of frmSelectAccountRegister_Withdrawal)(Sub(d)
