@@ -492,6 +492,27 @@ Public Class TransactionsTests
     End Sub
 
     <Fact>
+    Public Sub WithdrawalHoldOutStartsNoDocumentWhenTheStartingNumberIsCancelledAndUnCancels()
+        For Each open As Func(Of Form) In New Func(Of Form)() {Function() NewVoucher(Of frmTranWithdrawalHoldOut)("SAVINGS WITHDRAWAL"), Function() NewVoucher(Of frmTranWithdrawalHoldOut2)("SAVINGS WITHDRAWAL"), Function() NewVoucher(Of frmTranWithdrawal)("SAVINGS WITHDRAWAL")}
+            Dim f As Form = open()
+            Try
+                Dim iddoc_num As Object = Field(f, "StartingNumber_iddoc_num")
+                OnDialog(Of frmSelectStartingNumber)(Sub(d) d.btnClose.PerformClick())
+                CType(Field(f, "ButtonStartingNumber"), Button).PerformClick()
+                Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM tran WHERE iddoc_num=@p0", iddoc_num)), f.Name)
+
+                MessageAnswer = DialogResult.Yes
+                Raise(f, "CheckBoxCancelled_Click")
+                Assert.True(CBool(Scalar("SELECT cancelled FROM tran WHERE idtran=@p0", Field(f, "IDTran"))), f.Name & ": " & MessagesText())
+                Raise(f, "CheckBoxCancelled_Click")
+                Assert.False(CBool(Scalar("SELECT cancelled FROM tran WHERE idtran=@p0", Field(f, "IDTran"))), f.Name & ": " & MessagesText())
+            Finally
+                f.Close()
+            End Try
+        Next
+    End Sub
+
+    <Fact>
     Public Sub WithdrawalHoldOut2RefusesActivationWithoutAValidKeyAndKeepsTheHoldOutBack()
         EnsureAdmin()
         Dim idgl4 As String = Nothing, client_code As String = Nothing
