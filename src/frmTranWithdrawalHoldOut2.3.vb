@@ -329,22 +329,8 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 TextBoxClientNameHead.Text = CStr(myDataSetTranDet.Tables(0).Rows(0)("account_name"))
                 Client_ID = CInt(myDataSetTranDet.Tables(0).Rows(0)("idclient"))
                 Call FillDataClientImage()
-
-                Dim balance As Double = 0
-                ' The balance is read for the account register of the first detail line.
-                balance = Get_Client_Account_Balance(CStr(myDataSetTranDet.Tables(0).Rows(0)("idaccount_register")))
-                LabelBalance.Text = FormatNumber(balance, 2, TriState.True, TriState.True)
-
-                ' The hold-out is looked up from the GL returned by the account selection form,
-                ' not from a field of the loaded detail row.
-                hold_out_amount = Get_HoldOutAmount(CStr(fSelectAccountRegister.Idgl4_return))
-                ' Available balance is the account balance minus both hold-outs, rounded to cents.
-                ' For example, a balance of 10,000.00 with a hold-out of 2,000.00 and an
-                ' individual hold-out of 500.00 leaves 7,500.00. Debit entries in the grid are
-                ' checked against this figure.
-                available_balance = Math.Round(balance - (hold_out_amount + individual_hold_out_amount), 2)
-                LabelAvailableBalance.Text = FormatNumber(available_balance, 2, TriState.True, TriState.True)
             End If
+            Call ShowFirstLineBalance()
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -352,6 +338,34 @@ Partial Public Class frmTranWithdrawalHoldOut2
             Me.Cursor = Cursors.Default
             dgvTranDet.Focus()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the balance and available balance of the account on the loaded document's first
+    ''' line, 0.00 without one. Debit entries in the grid are checked against available_balance.
+    ''' </summary>
+    Private Sub ShowFirstLineBalance()
+        LabelBalance.Text = "0.00"
+        LabelAvailableBalance.Text = "0.00"
+        available_balance = 0
+        If myDataSetTranDet.Tables(0).Rows.Count = 0 Then Exit Sub
+        Dim rowFirst As DataRow = myDataSetTranDet.Tables(0).Rows(0)
+        If IsDBNull(rowFirst("idaccount_register")) Then Exit Sub
+
+        Dim balance As Double = Get_Client_Account_Balance(CStr(rowFirst("idaccount_register")))
+        LabelBalance.Text = FormatNumber(balance, 2, TriState.True, TriState.True)
+
+        ' Both hold-outs are the loaded account's: its GL's and its own (account_register).
+        hold_out_amount = Get_HoldOutAmount(CStr(rowFirst("idgl4")))
+        Using cmd As New MySqlCommand("SELECT holdout FROM account_register WHERE idaccount_register=@idaccount_register", myConn)
+            cmd.Parameters.AddWithValue("@idaccount_register", rowFirst("idaccount_register"))
+            individual_hold_out_amount = CDec(cmd.ExecuteScalar())
+        End Using
+        ' Available balance is the account balance minus both hold-outs, rounded to cents.
+        ' For example, a balance of 10,000.00 with a hold-out of 2,000.00 and an individual
+        ' hold-out of 500.00 leaves 7,500.00.
+        available_balance = Math.Round(balance - (hold_out_amount + individual_hold_out_amount), 2)
+        LabelAvailableBalance.Text = FormatNumber(available_balance, 2, TriState.True, TriState.True)
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
@@ -391,14 +405,18 @@ Partial Public Class frmTranWithdrawalHoldOut2
                     Call FillDataClientImage()
                 End If
             Else
+                ' No transaction: nothing of the previous document or its client is kept.
+                IDTran = 0
+                Client_ID = 0
+                TextBoxClientCodeHead.Text = ""
+                TextBoxClientNameHead.Text = ""
+                PictureBoxClient.Image = Nothing
+                PictureBoxSignature.Image = Nothing
                 myDataSetTranDet.Tables(0).Clear()
                 myDataSetExp.Tables(0).Clear()
             End If
 
-            ' Only the labels are reset here. available_balance keeps the value last computed by
-            ' RefreshData, and the debit check in CellValidating uses that value.
-            LabelBalance.Text = "0.00"
-            LabelAvailableBalance.Text = "0.00"
+            Call ShowFirstLineBalance()
 
             Call RefreshTotals()
             Call UpdateReadOnlyStatus()
@@ -426,15 +444,16 @@ Partial Public Class frmTranWithdrawalHoldOut2
         Dim cell As DataGridViewCell
         Dim cellValue As String
         Dim idtrandet As Integer
+        Dim drv As DataRowView
         Try
             cell = dgvTranDet(e.ColumnIndex, e.RowIndex)
             If cell.IsInEditMode Then
                 idtrandet = 0
-                ' Position indexes Tables(0).Rows directly. This only matches while the binding
-                ' source is neither sorted nor filtered. A new line without a saved idtrandet
-                ' counts as 0 and cannot take an amount.
-                If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet")) Then
-                    idtrandet = CInt(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)("idtrandet"))
+                ' The row bound to the edited grid row is used, so sorting does not matter. A
+                ' new line without a saved idtrandet counts as 0 and cannot take an amount.
+                drv = TryCast(dgvTranDet.Rows(e.RowIndex).DataBoundItem, DataRowView)
+                If drv IsNot Nothing AndAlso Not IsDBNull(drv("idtrandet")) Then
+                    idtrandet = CInt(drv("idtrandet"))
                 End If
 
                 cellValue = Trim(CStr(cell.EditedFormattedValue))
