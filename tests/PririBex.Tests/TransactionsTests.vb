@@ -582,6 +582,58 @@ Public Class TransactionsTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub WithdrawalHoldOut2KeepsALinesAccountAndChecksEachDocumentsOwnBalance()
+        EnsureAdmin()
+        Dim idgl4 As String = Nothing, other As String = Nothing, first As String = Nothing, second As String = Nothing
+        Dim idar As String = NewSavings(300, 100, idgl4, first)
+        NewSavings(1000, 0, other, second)
+        Dim fee As String = NewAccount("ADMIN FEE")
+        Exec("INSERT INTO project_var (idproject, admin_fee) VALUES (@p0,@p1) ON DUPLICATE KEY UPDATE admin_fee=@p1", ProjectID, fee)
+        Dim f As frmTranWithdrawalHoldOut2 = NewVoucher(Of frmTranWithdrawalHoldOut2)("SAVINGS WITHDRAWAL")
+        Try
+            ' The account picked again for the same line: one line on it, one admin-fee line.
+            Messages.Clear()
+            PickSavingsAccount(f, first)
+            ' The picker opened again is answered once the watcher has seen it closed.
+            Threading.Thread.Sleep(200)
+            PickSavingsAccount(f, first)
+            Assert.True("" = MessagesText(), MessagesText())
+            Dim idtran As Object = Field(f, "IDTran")
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND idgl4=@p1", idtran, fee)))
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM trandet td JOIN trandet_account ta ON td.idtrandet=ta.idtrandet WHERE td.idtran=@p0 AND ta.idaccount_register=@p1 AND td.idgl4=@p2", idtran, idar, idgl4)))
+
+            MovedBackToTheFirstMembersDocument(f, second)
+        Finally
+            f.Close()
+            Exec("UPDATE project_var SET admin_fee=NULL WHERE idproject=@p0", ProjectID)
+        End Try
+        Dim g As frmTranWithdrawalHoldOut = NewVoucher(Of frmTranWithdrawalHoldOut)("SAVINGS WITHDRAWAL")
+        Try
+            PickSavingsAccount(g, first)
+            MovedBackToTheFirstMembersDocument(g, second)
+        Finally
+            g.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Another member's document, then back to the first member's: a debit is checked against 300
+    ''' less the first member's own hold-out of 100.
+    ''' </summary>
+    Private Shared Sub MovedBackToTheFirstMembersDocument(ByVal f As Form, ByVal second As String)
+        OnDialog(Of frmSelectDocumentUnused)(Sub(d) d.BeginInvoke(Sub()
+                                                                      Filled(d, d.DataGridView)
+                                                                      d.ButtonSelect.PerformClick()
+                                                                  End Sub))
+        Raise(f, "btnAdd_Click")
+        PickSavingsAccount(f, second)
+        CType(Field(f, "myBindingSourceDocNumUsed"), BindingSource).MovePrevious()
+        Messages.Clear()
+        Assert.True(TypeInCell(f, "debit", "201"), f.Name)
+        Assert.False(TypeInCell(f, "debit", "200"), f.Name & ": " & MessagesText())
+    End Sub
+
     ''' <summary>The first line's account picked in the withdrawal screen's account dialog.</summary>
     Private Shared Sub PickSavingsAccount(ByVal f As Form, ByVal client_code As String)
         OnDialog(Of frmSelectAccountRegister_Withdrawal)(Sub(d)
