@@ -19,8 +19,9 @@ Public Class frmWithdrawalSetup
 
     Private Sub BasicForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
-        ' Never cancels the close, so the form closes whatever the answer or a save error.
+        ' A failed save keeps the form open, so the unsaved edits are not lost.
         Call CheckforChanges()
+        e.Cancel = SaveFailed
 
     End Sub
 
@@ -88,6 +89,7 @@ Public Class frmWithdrawalSetup
     End Sub
 
     Private Sub CheckforChanges()
+        SaveFailed = False
         Try
 
             ' Commits an in-progress cell edit so that HasChanges can see it.
@@ -105,6 +107,7 @@ Public Class frmWithdrawalSetup
             End If
 
         Catch ex As Exception
+            SaveFailed = True
             ' Errors are sorted by matching text in the message.
             If ex.Message Like "*Column*" Then
                 MsgBox("Column(s) cannot be empty.", MsgBoxStyle.Exclamation, Me.Text)
@@ -242,6 +245,7 @@ Public Class frmWithdrawalSetup
 
     Dim loaded As Boolean = False
     Dim AddRight As Boolean = False
+    Dim SaveFailed As Boolean = False
 
     ''' <summary>
     ''' Already licensed reports success without showing the key dialog.
@@ -268,6 +272,9 @@ Public Class frmWithdrawalSetup
   
     Private Sub ButtonSetHoldOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetHoldOut.Click
         Try
+            If gbAdminStatus = False And AddRight = False Then
+                Exit Sub
+            End If
             If TextBoxHoldOutAmount.Text = "" Then Exit Sub
             ' CDbl throws on text it cannot parse, and the catch below shows the message.
             Dim HoldOutAmount As Double = CDbl(TextBoxHoldOutAmount.Text)
