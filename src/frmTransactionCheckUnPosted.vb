@@ -248,6 +248,8 @@ Public Class frmTransactionCheckUnPosted
                 myBindingSourceDetailed.DataSource = myDataSetDetailed.Tables(0)
                 DataGridViewDetailedTran.DataSource = myBindingSourceDetailed
                 BindingNavigatorDetailedTran.BindingSource = myBindingSourceDetailed
+            Else
+                myBindingSourceDetailed.DataSource = Nothing
             End If
 
         Catch ex As Exception
