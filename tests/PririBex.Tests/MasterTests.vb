@@ -370,6 +370,50 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub UsersNewRowLeftNamelessThenClosedWithASearchSavesWithoutError()
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "UsersToolStripMenuItem_Click")
+        Dim f As frmUsers = main.MdiChildren.OfType(Of frmUsers)().First()
+        Listed(f.dgvUsers)
+        Dim users As Long = CLng(Scalar("SELECT COUNT(*) FROM users"))
+        f.btnAdd.PerformClick()
+        Dim grid As DataGridView = f.dgvUsers
+        grid.CurrentCell = grid.CurrentRow.Cells("user_name")
+        Messages.Clear()
+        ' The new row's name cell is left without typing (DBNull).
+        Raise(f, "dgvUsers_CellEndEdit", New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, grid.CurrentRow.Index))
+        ' A search hides the pending row; Yes on close drops that row alone and saves.
+        f.ToolStripTextBoxSearch.Text = "a"
+        f.Close()
+        Assert.Equal("Users File: Your changes haven't been saved yet. Do you want to save them?" & vbLf & "Users File: Save successfully.", MessagesText())
+        Assert.Equal(users, CLng(Scalar("SELECT COUNT(*) FROM users")))
+    End Sub
+
+    <Fact>
+    Public Sub WithdrawalSetupSetsNoHoldOutForAUserWithoutTheRight()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("W")
+        Exec("INSERT INTO gl4 (idproject, idgl3, gl4_code, gl4_name, account, subsidiary, withdrawal) VALUES (@p0,0,@p1,@p1,1,1,1)", ProjectID, code)
+        Dim wasAdmin As Boolean = gbAdminStatus, wasUser As String = gsUserID
+        gbAdminStatus = False
+        gsUserID = "0"
+        Try
+            Raise(main, "WitdrawalSetupToolStripMenuItem_Click")
+            Dim f As frmWithdrawalSetup = main.MdiChildren.OfType(Of frmWithdrawalSetup)().First()
+            Listed(f.DataGridViewAccount)
+            Dim g As DataGridView = f.DataGridViewAccount
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("gl4_code").Value) = code).Cells("gl4_code")
+            f.TextBoxHoldOutAmount.Text = "50"
+            f.ButtonSetHoldOut.PerformClick()
+            f.Close()
+            Assert.Equal(0D, CDec(Scalar("SELECT IFNULL(hold_out_amount,0) FROM gl4 WHERE gl4_code=@p0", code)))
+        Finally
+            gbAdminStatus = wasAdmin
+            gsUserID = wasUser
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoanSetupAddsTheLoanAccountAndSavesItsFinesRate()
         Dim main As MDIParent1 = MainWindow()
         Dim code As String = Unique("8")
