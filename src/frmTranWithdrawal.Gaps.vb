@@ -95,12 +95,12 @@ Partial Public Class frmTranWithdrawal
 
                     StartingNumber_iddoc_num = .iddoc_num_return
 
+                    ' This runs only when the dialog returned OK. The dialog lists only unused
+                    ' numbers, so the new document takes the starting number itself.
+                    AddNewDocument_NoForm(StartingNumber_iddoc_num, TextBoxStartingNumber.Text)
+
                 End If
             End With
-
-            ' This runs whether or not the dialog returned OK. On cancel it uses the previously
-            ' selected starting number and text.
-            AddNewDocument_NoForm(StartingNumber_iddoc_num, TextBoxStartingNumber.Text)
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -225,7 +225,7 @@ Partial Public Class frmTranWithdrawal
                     '--ALSO DELETE ITS RELATED TRANSACTIONS IN ACCOUNT MODULE
                     TrandetAccountDelete(selectedRow.Cells("idtrandet").Value)
 
-                    selectedRow.Cells("doc_num_loan").Value = Nothing
+                    selectedRow.Cells("doc_num_ar").Value = Nothing
                 End If
 
                 selectedRow.Cells("idclient").Value = fSelectClient.Idclient_return
@@ -252,7 +252,7 @@ Partial Public Class frmTranWithdrawal
 
 
         ' The row is created before the Try so the Catch can remove it from the local table when a
-        ' later step fails.
+        ' later step fails before the header is saved.
         Dim newRow As DataRow = myDataSetTran.Tables(0).NewRow()
 
         Try
@@ -335,7 +335,7 @@ Partial Public Class frmTranWithdrawal
 
         Catch ex As Exception
             MsgBox(ex.Message)
-            myDataSetTran.Tables(0).Rows.Remove(newRow)
+            If newRow.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(newRow)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -448,7 +448,7 @@ Partial Public Class frmTranWithdrawal
             Exit Sub
         End If
 
-        If CheckBoxPosted.Checked = True Then
+        If CheckBoxPosted.Checked = True And CheckBoxCancelled.Checked = False Then
             Exit Sub
         End If
 
@@ -813,7 +813,7 @@ Partial Public Class frmTranWithdrawal
 
         Catch ex As Exception
             MsgBox(ex.Message)
-            myDataSetTran.Tables(0).Rows.Remove(newRow)
+            If newRow.RowState = DataRowState.Added Then myDataSetTran.Tables(0).Rows.Remove(newRow)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -1096,11 +1096,11 @@ Partial Public Class frmTranWithdrawal
 
             ' A line that already has an idcheck keeps its GL account, and the GL dialog is not
             ' shown for it.
-            If Not IsDBNull(myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position).Item("idcheck")) Then Exit Sub 'signifies that the GL debit/Credit is already assigned. 
+            If Not IsDBNull(CType(myBindingSourceTranDet.Current, DataRowView).Item("idcheck")) Then Exit Sub 'signifies that the GL debit/Credit is already assigned. 
 
             If fSelectGL.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-                Dim selectedRow As DataRow = myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
+                Dim selectedRow As DataRow = CType(myBindingSourceTranDet.Current, DataRowView).Row
 
                 '--DELETE LOAN RELATED TRANSACTION
                 '--CHANGING GL AND CLIENT WILL DELETE THE RELATED TRANSACTION IN LOANS MODULE
