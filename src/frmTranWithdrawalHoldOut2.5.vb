@@ -176,9 +176,10 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 account_register_balance = Get_Client_Account_Balance(fSelectAccountRegister.idaccount_register_return)
                 LabelBalance.Text = FormatNumber(account_register_balance, 2, TriState.True, TriState.True, TriState.UseDefault)
 
-                ' Available balance is the account balance less the hold. For example, 5,000.00
-                ' less 1,000.00 on hold leaves 4,000.00.
-                available_balance = Math.Round(account_register_balance - hold_out_amount, 2)
+                ' Available balance is the account balance less both holds, never below zero, as on
+                ' account selection. For example, 5,000.00 less 1,000.00 on hold leaves 4,000.00.
+                available_balance = Math.Round(account_register_balance - (hold_out_amount + individual_hold_out_amount), 2)
+                If available_balance < 0 Then available_balance = 0
                 LabelAvailableBalance.Text = FormatNumber(available_balance, 2, TriState.True, TriState.True, TriState.UseDefault)
 
                 audit_doc_date = Format(DateTimePickerDocDate.Value, "yyyy-MMM-dd")
@@ -262,8 +263,8 @@ end_try:
         'Must be an admin
         If gbAdminStatus = False Then Exit Sub
 
-        'Exit sub if document is posted
-        If CheckBoxPosted.Checked = True Then Exit Sub
+        'Exit sub if document is posted and not cancelled
+        If CheckBoxPosted.Checked = True And CheckBoxCancelled.Checked = False Then Exit Sub
 
         'No ID_TRAN means no document opened
         If IDTran = 0 Then Exit Sub
@@ -287,7 +288,8 @@ end_try:
 
                     CheckBoxCancelled.Checked = True
                     ' Setting posted locks the details through UpdateReadOnlyStatus. It also
-                    ' blocks SaveDocument, UpdateGL and CancelTran from changing this document.
+                    ' blocks SaveDocument and UpdateGL from changing this document; CancelTran can
+                    ' then only un-cancel it.
                     CheckBoxPosted.Checked = True   'To disallow editing of Details
 
                     'Save
