@@ -171,6 +171,8 @@ Partial Public Class frmTranWithdrawalHoldOut2
                     TrandetLoanDelete(iRow.Cells("idtrandet").Value)
                     iRow.Cells("doc_num_loan").Value = Nothing
                 End If
+                ' An account picked again replaces the line's old account link.
+                If Not IsDBNull(iRow.Cells("doc_num_ar").Value) Then TrandetAccountDelete(iRow.Cells("idtrandet").Value)
 
                 'insert current document
                 iRow.Cells("idtran1").Value = IDTran
@@ -204,11 +206,10 @@ Partial Public Class frmTranWithdrawalHoldOut2
                 'get last trandet id
                 Dim strLastIDTranDet As String = GetLastID()
                 ' A saved line, or a last id of 0, links the account register to the id already on
-                ' the row; a saved line gives up its old link first.
+                ' the row.
                 If bNewTranDet AndAlso Not strLastIDTranDet = 0 Then
                     TrandetAccountAdd(strLastIDTranDet, fSelectAccountRegister.idaccount_register_return)
                 Else
-                    If Not bNewTranDet Then TrandetAccountDelete(iRow.Cells("idtrandet").Value)
                     TrandetAccountAdd(iRow.Cells("idtrandet").Value, fSelectAccountRegister.idaccount_register_return)
                 End If
 
