@@ -124,7 +124,7 @@ Partial Public Class MDIParent1
     End Sub
 
     Private Sub CDJDailyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CDJDailyToolStripMenuItem.Click
-        ' The first commit's one-day journal, with the amount columns set up under Column Interface.
+        ' The one-day journal, with the amount columns set up under Column Interface.
         If BringReportChildToFront("Cash Disbursement Journal") Then Exit Sub
 
         Dim fm As New frmReportCashDisbursementJournal

@@ -20,7 +20,7 @@ Public Module ModReportData
     Public Const ReportPosted As String = " t.posted='1' AND t.cancelled='0' AND (@idproject='0' OR t.idproject=@idproject) "
     ''' <summary>
     ''' Ledger reports leave out the subsidiary forward balances (document types 5 FL and 6 FB), as
-    ''' the financial statements of the first commit do.
+    ''' the financial statements do.
     ''' </summary>
     Public Const ReportLedgerPosted As String = ReportPosted & " AND t.iddoc_type <> '5' AND t.iddoc_type <> '6' "
 

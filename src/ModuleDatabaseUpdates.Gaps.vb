@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' The Database Update routines that MDIParent1 calls and no piece holds, and the existence checks
+''' The Database Update routines that MDIParent1 calls, and the existence checks
 ''' the routines use. Each routine checks information_schema first, so it can run on the blank
 ''' database, or a second time, without error.
 ''' </summary>

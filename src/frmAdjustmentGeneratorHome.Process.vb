@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 
 ' The billing of the homeowners works as the Damayan Computation screen (frmAdjustmentGenerator) does:
 ' the amount is taken from each member's account in the chosen GL and the total is credited to
-' the chosen account; processing and posting are written from that screen's.
+' the chosen account; processing and posting work as on that screen.
 Partial Public Class frmAdjustmentGeneratorHome
 
     Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click

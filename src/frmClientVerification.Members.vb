@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-' Members that the other verification forms hold and this form's code calls.
+' Members this form's code calls, as the other verification forms have them.
 Partial Public Class frmClientVerification
 
     ' The custom loan passbook that takes the loans grid and row (frmClientVerification3's).

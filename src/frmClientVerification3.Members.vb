@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-' Members that the other verification forms (and frmClient) hold and this form's code calls.
+' Members this form's code calls, as the other verification forms (and frmClient) have them.
 Partial Public Class frmClientVerification3
 
     Public Function CreateAdapterCommands_Verification_LoanHistoryDetails2_3(principal_id As String, interest_id As String, service_id As String, fines_id As String) As MySql.Data.MySqlClient.MySqlDataAdapter

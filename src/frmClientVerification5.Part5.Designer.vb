@@ -1,8 +1,8 @@
 Partial Class frmClientVerification5
     Inherits System.Windows.Forms.Form
 
-    ' Sets up the controls that no other part of InitializeComponent configures (picture, header
-    ' and other-info panels), following the layout of the sibling verification forms and frmClient.
+    ' Sets up the picture, header and other-info panels, following the layout of the sibling
+    ' verification forms and frmClient.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponentPart5()
         '

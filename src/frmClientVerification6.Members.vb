@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-' Members that the other verification forms (and frmClient) hold and this form's code calls.
+' Members this form's code calls, as the other verification forms (and frmClient) have them.
 Partial Public Class frmClientVerification6
 
     Dim AddRight As Boolean = False

@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-' Handlers the distribution screen's buttons call for and no piece holds.
+' Handlers of the distribution screen's buttons.
 Partial Public Class frmDividendPatRef_Distribute2
 
     Private Sub btnDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDone.Click

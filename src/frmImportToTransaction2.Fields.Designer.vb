@@ -1,5 +1,5 @@
 Partial Class frmImportToTransaction2
-    ' Controls that InitializeComponent sets up and no piece declares.
+    ' Controls that InitializeComponent sets up.
     Private components As System.ComponentModel.IContainer
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents ButtonAccountSetup As System.Windows.Forms.Button

@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-' The buttons of this screen that no code handled, and the members they call, as in frmLoanApplicationStraight2New
+' Handlers of this screen's buttons, and the members they call, as in frmLoanApplicationStraight2New
 ' (Help) and frmTranCashCollection (Set Date)
 ' (the same controls, adapters and tables).
 Partial Public Class frmLoanApplicationStraight2

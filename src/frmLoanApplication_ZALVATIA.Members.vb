@@ -1,8 +1,7 @@
 Imports MySql.Data.MySqlClient
 
-' Members and event handlers this form calls or raises that its pieces do not hold. Those marked
-' 'as in' are taken from the sibling loan application named (same controls, adapters and tables);
-' the others are written from their callers.
+' Members and event handlers of this loan application screen. Those marked 'as in' work as in the
+' sibling loan application named (same controls, adapters and tables).
 Partial Public Class frmLoanApplication_ZALVATIA
 
 

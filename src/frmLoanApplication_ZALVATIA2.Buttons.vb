@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-' The buttons of this screen that no code handled, and the members they call, as in frmLoanApplication_Restructure2
+' Handlers of this screen's buttons, and the members they call, as in frmLoanApplication_Restructure2
 ' (the same controls, adapters and tables).
 Partial Public Class frmLoanApplication_ZALVATIA2
 

@@ -1,4 +1,4 @@
-' Members that the adjustment generator forms hold and this form's code calls.
+' Members this form's code calls, as the adjustment generator forms have them.
 Partial Public Class frmSavingsInterest
 
     Private Sub DisableButtons()

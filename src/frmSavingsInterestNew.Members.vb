@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-' Members that the other savings interest and adjustment generator forms hold and this form's code calls.
+' Members this form's code calls, as the other savings interest and adjustment generator forms have them.
 Partial Public Class frmSavingsInterestNew
 
     Private Sub DisableButtons()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Client picker of the screens. It is the first commit's frmSelectClient2 (same grid, search and
+''' Client picker of the screens. It works as frmSelectClient2 (same grid, search and
 ''' *_return members); it adds closed_account_return, which the callers read to show "CLOSED
 ''' ACCOUNT" or "ACTIVE" for the chosen client.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The buttons of the Purchase Journal screen that had no handler: print, search, starting number,
+''' Handlers of the Purchase Journal screen's buttons: print, search, starting number,
 ''' client, item explanation and remove reference (as in frmTranSalesJournal and frmTranJournalVoucher).
 ''' </summary>
 Partial Public Class frmTranPurchaseJournal

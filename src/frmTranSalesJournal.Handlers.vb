@@ -1,5 +1,5 @@
 ''' <summary>
-''' The Sales Journal buttons that had no handler: starting number and remove reference (as in
+''' Handlers of the Sales Journal's starting number and remove reference buttons (as in
 ''' frmTranJournalVoucher).
 ''' </summary>
 Partial Public Class frmTranSalesJournal
