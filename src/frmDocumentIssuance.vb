@@ -340,7 +340,7 @@ Public Class frmDocumentIssuance
                     Application.DoEvents()
                     ' Closing goes on even when this save fails, and the error is only shown.
                     myAdapterDocNum.Update(myDataSetDocNum.Tables(0))
-                    MsgBox("Save successfully.", 64, Me.Text)
+                    MsgBox("Save successfully.", MsgBoxStyle.Information, Me.Text)
                 End If
 
             End If

@@ -796,7 +796,7 @@ Partial Public Class frmLoanApplicationStraight2
                 decimal_point = True
             End If
         Catch ex As Exception
-            MsgBox(ModuleDatagridview.ErrorMessage(ex), 48, Text)
+            MsgBox(ModuleDatagridview.ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
         End Try
     End Sub
 

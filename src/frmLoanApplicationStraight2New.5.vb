@@ -440,7 +440,7 @@ Partial Public Class frmLoanApplicationStraight2New
                 decimal_point = True
             End If
         Catch ex As Exception
-            MsgBox(ModuleDatagridview.ErrorMessage(ex), 48, Text)
+            MsgBox(ModuleDatagridview.ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
         End Try
     End Sub
 
@@ -471,7 +471,7 @@ Partial Public Class frmLoanApplicationStraight2New
                 decimal_point = True
             End If
         Catch ex As Exception
-            MsgBox(ModuleDatagridview.ErrorMessage(ex), 48, Text)
+            MsgBox(ModuleDatagridview.ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
         End Try
     End Sub
 
