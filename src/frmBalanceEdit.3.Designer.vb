@@ -1,4 +1,0 @@
-Partial Class frmBalanceEdit
-    Inherits System.Windows.Forms.Form
-
-End Class

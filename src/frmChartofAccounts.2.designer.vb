@@ -1,4 +1,0 @@
-Partial Class frmChartofAccounts
-    Inherits System.Windows.Forms.Form
-
-End Class

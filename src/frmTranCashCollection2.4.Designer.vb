@@ -1,4 +1,0 @@
-Partial Class frmTranCashCollection2
-    Inherits System.Windows.Forms.Form
-
-End Class
