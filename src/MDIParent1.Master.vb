@@ -2,7 +2,7 @@ Partial Public Class MDIParent1
 
     ' Menus File (Chart of Accounts), Setup, Report > Financial Statements > Interface and Events:
     ' each item brings an open child with the same caption to the front, else opens its screen
-    ' (the pattern of MDIParent1.5.vb).
+    ' (the pattern of MDIParent1.SetupAndReportHandlers.vb).
 
     Private Sub OpenMasterChild(ByVal caption As String, ByVal create As Func(Of Form))
         For Each ChildForm As Form In Me.MdiChildren

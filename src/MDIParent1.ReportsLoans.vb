@@ -113,7 +113,7 @@ Partial Public Class MDIParent1
         OpenLoanBalance("Schedule", "Schedule of Loans Receivable")
     End Sub
 
-    ' MDIParent1.5.vb holds an empty AgingOfReceivablesToolStripMenuItem_Click with no Handles;
+    ' MDIParent1.SetupAndReportHandlers.vb holds an empty AgingOfReceivablesToolStripMenuItem_Click with no Handles;
     ' this handler takes another name.
     Private Sub AgingOfReceivablesReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AgingOfReceivablesToolStripMenuItem.Click
         OpenAging("1", "Aging of Receivables")

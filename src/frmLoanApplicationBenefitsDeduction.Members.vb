@@ -962,7 +962,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         cmd.ExecuteNonQuery()
     End Sub
 
-    ' FillData_PDC: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_PDC: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_PDC()
 
         Try
@@ -1059,7 +1059,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         End Try
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -1101,7 +1101,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         Return Math.Round(principal, 2)
     End Function
 
-    ' FillData_TranDetCV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_TranDetCV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_TranDetCV(ByVal id As Integer)
 
         Try
@@ -1122,7 +1122,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     End Sub
 
-    ' FillData_Check: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_Check: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_Check(ByVal id As Integer)
 
         Try
@@ -1142,7 +1142,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     End Sub
 
-    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub Set_Proc_Check_Tran_Exist()
 
         Try
@@ -1188,7 +1188,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         Return Math.Round(loan * rate * terms, 2)
     End Function
 
-    ' SelectBank_Our: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' SelectBank_Our: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub SelectBank_Our()
 
         Try
@@ -1236,7 +1236,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
         End If
     End Sub
 
-    ' SelectCheckNumber: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' SelectCheckNumber: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub SelectCheckNumber()
 
         Try
@@ -1277,7 +1277,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     End Sub
 
-    ' Delete_CV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Delete_CV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub Delete_CV()
 
         If CheckBoxPosted.Checked = True Then
@@ -1348,7 +1348,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
     ' The GL account picker the bank (GL) button opens, as in frmLoanApplicationStraight_CMDM.
     Dim fSelectGL As New frmSelectGL
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
@@ -1521,7 +1521,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     End Sub
 
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter
@@ -1576,7 +1576,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
     End Function
 
-    ' Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Function Check_Tran_Exist(ByVal iddoc_num) As Boolean
 
         Check_Tran_Exist = False

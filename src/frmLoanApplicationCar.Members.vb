@@ -882,7 +882,7 @@ Partial Public Class frmLoanApplicationCar
         e.Handled = True
     End Sub
 
-    ' RefreshLoan: as in frmLoanApplicationHousing (frmLoanApplicationHousing.8.vb)
+    ' RefreshLoan: as in frmLoanApplicationHousing (frmLoanApplicationHousing.CoMakersAndSearch.vb)
     Private Sub RefreshLoan()
 
         ' Clear the bank, check and voucher state from the last loan first, so a loan with no
@@ -992,7 +992,7 @@ Partial Public Class frmLoanApplicationCar
         TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
     End Sub
 
-    ' TableLayout_Enable: as in frmLoanApplicationHousing (frmLoanApplicationHousing.8.vb)
+    ' TableLayout_Enable: as in frmLoanApplicationHousing (frmLoanApplicationHousing.CoMakersAndSearch.vb)
     Private Sub TableLayout_Enable()
         ButtonSelectClient.Enabled = True
         BindingNavigatorComaker.Enabled = True
@@ -1004,7 +1004,7 @@ Partial Public Class frmLoanApplicationCar
         ButtonCalculateAmort.Enabled = True
     End Sub
 
-    ' AddNewRecord: as in frmLoanApplicationHousing (frmLoanApplicationHousing.3.vb)
+    ' AddNewRecord: as in frmLoanApplicationHousing (frmLoanApplicationHousing.NewRecordEntry.vb)
     Private Sub AddNewRecord()
 
         Try
@@ -1161,7 +1161,7 @@ Partial Public Class frmLoanApplicationCar
 
     End Sub
 
-    ' TableLayout_Disable: as in frmLoanApplicationHousing (frmLoanApplicationHousing.8.vb)
+    ' TableLayout_Disable: as in frmLoanApplicationHousing (frmLoanApplicationHousing.CoMakersAndSearch.vb)
     Private Sub TableLayout_Disable()
         ButtonSelectClient.Enabled = False
         BindingNavigatorComaker.Enabled = False
@@ -1171,7 +1171,7 @@ Partial Public Class frmLoanApplicationCar
         ButtonCalculateAmort.Enabled = False
     End Sub
 
-    ' Calculate_NumberPayment: as in frmLoanApplicationHousing (frmLoanApplicationHousing.3.vb)
+    ' Calculate_NumberPayment: as in frmLoanApplicationHousing (frmLoanApplicationHousing.NewRecordEntry.vb)
     Private Sub Calculate_NumberPayment()
         ' An unlisted mode leaves the number of payments unchanged. For example, MONTHLY with a
         ' term of 2.5 YEAR gives 30, and DAILY with a term of 3 MONTH gives 90.
@@ -1228,7 +1228,7 @@ Partial Public Class frmLoanApplicationCar
         End Select
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.12.vb)
+    ' FillData_Tran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.VoucherAndChecks.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -1247,7 +1247,7 @@ Partial Public Class frmLoanApplicationCar
         End Try
     End Sub
 
-    ' Format_TextBox: as in frmLoanApplicationHousing (frmLoanApplicationHousing.3.vb)
+    ' Format_TextBox: as in frmLoanApplicationHousing (frmLoanApplicationHousing.NewRecordEntry.vb)
     Private Sub Format_TextBox()
         Try
             ' Empty fields are skipped because CDbl cannot convert empty text. Amounts use 2
@@ -1379,7 +1379,7 @@ Partial Public Class frmLoanApplicationCar
         TextBoxTotalAmort.Text = FormatNumber(Math.Round(Total_Amort, 2), 2)
     End Sub
 
-    ' SelectClient: as in frmLoanApplicationHousing (frmLoanApplicationHousing.3.vb)
+    ' SelectClient: as in frmLoanApplicationHousing (frmLoanApplicationHousing.NewRecordEntry.vb)
     Private Sub SelectClient()
 
         Try
@@ -1426,7 +1426,7 @@ Partial Public Class frmLoanApplicationCar
         End Try
     End Sub
 
-    ' StartingNumber: as in frmLoanApplicationHousing (frmLoanApplicationHousing.3.vb)
+    ' StartingNumber: as in frmLoanApplicationHousing (frmLoanApplicationHousing.NewRecordEntry.vb)
     Private Sub StartingNumber()
         Try
 
@@ -1459,7 +1459,7 @@ Partial Public Class frmLoanApplicationCar
         cmd.ExecuteNonQuery()
     End Sub
 
-    ' AddNewRecord_Comaker: as in frmLoanApplicationHousing (frmLoanApplicationHousing.8.vb)
+    ' AddNewRecord_Comaker: as in frmLoanApplicationHousing (frmLoanApplicationHousing.CoMakersAndSearch.vb)
     Private Sub AddNewRecord_Comaker()
         Try
             ' Adding needs either admin status or the AddRight permission.
@@ -1535,7 +1535,7 @@ Partial Public Class frmLoanApplicationCar
         End Try
     End Sub
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb), on a cash
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb), on a cash
     ' disbursement (CV) number: View Voucher opens it in frmTranCashDisbursementCheck_View.
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
@@ -1709,7 +1709,7 @@ Partial Public Class frmLoanApplicationCar
 
     End Sub
 
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter

@@ -776,7 +776,7 @@ Partial Public Class frmLoanApplicationHousing
         TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
     End Sub
 
-    ' CheckforChanges: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' CheckforChanges: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub CheckforChanges()
       Try
          Me.Validate()
@@ -856,7 +856,7 @@ Partial Public Class frmLoanApplicationHousing
         Return Math.Round(loan * rate * terms, 2)
     End Function
 
-    ' FillData_Amortization: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' FillData_Amortization: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub FillData_Amortization()
       Try
          myDataSetAmortization.Tables.Clear()
@@ -890,7 +890,7 @@ Partial Public Class frmLoanApplicationHousing
         Return CInt(cmd.ExecuteScalar()) > 0
     End Function
 
-    ' SaveDataTable: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' SaveDataTable: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Function SaveDataTable() As Boolean
       SaveDataTable = False
       Try
@@ -951,7 +951,7 @@ Partial Public Class frmLoanApplicationHousing
       End Try
    End Function
 
-    ' FillData_LoanCharges: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' FillData_LoanCharges: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub FillData_LoanCharges(ByVal idgl4 As String)
       Dim dt As New DataTable
       Dim da As New MySqlDataAdapter
@@ -999,7 +999,7 @@ Partial Public Class frmLoanApplicationHousing
         cmd.ExecuteNonQuery()
     End Sub
 
-    ' FillDataLoan: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' FillDataLoan: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub FillDataLoan()
       Try
          ' A non-positive Loan_ID is sent as DBNull instead of the number. Exit Sub keeps the
@@ -1023,7 +1023,7 @@ Partial Public Class frmLoanApplicationHousing
       End Try
    End Sub
 
-    ' FillData_Comaker: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' FillData_Comaker: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub FillData_Comaker()
       Try
          myDataSetComaker.Tables.Clear()
@@ -1081,7 +1081,7 @@ Partial Public Class frmLoanApplicationHousing
         End Try
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -1117,7 +1117,7 @@ Partial Public Class frmLoanApplicationHousing
         End If
     End Sub
 
-    ' FillData_LoanType: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' FillData_LoanType: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub FillData_LoanType()
       Dim dt As New DataTable
       Dim da As New MySqlDataAdapter
@@ -1152,7 +1152,7 @@ Partial Public Class frmLoanApplicationHousing
       End With ' existance dt
    End Sub
 
-    ' FillData_ModePayment: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' FillData_ModePayment: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub FillData_ModePayment()
       Dim dt As New DataTable
       Dim da As New MySqlDataAdapter
@@ -1184,7 +1184,7 @@ Partial Public Class frmLoanApplicationHousing
       End Try
    End Sub
 
-    ' Enter_InterestRate: as in frmLoanApplicationCar (frmLoanApplicationCar.3.vb)
+    ' Enter_InterestRate: as in frmLoanApplicationCar (frmLoanApplicationCar.Loading.vb)
    Private Sub Enter_InterestRate(ByVal idloan_charges_type As String)
       Dim dt As New DataTable
       Dim da As New MySqlDataAdapter
@@ -1250,7 +1250,7 @@ Partial Public Class frmLoanApplicationHousing
       End With ' existance dt
    End Sub
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb), on a cash
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb), on a cash
     ' disbursement (CV) number: View Voucher opens it in frmTranCashDisbursementCheck_View.
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
@@ -1424,7 +1424,7 @@ Partial Public Class frmLoanApplicationHousing
 
     End Sub
 
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter

@@ -314,7 +314,7 @@ Partial Public Class frmLoanApplicationStraight
         End Try
     End Sub
 
-    ' RefreshLoan: as in frmLoanApplicationStraight3 (frmLoanApplicationStraight3.10.vb)
+    ' RefreshLoan: as in frmLoanApplicationStraight3 (frmLoanApplicationStraight3.CoMakerAndSearch.vb)
     Private Sub RefreshLoan()
         FillDataLoan()
         FillData_Amortization()
@@ -359,7 +359,7 @@ Partial Public Class frmLoanApplicationStraight
         End If
     End Sub
 
-    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA (frmLoanApplication_ZALVATIA.10.vb)
+    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA (frmLoanApplication_ZALVATIA.NetProceeds.vb)
     Private Sub FillData_TranDet(ByVal id As Integer)
         Try
             ' Clearing first keeps "trandet" as the only table, since other code reads it as
@@ -460,7 +460,7 @@ Partial Public Class frmLoanApplicationStraight
         Return Math.Round(loan * rate * terms, 2)
     End Function
 
-    ' AddNewRecord_Comaker: as in frmLoanApplicationStraight3 (frmLoanApplicationStraight3.10.vb)
+    ' AddNewRecord_Comaker: as in frmLoanApplicationStraight3 (frmLoanApplicationStraight3.CoMakerAndSearch.vb)
     Private Sub AddNewRecord_Comaker()
         Try
             ' Administrators skip the AddRight check; everyone else needs AddRight to add a
@@ -529,7 +529,7 @@ Partial Public Class frmLoanApplicationStraight
         End Try
     End Sub
 
-    ' ComputeNetProceed: as in frmLoanApplicationStraight_CMDM (frmLoanApplicationStraight_CMDM.12.vb)
+    ' ComputeNetProceed: as in frmLoanApplicationStraight_CMDM (frmLoanApplicationStraight_CMDM.NetProceeds.vb)
     Private Sub ComputeNetProceed()
         Dim sIDLoanChargesType As String
 

@@ -11,7 +11,7 @@ Partial Public Class frmLoanApplicationStraight2
     End Sub
 
     ' F1Help: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.Members.vb)
-    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.HalfMonthPaymentDays.vb)
     Private Sub F1Help()
         Try
             Dim child As frmHelp

@@ -1091,7 +1091,7 @@ Partial Public Class frmLoanApplicationStraight2
         e.Handled = True
     End Sub
 
-    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.7.vb)
+    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.NetProceeds.vb)
     Private Sub FillData_TranDet(id As Integer)
         Try
             ' Tables are cleared first, so Tables(0) is the newly filled table rather than an
@@ -1108,7 +1108,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -1131,7 +1131,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' FillData_TranDetCV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_TranDetCV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_TranDetCV(ByVal id As Integer)
         Try
             ' Clearing makes Tables(0) the newly filled table rather than a merge with the
@@ -1146,7 +1146,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' FillData_Check: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_Check: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_Check(ByVal id As Integer)
         Try
             myDataSetCheck.Tables.Clear()
@@ -1159,7 +1159,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' FillData_PDC: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_PDC: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_PDC()
         Try
             'CHECK
@@ -1175,7 +1175,7 @@ Partial Public Class frmLoanApplicationStraight2
 
     End Sub
 
-    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub Set_Proc_Check_Tran_Exist()
         Try
             myCommandTranExist.Connection = myConn
@@ -1311,7 +1311,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' SelectBank_Our: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' SelectBank_Our: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub SelectBank_Our()
         Try
             ' Once the loan is posted, the bank can no longer be changed.
@@ -1350,7 +1350,7 @@ Partial Public Class frmLoanApplicationStraight2
         End If
     End Sub
 
-    ' SelectCheckNumber: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' SelectCheckNumber: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub SelectCheckNumber()
         Try
             If CheckBoxPosted.Checked = True Then
@@ -1378,7 +1378,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' ComputeNetProceed: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.7.vb)
+    ' ComputeNetProceed: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.NetProceeds.vb)
     Private Sub ComputeNetProceed()
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter
@@ -1742,7 +1742,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' DeleteItemCheck: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    ' DeleteItemCheck: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.HalfMonthPaymentDays.vb)
     Private Sub DeleteItemCheck()
         Try
             ' Only administrators or users with the add right may delete cheques, and never once
@@ -1781,7 +1781,7 @@ Partial Public Class frmLoanApplicationStraight2
         End Try
     End Sub
 
-    ' Delete_CV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' Delete_CV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub Delete_CV()
         If CheckBoxPosted.Checked = True Then
             Exit Sub
@@ -1841,7 +1841,7 @@ Partial Public Class frmLoanApplicationStraight2
     ' The GL account picker the bank (GL) button opens, as in frmLoanApplicationStraight_CMDM.
     Dim fSelectGL As New frmSelectGL
 
-    ' CalculateAmort_Straight_ORIG2: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.5.vb)
+    ' CalculateAmort_Straight_ORIG2: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.AlternateStraightAmortization.vb)
     Private Sub CalculateAmort_Straight_ORIG2()
         ' One command object runs every statement, so its parameters are cleared before each new
         ' CommandText.
@@ -2241,7 +2241,7 @@ Partial Public Class frmLoanApplicationStraight2
         Return Math.Round(loan * rate * terms, 2)
     End Function
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
@@ -2422,7 +2422,7 @@ Partial Public Class frmLoanApplicationStraight2
 
     End Sub
 
-    ' GetAvailableDocNum: as in frmLoanApplicationWithShare (frmLoanApplicationWithShare.10.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationWithShare (frmLoanApplicationWithShare.CheckVoucherAndPdc.vb)
         Private Function GetAvailableDocNum(ByVal iddoc_type As String) As ModuleStructures.DOCUMENT_NUMBER_ITEMS
             Dim dttable As New DataTable
             Dim dtadapter As New MySqlDataAdapter
@@ -2468,7 +2468,7 @@ Partial Public Class frmLoanApplicationStraight2
             Return structdocnum_return
         End Function
 
-    ' Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Function Check_Tran_Exist(ByVal iddoc_num) As Boolean
         Dim status As Boolean = False
 
@@ -2489,7 +2489,7 @@ Partial Public Class frmLoanApplicationStraight2
         Return status
     End Function
 
-    ' CalculateAmort_Declining: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.5.vb)
+    ' CalculateAmort_Declining: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.DecliningAmortization.vb)
     ''' <summary>
     ''' Rebuilds the repayment schedule. It removes the loan's rows in amort, writes row 0 at the
     ''' granted date holding the full balance, then writes one row per payment and updates the loan

@@ -1045,7 +1045,7 @@ Partial Public Class frmLoanApplicationStraight2New
         e.Handled = True
     End Sub
 
-    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.HalfMonthPaymentDays.vb)
     Private Sub F1Help()
         Try
             Dim child As frmHelp
@@ -1069,7 +1069,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' PostTran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.5.vb)
+    ' PostTran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.StraightAmortization.vb)
     Private Sub PostTran()
         If gbAdminStatus = False And AddRight = False Then
             Exit Sub
@@ -1144,7 +1144,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -1167,7 +1167,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' FillData_TranDetCV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_TranDetCV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_TranDetCV(ByVal id As Integer)
         Try
             ' Clearing makes Tables(0) the newly filled table rather than a merge with the
@@ -1182,7 +1182,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' FillData_Check: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_Check: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_Check(ByVal id As Integer)
         Try
             myDataSetCheck.Tables.Clear()
@@ -1195,7 +1195,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' FillData_PDC: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_PDC: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_PDC()
         Try
             'CHECK
@@ -1211,7 +1211,7 @@ Partial Public Class frmLoanApplicationStraight2New
 
     End Sub
 
-    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub Set_Proc_Check_Tran_Exist()
         Try
             myCommandTranExist.Connection = myConn
@@ -1227,7 +1227,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.7.vb)
+    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.NetProceeds.vb)
     Private Sub FillData_TranDet(id As Integer)
         Try
             ' Tables are cleared first, so Tables(0) is the newly filled table rather than an
@@ -1343,7 +1343,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' SelectBank_Our: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' SelectBank_Our: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub SelectBank_Our()
         Try
             ' Once the loan is posted, the bank can no longer be changed.
@@ -1382,7 +1382,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End If
     End Sub
 
-    ' SelectCheckNumber: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' SelectCheckNumber: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub SelectCheckNumber()
         Try
             If CheckBoxPosted.Checked = True Then
@@ -1410,7 +1410,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' ComputeNetProceed: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.7.vb)
+    ' ComputeNetProceed: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.NetProceeds.vb)
     Private Sub ComputeNetProceed()
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter
@@ -1775,7 +1775,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' DeleteItemCheck: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    ' DeleteItemCheck: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.HalfMonthPaymentDays.vb)
     Private Sub DeleteItemCheck()
         Try
             ' Only administrators or users with the add right may delete cheques, and never once
@@ -1814,7 +1814,7 @@ Partial Public Class frmLoanApplicationStraight2New
         End Try
     End Sub
 
-    ' Delete_CV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' Delete_CV: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub Delete_CV()
         If CheckBoxPosted.Checked = True Then
             Exit Sub
@@ -1880,7 +1880,7 @@ Partial Public Class frmLoanApplicationStraight2New
     ' The GL account picker the bank (GL) button opens, as in frmLoanApplicationStraight_CMDM.
     Dim fSelectGL As New frmSelectGL
 
-    ' CalculateAmort_Straight_ORIG2: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.5.vb)
+    ' CalculateAmort_Straight_ORIG2: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.AlternateStraightAmortization.vb)
     Private Sub CalculateAmort_Straight_ORIG2()
         ' One command object runs every statement, so its parameters are cleared before each new
         ' CommandText.
@@ -2259,7 +2259,7 @@ Partial Public Class frmLoanApplicationStraight2New
         Return Math.Round(principal, 2)
     End Function
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
@@ -2432,7 +2432,7 @@ Partial Public Class frmLoanApplicationStraight2New
 
     End Sub
 
-    ' GetAvailableDocNum: as in frmLoanApplicationWithShare (frmLoanApplicationWithShare.10.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationWithShare (frmLoanApplicationWithShare.CheckVoucherAndPdc.vb)
         Private Function GetAvailableDocNum(ByVal iddoc_type As String) As ModuleStructures.DOCUMENT_NUMBER_ITEMS
             Dim dttable As New DataTable
             Dim dtadapter As New MySqlDataAdapter
@@ -2478,7 +2478,7 @@ Partial Public Class frmLoanApplicationStraight2New
             Return structdocnum_return
         End Function
 
-    ' Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' Check_Tran_Exist: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Function Check_Tran_Exist(ByVal iddoc_num) As Boolean
         Dim status As Boolean = False
 

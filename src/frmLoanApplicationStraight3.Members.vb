@@ -252,7 +252,7 @@ Partial Public Class frmLoanApplicationStraight3
         End Try
     End Sub
 
-    ' FillData_TranDet: as in frmLoanApplicationBenefitsDeduction (frmLoanApplicationBenefitsDeduction.12.vb)
+    ' FillData_TranDet: as in frmLoanApplicationBenefitsDeduction (frmLoanApplicationBenefitsDeduction.NetProceeds.vb)
     Private Sub FillData_TranDet(ByVal id As Integer)
         Try
             myDataSetTranDet.Tables.Clear()
@@ -342,7 +342,7 @@ Partial Public Class frmLoanApplicationStraight3
         End Try
     End Sub
 
-    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.HalfMonthPaymentDays.vb)
     Private Sub F1Help()
         Try
             Dim child As frmHelp
@@ -403,7 +403,7 @@ Partial Public Class frmLoanApplicationStraight3
         Return Math.Round(loan * rate * terms, 2)
     End Function
 
-    ' ComputeNetProceed: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.12.vb)
+    ' ComputeNetProceed: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.NetProceeds.vb)
     Private Sub ComputeNetProceed()
 
         '

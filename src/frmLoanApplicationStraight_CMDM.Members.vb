@@ -267,7 +267,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         End Try
     End Sub
 
-    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA (frmLoanApplication_ZALVATIA.10.vb)
+    ' FillData_TranDet: as in frmLoanApplication_ZALVATIA (frmLoanApplication_ZALVATIA.NetProceeds.vb)
     Private Sub FillData_TranDet(ByVal id As Integer)
         Try
             ' Clearing first keeps "trandet" as the only table, since other code reads it as
@@ -359,7 +359,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         End Try
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' FillData_Tran: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub FillData_Tran()
 
         Try
@@ -404,7 +404,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         Return Math.Round(principal, 2)
     End Function
 
-    ' FillData_TranDetCV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_TranDetCV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_TranDetCV(ByVal id As Integer)
 
         Try
@@ -425,7 +425,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     End Sub
 
-    ' FillData_Check: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_Check: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_Check(ByVal id As Integer)
 
         Try
@@ -445,7 +445,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     End Sub
 
-    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub Set_Proc_Check_Tran_Exist()
 
         Try
@@ -512,7 +512,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
         Return Math.Round(loan * rate * terms, 2)
     End Function
 
-    ' SelectBank_Our: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' SelectBank_Our: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub SelectBank_Our()
 
         Try
@@ -547,7 +547,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     End Sub
 
-    ' SelectCheckNumber: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' SelectCheckNumber: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub SelectCheckNumber()
 
         Try
@@ -588,7 +588,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     End Sub
 
-    ' Delete_CV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Delete_CV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub Delete_CV()
 
         If CheckBoxPosted.Checked = True Then
@@ -655,7 +655,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     End Sub
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
@@ -828,7 +828,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     End Sub
 
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter
@@ -883,7 +883,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
     End Function
 
-    ' Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Function Check_Tran_Exist(ByVal iddoc_num) As Boolean
 
         Check_Tran_Exist = False

@@ -233,7 +233,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
         End Try
     End Sub
 
-    ' FillData_TranDet: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.11.vb)
+    ' FillData_TranDet: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.NetProceeds.vb)
     Private Sub FillData_TranDet(ByVal id As Integer)
         Try
 

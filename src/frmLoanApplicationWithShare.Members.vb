@@ -860,7 +860,7 @@ Partial Public Class frmLoanApplicationWithShare
         e.Handled = True
     End Sub
 
-    ' RefreshLoan: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.6.vb)
+    ' RefreshLoan: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.CoMakerAndSearch.vb)
     Private Sub RefreshLoan()
 
 
@@ -997,7 +997,7 @@ Partial Public Class frmLoanApplicationWithShare
         TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
     End Sub
 
-    ' TableLayout_Enable: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.6.vb)
+    ' TableLayout_Enable: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.CoMakerAndSearch.vb)
     Private Sub TableLayout_Enable()
 
         ButtonSelectClient.Enabled = True
@@ -1016,7 +1016,7 @@ Partial Public Class frmLoanApplicationWithShare
 
     End Sub
 
-    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    ' F1Help: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.HalfMonthPaymentDays.vb)
     Private Sub F1Help()
         Try
             Dim child As frmHelp
@@ -1040,7 +1040,7 @@ Partial Public Class frmLoanApplicationWithShare
         End Try
     End Sub
 
-    ' ReleaseLoan: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.5.vb)
+    ' ReleaseLoan: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.DecliningAmortization.vb)
     Private Sub ReleaseLoan()
 
         If CheckBoxPosted.Checked Then Exit Sub
@@ -1116,7 +1116,7 @@ Partial Public Class frmLoanApplicationWithShare
         End Select
     End Function
 
-    ' TableLayout_Disable: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.6.vb)
+    ' TableLayout_Disable: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.CoMakerAndSearch.vb)
     Private Sub TableLayout_Disable()
 
         ButtonSelectClient.Enabled = False
@@ -1239,7 +1239,7 @@ Partial Public Class frmLoanApplicationWithShare
         End If
     End Sub
 
-    ' Add_CreditAccount_NetProceed: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.6.vb)
+    ' Add_CreditAccount_NetProceed: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.CoMakerAndSearch.vb)
     Private Sub Add_CreditAccount_NetProceed()
 
         Try
@@ -1306,7 +1306,7 @@ Partial Public Class frmLoanApplicationWithShare
 
     End Sub
 
-    ' DeleteItemCheck: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.9.vb)
+    ' DeleteItemCheck: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.HalfMonthPaymentDays.vb)
     Private Sub DeleteItemCheck()
         Try
             ' Only administrators or users with the add right may delete cheques, and never once
@@ -1345,7 +1345,7 @@ Partial Public Class frmLoanApplicationWithShare
         End Try
     End Sub
 
-    ' AddNewRecord_Comaker: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.6.vb)
+    ' AddNewRecord_Comaker: as in frmLoanApplicationStraight2New (frmLoanApplicationStraight2New.CoMakerAndSearch.vb)
     Private Sub AddNewRecord_Comaker()
 
         Try
@@ -1431,7 +1431,7 @@ Partial Public Class frmLoanApplicationWithShare
         End Try
     End Sub
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb), on a cash
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb), on a cash
     ' disbursement (CV) number: View Voucher opens it in frmTranCashDisbursementCheck_View.
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 

@@ -150,7 +150,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         FillData_TranDetCV(IDTran)
     End Sub
 
-    ' ButtonCompute_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.11.vb)
+    ' ButtonCompute_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.NetProceeds.vb)
     Private Sub ButtonCompute_Click(sender As Object, e As EventArgs) Handles ButtonCompute.Click
         ComputeNetProceed()
     End Sub
@@ -173,7 +173,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Try
     End Sub
 
-    ' ButtonDeleteItem_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.11.vb)
+    ' ButtonDeleteItem_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.NetProceeds.vb)
     Private Sub ButtonDeleteItem_Click(sender As Object, e As EventArgs) Handles ButtonDeleteItem.Click
         Try
 
@@ -242,7 +242,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Try
     End Sub
 
-    ' ButtonPrintLoan_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.10.vb)
+    ' ButtonPrintLoan_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.DiminishingAmortization.vb)
     Private Sub ButtonPrintLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLoan.Click
         ' Printing is open only to administrators or users with the add right; others get no
         ' message.
@@ -282,7 +282,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         fReportClientStatement.ShowDialog()
     End Sub
 
-    ' ButtonSearch_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.9.vb)
+    ' ButtonSearch_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.CoMakersAndSearch.vb)
     Private Sub ButtonSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSearch.Click
         If fSelectLoanAll.ShowDialog = DialogResult.OK Then
             Application.DoEvents()
@@ -332,7 +332,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
     End Sub
 
     ' AddNewCheckVoucher: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.Members.vb)
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb), on a cash
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb), on a cash
     ' disbursement (CV) number: View Voucher opens it in frmTranCashDisbursementCheck_View.
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
@@ -506,7 +506,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
     End Sub
 
-    ' ComputeNetProceed: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.11.vb)
+    ' ComputeNetProceed: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.NetProceeds.vb)
     ''' <summary>
     ''' Builds the restructure lines for the loaded loan: one principal debit line, then one line
     ''' per open charge of the loan's charge type. Non-admin users need AddRight, posted loans are
@@ -884,7 +884,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Try
     End Sub
 
-    ' CalculateAmort_Straight: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.5.vb)
+    ' CalculateAmort_Straight: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.StraightAmortization.vb)
     ''' <summary>
     ''' Rebuilds this loan's schedule from the form values. It deletes the old rows, writes row 0
     ''' with the opening balance on the grant date, then writes instalments 1 to N and updates the
@@ -1276,7 +1276,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Try
     End Sub
 
-    ' CalculateAmort_Declining: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.8.vb)
+    ' CalculateAmort_Declining: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.DecliningAmortization.vb)
     ''' <summary>
     ''' Rebuilds the whole schedule for this loan and project: deletes the old amort rows, writes an
     ''' opening row 0 and one row per payment, then updates the loan's totals and maturity date.
@@ -1739,7 +1739,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
     End Sub
 
     ' GetAvailableDocNum: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.Members.vb)
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter

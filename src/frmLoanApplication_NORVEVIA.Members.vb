@@ -4,7 +4,7 @@ Imports MySql.Data.MySqlClient
 ' sibling loan application named (same controls, adapters and tables).
 Partial Public Class frmLoanApplication_NORVEVIA
 
-    ' RefreshLoan: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.9.vb)
+    ' RefreshLoan: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.CoMakersAndSearch.vb)
     Private Sub RefreshLoan()
         ' Reload with loaded_data False so that setting the loan type while filling does not fire
         ' the change handler, which would reload charges, zero both rates and remove the schedule.
@@ -77,7 +77,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         loaded_data = True
     End Sub
 
-    ' TableLayout_Enable: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.8.vb)
+    ' TableLayout_Enable: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.DecliningAmortization.vb)
     Private Sub TableLayout_Enable()
         ButtonSelectClient.Enabled = True
         BindingNavigatorComaker.Enabled = True
@@ -88,7 +88,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         ButtonAdd.Enabled = True
     End Sub
 
-    ' CancelTran: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.8.vb)
+    ' CancelTran: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.DecliningAmortization.vb)
     Private Sub CancelTran()
 
         ' Allow all Administrator, Senior Loans officer and Loans Officers
@@ -136,7 +136,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
     End Sub
 
-    ' ReleaseLoan: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.8.vb)
+    ' ReleaseLoan: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.DecliningAmortization.vb)
     Private Sub ReleaseLoan()
         ' Not allowed to release if this has been posted.
         If CheckBoxPosted.Checked = True Then
@@ -176,7 +176,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
     End Sub
 
-    ' FillData_TranDet: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.11.vb)
+    ' FillData_TranDet: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.NetProceeds.vb)
     Private Sub FillData_TranDet(ByVal id As Integer)
         Try
 
@@ -195,7 +195,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Try
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.12.vb)
+    ' FillData_Tran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.VoucherAndChecks.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -214,7 +214,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
         End Try
     End Sub
 
-    ' TableLayout_Disable: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.9.vb)
+    ' TableLayout_Disable: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.CoMakersAndSearch.vb)
     Sub TableLayout_Disable()
         ButtonSelectClient.Enabled = False
         BindingNavigatorComaker.Enabled = False

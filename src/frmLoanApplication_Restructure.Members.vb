@@ -593,7 +593,7 @@ Partial Public Class frmLoanApplication_Restructure
         TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.12.vb)
+    ' FillData_Tran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.VoucherAndChecks.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -718,7 +718,7 @@ Partial Public Class frmLoanApplication_Restructure
         End If
     End Sub
 
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
@@ -891,7 +891,7 @@ Partial Public Class frmLoanApplication_Restructure
 
     End Sub
 
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter

@@ -97,7 +97,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
     End Try
   End Sub
 
-    ' ButtonBank_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' ButtonBank_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub ButtonBank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBank.Click
 
         SelectBank_Our()
@@ -128,7 +128,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         RefreshTotals_Amortization()
     End Sub
 
-    ' ButtonCheckNumber_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' ButtonCheckNumber_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub ButtonCheckNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCheckNumber.Click
 
         SelectCheckNumber()
@@ -157,7 +157,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         FillData_TranDetCV(IDTran)
     End Sub
 
-    ' ButtonCreatePDC_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' ButtonCreatePDC_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub ButtonCreatePDC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCreatePDC.Click
 
         If gbAdminStatus = False And AddRight = False Then
@@ -320,7 +320,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         End Try
     End Sub
 
-    ' ButtonDeleteVoucher_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' ButtonDeleteVoucher_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub ButtonDeleteVoucher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDeleteVoucher.Click
 
         Delete_CV()
@@ -365,7 +365,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         End Try
     End Sub
 
-    ' ButtonPrintLoan_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.10.vb)
+    ' ButtonPrintLoan_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.DiminishingAmortization.vb)
     Private Sub ButtonPrintLoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintLoan.Click
         ' Printing is open only to administrators or users with the add right; others get no
         ' message.
@@ -405,7 +405,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         fReportClientStatement.ShowDialog()
     End Sub
 
-    ' ButtonSelectBank_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' ButtonSelectBank_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub ButtonSelectBank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSelectBank.Click
         Try
 
@@ -447,7 +447,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         End Try
     End Sub
 
-    ' ButtonViewVoucher_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' ButtonViewVoucher_Click: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub ButtonViewVoucher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonViewVoucher.Click
 
         ' An empty CV_iddoc_num means no voucher exists for this loan.
@@ -469,7 +469,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
     End Sub
 
-    ' SelectBank_Our: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' SelectBank_Our: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub SelectBank_Our()
 
         Try
@@ -517,7 +517,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         End If
     End Sub
 
-    ' SelectCheckNumber: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' SelectCheckNumber: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub SelectCheckNumber()
 
         Try
@@ -559,7 +559,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
     End Sub
 
     ' AddNewCheckVoucher: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.Members.vb)
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
@@ -732,7 +732,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
     End Sub
 
-    ' DataGridViewPDC_CellEndEdit: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' DataGridViewPDC_CellEndEdit: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub DataGridViewPDC_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPDC.CellEndEdit
         Dim total As Double = 0.00
         With DataGridViewPDC
@@ -755,7 +755,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         End With
     End Sub
 
-    ' Delete_CV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Delete_CV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub Delete_CV()
 
         If CheckBoxPosted.Checked = True Then
@@ -823,7 +823,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
     End Sub
 
     ' GetAvailableDocNum: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.Members.vb)
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter
@@ -878,7 +878,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
     End Function
 
-    ' Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     ''' <summary>
     ''' Returns False both when the procedure reports no transaction and when the call fails after
     ''' the message is shown. Callers cannot tell these two cases apart.

@@ -45,7 +45,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         TextBoxNetProceeds.Text = FormatNumber(Total_Debit - Total_Credit, 2)
     End Sub
 
-    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.8.vb)
+    ' FillData_Tran: as in frmLoanApplication_ZALVATIA2 (frmLoanApplication_ZALVATIA2.ChecksAndVouchers.vb)
     Private Sub FillData_Tran()
         Try
             Dim iddoc_num As String = Nothing
@@ -68,7 +68,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
         End Try
     End Sub
 
-    ' FillData_TranDetCV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_TranDetCV: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_TranDetCV(ByVal id As Integer)
 
         Try
@@ -89,7 +89,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
     End Sub
 
-    ' FillData_Check: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_Check: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_Check(ByVal id As Integer)
 
         Try
@@ -109,7 +109,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
     End Sub
 
-    ' FillData_PDC: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' FillData_PDC: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub FillData_PDC()
 
         Try
@@ -131,7 +131,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
     End Sub
 
-    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.12.vb)
+    ' Set_Proc_Check_Tran_Exist: as in frmLoanApplication_Restructure (frmLoanApplication_Restructure.ChecksAndVouchers.vb)
     Private Sub Set_Proc_Check_Tran_Exist()
 
         Try

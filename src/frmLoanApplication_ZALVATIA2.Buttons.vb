@@ -236,7 +236,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         End Try
     End Sub
 
-    ' ButtonPrintLoan_Click: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.10.vb)
+    ' ButtonPrintLoan_Click: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.DiminishingAmortization.vb)
     Private Sub ButtonPrintLoan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonPrintLoan.Click
         ' Admins always pass. Other users need AddRight, otherwise the click returns with no
         ' message.
@@ -270,7 +270,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         fReportClientStatement.ShowDialog()
     End Sub
 
-    ' ButtonSearch_Click: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.9.vb)
+    ' ButtonSearch_Click: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.CoMakersAndRefresh.vb)
     Private Sub ButtonSearch_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSearch.Click
         If fSelectLoanAll.ShowDialog = Windows.Forms.DialogResult.OK Then
             Application.DoEvents()
@@ -320,7 +320,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
     End Sub
 
     ' AddNewCheckVoucher: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.Members.vb)
-    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' AddNewCheckVoucher: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Sub AddNewCheckVoucher() 'new version - transaction and detail
 
         ' This is declared outside the Try so the Catch can take the unsaved header back out of
@@ -493,7 +493,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
     End Sub
 
-    ' CalculateAmort_Declining: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.8.vb)
+    ' CalculateAmort_Declining: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.DecliningAmortization.vb)
     Private Sub CalculateAmort_Declining()
         Dim cmd As New MySqlCommand
         Dim amort As Double = 0
@@ -943,7 +943,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         End Try
     End Sub
 
-    ' CalculateAmort_Straight: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.5.vb)
+    ' CalculateAmort_Straight: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.StraightAmortization.vb)
     ''' <summary>
     ''' Rebuilds the straight-line schedule. It deletes existing amort rows and writes an opening
     ''' row 0 plus one row per payment, with due dates set by payment mode. It then updates the loan
@@ -1300,7 +1300,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
     End Sub
 
     ' GetAvailableDocNum: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.Members.vb)
-    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.13.vb)
+    ' GetAvailableDocNum: as in frmLoanApplicationStraight_Restructure (frmLoanApplicationStraight_Restructure.CheckVoucher.vb)
     Private Function GetAvailableDocNum(ByVal iddoc_type As String) As DOCUMENT_NUMBER_ITEMS
         Dim dt As New DataTable
         Dim da As New MySqlDataAdapter

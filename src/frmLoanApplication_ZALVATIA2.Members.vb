@@ -4,7 +4,7 @@ Imports MySql.Data.MySqlClient
 ' sibling loan application named (same controls, adapters and tables).
 Partial Public Class frmLoanApplication_ZALVATIA2
 
-    ' RefreshLoan: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.9.vb)
+    ' RefreshLoan: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.CoMakersAndRefresh.vb)
     Private Sub RefreshLoan()
 
         ' Clears the previous loan's transaction, bank and check values. A loan without idtran
@@ -90,7 +90,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
     End Sub
 
-    ' TableLayout_Enable: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.9.vb)
+    ' TableLayout_Enable: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.CoMakersAndRefresh.vb)
     Private Sub TableLayout_Enable()
         ButtonSelectClient.Enabled = True
         BindingNavigatorComaker.Enabled = True
@@ -103,7 +103,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         ButtonRefresh.Enabled = True
     End Sub
 
-    ' PostTran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.5.vb)
+    ' PostTran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.StraightAmortization.vb)
     Private Sub PostTran()
         If gbAdminStatus = False And AddRight = False Then
             Exit Sub
@@ -179,7 +179,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         End Try
     End Sub
 
-    ' CancelTran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.8.vb)
+    ' CancelTran: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.DecliningAmortization.vb)
     Private Sub CancelTran()
         ' Only administrators may cancel or un-cancel, and posted documents can be neither.
         If gbAdminStatus = True Then
@@ -229,7 +229,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         End If
     End Sub
 
-    ' ReleaseLoan: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.8.vb)
+    ' ReleaseLoan: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.DecliningAmortization.vb)
     Private Sub ReleaseLoan()
 
         If CheckBoxPosted.Checked = True Then
@@ -270,7 +270,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         End Try
     End Sub
 
-    ' TableLayout_Disable: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.9.vb)
+    ' TableLayout_Disable: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.CoMakersAndRefresh.vb)
     Private Sub TableLayout_Disable()
         ButtonSelectClient.Enabled = False
         BindingNavigatorComaker.Enabled = False
@@ -348,7 +348,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
         Return Math.Round(principal, 2)
     End Function
 
-    ' Add_CreditAccount_NetProceed: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.9.vb)
+    ' Add_CreditAccount_NetProceed: as in frmLoanApplication_Restructure2 (frmLoanApplication_Restructure2.CoMakersAndRefresh.vb)
     Private Sub Add_CreditAccount_NetProceed()
         Try
             If gbAdminStatus = False Then
