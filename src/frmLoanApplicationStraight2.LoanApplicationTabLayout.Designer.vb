@@ -1,6 +1,5 @@
-' The part of the designer layout that Part1 (InitializeComponent) hands on to between Part1 and
-' Part3: the controls declared and created there but not yet set up, laid out as in the sibling
-' loan applications (frmLoanApplicationHousing first).
+' Lays out the loan application tab controls that InitializeComponent declares and creates, as in the
+' sibling loan applications (frmLoanApplicationHousing first).
 Partial Class frmLoanApplicationStraight2
     Inherits System.Windows.Forms.Form
 
