@@ -764,7 +764,7 @@ Partial Public Class frmLoanApplicationStraight2
 
     ' TextBoxInterestRate.KeyPress: as in frmLoanApplicationStraight2New
     Private Sub TextBoxInterestRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxInterestRate.KeyPress
-        Dim bux As Integer
+        Dim periodPosition As Integer
         Dim maxLen As Integer
 
         Try
@@ -789,8 +789,8 @@ Partial Public Class frmLoanApplicationStraight2
             ' KeyPress runs before the key reaches the text. InStr is 1-based and returns 0 when
             ' there is no period, so decimal_point is False only while the caret sits before the
             ' period. With no period it is True.
-            bux = InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text)
-            If TextBoxInterestRate.SelectionStart < bux Then
+            periodPosition = InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text)
+            If TextBoxInterestRate.SelectionStart < periodPosition Then
                 decimal_point = False
             Else
                 decimal_point = True

@@ -408,7 +408,7 @@ Partial Public Class frmLoanApplicationStraight2New
     End Sub
 
     Private Sub TextBoxInterestRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxInterestRate.KeyPress
-        Dim bux As Integer
+        Dim periodPosition As Integer
         Dim maxLen As Integer
 
         Try
@@ -433,8 +433,8 @@ Partial Public Class frmLoanApplicationStraight2New
             ' KeyPress runs before the key reaches the text. InStr is 1-based and returns 0 when
             ' there is no period, so decimal_point is False only while the caret sits before the
             ' period. With no period it is True.
-            bux = InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text)
-            If TextBoxInterestRate.SelectionStart < bux Then
+            periodPosition = InStr(TextBoxInterestRate.Text, ".", CompareMethod.Text)
+            If TextBoxInterestRate.SelectionStart < periodPosition Then
                 decimal_point = False
             Else
                 decimal_point = True
@@ -445,7 +445,7 @@ Partial Public Class frmLoanApplicationStraight2New
     End Sub
 
     Private Sub TextBoxServiceFeeRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxServiceFeeRate.KeyPress
-        Dim bux As Integer
+        Dim periodPosition As Integer
         Dim maxLen As Integer
 
         Try
@@ -464,8 +464,8 @@ Partial Public Class frmLoanApplicationStraight2New
                 End If
             End If
 
-            bux = InStr(TextBoxServiceFeeRate.Text, ".", CompareMethod.Text)
-            If TextBoxServiceFeeRate.SelectionStart < bux Then
+            periodPosition = InStr(TextBoxServiceFeeRate.Text, ".", CompareMethod.Text)
+            If TextBoxServiceFeeRate.SelectionStart < periodPosition Then
                 decimal_point = False
             Else
                 decimal_point = True
