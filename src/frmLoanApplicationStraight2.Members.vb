@@ -699,9 +699,9 @@ Partial Public Class frmLoanApplicationStraight2
         End If
 
         ' Read as Double, so a long digit string is refused rather than overflowing.
-        Dim sdsd As Double = 0
-        sdsd = CDbl(TextBox1stHalf.Text)
-        If Not (sdsd >= 1 And sdsd <= 28) Then e.Cancel = True
+        Dim paymentDay As Double = 0
+        paymentDay = CDbl(TextBox1stHalf.Text)
+        If Not (paymentDay >= 1 And paymentDay <= 28) Then e.Cancel = True
 
     End Sub
 
@@ -729,9 +729,9 @@ Partial Public Class frmLoanApplicationStraight2
         End If
 
         ' Read as Double, so a long digit string is refused rather than overflowing.
-        Dim sdsd As Double = 0
-        sdsd = CDbl(TextBox2ndHalf.Text)
-        If Not (sdsd >= 1 And sdsd <= 31) Then e.Cancel = True
+        Dim paymentDay As Double = 0
+        paymentDay = CDbl(TextBox2ndHalf.Text)
+        If Not (paymentDay >= 1 And paymentDay <= 31) Then e.Cancel = True
     End Sub
 
     ' TextBoxCheckNumberPDC.KeyPress: as in frmLoanApplication_ZALVATIA2

@@ -477,9 +477,9 @@ Partial Public Class frmLoanApplicationWithShare
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox1stHalf.Text)
-        If Not (sdsd >= 1 And sdsd <= 28) Then e.Cancel = True
+        Dim paymentDay As Integer = 0
+        paymentDay = CInt(TextBox1stHalf.Text)
+        If Not (paymentDay >= 1 And paymentDay <= 28) Then e.Cancel = True
 
     End Sub
 
@@ -506,9 +506,9 @@ Partial Public Class frmLoanApplicationWithShare
             Exit Sub
         End If
 
-        Dim sdsd As Integer = 0
-        sdsd = CInt(TextBox2ndHalf.Text)
-        If Not (sdsd >= 1 And sdsd <= 31) Then e.Cancel = True
+        Dim paymentDay As Integer = 0
+        paymentDay = CInt(TextBox2ndHalf.Text)
+        If Not (paymentDay >= 1 And paymentDay <= 31) Then e.Cancel = True
     End Sub
 
 

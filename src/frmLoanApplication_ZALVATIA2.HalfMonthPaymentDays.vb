@@ -56,9 +56,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Exit Sub
         End If
 
-        Dim sdsd As Double = 0
-        sdsd = CDbl(TextBox1stHalf.Text)
-        If Not (sdsd >= 1 And sdsd <= 28) Then e.Cancel = True
+        Dim paymentDay As Double = 0
+        paymentDay = CDbl(TextBox1stHalf.Text)
+        If Not (paymentDay >= 1 And paymentDay <= 28) Then e.Cancel = True
 
     End Sub
 
@@ -86,9 +86,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             Exit Sub
         End If
 
-        Dim sdsd As Double = 0
-        sdsd = CDbl(TextBox2ndHalf.Text)
-        If Not (sdsd >= 1 And sdsd <= 31) Then e.Cancel = True
+        Dim paymentDay As Double = 0
+        paymentDay = CDbl(TextBox2ndHalf.Text)
+        If Not (paymentDay >= 1 And paymentDay <= 31) Then e.Cancel = True
     End Sub
 
     Private Sub ButtonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click
