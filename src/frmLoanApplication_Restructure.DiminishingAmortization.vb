@@ -127,29 +127,29 @@ Partial Public Class frmLoanApplication_Restructure
                         If bCompute = False Then
                             myPaymentDate = myPaymentDate.AddMonths(1)
                         End If
-                        Dim test As String = ""
+                        Dim myPaymentDateText As String = ""
                         If RadioButtonPayroll.Checked = True Then
-                            test = myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year
-                            If IsDate(test) = True Then
+                            myPaymentDateText = myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year
+                            If IsDate(myPaymentDateText) = True Then
                                 myPaymentDate = CDate(myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim test3 As Date = CDate(DateDate)
-                                test3 = test3.AddMonths(1)
-                                test3 = test3.AddDays(-1)
-                                myPaymentDate = test3
+                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                myMonthLastDay = myMonthLastDay.AddMonths(1)
+                                myMonthLastDay = myMonthLastDay.AddDays(-1)
+                                myPaymentDate = myMonthLastDay
                             End If
                         Else
-                            test = myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year
-                            If IsDate(test) = True Then
+                            myPaymentDateText = myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year
+                            If IsDate(myPaymentDateText) = True Then
                                 myPaymentDate = CDate(myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = "00" & Month(myPaymentDate).ToString
                                 DateDate = Strings.Right(DateDate, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim test3 As Date = CDate(DateDate)
-                                test3 = test3.AddMonths(1)
-                                test3 = test3.AddDays(-1)
-                                myPaymentDate = test3
+                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                myMonthLastDay = myMonthLastDay.AddMonths(1)
+                                myMonthLastDay = myMonthLastDay.AddDays(-1)
+                                myPaymentDate = myMonthLastDay
                             End If
                         End If
 
@@ -227,32 +227,32 @@ Partial Public Class frmLoanApplication_Restructure
                         End If
 
 
-                        Dim test As String = ""
+                        Dim myPaymentDateText As String = ""
                         ' Payroll mode puts monthly instalments on the second-half day rather than
                         ' on the first payment's day.
                         If RadioButtonPayroll.Checked = True Then
-                            test = myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year
-                            If IsDate(test) = True Then
+                            myPaymentDateText = myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year
+                            If IsDate(myPaymentDateText) = True Then
                                 myPaymentDate = CDate(myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = "00" & Month(myPaymentDate).ToString
                                 DateDate = Strings.Right(DateDate, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim test3 As Date = CDate(DateDate)
-                                test3 = test3.AddMonths(1)
-                                test3 = test3.AddDays(-1)
-                                myPaymentDate = test3
+                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                myMonthLastDay = myMonthLastDay.AddMonths(1)
+                                myMonthLastDay = myMonthLastDay.AddDays(-1)
+                                myPaymentDate = myMonthLastDay
                             End If
                         Else
-                            test = myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year
-                            If IsDate(test) = True Then
+                            myPaymentDateText = myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year
+                            If IsDate(myPaymentDateText) = True Then
                                 myPaymentDate = CDate(myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = "00" & Month(myPaymentDate).ToString
                                 DateDate = Strings.Right(DateDate, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim test3 As Date = CDate(DateDate)
-                                test3 = test3.AddMonths(1)
-                                test3 = test3.AddDays(-1)
-                                myPaymentDate = test3
+                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                myMonthLastDay = myMonthLastDay.AddMonths(1)
+                                myMonthLastDay = myMonthLastDay.AddDays(-1)
+                                myPaymentDate = myMonthLastDay
                             End If
                         End If
 
