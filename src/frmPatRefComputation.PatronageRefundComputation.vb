@@ -43,7 +43,7 @@ Partial Public Class frmPatRefComputation
             Dim idclient As String
             Dim idgl4 As String
             Dim existing_account As Boolean
-            Dim excludonomonth As Integer
+            Dim month_index As Integer
             Dim total_custom_patref As Double
             Dim patref As Double
             Dim client_closed As Boolean
@@ -203,14 +203,14 @@ Partial Public Class frmPatRefComputation
                         Array.Clear(AccountMonths, 0, 13)
 
                         existing_account = False
-                        For excludonomonth = 1 To numMonth Step 1
+                        For month_index = 1 To numMonth Step 1
                             ' The balance is rounded to cents before the positive test, so
                             ' anything under half a cent counts as zero.
-                            AccountMonths(excludonomonth) = Math.Round(GetInterestBalance(idclient, idgl4, ArrayDate(excludonomonth)), 2)
+                            AccountMonths(month_index) = Math.Round(GetInterestBalance(idclient, idgl4, ArrayDate(month_index)), 2)
 
                             ' A client gets a row only when at least one month-end balance is
                             ' positive. Negative months still count toward the total below.
-                            If AccountMonths(excludonomonth) > 0 Then
+                            If AccountMonths(month_index) > 0 Then
                                 existing_account = True
                             End If
                         Next
@@ -218,13 +218,13 @@ Partial Public Class frmPatRefComputation
                         If existing_account = True Then
 
                             total_average_daily_balance = 0
-                            For excludonomonth = 1 To numMonth Step 1
+                            For month_index = 1 To numMonth Step 1
                                 ' Despite its name, this is the plain sum of the month-end
                                 ' balances, not divided by numMonth. For example, balances of 100,
                                 ' 200 and 0 give 300. Dividing every client by the same numMonth
                                 ' would change refunds only through rounding, because the factor
                                 ' is income over the sum of these totals.
-                                total_average_daily_balance += AccountMonths(excludonomonth)
+                                total_average_daily_balance += AccountMonths(month_index)
                             Next
 
                             client_closed = False
