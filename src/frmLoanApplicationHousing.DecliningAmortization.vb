@@ -116,10 +116,10 @@ Partial Public Class frmLoanApplicationHousing
             cmd.Parameters.AddWithValue("@date_payment", Format(DateTimePickerDateGranted.Value, "yyyy-MM-dd"))
             cmd.Parameters.AddWithValue("@balance", total_payment)
             cmd.ExecuteNonQuery()
-            Dim flgSemi2Quanta As Boolean = False
+            Dim SemiDueOnMiddleDay As Boolean = False
             ' A first payment day of 15 or earlier starts semi-monthly dues on the 15th. A later
             ' day starts them on the month end, and the two then alternate.
-            If PayDay <= 15 Then flgSemi2Quanta = True
+            If PayDay <= 15 Then SemiDueOnMiddleDay = True
             Dim SemiMiddleDay As String = "15"
             Dim SemiLastDay As String = "31"
             Dim first_payment As Boolean = True
@@ -146,7 +146,7 @@ Partial Public Class frmLoanApplicationHousing
                             Case "WEEKLY"
                                 DateDue = DateDue.AddDays(7)
                             Case "SEMI-MONTHLY"
-                                If flgSemi2Quanta = True Then
+                                If SemiDueOnMiddleDay = True Then
                                     DateDue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiMiddleDay & "-" & Year(DateDue).ToString).AddMonths(1)
                                 Else
                                     If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateDue).ToString, 2) & "-" & SemiLastDay & "-" & Year(DateDue).ToString) = False Then
@@ -243,7 +243,7 @@ Partial Public Class frmLoanApplicationHousing
                             Case "WEEKLY"
                                 DateDue = DateDue.AddDays(7)
                             Case "SEMI-MONTHLY"
-                                If flgSemi2Quanta = True Then
+                                If SemiDueOnMiddleDay = True Then
                                     ' The flag set means the 15th of the current month, moved
                                     ' ahead a month except on the first payment. The flag clear
                                     ' means the month's last day. Starting 10 Jan, the dues run 15
@@ -296,10 +296,10 @@ Partial Public Class frmLoanApplicationHousing
 
                     ' This toggle makes semi-monthly dates alternate between the 15th and the
                     ' month end. Other modes ignore the flag.
-                    If flgSemi2Quanta = True Then
-                        flgSemi2Quanta = False
+                    If SemiDueOnMiddleDay = True Then
+                        SemiDueOnMiddleDay = False
                     Else
-                        flgSemi2Quanta = True
+                        SemiDueOnMiddleDay = True
                     End If
 
                     If first_payment = True Then first_payment = False
