@@ -468,10 +468,10 @@ Partial Public Class frmClientVerification6
     ''' </summary>
     Private Function CreateAdapterCommands_Verification_LoansDetails_3(ByVal principal_id As String, ByVal interest_id As String, ByVal service_id As String, ByVal fines_id As String) As MySqlDataAdapter
 
-        Dim myDataAdapter_3241 As New MySqlDataAdapter
+        Dim myDataAdapter_LoansDetails As New MySqlDataAdapter
 
         'select command
-        myDataAdapter_3241.SelectCommand = New MySqlCommand(
+        myDataAdapter_LoansDetails.SelectCommand = New MySqlCommand(
             "SELECT td.idtrandet,td.idtran,t.doc_date,dt.doc_type,d.doc_num,sum(if(idgl4=@principal_id ,td.debit,0)) as debit,sum(if(idgl4=@principal_id ,td.credit,0)) as credit, td.check_in FROM trandet td " & _
             "LEFT JOIN trandet_loan tl ON td.idtrandet=tl.idtrandet LEFT JOIN tran t ON td.idtran=t.idtran LEFT JOIN doc_type dt ON t.iddoc_type=dt.iddoc_type LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
             "WHERE tl.idloan=@idloan AND t.posted='1' AND t.cancelled='0' " & _
@@ -479,10 +479,10 @@ Partial Public Class frmClientVerification6
 
         ' The value comes from the adapter's "idloan" source column and is typed Int16, so loan
         ' ids must fit within -32768 to 32767.
-        myDataAdapter_3241.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
-        myDataAdapter_3241.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
+        myDataAdapter_LoansDetails.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
+        myDataAdapter_LoansDetails.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
 
-        Return myDataAdapter_3241
+        Return myDataAdapter_LoansDetails
     End Function
     ''' <summary>
     ''' Same lines as the history query, but ordered by detail id within a date instead of by
@@ -490,21 +490,21 @@ Partial Public Class frmClientVerification6
     ''' </summary>
     Private Function CreateAdapterCommands_Verification_LoansDetailsEdit_3(ByVal principal_id As String, ByVal interest_id As String, ByVal service_id As String, ByVal fines_id As String) As MySqlDataAdapter
 
-        Dim myDataAdapter_3241 As New MySqlDataAdapter
+        Dim myDataAdapter_LoansDetails As New MySqlDataAdapter
 
         'select command
-        myDataAdapter_3241.SelectCommand = New MySqlCommand(
+        myDataAdapter_LoansDetails.SelectCommand = New MySqlCommand(
             "SELECT td.idtrandet,td.idtran,t.doc_date,dt.doc_type,d.doc_num,g.short_name,td.idgl4,g.gl4_code,td.debit,td.credit,td.check_in FROM trandet td LEFT JOIN trandet_loan tl ON td.idtrandet=tl.idtrandet " & _
             "LEFT JOIN tran t ON td.idtran=t.idtran LEFT JOIN doc_type dt ON t.iddoc_type=dt.iddoc_type LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
             "LEFT JOIN gl4 g ON td.idgl4=g.idgl4 " & _
             "WHERE tl.idloan=@idloan AND t.posted='1' AND t.cancelled='0' AND (td.idgl4=@principal_id OR td.idgl4=@interest_id OR td.idgl4=@service_id OR td.idgl4=@fines_id) ORDER BY t.doc_date,td.idtrandet", myConn)
-        myDataAdapter_3241.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
-        myDataAdapter_3241.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
-        myDataAdapter_3241.SelectCommand.Parameters.AddWithValue("@interest_id", interest_id)
-        myDataAdapter_3241.SelectCommand.Parameters.AddWithValue("@service_id", service_id)
-        myDataAdapter_3241.SelectCommand.Parameters.AddWithValue("@fines_id", fines_id)
+        myDataAdapter_LoansDetails.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
+        myDataAdapter_LoansDetails.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
+        myDataAdapter_LoansDetails.SelectCommand.Parameters.AddWithValue("@interest_id", interest_id)
+        myDataAdapter_LoansDetails.SelectCommand.Parameters.AddWithValue("@service_id", service_id)
+        myDataAdapter_LoansDetails.SelectCommand.Parameters.AddWithValue("@fines_id", fines_id)
 
-        Return myDataAdapter_3241
+        Return myDataAdapter_LoansDetails
     End Function
 
 
@@ -515,22 +515,22 @@ Partial Public Class frmClientVerification6
     Function CreateAdapterCommands_Verification_LoanHistoryDetails2_3(ByVal principal_id As String, ByVal interest_id As String, ByVal service_id As String, ByVal fines_id As String) As MySqlDataAdapter
 
 
-        Dim myDataAdapter_3226 As New MySqlDataAdapter
+        Dim myDataAdapter_LoanHistoryDetails As New MySqlDataAdapter
 
         'select command
-        myDataAdapter_3226.SelectCommand = New MySqlCommand(
+        myDataAdapter_LoanHistoryDetails.SelectCommand = New MySqlCommand(
             "SELECT td.idtrandet,td.idtran,t.doc_date,dt.doc_type,d.doc_num,g.short_name,td.idgl4,g.gl4_code,td.debit,td.credit,td.check_in FROM trandet td LEFT JOIN trandet_loan tl ON td.idtrandet=tl.idtrandet " & _
             "LEFT JOIN tran t ON td.idtran=t.idtran LEFT JOIN doc_type dt ON t.iddoc_type=dt.iddoc_type LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
             "LEFT JOIN gl4 g ON td.idgl4=g.idgl4 WHERE tl.idloan=@idloan AND t.posted='1' AND t.cancelled='0' AND " & _
             "(td.idgl4=@principal_id OR td.idgl4=@interest_id OR td.idgl4=@service_id OR td.idgl4=@fines_id) " & _
             "ORDER BY t.doc_date,t.idtran", myConn)
-        myDataAdapter_3226.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
-        myDataAdapter_3226.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
-        myDataAdapter_3226.SelectCommand.Parameters.AddWithValue("@interest_id", interest_id)
-        myDataAdapter_3226.SelectCommand.Parameters.AddWithValue("@service_id", service_id)
-        myDataAdapter_3226.SelectCommand.Parameters.AddWithValue("@fines_id", fines_id)
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.AddWithValue("@interest_id", interest_id)
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.AddWithValue("@service_id", service_id)
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.AddWithValue("@fines_id", fines_id)
 
-        Return myDataAdapter_3226
+        Return myDataAdapter_LoanHistoryDetails
     End Function
 
     ''' <summary>
@@ -539,22 +539,22 @@ Partial Public Class frmClientVerification6
     Private Function CreateAdapterCommands_Verification_LoanHistoryDetails_3(ByVal principal_id As String, ByVal interest_id As String, ByVal service_id As String) As MySqlDataAdapter
 
 
-        Dim myDataAdapter_3226 As New MySqlDataAdapter
+        Dim myDataAdapter_LoanHistoryDetails As New MySqlDataAdapter
 
         'select command
-        myDataAdapter_3226.SelectCommand = New MySqlCommand(
+        myDataAdapter_LoanHistoryDetails.SelectCommand = New MySqlCommand(
             "SELECT td.idtrandet,td.idtran,t.doc_date,dt.doc_type,d.doc_num,sum(if(idgl4=@principal_id ,td.debit,0)) as debit,sum(if(idgl4=@principal_id ,td.credit,0)) as credit, td.idgl4,td.check_in FROM trandet td " & _
             "LEFT JOIN trandet_loan tl ON td.idtrandet=tl.idtrandet " & _
             "LEFT JOIN tran t ON td.idtran=t.idtran LEFT JOIN doc_type dt ON t.iddoc_type=dt.iddoc_type LEFT JOIN doc_num d ON t.iddoc_num=d.iddoc_num " & _
             "WHERE tl.idloan=@idloan AND t.posted='1' AND t.cancelled='0' AND " & _
             "(td.idgl4=@principal_id OR td.idgl4=@interest_id OR td.idgl4=@service_id) " & _
             "GROUP BY dt.doc_type,d.doc_num ORDER BY t.doc_date,t.idtran", myConn)
-        myDataAdapter_3226.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
-        myDataAdapter_3226.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
-        myDataAdapter_3226.SelectCommand.Parameters.AddWithValue("@interest_id", interest_id)
-        myDataAdapter_3226.SelectCommand.Parameters.AddWithValue("@service_id", service_id)
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.Add("@idloan", MySqlDbType.Int16, 2, "idloan")
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.AddWithValue("@principal_id", principal_id)
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.AddWithValue("@interest_id", interest_id)
+        myDataAdapter_LoanHistoryDetails.SelectCommand.Parameters.AddWithValue("@service_id", service_id)
 
-        Return myDataAdapter_3226
+        Return myDataAdapter_LoanHistoryDetails
     End Function
 
 #End Region
