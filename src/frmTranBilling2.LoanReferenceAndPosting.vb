@@ -39,7 +39,6 @@ Partial Public Class frmTranBilling2
         Dim CheckInValue As String = Nothing
         Dim VCheckIDValue As String = Nothing
 
-        Dim We_BirdCode_id_cv As String = Nothing
         With myDataSetTranDet.Tables(0).Rows(myBindingSourceTranDet.Position)
             If IsDBNull(.Item("idclient")) Then
                 MsgBox("No client found.", vbInformation, Me.Text)
