@@ -23,7 +23,8 @@ Partial Public Class MDIParent1
 
     Private Sub LoanApplicationToolStripMenuItem_Click_Menu(sender As Object, e As EventArgs) Handles LoanApplicationToolStripMenuItem.Click
         ' The straight-only screen, or the Loan List that opens "Loan Application New" beside it;
-        ' else the other handler of this menu item (MDIParent1.SetupAndReportHandlers.vb) opens frmLoanApplicationStraight2.
+        ' else LoanApplicationToolStripMenuItem_Click (MDIParent1.SetupAndReportHandlers.vb) opens
+        ' frmLoanApplicationStraight2.
         If Check_MenuOptions("Loan Application - Straight") Then
             OpenLoanChild("Loan Application - Straight", GetType(frmLoanApplicationStraight))
         ElseIf Check_MenuOptions("Loan Application New") Then
