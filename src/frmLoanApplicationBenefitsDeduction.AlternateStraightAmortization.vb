@@ -363,9 +363,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                                         newDate = (Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
 
-                                        If counter = False Then
-                                            newDate = newDate.AddMonths(1)
-                                        End If
+                                        newDate = newDate.AddMonths(1)
                                         newDate = newDate.AddDays(-1)
                                         AmortizationDateFirstPayment = newDate
                                     Else

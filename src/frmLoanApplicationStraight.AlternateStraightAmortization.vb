@@ -365,9 +365,7 @@ Partial Public Class frmLoanApplicationStraight
                                     If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString) Then
                                         Dim NewDate As String = (Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString)
                                         MyNewDate = CDate(NewDate)
-                                        If breaknga = False Then
-                                            MyNewDate = MyNewDate.AddMonths(1)
-                                        End If
+                                        MyNewDate = MyNewDate.AddMonths(1)
                                         MyNewDate = MyNewDate.AddDays(-1)
                                         DateFirstPayment = MyNewDate
 

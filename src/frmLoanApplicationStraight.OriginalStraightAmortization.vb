@@ -374,9 +374,7 @@ Partial Public Class frmLoanApplicationStraight
                                 If Not IsDate(AmortSched) Then
                                     Dim strDate As String = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-01-" & Year(date_paid).ToString
                                     Dim ndate As Date = CDate(strDate)
-                                    If countFlag = False Then
-                                        ndate = ndate.AddMonths(1)
-                                    End If
+                                    ndate = ndate.AddMonths(1)
                                     ndate = ndate.AddDays(-1)
                                     date_paid = ndate
                                 Else

@@ -403,17 +403,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             Else
 
 
-                                ' After the first row, a month without a 31st ends on its last
-                                ' day: its 1st, moved a month on, minus one day, e.g. the 30th in
-                                ' a 30-day month.
+                                ' A month without a 31st ends on its last day: its 1st, moved a
+                                ' month on, minus one day, e.g. the 30th in a 30-day month.
                                 If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString()) Then
                                     Dim dateEND As String = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-01-" & Year(DateFirstPayment).ToString
 
                                     Dim tmpDate As Date
                                     tmpDate = CDate(dateEND)
-                                    If bolspecialFirstTerm = False Then
-                                        tmpDate = tmpDate.AddMonths(1)
-                                    End If
+                                    tmpDate = tmpDate.AddMonths(1)
 
                                     tmpDate = tmpDate.AddDays(-1)
                                     DateFirstPayment = tmpDate
