@@ -113,6 +113,8 @@ Partial Public Class frmLoanApplicationStraight
                 ' amortizing is checked. Otherwise those all get 0.
                 If AmortAmorSer = False Then
                     service_amount = 0
+                Else
+                    amortLoanAmount = Round(amortLoanAmount2 + (amortLoanAmount2 * ServicePercent), 2)
                 End If
 
             Else

@@ -74,8 +74,8 @@ Partial Public Class frmLoanApplicationStraight3
             dblTotalDummy = 0
 
             ' In the deducted-in-advance case, interest is not spread over the instalments
-            ' (dblDummy stays 0). The balance starts at the bare loan amount, and the per-payment
-            ' interest is only saved on the loan row.
+            ' (dblDummy stays 0). The balance starts at the loan amount, plus the whole fee when it
+            ' is amortized, and the per-payment interest is only saved on the loan row.
             If RadioButtonDeductedInAdvance1.Checked = True Then
                 Select Case ComboBoxModePayment.Text
                     Case "DAILY"
@@ -119,6 +119,8 @@ Partial Public Class frmLoanApplicationStraight3
 
                 If blnCheckServiceFee = False Then
                     dblServiceFee = 0
+                Else
+                    dblBalance = Math.Round(dblAmount + dblAmount * dblServiceFeeRate, 2)
                 End If
             Else
                 Select Case ComboBoxModePayment.Text
