@@ -334,15 +334,14 @@ Partial Public Class frmTranSavingsInterest
                         Dim loan_debit, loan_credit As Double
                         Dim doc_num_loan, dt_idloan, doc_num_ar, dt_idaccount_register As String
                         For ctr = 0 To .Rows.Count - 1
-                            ' These values are converted without that guard, so a null GL, client,
-                            ' debit or credit in any net proceed row throws. The loop then stops,
-                            ' and rows saved in earlier passes stay saved.
-                            loan_idgl4 = CStr(.Rows(ctr).Item("idgl4"))
-                            loan_gl4_code = CStr(.Rows(ctr).Item("gl4_code"))
-                            loan_gl4_name = CStr(.Rows(ctr).Item("gl4_name"))
-                            loan_idclient = CStr(.Rows(ctr).Item("idclient"))
-                            loan_client_code = CStr(.Rows(ctr).Item("client_code"))
-                            loan_account_name = CStr(.Rows(ctr).Item("account_name"))
+                            ' The GL and client fields may be NULL from the LEFT JOINs, so they get
+                            ' the same guard and an absent one reads as "".
+                            loan_idgl4 = CStr(.Rows(ctr).Item("idgl4") & "")
+                            loan_gl4_code = CStr(.Rows(ctr).Item("gl4_code") & "")
+                            loan_gl4_name = CStr(.Rows(ctr).Item("gl4_name") & "")
+                            loan_idclient = CStr(.Rows(ctr).Item("idclient") & "")
+                            loan_client_code = CStr(.Rows(ctr).Item("client_code") & "")
+                            loan_account_name = CStr(.Rows(ctr).Item("account_name") & "")
                             loan_debit = CDbl(.Rows(ctr).Item("debit"))
                             loan_credit = CDbl(.Rows(ctr).Item("credit"))
 
@@ -372,10 +371,10 @@ Partial Public Class frmTranSavingsInterest
                                 drv.Item("doc_num_ar") = doc_num_ar
                             End If
 
-                            drv.Item("idgl4") = loan_idgl4
+                            If Not loan_idgl4 = "" Then drv.Item("idgl4") = loan_idgl4
                             drv.Item("gl4_code") = loan_gl4_code
                             drv.Item("gl4_name") = loan_gl4_name
-                            drv.Item("idclient") = loan_idclient
+                            If Not loan_idclient = "" Then drv.Item("idclient") = loan_idclient
                             drv.Item("client_code") = loan_client_code
                             drv.Item("account_name") = loan_account_name
                             drv.Item("debit") = loan_debit
