@@ -110,6 +110,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                 ' loan.
                 If serviceFee_amortized = False Then
                     serviceFee_deducted_advance = 0
+                Else
+                    total_loanAmount = Round(LAmount + (LAmount * service_fee_rate), 2)
                 End If
             Else
 

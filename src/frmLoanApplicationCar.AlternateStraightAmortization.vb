@@ -71,7 +71,8 @@ Partial Public Class frmLoanApplicationCar
             service_fee_total = 0
 
             ' Deducted mode takes interest in advance: rows carry no interest, the schedule's
-            ' balance stays the loan amount, and only interest_total goes to the loan record.
+            ' balance is the loan amount (plus the whole fee when it is amortized), and only
+            ' interest_total goes to the loan record.
             If RadioButtonDeductedInAdvance1.Checked Then
                 Select Case ComboBoxModePayment.Text
                     ' DAILY and LUMPSUM multiply the rate by 12 and divide the days by 360.
@@ -125,6 +126,8 @@ Partial Public Class frmLoanApplicationCar
                 ' and the fee textbox show 0 when the fee is not amortized.
                 If amortize_service_fee = False Then
                     service_fee = 0
+                Else
+                    amrt_basis = Math.Round(principal + principal * service_fee_rate, 2)
                 End If
             Else
                 ' Interest is only computed for interest type YEAR with term type YEAR, MONTH or DAY.

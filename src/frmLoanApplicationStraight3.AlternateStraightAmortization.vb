@@ -99,6 +99,8 @@ Partial Public Class frmLoanApplicationStraight3
                 ' With the fee not amortized, the rows and the loan record get a fee of 0.
                 If service_fee_amortize = False Then
                     total_service_fee = 0
+                Else
+                    total_loan_amount = Math.Round(total_loan_amount_to_amortize + (total_loan_amount_to_amortize * service_fee_rate), 2)
                 End If
 
             Else

@@ -122,6 +122,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                     ' A zero fee means the installment rows and amort below add no service charge.
                     If ServiceFeeAmortize = False Then
                         ServiceFeeAmount = 0
+                    Else
+                        TotalLoanAmount = Math.Round(principal + (principal * ServiceFeeRate), 2)
                     End If
 
                     'INTEREST DEDUCTED AS INTERVAL
@@ -189,7 +191,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 .ExecuteNonQuery()
 
                 ' Row 0 is dated on the grant date with zero amounts and holds only the opening
-                ' balance. In the in-advance mode that balance is the loan amount alone.
+                ' balance. In the in-advance mode that balance is the loan amount, plus the whole
+                ' fee when it is amortized.
                 .CommandText = "INSERT INTO amort(idproject, idloan, pay_order, date_payment, amount, interest, principal, balance) values(@idproject, @idloan, '0', @date_payment, '0', '0', '0', @balance)"
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@idproject", ProjectID)
