@@ -454,13 +454,15 @@ Public Class frmOtherAssetSetup
     ''' <summary>
     ''' Enter on the title cell returns before SuppressKeyPress, so the grid's own Enter handling
     ''' still moves to the next row. On an account cell it opens the selector and suppresses the key
-    ''' so the current cell stays put.
+    ''' so the current cell stays put. While Select GL is off, Enter keeps the grid's own handling.
     ''' </summary>
     Private Sub DataGridViewAccount_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridViewAccount.KeyDown
         Select Case e.KeyCode
 
             Case Keys.Enter
                 If DataGridViewAccount.CurrentRow Is Nothing Then Exit Sub
+                ' Enter is the Select GL button's key, so it does nothing while that button is off.
+                If ButtonSelectGL.Enabled = False Then Exit Sub
                 With DataGridViewAccount.CurrentRow
                     If .Cells("other_assets_title").Selected = True Then
                         Exit Sub

@@ -407,6 +407,8 @@ Public Class frmOtherLiabilitiesSetup
         Select Case e.KeyCode
             Case Keys.Enter
                 If DataGridViewAccount.CurrentRow Is Nothing Then Exit Sub
+                ' Enter is the Select GL button's key, so it does nothing while that button is off.
+                If ButtonSelectGL.Enabled = False Then Exit Sub
                 With DataGridViewAccount.CurrentRow
                     ' Enter on the title cell keeps the grid's usual Enter handling, so no GL
                     ' dialog opens there.

@@ -380,9 +380,12 @@ Public Class frmUndividedProfitsSetup
         Select Case e.KeyCode
             ' Enter on the title cell returns before SuppressKeyPress, so the grid keeps its
             ' normal Enter behaviour there. On an account cell, Enter opens the picker, and the
-            ' key is then swallowed so the grid does not move to the next row.
+            ' key is then swallowed so the grid does not move to the next row. While Select GL is
+            ' off, Enter keeps the grid's normal behaviour on every cell.
             Case Keys.Enter
                 If DataGridViewAccount.CurrentRow Is Nothing Then Exit Sub
+                ' Enter is the Select GL button's key, so it does nothing while that button is off.
+                If ButtonSelectGL.Enabled = False Then Exit Sub
                 With DataGridViewAccount.CurrentRow
                     If .Cells("undivided_profits_title").Selected = True Then
                         Exit Sub

@@ -413,6 +413,40 @@ Public Class MasterTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Other Assets, Other Liabilities and Undivided Profits Setup opened by a user without admin status
+    ''' or the right: Enter on an account cell, whose Select GL button is off, picks no account.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsolidatedSetupsPickNoAccountOnEnterForAUserWithoutTheRight()
+        Dim main As MDIParent1 = MainWindow()
+        Dim code As String = Unique("O")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) SELECT MIN(idproject), @p0, @p0 FROM project", code)
+        Dim wasAdmin As Boolean = gbAdminStatus, wasUser As String = gsUserID
+        For Each screen As String() In {({"OtherAssetsSetupToolStripMenuItem_Click", "other_assets"}), ({"OtherLiabilitiesSetupToolStripMenuItem_Click", "other_liabilities"}),
+                                         ({"UndividedProfitsSetupToolStripMenuItem_Click", "undivided_profits"})}
+            Dim title As String = Unique("T")
+            Exec("INSERT INTO " & screen(1) & " (" & screen(1) & "_title) VALUES (@p0)", title)
+            gbAdminStatus = False
+            gsUserID = "0"
+            Try
+                Dim before As Form() = main.MdiChildren
+                Raise(main, screen(0))
+                Dim f As Form = main.MdiChildren.Except(before).Single()
+                Dim g As DataGridView = CType(Field(f, "DataGridViewAccount"), DataGridView)
+                Listed(g)
+                g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(screen(1) & "_title").Value) = title).Cells("account1")
+                AnswerPicker(Of frmSelectGL_All_PerProject)(code)
+                Raise(f, "DataGridViewAccount_KeyDown", New KeyEventArgs(Keys.Enter))
+                f.Close()
+            Finally
+                gbAdminStatus = wasAdmin
+                gsUserID = wasUser
+            End Try
+            Assert.True(IsDBNull(Scalar("SELECT account1 FROM " & screen(1) & " WHERE " & screen(1) & "_title=@p0", title)), screen(0))
+        Next
+    End Sub
+
     <Fact>
     Public Sub LoanSetupAddsTheLoanAccountAndSavesItsFinesRate()
         Dim main As MDIParent1 = MainWindow()
