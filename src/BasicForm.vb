@@ -161,6 +161,8 @@ Public Class BasicForm
 
             ' Lets the form finish painting before the fill blocks the UI thread.
             Application.DoEvents()
+            ' FillData fills through myAdapter, so its project commands are made first.
+            myAdapter = CreateAdapterCommands_Project()
             FillData()
 
         Catch ex As Exception
