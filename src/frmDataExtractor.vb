@@ -90,6 +90,7 @@ Public Class frmDataExtractor
             ElseIf Regex.IsMatch(commandText, "\busers\b") Then
             ElseIf Regex.IsMatch(commandText, "\binstallation\b") Then
             ElseIf Regex.IsMatch(commandText, "\bsys_variable\b") Then
+            ElseIf Not Regex.IsMatch(commandText, "^\s*select\b") Then
             Else
                 myAdapter = CreateAdapterCommands_Data()
                 myAdapter.Fill(myDataSet, "table")
@@ -153,6 +154,8 @@ Public Class frmDataExtractor
     Private Function CreateAdapterCommands_Data() As MySqlDataAdapter
         CreateAdapterCommands_Data = New MySqlDataAdapter()
         CreateAdapterCommands_Data.SelectCommand = New MySqlCommand(Me.TextBox1.Text, myConn)
+        ' Prepared on the server, which takes one statement only: nothing can follow the SELECT.
+        CreateAdapterCommands_Data.SelectCommand.Prepare()
     End Function
 
     Private Sub ButtonShowData_Click(sender As System.Object, e As System.EventArgs) Handles ButtonShowData.Click

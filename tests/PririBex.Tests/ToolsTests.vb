@@ -289,6 +289,35 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub DataExtractorRunsOnlyASingleSelect()
+        EnsureAdmin()
+        Dim table As String = Unique("extract")
+        Exec("CREATE TABLE " & table & " (a INT)")
+        Exec("INSERT INTO " & table & " VALUES (1)")
+        Try
+            Using f As New frmDataExtractor
+                ' Statements that would change the database are refused, whatever their keyword.
+                For Each text As String In {"TRUNCATE TABLE " & table, "DROP TABLE " & table, _
+                                            "SELECT a FROM " & table & "; DROP TABLE " & table}
+                    SyncLock Messages
+                        Messages.Clear()
+                    End SyncLock
+                    f.TextBox1.Text = text
+                    Raise(f, "ButtonShowData_Click")
+                    Assert.Contains("Data retrieval FAILED", MessagesText())
+                    Assert.Equal(1L, CLng(RootQuery("SELECT count(*) FROM pellebexdb." & table).Rows(0)(0)))
+                Next
+                f.TextBox1.Text = "SELECT a FROM " & table
+                Raise(f, "ButtonShowData_Click")
+                Assert.Contains("Data retrieval successful", MessagesText())
+                Assert.Equal(1, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            End Using
+        Finally
+            RootQuery("DROP TABLE IF EXISTS pellebexdb." & table)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DataExtractorReadsAnIdusersColumnAndClearsTheGridOnARefusal()
         Dim main As MDIParent1 = MainWindow()
         Raise(main, "DataAnalysisToolStripMenuItem_Click")
