@@ -820,8 +820,8 @@ Public Class frmUsers
                 myCommand.ExecuteNonQuery()
 
                 ' GRANT with IDENTIFIED BY sets the password again and restores the standard
-                ' privileges on all databases.
-                myCommand.CommandText = "GRANT select, insert, update, delete, execute ON *.* TO '" & SafeLogin & "'@'%' IDENTIFIED BY '1234" & gsPw & "'"
+                ' privileges on the program's database.
+                myCommand.CommandText = "GRANT select, insert, update, delete, execute ON `pellebexdb`.* TO '" & SafeLogin & "'@'%' IDENTIFIED BY '1234" & gsPw & "'"
                 myCommand.ExecuteNonQuery()
 
                 ' The server change has already happened at this point. date_reset reaches the

@@ -358,6 +358,8 @@ Public Class MasterTests
             Dim idusers As Object = Scalar("SELECT idusers FROM users WHERE user_login=@p0", login)
             Assert.True(idusers IsNot Nothing, MessagesText())
             Assert.Equal(1, RootQuery("SELECT user FROM mysql.user WHERE user='" & login & "'").Rows.Count)
+            ' The login's rights reach the program's database only, not the server's own tables.
+            Assert.Equal("N", CStr(RootQuery("SELECT Insert_priv FROM mysql.user WHERE user='" & login & "'").Rows(0)(0)))
             For i As Integer = 0 To 1
                 f.ListBoxAccessList.SelectedIndex = i
                 f.btnAddAccess.PerformClick()
@@ -365,6 +367,29 @@ Public Class MasterTests
             Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM user_access WHERE idusers=@p0", idusers)))
         Finally
             MessageAnswer = DialogResult.Yes
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UsersResetPasswordGivesBack1234WithRightsOnTheProgramsDatabaseOnly()
+        Dim main As MDIParent1 = MainWindow()
+        Dim login As String = Unique("r")
+        RootQuery("CREATE USER '" & login & "'@'%' IDENTIFIED BY 'other" & gsPw & "'")
+        RootQuery("GRANT select, insert, update, delete, execute ON pellebexdb.* TO '" & login & "'@'%'")
+        Exec("INSERT INTO users (user_login, user_name, admin) VALUES (@p0,@p0,0)", login)
+        Raise(main, "UsersToolStripMenuItem_Click")
+        Dim f As frmUsers = main.MdiChildren.OfType(Of frmUsers)().First()
+        Listed(f.dgvUsers)
+        Try
+            f.dgvUsers.CurrentCell = f.dgvUsers.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("user_login").Value) = login).Cells("user_login")
+            f.ButtonResetPassword.PerformClick()
+            Assert.Contains("Reset Password successful", MessagesText())
+            Using c As New MySql.Data.MySqlClient.MySqlConnection("server=" & Server & ";user id=" & login & ";password=1234" & gsPw & ";database=pellebexdb")
+                c.Open()
+            End Using
+            Assert.Equal("N", CStr(RootQuery("SELECT Insert_priv FROM mysql.user WHERE user='" & login & "'").Rows(0)(0)))
+        Finally
             f.Close()
         End Try
     End Sub

@@ -160,7 +160,7 @@ Public Class StartTests
     Private Function NewClerk(ParamArray access() As String) As String
         Dim login As String = Unique("c")
         RootQuery("CREATE USER '" & login & "'@'%' IDENTIFIED BY '1234" & gsPw & "'")
-        RootQuery("GRANT select, insert, update, delete, execute ON *.* TO '" & login & "'@'%'")
+        RootQuery("GRANT select, insert, update, delete, execute ON `pellebexdb`.* TO '" & login & "'@'%'")
         Exec("INSERT INTO users (user_login, user_name, admin) VALUES (@p0,@p0,0)", login)
         For Each a As String In access
             Exec("INSERT INTO user_access (idproject, idaccess, idusers) SELECT @p0, idaccess, idusers FROM access, users " &
