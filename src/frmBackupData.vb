@@ -84,6 +84,9 @@ Public Class frmBackupData
                 sdate = Format(GetServerDate, "yyyy_MM_dd_HHmmsstt")    'current date
                 scode = GetCustomerInfo("client_code")  'current client code
                 sserver = My.Settings.Server
+                ' An empty port setting means the default 3306, as the form shows it.
+                Dim sport As String = My.Settings.PortNumber.Trim
+                If sport = "" Then sport = "3306"
 
 
                 spw = ""
@@ -97,13 +100,13 @@ Public Class frmBackupData
                     MsgBox("Pictures will not be included", MsgBoxStyle.Information, Me.Text)
 
                     dumpArguments.AddRange(New String() {"-h", sserver, "-u", gsUserLogin, "-p" & spw, _
-                        "-P" & My.Settings.PortNumber.Trim, gsDatabase, "--ignore-table=pellebexdb.client_image", "-v", "-R"})
+                        "-P" & sport, gsDatabase, "--ignore-table=pellebexdb.client_image", "-v", "-R"})
 
 
                 Else
 
                     dumpArguments.AddRange(New String() {"-h", sserver, "-uroot", "-p<root-password>", _
-                        "-P" & My.Settings.PortNumber.Trim, gsDatabase, "-v", "-R"})
+                        "-P" & sport, gsDatabase, "-v", "-R"})
 
                 End If
 

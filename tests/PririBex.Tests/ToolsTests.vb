@@ -213,6 +213,26 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub BackupWithAnEmptyPortSettingDumpsOnTheDefaultPort()
+        EnsureAdmin()
+        Dim dir As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Unique("bk"))
+        Dim port As String = PririBex.My.MySettings.Default.PortNumber
+        PririBex.My.MySettings.Default.PortNumber = ""
+        Try
+            Using f As New frmBackupData
+                f.TextBoxBackupLocation.Text = dir
+                f.CheckBoxNoPictures.Checked = True
+                Raise(f, "ButtonBackup_Click")
+            End Using
+        Finally
+            PririBex.My.MySettings.Default.PortNumber = port
+        End Try
+        Dim files() As String = System.IO.Directory.GetFiles(dir, "data_*.zip")
+        Assert.Single(files)
+        Assert.True(New System.IO.FileInfo(files(0)).Length > 1000)
+    End Sub
+
+    <Fact>
     Public Sub RestoreOfAMissingFileFails()
         EnsureAdmin()
         SyncLock Messages
