@@ -65,7 +65,7 @@ Partial Public Class frmClientVerification3
                     addOn = True
 
                 Else
-                    addOn = True
+                    addOn = False
 
                 End If
 

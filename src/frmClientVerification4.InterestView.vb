@@ -191,7 +191,7 @@ Partial Public Class frmClientVerification4
 
                 Dim doc_type As String = ""
                 doc_type = CStr(myDataSetLoansDetails2.Tables(0).Rows(0)("doc_type"))
-                If doc_type = "FL" Then pay_single = True Else pay_single = True
+                If doc_type = "FL" Then pay_single = True Else pay_single = False
 
                 'CLEAR AMOUNT COLUMNS
                 For Each customRow As DataGridViewRow In Me.DataGridViewLoansDetails.Rows

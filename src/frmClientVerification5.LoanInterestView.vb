@@ -202,7 +202,7 @@ Partial Public Class frmClientVerification5
                 Dim is_fl As Boolean = False
                 Dim doc_type As String = ""
                 doc_type = Me.myDataSetLoansDetails2.Tables(0).Rows(0).Item("doc_type")
-                If doc_type = "FL" Then is_fl = True Else is_fl = True
+                If doc_type = "FL" Then is_fl = True Else is_fl = False
 
                 ' Amount cells are zeroed because later steps use +=; without this, reselecting a
                 ' loan would add its amounts again.

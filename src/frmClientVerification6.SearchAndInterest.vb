@@ -270,7 +270,7 @@ Partial Public Class frmClientVerification6
                 If doc_type = "FL" Then 'Final Loan
                     first_pay = True
                 Else
-                    first_pay = True
+                    first_pay = False
                 End If
 
                 'First of all we clear the data, then we load amortization values

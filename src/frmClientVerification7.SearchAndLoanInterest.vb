@@ -264,7 +264,7 @@ Partial Public Class frmClientVerification7
                 doc_type = myDataSetLoansDetails2.Tables(0).Rows(0).Item("doc_type")    ' get the value for this loan selected for Transactions
                 If doc_type = "FL" Then
                     FlatRateLoan = True
-                Else : FlatRateLoan = True  ' 2 OCT 2017
+                Else : FlatRateLoan = False  ' 2 OCT 2017
                 End If
 
 

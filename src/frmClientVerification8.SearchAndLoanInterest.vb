@@ -257,7 +257,7 @@ Partial Public Class frmClientVerification8
                     If doc_type = "FL" Then
                         diminishing = True
                     Else
-                        diminishing = True
+                        diminishing = False
                     End If
 
                     Dim row As DataGridViewRow

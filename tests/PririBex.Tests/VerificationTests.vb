@@ -242,6 +242,49 @@ Public Class VerificationTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' A loan released by a voucher (not a forward balance, FL) starts from its amortized interest
+    ''' and its service at the loan's rate, as its first row, on every verification screen.
+    ''' </summary>
+    <Fact>
+    Public Sub VerificationStartsAReleasedLoanFromItsAmortizationAndService()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient()
+        Dim interest As Object = NewGL("INTEREST", False)
+        Dim principal As Object = NewGL("LOAN", True, interest)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, total_loan_amount, principal, interest, service_fee, terms, amortization, interest_rate, service_rate, service_amount, addon, service_add_on, diminishing, posted, released, cancelled, closed, date_granted, maturity) " &
+             "VALUES (@p0,@p1,@p2,5000,5000,5000,0,0,12,450,12,2,0,0,0,0,1,1,0,0,'2026-01-05','2027-01-05')", ProjectID, idclient, principal)
+        Dim idloan As Object = Scalar("SELECT MAX(idloan) FROM loan")
+        Exec("INSERT INTO amort (idproject, idloan, pay_order, date_payment, principal, interest) VALUES (@p0,@p1,1,'2026-02-05',2500,300),(@p0,@p1,2,'2026-03-05',2500,300)", ProjectID, idloan)
+        ' The release, then one receipt paying 500 principal and 100 interest.
+        Dim release As Object = NewLine(#1/5/2026#, principal, idclient, 5000D, 0D)
+        Dim receipt As Object = NewLine(#2/5/2026#, principal, idclient, 0D, 500D)
+        NewLine(#2/5/2026#, interest, idclient, 0D, 100D, False, Scalar("SELECT idtran FROM trandet WHERE idtrandet=@p0", receipt))
+        For Each idtrandet As Object In {release, receipt}
+            Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,(SELECT iddoc_type FROM doc_type WHERE doc_type='JV'),@p1,1)", ProjectID, Unique(""))
+            Exec("UPDATE tran t JOIN trandet td ON td.idtran=t.idtran SET t.iddoc_num=LAST_INSERT_ID() WHERE td.idtrandet=@p0", idtrandet)
+        Next
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) SELECT td.idtrandet, @p2 FROM trandet td JOIN trandet t2 ON t2.idtran=td.idtran WHERE t2.idtrandet IN (@p0,@p1)", release, receipt, idloan)
+
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim shown As New List(Of String)
+        For Each screen As Type In {GetType(frmClientVerification), GetType(frmClientVerification3), GetType(frmClientVerification5),
+                                    GetType(frmClientVerification6), GetType(frmClientVerification7), GetType(frmClientVerification8)}
+            Using f As Form = CType(Activator.CreateInstance(screen), Form)
+                f.Show()
+                Pump(1000)
+                screen.GetField("Client_ID", flags).SetValue(f, CInt(idclient))
+                screen.GetField("loaded_data", flags).SetValue(f, True)
+                screen.GetMethod("RefreshClient", flags).Invoke(f, Nothing)
+                Application.DoEvents()
+                shown.Add(screen.Name & " " & CType(Field(f, "TextBoxServiceBalance"), TextBox).Text)
+                f.Close()
+            End Using
+        Next
+        Assert.Equal(String.Join(vbLf, {"frmClientVerification 100.00", "frmClientVerification3 100.00", "frmClientVerification5 100.00",
+                                        "frmClientVerification6 100.00", "frmClientVerification7 100.00", "frmClientVerification8 100.00"}), String.Join(vbLf, shown))
+    End Sub
+
     <Fact>
     Public Sub LoanHistoryPaymentCountsTheFinesAndPrints()
         EnsureAdmin()
