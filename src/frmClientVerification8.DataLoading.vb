@@ -493,10 +493,6 @@ Partial Public Class frmClientVerification8
                 total_credit = total_credit + credit
             Next
 
-            ' total_debit is replaced with 1 just before display, so TextBoxDebitBalance shows
-            ' 1.00 whatever the rows summed to; total_credit and principal keep their summed
-            ' values.
-            total_debit = 1
             ' Two decimals, a leading zero before the point, and negatives shown in parentheses,
             ' so -1234.5 appears as (1,234.50).
             TextBoxDebitBalance.Text = FormatNumber(total_debit, 2, TriState.True, TriState.True)

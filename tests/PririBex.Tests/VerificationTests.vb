@@ -285,6 +285,27 @@ Public Class VerificationTests
                                         "frmClientVerification6 100.00", "frmClientVerification7 100.00", "frmClientVerification8 100.00"}), String.Join(vbLf, shown))
     End Sub
 
+    ''' <summary>Account Verification 8 totals the debits of the chosen loan's ledger.</summary>
+    <Fact>
+    Public Sub AccountVerification8TotalsTheLoansLedgerDebits()
+        EnsureAdmin()
+        Dim idclient As Object = NewClient()
+        Dim principal As Object = NewGL("LOAN", True)
+        Exec("INSERT INTO loan (idproject, idclient, idgl4, loan_amount, total_loan_amount, terms, amortization, service_rate, addon, service_add_on, diminishing, posted, released, cancelled, closed, date_granted, maturity) " &
+             "VALUES (@p0,@p1,@p2,5000,5000,12,450,0,0,0,0,1,1,0,0,'2026-01-05','2027-01-05')", ProjectID, idclient, principal)
+        Dim release As Object = NewLine(#1/5/2026#, principal, idclient, 5000D, 0D)
+        Exec("INSERT INTO trandet_loan (idtrandet, idloan) VALUES (@p0,(SELECT MAX(idloan) FROM loan))", release)
+        Using f As New frmClientVerification8
+            f.Show()
+            Pump(1000)
+            SetField(f, "Client_ID", CInt(idclient))
+            CallPrivate(f, "FillDataLoans")
+            CallPrivate(f, "FillDataLoansDetails")
+            Assert.Equal("5,000.00", CType(Field(f, "TextBoxDebitBalance"), TextBox).Text)
+            f.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub LoanHistoryPaymentCountsTheFinesAndPrints()
         EnsureAdmin()
