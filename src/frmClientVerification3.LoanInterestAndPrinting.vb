@@ -208,8 +208,8 @@ Partial Public Class frmClientVerification3
                     ' binding source's rows in the same order.
                     row_item = myBindingSourceLoansDetails.Find("idtran", idtran)
 
-                    ' The transaction on row 0 is the loan release. Its debits set the opening
-                    ' balances by assignment, while later rows change them by credits.
+                    ' For an FL loan, the transaction on row 0 is the loan release. Its debits set
+                    ' the opening balances by assignment, while later rows change them by credits.
                     If addOn And row_item = 0 Then
 
                         Select Case gl_code2

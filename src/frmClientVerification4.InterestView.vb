@@ -329,7 +329,8 @@ Partial Public Class frmClientVerification4
                     End If
                 Next
                 ' service_amount holds the principal balance at this point, not a service figure.
-                ' It starts as the debit on row 0, and every later principal credit reduces it.
+                ' It starts as the loan amount (for an FL loan, the debit on row 0), and every
+                ' later principal credit reduces it.
                 Me.TextBoxPrincipalBalance.Text = FormatNumber(service_amount, 2, True, True)
                 Me.TextBoxInterestBalance.Text = FormatNumber(interest_amount, 2, True, True)
                 Me.TextBoxServiceBalance.Text = FormatNumber(service_charge, 2, True, True)

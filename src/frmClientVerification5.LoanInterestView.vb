@@ -299,8 +299,9 @@ Partial Public Class frmClientVerification5
                         ' Find returns -1 when no grid row has this idtran; the row index is used
                         ' directly on the grid, so grid rows must follow binding-source order.
                         Dim rindex As Integer = Me.myBindingSourceLoansDetails.Find("idtran", pi_id_loan)
-                        ' On the first grid row the debits are the amounts released, so they set
-                        ' the opening principal, interest and service instead of adding to them.
+                        ' For an FL loan, the debits on the first grid row are the amounts released,
+                        ' so they set the opening principal, interest and service instead of adding
+                        ' to them.
                         If is_fl = True AndAlso rindex = 0 Then
                             Select Case idgl_principal
                                 Case idgl_4

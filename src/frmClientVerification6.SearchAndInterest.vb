@@ -366,10 +366,10 @@ Partial Public Class frmClientVerification6
                         ' so the binding source and DataGridViewLoansDetails must list rows in the
                         ' same order.
                         Dim position As Integer = myBindingSourceLoansDetails.Find("idtran", idtran)
-                        ' Row 0 is the release row: its debits set the opening principal, interest
-                        ' and service. Every later row takes credits off those balances. Example:
-                        ' a principal debit of 10,000 on row 0, then credits of 1,000 and 1,500,
-                        ' leaves principal_bal at 7,500.
+                        ' For an FL loan, row 0 is the release row: its debits set the opening
+                        ' principal, interest and service. Every later row takes credits off those
+                        ' balances. Example: a principal debit of 10,000 on row 0, then credits of
+                        ' 1,000 and 1,500, leaves principal_bal at 7,500.
                         If first_pay = True AndAlso position = 0 Then
 
                             Select Case gl4_code
