@@ -15,6 +15,7 @@ Partial Public Class frmPatRefComputation
         If IDTran = 0 Then Exit Sub
 
         Dim myCommand As New MySqlCommand
+        Dim trans As MySqlTransaction = Nothing
         Try
             Dim total_patronage_refund As Double = 0
             Dim patronage_allocated As Double = 0
@@ -93,7 +94,9 @@ Partial Public Class frmPatRefComputation
             iddividend = myDataSetTran.Tables(0).Rows(0)("iddividend")
 
             ' Old details are deleted in the database before anything is computed. The
-            ' replacements only reach the database through the Update calls at the end.
+            ' replacements only reach the database through the Update calls at the end, and
+            ' the delete is committed with them, so a run that fails keeps the old details.
+            trans = myConn.BeginTransaction()
             Delete_Dividend_Details(iddividend)
 
             If myDataSetDividend.Tables(0).Rows.Count > 0 Then
@@ -363,6 +366,7 @@ Pen:
 
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            trans.Commit()
 
             ' Both timestamps come from the server clock, so the duration does not depend on the
             ' workstation clock.
@@ -376,8 +380,10 @@ Pen:
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
-            ' This runs on success, on error, and after the No answer at the prompt.
+            ' This runs on success, on error, and after the No answer at the prompt. Disposing
+            ' a transaction that was not committed rolls it back.
             myCommand.Dispose()
+            If trans IsNot Nothing Then trans.Dispose()
             Me.Cursor = Cursors.Default
             EnableButtons()
             Disable_Parameters()
