@@ -14,6 +14,7 @@ Partial Public Class frmDividendComputation
         If IDTran = 0 Then Return
 
         Dim sqlcmd As New MySql.Data.MySqlClient.MySqlCommand
+        Dim trans As MySql.Data.MySqlClient.MySqlTransaction = Nothing
 
         Try
 
@@ -39,11 +40,11 @@ Partial Public Class frmDividendComputation
             Dim id_dividend As String = myDataSetTran.Tables(0).Rows(0)("iddividend")
 
             '-delete all dividend details and get ready to proccess
+            trans = myConn.BeginTransaction()
             Delete_Dividend_Details(id_dividend)
 
-            ' From here the stored details are gone; if any later step throws, the Catch only
-            ' reports it and nothing new is saved, so the transaction has no details until the
-            ' next run.
+            ' The delete is committed only with the saves at the end; if any later step throws,
+            ' the Catch reports it and the delete is rolled back, so the stored details stay.
             If myDataSetDividend.Tables(0).Rows.Count > 0 Then
                 myDataSetDividend.Tables(0).Rows.Clear()
             End If
@@ -268,8 +269,8 @@ Partial Public Class frmDividendComputation
 
                     Next
 
-                    ' Empty or non-numeric text makes CDbl throw; the Catch reports it after the
-                    ' stored details were already deleted.
+                    ' Empty or non-numeric text makes CDbl throw; the Catch reports it and the
+                    ' delete of the stored details is rolled back.
                     Allocated_Income = Math.Round(CDbl(TextBoxAllocatedIncome.Text), 2)
 
                     ' With no qualifying average the factor stays 0 and every dividend comes out
@@ -343,6 +344,7 @@ skipnext:
 
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            trans.Commit()
 
             ' Both timestamps come from the server clock, so the shown duration ignores any offset
             ' of the local clock.
@@ -357,6 +359,8 @@ skipnext:
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
+            ' Disposing a transaction that was not committed rolls it back.
+            If trans IsNot Nothing Then trans.Dispose()
             sqlcmd.Dispose()
             Me.Cursor = Cursors.Default
             EnableButtons()
@@ -379,6 +383,7 @@ skipnext:
         If IDTran = 0 Then Return
 
         Dim sqlcmd As New MySql.Data.MySqlClient.MySqlCommand
+        Dim trans As MySql.Data.MySqlClient.MySqlTransaction = Nothing
 
         Try
 
@@ -400,6 +405,7 @@ skipnext:
             Dim id_dividend As String = myDataSetTran.Tables(0).Rows(0)("iddividend")
 
             '-delete all dividend details and get ready to proccess
+            trans = myConn.BeginTransaction()
             Delete_Dividend_Details(id_dividend)
 
             If myDataSetDividend.Tables(0).Rows.Count > 0 Then
@@ -626,6 +632,7 @@ skipnext:
 
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            trans.Commit()
 
             Dim serverdate2 As DateTime = GetServerDate()
             Dim serverdate3 As TimeSpan
@@ -637,6 +644,8 @@ skipnext:
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
+            ' Disposing a transaction that was not committed rolls it back.
+            If trans IsNot Nothing Then trans.Dispose()
             sqlcmd.Dispose()
             Me.Cursor = Cursors.Default
             EnableButtons()

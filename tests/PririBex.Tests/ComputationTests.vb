@@ -643,6 +643,43 @@ Public Class ComputationTests
     End Sub
 
     <Fact>
+    Public Sub DividendRunThatFailsKeepsTheSavedDividends()
+        EnsureAdmin()
+        Dim member As Object = NewClient(False)
+        Dim code As String = Unique("W")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p1,0,1,1)", ProjectID, code)
+        Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, member)
+        Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2018-06-10',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,1000)", idgl4, member)
+        Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", idaccount)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='DIVIDEND'", ProjectID, code)
+
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "DividendComputationToolStripMenuItem_Click")
+        Dim f As frmDividendComputation = main.MdiChildren.OfType(Of frmDividendComputation)().First()
+        Try
+            f.dtMonthEndDate.Value = #6/1/2018#
+            f.NumericUpDownNumberMonths.Value = 1
+            PickDocument(Of frmSelectDocumentUnused)(code)
+            Raise(f, "btnSelectDocument_Click")
+            f.cboAccountRegister.SelectedValue = idgl4
+            f.TextBoxAllocatedIncome.Text = "300"
+            Raise(f, "btnProcess_Click")
+            Dim iddividend As Object = CType(Field(f, "myDataSetTran"), DataSet).Tables(0).Rows(0)("iddividend")
+            Dim saved As Long = CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend))
+            Assert.True(saved > 0, MessagesText())
+            ' A second run with a blank allocated income fails; the dividends saved by the first stay.
+            f.TextBoxAllocatedIncome.Text = ""
+            Raise(f, "btnProcess_Click")
+            Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SavingsInterestQuarterOverAYearEndFindsItsLowestBalance()
         EnsureAdmin()
         Dim idclient As Object = NewClient(False)
