@@ -11,6 +11,7 @@ Partial Public Class frmDividendComputation
         ' Processing needs a saved transaction, because every detail row is keyed to IDTran.
         If Me.IDTran = 0 Then Exit Sub
         Dim mycommand As New MySqlCommand
+        Dim trans As MySqlTransaction = Nothing
         Try
             Dim iJ As Integer
 
@@ -34,8 +35,10 @@ Partial Public Class frmDividendComputation
 
             Call DisableButtons()
             ' Details saved for this dividend are deleted first, so a rerun replaces the earlier
-            ' results instead of adding to them.
+            ' results instead of adding to them. The delete is committed with the saves at the
+            ' end, so a run that fails keeps the earlier details.
             Dim iddividend As String = myDataSetTran.Tables(0).Rows(0).Item("iddividend")
+            trans = PririBex.myConn.BeginTransaction()
             Call Delete_Dividend_Details(iddividend)
 
             If myDataSetDividend.Tables(0).Rows.Count > 0 Then
@@ -249,6 +252,7 @@ Partial Public Class frmDividendComputation
 
             Me.myBindingSourceTran.EndEdit()
             Me.myAdapterTran.Update(CType(myDataSetTran.Tables(0), DataTable))
+            trans.Commit()
             Dim date_now As Date
             Dim tspan As TimeSpan
             date_now = PririBex.GetServerDate
@@ -259,6 +263,8 @@ Partial Public Class frmDividendComputation
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
         Finally
+            ' Disposing a transaction that was not committed rolls it back.
+            If trans IsNot Nothing Then trans.Dispose()
             mycommand.Dispose()
             Me.Cursor = Cursors.Default
             Call EnableButtons()
