@@ -59,6 +59,7 @@ Partial Public Class frmPatRefComputationNoReference
         End If
 
         Dim cmd As New MySqlCommand
+        Dim trans As MySqlTransaction = Nothing
         Try
             Call Disable_Parameters()
             Call Disable_Posting()
@@ -95,6 +96,9 @@ Partial Public Class frmPatRefComputationNoReference
             ' This needs a loaded dividend_tran row. If the table is empty, Rows(0) throws and the
             ' Catch reports it.
             iddividend_Delete = myDataSetTran.Tables(0).Rows(0)("iddividend")
+            ' The delete is committed with the saves at the end, so a run that fails keeps the
+            ' saved details.
+            trans = myConn.BeginTransaction()
             Call Delete_Dividend_Details(iddividend_Delete)
             ' Rows.Clear drops rows without marking them deleted, so the later adapter Update
             ' never removes stored rows. Removing those is left to the Delete_Dividend_Details
@@ -265,8 +269,8 @@ Partial Public Class frmPatRefComputationNoReference
 
                     Next
 
-                    ' Non-numeric text makes CDbl throw. The Catch shows the error and neither
-                    ' adapter is updated.
+                    ' Non-numeric text makes CDbl throw. The Catch shows the error, neither
+                    ' adapter is updated and the delete of the saved details is rolled back.
                     allocatedincome = Math.Round(CDbl(TextBoxAllocatedIncome.Text), 2)
                     If TotalBalance > 0 Then
                         ' The factor stays 0 when no positive balance was summed, which avoids
@@ -334,6 +338,7 @@ Next_Record:
             'save dividend_tran 
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(DirectCast(myDataSetTran.Tables(0), DataTable))
+            trans.Commit()
 
             ' Server time is used at both ends, so the duration does not depend on the local
             ' clock.
@@ -346,6 +351,8 @@ Next_Record:
         Catch ex As Exception
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
         Finally
+            ' Disposing a transaction that was not committed rolls it back.
+            If trans IsNot Nothing Then trans.Dispose()
             cmd.Dispose()
             Me.Cursor = Cursors.Default
             Call EnableButtons()

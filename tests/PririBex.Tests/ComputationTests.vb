@@ -680,6 +680,40 @@ Public Class ComputationTests
     End Sub
 
     <Fact>
+    Public Sub PatronageRefundNoReferenceRunThatFailsKeepsTheSavedRefunds()
+        EnsureAdmin()
+        Dim member As Object = NewClient(False)
+        Dim code As String = Unique("N")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
+        Dim idint As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, interest, interest_dim) VALUES (@p0,@p1,@p1,1,1,@p2,@p2)", ProjectID, code & "L", idint)
+        Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,'2017-06-10',1,0)", ProjectID)
+        Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,150)", idint, member)
+        Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='PATRONAGE REFUND'", ProjectID, code)
+
+        Dim main As MDIParent1 = MainWindow()
+        Raise(main, "PatronageRefundComputationNoReferenceToolStripMenuItem_Click")
+        Dim f As frmPatRefComputationNoReference = main.MdiChildren.OfType(Of frmPatRefComputationNoReference)().First()
+        Try
+            f.dtMonthEndDate.Value = #6/1/2017#
+            f.NumericUpDownNumberMonths.Value = 1
+            PickDocument(Of frmSelectDocumentUnused)(code)
+            Raise(f, "btnSelectDocument_Click")
+            f.TextBoxAllocatedIncome.Text = "300"
+            Raise(f, "btnProcess_Click")
+            Dim iddividend As Object = CType(Field(f, "myDataSetTran"), DataSet).Tables(0).Rows(0)("iddividend")
+            Dim saved As Long = CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend))
+            Assert.True(saved > 0, MessagesText())
+            ' A second run with a blank allocated income fails; the refunds saved by the first stay.
+            f.TextBoxAllocatedIncome.Text = ""
+            Raise(f, "btnProcess_Click")
+            Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SavingsInterestQuarterOverAYearEndFindsItsLowestBalance()
         EnsureAdmin()
         Dim idclient As Object = NewClient(False)
