@@ -636,6 +636,8 @@ Public Class ComputationTests
             ' A second run with a blank allocated income fails; the refunds saved by the first stay.
             f.TextBoxAllocatedIncome.Text = ""
             Raise(f, "btnProcess_Click")
+            ' A blank allocated income fails validation and keeps the screen from closing.
+            f.TextBoxAllocatedIncome.Text = "300"
             Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
         Finally
             f.Close()
@@ -673,6 +675,8 @@ Public Class ComputationTests
             ' A second run with a blank allocated income fails; the dividends saved by the first stay.
             f.TextBoxAllocatedIncome.Text = ""
             Raise(f, "btnProcess_Click")
+            ' A blank allocated income fails validation and keeps the screen from closing.
+            f.TextBoxAllocatedIncome.Text = "300"
             Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
         Finally
             f.Close()
@@ -707,6 +711,8 @@ Public Class ComputationTests
             ' A second run with a blank allocated income fails; the refunds saved by the first stay.
             f.TextBoxAllocatedIncome.Text = ""
             Raise(f, "btnProcess_Click")
+            ' A blank allocated income fails validation and keeps the screen from closing.
+            f.TextBoxAllocatedIncome.Text = "300"
             Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
         Finally
             f.Close()
