@@ -204,8 +204,8 @@ Public Class frmEventsPrecinct
                 myBindingSource.EndEdit()
 
                 If myDataSet.HasChanges() = True Then
-                    ' Newly inserted rows come back without idevents_precinct, so the key is
-                    ' filled in below and sent in a second Update.
+                    ' The insert command returns each new row's idevents_precinct, so new rows
+                    ' come back with their key; the lookup below finds a row only if one has none.
                     myAdapter.Update(myDataSet.Tables(0))
 
                     ' Find returns only the first row whose key is still DBNull, so one new row
