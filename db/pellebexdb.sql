@@ -1672,7 +1672,7 @@ INSERT INTO `doc_type` (`iddoc_type`,`doc_type`,`description`) VALUES
 
 INSERT INTO `modepayment` (`idmodepayment`,`modepayment`,`days`) VALUES
   (1,'DAILY',1),(2,'WEEKLY',7),(3,'SEMI-MONTHLY',15),(4,'MONTHLY',30),(5,'QUARTERLY',90),
-  (6,'SEMI-ANNUAL',180),(7,'ANNUAL',360),(8,'LUMP SUM',0);
+  (6,'SEMI-ANNUAL',180),(7,'ANNUAL',360),(8,'LUMPSUM',0);
 
 INSERT INTO `gender` (`idgender`,`gender`) VALUES (1,'MALE'),(2,'FEMALE');
 

@@ -373,6 +373,24 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
+    ''' <summary>The lump sum picked from the screen's own payment-mode list is one payment.</summary>
+    <Fact>
+    Public Sub LumpSumPickedFromThePaymentModeListIsOnePayment()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Try
+            Dim f As Form = OpenVersion(main, "Loan Application - Straight")
+            SetField(f, "terms_type", "MONTH")
+            CType(Field(f, "TextBoxTerms"), TextBox).Text = "12"
+            Dim mode As ComboBox = CType(Field(f, "ComboBoxModePayment"), ComboBox)
+            mode.SelectedIndex = mode.FindString("LUMP")
+            CallPrivate(f, "Calculate_NumberPayment")
+            Assert.Equal("LUMPSUM 1", mode.Text & " " & CType(Field(f, "TextBoxNumberPayment"), TextBox).Text)
+        Finally
+            CloseVersions(main)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' A daily term of 1,000 days, shown with its digit grouping ("1,000.00"), gives 1,000 daily
     ''' payments, not 1, on every loan screen.
