@@ -267,7 +267,7 @@ Partial Public Class frmClientVerification6
                 ' The document type is read from the first transaction line only.
                 doc_type = myDataSetLoansDetails2.Tables(0).Rows(0).Item("doc_type")
 
-                If doc_type = "FL" Then 'Final Loan
+                If doc_type = "FL" Then 'Forward Balance Loan
                     first_pay = True
                 Else
                     first_pay = False
