@@ -607,6 +607,24 @@ Public Class ComputationTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Processes with an allocated income of 300, then again with a blank one, which fails: the
+    ''' details saved by the first run stay.
+    ''' </summary>
+    Private Shared Sub FailedRunKeepsTheSavedDetails(ByVal f As Form)
+        Dim income As TextBox = CType(Field(f, "TextBoxAllocatedIncome"), TextBox)
+        income.Text = "300"
+        Raise(f, "btnProcess_Click")
+        Dim iddividend As Object = CType(Field(f, "myDataSetTran"), DataSet).Tables(0).Rows(0)("iddividend")
+        Dim saved As Long = CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend))
+        Assert.True(saved > 0, MessagesText())
+        income.Text = ""
+        Raise(f, "btnProcess_Click")
+        ' A blank allocated income fails validation and keeps the screen from closing.
+        income.Text = "300"
+        Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
+    End Sub
+
     <Fact>
     Public Sub PatronageRefundRunThatFailsKeepsTheSavedRefunds()
         EnsureAdmin()
@@ -628,17 +646,7 @@ Public Class ComputationTests
             f.NumericUpDownNumberMonths.Value = 1
             PickDocument(Of frmSelectDocumentUnused)(code)
             Raise(f, "btnSelectDocument_Click")
-            f.TextBoxAllocatedIncome.Text = "300"
-            Raise(f, "btnProcess_Click")
-            Dim iddividend As Object = CType(Field(f, "myDataSetTran"), DataSet).Tables(0).Rows(0)("iddividend")
-            Dim saved As Long = CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend))
-            Assert.True(saved > 0, MessagesText())
-            ' A second run with a blank allocated income fails; the refunds saved by the first stay.
-            f.TextBoxAllocatedIncome.Text = ""
-            Raise(f, "btnProcess_Click")
-            ' A blank allocated income fails validation and keeps the screen from closing.
-            f.TextBoxAllocatedIncome.Text = "300"
-            Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
+            FailedRunKeepsTheSavedDetails(f)
         Finally
             f.Close()
         End Try
@@ -667,17 +675,7 @@ Public Class ComputationTests
             PickDocument(Of frmSelectDocumentUnused)(code)
             Raise(f, "btnSelectDocument_Click")
             f.cboAccountRegister.SelectedValue = idgl4
-            f.TextBoxAllocatedIncome.Text = "300"
-            Raise(f, "btnProcess_Click")
-            Dim iddividend As Object = CType(Field(f, "myDataSetTran"), DataSet).Tables(0).Rows(0)("iddividend")
-            Dim saved As Long = CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend))
-            Assert.True(saved > 0, MessagesText())
-            ' A second run with a blank allocated income fails; the dividends saved by the first stay.
-            f.TextBoxAllocatedIncome.Text = ""
-            Raise(f, "btnProcess_Click")
-            ' A blank allocated income fails validation and keeps the screen from closing.
-            f.TextBoxAllocatedIncome.Text = "300"
-            Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
+            FailedRunKeepsTheSavedDetails(f)
         Finally
             f.Close()
         End Try
@@ -703,17 +701,7 @@ Public Class ComputationTests
             f.NumericUpDownNumberMonths.Value = 1
             PickDocument(Of frmSelectDocumentUnused)(code)
             Raise(f, "btnSelectDocument_Click")
-            f.TextBoxAllocatedIncome.Text = "300"
-            Raise(f, "btnProcess_Click")
-            Dim iddividend As Object = CType(Field(f, "myDataSetTran"), DataSet).Tables(0).Rows(0)("iddividend")
-            Dim saved As Long = CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend))
-            Assert.True(saved > 0, MessagesText())
-            ' A second run with a blank allocated income fails; the refunds saved by the first stay.
-            f.TextBoxAllocatedIncome.Text = ""
-            Raise(f, "btnProcess_Click")
-            ' A blank allocated income fails validation and keeps the screen from closing.
-            f.TextBoxAllocatedIncome.Text = "300"
-            Assert.Equal(saved, CLng(Scalar("SELECT COUNT(*) FROM div_det WHERE iddividend=@p0", iddividend)))
+            FailedRunKeepsTheSavedDetails(f)
         Finally
             f.Close()
         End Try

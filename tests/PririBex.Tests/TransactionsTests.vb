@@ -808,30 +808,7 @@ Public Class TransactionsTests
     <Fact>
     Public Sub JournalVoucherLoanReleaseImportsANetProceedsLineWithoutAClient()
         EnsureAdmin()
-        Dim loans As String = NewAccount("LOANS")
-        Dim fees As String = NewAccount("FEES")
-        Dim cash As String = NewAccount("CASH")
-        Dim code As String = Unique("M")
-        Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,0)", ProjectID, code, "MEMBER " & code)
-        Dim idclient As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
-        Exec("INSERT INTO loan (idproject, iddoc_num, idclient, idgl4, loan_amount, terms, date_granted, doc_date, posted, released, cancelled) VALUES (@p0,@p1,@p2,@p3,1000,1,CURDATE(),CURDATE(),1,0,0)",
-             ProjectID, NewDocNumbers("LOAN APPLICATION", 1), idclient, loans)
-        Dim idloan As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
-        ' The loan's net proceeds: the loan, a fee kept without a client, the cash paid out.
-        Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit) VALUES (@p0,@p1,@p2,1000,0),(@p0,@p3,NULL,0,50),(@p0,@p4,@p2,0,950)", idloan, loans, idclient, fees, cash)
-        Dim f As frmTranJournalVoucher = NewVoucher(Of frmTranJournalVoucher)("JOURNAL VOUCHER")
-        Try
-            OnDialog(Of frmSelectLoanNewRelease)(Sub(d)
-                                                     d.TextBoxSearch.Text = code
-                                                     Raise(d, "frmSelectLoanRelease_Shown")
-                                                     d.ButtonSelectLoan.PerformClick()
-                                                 End Sub)
-            Raise(f, "ToolStripButtonLoanReleased_Click")
-            Assert.True(3L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", Field(f, "IDTran"))), MessagesText())
-            Assert.Equal(50D, CDec(Scalar("SELECT credit FROM trandet WHERE idtran=@p0 AND idgl4=@p1 AND idclient IS NULL", Field(f, "IDTran"), fees)))
-        Finally
-            f.Close()
-        End Try
+        NetProceedsLineWithoutAClientImported(Of frmTranJournalVoucher)("JOURNAL VOUCHER")
     End Sub
 
     <Fact>
