@@ -606,7 +606,7 @@ Public Class frmCheckIssuance2
                 Dim CurrentPosition As Integer
                 Dim used As Boolean
 
-                CurrentPosition = myBindingSourceCheck.Position
+                CurrentPosition = myDataSetCheck.Tables(0).Rows.IndexOf(CType(myBindingSourceCheck.Current, DataRowView).Row)
 
                 With myDataSetCheck.Tables(0)
                     used = .Rows(CurrentPosition).Item("used")

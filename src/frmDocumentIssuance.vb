@@ -479,10 +479,9 @@ Public Class frmDocumentIssuance
 
 
             If dgvDocNum.RowCount > 0 Then
-                ' Position is used directly as an index into the table's rows. It points at the
-                ' shown row only while the grid shows the rows in their stored order with none
-                ' deleted.
-                pos = myBindingSourceDocNum.Position
+                ' The current item of the binding source is mapped to its index in the table's
+                ' rows, so the shown row is tagged whatever the grid's sort or deleted rows.
+                pos = myDataSetDocNum.Tables(0).Rows.IndexOf(CType(myBindingSourceDocNum.Current, DataRowView).Row)
                 MyDataTable = myDataSetDocNum.Tables(0)
 
                 used = MyDataTable.Rows(pos).Item("used")
