@@ -205,10 +205,10 @@ Public Class frmEventsRecord
 
                 If myDataSet.HasChanges Then
                     myAdapter.Update(myDataSet.Tables(0))
-                    ' A row just inserted still holds a null idevents here. It takes the value
-                    ' from GetLastID and is written a second time. Only the first such row is
-                    ' filled, and Find returns -1 when there is none. The index is used on the
-                    ' grid, so grid order must match the binding source.
+                    ' The insert command returns each new row's idevents, so new rows come back
+                    ' with their key. Find returns -1 unless a row still has none, and only the
+                    ' first such row takes GetLastID. The index is used on the grid, so grid
+                    ' order must match the binding source.
                     Dim RowIndex As Integer = Me.myBindingSource.Find("idevents", System.DBNull.Value)
                     If (RowIndex >= 0) Then
                         Dim Current_idpayment As String
