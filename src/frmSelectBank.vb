@@ -277,8 +277,8 @@ Public Class frmSelectBank
                 If myDataSet.HasChanges Then
                     myAdapter.Update(myDataSet.Tables(0))
                     Dim index As Integer
-                    ' After the first Update the inserted row still holds a null idbank in memory.
-                    ' Only the first such row gets the id from GetLastID.
+                    ' The insert command returns each new row's idbank, so new rows come back with
+                    ' it. Find returns -1 unless a row still has none; only that first row takes GetLastID.
                     index = myBindingSource.Find("idbank", DBNull.Value)
                     If index >= 0 Then
                         Dim lastID As String = GetLastID()
