@@ -54,6 +54,7 @@ Public Class frmBackupData
         Dim dumpArguments As New List(Of String)
         Dim process As Process = Nothing
         Dim spw As String = String.Empty
+        Dim backupDone As Boolean = False
 
         If Trim(TextBoxBackupLocation.Text) = "" Then
             MsgBox("Please setup the backup location first.", MsgBoxStyle.Information, Me.Text)
@@ -160,11 +161,14 @@ Public Class frmBackupData
                             pipeTask.Wait()
 
                             process.WaitForExit()
+                            If process.ExitCode <> 0 Then Throw New Exception("Backup failed. mysqldump exit code " & process.ExitCode)
                         End Using
 
                         zipProcess.WaitForExit()
+                        If zipProcess.ExitCode <> 0 Then Throw New Exception("Backup failed. zip exit code " & zipProcess.ExitCode)
                     End Using
                 End Using
+                backupDone = True
 
 
             Catch ex As Exception
@@ -173,7 +177,8 @@ Public Class frmBackupData
 
                 Me.Cursor = Cursors.Default
 
-                lblStatus.Text = "Backup done."
+                ' Done only when mysqldump and zip both ended with exit code 0.
+                lblStatus.Text = If(backupDone, "Backup done.", "Backup failed.")
                 TableLayoutPanel1.Enabled = True
 
             End Try

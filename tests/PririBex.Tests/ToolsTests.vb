@@ -232,6 +232,26 @@ Public Class ToolsTests
         Assert.True(New System.IO.FileInfo(files(0)).Length > 1000)
     End Sub
 
+    ''' <summary>
+    ''' A backup whose mysqldump cannot reach the server (a port nothing listens on) is not
+    ''' reported done.
+    ''' </summary>
+    <Fact>
+    Public Sub BackupWhoseDumpFailsIsNotReportedDone()
+        EnsureAdmin()
+        Dim port As String = PririBex.My.MySettings.Default.PortNumber
+        PririBex.My.MySettings.Default.PortNumber = "1"
+        Try
+            Using f As New frmBackupData
+                f.TextBoxBackupLocation.Text = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Unique("bk"))
+                Raise(f, "ButtonBackup_Click")
+                Assert.Equal("Backup failed.", f.lblStatus.Text)
+            End Using
+        Finally
+            PririBex.My.MySettings.Default.PortNumber = port
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RestoreOfAMissingFileFails()
         EnsureAdmin()
