@@ -386,18 +386,18 @@ Public Class frmProject2
                 'for delete of project variable
                 Dim sProjectID As String = CStr(Me.DataGridView1.CurrentRow.Cells("idproject").Value)
                 Dim rowIndex As Integer
-                ' The project's project_var row is removed and written first, then the project row
-                ' itself.
+                ' The project row is removed and written first, then its project_var row, so a
+                ' project whose delete the database refuses keeps its project_var row.
+                myBindingSource.RemoveCurrent()
+                myBindingSource.EndEdit()
+                myAdapter.Update(myDataSet.Tables(0))
+
                 rowIndex = myBindingSourceProject_Var.Find("idproject", sProjectID)
                 If rowIndex >= 0 Then
                     myBindingSourceProject_Var.RemoveAt(rowIndex)
                     myBindingSourceProject_Var.EndEdit()
                     myAdapterProject_Var.Update(myDataSetProject_Var.Tables(0))
                 End If
-
-                myBindingSource.RemoveCurrent()
-                myBindingSource.EndEdit()
-                myAdapter.Update(myDataSet.Tables(0))
                 MsgBox("Delete successful.", vbInformation, "Delete")
 
             End If

@@ -866,6 +866,33 @@ Public Class MasterTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Project Management: a project whose delete the database refuses (a row of another table
+    ''' refers to it) keeps its project_var row.
+    ''' </summary>
+    <Fact>
+    Public Sub ProjectWhoseDeleteIsRefusedKeepsItsProjectVariables()
+        Dim main As MDIParent1 = MainWindow()
+        Exec("INSERT INTO project (project_name) VALUES (@p0)", Unique("REFUSED "))
+        Dim id As Object = Scalar("SELECT LAST_INSERT_ID()")
+        Exec("INSERT INTO project_var (idproject) VALUES (@p0)", id)
+        RootQuery("CREATE TABLE pellebexdb.project_ref (idproject int(10) unsigned, FOREIGN KEY (idproject) REFERENCES pellebexdb.project (idproject))")
+        RootQuery("INSERT INTO pellebexdb.project_ref VALUES (" & CStr(id) & ")")
+        Try
+            Raise(main, "ProjectsToolStripMenuItem_Click")
+            Pump(500)
+            Dim project As frmProject2 = main.MdiChildren.OfType(Of frmProject2)().First()
+            project.DataGridView1.CurrentCell = project.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("idproject").Value) = CStr(id)).Cells("project_name")
+            Raise(project, "ToolStripButtonDelete_Click")
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM project_var WHERE idproject=@p0", id)))
+        Finally
+            CloseChildren(main)
+            RootQuery("DROP TABLE pellebexdb.project_ref")
+            Exec("DELETE FROM project_var WHERE idproject=@p0", id)
+            Exec("DELETE FROM project WHERE idproject=@p0", id)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub MenuOptionsStaysOpenWhenTheSaveOnCloseFails()
         ' Setup > Menu Options: a menu given the name of another, then the screen closed and the
