@@ -317,10 +317,9 @@ Partial Public Class frmGRFSetup
             myAdapter.Fill(myTable)
             With myTable
                 If .Rows.Count > 0 Then
-                    ' Rows are written one slot per row with no cap, so each array must be at
-                    ' least as long as the row count. An index past the end raises an exception
-                    ' that lands in the Catch below, after the earlier slots are already filled.
-                    For iCount As Integer = 0 To .Rows.Count - 1
+                    ' Rows are written one slot per row, up to as many slots as the arrays hold;
+                    ' later projects get no slot.
+                    For iCount As Integer = 0 To Math.Min(.Rows.Count, project_id_array.Length) - 1
                         project_id_array(iCount) = .Rows(iCount).Item("idproject")
                         ' A null name comes back as DBNull, whose ToString gives an empty string,
                         ' so its text box shows blank.

@@ -385,8 +385,8 @@ Partial Public Class frmReportFCSheet2
 
                 ' The ids come from the table in ascending idproject order, not from what each
                 ' combo box shows. Slot j holds the j-th project by idproject, whatever header
-                ' name sits at the same index.
-                For j As Integer = 0 To dt.Rows.Count - 1
+                ' name sits at the same index; only the first ten projects get a slot.
+                For j As Integer = 0 To Math.Min(dt.Rows.Count, project_id_array.Length) - 1
                     project_id_array(j) = dt.Rows(j).Item("idproject")
                 Next
 

@@ -532,11 +532,9 @@ Partial Public Class frmReportFCSheet3
             With myTable
                 If .Rows.Count > 0 Then
                     ' ProjectNumber changes only when the table has rows; with none it keeps its
-                    ' last value and all ids stay 0. More project rows than project_id_array holds
-                    ' make the assignment throw, the message is shown, and the ids filled so far
-                    ' remain.
+                    ' last value and all ids stay 0. Only the first ten projects by id get a slot.
                     ProjectNumber = .Rows.Count
-                    For i = 0 To .Rows.Count - 1
+                    For i = 0 To Math.Min(.Rows.Count, project_id_array.Length) - 1
                         project_id_array(i) = .Rows(i).Item("idproject")
                     Next
 

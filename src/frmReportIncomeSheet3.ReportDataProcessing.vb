@@ -187,10 +187,9 @@ Partial Public Class frmReportIncomeSheet3
                 ' from the reset above.
                 If .Rows.Count > 0 Then
                     ProjectNumber = .Rows.Count()
-                    For k = 0 To .Rows.Count - 1
-                        ' project_id_array is indexed 0 to 9, so this fill assumes at most ten
-                        ' project rows. With more, the index error lands in the Catch and the ids
-                        ' read so far are kept.
+                    For k = 0 To Math.Min(.Rows.Count, project_id_array.Length) - 1
+                        ' project_id_array is indexed 0 to 9, so only the first ten project rows
+                        ' get a slot.
                         project_id_array(k) = .Rows(k)("idproject")
                     Next k
                 End If

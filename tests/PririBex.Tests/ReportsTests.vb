@@ -118,6 +118,40 @@ Public Class ReportsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The consolidated sheets (Refresh) and the GRF setup with more projects than their slots:
+    ''' the first projects fill the slots and no index error is shown.
+    ''' </summary>
+    <Theory>
+    <InlineData("FinancialConditionConsolidatedToolStripMenuItem")>
+    <InlineData("FinancialConditionConsolidatedToolStripMenuItem1")>
+    <InlineData("IncomeAndExpensesConsolidatedToolStripMenuItem")>
+    <InlineData("IncomeAndExpensesConsolidatedToolStripMenuItem1")>
+    <InlineData("GRFUnrealizedGainSetupToolStripMenuItem")>
+    Public Sub ConsolidatedScreensWithMoreProjectsThanSlotsShowNoIndexError(ByVal item As String)
+        Dim main As MDIParent1 = MainWindow()
+        Dim added As New List(Of Integer)
+        While CLng(Scalar("SELECT COUNT(*) FROM project")) < 12
+            Exec("INSERT INTO project (project_name) VALUES (@p0)", Unique("SLOT "))
+            added.Add(NewId())
+        End While
+        Try
+            CloseChildren(main)
+            Messages.Clear()
+            CType(Field(main, item), ToolStripMenuItem).PerformClick()
+            Pump(500)
+            For Each b As Control In main.MdiChildren.Single().Controls.Find("ButtonRefresh", True)
+                CType(b, Button).PerformClick()
+            Next
+            Assert.DoesNotContain("Index was outside", MessagesText())
+        Finally
+            CloseChildren(main)
+            For Each id As Integer In added
+                Exec("DELETE FROM project WHERE idproject=@p0", id)
+            Next
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TrialBalanceMonthlyBeginningPlusMovementGivesEnding()
         EnsureEntries()
