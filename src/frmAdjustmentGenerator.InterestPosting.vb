@@ -428,6 +428,7 @@ Partial Public Class frmAdjustmentGenerator
             MsgBox("The selected JV Number already has entries", MsgBoxStyle.Information)
             Exit Sub
         End If
+        Dim trans As MySqlTransaction = Nothing
         Try
             ' DefaultButton2 makes No the default, so pressing Enter does not start posting.
             If MsgBox("Continue posting the Savings Interest?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Text) = MsgBoxResult.No Then Exit Sub
@@ -441,6 +442,9 @@ Partial Public Class frmAdjustmentGenerator
             ' The inputs are locked while rows are written, so rate, accounts and dates cannot
             ' change mid-post. Finally re-enables them even after an error.
             DisableButtons()
+            ' Every row below is committed together at the end, so a failure part way leaves
+            ' the voucher without entries.
+            trans = myConn.BeginTransaction()
 
             Dim explanation As String
             Dim id_explanation As String
@@ -529,18 +533,20 @@ Partial Public Class frmAdjustmentGenerator
             myCommand.CommandText = "INSERT INTO tran_explanation(idtran, idexplanation) values(@idtran, @idexplanation)"
             myCommand.ExecuteNonQuery()
 
-            ' Any exception above skips this line, so the voucher stays unposted. Detail and
-            ' explanation rows inserted before the failure remain, because no transaction wraps
-            ' them.
+            ' Any exception above skips this line, so the voucher stays unposted, and the detail
+            ' and explanation rows inserted before the failure are rolled back.
             myDataSetTran.Tables(0).Rows(0).Item("posted") = True
             myBindingSourceTran.EndEdit()
             myAdapterTran.Update(myDataSetTran.Tables(0))
+            trans.Commit()
             lblMode.Text = "Posting successful"
 
         Catch ex As Exception
 
             MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Text)
         Finally
+            ' Disposing a transaction that was not committed rolls it back.
+            If trans IsNot Nothing Then trans.Dispose()
             Cursor = Cursors.Default
             EnableButtons()
         End Try

@@ -426,6 +426,7 @@ Partial Public Class frmAdjustmentGenerator3
             MsgBox("This JV Number already has posted entries. Please select another JV Number", MsgBoxStyle.Information)
             Exit Sub
         Else
+            Dim trans As MySql.Data.MySqlClient.MySqlTransaction = Nothing
             Try
                 Dim total, total_average As Double
                 Dim explanation, explanation_id As String
@@ -442,6 +443,9 @@ Partial Public Class frmAdjustmentGenerator3
                 Else
                     DisableButtons()
                 End If
+                ' Every row below is committed together at the end, so a failure part way leaves
+                ' the voucher without entries.
+                trans = myConn.BeginTransaction()
 
                 With dgvData
                     rowsDone = 0
@@ -535,17 +539,20 @@ Partial Public Class frmAdjustmentGenerator3
                 myCommand.ExecuteNonQuery()
 
                 ' The header is marked posted only after every detail, credit and explanation row
-                ' has been written. No transaction wraps these inserts, so a failure part way
-                ' leaves the rows already inserted in place with posted still False.
+                ' has been written. A failure part way rolls back the rows already inserted, with
+                ' posted still False.
                 myDataSetTran.Tables(0).Rows(0).Item("posted") = True
                 myBindingSourceTran.EndEdit()
                 myAdapterTran.Update(myDataSetTran.Tables(0))
+                trans.Commit()
 
 
                 lblMode.Text = "Posting successful"
             Catch ex As Exception
                 MsgBox(ErrorMessage(ex), MsgBoxStyle.Exclamation, Me.Text)
             Finally
+                ' Disposing a transaction that was not committed rolls it back.
+                If trans IsNot Nothing Then trans.Dispose()
                 Cursor = Cursors.Default
                 EnableButtons()
             End Try

@@ -192,11 +192,8 @@ Public Class ComputationTests
         End Using
     End Sub
 
-    ''' <summary>Damayan: pressing Post again after a post writes no second set of lines.</summary>
-    <Fact>
-    Public Sub DamayanPostsTheVoucherOnce()
-        EnsureAdmin()
-        Dim code As String = Unique("DP")
+    ''' <summary>Damayan (or the Homeowner billing), opened from its menu item: a member with 500 in savings, 100 to give, processed and a new JV picked.</summary>
+    Private Shared Function DamayanWithItsVoucher(Of T As Form)(ByVal code As String, ByVal menu As String) As T
         Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit) VALUES (@p0,@p1,@p1,0)", ProjectID, code)
         Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
         Dim member As Object = NewClient(True)
@@ -207,17 +204,31 @@ Public Class ComputationTests
         Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) SELECT @p0, iddoc_type, @p1, 0 FROM doc_type WHERE description='JOURNAL VOUCHER'", ProjectID, code)
 
         Dim main As MDIParent1 = MainWindow()
-        Raise(main, "ToolStripMenuAdjustmentGenerator_Click")
-        Dim f As frmAdjustmentGenerator = main.MdiChildren.OfType(Of frmAdjustmentGenerator)().First()
+        Raise(main, menu)
+        Dim f As T = main.MdiChildren.OfType(Of T)().First()
         Try
-            f.cboAccountRegister.SelectedValue = idgl4
-            f.cboInterestExpense.SelectedValue = idgl4
-            f.dtMonthEndDate.Value = #1/31/2026#
-            f.TextBoxAmountWithdraw.Text = "100"
-            f.CheckBoxDamayanOnly.Checked = True
-            f.btnProcess.PerformClick()
+            CType(Field(f, "cboAccountRegister"), ComboBox).SelectedValue = idgl4
+            CType(Field(f, "cboInterestExpense"), ComboBox).SelectedValue = idgl4
+            CType(Field(f, "dtMonthEndDate"), DateTimePicker).Value = #1/31/2026#
+            CType(Field(f, "TextBoxAmountWithdraw"), TextBox).Text = "100"
+            CType(Field(f, "CheckBoxDamayanOnly"), CheckBox).Checked = True
+            CType(Field(f, "btnProcess"), Button).PerformClick()
             PickDocument(Of frmSelectStartingNumber)(code)
-            f.btnSelectDocument.PerformClick()
+            CType(Field(f, "btnSelectDocument"), Button).PerformClick()
+        Catch
+            f.Close()
+            Throw
+        End Try
+        Return f
+    End Function
+
+    ''' <summary>Damayan: pressing Post again after a post writes no second set of lines.</summary>
+    <Fact>
+    Public Sub DamayanPostsTheVoucherOnce()
+        EnsureAdmin()
+        Dim code As String = Unique("DP")
+        Dim f As frmAdjustmentGenerator = DamayanWithItsVoucher(Of frmAdjustmentGenerator)(code, "ToolStripMenuAdjustmentGenerator_Click")
+        Try
             f.btnPostInterest.PerformClick()
             f.btnPostInterest.PerformClick()
             Dim idtran As Object = Scalar("SELECT t.idtran FROM tran t JOIN doc_num d ON d.iddoc_num=t.iddoc_num WHERE d.doc_num=@p0 AND t.posted=1", code)
@@ -227,6 +238,22 @@ Public Class ComputationTests
         Finally
             f.Close()
         End Try
+    End Sub
+
+    ''' <summary>Damayan and the Homeowner billing: a post that fails part way (the voucher already has an explanation) leaves the voucher without lines.</summary>
+    <Fact>
+    Public Sub DamayanPostThatFailsLeavesTheVoucherWithoutLines()
+        EnsureAdmin()
+        For Each f As Form In {DamayanWithItsVoucher(Of frmAdjustmentGenerator)(Unique("DF"), "ToolStripMenuAdjustmentGenerator_Click"),
+                               DamayanWithItsVoucher(Of frmAdjustmentGeneratorHome)(Unique("DH"), "AdjustmentGeneratorHomeownerToolStripMenuItem_Click")}
+            Try
+                Exec("INSERT INTO explanation (idtran, explanation) VALUES (@p0,'TYPED')", Field(f, "id"))
+                CType(Field(f, "btnPostInterest"), Button).PerformClick()
+                Assert.True(0L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", Field(f, "id"))), f.Text & ": " & MessagesText())
+            Finally
+                f.Close()
+            End Try
+        Next
     End Sub
 
     <Fact>
