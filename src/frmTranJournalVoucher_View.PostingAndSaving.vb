@@ -41,11 +41,13 @@ Partial Public Class frmTranJournalVoucher_View
                     .Cells("doc_num_loan").Value = Nothing
 
                     ' The line is saved before GetLastID so that the database has assigned its id.
-                    ' The second save at 106 stores that id back on the row.
+                    ' The second save below stores that id back on the row. A line saved before
+                    ' keeps its own idtrandet: its save was an UPDATE and the last insert id is stale.
+                    Dim isNewLine As Boolean = IsDBNull(.Cells("idtrandet").Value)
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    transdetID = GetLastID()
+                    If isNewLine Then transdetID = GetLastID() Else transdetID = .Cells("idtrandet").Value
                     ' The account register link is only added when a nonzero id came back.
                     If transdetID <> 0 Then
                         TrandetAccountAdd(transdetID, fSelectAccountRegister.idaccount_register_return)

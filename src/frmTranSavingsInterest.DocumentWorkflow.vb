@@ -389,11 +389,13 @@ Partial Public Class frmTranSavingsInterest
                     .Cells("idcheck").Value = DBNull.Value
                     .Cells("doc_num_loan").Value = Nothing
 
-                    ' The first save inserts the line so the database assigns its id. GetLastID
+                    ' The first save inserts a new line so the database assigns its id. GetLastID
                     ' reads that id back, and only then can the account register link be written.
+                    ' A line saved before keeps its own idtrandet (its save was an UPDATE).
+                    Dim isNewLine As Boolean = IsDBNull(.Cells("idtrandet").Value)
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
-                    myReturnStr = GetLastID()
+                    If isNewLine Then myReturnStr = GetLastID() Else myReturnStr = .Cells("idtrandet").Value
                     ' A zero id means no insert id came back, so no link row is written.
                     If Not myReturnStr = 0 Then
                         'TRANDETACC ADD

@@ -62,11 +62,14 @@ Partial Public Class frmTranZALVATIA_View
                     .Cells("doc_num_loan").Value = Nothing
 
                     ' The line is written first, before GetLastID is read. The value GetLastID
-                    ' returns is stored in idtrandet and written by the second Update below.
+                    ' returns is stored in idtrandet and written by the second Update below. A line
+                    ' saved before keeps its own idtrandet: its save was an UPDATE and the last
+                    ' insert id is stale.
+                    Dim isNewLine As Boolean = IsDBNull(.Cells("idtrandet").Value)
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    Dim LastID As String = GetLastID()
+                    Dim LastID As String = If(isNewLine, GetLastID(), .Cells("idtrandet").Value.ToString)
                     ' LastID is a String, so it is converted to a number for this test. A result
                     ' of 0 skips the account link, but the 0 is still stored in idtrandet.
                     If LastID <> 0 Then

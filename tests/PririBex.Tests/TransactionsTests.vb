@@ -762,6 +762,43 @@ Public Class TransactionsTests
         AccountPickedForTheFirstLineOnly(Of frmTranSavingsInterest)("SAVINGS INTEREST")
     End Sub
 
+    ''' <summary>A voucher's two saved lines, the first still without an account: the account register picked for it is linked to that line.</summary>
+    Private Shared Sub AccountRegisterPickedForTheFirstLine(ByVal f As Form, ByVal doc_type As String)
+        Dim idgl4 As String = Nothing, client_code As String = Nothing
+        Dim idar As String = NewSavings(0, 0, idgl4, client_code)
+        Try
+            SetLines(f, {New Object() {DBNull.Value, 250, 0}, New Object() {NewAccount("OTHER"), 0, 250}})
+            Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            g.CurrentCell = g("debit", 0)
+            OnDialog(Of frmSelectAccountRegister)(Sub(d)
+                                                      PickerList(d)
+                                                      d.TextBoxSearch.Text = client_code
+                                                      CallPrivate(d, "FillData")
+                                                      d.ButtonSelect.PerformClick()
+                                                  End Sub)
+            Raise(f, "ToolStripButtonAccount_Click")
+            Assert.True(idar = CStr(Scalar("SELECT idaccount_register FROM trandet_account WHERE idtrandet=(SELECT MIN(idtrandet) FROM trandet WHERE idtran=@p0)", Field(f, "IDTran"))), doc_type & ": " & MessagesText())
+            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND credit=250", Field(f, "IDTran"))), doc_type & ": " & MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PickingAnAccountRegisterForASavedLineLinksThatLine()
+        EnsureAdmin()
+        AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST"), "SAVINGS INTEREST")
+        AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranClosingEntry)("CLOSING ENTRY"), "CLOSING ENTRY")
+        AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranZALVATIA)("DM/CM"), "DM/CM")
+        ' The DM/CM viewer, as a loan application's View Voucher opens it on its (new) voucher.
+        Dim dmcm As frmTranZALVATIA = NewVoucher(Of frmTranZALVATIA)("DM/CM")
+        dmcm.Close()
+        Dim v As New frmTranZALVATIA_View With {.iddoc_num_pass = Scalar("SELECT iddoc_num FROM tran WHERE idtran=@p0", Field(dmcm, "IDTran"))}
+        v.Show()
+        Pump(300)
+        AccountRegisterPickedForTheFirstLine(v, "DM/CM view")
+    End Sub
+
     <Fact>
     Public Sub DisbursementCheckPostsChecksWhoseCentsMakeTheNetAndDropsItsZeroLines()
         EnsureAdmin()
