@@ -237,13 +237,15 @@ Partial Public Class frmTranJournalVoucher_View
                     .Item("debit") = 0
                     .Item("credit") = 0
 
+                    Dim isNewLine As Boolean = IsDBNull(.Item("idtrandet"))
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                     ' The line is saved above, before this call, so a new line already has its
                     ' database id when the loan posting is linked. A nonzero lastId is used;
-                    ' otherwise the line's own idtrandet is used.
-                    lastId = GetLastID()
+                    ' otherwise the line's own idtrandet is used. A line saved before keeps its own
+                    ' idtrandet: its save was an UPDATE and the last insert id is stale.
+                    If isNewLine Then lastId = GetLastID() Else lastId = .Item("idtrandet")
                     If lastId <> 0 Then
                         TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
                     Else

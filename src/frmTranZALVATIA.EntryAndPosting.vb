@@ -1820,13 +1820,15 @@ Partial Public Class frmTranZALVATIA
                     .Item("debit") = 0
                     .Item("credit") = 0
 
+                    Dim isNewLine As Boolean = IsDBNull(.Item("idtrandet"))
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                     ' The line is saved above, before this call, so a new line already has its
                     ' database id when the loan posting is linked. A nonzero lastId is used;
-                    ' otherwise the line's own idtrandet is used.
-                    lastId = GetLastID()
+                    ' otherwise the line's own idtrandet is used. A line saved before keeps its own
+                    ' idtrandet: its save was an UPDATE and the last insert id is stale.
+                    If isNewLine Then lastId = GetLastID() Else lastId = .Item("idtrandet")
                     If lastId <> 0 Then
                         TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
                     Else
@@ -2013,13 +2015,14 @@ Partial Public Class frmTranZALVATIA
                     .Item("gl4_name") = fSelectGL.gl4_name_return
                 End With
 
-                ' The first Update inserts the line. GetLastID then supplies the new idtrandet,
+                ' The first Update inserts a new line. GetLastID then supplies its idtrandet,
                 ' and the second Update writes the row again with that key stored in it.
+                Dim isNewLine As Boolean = IsDBNull(myCurrentRow("idtrandet"))
                 myBindingSourceTranDet.EndEdit()
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                 With myCurrentRow
-                    .Item("idtrandet") = GetLastID()
+                    If isNewLine Then .Item("idtrandet") = GetLastID()
                 End With
 
                 myBindingSourceTranDet.EndEdit()

@@ -526,13 +526,15 @@ Partial Public Class frmTranZALVATIA_View
                     .Item("debit") = 0
                     .Item("credit") = 0
 
+                    Dim isNewLine As Boolean = IsDBNull(.Item("idtrandet"))
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
                     ' The line is saved above, before this call, so a new line already has its
                     ' database id when the loan posting is linked. A nonzero lastId is used;
-                    ' otherwise the line's own idtrandet is used.
-                    lastId = GetLastID()
+                    ' otherwise the line's own idtrandet is used. A line saved before keeps its own
+                    ' idtrandet: its save was an UPDATE and the last insert id is stale.
+                    If isNewLine Then lastId = GetLastID() Else lastId = .Item("idtrandet")
                     If lastId <> 0 Then
                         TrandetLoanAdd(lastId, fSelectLoanPostedRelease.Idloan_return)
                     Else
@@ -687,12 +689,12 @@ Partial Public Class frmTranZALVATIA_View
                     .Item("gl4_code") = fSelectGL.gl4_code_return
                     .Item("gl4_name") = fSelectGL.gl4_name_return
                     myBindingSourceTranDet.EndEdit()
-                    ' The first Update inserts the row so the database assigns its key. GetLastID
+                    ' The first Update inserts a new row so the database assigns its key. GetLastID
                     ' then reads that key, and the second Update stores it on the row. Without it,
                     ' later edits and link deletions on this row would have no idtrandet.
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    .Item("idtrandet") = GetLastID()
+                    If IsDBNull(.Item("idtrandet")) Then .Item("idtrandet") = GetLastID()
                     myBindingSourceTranDet.EndEdit()
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
                 End With

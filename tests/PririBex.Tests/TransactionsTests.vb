@@ -790,13 +790,56 @@ Public Class TransactionsTests
         AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST"), "SAVINGS INTEREST")
         AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranClosingEntry)("CLOSING ENTRY"), "CLOSING ENTRY")
         AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranZALVATIA)("DM/CM"), "DM/CM")
-        ' The DM/CM viewer, as a loan application's View Voucher opens it on its (new) voucher.
+        AccountRegisterPickedForTheFirstLine(NewDMCMView(), "DM/CM view")
+    End Sub
+
+    ''' <summary>The DM/CM viewer, as a loan application's View Voucher opens it on its (new) voucher.</summary>
+    Private Shared Function NewDMCMView() As frmTranZALVATIA_View
         Dim dmcm As frmTranZALVATIA = NewVoucher(Of frmTranZALVATIA)("DM/CM")
         dmcm.Close()
         Dim v As New frmTranZALVATIA_View With {.iddoc_num_pass = Scalar("SELECT iddoc_num FROM tran WHERE idtran=@p0", Field(dmcm, "IDTran"))}
         v.Show()
         Pump(300)
-        AccountRegisterPickedForTheFirstLine(v, "DM/CM view")
+        Return v
+    End Function
+
+    ''' <summary>A voucher's three saved lines, two still without an account: the account and the loan picked for those two go to those lines.</summary>
+    Private Shared Sub AccountAndLoanPickedForSavedLines(ByVal f As Form, ByVal doc_type As String)
+        Dim loans As String = NewAccount("LOANS"), picked As String = NewAccount("PICKED"), other As String = NewAccount("OTHER")
+        Dim code As String = Unique("M")
+        Exec("INSERT INTO client (idproject, client_code, account_name, closed) VALUES (@p0,@p1,@p2,0)", ProjectID, code, "MEMBER " & code)
+        Dim idclient As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Exec("INSERT INTO loan (idproject, iddoc_num, idclient, idgl4, loan_amount, interest_rate, date_granted, doc_date, posted, released, cancelled, closed) VALUES (@p0,@p1,@p2,@p3,1000,0,CURDATE(),CURDATE(),1,1,0,0)",
+             ProjectID, NewDocNumbers("LOAN APPLICATION", 1), idclient, loans)
+        Dim idloan As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Try
+            SetLines(f, {New Object() {DBNull.Value, 0, 0}, New Object() {DBNull.Value, 0, 250}, New Object() {other, 250, 0}})
+            Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
+            g.CurrentCell = g("debit", 1)
+            AnswerPicker(Of frmSelectGL_All)(CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", picked)))
+            Raise(f, "ToolStripButtonGL_Click")
+            Assert.True(2L = CLng(Scalar("SELECT COUNT(DISTINCT idgl4) FROM trandet WHERE idtran=@p0 AND ((idgl4=@p1 AND credit=250) OR (idgl4=@p2 AND debit=250))", Field(f, "IDTran"), picked, other)), doc_type & ": " & MessagesText())
+            g.CurrentCell = g("debit", 0)
+            OnDialog(Of frmSelectLoanPostedRelease)(Sub(d)
+                                                        Raise(d, "frmSelectLoanRelease_Shown")
+                                                        d.TextBoxSearch.Text = code
+                                                        CallPrivate(d, "FillData_Loan")
+                                                        d.ButtonSelectLoan.PerformClick()
+                                                    End Sub)
+            Raise(f, "ToolStripButtonLoan_Click")
+            Assert.True(idloan = CStr(Scalar("SELECT idloan FROM trandet_loan WHERE idtrandet=(SELECT MIN(idtrandet) FROM trandet WHERE idtran=@p0)", Field(f, "IDTran"))), doc_type & ": " & MessagesText())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PickingAnAccountOrALoanForASavedLineWritesThatLine()
+        EnsureAdmin()
+        AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST"), "SAVINGS INTEREST")
+        AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranClosingEntry)("CLOSING ENTRY"), "CLOSING ENTRY")
+        AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranZALVATIA)("DM/CM"), "DM/CM")
+        AccountAndLoanPickedForSavedLines(NewDMCMView(), "DM/CM view")
     End Sub
 
     <Fact>
