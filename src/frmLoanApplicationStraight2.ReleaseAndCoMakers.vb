@@ -441,8 +441,12 @@ Partial Public Class frmLoanApplicationStraight2
     Private Sub DataGridViewCoMaker_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewCoMaker.CellValidated
         ' Every validated cell is written to the database immediately, so co-maker edits need no
         ' separate save.
-        myBindingSourceComaker.EndEdit()
-        myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Try
+            myBindingSourceComaker.EndEdit()
+            myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub DataGridViewCoMaker_GotFocus(sender As Object, e As EventArgs) Handles DataGridViewCoMaker.GotFocus

@@ -358,8 +358,12 @@ Partial Public Class frmLoanApplicationStraight2New
     ''' co-makers.
     ''' </summary>
     Private Sub DataGridViewCoMaker_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewCoMaker.CellValidated
-        myBindingSourceComaker.EndEdit()
-        myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Try
+            myBindingSourceComaker.EndEdit()
+            myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub DataGridViewCoMaker_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridViewCoMaker.GotFocus

@@ -366,8 +366,12 @@ Partial Public Class frmLoanApplicationWithShare
 
     ' DataGridViewCoMaker.CellValidated: as in frmLoanApplicationStraight2New
     Private Sub DataGridViewCoMaker_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewCoMaker.CellValidated
-        myBindingSourceComaker.EndEdit()
-        myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Try
+            myBindingSourceComaker.EndEdit()
+            myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     ' DataGridViewCoMaker.GotFocus: as in frmLoanApplicationStraight2New

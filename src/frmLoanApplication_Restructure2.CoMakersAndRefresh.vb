@@ -271,8 +271,12 @@ Partial Public Class frmLoanApplication_Restructure2
             If .Item(e.ColumnIndex, e.RowIndex).IsInEditMode Then .CurrentCell.Value = Trim(CStr(.Item(e.ColumnIndex, e.RowIndex).EditedFormattedValue))
         End With
         ' Every validated cell is saved to the database at once, not on Save.
-        Me.myBindingSourceComaker.EndEdit()
-        myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Try
+            Me.myBindingSourceComaker.EndEdit()
+            myAdapterComaker.Update(myDataSetComaker.Tables(0))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         Exit Sub
 
     End Sub

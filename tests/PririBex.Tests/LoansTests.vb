@@ -878,6 +878,41 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
+    ''' <summary>
+    ''' A co-maker whose row another user deleted: an edit of its amount, saved as the cell is
+    ''' validated, shows the database's refusal instead of throwing, on each screen that saves so.
+    ''' </summary>
+    <Fact>
+    Public Sub CoMakerEditTheDatabaseRefusesShowsTheError()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In {"Loan Application", "Loan Application New", "Loan Application - With Share", "Loan Application - Restructure 2"}
+                Dim idloan As Integer = NewLoan(12000D)
+                Exec("INSERT INTO comaker (idloan, amount) VALUES (@p0, 100)", idloan)
+                Dim f As Form = OpenVersion(main, caption)
+                SetLoanID(f, idloan)
+                CallPrivate(f, "FillData_Comaker")
+                Exec("DELETE FROM comaker WHERE idloan=@p0", idloan)
+                CType(Field(f, "myDataSetComaker"), DataSet).Tables(0).Rows(0)("amount") = 200
+                Messages.Clear()
+                Dim result As String = "no error"
+                Try
+                    Raise(f, "DataGridViewCoMaker_CellValidated", New DataGridViewCellEventArgs(0, 0))
+                Catch ex As Exception
+                    result = ex.GetBaseException().GetType().Name
+                End Try
+                want.Add(caption & ": no error, shown")
+                got.Add(caption & ": " & result & If(MessagesText().Contains("Concurrency violation"), ", shown", ""))
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
     <Fact>
     Public Sub LoansMenuOpensEachScreenOnce()
         EnsureAdmin()
