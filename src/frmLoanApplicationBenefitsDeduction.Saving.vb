@@ -563,11 +563,11 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     e.KeyChar = Chr(0)
                 End If
 
-                'this code will highlight the last 2 digits after the decimal
+                'this code will highlight the digits after the decimal
                 'point when the decimal point is entered
                 If InStr(Me.TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And Me.TextBoxLoanAmount.Text.Length > 2 Then
-                    Me.TextBoxLoanAmount.SelectionStart = Me.TextBoxLoanAmount.Text.Length - 2
-                    Me.TextBoxLoanAmount.SelectionLength = 2
+                    Me.TextBoxLoanAmount.SelectionStart = InStr(Me.TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    Me.TextBoxLoanAmount.SelectionLength = Me.TextBoxLoanAmount.Text.Length - Me.TextBoxLoanAmount.SelectionStart
                 End If
             End If
 

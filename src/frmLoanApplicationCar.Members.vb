@@ -513,8 +513,8 @@ Partial Public Class frmLoanApplicationCar
                 ' like "1,234.00", this selects "00" so the next digits overwrite the cents. Text
                 ' without a point keeps its digits.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And TextBoxLoanAmount.Text.Length > 2 Then
-                    TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
-                    TextBoxLoanAmount.SelectionLength = 2
+                    TextBoxLoanAmount.SelectionStart = InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    TextBoxLoanAmount.SelectionLength = TextBoxLoanAmount.Text.Length - TextBoxLoanAmount.SelectionStart
                 End If
 
             End If

@@ -302,8 +302,8 @@ Partial Public Class frmLoanApplicationHousing
                 ' A period is suppressed when the text already has one. For a formatted amount
                 ' like "1,234.00", this selects "00" so the next digits overwrite the cents.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxLoanAmount.Text.Length > 2 Then
-                    TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
-                    TextBoxLoanAmount.SelectionLength = 2
+                    TextBoxLoanAmount.SelectionStart = InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    TextBoxLoanAmount.SelectionLength = TextBoxLoanAmount.Text.Length - TextBoxLoanAmount.SelectionStart
                 End If
 
             End If

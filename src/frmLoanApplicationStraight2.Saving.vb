@@ -446,12 +446,12 @@ Partial Public Class frmLoanApplicationStraight2
             If Asc(e.KeyChar) = Asc(".") Then
                 ' A second dot is suppressed, but the selection below still moves to the decimals.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then e.KeyChar = Chr(0)
-                ' A dot typed into an already formatted value selects the last two characters, so
+                ' A dot typed into an already formatted value selects the digits after its point, so
                 ' the next digits overwrite the cents. For example, "1,000.00" then "." then "5"
                 ' gives "1,000.5".
                 If TextBoxLoanAmount.Text.Length > 2 AndAlso InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
-                    TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
-                    TextBoxLoanAmount.SelectionLength = 2
+                    TextBoxLoanAmount.SelectionStart = InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    TextBoxLoanAmount.SelectionLength = TextBoxLoanAmount.Text.Length - TextBoxLoanAmount.SelectionStart
                 End If
             End If
             ' decimal_point is read by TextChanged, which fires after this key is applied. InStr

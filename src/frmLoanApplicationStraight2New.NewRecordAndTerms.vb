@@ -290,11 +290,11 @@ Partial Public Class frmLoanApplicationStraight2New
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then
                     e.KeyChar = ChrW(0)
                 End If
-                ' Selects the two digits after the point so the next digits overwrite them. In
+                ' Selects the digits after the point so the next digits overwrite them. In
                 ' "12.00" the point itself is rejected and "00" is highlighted.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And TextBoxLoanAmount.Text.Length > 2 Then
-                    TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
-                    TextBoxLoanAmount.SelectionLength = 2
+                    TextBoxLoanAmount.SelectionStart = InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    TextBoxLoanAmount.SelectionLength = TextBoxLoanAmount.Text.Length - TextBoxLoanAmount.SelectionStart
                 End If
             End If
 

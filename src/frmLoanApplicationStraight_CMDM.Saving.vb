@@ -479,8 +479,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                 ' next digit typed replaces the cents.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 Then e.KeyChar = ""
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxLoanAmount.Text.Length > 2 Then
-                    TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
-                    TextBoxLoanAmount.SelectionLength = 2
+                    TextBoxLoanAmount.SelectionStart = InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    TextBoxLoanAmount.SelectionLength = TextBoxLoanAmount.Text.Length - TextBoxLoanAmount.SelectionStart
                 End If
             End If
             Dim pos As Integer

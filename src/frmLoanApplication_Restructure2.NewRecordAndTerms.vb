@@ -290,12 +290,12 @@ Partial Public Class frmLoanApplication_Restructure2
                     e.KeyChar = ""
                 End If
 
-                ' Typing a dot in an already formatted value selects the last two characters, so
+                ' Typing a dot in an already formatted value selects the digits after its point, so
                 ' the following digits replace the cents, e.g. the "00" in "12.00".
                 If InStr(Me.TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 And Me.TextBoxLoanAmount.Text.Length > 2 Then
 
-                    Me.TextBoxLoanAmount.SelectionStart = Me.TextBoxLoanAmount.Text.Length - 2
-                    Me.TextBoxLoanAmount.SelectionLength = 2
+                    Me.TextBoxLoanAmount.SelectionStart = InStr(Me.TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    Me.TextBoxLoanAmount.SelectionLength = Me.TextBoxLoanAmount.Text.Length - Me.TextBoxLoanAmount.SelectionStart
 
                 End If
 

@@ -274,11 +274,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                     e.KeyChar = ChrW(0)
                 End If
 
-                ' A second point is swallowed but still selects the last two characters. In
+                ' A second point is swallowed but still selects the digits after the first. In
                 ' "1,500.00", "00" is selected so the next digits replace the decimals.
                 If InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text) <> 0 AndAlso TextBoxLoanAmount.Text.Length > 2 Then
-                    TextBoxLoanAmount.SelectionStart = TextBoxLoanAmount.Text.Length - 2
-                    TextBoxLoanAmount.SelectionLength = 2
+                    TextBoxLoanAmount.SelectionStart = InStr(TextBoxLoanAmount.Text, ".", CompareMethod.Text)
+                    TextBoxLoanAmount.SelectionLength = TextBoxLoanAmount.Text.Length - TextBoxLoanAmount.SelectionStart
                 End If
             End If
 

@@ -852,7 +852,7 @@ Public Class LoansTests
 
     ''' <summary>
     ''' A point typed after a loan amount of 1500 goes after its digits: 1500. (not 15. with the 00
-    ''' replaced), on every loan screen.
+    ''' replaced); a second point then leaves the 5 typed next to go after it, on every loan screen.
     ''' </summary>
     <Fact>
     Public Sub PointTypedIntoAWholeLoanAmountKeepsItsDigits()
@@ -870,6 +870,11 @@ Public Class LoansTests
                 Raise(f, "TextBoxLoanAmount_KeyPress", key)
                 want.Add(caption & " 1500.")
                 got.Add(caption & " " & amount.Text.Remove(amount.SelectionStart, amount.SelectionLength).Insert(amount.SelectionStart, key.KeyChar))
+                amount.Text = "1500."
+                amount.SelectionStart = amount.Text.Length
+                Raise(f, "TextBoxLoanAmount_KeyPress", New KeyPressEventArgs("."c))
+                want.Add(caption & " 1500.5")
+                got.Add(caption & " " & amount.Text.Remove(amount.SelectionStart, amount.SelectionLength).Insert(amount.SelectionStart, "5"))
                 CloseChildren(main)
             Next
         Finally
