@@ -275,6 +275,7 @@ Partial Public Class frmLoanApplicationCar
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
             Dim myresult As MsgBoxResult
             myresult = MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, Me.Text)
@@ -283,10 +284,12 @@ Partial Public Class frmLoanApplicationCar
             End If
 
             ' Every existing PDC row for this loan is deleted first, so running this again
-            ' replaces the whole set instead of adding to it. The delete is not wrapped with the
-            ' later Update, so if the Update fails the old checks are already gone.
+            ' replaces the whole set instead of adding to it. The delete is in one transaction
+            ' with the later Update, so if the Update fails the old checks are kept.
             Dim mycmd As New MySqlCommand
             mycmd.Connection = myConn
+            myTransaction = myConn.BeginTransaction()
+            mycmd.Transaction = myTransaction
             mycmd.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             mycmd.Parameters.AddWithValue("@idloan", Loan_ID)
             mycmd.ExecuteNonQuery()
@@ -355,6 +358,8 @@ Partial Public Class frmLoanApplicationCar
                     Me.Validate()
                     myBindingSourcePDC.EndEdit()
                     myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                    myTransaction.Commit()
+                    myTransaction = Nothing
 
                     ' Reloading from the database lets the grid show values that are not set on
                     ' the new rows, such as bankname.
@@ -364,6 +369,7 @@ Partial Public Class frmLoanApplicationCar
             End With
 
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -240,16 +240,18 @@ Partial Public Class frmLoanApplicationStraight2New
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
                 Exit Sub
             End If
 
-            ' Existing PDCs for the loan are deleted and committed before the new rows are saved.
-            ' No transaction spans both steps, so if the save below fails, the loan is left with
-            ' no PDCs.
+            ' Existing PDCs for the loan are deleted in one transaction with the save of the new
+            ' rows, so if the save below fails, the loan keeps its PDCs.
             Dim myCommandPDCdelete As New MySqlCommand
             myCommandPDCdelete.Connection = myConn
+            myTransaction = myConn.BeginTransaction()
+            myCommandPDCdelete.Transaction = myTransaction
             myCommandPDCdelete.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             myCommandPDCdelete.Parameters.AddWithValue("@idloan", Loan_ID)
             myCommandPDCdelete.ExecuteNonQuery()
@@ -305,6 +307,8 @@ Partial Public Class frmLoanApplicationStraight2New
                     Me.Validate()
                     myBindingSourcePDC.EndEdit()
                     myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                    myTransaction.Commit()
+                    myTransaction = Nothing
 
                     ' Reloads from the database so the grid shows the rows as stored rather than
                     ' the rows built in memory.
@@ -314,6 +318,7 @@ Partial Public Class frmLoanApplicationStraight2New
             End With
 
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -36,6 +36,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
       Exit Sub
     End If
 
+    Dim myTransaction As MySqlTransaction = Nothing
     Try
       ' A No answer leaves the stored checks untouched, since the delete comes after this prompt.
       If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
@@ -43,9 +44,11 @@ Partial Public Class frmLoanApplicationStraight_CMDM
       End If
       Dim mySqlCommand As New MySqlCommand()
       mySqlCommand.Connection = myConn
+      myTransaction = myConn.BeginTransaction()
+      mySqlCommand.Transaction = myTransaction
       ' Removes every stored check for this loan before the new set is built, so Create PDC
-      ' replaces the checks instead of adding to them. This delete runs by itself, before and
-      ' apart from the Update further down.
+      ' replaces the checks instead of adding to them. This delete runs in one transaction with
+      ' the Update further down, so both are kept or neither is.
       mySqlCommand.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
       mySqlCommand.Parameters.AddWithValue("@idloan", Loan_ID)
       mySqlCommand.ExecuteNonQuery()
@@ -97,12 +100,15 @@ Partial Public Class frmLoanApplicationStraight_CMDM
           Validate()
           myBindingSourcePDC.EndEdit()
           myAdapterPDC.Update(myDataSetPDC.Tables(0))
+          myTransaction.Commit()
+          myTransaction = Nothing
           ' Reloads from the database so the grid shows the rows as stored.
           FillData_PDC()
           RefreshTotals()
         End If
       End With
     Catch ex As Exception
+      If myTransaction IsNot Nothing Then myTransaction.Rollback()
       MsgBox(ex.Message)
     End Try
 

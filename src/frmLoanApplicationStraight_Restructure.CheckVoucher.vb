@@ -579,6 +579,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
 
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.No Then
@@ -588,6 +589,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             'this will delete first all PDC'
             Dim cmd As New MySqlCommand
             cmd.Connection = myConn
+            myTransaction = myConn.BeginTransaction()
+            cmd.Transaction = myTransaction
             cmd.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             cmd.Parameters.AddWithValue("@idloan", CStr(Loan_ID))
             cmd.ExecuteNonQuery()
@@ -649,6 +652,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 Me.Validate()
                 myBindingSourcePDC.EndEdit()
                 myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                myTransaction.Commit()
+                myTransaction = Nothing
 
                 FillData_PDC()
                 RefreshTotals()
@@ -658,6 +663,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             ama_dt = Nothing
 
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
 

@@ -389,6 +389,7 @@ Partial Public Class frmLoanApplicationWithShare
             MsgBox("Invalid number of checks. ", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then
                 Exit Sub
@@ -396,6 +397,8 @@ Partial Public Class frmLoanApplicationWithShare
             'DELETE EXISTING PDC OF THE LOAN
             Dim dtcommand As New MySqlCommand
             dtcommand.Connection = myConn
+            myTransaction = myConn.BeginTransaction()
+            dtcommand.Transaction = myTransaction
             dtcommand.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             dtcommand.Parameters.AddWithValue("@idloan", Loan_ID)
             dtcommand.ExecuteNonQuery()
@@ -461,6 +464,8 @@ Partial Public Class frmLoanApplicationWithShare
                 Me.Validate()
                 myBindingSourcePDC.EndEdit()
                 myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                myTransaction.Commit()
+                myTransaction = Nothing
                 ' Reloads from the database after the save, so the grid shows the stored rows
                 ' rather than the locally built ones.
                 Call FillData_PDC()
@@ -468,6 +473,7 @@ Partial Public Class frmLoanApplicationWithShare
             End If           'END IF VALIDATE THAT AMORTIZATION HAS DATA
             'END ADD NEW
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -342,6 +342,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
 
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
@@ -349,6 +350,8 @@ Partial Public Class frmLoanApplication_NORVEVIA
             'DELETE EXISTING PDC
             Dim myCommand As New MySqlCommand
             myCommand.Connection = myConn
+            myTransaction = myConn.BeginTransaction()
+            myCommand.Transaction = myTransaction
             myCommand.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             myCommand.Parameters.AddWithValue("@idloan", Loan_ID)
             myCommand.ExecuteNonQuery()
@@ -419,6 +422,8 @@ Partial Public Class frmLoanApplication_NORVEVIA
                     Me.Validate()
                     myBindingSourcePDC.EndEdit()
                     myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                    myTransaction.Commit()
+                    myTransaction = Nothing
 
                     ' Reloads from the database so the grid shows the rows as saved.
                     FillData_PDC()
@@ -426,6 +431,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
                 End If
             End With
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
     End Sub

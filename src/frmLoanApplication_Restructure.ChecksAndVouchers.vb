@@ -386,6 +386,7 @@ Partial Public Class frmLoanApplication_Restructure
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
 
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then
@@ -394,9 +395,11 @@ Partial Public Class frmLoanApplication_Restructure
 
             ' All existing PDCs for the loan are removed before generating, so creating PDCs again
             ' replaces them rather than adding to them. The delete runs before any new row is
-            ' built. If generation then fails, the old PDCs are already gone.
+            ' built, in one transaction with their save, so if generation fails the old PDCs stay.
             Dim myCommand As New MySqlCommand
             myCommand.Connection = myConn
+            myTransaction = myConn.BeginTransaction()
+            myCommand.Transaction = myTransaction
             myCommand.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             myCommand.Parameters.AddWithValue("@idloan", Loan_ID)
             myCommand.ExecuteNonQuery()
@@ -473,6 +476,8 @@ Partial Public Class frmLoanApplication_Restructure
                     myBindingSourcePDC.EndEdit()
 
                     myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                    myTransaction.Commit()
+                    myTransaction = Nothing
 
                     ' Reloads from the database so the grid shows the rows as stored.
                     FillData_PDC()
@@ -485,6 +490,7 @@ Partial Public Class frmLoanApplication_Restructure
 
         Catch ex As Exception
 
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
 
         End Try

@@ -320,6 +320,7 @@ Partial Public Class frmLoanApplication_Restructure2
             Exit Sub
         End If
 
+        Dim myTransaction As MySqlTransaction = Nothing
         Try
             If MsgBox("Create PDC. Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Text) = MsgBoxResult.No Then
                 Exit Sub
@@ -329,6 +330,8 @@ Partial Public Class frmLoanApplication_Restructure2
             'DELETE PREVIOUS PDC
             Dim myCommandPrevDelete As New MySqlCommand
             myCommandPrevDelete.Connection = myConn
+            myTransaction = myConn.BeginTransaction()
+            myCommandPrevDelete.Transaction = myTransaction
             myCommandPrevDelete.CommandText = "DELETE FROM pdc WHERE idloan=@idloan"
             myCommandPrevDelete.Parameters.AddWithValue("@idloan", Loan_ID)
             myCommandPrevDelete.ExecuteNonQuery()
@@ -393,6 +396,8 @@ Partial Public Class frmLoanApplication_Restructure2
                 Validate()
                 myBindingSourcePDC.EndEdit()
                 myAdapterPDC.Update(myDataSetPDC.Tables(0))
+                myTransaction.Commit()
+                myTransaction = Nothing
 
                 ' The grid is reloaded from the database after saving, so it shows the stored pdc
                 ' rows.
@@ -404,6 +409,7 @@ Partial Public Class frmLoanApplication_Restructure2
             myDataTable = Nothing
 
         Catch ex As Exception
+            If myTransaction IsNot Nothing Then myTransaction.Rollback()
             MsgBox(ex.Message)
         End Try
     End Sub

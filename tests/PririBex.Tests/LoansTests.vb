@@ -590,7 +590,8 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Create PDC and Add Check on a 12-payment schedule write one check per payment from payment 1,
-    ''' none for 0, and refuse more checks than payments, keeping the checks saved.
+    ''' none for 0, and refuse more checks than payments, keeping the checks saved; a Create PDC that
+    ''' fails on its first check number (past the Integer range) keeps them too.
     ''' </summary>
     <Fact>
     Public Sub PostDatedChecksPayTheScheduledPaymentsAndNoMore()
@@ -601,7 +602,8 @@ Public Class LoansTests
         Try
             For Each caption As String In {"Loan Application - Housing", "Loan Application - DM/CM Straight", "Loan Application - Modified Interest",
                                             "Loan Application - Restructure Straight", "Loan Application - Restructure", "Loan Application - Restructure 2",
-                                            "Loan Application - With Share", "Loan Application - Car", "Loan Application", "Loan Application New"}
+                                            "Loan Application - With Share", "Loan Application - Car", "Loan Application", "Loan Application New",
+                                            "Loan Application - With Benefits Deduction", "Loan Application - ZALVATIA", "Loan Application - ZALVATIA 2"}
                 Dim idloan As Integer = NewLoan(12000D)
                 Dim f As Form = OpenVersion(main, caption)
                 CreateSchedule(f, idloan, False, True)
@@ -615,8 +617,10 @@ Public Class LoansTests
                                              New String() {"ButtonAddCheck_Click", "1", "12 12 1 12 2026-02-05 0 refused"},
                                              New String() {"ButtonCreatePDC_Click", "10", "10 10 1 10 2026-02-05 0"},
                                              New String() {"ButtonAddCheck_Click", "3", "10 10 1 10 2026-02-05 0 refused"},
-                                             New String() {"ButtonAddCheck_Click", "2", "12 12 1 12 2026-02-05 0"}}
+                                             New String() {"ButtonAddCheck_Click", "2", "12 12 1 12 2026-02-05 0"},
+                                             New String() {"ButtonCreatePDC_Click", "10", "12 12 1 12 2026-02-05 0", "3000000000"}}
                     Messages.Clear()
+                    If job.Length > 3 Then CType(Field(f, "TextBoxCheckNumberPDC"), TextBox).Text = job(3)
                     CType(Field(f, "TextBoxNumberCheckToIssue"), TextBox).Text = job(1)
                     Raise(f, job(0))
                     Dim refused As Boolean = MessagesText().Contains("Number of checks is more than amortization.")
