@@ -112,6 +112,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     serviceFee_deducted_advance = 0
                 Else
                     total_loanAmount = Round(LAmount + (LAmount * service_fee_rate), 2)
+                    total_AmortAmount = Round(PrincipalAmount + serviceFee_deducted_advance, 2)
                 End If
             Else
 

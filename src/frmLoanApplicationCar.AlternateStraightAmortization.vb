@@ -128,6 +128,7 @@ Partial Public Class frmLoanApplicationCar
                     service_fee = 0
                 Else
                     amrt_basis = Math.Round(principal + principal * service_fee_rate, 2)
+                    amortization_total = Math.Round(balance + service_fee, 2)
                 End If
             Else
                 ' Interest is only computed for interest type YEAR with term type YEAR, MONTH or DAY.

@@ -136,6 +136,7 @@ Partial Public Class frmLoanApplicationStraight
                     _ServiceFee = 0
                 Else
                     DBalance = Math.Round(DLoanAmount + (DLoanAmount * DServiceFeeP), 2)
+                    _TotalDue3 = Math.Round(DPrincipal + _ServiceFee, 2)
                 End If
 
             Else

@@ -101,6 +101,7 @@ Partial Public Class frmLoanApplicationStraight3
                     total_service_fee = 0
                 Else
                     total_loan_amount = Math.Round(total_loan_amount_to_amortize + (total_loan_amount_to_amortize * service_fee_rate), 2)
+                    total_amort = Math.Round(principal_amort + total_service_fee, 2)
                 End If
 
             Else

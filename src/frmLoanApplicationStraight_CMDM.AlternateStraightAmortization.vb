@@ -106,6 +106,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                     service_fee_amount = 0
                 Else
                     loan_amount = Math.Round(jloan_amount + (jloan_amount * service_fee_rate), 2)
+                    jtotal_amortization = Math.Round(principal_paid + service_fee_amount, 2)
                 End If
 
             Else

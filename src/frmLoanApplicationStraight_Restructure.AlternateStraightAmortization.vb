@@ -101,6 +101,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 service_fee = ServiceFee
                 If variable_IsServiceDeducted = True Then
                     dblTotalLoanAmount = Math.Round(dblLoanAmount1 + dblLoanAmount1 * ServiceFeeRate, 2)
+                    Amortization = Math.Round(Total_Principal + ServiceFee, 2)
                 End If
 
 

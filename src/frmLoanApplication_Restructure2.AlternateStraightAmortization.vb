@@ -130,6 +130,7 @@ Partial Public Class frmLoanApplication_Restructure2
                     Total_ServiceFee = 0
                 Else
                     LoanAmount = Math.Round(noPayments + (noPayments * Service_Fee_Rate), 2)
+                    TotalPrincipal = Math.Round(Principal + Total_ServiceFee, 2)
                 End If
 
             Else

@@ -124,6 +124,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                         ServiceFeeAmount = 0
                     Else
                         TotalLoanAmount = Math.Round(principal + (principal * ServiceFeeRate), 2)
+                        total_amt_to_be_paid = Math.Round(daily_principal_paid + ServiceFeeAmount, 2)
                     End If
 
                     'INTEREST DEDUCTED AS INTERVAL

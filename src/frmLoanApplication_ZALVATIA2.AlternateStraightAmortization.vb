@@ -99,9 +99,10 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 total_service_fee = my_sf_amount
 
                 ' my_sf_amount is zeroed so the rows and the header show no service fee when it is
-                ' not amortized.
+                ' not amortized. An amortized fee is in the opening balance and in each payment.
                 If a_sf_added = False Then my_sf_amount = 0
                 If a_sf_added = True Then total_loan_amount = Math.Round(loanamount + (loanamount * amortzero), 2)
+                If a_sf_added = True Then my_amortization = Math.Round(amortization + my_sf_amount, 2)
             Else
 
                 ' Only the MONTH and DAY term types compute interest here. Any other combination
