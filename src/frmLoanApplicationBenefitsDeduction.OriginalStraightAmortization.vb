@@ -125,6 +125,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     total_service_fee = 0
                 Else
                     balance = Math.Round(pPrincipalAmount + (pPrincipalAmount * service_fee), 2)
+                    total_amount1 = Math.Round(total_principal + total_service_fee, 2)
                 End If
             Else
                 ' This table matches the one above. A change to one mode's formula must be made in

@@ -143,6 +143,7 @@ Partial Public Class frmLoanApplicationHousing
                     service_fee = 0
                 Else
                     new_balance = Math.Round(prev_balance + prev_balance * new_service_rate, 2)
+                    temp_amort = Math.Round(db_amount_pay + service_fee, 2)
                 End If
 
             Else 'NORMAL DEDUCTED PAYMENT

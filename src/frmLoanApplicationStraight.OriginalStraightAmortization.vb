@@ -109,12 +109,13 @@ Partial Public Class frmLoanApplicationStraight
                 service_amount = Round(amortLoanAmount2 * ServicePercent / AmortNumPay, 2)
                 amort_service = service_amount
 
-                ' The service fee joins the rows, the balance and the saved service_fee only when
-                ' amortizing is checked. Otherwise those all get 0.
+                ' The service fee joins the rows, the balance, the saved amortization and the saved
+                ' service_fee only when amortizing is checked. Otherwise the fee is 0 in all of them.
                 If AmortAmorSer = False Then
                     service_amount = 0
                 Else
                     amortLoanAmount = Round(amortLoanAmount2 + (amortLoanAmount2 * ServicePercent), 2)
+                    amort_amount = Round(g_addNewXservce + service_amount, 2)
                 End If
 
             Else

@@ -121,6 +121,7 @@ Partial Public Class frmLoanApplicationStraight3
                     dblServiceFee = 0
                 Else
                     dblBalance = Math.Round(dblAmount + dblAmount * dblServiceFeeRate, 2)
+                    dblTotalAmount = Math.Round(dblPrincipal + dblServiceFee, 2)
                 End If
             Else
                 Select Case ComboBoxModePayment.Text

@@ -107,6 +107,7 @@ Partial Public Class frmLoanApplication_Restructure
                     Ser = 0
                 Else
                     Balance = Math.Round(Loanamount + (Loanamount * serfeerate), 2)
+                    totalamortization = Math.Round(amortprin + Ser, 2)
                 End If
             Else
                 ' Add-on: interest, and the service fee when amortized, are spread over the

@@ -117,6 +117,7 @@ Partial Public Class frmLoanApplication_Restructure2
                         InitialService_Fee = 0
                     Else
                         LoanAMT = Math.Round(amount + amount * ServiceFeeRate, 2)
+                        ApplicationAmortization = Math.Round(PeriodPrincipal + InitialService_Fee, 2)
                     End If
                 Else
                     ' This is the same interest table as the deducted branch. Keep both in step.

@@ -117,6 +117,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 TotalInterest = PerPaymentServiceFee
                 If ServiceFeeAmortize = True Then
                     LoanAmount = Math.Round(OriginalLoanAmount + (OriginalLoanAmount * ServiceFeeRatio), 2)
+                    PerPaymentAmortization = Math.Round(PrincipalAmount + PerPaymentServiceFee, 2)
                 End If
 
                 ' The fee is zeroed after its value has been used, so a fee that is not amortized
