@@ -762,37 +762,6 @@ Public Class TransactionsTests
         AccountPickedForTheFirstLineOnly(Of frmTranSavingsInterest)("SAVINGS INTEREST")
     End Sub
 
-    ''' <summary>A voucher's two saved lines, the first still without an account: the account register picked for it is linked to that line.</summary>
-    Private Shared Sub AccountRegisterPickedForTheFirstLine(ByVal f As Form, ByVal doc_type As String)
-        Dim idgl4 As String = Nothing, client_code As String = Nothing
-        Dim idar As String = NewSavings(0, 0, idgl4, client_code)
-        Try
-            SetLines(f, {New Object() {DBNull.Value, 250, 0}, New Object() {NewAccount("OTHER"), 0, 250}})
-            Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
-            g.CurrentCell = g("debit", 0)
-            OnDialog(Of frmSelectAccountRegister)(Sub(d)
-                                                      PickerList(d)
-                                                      d.TextBoxSearch.Text = client_code
-                                                      CallPrivate(d, "FillData")
-                                                      d.ButtonSelect.PerformClick()
-                                                  End Sub)
-            Raise(f, "ToolStripButtonAccount_Click")
-            Assert.True(idar = CStr(Scalar("SELECT idaccount_register FROM trandet_account WHERE idtrandet=(SELECT MIN(idtrandet) FROM trandet WHERE idtran=@p0)", Field(f, "IDTran"))), doc_type & ": " & MessagesText())
-            Assert.True(1L = CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0 AND credit=250", Field(f, "IDTran"))), doc_type & ": " & MessagesText())
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub PickingAnAccountRegisterForASavedLineLinksThatLine()
-        EnsureAdmin()
-        AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST"), "SAVINGS INTEREST")
-        AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranClosingEntry)("CLOSING ENTRY"), "CLOSING ENTRY")
-        AccountRegisterPickedForTheFirstLine(NewVoucher(Of frmTranZALVATIA)("DM/CM"), "DM/CM")
-        AccountRegisterPickedForTheFirstLine(NewDMCMView(), "DM/CM view")
-    End Sub
-
     ''' <summary>The DM/CM viewer, as a loan application's View Voucher opens it on its (new) voucher.</summary>
     Private Shared Function NewDMCMView() As frmTranZALVATIA_View
         Dim dmcm As frmTranZALVATIA = NewVoucher(Of frmTranZALVATIA)("DM/CM")
@@ -803,7 +772,7 @@ Public Class TransactionsTests
         Return v
     End Function
 
-    ''' <summary>A voucher's three saved lines, two still without an account: the account and the loan picked for those two go to those lines.</summary>
+    ''' <summary>A voucher's four saved lines, three still without an account: the account, the account register and the loan picked for those three go to those lines.</summary>
     Private Shared Sub AccountAndLoanPickedForSavedLines(ByVal f As Form, ByVal doc_type As String)
         Dim loans As String = NewAccount("LOANS"), picked As String = NewAccount("PICKED"), other As String = NewAccount("OTHER")
         Dim code As String = Unique("M")
@@ -812,13 +781,24 @@ Public Class TransactionsTests
         Exec("INSERT INTO loan (idproject, iddoc_num, idclient, idgl4, loan_amount, interest_rate, date_granted, doc_date, posted, released, cancelled, closed) VALUES (@p0,@p1,@p2,@p3,1000,0,CURDATE(),CURDATE(),1,1,0,0)",
              ProjectID, NewDocNumbers("LOAN APPLICATION", 1), idclient, loans)
         Dim idloan As String = CStr(Scalar("SELECT LAST_INSERT_ID()"))
+        Dim idgl4 As String = Nothing, client_code As String = Nothing
+        Dim idar As String = NewSavings(0, 0, idgl4, client_code)
         Try
-            SetLines(f, {New Object() {DBNull.Value, 0, 0}, New Object() {DBNull.Value, 0, 250}, New Object() {other, 250, 0}})
+            SetLines(f, {New Object() {DBNull.Value, 0, 0}, New Object() {DBNull.Value, 0, 250}, New Object() {DBNull.Value, 0, 0}, New Object() {other, 250, 0}})
             Dim g As DataGridView = CType(Field(f, "dgvTranDet"), DataGridView)
             g.CurrentCell = g("debit", 1)
             AnswerPicker(Of frmSelectGL_All)(CStr(Scalar("SELECT gl4_code FROM gl4 WHERE idgl4=@p0", picked)))
             Raise(f, "ToolStripButtonGL_Click")
             Assert.True(2L = CLng(Scalar("SELECT COUNT(DISTINCT idgl4) FROM trandet WHERE idtran=@p0 AND ((idgl4=@p1 AND credit=250) OR (idgl4=@p2 AND debit=250))", Field(f, "IDTran"), picked, other)), doc_type & ": " & MessagesText())
+            g.CurrentCell = g("debit", 2)
+            OnDialog(Of frmSelectAccountRegister)(Sub(d)
+                                                      PickerList(d)
+                                                      d.TextBoxSearch.Text = client_code
+                                                      CallPrivate(d, "FillData")
+                                                      d.ButtonSelect.PerformClick()
+                                                  End Sub)
+            Raise(f, "ToolStripButtonAccount_Click")
+            Assert.True(idar = CStr(Scalar("SELECT idaccount_register FROM trandet_account WHERE idtrandet=(SELECT idtrandet FROM trandet WHERE idtran=@p0 ORDER BY idtrandet LIMIT 2,1)", Field(f, "IDTran"))), doc_type & ": " & MessagesText())
             g.CurrentCell = g("debit", 0)
             OnDialog(Of frmSelectLoanPostedRelease)(Sub(d)
                                                         Raise(d, "frmSelectLoanRelease_Shown")
@@ -834,7 +814,7 @@ Public Class TransactionsTests
     End Sub
 
     <Fact>
-    Public Sub PickingAnAccountOrALoanForASavedLineWritesThatLine()
+    Public Sub PickingAnAccountARegisterOrALoanForASavedLineWritesThatLine()
         EnsureAdmin()
         AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST"), "SAVINGS INTEREST")
         AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranClosingEntry)("CLOSING ENTRY"), "CLOSING ENTRY")
