@@ -118,10 +118,11 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                 'Interest computation 
                 If interest_type = "YEAR" Then
-                    ' Only MONTH and DAY terms set an interest total. YEAR terms, or an
-                    ' interest_type other than YEAR, leave net_proceed at 0.
+                    ' A yearly rate over YEAR, MONTH or DAY terms; any other rate is per term
+                    ' unit.
                     Select Case terms_type
                         Case "YEAR"
+                            net_proceed = Round(LAmount * InterestRate * LoanTerms, 2)
                         Case "MONTH"
                             ' Months become years rounded to 2 places: 18 gives 1.5, 10 gives
                             ' 0.83. At 12% on 10000 over 18 months, interest is 1800. LoanTerms
@@ -133,6 +134,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             LoanTerms = Round(LoanTerms, 0)
                             net_proceed = Round(LAmount * InterestRate * (LoanTerms / 360), 2)
                     End Select
+                Else
+                    net_proceed = Round(LAmount * InterestRate * LoanTerms, 2)
                 End If
 
 

@@ -131,9 +131,7 @@ Partial Public Class frmLoanApplicationCar
                     amortization_total = Math.Round(balance + service_fee, 2)
                 End If
             Else
-                ' Interest is only computed for interest type YEAR with term type YEAR, MONTH or DAY.
-                ' For any other combination balance_temp keeps its initial 0 and every row carries
-                ' no interest.
+                ' A yearly rate over YEAR, MONTH or DAY terms; any other rate is per term unit.
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
@@ -151,6 +149,8 @@ Partial Public Class frmLoanApplicationCar
                             terms = Math.Round(terms, 0)
                             balance_temp = Math.Round(principal * interest_rate * (terms / 360), 2)
                     End Select
+                Else
+                    balance_temp = Math.Round(principal * interest_rate * terms, 2)
                 End If
 
                 ' Math.Round without a mode rounds half to even, so a midpoint such as 0.125

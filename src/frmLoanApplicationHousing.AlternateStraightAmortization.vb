@@ -117,11 +117,13 @@ Partial Public Class frmLoanApplicationHousing
 
                     ' IntRate is annual here. MONTH terms become years rounded to two places, so
                     ' 18 becomes 1.5 and 10 becomes 0.83. DAY terms use a 360-day year. Example:
-                    ' 100,000 at 12% gives 18,000 for 18 months and 3,000 for 90 days. A YEAR
-                    ' term, or an interest_type other than "YEAR", leaves interest at zero.
+                    ' 100,000 at 12% gives 18,000 for 18 months and 3,000 for 90 days. Any other
+                    ' interest_type is a rate per term unit.
                     If interest_type = "YEAR" Then
                         Select Case (terms_type)
                             Case "YEAR"
+
+                                IntDeductAmt = Math.Round(((amount_item_loan * IntRate) * amount_terms), 2)
 
                             Case "MONTH"
 
@@ -134,6 +136,8 @@ Partial Public Class frmLoanApplicationHousing
                                 IntDeductAmt = Math.Round(((amount_item_loan * IntRate) * (amount_terms / 360)), 2)
 
                         End Select
+                    Else
+                        IntDeductAmt = Math.Round(((amount_item_loan * IntRate) * amount_terms), 2)
                     End If
 
                     monthly_interest = Math.Round(IntDeductAmt / amount_payment, 2)

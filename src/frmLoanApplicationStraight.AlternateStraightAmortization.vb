@@ -140,8 +140,8 @@ Partial Public Class frmLoanApplicationStraight
                 End If
 
             Else
-                ' Add-on interest is only computed for a yearly rate with YEAR, MONTH or DAY terms.
-                ' Any other combination leaves DInterest at 0.
+                ' Add-on interest of a yearly rate over YEAR, MONTH or DAY terms; any other rate is
+                ' per term unit.
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
@@ -157,6 +157,8 @@ Partial Public Class frmLoanApplicationStraight
                             ' 300.
                             DInterest = Math.Round(DLoanAmount * DInterestRate * (DTerms / 360), 2)
                     End Select
+                Else
+                    DInterest = Math.Round(DLoanAmount * DInterestRate * DTerms, 2)
                 End If
 
                 ' Each share is rounded to cents. For example, 1800 over 12 payments is 150

@@ -106,12 +106,11 @@ Partial Public Class frmLoanApplicationStraight3
 
             Else
 
-                ' Interest is computed only when interest_type is YEAR and terms_type is MONTH or
-                ' DAY. Otherwise it stays 0.
+                ' A yearly rate over YEAR, MONTH or DAY terms; any other rate is per term unit.
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
-                            'Do nothing
+                            total_loan_amount_with_interest = Math.Round((total_loan_amount_to_amortize * interest_rate * terms), 2)
                         Case "MONTH"
                             ' terms is turned into years here, and the LUMPSUM date step later
                             ' uses this changed value. For example, 7 months gives 0.58 years, and
@@ -125,6 +124,8 @@ Partial Public Class frmLoanApplicationStraight3
                             total_loan_amount_with_interest = Math.Round((total_loan_amount_to_amortize * interest_rate * (terms / 360)), 2)
 
                     End Select
+                Else
+                    total_loan_amount_with_interest = Math.Round((total_loan_amount_to_amortize * interest_rate * terms), 2)
                 End If
 
                 total_interest = Math.Round((total_loan_amount_with_interest / number_payment), 2)

@@ -115,10 +115,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
                 'modified 20150825
                 If interest_type = "YEAR" Then
-                    ' Interest here is computed only when interest_type is YEAR, with the rate
-                    ' taken as annual. MONTH terms become years rounded to 2 places, so 7 months
-                    ' gives 0.58. DAY terms use a 360-day year. With any other interest_type,
-                    ' loan_balance stays 0 and no interest is added.
+                    ' With interest_type YEAR the rate is annual. MONTH terms become years rounded
+                    ' to 2 places, so 7 months gives 0.58. DAY terms use a 360-day year. Any other
+                    ' interest_type is a rate per term unit.
                     Select Case terms_type
                         Case "YEAR"
                             loan_balance = Math.Round(jloan_amount * int_rate * jterms, 2)
@@ -131,6 +130,8 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             jterms = Math.Round(jterms, 0)
                             loan_balance = Math.Round(jloan_amount * int_rate * (jterms / 360), 2)
                     End Select
+                Else
+                    loan_balance = Math.Round(jloan_amount * int_rate * jterms, 2)
                 End If
                 int_paid = Math.Round(loan_balance / jnumber_payment, 2)
                 principal_paid = Math.Round(jloan_amount / jnumber_payment, 2)

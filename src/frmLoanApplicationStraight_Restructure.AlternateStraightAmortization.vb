@@ -128,6 +128,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
 
                     End Select
+                Else
+                    TotalLoanAmount_For_Ins_Interest = Math.Round(dblLoanAmount1 * InterestRate * terms_value, 2)
                 End If
 
                 Total_Interest = Math.Round(TotalLoanAmount_For_Ins_Interest / payment_value, 2)

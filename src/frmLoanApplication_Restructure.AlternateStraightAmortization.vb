@@ -125,12 +125,11 @@ Partial Public Class frmLoanApplication_Restructure
 
             Else
 
-                ' Only the MONTH and DAY term types set TotalInterest here. Any other
-                ' interest_type or terms_type leaves it 0, so the schedule carries no interest.
+                ' A yearly rate over YEAR, MONTH or DAY terms; any other rate is per term unit.
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
-
+                            TotalInterest = Math.Round((principal) * (EarnedInterest) * terms, 2)
                         Case "MONTH"
                             ' terms is overwritten with years rounded to 2 places (18 -> 1.5, 7 ->
                             ' 0.58). The LUMPSUM date step later reads this converted value as a
@@ -143,6 +142,8 @@ Partial Public Class frmLoanApplication_Restructure
                             ' 0.25 = 300.
                             TotalInterest = Math.Round((principal) * (EarnedInterest) * (terms / 360), 2)
                     End Select
+                Else
+                    TotalInterest = Math.Round((principal) * (EarnedInterest) * terms, 2)
                 End If
 
 

@@ -129,12 +129,13 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
                     'INTEREST DEDUCTED AS INTERVAL
                 Else
-                    ' Interest is computed only for a yearly rate with a MONTH or DAY term. Any
-                    ' other combination leaves it at 0, so the schedule carries no interest.
+                    ' A yearly rate over a YEAR, MONTH or DAY term; any other rate is per term
+                    ' unit.
                     Select Case interest_type
                         Case "YEAR"
                             Select Case terms_type
                                 Case "YEAR"
+                                    first_payment_day = Math.Round(principal * interest_rate * term, 2)
                                 Case "MONTH"
                                     ' Months become years at 2 places, e.g. 18 gives 1.5 and
                                     ' 10,000 x 0.12 x 1.5 = 1,800. The term stays overwritten, so
@@ -148,6 +149,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                     first_payment_day = Math.Round(principal * interest_rate * (term / 360), 2)
 
                             End Select
+                        Case Else
+                            first_payment_day = Math.Round(principal * interest_rate * term, 2)
                     End Select
                     ' For example, 1,800 / 12 = 150 per installment.
                     daily_interest_paid = Math.Round(first_payment_day / pay_order_term, 2)

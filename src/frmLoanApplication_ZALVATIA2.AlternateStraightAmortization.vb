@@ -105,12 +105,11 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                 If a_sf_added = True Then my_amortization = Math.Round(amortization + my_sf_amount, 2)
             Else
 
-                ' Only the MONTH and DAY term types compute interest here. Any other combination
-                ' leaves deducted_int at 0.
+                ' A yearly rate over YEAR, MONTH or DAY terms; any other rate is per term unit.
                 If interest_type = "YEAR" Then
                     Select Case terms_type
                         Case "YEAR"
-
+                            deducted_int = Math.Round(loanamount * addon_int * a_terms, 2)
                         Case "MONTH"
                             ' a_terms is overwritten with years, e.g. 7 months becomes 0.58. The
                             ' LUMPSUM date step below adds this converted value as days.
@@ -121,6 +120,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                             deducted_int = Math.Round(loanamount * addon_int * (a_terms / 360), 2)
                     End Select
 
+                Else
+                    deducted_int = Math.Round(loanamount * addon_int * a_terms, 2)
                 End If
 
                 interest_rate = Math.Round(deducted_int / a_no_payment, 2)           'rate per payment
