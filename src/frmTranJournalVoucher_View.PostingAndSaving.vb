@@ -163,6 +163,11 @@ Partial Public Class frmTranJournalVoucher_View
                     For i = 0 To foundRows.Count - 1
                         Dim idtrandetKey As String
                         Dim rowIndex As Integer
+                        ' A line never saved has no idtrandet: it is only deleted from the table.
+                        If IsDBNull(foundRows(i).Item("idtrandet")) = True Then
+                            foundRows(i).Delete()
+                            Continue For
+                        End If
                         idtrandetKey = foundRows(i).Item("idtrandet")
                         ' Find returns -1 when the key is not in the view, and that row is then
                         ' skipped.

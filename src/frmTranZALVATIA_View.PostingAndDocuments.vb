@@ -202,7 +202,12 @@ Partial Public Class frmTranZALVATIA_View
                             ' Lines are removed through the binding source, found by idtrandet.
                             ' Rows already in the database become deletions that the Update calls
                             ' below send. Find returns -1 when no line matches, and that line is
-                            ' then skipped.
+                            ' then skipped. A line never saved has no idtrandet: it is only
+                            ' deleted from the table.
+                            If IsDBNull(DrArray(intx)("idtrandet")) = True Then
+                                DrArray(intx).Delete()
+                                Continue For
+                            End If
                             idtrandet_Rem = DrArray(intx)("idtrandet")
                             Dim RowPos As Integer = myBindingSourceTranDet.Find("idtrandet", idtrandet_Rem)
                             If RowPos >= 0 Then

@@ -211,6 +211,39 @@ Public Class TransactionsTests
         End Try
     End Sub
 
+    ''' <summary>The voucher viewers (DM/CM as a loan opens it, and Journal Voucher's): a blank line
+    ''' added after the balanced lines and not saved is dropped when F5 posts.</summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub VoucherViewPostsWithANewBlankLine(ByVal dmcm As Boolean)
+        EnsureAdmin()
+        Dim cash As String = NewAccount("CASH")
+        Dim income As String = NewAccount("INCOME")
+        Dim f As Form
+        If dmcm Then
+            f = NewDMCMView()
+        Else
+            Dim jv As frmTranJournalVoucher = NewVoucher(Of frmTranJournalVoucher)("JOURNAL VOUCHER")
+            jv.Close()
+            f = New frmTranJournalVoucher_View With {.iddoc_num_pass = Scalar("SELECT iddoc_num FROM tran WHERE idtran=@p0", Field(jv, "IDTran"))}
+            f.Show()
+            Pump(300)
+        End If
+        Try
+            Dim idtran As Integer = CInt(Field(f, "IDTran"))
+            SetLines(f, {New Object() {cash, 100, 0}, New Object() {income, 0, 100}})
+            Raise(f, "ToolStripButtonAddTranDet_Click")
+            MessageAnswer = DialogResult.Yes
+            Messages.Clear()
+            Raise(f, "frmTranCashCollection_KeyDown", New KeyEventArgs(Keys.F5))
+            Assert.True(CBool(Scalar("SELECT posted FROM tran WHERE idtran=@p0", idtran)), MessagesText())
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM trandet WHERE idtran=@p0", idtran)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PrintingAVoucherShowsItsLinesInTheViewer()
         EnsureAdmin()
