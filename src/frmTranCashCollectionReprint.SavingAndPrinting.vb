@@ -34,9 +34,9 @@ Partial Public Class frmTranCashCollectionReprint
             If myDataSetTranDet.HasChanges Then
                 myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                ' A new detail row can still have a null idtrandet after the first update.
-                ' GetLastID supplies the key, which is written into the grid and saved again.
-                ' Find returns only the first such row.
+                ' The insert command brings each new detail row's idtrandet back into its row,
+                ' so none is left null after the first update and Find finds none. Were one
+                ' left, GetLastID would supply its key, written into the grid and saved again.
                 Dim rind As Integer = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
                 If rind >= 0 Then
                     Dim IDTrandet As String = GetLastID()

@@ -202,9 +202,9 @@ Partial Public Class frmTranForwardBalance
                 If myDataSetTranDet.HasChanges Then
                     myAdapterTranDet.Update(myDataSetTranDet.Tables(0))
 
-                    ' A newly inserted line still has no idtrandet locally. The id read back by
-                    ' GetLastID goes into the first such row, and that row is updated again. Only
-                    ' one row per save gets an id this way.
+                    ' The insert command brings each new line's idtrandet back into its row, so
+                    ' no line is left without an id and Find finds none. Were one left, the id read
+                    ' back by GetLastID would go into the first such row, saved again.
                     Dim iFoundTecRow As Integer = myBindingSourceTranDet.Find("idtrandet", DBNull.Value)
                     If iFoundTecRow >= 0 Then
                         Dim idtrandet As String = GetLastID()
