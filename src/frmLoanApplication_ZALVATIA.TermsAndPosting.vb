@@ -204,6 +204,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                         TableLayout_Disable()
                         Me.Cursor = Cursors.Default
                         MsgBox("Post successful.", MsgBoxStyle.Information, Me.Text)
+                    Else
+                        CheckBoxPosted.Checked = False
                     End If
                 End If
             End If

@@ -1101,6 +1101,44 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
+    ''' <summary>
+    ''' Post on a loan that another user deleted: the save fails, and the Posted box is cleared
+    ''' again (it stayed checked, so the next click offered to un-post a loan never posted), on every
+    ''' loan screen.
+    ''' </summary>
+    <Fact>
+    Public Sub PostWhoseSaveFailsLeavesPostedClear()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In MenuItemOf.Keys
+                ' The loan of PostStoresTheLoanAsPosted.
+                Dim code As String = Unique("P")
+                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
+                Dim idloan As Integer = NewLoan(12000D)
+                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=(SELECT MAX(idloan_charges_type) FROM loan_charges_type), interest_rate=12, service_rate=0, service_amount=0, idusers=@p2, " &
+                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, gsUserID)
+                Dim f As Form = OpenVersion(main, caption)
+                CreateSchedule(f, idloan, False, True)
+                CallPrivate(f, "RefreshLoan")
+                CreateAgain(f)
+                Exec("DELETE FROM loan WHERE idloan=@p0", idloan)
+                Messages.Clear()
+                CallPrivate(f, "PostTran")
+                Dim posted As Boolean = CType(Field(f, "CheckBoxPosted"), CheckBox).Checked
+                want.Add(caption & ": posted box False")
+                got.Add(caption & ": posted box " & posted & If(posted, " " & MessagesText(), ""))
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
     <Fact>
     Public Sub ReleaseMonitorReleasesOnlyAPostedLoan()
         EnsureAdmin()
