@@ -57,7 +57,7 @@ Public Class frmDocumentIssuance
         ShowSelectRows_DocType()
         loaded_data = True
         If ListBox1.Items.Count > 0 Then
-            ListBox1.SelectedValue = 0
+            ListBox1.SelectedIndex = 0
             ShowSelectedRows_DocNum()
         Else
             'no available document type

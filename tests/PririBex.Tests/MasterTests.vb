@@ -583,6 +583,9 @@ Public Class MasterTests
         Dim f As frmDocumentIssuance = main.MdiChildren.OfType(Of frmDocumentIssuance)().First()
         Try
             Listed(f.dgvDocNum)
+            ' Opened, the screen has the first document type picked.
+            Dim first As Object = Scalar("SELECT iddoc_type FROM doc_type WHERE doc_type <> 'FB' ORDER BY description LIMIT 1")
+            Assert.Equal(CLng(first), CLng(If(f.ListBox1.SelectedValue, 0)))
             f.ListBox1.SelectedValue = idtype
             f.dgvDocNum.CurrentCell = f.dgvDocNum.Rows(1).Cells("doc_num")
             f.btnDelete.PerformClick()
