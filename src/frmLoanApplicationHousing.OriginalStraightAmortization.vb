@@ -32,6 +32,8 @@ Partial Public Class frmLoanApplicationHousing
             day_pay = prev_date_pay.Day 'day of payment
 
             cmdSchedule.Connection = myConn
+            cmdSchedule.CommandText = "START TRANSACTION"
+            cmdSchedule.ExecuteNonQuery()
 
             'DELETE ALL AMORTIZATION
             cmdSchedule.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -463,6 +465,12 @@ Partial Public Class frmLoanApplicationHousing
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
 
         Catch ex As Exception
+            Try
+                cmdSchedule.CommandText = "ROLLBACK"
+                cmdSchedule.Parameters.Clear()
+                cmdSchedule.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmdSchedule.Dispose()
