@@ -27,10 +27,12 @@ Partial Public Class frmLoanApplicationStraight
             Dim AmortSched As String
 
             cmd.Connection = myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
 
             ' Earlier rows for this loan are removed first, so regenerating doesn't duplicate
             ' pay_order values. This runs before any text box is parsed, so a non-numeric entry
-            ' still leaves the old rows deleted.
+            ' ends in the Catch, which rolls this delete back.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan " & _
                               "AND idproject=@idproject"
             cmd.Parameters.Clear()
@@ -449,8 +451,14 @@ Partial Public Class frmLoanApplicationStraight
             MsgBox("Amortization created successfully.", vbInformation, Me.Text)
 
         Catch ex As Exception
-            ' Parse, date and database errors all end here. Rows already written are not removed
-            ' by this method.
+            ' Parse, date and database errors all end here. The delete and the rows already
+            ' written are rolled back, so the old schedule stays.
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
