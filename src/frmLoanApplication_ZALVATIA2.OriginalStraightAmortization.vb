@@ -23,6 +23,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             PayDayLoanDay = Payment_Date.Day
 
             command.Connection = myConn
+            command.CommandText = "START TRANSACTION"
+            command.ExecuteNonQuery()
             'delete previous amortization and create new
             command.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             ' Existing rows for this loan and project are removed first, so rebuilding the
@@ -440,8 +442,14 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
             MsgBox("Amortization created successfully.", vbInformation, Me.Text)
         Catch ex As Exception
-            ' Non-numeric input fails the implicit conversions above and ends here. Only the
-            ' message is shown.
+            ' Non-numeric input fails the implicit conversions above and ends here. The delete
+            ' and any rows written are rolled back and the message is shown.
+            Try
+                command.CommandText = "ROLLBACK"
+                command.Parameters.Clear()
+                command.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             command.Dispose()
