@@ -48,6 +48,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
             With MySQLCommand
                 .Connection = myConn
+                .CommandText = "START TRANSACTION"
+                .ExecuteNonQuery()
 
                 ' Clears the old schedule first, so running this again replaces the rows instead
                 ' of adding a second set of pay_order values.
@@ -442,8 +444,13 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
-            ' Rows written before a failure are not removed here; the old schedule may already
-            ' have been deleted.
+            ' Rows written before a failure and the delete of the old schedule are rolled back.
+            Try
+                MySQLCommand.CommandText = "ROLLBACK"
+                MySQLCommand.Parameters.Clear()
+                MySQLCommand.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             MySQLCommand.Dispose()

@@ -41,6 +41,8 @@ Partial Public Class frmLoanApplicationCar
             Date_Payment_day = Date_Payment.Day
 
             cmd.Connection = myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             'DELETE PREVIOUS DUE ACCOUNTS
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
@@ -385,6 +387,12 @@ Partial Public Class frmLoanApplicationCar
             DateTimePickerMaturityDate.Value = Date_Payment
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()

@@ -60,6 +60,8 @@ Partial Public Class frmLoanApplicationStraight3
             dblNumberPayment = CDbl(TextBoxNumberPayment.Text)
             blnCheckServiceFee = CheckBoxServiceFeeAmortize.Checked
 
+            amort_comm.CommandText = "START TRANSACTION"
+            amort_comm.ExecuteNonQuery()
             amort_comm.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             amort_comm.Parameters.Clear()
             amort_comm.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -421,6 +423,12 @@ Partial Public Class frmLoanApplicationStraight3
             DateTimePickerMaturityDate.Value = dtePaymentDate
             MsgBox("Amortization created successfully.", vbInformation, Me.Text)
         Catch ex As Exception
+            Try
+                amort_comm.CommandText = "ROLLBACK"
+                amort_comm.Parameters.Clear()
+                amort_comm.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             amort_comm.Dispose()

@@ -64,6 +64,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             Dim AccumulatedInterest As Double = 0.0
             Dim TotalServiceFeeAmt As Double = 0.0
 
+            MyCommand.CommandText = "START TRANSACTION"
+            MyCommand.ExecuteNonQuery()
             MyCommand.Parameters.Clear()
             MyCommand.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             MyCommand.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -391,8 +393,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             DateTimePickerMaturityDate.Value = paymentDate
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
-            ' Only the message is reported; this method issues no ROLLBACK for statements that ran
-            ' before the failure.
+            ' The statements that ran before the failure are rolled back and the message is
+            ' reported.
+            Try
+                MyCommand.CommandText = "ROLLBACK"
+                MyCommand.Parameters.Clear()
+                MyCommand.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             MyCommand.Dispose()

@@ -28,6 +28,8 @@ Partial Public Class frmLoanApplicationWithShare
             day_payment = d_payment.Day
 
             Command.Connection = myConn
+            Command.CommandText = "START TRANSACTION"
+            Command.ExecuteNonQuery()
             ' Existing rows for this loan and project are removed first, so a rerun rewrites the
             ' whole schedule.
             Command.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -37,7 +39,7 @@ Partial Public Class frmLoanApplicationWithShare
             Command.ExecuteNonQuery()
 
             ' Text converts implicitly to Double. Non-numeric input throws and is reported by the
-            ' Catch after the DELETE has already run.
+            ' Catch, which rolls back the DELETE that has already run.
             Dim loan_amount As Double = Me.TextBoxLoanAmount.Text
             Dim total_loan_amount As Double = 0.0
             Dim total_interest As Double = 0.0
@@ -458,6 +460,12 @@ Partial Public Class frmLoanApplicationWithShare
 
 
         Catch ex As Exception
+            Try
+                Command.CommandText = "ROLLBACK"
+                Command.Parameters.Clear()
+                Command.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             Command.Dispose()

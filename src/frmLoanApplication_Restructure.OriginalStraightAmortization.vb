@@ -35,8 +35,10 @@ Partial Public Class frmLoanApplication_Restructure
             ' The delete, every insert, the loan update and the COMMIT all run on the shared
             ' myConn through this one command.
             CMD.Connection = myConn
+            CMD.CommandText = "START TRANSACTION"
+            CMD.ExecuteNonQuery()
             ' The old rows are deleted before any text box is parsed, so a non-numeric entry
-            ' raises only after the delete.
+            ' raises only after the delete, and the Catch rolls the delete back.
             CMD.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             CMD.Parameters.Clear()
             CMD.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -391,6 +393,12 @@ Partial Public Class frmLoanApplication_Restructure
             DateTimePickerMaturityDate.Value = startpayments
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Me.Text)
         Catch ex As Exception
+            Try
+                CMD.CommandText = "ROLLBACK"
+                CMD.Parameters.Clear()
+                CMD.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             CMD.Dispose()

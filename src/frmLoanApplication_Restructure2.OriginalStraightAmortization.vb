@@ -60,6 +60,8 @@ Partial Public Class frmLoanApplication_Restructure2
                 ' The schedule is deleted first so a rerun replaces it instead of adding to it.
                 ' This runs after the text boxes are parsed, so a non-numeric entry that throws
                 ' at CDbl leaves the existing schedule rows in place.
+                .CommandText = "START TRANSACTION"
+                .ExecuteNonQuery()
                 .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@idloan", Loan_ID)
@@ -394,8 +396,8 @@ Partial Public Class frmLoanApplication_Restructure2
                     End If
                 Next
 
-                ' COMMIT applies to whatever transaction is open on myConn. The statements above
-                ' were sent one by one, and nothing here rolls them back on an error.
+                ' COMMIT ends the transaction started before the delete. On an error the Catch
+                ' rolls the statements above back instead.
                 .CommandText = "COMMIT"
                 .Parameters.Clear()
                 .ExecuteNonQuery()
@@ -410,6 +412,12 @@ Partial Public Class frmLoanApplication_Restructure2
 
             End With
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()

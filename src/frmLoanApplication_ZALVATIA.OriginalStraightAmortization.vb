@@ -49,6 +49,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
             d = dateFirstPayment.Day
 
             comPayables.Connection = myConn
+            comPayables.CommandText = "START TRANSACTION"
+            comPayables.ExecuteNonQuery()
             ' Existing rows for this loan are cleared first, so rerunning replaces the schedule
             ' instead of appending to it.
             comPayables.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -469,6 +471,12 @@ Partial Public Class frmLoanApplication_ZALVATIA
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
 
         Catch ex As Exception
+            Try
+                comPayables.CommandText = "ROLLBACK"
+                comPayables.Parameters.Clear()
+                comPayables.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             comPayables.Dispose()
