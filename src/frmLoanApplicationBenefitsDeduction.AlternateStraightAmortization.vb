@@ -24,6 +24,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             day_number = AmortizationDateFirstPayment.Day
 
             cmd.Connection = myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
 
             ' Removes any earlier schedule for this loan and project, so regenerating leaves no
             ' duplicate rows.
@@ -438,8 +440,14 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
-            ' Any failure ends here, including non-numeric text in a CDbl conversion. Rows already
-            ' written are not removed by this handler.
+            ' Any failure ends here, including non-numeric text in a CDbl conversion. The delete
+            ' and the rows already written are rolled back.
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()

@@ -38,6 +38,8 @@ Partial Public Class frmLoanApplicationCar
 
             ' Delete previous data before recalculating
             cmd.Connection = Module1.myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
             ' Rows for this loan and project are deleted first so a recalculation replaces the
             ' schedule instead of adding to it. Loan_ID must already hold the saved loan.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -446,7 +448,13 @@ Partial Public Class frmLoanApplicationCar
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Me.Text)
         Catch ex1 As Exception
-            ' Any error stops the schedule part-way; statements already run are not undone here.
+            ' Any error stops the schedule part-way; statements already run are rolled back here.
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex1.Message)
         Finally
             cmd.Dispose()

@@ -28,6 +28,8 @@ Partial Public Class frmLoanApplicationHousing
                 intDateOfMonth = dtfirstpayment.Day
 
                 cmd.Connection = myConn
+                cmd.CommandText = "START TRANSACTION"
+                cmd.ExecuteNonQuery()
                 ' Clearing first lets a rerun replace the schedule rather than add a second set of
                 ' rows with the same pay_order values.
                 cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -409,6 +411,12 @@ Partial Public Class frmLoanApplicationHousing
 
 
             Catch ex As Exception
+                Try
+                    cmd.CommandText = "ROLLBACK"
+                    cmd.Parameters.Clear()
+                    cmd.ExecuteNonQuery()
+                Catch
+                End Try
                 MsgBox(ex.Message)
 
             Finally

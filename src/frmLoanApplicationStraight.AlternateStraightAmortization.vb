@@ -28,6 +28,8 @@ Partial Public Class frmLoanApplicationStraight
 
 
             cmdCreate.Connection = myConn
+            cmdCreate.CommandText = "START TRANSACTION"
+            cmdCreate.ExecuteNonQuery()
             ' Existing rows are deleted first so that running this again replaces the schedule
             ' instead of adding a second copy.
             cmdCreate.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -448,6 +450,12 @@ Partial Public Class frmLoanApplicationStraight
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
+            Try
+                cmdCreate.CommandText = "ROLLBACK"
+                cmdCreate.Parameters.Clear()
+                cmdCreate.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmdCreate.Dispose()

@@ -161,6 +161,8 @@ Partial Public Class frmLoanApplicationStraight3
             total_loan_amount_due = total_loan_amount
 
             'delete amort
+            cmd1.CommandText = "START TRANSACTION"
+            cmd1.ExecuteNonQuery()
             cmd1.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd1.Parameters.Clear()
             cmd1.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -438,6 +440,12 @@ Partial Public Class frmLoanApplicationStraight3
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
+            Try
+                cmd1.CommandText = "ROLLBACK"
+                cmd1.Parameters.Clear()
+                cmd1.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd1.Dispose()

@@ -21,10 +21,12 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
 
             cmd.Connection = myConn
+            cmd.CommandText = "START TRANSACTION"
+            cmd.ExecuteNonQuery()
 
             ' This clears any previous schedule so the inserts below rebuild it from pay_order 0.
             ' It runs before any input is parsed, so a bad number reaches the Catch after the
-            ' delete.
+            ' delete, and the Catch rolls the delete back.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@idloan", Loan_ID)
@@ -440,6 +442,12 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()

@@ -20,6 +20,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             ' Captured once, so every monthly step returns to this day where the month allows.
             dayOfAmortizationDue = DateFirstPayment.Day
             myCmd.Connection = myConn
+            myCmd.CommandText = "START TRANSACTION"
+            myCmd.ExecuteNonQuery()
 
             ' Clears the previous schedule first, so rebuilding does not leave duplicate pay_order
             ' rows for this loan and project.
@@ -489,6 +491,12 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Me.Text)
 
         Catch ex As Exception
+            Try
+                myCmd.CommandText = "ROLLBACK"
+                myCmd.Parameters.Clear()
+                myCmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             myCmd.Dispose()

@@ -62,6 +62,8 @@ Partial Public Class frmLoanApplication_Restructure2
             Total_Interest = 0
             periodic_servicefee = 0
 
+            xp.CommandText = "START TRANSACTION"
+            xp.ExecuteNonQuery()
             ' Old rows are removed first so a rerun replaces the schedule instead of adding
             ' duplicate pay_order rows. This runs after all input is parsed.
             xp.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -467,6 +469,12 @@ Partial Public Class frmLoanApplication_Restructure2
         Catch ex As Exception
             ' Input that is not a number fails its conversion and ends up here. The cursor is
             ' reset in Finally either way.
+            Try
+                xp.CommandText = "ROLLBACK"
+                xp.Parameters.Clear()
+                xp.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             xp.Dispose()

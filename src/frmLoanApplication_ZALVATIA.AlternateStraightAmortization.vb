@@ -186,6 +186,8 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 ' Kept aside because TotalLoanAmount is reduced as each installment is written.
                 total_loan_amount_display = TotalLoanAmount
 
+                .CommandText = "START TRANSACTION"
+                .ExecuteNonQuery()
                 ' Deleting first lets the schedule be regenerated without piling up rows for the
                 ' same loan and project.
                 .CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -444,7 +446,13 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             MsgBox("Amortization created successfully.", MsgBoxStyle.Information, Text)
         Catch ex As Exception
-            ' Rows written before a failure are not removed here.
+            ' Rows written before a failure and the delete are rolled back here.
+            Try
+                cmd.CommandText = "ROLLBACK"
+                cmd.Parameters.Clear()
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             MsgBox(ex.Message)
         Finally
             cmd.Dispose()
