@@ -13,6 +13,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                     ByVal FirstHalfDate_Str As String, _
                                     ByVal SecondHalfDate_Str As String, ByVal amortization_org As Double)
         Dim mycmd As New MySqlCommand
+        Dim myTrans As MySqlTransaction = Nothing
         Dim amortization As Double
         Dim totalPrincipal As Double = 0.0
         Dim totalInterest As Double = 0.0
@@ -36,6 +37,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             Me.Cursor = Cursors.WaitCursor
             mycmd.Connection = myConn
             Dim serviceFeeEntered As Double = CDbl(TextBoxServiceFeeFixAmt.Text)
+            myTrans = myConn.BeginTransaction()
+            mycmd.Transaction = myTrans
             ' Any earlier schedule for this loan and project is deleted first, so a rerun replaces
             ' it instead of adding a second set of rows.
             mycmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -369,6 +372,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                 Next
             End With
+            myTrans.Commit()
+            myTrans = Nothing
             ' Shows the amount as passed in, without an added-on service fee, while row 0 and the
             ' schedule use the fee-inclusive balance.
             TextBoxTotalLoanAmount.Text = FormatNumber(myLoanAmount, 2, TriState.True, TriState.True)
@@ -385,7 +390,8 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
         Catch ex As Exception
             ' Errors are shown, not rethrown. A failure before the last row is written leaves
-            ' DialogResult unset by this method.
+            ' DialogResult unset by this method and rolls the schedule back.
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             MsgBox(ex.Message + "- Diminishing")
             Exit Sub
         Finally

@@ -17,6 +17,7 @@ Partial Public Class frmLoanApplicationCar
         Dim selected_start_payment_date_in_month As Date
         Dim datLastPayment As Date
         Dim cmd As New MySqlCommand
+        Dim myTrans As MySqlTransaction = Nothing
         Dim myAmortization As Double
         Dim mdTotalInterest As Double
         Dim mdTotalPrincipalCol As Double = 0.0
@@ -37,6 +38,8 @@ Partial Public Class frmLoanApplicationCar
 
             Dim ServiceFeeEntered As Double = CDbl(TextBoxServiceFeeFixAmt.Text)
             cmd.Connection = myConn
+            myTrans = myConn.BeginTransaction()
+            cmd.Transaction = myTrans
             ' Removing the loan's existing rows first means a rerun replaces the schedule instead
             ' of adding a second set of pay_order entries.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -414,6 +417,8 @@ Partial Public Class frmLoanApplicationCar
                 End If
 
             Next
+            myTrans.Commit()
+            myTrans = Nothing
             System.Threading.Thread.CurrentThread.CurrentCulture = mySavedCulture
 
             ' Shows the loan amount as passed in, without any add-on fee. The two payment fields
@@ -432,7 +437,8 @@ Partial Public Class frmLoanApplicationCar
             myAdapterLoan.Update(myDataSetLoan.Tables(0))
         Catch ex As Exception
             ' Any failure, including a bad fee entry or a database error, is shown rather than
-            ' rethrown. Rows written before the failure stay in the table.
+            ' rethrown. Rows written before the failure are rolled back.
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             MsgBox(ex.Message & "- Diminishing")
         Finally
             System.Threading.Thread.CurrentThread.CurrentCulture = mySavedCulture

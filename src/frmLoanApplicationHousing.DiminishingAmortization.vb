@@ -13,6 +13,7 @@ Partial Public Class frmLoanApplicationHousing
                                        ByVal DateGranted As Date, ByVal myTerms As Integer, _
                                        ByVal FirstHalfDate_Str As String, ByVal SecondHalfDate_Str As String, ByVal amortization_org As Double)
         Dim cmd As New MySqlCommand
+        Dim myTrans As MySqlTransaction = Nothing
         Dim i As Integer
         Dim day1stPayment As Integer
         Dim BalanceBegining As Double
@@ -52,6 +53,8 @@ Partial Public Class frmLoanApplicationHousing
             interestX2 = CDbl(TextBoxServiceFeeFixAmt.Text)
 
             cmd.Connection = myConn
+            myTrans = myConn.BeginTransaction()
+            cmd.Transaction = myTrans
             ' The old schedule for this loan and project is removed first, so a rerun replaces the
             ' rows instead of adding a second set.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -365,6 +368,8 @@ Partial Public Class frmLoanApplicationHousing
 
                 End If
             Next
+            myTrans.Commit()
+            myTrans = Nothing
 
             ' Shows the amount requested, without a fee added on.
             TextBoxTotalLoanAmount.Text = FormatNumber(myLoanAmount, 2, True, True)
@@ -384,7 +389,8 @@ Partial Public Class frmLoanApplicationHousing
 
 
         Catch ex As Exception
-            ' Rows written before a failure stay in amort.
+            ' Rows written before a failure are rolled back.
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             MsgBox(ex.Message & "- Diminishing", MsgBoxStyle.OkOnly)
         Finally
             cmd.Dispose()

@@ -11,6 +11,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
     Private Sub CreateAmortizationDiminishing(ByVal myModePayment As String, ByVal FirstPaymentDate As Date, ByVal LoanId As String, ByVal myLoanAmount As Double, ByVal myInterestRate As Double, ByVal DateGranted As Date, ByVal myTerms As Integer, ByVal FirstHalfDate_Str As String, ByVal SecondHalfDate_Str As String, ByVal amortization_org As Double)
 
         Dim cmd As New MySqlCommand
+        Dim myTrans As MySqlTransaction = Nothing
         Dim amortization As Double
         Dim Totalinterest As Double
         Dim SubTotalAmortization As Double = 0
@@ -46,6 +47,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             ' It is read before the existing rows are removed, so such a failure leaves them intact.
             serviceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
 
+            myTrans = myConn.BeginTransaction()
+            cmd.Transaction = myTrans
             ' The schedule is rebuilt from scratch: existing rows for this loan and project are
             ' removed before the new ones are written.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
@@ -415,6 +418,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                     firstRow = False
                 End If
             Next
+            myTrans.Commit()
+            myTrans = Nothing
 
 
             ' Shows the amount passed in, before any add-on fee is included.
@@ -436,6 +441,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
 
         Catch ex As Exception
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             MsgBox(ex.Message + "- Diminishing")
         Finally
             cmd.Dispose()

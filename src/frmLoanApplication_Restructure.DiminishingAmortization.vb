@@ -9,6 +9,7 @@ Partial Public Class frmLoanApplication_Restructure
     ''' </summary>
     Private Sub CreateAmortizationDiminishing(ByVal myModePayment As String, ByVal FirstPaymentDate As Date, ByVal LoanId As String, ByVal myLoanAmount As Double, ByVal myInterestRate As Double, ByVal DateGranted As Date, ByVal myTerms As Integer, ByVal FirstHalfDate_Str As String, ByVal SecondHalfDate_Str As String, ByVal amortization_org As Double)
         Dim command As New MySqlCommand
+        Dim myTrans As MySqlTransaction = Nothing
         Dim myAmort As Double = 0
         Dim myPaymentDate As Date
         Dim myPaymentDay As Integer
@@ -54,10 +55,11 @@ Partial Public Class frmLoanApplication_Restructure
             fixServiceFee = CDbl(TextBoxServiceFeeFixAmt.Text)
 
             'DROP THE CURRENT AMORTIZATION
+            myTrans = myConn.BeginTransaction()
+            command.Transaction = myTrans
             command.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
-            ' The old schedule is removed before any new rows are written, and no transaction
-            ' wraps these commands. An exception later on leaves only the rows inserted up to that
-            ' point.
+            ' The old schedule is removed before any new rows are written, in one transaction
+            ' with them, so an exception later on rolls the delete and the rows back.
             command.ExecuteNonQuery()
 
             Dim payment_order As Integer = 0
@@ -345,6 +347,8 @@ Partial Public Class frmLoanApplication_Restructure
 
                 End If
             Next
+            myTrans.Commit()
+            myTrans = Nothing
 
             'total up the result
             TextBoxTotalLoanAmount.Text = FormatNumber(myLoanAmount, 2, TriState.True, TriState.True)
@@ -360,6 +364,7 @@ Partial Public Class frmLoanApplication_Restructure
             myAdapterLoan.Update(myDataSetLoan.Tables(0))
 
         Catch myerror As Exception
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             ' Errors are shown in a message box and not rethrown; DialogResult is set to OK only
             ' when the last instalment has been written.
             MsgBox(myerror.Message & "- Diminishing")

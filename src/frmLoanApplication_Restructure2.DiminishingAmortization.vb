@@ -13,6 +13,7 @@ Partial Public Class frmLoanApplication_Restructure2
 
         Dim dtPayDate As Date
         Dim cmd As New MySqlCommand
+        Dim myTrans As MySqlTransaction = Nothing
         Dim myAmort As Double
         Dim myAmortPrinc_Tot, myAmortIntr_Tot As Double
         Dim myAmortPrinc As Double
@@ -44,9 +45,11 @@ Partial Public Class frmLoanApplication_Restructure2
             ' run while this loan's existing rows are still in place.
             myServiceFee_org = CDbl(TextBoxServiceFeeFixAmt.Text)
 
+            myTrans = myConn.BeginTransaction()
+            cmd.Transaction = myTrans
             ' Clearing this loan's rows first lets the schedule be rebuilt on every run. Rows are
-            ' then written one statement at a time with no transaction in this method, so an
-            ' exception partway leaves the rows written so far.
+            ' then written in one transaction with the delete, so an exception partway rolls
+            ' them back.
             cmd.CommandText = "DELETE FROM amort WHERE idloan=@idloan AND idproject=@idproject"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@idloan", LoanId)
@@ -428,6 +431,8 @@ Partial Public Class frmLoanApplication_Restructure2
                 End If
 
             Next
+            myTrans.Commit()
+            myTrans = Nothing
 
 
             'if service charge is add on to amortization
@@ -460,8 +465,9 @@ Partial Public Class frmLoanApplication_Restructure2
 
 
         Catch ex As Exception
-            ' Any failure in the schedule lands here, and the message names this routine. Nothing
-            ' already written to the database is undone.
+            ' Any failure in the schedule lands here, and the message names this routine. The
+            ' schedule rows not yet committed are rolled back.
+            If myTrans IsNot Nothing Then myTrans.Rollback()
             MsgBox(ex.Message & "- Diminishing")
         Finally
 
