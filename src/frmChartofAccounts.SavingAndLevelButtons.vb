@@ -198,19 +198,19 @@ Partial Public Class frmChartofAccounts
 
                 Me.myAdapterGL2.Update(Me.myDataSetGL2.Tables(0))
 
-                ' The first Update leaves the new row's id null in the local table. Find returns
-                ' the first such row, so only one new row per level gets an id on each save.
-                a = myBindingSourceGL2.Find("idgl2", DBNull.Value)
-                If a >= 0 Then
-                    Dim last_id As String = GetLastID()
-                    myDataSetGL2.Tables(0).Rows(a)("idgl2") = last_id
+                ' The first Update brings each new row's id back into the local table, but its
+                ' code stays null. Find returns the first such row, and each in turn is given a code.
+                a = myBindingSourceGL2.Find("gl2_code", DBNull.Value)
+                Do While a >= 0
+                    Dim last_id As String = myDataSetGL2.Tables(0).Rows(a)("idgl2").ToString
                     ' A new second-level row's code is set equal to its new id.
                     myDataSetGL2.Tables(0).Rows(a)("gl2_code") = last_id
                     myBindingSourceGL2.EndEdit()
-                    ' The second Update writes the assigned id and code back through the adapter.
+                    ' The second Update writes the assigned code back through the adapter.
                     Me.myAdapterGL2.Update(Me.myDataSetGL2.Tables(0))
 
-                End If
+                    a = myBindingSourceGL2.Find("gl2_code", DBNull.Value)
+                Loop
 
                 SaveDataTable = True
 
@@ -221,15 +221,15 @@ Partial Public Class frmChartofAccounts
 
                 Me.myAdapterGL3.Update(Me.myDataSetGL3.Tables(0))
 
-                a = myBindingSourceGL3.Find("idgl3", DBNull.Value)
-                If a >= 0 Then
-                    Dim last_id As String = GetLastID()
-                    myDataSetGL3.Tables(0).Rows(a)("idgl3") = last_id
+                a = myBindingSourceGL3.Find("gl3_code", DBNull.Value)
+                Do While a >= 0
+                    Dim last_id As String = myDataSetGL3.Tables(0).Rows(a)("idgl3").ToString
                     myDataSetGL3.Tables(0).Rows(a)("gl3_code") = last_id
                     myBindingSourceGL3.EndEdit()
                     Me.myAdapterGL3.Update(Me.myDataSetGL3.Tables(0))
 
-                End If
+                    a = myBindingSourceGL3.Find("gl3_code", DBNull.Value)
+                Loop
                 SaveDataTable = True
             End If
 

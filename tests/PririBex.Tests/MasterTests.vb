@@ -726,16 +726,21 @@ Public Class MasterTests
         Dim f As frmChartofAccounts = main.MdiChildren.OfType(Of frmChartofAccounts)().First()
         Try
             Listed(f.DataGridViewGL2)
-            ' A new second-level account: its title is typed into the title column, which the grid shows.
+            ' Two new second-level accounts, saved at once when the second one's title, typed into the
+            ' title column which the grid shows, is left: each takes its own id as its code.
             Dim title As String = Unique("CURRENT ASSETS ")
-            f.ButtonAdd2ndLevel.PerformClick()
+            Dim other As String = Unique("OTHER ASSETS ")
             Dim grid As DataGridView = f.DataGridViewGL2
+            f.ButtonAdd2ndLevel.PerformClick()
+            grid.CurrentRow.Cells("gl2_name").Value = other
+            f.ButtonAdd2ndLevel.PerformClick()
             Assert.True(grid.Columns("gl2_name").Width > 100)
             grid.CurrentCell = grid.CurrentRow.Cells("gl2_name")
             grid.CurrentCell.Value = title
             Raise(f, "DataGridViewGL2_CellEndEdit", New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, grid.CurrentRow.Index))
             Dim idgl2 As Object = Scalar("SELECT idgl2 FROM gl2 WHERE gl2_name=@p0", title)
             Assert.NotNull(idgl2)
+            Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM gl2 WHERE gl2_name IN (@p0,@p1) AND gl2_code=CAST(idgl2 AS CHAR)", title, other)))
             Exec("INSERT INTO gl3 (idgl2, gl3_code, gl3_code_level, gl3_name) VALUES (@p0, @p1, @p1, 'CASH')", idgl2, Unique("3"))
             Dim idgl3 As Object = Scalar("SELECT LAST_INSERT_ID()")
             For Each name As String In {"CASH ON HAND", "CASH IN BANK"}
