@@ -58,7 +58,7 @@ Partial Public Class frmAdjustmentGenerator
             End If
 
             'Get Regular Transactions per day
-            myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td " & _
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit FROM trandet td " & _
             "LEFT JOIN tran t on t.idtran=td.idtran " & _
             "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " & _
             "WHERE tl.idaccount_register=@idaccount_register " & _
@@ -87,24 +87,27 @@ Partial Public Class frmAdjustmentGenerator
                     debit = 0
                     credit = 0
                     dummy_Average = GetAverageDailyBalance
-                    dummy_daily_Average = 0
-                    NumberDays = 0
+                    ' The opening balance is held from the 1st of the month to the day before the
+                    ' first entry.
+                    NumberDays = DateDiff("d", dFirst_Month_Start_Date, .Rows(0).Item("doc_date")) - 1
+                    dummy_daily_Average = dummy_Average * NumberDays
                     'Previous Month Balance
                     For i As Integer = 0 To .Rows.Count - 1
                         debit = CDbl(.Rows(i).Item("debit"))
                         credit = CDbl(.Rows(i).Item("credit"))
-                        ' The average is taken over the running balance after each posted entry,
-                        ' not over calendar days, and the opening balance itself is not one of the
-                        ' terms. Example: opening 1000, entries +500 then -300 give running
-                        ' balances 1500 and 1200, average 1350.
+                        ' The average is taken over calendar days: the running balance after each
+                        ' entry is held until the next entry's day (0 days for an earlier entry of the
+                        ' same day), the last one to the month end. Example: opening 1000 and +500 on
+                        ' the 31st of a 31-day month give (1000 x 30 + 1500) / 31 = 1016.13.
+                        Dim days As Integer = DateDiff("d", .Rows(i).Item("doc_date"), If(i < .Rows.Count - 1, .Rows(i + 1).Item("doc_date"), DateSerial(Year(FirstMonth_EndDate), Month(FirstMonth_EndDate) + 1, 1)))
                         dummy_Average = dummy_Average + (credit - debit)
-                        ' A running balance below zero is left out of both the sum and the count,
-                        ' but it still carries forward into the following entries.
+                        ' A running balance below zero is left out of both the sum and the day
+                        ' count, but it still carries forward into the following entries.
                         If dummy_Average < 0 Then
                             'Continue To Next Transaction we just want to total positive amount
                         Else
-                            dummy_daily_Average += dummy_Average
-                            NumberDays += 1
+                            dummy_daily_Average += dummy_Average * days
+                            NumberDays += days
                         End If
                     Next
                     If NumberDays > 0 Then
@@ -275,7 +278,7 @@ Partial Public Class frmAdjustmentGenerator
                 Exit Function
             End If
             'Get Regular Transactions per day
-            myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td " & _
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit FROM trandet td " & _
             "LEFT JOIN tran t on t.idtran=td.idtran " & _
             "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " & _
             "WHERE tl.idaccount_register=@idaccount_register " & _
@@ -303,22 +306,23 @@ Partial Public Class frmAdjustmentGenerator
                     debit = 0
                     credit = 0
                     dummy_Average = GetAverageDailyBalance_Quarterly
-                    dummy_daily_Average = 0
-                    NumberDays = 0
+                    NumberDays = DateDiff("d", dFirst_Month_Start_Date, .Rows(0).Item("doc_date")) - 1
+                    dummy_daily_Average = dummy_Average * NumberDays
                     'Previous Month Balance
                     For i As Integer = 0 To .Rows.Count - 1
                         debit = CDbl(.Rows(i).Item("debit"))
                         credit = CDbl(.Rows(i).Item("credit"))
+                        Dim days As Integer = DateDiff("d", .Rows(i).Item("doc_date"), If(i < .Rows.Count - 1, .Rows(i + 1).Item("doc_date"), DateSerial(Year(Quarterly_EndDate), Month(Quarterly_EndDate) + 1, 1)))
                         dummy_Average = dummy_Average + (credit - debit)
                         If dummy_Average < 0 Then
                             'Continue To Next Transaction we just want to total positive amount
                         Else
-                            dummy_daily_Average += dummy_Average
-                            NumberDays += 1
+                            dummy_daily_Average += dummy_Average * days
+                            NumberDays += days
                         End If
                     Next
-                    ' Averaged per posted entry across the whole range, with negative running
-                    ' balances excluded as in the monthly version.
+                    ' Averaged per calendar day across the whole range, to the end of the last
+                    ' month, with negative running balances excluded as in the monthly version.
                     If NumberDays > 0 Then
                         GetAverageDailyBalance_Quarterly = dummy_daily_Average / NumberDays
                     End If

@@ -64,7 +64,7 @@ Partial Public Class frmAdjustmentGenerator3
 
             ' The running balance depends on row order. Entries are replayed by document date,
             ' then by last update, to settle ties within a day.
-            myCommand.CommandText = "SELECT td.credit, td.debit " +
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit " +
                                "FROM trandet td " +
                                "LEFT JOIN tran t on t.idtran=td.idtran " +
                                "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " +
@@ -94,18 +94,23 @@ Partial Public Class frmAdjustmentGenerator3
                 ' The running balance starts from the opening balance, so each entry's balance
                 ' includes everything posted before the month.
                 runningBal_X = GetAverageDailyBalance
-                sumAvgTmp = 0
-                ctr = 0
+                ' The opening balance is held from the 1st of the month to the day before the
+                ' first entry.
+                ctr = DateDiff("d", firstmonth_begDate, drMyAdap.Rows(0)("doc_date")) - 1
+                sumAvgTmp = runningBal_X * ctr
                 For i = 0 To drMyAdap.Rows.Count - 1
                     debit = drMyAdap.Rows(i)("debit")
                     credit = drMyAdap.Rows(i)("credit")
+                    Dim days As Integer = DateDiff("d", drMyAdap.Rows(i)("doc_date"), If(i < drMyAdap.Rows.Count - 1, drMyAdap.Rows(i + 1)("doc_date"), DateSerial(Year(FirstMonth_EndDate), Month(FirstMonth_EndDate) + 1, 1)))
                     runningBal_X += credit - debit
-                    ' Only non-negative running balances are summed and counted. The average is
-                    ' per entry, not per calendar day. For example, opening 1000 with entries +500
-                    ' and -200 gives 1500 and 1300, which averages to 1400.
+                    ' Only non-negative running balances are summed and counted, each for the days
+                    ' it is held: until the next entry's day (0 days for an earlier entry of the same
+                    ' day), the last one to the month end. The average is per calendar day. For
+                    ' example, opening 1000 with +500 on the 31st of a 31-day month gives
+                    ' (1000 x 30 + 1500) / 31 = 1016.13.
                     If runningBal_X >= 0 Then
-                        sumAvgTmp += runningBal_X
-                        ctr += 1
+                        sumAvgTmp += runningBal_X * days
+                        ctr += days
                     End If
                 Next
                 GetAverageDailyBalance = If(ctr > 0, sumAvgTmp / ctr, 0)
@@ -288,7 +293,7 @@ Partial Public Class frmAdjustmentGenerator3
 
             ' Year and month are combined into one month count, so a row matches every month from
             ' @month/@year through @month_end/@year_end, even across a year end.
-            myCommand.CommandText = "SELECT td.credit, td.debit " +
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit " +
                                "FROM trandet td " +
                                "LEFT JOIN tran t on t.idtran=td.idtran " +
                                "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " +
@@ -319,15 +324,17 @@ Partial Public Class frmAdjustmentGenerator3
                 ' The running balance carries across every month in the range. It is not reset at
                 ' each month boundary.
                 runningBal_X = GetAverageDailyBalance_Quarterly
-                sumAvgTmp = 0
-                ctr = 0
+                ctr = DateDiff("d", firstmonth_begDate, drMyAdap.Rows(0)("doc_date")) - 1
+                sumAvgTmp = runningBal_X * ctr
                 For i = 0 To drMyAdap.Rows.Count - 1
                     debit = drMyAdap.Rows(i)("debit")
                     credit = drMyAdap.Rows(i)("credit")
+                    ' The last balance is held to the end of the month of Quarterly_EndDate.
+                    Dim days As Integer = DateDiff("d", drMyAdap.Rows(i)("doc_date"), If(i < drMyAdap.Rows.Count - 1, drMyAdap.Rows(i + 1)("doc_date"), DateSerial(Year(Quarterly_EndDate), Month(Quarterly_EndDate) + 1, 1)))
                     runningBal_X += credit - debit
                     If runningBal_X >= 0 Then
-                        sumAvgTmp += runningBal_X
-                        ctr += 1
+                        sumAvgTmp += runningBal_X * days
+                        ctr += days
                     End If
                 Next
                 GetAverageDailyBalance_Quarterly = If(ctr > 0, sumAvgTmp / ctr, 0)

@@ -74,7 +74,7 @@ Partial Public Class frmAdjustmentGeneratorHome
             ' This takes only entries dated in the calendar month of FirstMonth_EndDate. Ordering
             ' by date and then last_update fixes the sequence in which the running balance is
             ' built.
-            myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@idaccount_register " & _
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@idaccount_register " & _
                                     "AND td.idgl4=@idgl4 " & _
                                     "AND t.posted='1' " & _
                                     "AND month(t.doc_date) ='" & Month(FirstMonth_EndDate) & "' " & _
@@ -91,16 +91,21 @@ Partial Public Class frmAdjustmentGeneratorHome
 
                 RuntotalPreviousMonth = MemberSavingsBeforeFirstMonthBalance
                 FirstMonth_LowestBalance = 0
-                EntryCount = 0
+                ' The opening balance is held from the 1st of the month to the day before the
+                ' first entry.
+                EntryCount = DateDiff("d", DayBeforeDefaultRange, myReader.Rows(0).Item("doc_date")) - 1
+                MemberSavingsFirstMonthBalance = RuntotalPreviousMonth * EntryCount
 
-                ' Each entry counts once, at the balance it leaves, with no weighting by days, and
-                ' the opening balance is not one of the terms. An entry that leaves a negative
-                ' balance is dropped from both the sum and the count, but its amount still carries
-                ' into the running total. For example, an opening balance of 100 with entries +50
-                ' and -30 gives balances 150 and 120, so the average is 135.
+                ' Each entry's balance counts for the days it is held: until the next entry's day
+                ' (0 days for an earlier entry of the same day), the last one to the month end.
+                ' An entry that leaves a negative balance is dropped from both the sum and the day
+                ' count, but its amount still carries into the running total. For example, an
+                ' opening balance of 100 with +50 on the 31st of a 31-day month gives
+                ' (100 x 30 + 150) / 31 = 101.61.
                 For j As Integer = 0 To myReader.Rows.Count - 1
                     debit = myReader.Rows(j).Item("debit")
                     credit = myReader.Rows(j).Item("credit")
+                    Dim days As Integer = DateDiff("d", myReader.Rows(j).Item("doc_date"), If(j < myReader.Rows.Count - 1, myReader.Rows(j + 1).Item("doc_date"), DateSerial(Year(FirstMonth_EndDate), Month(FirstMonth_EndDate) + 1, 1)))
                     RuntotalPreviousMonth += credit - debit
 
                     'check for negative balance
@@ -108,9 +113,9 @@ Partial Public Class frmAdjustmentGeneratorHome
                         Continue For
                     Else
                         'get latest positive balance
-                        MemberSavingsFirstMonthBalance += RuntotalPreviousMonth
+                        MemberSavingsFirstMonthBalance += RuntotalPreviousMonth * days
 
-                        EntryCount += 1
+                        EntryCount += days
                     End If
                 Next
 
@@ -317,7 +322,7 @@ Partial Public Class frmAdjustmentGeneratorHome
             ' through Quarterly_EndDate are taken as one span, even across a year end.
             myCommand.Parameters.AddWithValue("@first_month", Year(FirstMonth_EndDate) * 12 + Month(FirstMonth_EndDate))
             myCommand.Parameters.AddWithValue("@last_month", Year(Quarterly_EndDate) * 12 + Month(Quarterly_EndDate))
-            myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@idaccount_register " & _
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@idaccount_register " & _
                                     "AND td.idgl4=@idgl4 " & _
                                     "AND t.posted='1' " & _
                                     "AND year(t.doc_date)*12+month(t.doc_date) >= @first_month " & _
@@ -332,14 +337,17 @@ Partial Public Class frmAdjustmentGeneratorHome
                 debit = 0
                 credit = 0
 
-                ' The quarter is averaged as one series of entries, not month by month.
+                ' The quarter is averaged as one series of days, not month by month, the last
+                ' balance held to the end of the month of Quarterly_EndDate.
                 RuntotalPreviousMonth = MemberSavingsBeforeFirstMonthBalance
                 FirstMonth_LowestBalance = 0
-                EntryCount = 0
+                EntryCount = DateDiff("d", DayBeforeDefaultRange, myReader.Rows(0).Item("doc_date")) - 1
+                MemberSavingsFirstMonthBalance = RuntotalPreviousMonth * EntryCount
 
                 For j As Integer = 0 To myReader.Rows.Count - 1
                     debit = myReader.Rows(j).Item("debit")
                     credit = myReader.Rows(j).Item("credit")
+                    Dim days As Integer = DateDiff("d", myReader.Rows(j).Item("doc_date"), If(j < myReader.Rows.Count - 1, myReader.Rows(j + 1).Item("doc_date"), DateSerial(Year(Quarterly_EndDate), Month(Quarterly_EndDate) + 1, 1)))
                     RuntotalPreviousMonth += credit - debit
 
                     'check for negative balance
@@ -347,9 +355,9 @@ Partial Public Class frmAdjustmentGeneratorHome
                         Continue For
                     Else
                         'get latest positive balance
-                        MemberSavingsFirstMonthBalance += RuntotalPreviousMonth
+                        MemberSavingsFirstMonthBalance += RuntotalPreviousMonth * days
 
-                        EntryCount += 1
+                        EntryCount += days
                     End If
                 Next
 

@@ -6,9 +6,8 @@ Partial Public Class frmSavingsInterest3
 
 
     ''' <summary>
-    ''' Returns the average of the running balance taken after each posted entry in the month of
-    ''' FirstMonth_EndDate, starting from the balance at the end of the previous month. A
-    ''' non-positive opening balance gives 0.
+    ''' Returns the average daily balance in the month of FirstMonth_EndDate, starting from the
+    ''' balance at the end of the previous month. A non-positive opening balance gives 0.
     ''' </summary>
     Private Function GetAverageDailyBalance(ByVal idaccount_register, ByVal idgl4, ByVal FirstMonth_EndDate) As Double
         Dim Balance As Double = 0.0
@@ -82,7 +81,7 @@ Partial Public Class frmSavingsInterest3
             myCommand.Parameters.AddWithValue("@year", Year(FirstMonth_EndDate))
             ' The order by doc_date and then last_update makes the running balance follow the
             ' order of the entries.
-            myCommand.CommandText = "SELECT td.credit, td.debit " &
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit " &
                                   "FROM trandet td " &
                                   "LEFT JOIN tran t on t.idtran=td.idtran " &
                                   "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " &
@@ -100,21 +99,25 @@ Partial Public Class frmSavingsInterest3
                     Deposit = 0.0
                     Withdrawal = 0.0
                     MonthBalance = Balance
-                    Average = 0.0
-                    Ctr = 0
+                    ' The opening balance is held from the 1st of the month to the day before the
+                    ' first entry.
+                    Ctr = DateDiff("d", FirstMonthEndDate, .Rows(0).Item("doc_date")) - 1
+                    Average = MonthBalance * Ctr
                     For k = 0 To .Rows.Count - 1
                         Deposit = .Rows(k).Item("debit")
                         Withdrawal = .Rows(k).Item("credit")
+                        Dim days As Integer = DateDiff("d", .Rows(k).Item("doc_date"), If(k < .Rows.Count - 1, .Rows(k + 1).Item("doc_date"), DateSerial(Year(FirstMonth_EndDate), Month(FirstMonth_EndDate) + 1, 1)))
                         MonthBalance = MonthBalance + (Withdrawal - Deposit)
-                        ' A running balance below zero is left out of both the sum and the count.
-                        ' The average is taken per qualifying entry, not per calendar day. For
-                        ' example, opening 1000 with +500 then -200 gives 1500 and 1300, which
-                        ' average to 1400.
+                        ' A running balance below zero is left out of both the sum and the day
+                        ' count. Each other one counts for the days it is held: until the next
+                        ' entry's day (0 days for an earlier entry of the same day), the last one to
+                        ' the month end. For example, opening 1000 with +500 on the 31st of a 31-day
+                        ' month gives (1000 x 30 + 1500) / 31 = 1016.13.
                         If MonthBalance < 0 Then
 
                         Else
-                            Average = Average + MonthBalance
-                            Ctr = Ctr + 1
+                            Average = Average + MonthBalance * days
+                            Ctr = Ctr + days
                         End If
 
                     Next
@@ -317,7 +320,7 @@ Partial Public Class frmSavingsInterest3
             myCommand.Parameters.AddWithValue("@firstYear", Year(FirstMonth_EndDate))
             myCommand.Parameters.AddWithValue("@lastMonth", Month(Quarterly_EndDate))
             myCommand.Parameters.AddWithValue("@lastYear", Year(Quarterly_EndDate))
-            myCommand.CommandText = "SELECT td.credit, td.debit " &
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit " &
                                   "FROM trandet td " &
                                   "LEFT JOIN tran t on t.idtran=td.idtran " &
                                   "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " &
@@ -337,17 +340,19 @@ Partial Public Class frmSavingsInterest3
                     ' The running balance carries over across month boundaries and does not reset
                     ' at each month.
                     MonthBalance = Balance
-                    Average = 0.0
-                    Ctr = 0
+                    Ctr = DateDiff("d", FirstMonthEndDate, .Rows(0).Item("doc_date")) - 1
+                    Average = MonthBalance * Ctr
                     For k = 0 To .Rows.Count - 1
                         Deposit = .Rows(k).Item("debit")
                         Withdrawal = .Rows(k).Item("credit")
+                        ' The last balance is held to the end of the month of Quarterly_EndDate.
+                        Dim days As Integer = DateDiff("d", .Rows(k).Item("doc_date"), If(k < .Rows.Count - 1, .Rows(k + 1).Item("doc_date"), DateSerial(Year(Quarterly_EndDate), Month(Quarterly_EndDate) + 1, 1)))
                         MonthBalance = MonthBalance + (Withdrawal - Deposit)
                         If MonthBalance < 0 Then
 
                         Else
-                            Average = Average + MonthBalance
-                            Ctr = Ctr + 1
+                            Average = Average + MonthBalance * days
+                            Ctr = Ctr + days
                         End If
 
                     Next

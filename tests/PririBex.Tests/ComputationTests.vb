@@ -42,6 +42,15 @@ Public Class ComputationTests
             Assert.Equal(34300.0, CDbl(CallPrivate(f, "GetTotalMonthlyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31")))
             Assert.Equal(1106.45, CDbl(CallPrivate(f, "GetAverageDailyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31")))
         End Using
+        ' The other screens' average daily balances: the month, and January to March (20 days at
+        ' 1,000 and 70 at 1,300).
+        For Each f As Form In {New frmAdjustmentGenerator, New frmAdjustmentGeneratorHome, New frmSavingsInterest3}
+            Using f
+                CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+                Assert.Equal(1106.45, CDbl(CallPrivate(f, "GetAverageDailyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31")), 2)
+                Assert.Equal(1233.33, CDbl(CallPrivate(f, "GetAverageDailyBalance_Quarterly", idaccount.ToString(), idgl4.ToString(), "2026-01-31", "2026-03-31")), 2)
+            End Using
+        Next
     End Sub
 
     <Fact>
@@ -574,9 +583,10 @@ Public Class ComputationTests
         Next
 
         Dim main As MDIParent1 = MainWindow()
-        ' Savings Interest and Savings Interest - 2.
+        ' Savings Interest, Savings Interest - 2 and Savings Interest - 3.
         For Each screen As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("SavingsInterestToolStripMenuItem_Click", GetType(frmSavingsInterestNew)),
-                                                             New KeyValuePair(Of String, Type)("SavingsInterest2ToolStripMenuItem_Click", GetType(frmSavingsInterest))}
+                                                             New KeyValuePair(Of String, Type)("SavingsInterest2ToolStripMenuItem_Click", GetType(frmSavingsInterest)),
+                                                             New KeyValuePair(Of String, Type)("SavingsInterest3ToolStripMenuItem_Click", GetType(frmSavingsInterest3))}
             Raise(main, screen.Key)
             Dim f As Form = main.MdiChildren.First(Function(c) c.GetType() Is screen.Value)
             Try
