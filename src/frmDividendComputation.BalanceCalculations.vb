@@ -349,7 +349,7 @@ Partial Public Class frmDividendComputation
     End Function
 
     ''' <summary>
-    ''' This is the mean of the running balances over the month of dAge_Enddate, starting from the
+    ''' This is the average daily balance over the month of dAge_Enddate, starting from the
     ''' previous month-end balance. With no transactions in that month it returns the opening
     ''' balance.
     ''' </summary>
@@ -396,7 +396,7 @@ Partial Public Class frmDividendComputation
                 Exit Function
             End If
             'get the balance per transaction per day
-            myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td " & _
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit FROM trandet td " & _
                       "LEFT JOIN tran t on t.idtran=td.idtran " & _
                       "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " & _
                       "WHERE tl.idaccount_register=@idaccount_register " & _
@@ -420,26 +420,29 @@ Partial Public Class frmDividendComputation
                     dDebit = 0
                     dCredit = 0
                     dBalance = GetAverageDailyBalance
-                    dAverage = 0
-                    iDays = 0
+                    ' The opening balance is held from the 1st of the month to the day before the
+                    ' first line.
+                    iDays = DateDiff("d", dCutdate, .Rows(0).Item("doc_date")) - 1
+                    dAverage = dBalance * iDays
 
                     For i = 0 To .Rows.Count - 1
                         dDebit = CDbl(.Rows(i).Item("debit"))
                         dCredit = CDbl(.Rows(i).Item("credit"))
+                        Dim days As Integer = DateDiff("d", .Rows(i).Item("doc_date"), If(i < .Rows.Count - 1, .Rows(i + 1).Item("doc_date"), DateSerial(Year(dAge_Enddate), Month(dAge_Enddate) + 1, 1)))
                         dBalance = dBalance + (dCredit - dDebit)
                         ' A negative running balance is still carried forward to later lines, but
                         ' it is neither added to the sum nor counted in iDays.
                         If dBalance >= 0 Then
-                            dAverage = dAverage + dBalance
-                            iDays = iDays + 1
+                            dAverage = dAverage + dBalance * days
+                            iDays = iDays + days
                         Else
                             Continue For
                         End If
                     Next
-                    ' The result is the mean of the running balances after each transaction line,
-                    ' not per calendar day, and the opening balance itself is not counted.
-                    ' Example: opening 1,000, then +200 and -500 gives 1,200 and 700, so the
-                    ' average is 950.
+                    ' The result is the average per calendar day: each running balance counts for
+                    ' the days it is held, until the next line's day (0 days for an earlier line of
+                    ' the same day), the last one to the month end. Example: opening 1,000 and
+                    ' +500 on the 31st of a 31-day month give (1,000 x 30 + 1,500) / 31 = 1,016.13.
                     GetAverageDailyBalance = dAverage / iDays
                 End If
             End With

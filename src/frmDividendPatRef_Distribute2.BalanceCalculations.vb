@@ -131,9 +131,8 @@ Partial Public Class frmDividendPatRef_Distribute2
     End Function
 
     ''' <summary>
-    ''' Returns the mean of the running balances after each posted row across the range from
-    ''' FirstMonth_EndDate to Quarterly_EndDate, starting from the opening balance of the first
-    ''' month.
+    ''' Returns the average daily balance across the months from FirstMonth_EndDate to
+    ''' Quarterly_EndDate, starting from the opening balance of the first month.
     ''' </summary>
     Private Function GetAverageDailyBalance_Quarterly(ByVal idaccount_register, ByVal idgl4, ByVal FirstMonth_EndDate, ByVal Quarterly_EndDate) As Double
 
@@ -185,7 +184,7 @@ Partial Public Class frmDividendPatRef_Distribute2
             myCommand.Parameters.AddWithValue("@prmLastYear", Year(Quarterly_EndDate))
             ' Months and years are combined into one month count, so the range may cross a year
             ' end.
-            myCommand.CommandText = "SELECT td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran " & _
+            myCommand.CommandText = "SELECT t.doc_date, td.credit, td.debit FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran " & _
                                        "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet WHERE tl.idaccount_register=@prmIdAccountRegister " & _
                                        "AND td.idgl4=@prmIdGl4 " & _
                                        "AND t.posted='1' " & _
@@ -201,24 +200,29 @@ Partial Public Class frmDividendPatRef_Distribute2
                     Dim credit As Double = 0
                     ' The running balance starts from the opening balance worked out above.
                     Dim bal2 As Double = GetAverageDailyBalance_Quarterly
-                    average_total = 0
-                    day_total = 0
+                    ' The opening balance is held from the 1st of the first month to the day before
+                    ' the first row.
+                    day_total = DateDiff("d", Temp_EndDate, .Rows(0).Item("doc_date")) - 1
+                    average_total = bal2 * day_total
 
                     For ii As Integer = 0 To .Rows.Count - 1
                         debit = CDbl(.Rows(ii).Item("debit"))
                         credit = CDbl(.Rows(ii).Item("credit"))
+                        Dim days As Integer = DateDiff("d", .Rows(ii).Item("doc_date"), If(ii < .Rows.Count - 1, .Rows(ii + 1).Item("doc_date"), DateSerial(Year(Quarterly_EndDate), Month(Quarterly_EndDate) + 1, 1)))
 
                         bal2 += credit - debit
 
-                        ' Each row with a non-negative balance counts as one entry, whatever the
-                        ' number of days between rows. The opening balance itself is not averaged.
-                        ' Example: opening 1000 with +200 and -500 gives (1200 + 700) / 2 = 950.
+                        ' Each row with a non-negative balance counts for the days it is held:
+                        ' until the next row's day (0 days for an earlier row of the same day), the
+                        ' last one to the end of the month of Quarterly_EndDate. Example: opening
+                        ' 1000 with +500 on 31 March, January to March: (1000 x 89 + 1500) / 90 =
+                        ' 1005.56.
                         If bal2 < 0 Then
                             Continue For
                         Else
-                            average_total = average_total + bal2
+                            average_total = average_total + bal2 * days
 
-                            day_total = day_total + 1
+                            day_total = day_total + days
                         End If
 
 

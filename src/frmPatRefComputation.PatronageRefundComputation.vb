@@ -490,11 +490,11 @@ Pen:
     End Function
 
     ''' <summary>
-    ''' Averages the running balance after each posted transaction in the month of dAge_Enddate,
-    ''' starting from the balance at the end of the previous month. It counts transactions, not
-    ''' days. For example, an opening of 1,000 followed by +200 and -500 gives 1,200 and 700,
-    ''' averaging 950. It uses the class-level myCommand and myAdapter, so myCommand must already
-    ''' have its connection set.
+    ''' Averages the daily balance in the month of dAge_Enddate, starting from the balance at the
+    ''' end of the previous month: each running balance counts for the days it is held. For
+    ''' example, an opening of 1,000 and +500 on the 31st of a 31-day month give
+    ''' (1,000 x 30 + 1,500) / 31 = 1,016.13. It uses the class-level myCommand and myAdapter, so
+    ''' myCommand must already have its connection set.
     ''' </summary>
     Private Function GetAverageDailyBalance(idaccount_register, idgl4, dAge_Enddate, cur_row) As Double
         Dim afactor As Double
@@ -575,7 +575,7 @@ Pen:
             ' Ordering by date and then last_update fixes the sequence in which the running
             ' balance is built.
             myCommand.CommandText = "SELECT " &
-                                    "td.credit, td.debit " &
+                                    "t.doc_date, td.credit, td.debit " &
                                     "FROM trandet td " &
                                     "LEFT JOIN tran t on t.idtran=td.idtran " &
                                     "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " &
@@ -600,23 +600,27 @@ Pen:
                     aDebit = 0
                     aCredit = 0
                     afactor = function_amount
-                    totalThisYear = 0
-
-                    dayprev_count = 0
+                    ' The opening balance is held from the 1st of the month to the day before the
+                    ' first transaction.
+                    dayprev_count = DateDiff("d", dateprev, .Rows(0)("doc_date")) - 1
+                    totalThisYear = afactor * dayprev_count
 
                     For afactor_count = 0 To .Rows.Count - 1 Step 1
 
                         aDebit = .Rows(afactor_count)("debit")
                         aCredit = .Rows(afactor_count)("credit")
+                        ' Each running balance is held until the next transaction's day (0 days for
+                        ' an earlier one of the same day), the last one to the month end.
+                        Dim days As Integer = DateDiff("d", .Rows(afactor_count)("doc_date"), If(afactor_count < .Rows.Count - 1, .Rows(afactor_count + 1)("doc_date"), DateSerial(Year(dAge_Enddate), Month(dAge_Enddate) + 1, 1)))
 
                         afactor = afactor + (aCredit - aDebit)
-                        ' Negative running balances are left out of both the sum and the count,
+                        ' Negative running balances are left out of both the sum and the day count,
                         ' yet they still carry into later balances.
                         If afactor < 0 Then
                             Continue For
                         End If
-                        totalThisYear = totalThisYear + afactor
-                        dayprev_count = dayprev_count + 1
+                        totalThisYear = totalThisYear + afactor * days
+                        dayprev_count = dayprev_count + days
 
                     Next afactor_count
 

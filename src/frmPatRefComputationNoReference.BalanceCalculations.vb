@@ -131,7 +131,7 @@ Partial Public Class frmPatRefComputationNoReference
                 .Parameters.Clear()
                 ' The filter takes the whole calendar month of dAge_Enddate, so lines dated after
                 ' dAge_Enddate in that month are read too.
-                .CommandText = "SELECT td.credit, td.debit " & _
+                .CommandText = "SELECT t.doc_date, td.credit, td.debit " & _
                             "FROM trandet td LEFT JOIN tran t on t.idtran=td.idtran " & _
                             "LEFT JOIN trandet_account tl on tl.idtrandet=td.idtrandet " & _
                             "WHERE tl.idaccount_register=@idaccount_register " & _
@@ -157,24 +157,28 @@ Partial Public Class frmPatRefComputationNoReference
                         Dim credit As Double = 0
                         Dim x As Integer
                         Dim temp_account_balance As Double = account_balance
-                        Dim total_sum As Double = 0
-                        total_days = 0
+                        ' The opening balance is held from the 1st of the month to the day before
+                        ' the first line.
+                        total_days = DateDiff("d", begin_date, .Rows(0).Item("doc_date")) - 1
+                        Dim total_sum As Double = temp_account_balance * total_days
 
                         For x = 0 To .Rows.Count - 1
                             debit = .Rows(x).Item("debit")
                             credit = .Rows(x).Item("credit")
+                            Dim days As Integer = DateDiff("d", .Rows(x).Item("doc_date"), If(x < .Rows.Count - 1, .Rows(x + 1).Item("doc_date"), DateSerial(Year(dAge_Enddate), Month(dAge_Enddate) + 1, 1)))
                             temp_account_balance += (credit - debit)
                             ' A running balance below zero is left out of both the sum and the
-                            ' count. Overdrawn moments neither lower the average nor add a sample.
+                            ' day count. Overdrawn days neither lower the average nor add a sample.
                             If temp_account_balance < 0 Then Continue For
-                            total_sum += temp_account_balance
-                            total_days += 1
+                            total_sum += temp_account_balance * days
+                            total_days += days
                         Next
 
-                        ' This averages the running balance after each posted line, not per
-                        ' calendar day. The opening balance itself is not one of the samples. With
-                        ' an opening balance of 100 and lines of +50 and -30, the samples are 150
-                        ' and 120, so the result is 135.
+                        ' This averages the balance per calendar day: each running balance counts
+                        ' for the days it is held, until the next line's day (0 days for an earlier
+                        ' line of the same day), the last one to the month end. With an opening
+                        ' balance of 100 and +50 on the 31st of a 31-day month, the result is
+                        ' (100 x 30 + 150) / 31 = 101.61.
                         If total_days > 0 Then account_balance = total_sum / total_days
 
                     End If

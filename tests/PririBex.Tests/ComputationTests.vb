@@ -51,6 +51,18 @@ Public Class ComputationTests
                 Assert.Equal(1233.33, CDbl(CallPrivate(f, "GetAverageDailyBalance_Quarterly", idaccount.ToString(), idgl4.ToString(), "2026-01-31", "2026-03-31")), 2)
             End Using
         Next
+        ' The dividend and patronage refund screens': January to March on the distribution, the month
+        ' on the computations.
+        Using f As New frmDividendPatRef_Distribute2
+            CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+            Assert.Equal(1233.33, CDbl(CallPrivate(f, "GetAverageDailyBalance_Quarterly", idaccount.ToString(), idgl4.ToString(), "2026-01-31", "2026-03-31")), 2)
+        End Using
+        For Each f As Form In {New frmDividendComputation, New frmPatRefComputation, New frmPatRefComputationNoReference}
+            Using f
+                CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+                Assert.Equal(1106.45, CDbl(CallPrivate(f, "GetAverageDailyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31", 0)), 2)
+            End Using
+        Next
     End Sub
 
     <Fact>
