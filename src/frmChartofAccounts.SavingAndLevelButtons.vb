@@ -242,17 +242,17 @@ Partial Public Class frmChartofAccounts
 
                 code_log = "UPDATE"
 
+                ' The Update brings each new row's own id back into it, so the first new row is
+                ' found by its still-null id before it.
+                a = myBindingSourceGL4.Find("idgl4", DBNull.Value)
+                Dim newrow As DataRow = If(a >= 0, CType(myBindingSourceGL4(a), DataRowView).Row, Nothing)
+
                 Me.myAdapterGL4.Update(Me.myDataSetGL4.Tables(0))
 
-                a = myBindingSourceGL4.Find("idgl4", DBNull.Value)
                 If a >= 0 Then
-                    Dim newrow As DataRow = CType(myBindingSourceGL4(a), DataRowView).Row
-
                     code = newrow("gl4_code").ToString & ""
                     desc = newrow("gl4_name").ToString & ""
                     code_log = "ADD"
-                    Dim last_id As String = GetLastID()
-                    newrow("idgl4") = last_id
                     newrow("date_created") = GetServerDate()
                     myBindingSourceGL4.EndEdit()
                     Me.myAdapterGL4.Update(Me.myDataSetGL4.Tables(0))

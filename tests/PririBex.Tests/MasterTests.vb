@@ -763,6 +763,14 @@ Public Class MasterTests
             CallPrivate(details, "OnCellContentClick", New DataGridViewCellEventArgs(details.Columns("debit").Index, 1))
             details.CurrentCell = details.Rows(1).Cells("gl4_name")
             Assert.False(CBool(Scalar("SELECT debit FROM gl4 WHERE idgl3=@p0 AND gl4_name='CASH IN BANK'", idgl3)))
+            ' A new detailed account, saved when its name is left, is logged as an ADD of its own code.
+            Dim code As String = Unique("4")
+            f.ButtonAddDetails.PerformClick()
+            details.CurrentRow.Cells("gl4_code").Value = code
+            details.CurrentCell = details.CurrentRow.Cells("gl4_name")
+            details.CurrentCell.Value = "PETTY CASH"
+            Raise(f, "DataGridViewGL4_CellEndEdit", New DataGridViewCellEventArgs(details.CurrentCell.ColumnIndex, details.CurrentRow.Index))
+            Assert.Equal("ADD", CStr(Scalar("SELECT user_activity FROM audit_trail WHERE section='CHART' AND description=@p0", code & " - PETTY CASH")))
         Finally
             f.Close()
         End Try
