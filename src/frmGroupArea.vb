@@ -204,9 +204,10 @@ Public Class frmGroupArea
 
                 If Me.myDataSet.HasChanges Then
                     Me.myAdapter.Update(Me.myDataSet.Tables(0))
-                    ' Rows added on this form keep a null idgroup_area until saved. After Update,
-                    ' the first such row gets the key from GetLastID so later edits of it find the
-                    ' database row. Find returns -1 when there is none.
+                    ' Rows added on this form keep a null idgroup_area until saved. The insert
+                    ' command brings each new row's idgroup_area back into its row, so no row is left
+                    ' without a key and Find finds none. Were one left, the key from GetLastID would
+                    ' go into the first such row, so later edits of it find the database row.
                     Dim i As Integer = Me.myBindingSource.Find("idgroup_area", DBNull.Value)
                     If i >= 0 Then
                         Dim myid As String = GetLastID()
