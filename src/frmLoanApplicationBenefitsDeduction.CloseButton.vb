@@ -19,6 +19,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             ' Releases the reserved document number so it can be selected again. A cancel that
             ' skipped this step would leave the number reserved.
             DocumentUnUsed(iddoc_num)
+            Loan_ID = Loan_ID_BeforeAdd
             ' Discards the unsaved edits by reloading the loan, after the number is released.
             RefreshLoan()
             TableLayout_Enable()

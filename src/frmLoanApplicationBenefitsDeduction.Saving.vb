@@ -365,6 +365,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                 doc_date = GetServerDate()
 
+                ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+                If Me.btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+                Loan_ID = 0
                 'insert data
                 Me.myDataSetLoan.Tables(0).Clear()
                 Dim myDataRow As DataRow = Me.myDataSetLoan.Tables(0).NewRow

@@ -80,6 +80,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
     ''' 2,147,483,647.
     ''' </summary>
     Dim Client_ID, Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
     Dim StartingNumber_iddoc_num As String
 
 End Class

@@ -114,6 +114,7 @@ Partial Public Class frmLoanApplicationCar
             ' The number is released before RefreshLoan reloads the data set, because the reload
             ' would replace the row that holds it.
             DocumentUnUsed(doc_num)
+            Loan_ID = Loan_ID_BeforeAdd
             RefreshLoan()
             TableLayout_Enable()
         Else

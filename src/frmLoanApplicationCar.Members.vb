@@ -1058,6 +1058,9 @@ Partial Public Class frmLoanApplicationCar
 
             current_date = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The loan table is kept to exactly one row, because the rest of the form reads
             ' Rows(0).
             myDataSetLoan.Tables(0).Clear()

@@ -34,6 +34,7 @@ Partial Public Class frmLoanApplicationCar
     ''' </summary>
     Private Client_ID As Integer
     Private Loan_ID As Integer
+    Private Loan_ID_BeforeAdd As Integer
 
     ''' <summary>
     ''' Held as text. If compared or sorted as strings, "10" orders before "9".

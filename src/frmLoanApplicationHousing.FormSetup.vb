@@ -124,6 +124,7 @@ Partial Public Class frmLoanApplicationHousing
             DocumentUnUsed(iddoc_num)
 
 
+            Loan_ID = Loan_ID_BeforeAdd
             ' Reload and re-enable the layout only after the number has been handed back, leaving
             ' the screen in browse state.
             RefreshLoan()

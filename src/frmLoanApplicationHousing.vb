@@ -51,6 +51,7 @@ Partial Public Class frmLoanApplicationHousing
     ''' </summary>
     Dim Client_ID As Integer
     Dim Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
 
 
     'select document number

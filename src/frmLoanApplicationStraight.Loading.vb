@@ -15,6 +15,7 @@ Partial Public Class frmLoanApplicationStraight
             ' here and the catch-less handler lets it escape.
             Dim iddoc_num As String = myDataSetLoan.Tables(0).Rows(0).Item("iddoc_num")
             DocumentUnUsed(iddoc_num)
+            Loan_ID = Loan_ID_BeforeAdd
             RefreshLoan()
             TableLayout_Enable()
         Else

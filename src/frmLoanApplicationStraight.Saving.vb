@@ -340,6 +340,9 @@ Partial Public Class frmLoanApplicationStraight
             ' The server date is used rather than the local clock; one value fills date_created,
             ' date_granted, first_paydate and maturity.
             Dim date_created As Date = GetServerDate()
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The table is cleared first so that Rows(0) is always the new loan; SelectClient,
             ' SaveDataTable and ButtonDelete_Click all read or write Rows(0) only.
             myDataSetLoan.Tables(0).Clear()

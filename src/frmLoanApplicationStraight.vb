@@ -21,6 +21,7 @@ Partial Public Class frmLoanApplicationStraight
 
     Dim Client_ID As Integer
     Dim Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
 
     ''' <summary>
     ''' This value is held as a String and starts as Nothing.

@@ -90,6 +90,7 @@ Partial Public Class frmLoanApplicationStraight2
             ' Releasing the reserved document number lets a later entry reuse it instead of
             ' leaving a gap in the sequence.
             DocumentUnUsed(data_num)
+            Loan_ID = Loan_ID_BeforeAdd
             RefreshLoan()
             ' The layout is re-enabled only after the refresh, so the user never edits a
             ' half-reloaded record.

@@ -133,6 +133,9 @@ Partial Public Class frmLoanApplicationStraight2
             Dim dDate As Date
             dDate = Me.DateTimePickerDocDate.Value
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The table is cleared first, so the new loan is the only row and Rows(0) refers to it
             ' everywhere else.
             myDataSetLoan.Tables(0).Clear()
@@ -254,6 +257,9 @@ Partial Public Class frmLoanApplicationStraight2
             sName = doc_num_pass
             dDate = Me.DateTimePickerDocDate.Value
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             myDataSetLoan.Tables(0).Clear()
             Dim drNewRow As System.Data.DataRow = Me.myDataSetLoan.Tables(0).NewRow
             drNewRow("idproject") = ProjectID

@@ -48,6 +48,7 @@ Partial Public Class frmLoanApplicationStraight2
 
     Dim Client_ID As Integer
     Dim Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
 
     'Forms
 

@@ -142,6 +142,7 @@ Partial Public Class frmLoanApplicationStraight2New
             ' form.
             Dim iddoc_num As String = myDataSetLoan.Tables(0).Rows(0)("iddoc_num")
             DocumentUnUsed(iddoc_num)
+            Loan_ID = Loan_ID_BeforeAdd
             RefreshLoan()
             TableLayout_Enable()
         Else

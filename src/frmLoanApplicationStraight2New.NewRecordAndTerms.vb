@@ -76,6 +76,9 @@ Partial Public Class frmLoanApplicationStraight2New
 
             value_date = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The table is cleared so it holds only the new row. Later code reads Rows(0) as the
             ' current loan.
             myDataSetLoan.Tables(0).Clear()

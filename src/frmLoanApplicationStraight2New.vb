@@ -40,6 +40,7 @@ Partial Public Class frmLoanApplicationStraight2New
     ''' </summary>
     Dim Client_ID As String
     Dim Loan_ID As String
+    Dim Loan_ID_BeforeAdd As String
     Dim StartingNumber_iddoc_num As String
     'CheckPreviousRow
     'PDC

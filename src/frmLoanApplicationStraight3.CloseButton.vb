@@ -14,6 +14,7 @@ Partial Public Class frmLoanApplicationStraight3
             Dim iddocnumled As String = myDataSetLoan.Tables(0).Rows(0)("iddoc_num")
             ' Frees the reserved number so a later application can take it.
             DocumentUnUsed(iddocnumled)
+            Loan_ID = Loan_ID_BeforeAdd
             ' Reloads the loan list so the cancelled application's data is replaced by the stored
             ' list.
             RefreshLoan()

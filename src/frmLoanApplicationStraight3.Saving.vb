@@ -337,6 +337,9 @@ Partial Public Class frmLoanApplicationStraight3
             'document date
             Dim sdate As Date = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             'clear dataset
             myDataSetLoan.Tables(0).Clear()
 

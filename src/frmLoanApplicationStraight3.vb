@@ -71,6 +71,7 @@ Partial Public Class frmLoanApplicationStraight3
     ''' </summary>
     Private Client_ID As Integer
     Private Loan_ID As Integer
+    Private Loan_ID_BeforeAdd As Integer
 
     ''' <summary>
     ''' Held as a String, and Nothing until assigned.

@@ -24,6 +24,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
             ' entry.
             DocumentUnUsed(dockno)
 
+            Loan_ID = Loan_ID_BeforeAdd
             ' Runs after the release, so the number is read from the row that was loaded for the
             ' entry being cancelled.
             RefreshLoan()

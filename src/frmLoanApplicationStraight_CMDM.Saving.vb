@@ -303,6 +303,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
                 Dim Svrdate As Date = GetServerDate()
 
+                ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+                If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+                Loan_ID = 0
                 'Create new DataRow
                 myDataSetLoan.Tables(0).Clear()
                 ' The table was cleared just above, dropping any unsaved loan row without a

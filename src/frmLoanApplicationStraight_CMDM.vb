@@ -76,6 +76,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
     ''' </summary>
     Dim Client_ID As Integer
     Dim Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
     ''' <summary>
     ''' StartingNumber_iddoc_num, like CV_iddoc_num below, is a String, not an Integer. It stays
     ''' Nothing until assigned, and numeric use needs an explicit conversion.

@@ -21,6 +21,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
             DocumentNumber = CStr(myDataSetLoan.Tables(0).Rows(0)("iddoc_num"))
             ' Gives back the document number reserved for the cancelled entry.
             Call DocumentUnUsed(DocumentNumber)
+            Loan_ID = Loan_ID_BeforeAdd
             Call RefreshLoan()
             Call TableLayout_Enable()
         Else

@@ -323,6 +323,9 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
             ' Dates come from the server, not the local clock.
             MyServerDate = GetServerDate()
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The table holds only the new row afterwards. The rest of the form always reads
             ' Rows(0).
             myDataSetLoan.Tables(0).Clear()

@@ -60,6 +60,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
     ''' </summary>
     Private Client_ID As Integer
     Private Loan_ID As Integer
+    Private Loan_ID_BeforeAdd As Integer
 
     ''' <summary>
     ''' StartingNumber_iddoc_num and CV_iddoc_num are Nothing until assigned. Nothing and an empty

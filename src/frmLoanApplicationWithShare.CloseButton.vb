@@ -19,6 +19,7 @@ Partial Public Class frmLoanApplicationWithShare
             ' This releases the cancelled application's document number so that it is not left
             ' marked as used.
             DocumentUnUsed(DocNumber)
+            Loan_ID = Loan_ID_BeforeAdd
             ' The loan list is reloaded and the layout unlocked only after the document number has
             ' been released.
             Call RefreshLoan()

@@ -346,6 +346,9 @@ Partial Public Class frmLoanApplicationWithShare
             ' Dates come from the server, not the workstation clock.
             Dim ds As Date = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The loan table holds a single row. Rows(0) in save, delete and client selection
             ' relies on this.
             myDataSetLoan.Tables(0).Clear()

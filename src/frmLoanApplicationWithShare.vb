@@ -77,6 +77,7 @@ Partial Public Class frmLoanApplicationWithShare
 
     Dim Client_ID As Integer
     Dim Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
 
 
     Dim StartingNumber_iddoc_num As String

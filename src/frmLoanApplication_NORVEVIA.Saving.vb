@@ -395,6 +395,9 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
             myDocDate = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' Save, delete and client selection all work on Rows(0), so the loan table must hold
             ' only this one new row.
             myDataSetLoan.Tables(0).Clear()

@@ -126,6 +126,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
             DocumentUnUsed(LoanNumber)
 
+            Loan_ID = Loan_ID_BeforeAdd
             ' reload original values into controls
             RefreshLoan()
             TableLayout_Enable()

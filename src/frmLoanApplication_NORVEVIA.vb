@@ -48,6 +48,7 @@ Partial Public Class frmLoanApplication_NORVEVIA
     ''' </summary>
     Private Client_ID As Integer
     Private Loan_ID As Integer
+    Private Loan_ID_BeforeAdd As Integer
     Private StartingNumber_iddoc_num As String
 
 End Class

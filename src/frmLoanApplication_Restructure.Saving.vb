@@ -402,6 +402,9 @@ Partial Public Class frmLoanApplication_Restructure
             ' those four match.
             doc_date = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' Clear removes rows without marking them deleted, so the previously loaded loan is
             ' never deleted by a later Update. The same holds for the co-maker, amortization and
             ' transaction tables cleared below.

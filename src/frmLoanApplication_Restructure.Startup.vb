@@ -107,6 +107,7 @@ Partial Public Class frmLoanApplication_Restructure
             ' Releases the number that was reserved for the abandoned entry.
             ModuleCommands.DocumentUnUsed(DocNum)
 
+            Loan_ID = Loan_ID_BeforeAdd
             RefreshLoan()
 
             TableLayout_Enable()

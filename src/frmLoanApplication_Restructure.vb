@@ -36,6 +36,7 @@ Partial Public Class frmLoanApplication_Restructure
 
     Private Client_ID As Integer
     Private Loan_ID As Integer
+    Private Loan_ID_BeforeAdd As Integer
 
     ''' <summary>
     ''' Held as a String, so it starts as Nothing until assigned.

@@ -15,6 +15,7 @@ Partial Public Class frmLoanApplication_Restructure2
             ' iddoc_num must not be DBNull, or the cast throws.
             DocumentUnUsed(iddoc_num)
 
+            Loan_ID = Loan_ID_BeforeAdd
             ' The number is read and released before the refresh runs, so the value handed back is
             ' the one from the entry being dropped.
             RefreshLoan()

@@ -59,6 +59,9 @@ Partial Public Class frmLoanApplication_Restructure2
             ' Dates come from the server, not the workstation clock.
             TransactionDate = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The loan table holds only this one row; the other routines here read it as Rows(0).
             myDataSetLoan.Tables(0).Clear()
 

@@ -36,6 +36,7 @@ Partial Public Class frmLoanApplication_Restructure2
     ''' </summary>
     Private Client_ID As Integer
     Private Loan_ID As Integer
+    Private Loan_ID_BeforeAdd As Integer
 
     Private StartingNumber_iddoc_num As String
 

@@ -438,6 +438,9 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             dtDate = GetServerDate()
 
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' get last record of table
             myDataSetLoan.Tables(0).Clear()
 

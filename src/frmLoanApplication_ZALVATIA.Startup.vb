@@ -11,6 +11,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
             ' myDataSetLoan. Rows(0) must exist, and an empty loan table throws here.
             Dim iddoc_num As String = myDataSetLoan.Tables(0).Rows(0).Item("iddoc_num")
             DocumentUnUsed(iddoc_num)
+            Loan_ID = Loan_ID_BeforeAdd
             RefreshLoan()
             TableLayout_Enable()
         Else

@@ -32,6 +32,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
     ''' </summary>
     Dim Client_ID As Integer
     Dim Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
 
     ''' <summary>
     ''' This is kept as a String, the same as CV_iddoc_num.

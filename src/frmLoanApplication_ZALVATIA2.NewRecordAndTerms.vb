@@ -59,6 +59,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             ' Read once so that date granted, first pay date, maturity and date created all get
             ' the same server time.
             dtserver = GetServerDate()
+            ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
+            If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
+            Loan_ID = 0
             ' The table holds only the loan being edited. Select client and delete always work on
             ' Rows(0).
             myDataSetLoan.Tables(0).Clear()

@@ -115,6 +115,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             DocumentUnUsed(iddoc_num)
 
 
+            Loan_ID = Loan_ID_BeforeAdd
             ' Reloading drops the unsaved new row. The layout is then re-enabled for browsing.
             RefreshLoan()
             TableLayout_Enable()

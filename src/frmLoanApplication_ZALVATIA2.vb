@@ -46,6 +46,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
     ''' </summary>
     Dim Client_ID As Integer
     Dim Loan_ID As Integer
+    Dim Loan_ID_BeforeAdd As Integer
 
     Dim StartingNumber_iddoc_num As String
 

@@ -985,6 +985,54 @@ Public Class LoansTests
         Raise(f, If(f.GetType().GetMethod("ButtonCalculateAmort2_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) Is Nothing, "ButtonCalculateAmort_Click", "ButtonCalculateAmort2_Click"))
     End Sub
 
+    ''' <summary>
+    ''' Add New on a screen showing a saved loan, then Create Amortization for the new, unsaved loan,
+    ''' on every loan screen: it asks for a save first, the loan shown before keeps its (empty)
+    ''' schedule, and Cancel shows that loan again.
+    ''' </summary>
+    <Fact>
+    Public Sub AddNewDoesNotScheduleTheLoanShownBefore()
+        EnsureAdmin()
+        Dim main As MDIParent1 = MainWindow()
+        Dim want As New List(Of String), got As New List(Of String)
+        Try
+            For Each caption As String In MenuItemOf.Keys
+                Dim idloan As Integer = NewLoan(12000D)
+                Exec("UPDATE loan SET interest_rate=12, service_rate=0, service_amount=0, idusers=@p1, first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, gsUserID)
+                Dim f As Form = OpenVersion(main, caption)
+                SetLoanID(f, idloan)
+                CallPrivate(f, "RefreshLoan")
+                Dim docno As String = Unique("LA")
+                Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, Field(f, "DocType_ID"), docno)
+                CType(Field(f, "TextBoxStartingNumber"), TextBox).Text = docno
+                SetField(f, "StartingNumber_iddoc_num", CStr(Scalar("SELECT iddoc_num FROM doc_num WHERE doc_num=@p0", docno)))
+                ' The new loan's number, on either unused-number picker the screens use.
+                Dim pick As Action(Of Form) = Sub(d)
+                                                  Dim grid As DataGridView = PickerList(d)
+                                                  For Each r As DataGridViewRow In grid.Rows
+                                                      If CStr(r.Cells("doc_num1").Value) = docno Then grid.CurrentCell = r.Cells("doc_num1")
+                                                  Next
+                                                  CType(Field(d, "ButtonSelect"), Button).PerformClick()
+                                              End Sub
+                OnDialog(Of frmSelectDocumentUnused)(pick)
+                OnDialog(Of frmSelectDocumentUnusedLoan)(pick)
+                Messages.Clear()
+                Raise(f, "ButtonAdd_Click")
+                Pump(300)
+                ' The new loan's boxes, then Create Amortization, as for a saved loan.
+                CreateSchedule(f, CInt(Val(Field(f, "Loan_ID") & "")), False, True)
+                Dim after As String = caption & ": " & CStr(CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)("doc_num") & "") & ", " & CStr(Scalar("SELECT CONCAT(COUNT(*),' rows') FROM amort WHERE idloan=@p0", idloan)) & ", " & MessagesText()
+                Raise(f, "btnClose_Click")
+                want.Add(caption & ": " & docno & ", 0 rows, " & caption & ": Please save the loan application first., Cancel shows " & idloan)
+                got.Add(after & ", Cancel shows " & CStr(CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)("idloan")))
+                CloseChildren(main)
+            Next
+        Finally
+            CloseVersions(main)
+        End Try
+        Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
+    End Sub
+
     <Fact>
     Public Sub EachLoanApplicationItemCreatesItsSchedule()
         EnsureAdmin()
