@@ -240,8 +240,13 @@ Partial Public Class frmLoanApplicationWithShare
                     CheckBoxPosted.Checked = False
                     ' EndEdit must come first, so that the unchecked value is committed to the row
                     ' before the adapter writes it. Otherwise Update would send the old value.
-                    Me.myBindingSourceLoan.EndEdit()
-                    Me.myAdapterLoan.Update((Me.myDataSetLoan.Tables(0)))
+                    Try
+                        Me.myBindingSourceLoan.EndEdit()
+                        Me.myAdapterLoan.Update((Me.myDataSetLoan.Tables(0)))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     RefreshLoan()
                     ' The audit entry is written only after Update succeeds. An exception skips it

@@ -201,9 +201,14 @@ Partial Public Class frmLoanApplication_Restructure
 
                     CheckBoxPosted.Checked = False
                     ' EndEdit pushes the checkbox change into the bound row. Without it, Update
-                    ' would have nothing new to write.
-                    myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    ' would have nothing new to write. A failed save puts the box back.
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Me.Text)
                     ' Leaving here still runs Finally, which restores the cursor.

@@ -35,9 +35,14 @@ Partial Public Class frmLoanApplication_Restructure2
                     Application.DoEvents()
                     CheckBoxPosted.Checked = False
                     ' EndEdit commits pending edits in the binding source before Update writes the
-                    ' table.
-                    myBindingSourceLoan.EndEdit()
-                    Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
+                    ' table. A failed save puts the box back.
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        Me.myAdapterLoan.Update(Me.myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     RefreshLoan()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Text)

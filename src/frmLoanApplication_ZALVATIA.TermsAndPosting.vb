@@ -178,9 +178,14 @@ Partial Public Class frmLoanApplication_ZALVATIA
                     Application.DoEvents()
                     CheckBoxPosted.Checked = False
                     ' EndEdit pushes the unchecked Posted value from the binding into the row;
-                    ' otherwise Update would write the old value.
-                    myBindingSourceLoan.EndEdit()
-                    myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    ' otherwise Update would write the old value. A failed save puts the box back.
+                    Try
+                        myBindingSourceLoan.EndEdit()
+                        myAdapterLoan.Update(myDataSetLoan.Tables(0))
+                    Catch
+                        CheckBoxPosted.Checked = True
+                        Throw
+                    End Try
                     TableLayout_Enable()
                     MsgBox("UN-Post successful.", MsgBoxStyle.Information, Me.Text)
                 End If

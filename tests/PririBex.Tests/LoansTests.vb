@@ -1151,12 +1151,14 @@ Public Class LoansTests
 
     ''' <summary>
     ''' Post on a loan that another user deleted: the save fails, and the Posted box is cleared
-    ''' again (it stayed checked, so the next click offered to un-post a loan never posted), on every
-    ''' loan screen.
+    ''' again (it stayed checked, so the next click offered to un-post a loan never posted); un-post
+    ''' of a posted loan deleted so: the update fails, and the box is checked again (it stayed
+    ''' clear, so the next click offered to post it); on every loan screen.
     ''' </summary>
     <Fact>
     Public Sub PostWhoseSaveFailsLeavesPostedClear()
         EnsureAdmin()
+        EnsureSystemDate()
         Dim main As MDIParent1 = MainWindow()
         Dim want As New List(Of String), got As New List(Of String)
         Try
@@ -1166,9 +1168,11 @@ Public Class LoansTests
                 Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
                 Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
                 Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
-                Dim idloan As Integer = NewLoan(12000D)
+                Dim idloan As Integer = NewLoan(12000D), other As Integer = NewLoan(12000D)
                 Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=(SELECT MAX(idloan_charges_type) FROM loan_charges_type), interest_rate=12, service_rate=0, service_amount=0, idusers=@p2, " &
-                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, gsUserID)
+                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan IN (@p0,@p3)", idloan, account, gsUserID, other)
+                ' The other loan posted, of the system date (Loan Application un-posts only such a loan).
+                Exec("UPDATE loan SET posted=1, doc_date=@p1 WHERE idloan=@p0", other, gsSystemDate)
                 Dim f As Form = OpenVersion(main, caption)
                 CreateSchedule(f, idloan, False, True)
                 CallPrivate(f, "RefreshLoan")
@@ -1179,6 +1183,15 @@ Public Class LoansTests
                 Dim posted As Boolean = CType(Field(f, "CheckBoxPosted"), CheckBox).Checked
                 want.Add(caption & ": posted box False")
                 got.Add(caption & ": posted box " & posted & If(posted, " " & MessagesText(), ""))
+                ' The other loan, posted, opened and then deleted, un-posted.
+                SetLoanID(f, other)
+                CallPrivate(f, "RefreshLoan")
+                Exec("DELETE FROM loan WHERE idloan=@p0", other)
+                Messages.Clear()
+                CallPrivate(f, "PostTran")
+                posted = CType(Field(f, "CheckBoxPosted"), CheckBox).Checked
+                want.Add(caption & ": un-posted box True")
+                got.Add(caption & ": un-posted box " & posted & If(posted, "", " " & MessagesText()))
                 CloseChildren(main)
             Next
         Finally
