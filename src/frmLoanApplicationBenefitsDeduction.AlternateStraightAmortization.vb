@@ -326,9 +326,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    ' i is always at least 1 here, so every regular row, the first included, is
-                    ' dated one period after the previous date.
-                    If i >= 1 Then
+                    ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                    ' to the 15th or the month end.
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 AmortizationDateFirstPayment = AmortizationDateFirstPayment.AddDays(1)

@@ -211,9 +211,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
             ' later 15th is moved a month ahead because the previous date is a month end.
             pBlnAdd1Month = True
 
-            ' Every row's date comes from advancing the previous one, so pay_order 1 falls one
-            ' period after the first-payment date (SEMI-MONTHLY snaps to the 15th or month end
-            ' instead). With no payments the loop never runs and the loan row is not updated.
+            ' Every later row's date comes from advancing the previous one; pay_order 1 keeps the
+            ' first-payment date (SEMI-MONTHLY snaps it to the 15th or month end instead). With
+            ' no payments the loop never runs and the loan row is not updated.
             For idamort = 1 To pPayFreq
                 ' The last row is handled apart: it absorbs rounding so the balance ends at 0, and
                 ' it writes the loan row.
@@ -338,7 +338,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     ' is written only once.
                     Exit For
                 End If
-                If idamort >= 1 Then
+                If idamort > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             dateMyStart = dateMyStart.AddDays(1)

@@ -292,9 +292,9 @@ Partial Public Class frmLoanApplicationCar
 
                     Exit For
                 End If
-                ' The date moves forward before every row, including row 1. For MONTHLY, a first
-                ' payment on the 10th of one month gives row 1 on the 10th of the next month.
-                If i >= 1 Then
+                ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                ' to the 15th or the month end.
+                If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             Date_Payment = Date_Payment.AddDays(1)

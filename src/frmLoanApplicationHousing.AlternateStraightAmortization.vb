@@ -309,7 +309,9 @@ Partial Public Class frmLoanApplicationHousing
                         Exit For
                     Else
 
-                        If i >= 1 Then
+                        ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves
+                        ' it to the 15th or the month end.
+                        If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                             Select Case ComboBoxModePayment.Text
                                 Case "DAILY"
                                     dtfirstpayment = dtfirstpayment.AddDays(1)

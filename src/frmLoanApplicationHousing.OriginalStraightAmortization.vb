@@ -354,7 +354,7 @@ Partial Public Class frmLoanApplicationHousing
 
                     Exit For
                 Else
-                    If x < 1 Then
+                    If x <= 1 AndAlso ComboBoxModePayment.Text <> "SEMI-MONTHLY" Then
                         'X IS NOT > 1, so WALA PANG GALAW SA DATE
                     Else
                         Select Case ComboBoxModePayment.Text

@@ -337,9 +337,9 @@ Partial Public Class frmLoanApplicationStraight
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    ' This is always true here, so the first instalment also moves one period past
-                    ' the picked date. Under SEMI-MONTHLY it stays in the picked month.
-                    If X >= 1 Then
+                    ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                    ' to the 15th or the month end.
+                    If X > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case Me.ComboBoxModePayment.Text
                             Case "DAILY"
                                 DateFirstPayment = DateFirstPayment.AddDays(1)

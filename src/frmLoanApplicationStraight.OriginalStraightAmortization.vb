@@ -208,8 +208,8 @@ Partial Public Class frmLoanApplicationStraight
             For count = 1 To AmortNumPay
                 If count = AmortNumPay Then
 
-                    ' A single-payment loan keeps the first-payment date itself. Otherwise every
-                    ' row steps one period from date_paid before it is written.
+                    ' A single-payment loan keeps the first-payment date itself. Otherwise the
+                    ' last row steps one period from the row before it.
                     If AmortNumPay > 1 Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
@@ -344,7 +344,9 @@ Partial Public Class frmLoanApplicationStraight
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
 
-                ElseIf count >= 1 Then
+                ElseIf count > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
+                    ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                    ' to the 15th or the month end.
                     Select Case ComboBoxModePayment.Text
                         Case "DAILY"
                             date_paid = date_paid.AddDays(1)

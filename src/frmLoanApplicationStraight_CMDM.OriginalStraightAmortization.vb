@@ -277,10 +277,9 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                     DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    ' Every instalment, the first included, is dated one period after the previous
-                    ' date. So instalment 1 falls one period after the first-payment picker date
-                    ' whenever there is more than one payment.
-                    If i >= 1 Then
+                    ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                    ' to the 15th or the month end.
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 firstpayment = firstpayment.AddDays(1)

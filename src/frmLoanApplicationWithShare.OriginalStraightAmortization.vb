@@ -330,9 +330,9 @@ Partial Public Class frmLoanApplicationWithShare
                     Exit For
                 End If
 
-                ' i is never below 1, so every installment before the last is dated one period
-                ' after the previous date, starting from the first-payment picker value.
-                If i >= 1 Then
+                ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                ' to the 15th or the month end.
+                If i > 1 OrElse Me.ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
 
 
                 Select Case Me.ComboBoxModePayment.Text

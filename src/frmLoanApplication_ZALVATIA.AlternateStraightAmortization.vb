@@ -338,7 +338,9 @@ Partial Public Class frmLoanApplication_ZALVATIA
                         ' Leaving here keeps the shared insert below from writing the last
                         ' installment a second time.
                         Exit For
-                    ElseIf Not i < 1 Then
+                    ElseIf i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
+                        ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves
+                        ' it to the 15th or the month end.
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 AmotizationDate = AmotizationDate.AddDays(1)

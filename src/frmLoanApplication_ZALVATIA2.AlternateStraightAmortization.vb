@@ -171,7 +171,8 @@ Partial Public Class frmLoanApplication_ZALVATIA2
             ' not move to the next month.
             Dim full_15th As Boolean = True
 
-            ' Every row, including the first, moves the date one period on before it is written.
+            ' Every row after the first moves the date one period on before it is written; the
+            ' first keeps the first-payment date (SEMI-MONTHLY moves it to the 15th or month end).
             ' The row for i equal to the number of payments is the last one and also updates the
             ' header.
             For i As Integer = 1 To a_no_payment
@@ -271,7 +272,9 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Exit For
                 Else
-                    If i >= 1 Then
+                    ' Instalment 1 keeps the first-payment date, except that SEMI-MONTHLY moves it
+                    ' to the 15th or the month end.
+                    If i > 1 OrElse ComboBoxModePayment.Text = "SEMI-MONTHLY" Then
                         Select Case ComboBoxModePayment.Text
                             Case "DAILY"
                                 firstpayment = firstpayment.AddDays(1)
