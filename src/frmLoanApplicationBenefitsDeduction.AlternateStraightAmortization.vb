@@ -223,18 +223,17 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 ' and would stay at 28 from then on. Rebuilding the date from
                                 ' day_number restores the first payment's day each month, and
                                 ' falls back to the last day when that day does not exist. The
-                                ' month-day-year text is parsed under the current culture, so this
-                                ' assumes a month-first date format.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
+                                ' month-day-year text is read so whatever the regional format.
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
                                     Dim newDate As Date
                                     ' First of the month, plus one month, minus one day gives the
                                     ' month's last day: 04-01 to 05-01 to 04-30.
-                                    newDate = CStr(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
+                                    newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
                                     newDate = newDate.AddMonths(1)
                                     newDate = newDate.AddDays(-1)
                                     AmortizationDateFirstPayment = newDate
                                 Else
-                                    AmortizationDateFirstPayment = Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString
+                                    AmortizationDateFirstPayment = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString)
                                 End If
                             Case "WEEKLY"
                                 AmortizationDateFirstPayment = AmortizationDateFirstPayment.AddDays(7)
@@ -243,15 +242,15 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 ' Same semi-monthly rule as for the regular payments below.
                                 If _13th_day = True Then
                                     Dim newDate As Date
-                                    newDate = CStr(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + supposed_day_typeA + "-" + Year(AmortizationDateFirstPayment).ToString)
+                                    newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + supposed_day_typeA + "-" + Year(AmortizationDateFirstPayment).ToString)
                                     If counter = False Then
                                         newDate = newDate.AddMonths(1)
                                     End If
                                     AmortizationDateFirstPayment = newDate
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
                                         Dim newDate As Date
-                                        newDate = (Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
+                                        newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
                                         If counter = False Then
                                             newDate = newDate.AddMonths(1)
                                         End If
@@ -259,7 +258,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                         AmortizationDateFirstPayment = newDate
                                     Else
                                         Dim newDate As Date
-                                        newDate = (Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString)
+                                        newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString)
                                         AmortizationDateFirstPayment = newDate
                                     End If
                                 End If
@@ -335,14 +334,14 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             Case "MONTHLY"
                                 AmortizationDateFirstPayment = AmortizationDateFirstPayment.AddMonths(1)
 
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
                                     Dim newDate As Date
-                                    newDate = (Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
+                                    newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
                                     newDate = newDate.AddMonths(1)
                                     newDate = newDate.AddDays(-1)
                                     AmortizationDateFirstPayment = newDate
                                 Else
-                                    AmortizationDateFirstPayment = Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString
+                                    AmortizationDateFirstPayment = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(day_number) + "-" + Year(AmortizationDateFirstPayment).ToString)
                                 End If
 
                             Case "WEEKLY"
@@ -355,7 +354,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 ' Feb 28. Starting Jan 20 gives Jan 31, Feb 15, Feb 28.
                                 If _13th_day = True Then
                                     Dim newDate As Date
-                                    newDate = CStr(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + supposed_day_typeA + "-" + Year(AmortizationDateFirstPayment).ToString)
+                                    newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + supposed_day_typeA + "-" + Year(AmortizationDateFirstPayment).ToString)
                                     ' After the first step the current date is a month end, so the
                                     ' next 15th belongs to the following month.
                                     If counter = False Then
@@ -365,18 +364,18 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 Else
 
                                     ' Months without a 31st use their last day instead.
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString) Then
 
                                         Dim newDate As Date
 
-                                        newDate = (Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
+                                        newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-01-" + Year(AmortizationDateFirstPayment).ToString)
 
                                         newDate = newDate.AddMonths(1)
                                         newDate = newDate.AddDays(-1)
                                         AmortizationDateFirstPayment = newDate
                                     Else
                                         Dim newDate As Date
-                                        newDate = (Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString)
+                                        newDate = ToDateMdy(Microsoft.VisualBasic.Right("00" + Month(AmortizationDateFirstPayment).ToString, 2) + "-" + CStr(supposed_day_typeB) + "-" + Year(AmortizationDateFirstPayment).ToString)
                                         AmortizationDateFirstPayment = newDate
                                     End If
                                 End If

@@ -230,25 +230,25 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 ' AddMonths gives 29 Feb (2024). The next step gives 29 Mar, and
                                 ' resetting to 31 makes it 31 Mar instead of staying on the 29th.
                                 temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & intMonth & "-" & Year(dateMyStart).ToString
-                                ' IsDate rejects a day past the month's end, such as 02-31. The
+                                ' IsDateMdy rejects a day past the month's end, such as 02-31. The
                                 ' date then becomes that month's last day: the 1st, plus one
                                 ' month, minus one day.
-                                If Not IsDate(temp_date_payment) Then
+                                If Not IsDateMdy(temp_date_payment) Then
                                     str_date = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-01-" & Year(dateMyStart).ToString
-                                    dateMyStart1 = CDate(str_date)
+                                    dateMyStart1 = ToDateMdy(str_date)
                                     dateMyStart1 = dateMyStart1.AddMonths(1)
                                     dateMyStart1 = dateMyStart1.AddDays(-1)
                                     dateMyStart = dateMyStart1
                                 Else
                                     temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & intMonth & "-" & Year(dateMyStart).ToString
-                                    dateMyStart = CDate(temp_date_payment)
+                                    dateMyStart = ToDateMdy(temp_date_payment)
                                 End If
                             Case "WEEKLY"
                                 dateMyStart = dateMyStart.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If pIsEndOfMonth Then
                                     temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & datedue1 & "-" & Year(dateMyStart).ToString
-                                    dateMyStart1 = CDate(temp_date_payment)
+                                    dateMyStart1 = ToDateMdy(temp_date_payment)
                                     If pBlnAdd1Month Then
                                     Else
                                         dateMyStart1 = dateMyStart1.AddMonths(1)
@@ -256,9 +256,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                     dateMyStart = dateMyStart1
                                 Else
                                     temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & datedue2 & "-" & Year(dateMyStart).ToString
-                                    If Not IsDate(temp_date_payment) Then
+                                    If Not IsDateMdy(temp_date_payment) Then
                                         str_date = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-01-" & Year(dateMyStart).ToString
-                                        dateMyStart1 = CDate(str_date)
+                                        dateMyStart1 = ToDateMdy(str_date)
                                         If pBlnAdd1Month Then
                                             dateMyStart1 = dateMyStart1.AddMonths(1)
                                         Else
@@ -268,7 +268,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                         dateMyStart = dateMyStart1
                                     Else
                                         temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & datedue2 & "-" & Year(dateMyStart).ToString
-                                        dateMyStart1 = CDate(temp_date_payment)
+                                        dateMyStart1 = ToDateMdy(temp_date_payment)
                                         dateMyStart = dateMyStart1
                                     End If
                                 End If
@@ -345,22 +345,22 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                         Case "MONTHLY"
                             dateMyStart = dateMyStart.AddMonths(1)
                             temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & intMonth & "-" & Year(dateMyStart).ToString
-                            If Not IsDate(temp_date_payment) Then
+                            If Not IsDateMdy(temp_date_payment) Then
                                 str_date = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-01-" & Year(dateMyStart).ToString
-                                dateMyStart1 = CDate(str_date)
+                                dateMyStart1 = ToDateMdy(str_date)
                                 dateMyStart1 = dateMyStart1.AddMonths(1)
                                 dateMyStart1 = dateMyStart1.AddDays(-1)
                                 dateMyStart = dateMyStart1
                             Else
                                 temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & intMonth & "-" & Year(dateMyStart).ToString
-                                dateMyStart = CDate(temp_date_payment)
+                                dateMyStart = ToDateMdy(temp_date_payment)
                             End If
                         Case "WEEKLY"
                             dateMyStart = dateMyStart.AddDays(7)
                         Case "SEMI-MONTHLY"
                             If pIsEndOfMonth Then
                                 temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & datedue1 & "-" & Year(dateMyStart).ToString
-                                dateMyStart1 = CDate(temp_date_payment)
+                                dateMyStart1 = ToDateMdy(temp_date_payment)
                                 If pBlnAdd1Month Then
                                 Else
                                     dateMyStart1 = dateMyStart1.AddMonths(1)
@@ -368,9 +368,9 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 dateMyStart = dateMyStart1
                             Else
                                 temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & datedue2 & "-" & Year(dateMyStart).ToString
-                                If Not IsDate(temp_date_payment) Then
+                                If Not IsDateMdy(temp_date_payment) Then
                                     str_date = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-01-" & Year(dateMyStart).ToString
-                                    dateMyStart1 = CDate(str_date)
+                                    dateMyStart1 = ToDateMdy(str_date)
                                     If pBlnAdd1Month Then
                                         dateMyStart1 = dateMyStart1.AddMonths(1)
                                     Else
@@ -380,7 +380,7 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                     dateMyStart = dateMyStart1
                                 Else
                                     temp_date_payment = Strings.Right("00" & Month(dateMyStart).ToString, 2) & "-" & datedue2 & "-" & Year(dateMyStart).ToString
-                                    dateMyStart1 = CDate(temp_date_payment)
+                                    dateMyStart1 = ToDateMdy(temp_date_payment)
                                     dateMyStart = dateMyStart1
                                 End If
                             End If

@@ -220,21 +220,20 @@ Partial Public Class frmLoanApplicationCar
                             Case "MONTHLY"
                                 date_temp1 = date_temp1.AddMonths(1)
                                 'handle Feb 30th
-                                If IsDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString) = False Then
+                                If IsDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString) = False Then
 
                                     ' The first of the month plus one month minus one day gives
                                     ' that month's last day, e.g. 30 April or 28/29 February.
                                     first_day1 = Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & "01" & "-" & Year(date_temp1).ToString
-                                    date_temp3 = CDate(first_day1)
+                                    date_temp3 = ToDateMdy(first_day1)
                                     date_temp3 = date_temp3.AddMonths(1)
                                     date_temp3 = date_temp3.AddDays(-1)
                                     date_temp1 = date_temp3
 
                                 Else
-                                    ' IsDate and CDate parse with the current culture, so these
-                                    ' month-day-year strings only read correctly where the culture
-                                    ' puts the month first.
-                                    date_temp1 = CDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString)
+                                    ' These month-day-year strings are read month first whatever
+                                    ' the regional format.
+                                    date_temp1 = ToDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString)
                                 End If
                             Case "WEEKLY"
                                 date_temp1 = date_temp1.AddDays(7)
@@ -242,24 +241,24 @@ Partial Public Class frmLoanApplicationCar
 
                                 If IsFirstIntervalCycle Then
                                     ' day15
-                                    date_temp3 = CDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_fifteen & "-" & Year(date_temp1).ToString)
+                                    date_temp3 = ToDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_fifteen & "-" & Year(date_temp1).ToString)
                                     If IsEndOfMonth = False Then
                                         date_temp3 = date_temp3.AddMonths(1)
                                     End If
                                     date_temp1 = date_temp3
                                 Else
                                     ' endofmonth
-                                    If IsDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString) = False Then
+                                    If IsDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString) = False Then
                                         ' if endofmonth is not a valid date set to first of the month then add 1month then minus 1day
                                         first_day2 = Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & "01" & "-" & Year(date_temp1).ToString
-                                        date_temp3 = CDate(first_day2)
+                                        date_temp3 = ToDateMdy(first_day2)
                                         If IsEndOfMonth = False Then
                                             date_temp3 = date_temp3.AddMonths(1)
                                         End If
                                         date_temp3 = date_temp3.AddDays(-1)
                                         date_temp1 = date_temp3
                                     Else
-                                        date_temp3 = CDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString)
+                                        date_temp3 = ToDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString)
                                         date_temp1 = date_temp3
                                     End If
                                 End If
@@ -339,17 +338,17 @@ Partial Public Class frmLoanApplicationCar
                         Case "MONTHLY"
                             date_temp1 = date_temp1.AddMonths(1)
                             'handle Feb 30th
-                            If IsDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString) = False Then
+                            If IsDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString) = False Then
 
                                 first_day3 = Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & "01" & "-" & Year(date_temp1).ToString
-                                date_temp3 = CDate(first_day3)
+                                date_temp3 = ToDateMdy(first_day3)
                                 date_temp3 = date_temp3.AddMonths(1)
                                 date_temp3 = date_temp3.AddDays(-1)
                                 date_temp1 = date_temp3
 
                             Else
 
-                                date_temp1 = CDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString)
+                                date_temp1 = ToDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_ & "-" & Year(date_temp1).ToString)
 
                             End If
                         Case "WEEKLY"
@@ -358,7 +357,7 @@ Partial Public Class frmLoanApplicationCar
 
                             If IsFirstIntervalCycle Then
                                 ' day15
-                                date_temp3 = CDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_fifteen & "-" & Year(date_temp1).ToString)
+                                date_temp3 = ToDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_fifteen & "-" & Year(date_temp1).ToString)
                                 ' After row 1 the previous date is the prior month's end, so the
                                 ' 15th moves one month forward: Jan 31 gives Jan 15, then Feb 15.
                                 If IsEndOfMonth = False Then
@@ -367,10 +366,10 @@ Partial Public Class frmLoanApplicationCar
                                 date_temp1 = date_temp3
                             Else
                                 ' endofmonth
-                                If IsDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString) = False Then
+                                If IsDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString) = False Then
                                     ' if endofmonth is not a valid date set to first of the month then add 1month then minus 1day
                                     first_day4 = Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & "01" & "-" & Year(date_temp1).ToString
-                                    date_temp3 = CDate(first_day4)
+                                    date_temp3 = ToDateMdy(first_day4)
                                     ' Here the previous date is in this same month, so first of
                                     ' month plus one month minus one day lands on that month's
                                     ' end: Apr 15 gives Apr 30.
@@ -378,7 +377,7 @@ Partial Public Class frmLoanApplicationCar
                                     date_temp3 = date_temp3.AddDays(-1)
                                     date_temp1 = date_temp3
                                 Else
-                                    date_temp3 = CDate(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString)
+                                    date_temp3 = ToDateMdy(Strings.Right("00" & Month(date_temp1).ToString, 2) & "-" & day_endofmonth & "-" & Year(date_temp1).ToString)
                                     date_temp1 = date_temp3
                                 End If
                             End If

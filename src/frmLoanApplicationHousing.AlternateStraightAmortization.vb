@@ -215,35 +215,35 @@ Partial Public Class frmLoanApplicationHousing
                                 Case "MONTHLY"
                                     dtfirstpayment = dtfirstpayment.AddMonths(1)
                                     ' Same stepping as the regular rows below. Each date string is
-                                    ' built month-day-year, so parsing relies on the current
-                                    ' culture reading the month first.
-                                    If Not IsDate(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString) Then
-                                        Dim tempdate_month As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString
+                                    ' built month-day-year and read so whatever the regional
+                                    ' format.
+                                    If Not IsDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString) Then
+                                        Dim tempdate_month As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString)
                                         tempdate_month = tempdate_month.AddMonths(1)
                                         tempdate_month = tempdate_month.AddDays(-1)
                                         dtfirstpayment = tempdate_month
                                     Else
-                                        dtfirstpayment = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString
+                                        dtfirstpayment = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString)
                                     End If
                                 Case "WEEKLY"
                                     dtfirstpayment = dtfirstpayment.AddDays(7)
                                 Case "SEMI-MONTHLY"
                                     If SemiType1 = True Then
-                                        Dim tempdate As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & BeginSemiDate & "-" & Year(dtfirstpayment).ToString
+                                        Dim tempdate As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & BeginSemiDate & "-" & Year(dtfirstpayment).ToString)
                                         If Semi_Date = False Then
                                             tempdate = tempdate.AddMonths(1)
                                         End If
                                         dtfirstpayment = tempdate
                                     Else
-                                        If Not IsDate(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString) Then
-                                            Dim tempdate As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString
+                                        If Not IsDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString) Then
+                                            Dim tempdate As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString)
                                             If Semi_Date = False Then
                                                 tempdate = tempdate.AddMonths(1)
                                             End If
                                             tempdate = tempdate.AddDays(-1)
                                             dtfirstpayment = tempdate
                                         Else
-                                            Dim tempdate As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString
+                                            Dim tempdate As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString)
                                             dtfirstpayment = tempdate
                                         End If
                                     End If
@@ -322,31 +322,31 @@ Partial Public Class frmLoanApplicationHousing
                                     ' first of the month plus one month minus one day gives the
                                     ' month end. Starting on the 31st: 31 Jan, 28 or 29 Feb, 31
                                     ' Mar, 30 Apr.
-                                    If Not IsDate(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString) Then
-                                        Dim tempdate_month As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString
+                                    If Not IsDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString) Then
+                                        Dim tempdate_month As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString)
                                         tempdate_month = tempdate_month.AddMonths(1)
                                         tempdate_month = tempdate_month.AddDays(-1)
                                         dtfirstpayment = tempdate_month
                                     Else
-                                        dtfirstpayment = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString
+                                        dtfirstpayment = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & intDateOfMonth & "-" & Year(dtfirstpayment).ToString)
                                     End If
                                 Case "WEEKLY"
                                     dtfirstpayment = dtfirstpayment.AddDays(7)
                                 Case "SEMI-MONTHLY"
                                     If SemiType1 = True Then
-                                        Dim tempdate As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & BeginSemiDate & "-" & Year(dtfirstpayment).ToString
+                                        Dim tempdate As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & BeginSemiDate & "-" & Year(dtfirstpayment).ToString)
                                         If Semi_Date = False Then
                                             tempdate = tempdate.AddMonths(1)
                                         End If
                                         dtfirstpayment = tempdate
                                     Else
-                                        If Not IsDate(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString) Then
-                                            Dim tempdate As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString
+                                        If Not IsDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString) Then
+                                            Dim tempdate As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-01-" & Year(dtfirstpayment).ToString)
                                             tempdate = tempdate.AddMonths(1)
                                             tempdate = tempdate.AddDays(-1)
                                             dtfirstpayment = tempdate
                                         Else
-                                            Dim tempdate As Date = Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString
+                                            Dim tempdate As Date = ToDateMdy(Strings.Right("00" & Month(dtfirstpayment).ToString, 2) & "-" & EndSemiDate & "-" & Year(dtfirstpayment).ToString)
                                             dtfirstpayment = tempdate
                                         End If
                                     End If

@@ -256,15 +256,15 @@ Partial Public Class frmLoanApplicationStraight
                                 ' After the first instalment, the 15th moves into the next month,
                                 ' because the previous date was the prior month's end.
                                 If skipBreak = True Then
-                                    MyNewDate = Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intday2 & "-" & Year(DateFirstPayment).ToString
+                                    MyNewDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intday2 & "-" & Year(DateFirstPayment).ToString)
                                     If breaknga = False Then
                                         MyNewDate = MyNewDate.AddMonths(1)
                                     End If
                                     DateFirstPayment = MyNewDate
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString) Then
                                         Dim NewDate As String = (Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString)
-                                        MyNewDate = CDate(NewDate)
+                                        MyNewDate = ToDateMdy(NewDate)
                                         ' The first of the month plus one month minus one day
                                         ' gives that month's last day. On the first instalment, no
                                         ' month is added.
@@ -275,7 +275,7 @@ Partial Public Class frmLoanApplicationStraight
                                         DateFirstPayment = MyNewDate
 
                                     Else
-                                        MyNewDate = Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString
+                                        MyNewDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString)
                                         DateFirstPayment = MyNewDate
                                     End If
                                 End If
@@ -361,21 +361,21 @@ Partial Public Class frmLoanApplicationStraight
                                 DateFirstPayment = DateFirstPayment.AddDays(7)
                             Case "SEMI-MONTHLY" '15 and last day of the month
                                 If skipBreak = True Then
-                                    MyNewDate = Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intday2 & "-" & Year(DateFirstPayment).ToString
+                                    MyNewDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intday2 & "-" & Year(DateFirstPayment).ToString)
                                     If breaknga = False Then
                                         MyNewDate = MyNewDate.AddMonths(1)
                                     End If
                                     DateFirstPayment = MyNewDate
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString) Then
                                         Dim NewDate As String = (Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-01-" & Year(DateFirstPayment).ToString)
-                                        MyNewDate = CDate(NewDate)
+                                        MyNewDate = ToDateMdy(NewDate)
                                         MyNewDate = MyNewDate.AddMonths(1)
                                         MyNewDate = MyNewDate.AddDays(-1)
                                         DateFirstPayment = MyNewDate
 
                                     Else
-                                        MyNewDate = Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString
+                                        MyNewDate = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(DateFirstPayment).ToString, 2) & "-" & intLastDay & "-" & Year(DateFirstPayment).ToString)
                                         DateFirstPayment = MyNewDate
                                     End If
                                 End If

@@ -222,17 +222,17 @@ Partial Public Class frmLoanApplicationStraight
                                 ' exist, the last day of the month is used. For example, with day
                                 ' 31, 31 Jan 2012 becomes 29 Feb 2012 and then 31 Mar 2012.
                                 AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day & "-" & Year(date_paid).ToString
-                                If Not IsDate(AmortSched) Then
-                                    ' These strings are month-day-year and are read by IsDate and
-                                    ' CDate under the current culture.
+                                If Not IsDateMdy(AmortSched) Then
+                                    ' These strings are month-day-year and are read so whatever the
+                                    ' regional format.
                                     Dim strDate As String = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-01-" & Year(date_paid).ToString
-                                    Dim ndate = CDate(strDate)
+                                    Dim ndate = ToDateMdy(strDate)
                                     ndate = ndate.AddMonths(1)
                                     ndate = ndate.AddDays(-1)
                                     date_paid = ndate
                                 Else
                                     AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day & "-" & Year(date_paid).ToString
-                                    date_paid = CDate(AmortSched)
+                                    date_paid = ToDateMdy(AmortSched)
                                 End If
                             Case "WEEKLY"
                                 date_paid = date_paid.AddDays(7)
@@ -244,20 +244,20 @@ Partial Public Class frmLoanApplicationStraight
                                 ' date_paid then sits on the previous month-end.
                                 If day_flag Then
                                     AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day_1 & "-" & Year(date_paid).ToString
-                                    Dim ndate As Date = CDate(AmortSched)
+                                    Dim ndate As Date = ToDateMdy(AmortSched)
                                     If countFlag = False Then
                                         ndate = ndate.AddMonths(1)
                                     End If
                                     date_paid = ndate
                                 Else
                                     AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day_2 & "-" & Year(date_paid).ToString
-                                    If Not IsDate(AmortSched) Then
+                                    If Not IsDateMdy(AmortSched) Then
                                         ' For a month without a 31st, the 1st of date_paid's month
                                         ' is used. From the second row on it goes forward one
                                         ' month and back one day, giving that month's last day,
                                         ' e.g. 15 Feb 2012 becomes 29 Feb 2012.
                                         Dim strDate As String = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-01-" & Year(date_paid).ToString
-                                        Dim ndate As Date = CDate(strDate)
+                                        Dim ndate As Date = ToDateMdy(strDate)
                                         If countFlag = False Then
                                             ndate = ndate.AddMonths(1)
                                         End If
@@ -265,7 +265,7 @@ Partial Public Class frmLoanApplicationStraight
                                         date_paid = ndate
                                     Else
                                         AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day_2 & "-" & Year(date_paid).ToString
-                                        Dim ndate As Date = CDate(AmortSched)
+                                        Dim ndate As Date = ToDateMdy(AmortSched)
                                         date_paid = ndate
                                     End If
 
@@ -354,15 +354,15 @@ Partial Public Class frmLoanApplicationStraight
                             date_paid = date_paid.AddMonths(1)
 
                             AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day & "-" & Year(date_paid).ToString
-                            If Not IsDate(AmortSched) Then
+                            If Not IsDateMdy(AmortSched) Then
                                 Dim strDate As String = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-01-" & Year(date_paid).ToString
-                                Dim ndate = CDate(strDate)
+                                Dim ndate = ToDateMdy(strDate)
                                 ndate = ndate.AddMonths(1)
                                 ndate = ndate.AddDays(-1)
                                 date_paid = ndate
                             Else
                                 AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day & "-" & Year(date_paid).ToString
-                                date_paid = CDate(AmortSched)
+                                date_paid = ToDateMdy(AmortSched)
                             End If
 
                         Case "WEEKLY"
@@ -371,22 +371,22 @@ Partial Public Class frmLoanApplicationStraight
 
                             If day_flag Then
                                 AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day_1 & "-" & Year(date_paid).ToString
-                                Dim ndate As Date = CDate(AmortSched)
+                                Dim ndate As Date = ToDateMdy(AmortSched)
                                 If countFlag = False Then
                                     ndate = ndate.AddMonths(1)
                                 End If
                                 date_paid = ndate
                             Else
                                 AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day_2 & "-" & Year(date_paid).ToString
-                                If Not IsDate(AmortSched) Then
+                                If Not IsDateMdy(AmortSched) Then
                                     Dim strDate As String = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-01-" & Year(date_paid).ToString
-                                    Dim ndate As Date = CDate(strDate)
+                                    Dim ndate As Date = ToDateMdy(strDate)
                                     ndate = ndate.AddMonths(1)
                                     ndate = ndate.AddDays(-1)
                                     date_paid = ndate
                                 Else
                                     AmortSched = Strings.Right("00" + (Month(date_paid).ToString), 2) & "-" & day_2 & "-" & Year(date_paid).ToString
-                                    Dim ndate As Date = CDate(AmortSched)
+                                    Dim ndate As Date = ToDateMdy(AmortSched)
                                     date_paid = ndate
                                 End If
 

@@ -211,19 +211,19 @@ Partial Public Class frmLoanApplicationStraight3
                                 ' to the month's last day when that day does not exist. For
                                 ' example, Jan 31 steps to Feb 28 or 29, and then to Mar 31 rather
                                 ' than Mar 28.
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString) Then
 
                                     ' First of the month, plus one month, minus one day gives the
                                     ' last day of the month.
                                     Dim dateval = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) + "-" + "01-" + Year(payment_date).ToString
                                     Dim dateval2 As New Date
-                                    dateval2 = CType(dateval, Date)
+                                    dateval2 = ToDateMdy(dateval)
                                     dateval2 = dateval2.AddMonths(1)
 
                                     dateval2 = dateval2.AddDays(-1)
                                     payment_date = dateval2
                                 Else
-                                    payment_date = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString
+                                    payment_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString)
                                 End If
                             Case "WEEKLY"
                                 payment_date = payment_date.AddDays(7)
@@ -232,12 +232,11 @@ Partial Public Class frmLoanApplicationStraight3
                                 'count = called every 15th day of the month
                                 '      = called every last day of the month  
                                 If SemiLoop_IsEven Then
-                                    ' These month-first strings are parsed with the current
-                                    ' culture, so the parse relies on a culture that reads
-                                    ' MM-dd-yyyy.
+                                    ' These month-first strings are read as MM-dd-yyyy whatever
+                                    ' the regional format.
                                     Dim dateval = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & K15 & "-" & Year(payment_date).ToString
                                     Dim dateval2 As New Date
-                                    dateval2 = CType(dateval, Date)
+                                    dateval2 = ToDateMdy(dateval)
 
                                     If MonthCounter Then
                                     Else
@@ -246,11 +245,11 @@ Partial Public Class frmLoanApplicationStraight3
                                     payment_date = dateval2
 
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString) Then
 
                                         Dim dateval = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" + "01-" + Year(payment_date).ToString
                                         Dim dateval2 As New Date
-                                        dateval2 = CType(dateval, Date)
+                                        dateval2 = ToDateMdy(dateval)
 
                                         If MonthCounter Then
                                         Else
@@ -260,7 +259,7 @@ Partial Public Class frmLoanApplicationStraight3
                                         dateval2 = dateval2.AddDays(-1)
                                         payment_date = dateval2
                                     Else
-                                        payment_date = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString
+                                        payment_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString)
                                     End If
 
                                 End If
@@ -336,17 +335,17 @@ Partial Public Class frmLoanApplicationStraight3
                                 payment_date = payment_date.AddDays(1)
                             Case "MONTHLY"
                                 payment_date = payment_date.AddMonths(1)
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString) Then
 
                                     Dim dateval = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" + "01-" + Year(payment_date).ToString
                                     Dim dateval2 As New Date
-                                    dateval2 = CType(dateval, Date)
+                                    dateval2 = ToDateMdy(dateval)
                                     dateval2 = dateval2.AddMonths(1)
 
                                     dateval2 = dateval2.AddDays(-1)
                                     payment_date = dateval2
                                 Else
-                                    payment_date = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString
+                                    payment_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & thismonth & "-" & Year(payment_date).ToString)
                                 End If
                             Case "WEEKLY"
                                 payment_date = payment_date.AddDays(7)
@@ -357,7 +356,7 @@ Partial Public Class frmLoanApplicationStraight3
                                 If SemiLoop_IsEven Then
                                     Dim dateval = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & K15 & "-" & Year(payment_date).ToString
                                     Dim dateval2 As New Date
-                                    dateval2 = CType(dateval, Date)
+                                    dateval2 = ToDateMdy(dateval)
 
                                     If MonthCounter Then
 
@@ -368,18 +367,18 @@ Partial Public Class frmLoanApplicationStraight3
                                     payment_date = dateval2
 
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString) Then
 
                                         Dim dateval = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" + "01-" + Year(payment_date).ToString
                                         Dim dateval2 As New Date
-                                        dateval2 = CType(dateval, Date)
+                                        dateval2 = ToDateMdy(dateval)
 
                                         dateval2 = dateval2.AddMonths(1)
 
                                         dateval2 = dateval2.AddDays(-1)
                                         payment_date = dateval2
                                     Else
-                                        payment_date = Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString
+                                        payment_date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(payment_date).ToString, 2) & "-" & k31 & "-" & Year(payment_date).ToString)
                                     End If
                                 End If
 

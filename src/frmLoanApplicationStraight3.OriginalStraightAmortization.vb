@@ -213,16 +213,16 @@ Partial Public Class frmLoanApplicationStraight3
                                 ' The date is rebuilt from the original first-payment day, so a
                                 ' clamp in a short month does not carry forward. A start on the
                                 ' 31st gives the 28th or 29th in February and the 31st again in
-                                ' March. The string is month-day-year, so IsDate and CDate read it
-                                ' correctly only under a culture that puts the month first.
-                                If Not IsDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString) Then
+                                ' March. The string is month-day-year and is read so whatever the
+                                ' regional format.
+                                If Not IsDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString) Then
                                     Dim strTempDate As String = Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & "01" & "-" & Year(dtePaymentDate).ToString
-                                    Dim dtex As Date = CDate(strTempDate)
+                                    Dim dtex As Date = ToDateMdy(strTempDate)
                                     dtex = dtex.AddMonths(1)
                                     dtex = dtex.AddDays(-1)
                                     dtePaymentDate = dtex
                                 Else
-                                    dtePaymentDate = CDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString)
+                                    dtePaymentDate = ToDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString)
                                 End If
 
 
@@ -234,7 +234,7 @@ Partial Public Class frmLoanApplicationStraight3
                                 ' start_or_else is False, the date before a 15th is always a month
                                 ' end, so the 15th is moved into the following month.
                                 If addday = True Then
-                                    Dim dtex As Date = CDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strStartDay & "-" & Year(dtePaymentDate).ToString)
+                                    Dim dtex As Date = ToDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strStartDay & "-" & Year(dtePaymentDate).ToString)
                                     If start_or_else = False Then
                                         dtex = dtex.AddMonths(1)
                                     End If
@@ -244,16 +244,16 @@ Partial Public Class frmLoanApplicationStraight3
                                     ' month is used. After the first instalment it is moved one
                                     ' month ahead and then back one day, which gives the last day
                                     ' of the current month.
-                                    If Not IsDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString) Then
+                                    If Not IsDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString) Then
                                         Dim strTempDate As String = Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & "01" & "-" & Year(dtePaymentDate).ToString
-                                        Dim dtex As Date = CDate(strTempDate)
+                                        Dim dtex As Date = ToDateMdy(strTempDate)
                                         If start_or_else = False Then
                                             dtex = dtex.AddMonths(1)
                                         End If
                                         dtex = dtex.AddDays(-1)
                                         dtePaymentDate = dtex
                                     Else
-                                        Dim dtex As Date = CDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString)
+                                        Dim dtex As Date = ToDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString)
                                         dtePaymentDate = dtex
                                     End If
                                 End If
@@ -332,34 +332,34 @@ Partial Public Class frmLoanApplicationStraight3
                                 dtePaymentDate = dtePaymentDate.AddDays(1)
                             Case "MONTHLY"
                                 dtePaymentDate = dtePaymentDate.AddMonths(1)
-                                If Not IsDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString) Then
                                     Dim strTempDate As String = Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & "01" & "-" & Year(dtePaymentDate).ToString
-                                    Dim dtex As Date = CDate(strTempDate)
+                                    Dim dtex As Date = ToDateMdy(strTempDate)
                                     dtex = dtex.AddMonths(1)
                                     dtex = dtex.AddDays(-1)
                                     dtePaymentDate = dtex
                                 Else
-                                    dtePaymentDate = CDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString)
+                                    dtePaymentDate = ToDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & intstart_day & "-" & Year(dtePaymentDate).ToString)
                                 End If
 
                             Case "WEEKLY"
                                 dtePaymentDate = dtePaymentDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If addday = True Then
-                                    Dim dtex As Date = CDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strStartDay & "-" & Year(dtePaymentDate).ToString)
+                                    Dim dtex As Date = ToDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strStartDay & "-" & Year(dtePaymentDate).ToString)
                                     If start_or_else = False Then
                                         dtex = dtex.AddMonths(1)
                                     End If
                                     dtePaymentDate = dtex
                                 Else
-                                    If Not IsDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString) Then
+                                    If Not IsDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString) Then
                                         Dim strTempDate As String = Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & "01" & "-" & Year(dtePaymentDate).ToString
-                                        Dim dtex As Date = CDate(strTempDate)
+                                        Dim dtex As Date = ToDateMdy(strTempDate)
                                         dtex = dtex.AddMonths(1)
                                         dtex = dtex.AddDays(-1)
                                         dtePaymentDate = dtex
                                     Else
-                                        Dim dtex As Date = CDate(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString)
+                                        Dim dtex As Date = ToDateMdy(Strings.Right("00" & Month(dtePaymentDate).ToString, 2) & "-" & strLastDay & "-" & Year(dtePaymentDate).ToString)
                                         dtePaymentDate = dtex
                                     End If
                                 End If

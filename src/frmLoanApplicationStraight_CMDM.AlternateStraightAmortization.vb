@@ -219,20 +219,18 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 ' month end. Example: Jan 31 steps to Feb 28 or 29, then Mar 31,
                                 ' then Apr 30.
                                 Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString
-                                If Not IsDate(str_date) Then
+                                If Not IsDateMdy(str_date) Then
 
                                     str_date = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                    Dim new_date As Date = CDate(str_date)
+                                    Dim new_date As Date = ToDateMdy(str_date)
                                     new_date = new_date.AddMonths(1)
                                     new_date = new_date.AddDays(-1)
                                     date_payment = new_date
 
                                 Else
-                                    ' A month-first String is assigned to a Date here through
-                                    ' implicit conversion under the current culture, as with
-                                    ' IsDate and CDate above. The steps assume a culture that
-                                    ' reads month before day.
-                                    date_payment = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString
+                                    ' The month-first String is read month first whatever the
+                                    ' regional format, as with IsDateMdy and ToDateMdy above.
+                                    date_payment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString)
                                 End If
                             Case "WEEKLY"
                                 date_payment = date_payment.AddDays(7)
@@ -241,16 +239,16 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 If var_15th = True Then
                                     'Changed February 22, 2008.
                                     Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_15th & "-" & Year(date_payment).ToString
-                                    Dim new_date As Date = CDate(str_date)
+                                    Dim new_date As Date = ToDateMdy(str_date)
                                     If flag_bimonth = False Then
                                         new_date = new_date.AddMonths(1)
                                     End If
                                     date_payment = new_date
                                 Else
-                                    If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_30th & "-" & Year(date_payment).ToString) Then
+                                    If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_30th & "-" & Year(date_payment).ToString) Then
 
                                         Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                        Dim new_date As Date = CDate(str_date)
+                                        Dim new_date As Date = ToDateMdy(str_date)
 
                                         If flag_bimonth = False Then
                                             new_date = new_date.AddMonths(1)
@@ -259,7 +257,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                         date_payment = new_date
                                     Else
                                         Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_30th & "-" & Year(date_payment).ToString
-                                        Dim new_date As Date = CDate(str_date)
+                                        Dim new_date As Date = ToDateMdy(str_date)
                                         date_payment = new_date
                                     End If
                                 End If
@@ -341,14 +339,14 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             ' Same day-of-month rule as the final-installment step: keep
                             ' day_payment, or use the month end when that day does not exist.
                             Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString
-                            If Not IsDate(str_date) Then
+                            If Not IsDateMdy(str_date) Then
                                 str_date = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                Dim new_date As Date = CDate(str_date)
+                                Dim new_date As Date = ToDateMdy(str_date)
                                 new_date = new_date.AddMonths(1)
                                 new_date = new_date.AddDays(-1)
                                 date_payment = new_date
                             Else
-                                date_payment = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString
+                                date_payment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & day_payment & "-" & Year(date_payment).ToString)
                             End If
                         Case "WEEKLY"
                             date_payment = date_payment.AddDays(7)
@@ -357,7 +355,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             If var_15th = True Then
                                 'Changed February 22, 2008.
                                 Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_15th & "-" & Year(date_payment).ToString
-                                Dim new_date As Date = CDate(str_date)
+                                Dim new_date As Date = ToDateMdy(str_date)
                                 If flag_bimonth = False Then
                                     new_date = new_date.AddMonths(1)
                                 End If
@@ -365,10 +363,10 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                 'End 2008 02 21
 
                             Else
-                                If Not IsDate(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_30th & "-" & Year(date_payment).ToString) Then
+                                If Not IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_30th & "-" & Year(date_payment).ToString) Then
 
                                     Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & "01" & "-" & Year(date_payment).ToString
-                                    Dim new_date As Date = CDate(str_date)
+                                    Dim new_date As Date = ToDateMdy(str_date)
 
                                     new_date = new_date.AddMonths(1)
 
@@ -376,7 +374,7 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                                     date_payment = new_date
                                 Else
                                     Dim str_date As String = Microsoft.VisualBasic.Right("00" & Month(date_payment).ToString, 2) & "-" & from_30th & "-" & Year(date_payment).ToString
-                                    Dim new_date As Date = CDate(str_date)
+                                    Dim new_date As Date = ToDateMdy(str_date)
                                     date_payment = new_date
                                 End If
                             End If

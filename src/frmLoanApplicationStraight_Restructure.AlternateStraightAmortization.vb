@@ -216,18 +216,18 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             Case "MONTHLY"
                                 DateFirstPayment = DateFirstPayment.AddMonths(1)
 
-                                If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString()) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString()) Then
                                     Dim strTmp As String
                                     Dim sdatTmp As Date
                                     strTmp = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-01-" & Year(DateFirstPayment).ToString
-                                    sdatTmp = CDate(strTmp)
+                                    sdatTmp = ToDateMdy(strTmp)
                                     sdatTmp = sdatTmp.AddMonths(1)
                                     sdatTmp = sdatTmp.AddDays(-1)
 
                                     DateFirstPayment = sdatTmp
 
                                 Else
-                                    DateFirstPayment = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString()
+                                    DateFirstPayment = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString())
 
                                 End If
 
@@ -239,7 +239,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
                                     Dim tmpDate As Date
 
-                                    tmpDate = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDay & "-" & Year(DateFirstPayment).ToString()
+                                    tmpDate = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDay & "-" & Year(DateFirstPayment).ToString())
 
                                     If bolspecialFirstTerm = False Then
                                         tmpDate = tmpDate.AddMonths(1)
@@ -249,12 +249,12 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
                                 Else
 
-                                    If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString()) Then
+                                    If Not IsDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString()) Then
 
                                         Dim dateEND As String = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-01-" & Year(DateFirstPayment).ToString
 
                                         Dim tmpDate As Date
-                                        tmpDate = CDate(dateEND)
+                                        tmpDate = ToDateMdy(dateEND)
                                         If bolspecialFirstTerm = False Then
                                             tmpDate = tmpDate.AddMonths(1)
                                         End If
@@ -265,7 +265,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                     Else
 
                                         Dim tmpDate As Date
-                                        tmpDate = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString()
+                                        tmpDate = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString())
                                         DateFirstPayment = tmpDate
 
                                     End If
@@ -367,21 +367,20 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             ' day 31, Jan 31 steps to Feb 28 (there is no 02-31), built as the 1st
                             ' plus a month minus a day. The next step gives Mar 28, and 03-31 is
                             ' valid, so Mar 31 is restored.
-                            If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString()) Then
+                            If Not IsDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString()) Then
                                 Dim strTmp As String
                                 Dim sdatTmp As Date
-                                ' These MM-dd-yyyy strings go through IsDate, CDate and the
-                                ' implicit String-to-Date conversion, which follow the current
-                                ' culture, so a month-first short-date order is required.
+                                ' These MM-dd-yyyy strings are read month first whatever the
+                                ' regional format.
                                 strTmp = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-01-" & Year(DateFirstPayment).ToString
-                                sdatTmp = CDate(strTmp)
+                                sdatTmp = ToDateMdy(strTmp)
                                 sdatTmp = sdatTmp.AddMonths(1)
                                 sdatTmp = sdatTmp.AddDays(-1)
 
                                 DateFirstPayment = sdatTmp
 
                             Else
-                                DateFirstPayment = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString()
+                                DateFirstPayment = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & dayOfAmortizationDue & "-" & Year(DateFirstPayment).ToString())
 
                             End If
 
@@ -397,7 +396,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
                                 Dim tmpDate As Date
 
-                                tmpDate = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDay & "-" & Year(DateFirstPayment).ToString()
+                                tmpDate = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDay & "-" & Year(DateFirstPayment).ToString())
 
                                 If bolspecialFirstTerm = False Then
                                     tmpDate = tmpDate.AddMonths(1)
@@ -410,11 +409,11 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
                                 ' A month without a 31st ends on its last day: its 1st, moved a
                                 ' month on, minus one day, e.g. the 30th in a 30-day month.
-                                If Not IsDate(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString()) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString()) Then
                                     Dim dateEND As String = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-01-" & Year(DateFirstPayment).ToString
 
                                     Dim tmpDate As Date
-                                    tmpDate = CDate(dateEND)
+                                    tmpDate = ToDateMdy(dateEND)
                                     tmpDate = tmpDate.AddMonths(1)
 
                                     tmpDate = tmpDate.AddDays(-1)
@@ -422,7 +421,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 Else
 
                                     Dim tmpDate As Date
-                                    tmpDate = Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString()
+                                    tmpDate = ToDateMdy(Strings.Right("00" & Month(DateFirstPayment).ToString(), 2) & "-" & specialDayEND & "-" & Year(DateFirstPayment).ToString())
 
                                     DateFirstPayment = tmpDate
                                 End If

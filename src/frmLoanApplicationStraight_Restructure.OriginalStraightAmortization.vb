@@ -213,36 +213,35 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 paymentDate = paymentDate.AddDays(1)
                             Case "MONTHLY"
                                 paymentDate = paymentDate.AddMonths(1)
-                                ' The date strings are month-day-year, so IsDate/CDate read them
-                                ' as intended only under a culture that parses that order. For
-                                ' example, an anchor of 31 in April fails here and becomes Apr 1 +
-                                ' 1 month - 1 day = Apr 30.
-                                If Not IsDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString) Then
-                                    firstDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
+                                ' The date strings are month-day-year and are read so whatever the
+                                ' regional format. For example, an anchor of 31 in April fails
+                                ' here and becomes Apr 1 + 1 month - 1 day = Apr 30.
+                                If Not IsDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString) Then
+                                    firstDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
                                     firstDate = firstDate.AddMonths(1)
                                     firstDate = firstDate.AddDays(-1)
                                     paymentDate = firstDate
                                 Else
-                                    paymentDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString)
+                                    paymentDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString)
                                 End If
                             Case "WEEKLY"
                                 paymentDate = paymentDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If z15 = True Then
-                                    paymentDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & ModePayment15 & "-" & Year(paymentDate).ToString)
+                                    paymentDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & ModePayment15 & "-" & Year(paymentDate).ToString)
                                     If Mode15 = False Then
                                         paymentDate = paymentDate.AddMonths(1)
                                     End If
                                 Else
-                                    If Not IsDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString) Then
-                                        firstDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
+                                    If Not IsDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString) Then
+                                        firstDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
                                         If Mode15 = False Then
                                             firstDate = firstDate.AddMonths(1)
                                         End If
                                         firstDate = firstDate.AddDays(-1)
                                         paymentDate = firstDate
                                     Else
-                                        paymentDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString)
+                                        paymentDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString)
                                     End If
                                 End If
                             Case "QUARTERLY"
@@ -309,30 +308,30 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 paymentDate = paymentDate.AddDays(1)
                             Case "MONTHLY"
                                 paymentDate = paymentDate.AddMonths(1)
-                                If Not IsDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString) Then
-                                    firstDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
+                                If Not IsDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString) Then
+                                    firstDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
                                     firstDate = firstDate.AddMonths(1)
                                     firstDate = firstDate.AddDays(-1)
                                     paymentDate = firstDate
                                 Else
-                                    paymentDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString)
+                                    paymentDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & paydate1 & "-" & Year(paymentDate).ToString)
                                 End If
                             Case "WEEKLY"
                                 paymentDate = paymentDate.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If z15 = True Then
-                                    paymentDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & ModePayment15 & "-" & Year(paymentDate).ToString)
+                                    paymentDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & ModePayment15 & "-" & Year(paymentDate).ToString)
                                     If Mode15 = False Then
                                         paymentDate = paymentDate.AddMonths(1)
                                     End If
                                 Else
-                                    If Not IsDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString) Then
-                                        firstDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
+                                    If Not IsDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString) Then
+                                        firstDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-01" & "-" & Year(paymentDate).ToString)
                                         firstDate = firstDate.AddMonths(1)
                                         firstDate = firstDate.AddDays(-1)
                                         paymentDate = firstDate
                                     Else
-                                        paymentDate = CDate(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString)
+                                        paymentDate = ToDateMdy(Strings.Right("00" & Month(paymentDate).ToString, 2) & "-" & LoanID & "-" & Year(paymentDate).ToString)
                                     End If
                                 End If
                             Case "QUARTERLY"

@@ -225,14 +225,14 @@ Partial Public Class frmLoanApplicationWithShare
 
                                 ' Same day restoration as the main loop: back to day_payment, or
                                 ' the month's last day when it lacks that day.
-                                If Not IsDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString) Then
 
-                                    d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
+                                    d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
                                     d_payment = d_payment.AddMonths(1)
                                     d_payment = d_payment.AddDays(-1)
 
                                 Else
-                                    d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString)
+                                    d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString)
                                 End If
 
                             Case "WEEKLY"
@@ -242,7 +242,7 @@ Partial Public Class frmLoanApplicationWithShare
 
                                 If interval_15 = True Then
 
-                                    d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_first_interval & "-" & Year(d_payment).ToString)
+                                    d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_first_interval & "-" & Year(d_payment).ToString)
 
                                     If switch_cut_off = False Then
                                         d_payment = d_payment.AddMonths(1)
@@ -251,8 +251,8 @@ Partial Public Class frmLoanApplicationWithShare
 
                                 Else
 
-                                    If Not IsDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString) Then
-                                        d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
+                                    If Not IsDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString) Then
+                                        d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
 
                                         If switch_cut_off = False Then
                                             d_payment = d_payment.AddMonths(1)
@@ -262,7 +262,7 @@ Partial Public Class frmLoanApplicationWithShare
                                         d_payment = d_payment.AddDays(-1)
 
                                     Else
-                                        d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString)
+                                        d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString)
                                     End If
 
                                 End If
@@ -345,16 +345,15 @@ Partial Public Class frmLoanApplicationWithShare
                         ' AddMonths clamps to the month's last day, so the original day_payment is
                         ' put back when the month has it, else the month's last day is used. A
                         ' first payment on Jan 31 goes to Feb 28 or 29, then back to Mar 31. The
-                        ' MM-dd-yyyy strings are parsed with the current culture, so this assumes
-                        ' month-first dates.
-                        If Not IsDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString) Then
+                        ' MM-dd-yyyy strings are read month first whatever the regional format.
+                        If Not IsDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString) Then
 
-                            d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
+                            d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
                             d_payment = d_payment.AddMonths(1)
                             d_payment = d_payment.AddDays(-1)
 
                         Else
-                            d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString)
+                            d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_payment & "-" & Year(d_payment).ToString)
                         End If
 
                     Case "WEEKLY"
@@ -363,7 +362,7 @@ Partial Public Class frmLoanApplicationWithShare
 
                         If interval_15 = True Then
 
-                            d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_first_interval & "-" & Year(d_payment).ToString)
+                            d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_first_interval & "-" & Year(d_payment).ToString)
 
                             If switch_cut_off = False Then
                                 d_payment = d_payment.AddMonths(1)
@@ -375,15 +374,15 @@ Partial Public Class frmLoanApplicationWithShare
 
                             ' Day 31 is tried first. When the month lacks it, the first of the
                             ' month plus one month less one day gives its last day.
-                            If Not IsDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString) Then
-                                d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
+                            If Not IsDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString) Then
+                                d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-01-" & Year(d_payment).ToString)
 
                                 d_payment = d_payment.AddMonths(1)
 
                                 d_payment = d_payment.AddDays(-1)
 
                             Else
-                                d_payment = CDate(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString)
+                                d_payment = ToDateMdy(Strings.Right("00" & Month(d_payment).ToString, 2) & "-" & day_second_interval & "-" & Year(d_payment).ToString)
                             End If
                         End If
 

@@ -199,7 +199,7 @@ Partial Public Class frmLoanApplication_Restructure
             End If
 
             semi_second_date = "15"
-            ' "31" fails IsDate in shorter months, which triggers the fallback to the 1st of the
+            ' "31" fails IsDateMdy in shorter months, which triggers the fallback to the 1st of the
             ' month, an optional month forward, and then one day back.
             semi_monthly_second_date = "31"
             semi_first = True
@@ -217,24 +217,24 @@ Partial Public Class frmLoanApplication_Restructure
                                 first_payment = first_payment.AddDays(1)
                             Case "MONTHLY"
                                 first_payment = first_payment.AddMonths(1)
-                                ' The date is built as month-day-year text, so IsDate and CDate
-                                ' must parse it in a culture with that order.
+                                ' The date is built as month-day-year text and read so whatever
+                                ' the regional format.
                                 semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & payment_day & "-" & Year(first_payment).ToString
                                 ' Keeps the original payment day. When that day does not exist in
                                 ' the month, the last day is used instead. Example: from 31 Jan,
                                 ' February falls back to its last day. March goes back to the 31st
                                 ' because payment_day is still 31.
-                                If Not IsDate(semi_first_date) Then
+                                If Not IsDateMdy(semi_first_date) Then
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & "01" & "-" & Year(first_payment).ToString
 
-                                    Dim EndDateDate As Date = CDate(semi_first_date)
+                                    Dim EndDateDate As Date = ToDateMdy(semi_first_date)
                                     EndDateDate = EndDateDate.AddMonths(1)
                                     EndDateDate = EndDateDate.AddDays(-1)
                                     first_payment = EndDateDate
 
                                 Else
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & payment_day & "-" & Year(first_payment).ToString
-                                    first_payment = CDate(semi_first_date)
+                                    first_payment = ToDateMdy(semi_first_date)
                                 End If
 
                             Case "WEEKLY"
@@ -244,7 +244,7 @@ Partial Public Class frmLoanApplication_Restructure
 
                                 If semi_monthly_first = True Then
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & semi_second_date & "-" & Year(first_payment).ToString
-                                    Dim second_SemiMont As Date = CDate(semi_first_date)
+                                    Dim second_SemiMont As Date = ToDateMdy(semi_first_date)
                                     ' semi_first is True only on the first pass. After that, each
                                     ' step to the 15th moves one month ahead, because the
                                     ' month-end date stays in its own month.
@@ -255,11 +255,11 @@ Partial Public Class frmLoanApplication_Restructure
                                 Else
 
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & semi_monthly_second_date & "-" & Year(first_payment).ToString
-                                    If Not IsDate(semi_first_date) Then
+                                    If Not IsDateMdy(semi_first_date) Then
                                         semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & "01" & "-" & Year(first_payment).ToString
 
 
-                                        Dim EndDateDate As Date = CDate(semi_first_date)
+                                        Dim EndDateDate As Date = ToDateMdy(semi_first_date)
                                         EndDateDate = EndDateDate.AddMonths(1)
                                         EndDateDate = EndDateDate.AddDays(-1)
                                         first_payment = EndDateDate
@@ -267,7 +267,7 @@ Partial Public Class frmLoanApplication_Restructure
                                     Else
 
                                         semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & semi_monthly_second_date & "-" & Year(first_payment).ToString
-                                        Dim EndDateDate As Date = CDate(semi_first_date)
+                                        Dim EndDateDate As Date = ToDateMdy(semi_first_date)
                                         first_payment = EndDateDate
 
                                     End If
@@ -351,17 +351,17 @@ Partial Public Class frmLoanApplication_Restructure
                             Case "MONTHLY"
                                 first_payment = first_payment.AddMonths(1)
                                 semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & payment_day & "-" & Year(first_payment).ToString
-                                If Not IsDate(semi_first_date) Then
+                                If Not IsDateMdy(semi_first_date) Then
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & "01" & "-" & Year(first_payment).ToString
 
-                                    Dim EndDateDate As Date = CDate(semi_first_date)
+                                    Dim EndDateDate As Date = ToDateMdy(semi_first_date)
                                     EndDateDate = EndDateDate.AddMonths(1)
                                     EndDateDate = EndDateDate.AddDays(-1)
                                     first_payment = EndDateDate
 
                                 Else
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & payment_day & "-" & Year(first_payment).ToString
-                                    first_payment = CDate(semi_first_date)
+                                    first_payment = ToDateMdy(semi_first_date)
                                 End If
 
                             Case "WEEKLY"
@@ -370,7 +370,7 @@ Partial Public Class frmLoanApplication_Restructure
 
                                 If semi_monthly_first = True Then
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & semi_second_date & "-" & Year(first_payment).ToString
-                                    Dim second_SemiMont As Date = CDate(semi_first_date)
+                                    Dim second_SemiMont As Date = ToDateMdy(semi_first_date)
                                     If semi_first = False Then 'first time to calculate second payment
                                         second_SemiMont = second_SemiMont.AddMonths(1)
                                     End If
@@ -378,18 +378,18 @@ Partial Public Class frmLoanApplication_Restructure
                                 Else
 
                                     semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & semi_monthly_second_date & "-" & Year(first_payment).ToString
-                                    If Not IsDate(semi_first_date) Then
+                                    If Not IsDateMdy(semi_first_date) Then
                                         semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & "01" & "-" & Year(first_payment).ToString
 
 
-                                        Dim EndDateDate As Date = CDate(semi_first_date)
+                                        Dim EndDateDate As Date = ToDateMdy(semi_first_date)
                                         EndDateDate = EndDateDate.AddMonths(1)
                                         EndDateDate = EndDateDate.AddDays(-1)
                                         first_payment = EndDateDate
                                     Else
 
                                         semi_first_date = Microsoft.VisualBasic.Right("00" & Month(first_payment).ToString, 2) & "-" & semi_monthly_second_date & "-" & Year(first_payment).ToString
-                                        Dim EndDateDate As Date = CDate(semi_first_date)
+                                        Dim EndDateDate As Date = ToDateMdy(semi_first_date)
                                         first_payment = EndDateDate
 
                                     End If

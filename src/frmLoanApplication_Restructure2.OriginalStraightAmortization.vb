@@ -212,14 +212,14 @@ Partial Public Class frmLoanApplication_Restructure2
                                     Transdate = Transdate.AddMonths(1)
 
                                     'For February
-                                    If Not IsDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString) Then
+                                    If Not IsDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString) Then
                                         dbdaysFirstpayment = Strings.Right("00" & Month(Transdate).ToString, 2) & "-01-" & Year(Transdate).ToString
-                                        Dim dmmddyyyy As Date = CDate(dbdaysFirstpayment)
+                                        Dim dmmddyyyy As Date = ToDateMdy(dbdaysFirstpayment)
                                         dmmddyyyy = dmmddyyyy.AddMonths(1)
                                         dmmddyyyy = dmmddyyyy.AddDays(-1)
                                         Transdate = dmmddyyyy
                                     Else
-                                        Transdate = CDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString)
+                                        Transdate = ToDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString)
                                     End If
 
                                 Case "WEEKLY"
@@ -228,22 +228,22 @@ Partial Public Class frmLoanApplication_Restructure2
                                     ' This is the same 15th/month-end alternation as the regular
                                     ' step below. Keep the two in step.
                                     If d15 Then
-                                        Dim dmmddyyyy As Date = CDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dFifteenth & "-" & Year(Transdate).ToString)
+                                        Dim dmmddyyyy As Date = ToDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dFifteenth & "-" & Year(Transdate).ToString)
                                         If Not bFirstDaySFM Then
                                             dmmddyyyy = dmmddyyyy.AddMonths(1)
                                         End If
                                         Transdate = dmmddyyyy
                                     Else
-                                        If Not IsDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString) Then
+                                        If Not IsDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString) Then
                                             dbdaysFirstpayment = Strings.Right("00" & Month(Transdate).ToString, 2) & "-01-" & Year(Transdate).ToString
-                                            Dim dmmddyyyy As Date = CDate(dbdaysFirstpayment)
+                                            Dim dmmddyyyy As Date = ToDateMdy(dbdaysFirstpayment)
                                             If Not bFirstDaySFM Then
                                                 dmmddyyyy = dmmddyyyy.AddMonths(1)
                                             End If
                                             dmmddyyyy = dmmddyyyy.AddDays(-1)
                                             Transdate = dmmddyyyy
                                         Else
-                                            Dim dmmddyyyy As Date = CDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString)
+                                            Dim dmmddyyyy As Date = ToDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString)
                                             Transdate = dmmddyyyy
                                         End If
                                     End If
@@ -316,14 +316,14 @@ Partial Public Class frmLoanApplication_Restructure2
                             Case "MONTHLY"
                                 Transdate = Transdate.AddMonths(1)
                                 'For February
-                                If Not IsDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString) Then
                                     dbdaysFirstpayment = Strings.Right("00" & Month(Transdate).ToString, 2) & "-01-" & Year(Transdate).ToString
-                                    Dim dmmddyyyy As Date = CDate(dbdaysFirstpayment)
+                                    Dim dmmddyyyy As Date = ToDateMdy(dbdaysFirstpayment)
                                     dmmddyyyy = dmmddyyyy.AddMonths(1)
                                     dmmddyyyy = dmmddyyyy.AddDays(-1)
                                     Transdate = dmmddyyyy
                                 Else
-                                    Transdate = CDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString)
+                                    Transdate = ToDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & DayFixedPayment & "-" & Year(Transdate).ToString)
                                 End If
                             Case "WEEKLY"
                                 Transdate = Transdate.AddDays(7)
@@ -334,7 +334,7 @@ Partial Public Class frmLoanApplication_Restructure2
                                 ' first pass no month is added; after that the 15th moves to the
                                 ' next month.
                                 If d15 Then
-                                    Dim dmmddyyyy As Date = CDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dFifteenth & "-" & Year(Transdate).ToString)
+                                    Dim dmmddyyyy As Date = ToDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dFifteenth & "-" & Year(Transdate).ToString)
                                     If Not bFirstDaySFM Then
                                         dmmddyyyy = dmmddyyyy.AddMonths(1)
                                     End If
@@ -343,14 +343,14 @@ Partial Public Class frmLoanApplication_Restructure2
                                     ' A month without a 31st falls back to
                                     ' the first of the month plus one month minus one day, which
                                     ' is the month's last day (30 Apr).
-                                    If Not IsDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString) Then
+                                    If Not IsDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString) Then
                                         dbdaysFirstpayment = Strings.Right("00" & Month(Transdate).ToString, 2) & "-01-" & Year(Transdate).ToString
-                                        Dim dmmddyyyy As Date = CDate(dbdaysFirstpayment)
+                                        Dim dmmddyyyy As Date = ToDateMdy(dbdaysFirstpayment)
                                         dmmddyyyy = dmmddyyyy.AddMonths(1)
                                         dmmddyyyy = dmmddyyyy.AddDays(-1)
                                         Transdate = dmmddyyyy
                                     Else
-                                        Dim dmmddyyyy As Date = CDate(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString)
+                                        Dim dmmddyyyy As Date = ToDateMdy(Strings.Right("00" & Month(Transdate).ToString, 2) & "-" & dLastDayMonth & "-" & Year(Transdate).ToString)
                                         Transdate = dmmddyyyy
                                     End If
 

@@ -257,7 +257,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 Case "SEMI-MONTHLY"
                                     If eom_date = True Then
                                         sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & sunday_str & "-" & Year(AmotizationDate).ToString
-                                        firstday_date = sum_days
+                                        firstday_date = ToDateMdy(sum_days)
                                         If halfmonth = False Then
                                             firstday_date = firstday_date.AddMonths(1)
                                         End If
@@ -265,15 +265,15 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                     Else
                                         sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & lastday_str & "-" & Year(AmotizationDate).ToString
 
-                                        If Not IsDate(sum_days) Then
+                                        If Not IsDateMdy(sum_days) Then
                                             firstday_str = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-01-" & Year(AmotizationDate).ToString
-                                            firstday_date = firstday_str
+                                            firstday_date = ToDateMdy(firstday_str)
                                             firstday_date = firstday_date.AddMonths(1)
                                             firstday_date = firstday_date.AddDays(-1)
                                             AmotizationDate = firstday_date
                                         Else
                                             sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & lastday_str & "-" & Year(AmotizationDate).ToString
-                                            firstday_date = sum_days
+                                            firstday_date = ToDateMdy(sum_days)
                                             AmotizationDate = firstday_date
                                         End If
 
@@ -362,7 +362,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                             Case "SEMI-MONTHLY"
                                 If eom_date = True Then
                                     sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & sunday_str & "-" & Year(AmotizationDate).ToString
-                                    firstday_date = sum_days
+                                    firstday_date = ToDateMdy(sum_days)
                                     If halfmonth = False Then
                                         firstday_date = firstday_date.AddMonths(1)
                                     End If
@@ -370,15 +370,15 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 Else
                                     sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & lastday_str & "-" & Year(AmotizationDate).ToString
 
-                                    If Not IsDate(sum_days) Then
+                                    If Not IsDateMdy(sum_days) Then
                                         firstday_str = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-01-" & Year(AmotizationDate).ToString
-                                        firstday_date = firstday_str
+                                        firstday_date = ToDateMdy(firstday_str)
                                         firstday_date = firstday_date.AddMonths(1)
                                         firstday_date = firstday_date.AddDays(-1)
                                         AmotizationDate = firstday_date
                                     Else
                                         sum_days = Strings.Right("00" & Month(AmotizationDate).ToString, 2) & "-" & lastday_str & "-" & Year(AmotizationDate).ToString
-                                        firstday_date = sum_days
+                                        firstday_date = ToDateMdy(sum_days)
                                         AmotizationDate = firstday_date
                                     End If
 

@@ -248,19 +248,18 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                 ' missing from the month falls to the month's last day. A 31st
                                 ' start gives Feb 28/29, then Mar 31, instead of drifting to the
                                 ' 28th as AddMonths alone would.
-                                If Not IsDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString) Then
 
-                                    ' The date strings are built month-day-year, so IsDate and
-                                    ' CDate read them as intended only under a culture with that
-                                    ' order.
+                                    ' The date strings are built month-day-year and are read so
+                                    ' whatever the regional format.
                                     Dim newconvStr As String = Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-01-" & Year(dateFirstPayment).ToString
-                                    Dim newDateConv As Date = CDate(newconvStr)
+                                    Dim newDateConv As Date = ToDateMdy(newconvStr)
                                     newDateConv = newDateConv.AddMonths(1)
                                     newDateConv = newDateConv.AddDays(-1)
                                     dateFirstPayment = newDateConv
 
                                 Else
-                                    dateFirstPayment = CDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString)
+                                    dateFirstPayment = ToDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString)
                                 End If
 
                             Case "WEEKLY"
@@ -273,7 +272,7 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                     ' the first row keeps the current month and later rows move
                                     ' ahead. Starting on Mar 10 gives Mar 15, Mar 31, Apr 15, Apr
                                     ' 30.
-                                    Dim newDateConv As Date = CDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms1 & "-" & Year(dateFirstPayment).ToString)
+                                    Dim newDateConv As Date = ToDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms1 & "-" & Year(dateFirstPayment).ToString)
                                     If pay = False Then
                                         newDateConv = newDateConv.AddMonths(1)
                                     End If
@@ -282,16 +281,16 @@ Partial Public Class frmLoanApplication_ZALVATIA
                                     ' A 31st that does not exist falls back to the 1st, then one
                                     ' day before the next month's 1st, which is the last day of
                                     ' the month.
-                                    If Not IsDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString) Then
+                                    If Not IsDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString) Then
                                         Dim convstr As String = Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-01-" & Year(dateFirstPayment).ToString
-                                        Dim newDateConv As Date = CDate(convstr)
+                                        Dim newDateConv As Date = ToDateMdy(convstr)
                                         If pay = False Then
                                             newDateConv = newDateConv.AddMonths(1)
                                         End If
                                         newDateConv = newDateConv.AddDays(-1)
                                         dateFirstPayment = newDateConv
                                     Else
-                                        Dim newDateConv As Date = CDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString)
+                                        Dim newDateConv As Date = ToDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString)
                                         dateFirstPayment = newDateConv
                                     End If
                                 End If
@@ -374,16 +373,16 @@ Partial Public Class frmLoanApplication_ZALVATIA
                         Case "MONTHLY"
                             dateFirstPayment = dateFirstPayment.AddMonths(1)
 
-                            If Not IsDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString) Then
+                            If Not IsDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString) Then
 
                                 Dim newconvStr As String = Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-01-" & Year(dateFirstPayment).ToString
-                                Dim newDateConv As Date = CDate(newconvStr)
+                                Dim newDateConv As Date = ToDateMdy(newconvStr)
                                 newDateConv = newDateConv.AddMonths(1)
                                 newDateConv = newDateConv.AddDays(-1)
                                 dateFirstPayment = newDateConv
 
                             Else
-                                dateFirstPayment = CDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString)
+                                dateFirstPayment = ToDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & d & "-" & Year(dateFirstPayment).ToString)
                             End If
 
                         Case "WEEKLY"
@@ -391,20 +390,20 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
                         Case "SEMI-MONTHLY"
                             If dcheck = True Then
-                                Dim newDateConv As Date = CDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms1 & "-" & Year(dateFirstPayment).ToString)
+                                Dim newDateConv As Date = ToDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms1 & "-" & Year(dateFirstPayment).ToString)
                                 If pay = False Then
                                     newDateConv = newDateConv.AddMonths(1)
                                 End If
                                 dateFirstPayment = newDateConv
                             Else
-                                If Not IsDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString) Then
+                                If Not IsDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString) Then
                                     Dim convstr As String = Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-01-" & Year(dateFirstPayment).ToString
-                                    Dim newDateConv As Date = CDate(convstr)
+                                    Dim newDateConv As Date = ToDateMdy(convstr)
                                     newDateConv = newDateConv.AddMonths(1)
                                     newDateConv = newDateConv.AddDays(-1)
                                     dateFirstPayment = newDateConv
                                 Else
-                                    Dim newDateConv As Date = CDate(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString)
+                                    Dim newDateConv As Date = ToDateMdy(Strings.Right("00" & Month(dateFirstPayment).ToString, 2) & "-" & terms2 & "-" & Year(dateFirstPayment).ToString)
                                     dateFirstPayment = newDateConv
                                 End If
                             End If

@@ -186,30 +186,30 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                 ' Tries the original first-payment day in the new month. If that
                                 ' day does not exist, it uses the month's last day. E.g. Jan 31
                                 ' gives Feb 29 2024, then Mar 31, so the day does not stay at 29.
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
+                                    Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString)
                                     tempDateFP = tempDateFP.AddMonths(1)
                                     tempDateFP = tempDateFP.AddDays(-1)
                                     firstpayment = tempDateFP
                                 Else
-                                    firstpayment = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString
+                                    firstpayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString)
                                 End If
 
                             Case "WEEKLY"
                                 firstpayment = firstpayment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If bFirst_15th_payment Then
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString
+                                    Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString)
                                     If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
                                     firstpayment = tempDateFP
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                    If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
+                                        Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString)
                                         If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
                                         tempDateFP = tempDateFP.AddDays(-1)
                                         firstpayment = tempDateFP
                                     Else
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString
+                                        Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString)
                                         firstpayment = tempDateFP
                                     End If
                                 End If
@@ -281,29 +281,29 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                             Case "MONTHLY"
                                 firstpayment = firstpayment.AddMonths(1)
 
-                                If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString) = False Then  'daytime 31
+                                    Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString)
                                     tempDateFP = tempDateFP.AddMonths(1)
                                     tempDateFP = tempDateFP.AddDays(-1)
                                     firstpayment = tempDateFP
                                 Else
-                                    firstpayment = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString
+                                    firstpayment = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & first_day_month & "-" & Year(firstpayment).ToString)
                                 End If
                             Case "WEEKLY"
                                 firstpayment = firstpayment.AddDays(7)
                             Case "SEMI-MONTHLY"
                                 If bFirst_15th_payment Then
-                                    Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString
+                                    Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_30th & "-" & Year(firstpayment).ToString)
                                     If full_15th = False Then tempDateFP = tempDateFP.AddMonths(1)
                                     firstpayment = tempDateFP
                                 Else
-                                    If IsDate(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString
+                                    If IsDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString) = False Then
+                                        Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-01-" & Year(firstpayment).ToString)
                                         tempDateFP = tempDateFP.AddMonths(1)
                                         tempDateFP = tempDateFP.AddDays(-1)
                                         firstpayment = tempDateFP
                                     Else
-                                        Dim tempDateFP As Date = Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString
+                                        Dim tempDateFP As Date = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(firstpayment).ToString, 2) & "-" & full_last & "-" & Year(firstpayment).ToString)
                                         firstpayment = tempDateFP
                                     End If
                                 End If

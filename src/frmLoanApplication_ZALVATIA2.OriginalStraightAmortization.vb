@@ -243,14 +243,14 @@ Partial Public Class frmLoanApplication_ZALVATIA2
 
                             Case "SEMI-MONTHLY"
                                 If LastDay = True Then
-                                    Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanDay & "-" & Year(Payment_Date).ToString()
+                                    Dim NXtgoodDate As Date = ToDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanDay & "-" & Year(Payment_Date).ToString())
                                     If FirstHalf = False Then
                                         NXtgoodDate = NXtgoodDate.AddMonths(1)
                                     End If
                                     Payment_Date = NXtgoodDate
                                 Else
-                                    If IsDate(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString()) = False Then
-                                        Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & "01" & "-" & Year(Payment_Date).ToString()
+                                    If IsDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString()) = False Then
+                                        Dim NXtgoodDate As Date = ToDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & "01" & "-" & Year(Payment_Date).ToString())
                                         If FirstHalf = False Then
                                             NXtgoodDate = NXtgoodDate.AddMonths(1)
                                         End If
@@ -258,7 +258,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                         Payment_Date = NXtgoodDate
                                     Else
                                         Dim NXtgoodDate As Date
-                                        NXtgoodDate = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString()
+                                        NXtgoodDate = ToDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString())
                                         Payment_Date = NXtgoodDate
                                     End If
                                 End If
@@ -360,7 +360,7 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                             ' Mar 31, Apr 15, Apr 30. Until FirstHalf clears, the date stays in
                             ' the current month, and after that the move to the 15th adds a month.
                             If LastDay = True Then
-                                Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanDay & "-" & Year(Payment_Date).ToString()
+                                Dim NXtgoodDate As Date = ToDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanDay & "-" & Year(Payment_Date).ToString())
                                 If FirstHalf = False Then
                                     NXtgoodDate = NXtgoodDate.AddMonths(1)
                                 End If
@@ -369,13 +369,13 @@ Partial Public Class frmLoanApplication_ZALVATIA2
                                 ' A month without a 31st falls back to the first of the month,
                                 ' plus a month, minus one day. This gives that
                                 ' month's last day.
-                                If IsDate(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString()) = False Then
-                                    Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & "01" & "-" & Year(Payment_Date).ToString()
+                                If IsDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString()) = False Then
+                                    Dim NXtgoodDate As Date = ToDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & "01" & "-" & Year(Payment_Date).ToString())
                                     NXtgoodDate = NXtgoodDate.AddMonths(1)
                                     NXtgoodDate = NXtgoodDate.AddDays(-1)
                                     Payment_Date = NXtgoodDate
                                 Else
-                                    Dim NXtgoodDate As Date = Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString()
+                                    Dim NXtgoodDate As Date = ToDateMdy(Strings.Right("00" + Month(Payment_Date).ToString(), 2) & "-" & LoanMonthFirst & "-" & Year(Payment_Date).ToString())
                                     Payment_Date = NXtgoodDate
                                 End If
                             End If
