@@ -254,12 +254,12 @@ Public Module ModuleFunctionLoan
     ''' </summary>
     Public Function IsDateMdy(ByVal s As String) As Boolean
         Dim d As Date
-        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
+        Return Date.TryParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy", "M/d/yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, d)
     End Function
 
     ''' <summary>The date of a month-day-year text, read in that order whatever the regional format.</summary>
     Public Function ToDateMdy(ByVal s As String) As Date
-        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
+        Return Date.ParseExact(s, New String() {"MM-d-yyyy", "MM-dd-yyyy", "M/d/yyyy"}, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None)
     End Function
 
 End Module

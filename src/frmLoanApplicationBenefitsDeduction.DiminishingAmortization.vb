@@ -150,16 +150,16 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             If RadioButtonPayroll.Checked = True Then
                                 ' Payroll mode pays each month on the second-half payday.
                                 myPDate = amortizationPayDate.Month & "/" & SecondHalfDate_Str & "/" & amortizationPayDate.Year
-                                ' The date strings are month first, so IsDate and CDate read them
-                                ' correctly only under a culture that puts month before day. When
+                                ' The date strings are month first, and IsDateMdy and ToDateMdy read
+                                ' them so whatever the regional format. When
                                 ' the requested day does not exist in that month, the date falls
                                 ' back to the month's last day: first of the month, plus one
                                 ' month, minus one day. Example: day 31 in a 30-day month gives
                                 ' day 30.
-                                If IsDate(myPDate) Then
-                                    amortizationPayDate = amortizationPayDate.Month & "/" & SecondHalfDate_Str & "/" & amortizationPayDate.Year
+                                If IsDateMdy(myPDate) Then
+                                    amortizationPayDate = ToDateMdy(amortizationPayDate.Month & "/" & SecondHalfDate_Str & "/" & amortizationPayDate.Year)
                                 Else
-                                    amortizationPayDate_Cal = Strings.Right("00" + Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString
+                                    amortizationPayDate_Cal = ToDateMdy(Strings.Right("00" + Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString)
                                     PD1 = amortizationPayDate_Cal
                                     DueDateAddMonths = PD1.AddMonths(1)
                                     GetDueDate = DueDateAddMonths.AddDays(-1)
@@ -167,11 +167,11 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 End If
                             Else
                                 myPDate = amortizationPayDate.Month & "/" & nextPayDate_int.ToString & "/" & amortizationPayDate.Year
-                                If IsDate(myPDate) Then
-                                    amortizationPayDate = amortizationPayDate.Month & "/" & nextPayDate_int.ToString & "/" & amortizationPayDate.Year
+                                If IsDateMdy(myPDate) Then
+                                    amortizationPayDate = ToDateMdy(amortizationPayDate.Month & "/" & nextPayDate_int.ToString & "/" & amortizationPayDate.Year)
                                 Else
                                     testDate = Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString
-                                    AddAdd = CDate(testDate)
+                                    AddAdd = ToDateMdy(testDate)
                                     DueDateAdd = AddAdd.AddMonths(1)
                                     FindDueDate = DueDateAdd.AddDays(-1)
                                     amortizationPayDate = FindDueDate
@@ -179,20 +179,20 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                             End If
                         Else
                             If isFirstPaymentDateOfTheMonth = True Then
-                                ' There is no IsDate check on the first-half day, so
-                                ' FirstHalfDate_Str must be a day every month has. Otherwise CDate
+                                ' There is no IsDateMdy check on the first-half day, so
+                                ' FirstHalfDate_Str must be a day every month has. Otherwise ToDateMdy
                                 ' throws and the catch ends the run.
-                                amortizationPayDate = CDate(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
+                                amortizationPayDate = ToDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
                                 amortizationPayDate = amortizationPayDate.AddMonths(1)
                             Else
-                                If IsDate(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString) = False Then
-                                    amortizationPayDate_Cal = Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString
+                                If IsDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString) = False Then
+                                    amortizationPayDate_Cal = ToDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString)
                                     PD1 = amortizationPayDate_Cal
                                     DueDateAddMonths = PD1.AddMonths(1)
                                     GetDueDate = DueDateAddMonths.AddDays(-1)
                                     amortizationPayDate = GetDueDate
                                 Else
-                                    amortizationPayDate = CDate(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
+                                    amortizationPayDate = ToDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
                                 End If
                             End If
                         End If
@@ -251,22 +251,22 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 myPDate = ""
                                 If RadioButtonPayroll.Checked = True Then
                                     myPDate = amortizationPayDate.Month & "/" & SecondHalfDate_Str & "/" & amortizationPayDate.Year
-                                    If IsDate(myPDate) Then
-                                        amortizationPayDate = amortizationPayDate.Month & "/" & SecondHalfDate_Str & "/" & amortizationPayDate.Year
+                                    If IsDateMdy(myPDate) Then
+                                        amortizationPayDate = ToDateMdy(amortizationPayDate.Month & "/" & SecondHalfDate_Str & "/" & amortizationPayDate.Year)
                                     Else
                                         testDate = Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString
-                                        PD1 = CDate(testDate)
+                                        PD1 = ToDateMdy(testDate)
                                         DueDateAddMonths = PD1.AddMonths(1)
                                         GetDueDate = DueDateAddMonths.AddDays(-1)
                                         amortizationPayDate = GetDueDate
                                     End If
                                 Else
                                     myPDate = amortizationPayDate.Month & "/" & nextPayDate_int.ToString & "/" & amortizationPayDate.Year
-                                    If IsDate(myPDate) Then
-                                        amortizationPayDate = amortizationPayDate.Month & "/" & nextPayDate_int.ToString & "/" & amortizationPayDate.Year
+                                    If IsDateMdy(myPDate) Then
+                                        amortizationPayDate = ToDateMdy(amortizationPayDate.Month & "/" & nextPayDate_int.ToString & "/" & amortizationPayDate.Year)
                                     Else
                                         testDate = Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString
-                                        FindDueDate = CDate(testDate)
+                                        FindDueDate = ToDateMdy(testDate)
                                         DueDateAdd = FindDueDate.AddMonths(1)
                                         GetDueAdd = DueDateAdd.AddDays(-1)
                                         amortizationPayDate = GetDueAdd
@@ -309,21 +309,21 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                                 ' the next month's first payday, except on the very first row. The
                                 ' following second-half row stays in that same month.
                                 If isFirstPaymentDateOfTheMonth = True Then
-                                    amortizationPayDate = CDate(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
+                                    amortizationPayDate = ToDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
                                     If bFirst = False Then
                                         amortizationPayDate = amortizationPayDate.AddMonths(1)
                                     End If
                                     amortizationPayDate = amortizationPayDate
 
                                 Else
-                                    If IsDate(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString) = False Then
-                                        amortizationPayDate_Cal = Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString
+                                    If IsDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString) = False Then
+                                        amortizationPayDate_Cal = ToDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-01-" & Year(amortizationPayDate).ToString)
                                         PD1 = amortizationPayDate_Cal
                                         DueDateAddMonths = PD1.AddMonths(1)
                                         GetDueDate = DueDateAddMonths.AddDays(-1)
                                         amortizationPayDate = GetDueDate
                                     Else
-                                        amortizationPayDate = CDate(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
+                                        amortizationPayDate = ToDateMdy(Strings.Right("00" & Month(amortizationPayDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(amortizationPayDate).ToString)
                                     End If
                                 End If
                                 If myModePayment = "SEMI-MONTHLY" Then

@@ -139,10 +139,10 @@ Partial Public Class frmLoanApplicationHousing
 
                         If RadioButtonPayroll.Checked = True Then
                             S = CreateDate.Month & "/" & SecondHalfDate_Str & "/" & CreateDate.Year
-                            ' These date strings put the month first, and IsDate and the implicit
-                            ' conversion read them by the current culture's date order.
-                            If IsDate(S) = True Then
-                                CreateDate = CreateDate.Month & "/" & SecondHalfDate_Str & "/" & CreateDate.Year
+                            ' These date strings put the month first, and IsDateMdy and ToDateMdy
+                            ' read them so whatever the regional format.
+                            If IsDateMdy(S) = True Then
+                                CreateDate = ToDateMdy(CreateDate.Month & "/" & SecondHalfDate_Str & "/" & CreateDate.Year)
 
                             Else
                                 ' The day does not exist in this month, so the row falls back to
@@ -155,7 +155,7 @@ Partial Public Class frmLoanApplicationHousing
 
                                 Dim tempstr As String = tempstr1 & tempstr2 & tempstr3
 
-                                tempDate = CDate(tempstr)
+                                tempDate = ToDateMdy(tempstr)
                                 tempDate = tempDate.AddMonths(1)
                                 tempDate = tempDate.AddDays(-1)
                                 CreateDate = tempDate
@@ -165,11 +165,11 @@ Partial Public Class frmLoanApplicationHousing
                             ' day1stPayment never changes, so a month-end schedule comes back
                             ' after a short month. The 31st gives Feb 28, then Mar 31.
                             S = CreateDate.Month & "/" & day1stPayment.ToString & "/" & CreateDate.Year
-                            If IsDate(S) = True Then
-                                CreateDate = CreateDate.Month & "/" & day1stPayment.ToString & "/" & CreateDate.Year
+                            If IsDateMdy(S) = True Then
+                                CreateDate = ToDateMdy(CreateDate.Month & "/" & day1stPayment.ToString & "/" & CreateDate.Year)
                             Else
                                 Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & "01-" & Year(CreateDate).ToString()
-                                tempDate2 = CDate(tempstr)
+                                tempDate2 = ToDateMdy(tempstr)
                                 tempDate2 = tempDate2.AddMonths(1)
                                 tempDate2 = tempDate2.AddDays(-1)
                                 CreateDate = tempDate2
@@ -181,27 +181,27 @@ Partial Public Class frmLoanApplicationHousing
                         If FirstHalf = True Then
 
                             Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(CreateDate).ToString()
-                            tempDate2 = CDate(tempstr)
+                            tempDate2 = ToDateMdy(tempstr)
                             tempDate2 = tempDate2.AddMonths(1)
                             CreateDate = tempDate2
 
                         Else
                             Dim s As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(CreateDate).ToString()
 
-                            If IsDate(s) = False Then
+                            If IsDateMdy(s) = False Then
                                 Dim tempstr1 As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2)
                                 Dim tempstr2 As String = "-01-"
                                 x2 = Year(CreateDate)
                                 Dim tempstr3 As String = x2.ToString
 
                                 Dim tempstr As String = tempstr1 & tempstr2 & tempstr3
-                                tempDate3 = CDate(tempstr)
+                                tempDate3 = ToDateMdy(tempstr)
                                 tempDate3 = tempDate3.AddMonths(1)
                                 tempDate3 = tempDate3.AddDays(-1)
                                 CreateDate = tempDate3
                             Else
                                 Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(CreateDate).ToString()
-                                tempDate3 = CDate(tempstr)
+                                tempDate3 = ToDateMdy(tempstr)
                                 CreateDate = tempDate3
                             End If
                         End If
@@ -246,13 +246,13 @@ Partial Public Class frmLoanApplicationHousing
 
                         If RadioButtonPayroll.Checked = True Then
                             S = CreateDate.Month & "/" & SecondHalfDate_Str & "/" & CreateDate.Year
-                            If IsDate(S) = True Then
-                                CreateDate = CreateDate.Month & "/" & SecondHalfDate_Str & "/" & CreateDate.Year
+                            If IsDateMdy(S) = True Then
+                                CreateDate = ToDateMdy(CreateDate.Month & "/" & SecondHalfDate_Str & "/" & CreateDate.Year)
 
                             Else
 
                                 Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & "01-" & Year(CreateDate).ToString()
-                                tempDate2 = CDate(tempstr)
+                                tempDate2 = ToDateMdy(tempstr)
                                 tempDate2 = tempDate2.AddMonths(1)
                                 tempDate2 = tempDate2.AddDays(-1)
                                 CreateDate = tempDate2
@@ -262,12 +262,12 @@ Partial Public Class frmLoanApplicationHousing
 
                         Else
                             S = CreateDate.Month & "/" & day1stPayment.ToString & "/" & CreateDate.Year
-                            If IsDate(S) = True Then
-                                CreateDate = CreateDate.Month & "/" & day1stPayment.ToString & "/" & CreateDate.Year
+                            If IsDateMdy(S) = True Then
+                                CreateDate = ToDateMdy(CreateDate.Month & "/" & day1stPayment.ToString & "/" & CreateDate.Year)
                             Else
 
                                 Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & "01-" & Year(CreateDate).ToString()
-                                tempDate2 = CDate(tempstr)
+                                tempDate2 = ToDateMdy(tempstr)
                                 tempDate2 = tempDate2.AddMonths(1)
                                 tempDate2 = tempDate2.AddDays(-1)
                                 CreateDate = tempDate2
@@ -301,7 +301,7 @@ Partial Public Class frmLoanApplicationHousing
                         If FirstHalf = True Then
 
                             Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(CreateDate).ToString()
-                            tempDate2 = CDate(tempstr)
+                            tempDate2 = ToDateMdy(tempstr)
                             ' A first-half row after the first one belongs to the next month,
                             ' because the second-half row before it was in the current month.
                             If Not nFirstPayment Then
@@ -313,15 +313,15 @@ Partial Public Class frmLoanApplicationHousing
                         Else
                             Dim s As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(CreateDate).ToString()
 
-                            If IsDate(s) = False Then
+                            If IsDateMdy(s) = False Then
                                 Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & "01-" & Year(CreateDate).ToString()
-                                tempDate3 = CDate(tempstr)
+                                tempDate3 = ToDateMdy(tempstr)
                                 tempDate3 = tempDate3.AddMonths(1)
                                 tempDate3 = tempDate3.AddDays(-1)
                                 CreateDate = tempDate3
                             Else
                                 Dim tempstr As String = Microsoft.VisualBasic.Right("00" & Month(CreateDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(CreateDate).ToString()
-                                tempDate3 = CDate(tempstr)
+                                tempDate3 = ToDateMdy(tempstr)
                                 CreateDate = tempDate3
                             End If
                         End If

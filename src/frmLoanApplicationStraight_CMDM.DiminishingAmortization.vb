@@ -110,29 +110,29 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                         ' Otherwise they fall on the day of the first payment date.
                         If RadioButtonPayroll.Checked = True Then
                             ResultDate = myForDate.Month & "/" & SecondHalfDate_Str & "/" & myForDate.Year
-                            ' These date strings are parsed with the current culture, so they rely
-                            ' on a month-first format. If the day does not exist in that month,
+                            ' These month-first date strings are read so whatever the regional
+                            ' format. If the day does not exist in that month,
                             ' the date falls back to the month's last day: first of the month,
                             ' plus one month, minus one day. For example, 2/31/2024 becomes
                             ' 02/29/2024.
-                            If IsDate(ResultDate) Then
-                                myForDate = myForDate.Month & "/" & SecondHalfDate_Str & "/" & myForDate.Year
+                            If IsDateMdy(ResultDate) Then
+                                myForDate = ToDateMdy(myForDate.Month & "/" & SecondHalfDate_Str & "/" & myForDate.Year)
                             Else
                                 Dim month1 As String = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-01-" & Microsoft.VisualBasic.Year(myForDate).ToString
                                 Dim Date2 As New Date
-                                Date2 = month1
+                                Date2 = ToDateMdy(month1)
                                 Date2 = Date2.AddMonths(1)
                                 Date2 = Date2.AddDays(-1)
                                 myForDate = Date2
                             End If
                         Else
                             ResultDate = myForDate.Month & "/" & pDay.ToString & "/" & myForDate.Year
-                            If IsDate(ResultDate) Then
-                                myForDate = myForDate.Month & "/" & pDay.ToString & "/" & myForDate.Year
+                            If IsDateMdy(ResultDate) Then
+                                myForDate = ToDateMdy(myForDate.Month & "/" & pDay.ToString & "/" & myForDate.Year)
                             Else
                                 Dim month1 As String = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-01-" & Microsoft.VisualBasic.Year(myForDate).ToString
                                 Dim Date2 As New Date
-                                Date2 = month1
+                                Date2 = ToDateMdy(month1)
                                 Date2 = Date2.AddMonths(1)
                                 Date2 = Date2.AddDays(-1)
                                 myForDate = Date2
@@ -146,20 +146,20 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             Dim ResultDate As String = ""
                             ResultDate = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Microsoft.VisualBasic.Year(myForDate).ToString
                             Dim Date2 As New Date
-                            Date2 = ResultDate
+                            Date2 = ToDateMdy(ResultDate)
                             fDate = Date2.AddMonths(1)
                             myForDate = fDate
                         Else
                             Dim ResultDate As String = ""
                             ResultDate = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Microsoft.VisualBasic.Year(myForDate).ToString
-                            If IsDate(ResultDate) Then
+                            If IsDateMdy(ResultDate) Then
                                 Dim Date2 As New Date
-                                Date2 = ResultDate
+                                Date2 = ToDateMdy(ResultDate)
                                 myForDate = Date2
                             Else
                                 Dim month1 As String = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-01" & "-" & Microsoft.VisualBasic.Year(myForDate).ToString
                                 Dim Date2 As New Date
-                                Date2 = month1
+                                Date2 = ToDateMdy(month1)
                                 Date2 = Date2.AddMonths(1)
                                 Date2 = Date2.AddDays(-1)
                                 myForDate = Date2
@@ -209,24 +209,24 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                         Dim ResultDate As String = ""
                         If RadioButtonPayroll.Checked = True Then
                             ResultDate = myForDate.Month & "/" & SecondHalfDate_Str & "/" & myForDate.Year
-                            If IsDate(ResultDate) Then
-                                myForDate = myForDate.Month & "/" & SecondHalfDate_Str & "/" & myForDate.Year
+                            If IsDateMdy(ResultDate) Then
+                                myForDate = ToDateMdy(myForDate.Month & "/" & SecondHalfDate_Str & "/" & myForDate.Year)
                             Else
                                 Dim month1 As String = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-01-" & Microsoft.VisualBasic.Year(myForDate).ToString
                                 Dim Date2 As New Date
-                                Date2 = month1
+                                Date2 = ToDateMdy(month1)
                                 Date2 = Date2.AddMonths(1)
                                 Date2 = Date2.AddDays(-1)
                                 myForDate = Date2
                             End If
                         Else
                             ResultDate = myForDate.Month & "/" & pDay.ToString & "/" & myForDate.Year
-                            If IsDate(ResultDate) Then
-                                myForDate = myForDate.Month & "/" & pDay.ToString & "/" & myForDate.Year
+                            If IsDateMdy(ResultDate) Then
+                                myForDate = ToDateMdy(myForDate.Month & "/" & pDay.ToString & "/" & myForDate.Year)
                             Else
                                 Dim month1 As String = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-01-" & Microsoft.VisualBasic.Year(myForDate).ToString
                                 Dim Date2 As New Date
-                                Date2 = month1
+                                Date2 = ToDateMdy(month1)
                                 Date2 = Date2.AddMonths(1)
                                 Date2 = Date2.AddDays(-1)
                                 myForDate = Date2
@@ -271,10 +271,10 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                             ' 29, Mar 15.
                             If mFirstLoop = False Then
                                 Dim Date2 As New Date
-                                Date2 = ResultDate
+                                Date2 = ToDateMdy(ResultDate)
                                 fDate = Date2.AddMonths(1)
                             Else
-                                fDate = ResultDate
+                                fDate = ToDateMdy(ResultDate)
                             End If
 
                             myForDate = fDate
@@ -282,15 +282,15 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
                             Dim ResultDate As String = ""
                             ResultDate = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Microsoft.VisualBasic.Year(myForDate).ToString
-                            If IsDate(ResultDate) Then
+                            If IsDateMdy(ResultDate) Then
                                 Dim ResultDate1 As String = ""
                                 ResultDate1 = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Microsoft.VisualBasic.Year(myForDate).ToString
-                                fDate = ResultDate1
+                                fDate = ToDateMdy(ResultDate1)
                                 myForDate = fDate
                             Else
                                 Dim month1 As String = Microsoft.VisualBasic.Strings.Right("00" & Microsoft.VisualBasic.Month(myForDate).ToString, 2) & "-01" & "-" & Microsoft.VisualBasic.Year(myForDate).ToString
                                 Dim Date2 As New Date
-                                Date2 = month1
+                                Date2 = ToDateMdy(month1)
                                 Date2 = Date2.AddMonths(1)
                                 Date2 = Date2.AddDays(-1)
                                 myForDate = Date2

@@ -140,28 +140,28 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                         stringTest2 = ""
                         If RadioButtonPayroll.Checked Then
                             stringTest2 = DueDate.Month & "/" & SecondHalfDate_Str & "/" & DueDate.Year
-                            ' IsDate and CDate read these strings using the current culture's date
-                            ' order, and the strings are built month first.
-                            If IsDate(stringTest2) Then
-                                DueDate = DueDate.Month & "/" & SecondHalfDate_Str & "/" & DueDate.Year
+                            ' IsDateMdy and ToDateMdy read these strings month first, as they are
+                            ' built, whatever the regional format.
+                            If IsDateMdy(stringTest2) Then
+                                DueDate = ToDateMdy(DueDate.Month & "/" & SecondHalfDate_Str & "/" & DueDate.Year)
                             Else
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-01-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 myDate2 = myDate2.AddMonths(1)
                                 myDate2 = myDate2.AddDays(-1)
                                 DueDate = myDate2
                             End If
                         Else
                             stringTest2 = DueDate.Month & "/" & myDay.ToString & "/" & DueDate.Year
-                            If IsDate(stringTest2) Then
-                                DueDate = DueDate.Month & "/" & myDay.ToString & "/" & DueDate.Year
+                            If IsDateMdy(stringTest2) Then
+                                DueDate = ToDateMdy(DueDate.Month & "/" & myDay.ToString & "/" & DueDate.Year)
                             Else
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-01-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 myDate2 = myDate2.AddMonths(1)
                                 myDate2 = myDate2.AddDays(-1)
                                 DueDate = myDate2
@@ -172,21 +172,21 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             Dim dateString2 As String
                             Dim myDate2 As Date
                             dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & FirstHalfDate_Str & "-" & Year(DueDate).ToString
-                            myDate2 = CDate(dateString2)
+                            myDate2 = ToDateMdy(dateString2)
                             myDate2 = myDate2.AddMonths(1)
                             DueDate = myDate2
                         Else
-                            If IsDate((Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & SecondHalfDate_Str & "-" & Year(DueDate).ToString) Then
+                            If IsDateMdy((Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & SecondHalfDate_Str & "-" & Year(DueDate).ToString) Then
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & SecondHalfDate_Str & "-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 DueDate = myDate2
                             Else
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-01-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 myDate2 = myDate2.AddMonths(1)
                                 myDate2 = myDate2.AddDays(-1)
                                 DueDate = myDate2
@@ -263,8 +263,8 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                         ' first payment's day.
                         If RadioButtonPayroll.Checked Then
                             stringTest2 = DueDate.Month & "/" & SecondHalfDate_Str & "/" & DueDate.Year
-                            If IsDate(stringTest2) Then
-                                DueDate = DueDate.Month & "/" & SecondHalfDate_Str & "/" & DueDate.Year
+                            If IsDateMdy(stringTest2) Then
+                                DueDate = ToDateMdy(DueDate.Month & "/" & SecondHalfDate_Str & "/" & DueDate.Year)
                             Else
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
@@ -272,7 +272,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                                 ' one day. For example, day 31 requested in February 2024 gives 29
                                 ' February.
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-01-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 myDate2 = myDate2.AddMonths(1)
                                 myDate2 = myDate2.AddDays(-1)
                                 DueDate = myDate2
@@ -282,13 +282,13 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             ' that clamped 31 down to 30 therefore does not pull later months off
                             ' the 31st.
                             stringTest2 = DueDate.Month & "/" & myDay.ToString & "/" & DueDate.Year
-                            If IsDate(stringTest2) Then
-                                DueDate = DueDate.Month & "/" & myDay.ToString & "/" & DueDate.Year
+                            If IsDateMdy(stringTest2) Then
+                                DueDate = ToDateMdy(DueDate.Month & "/" & myDay.ToString & "/" & DueDate.Year)
                             Else
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-01-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 myDate2 = myDate2.AddMonths(1)
                                 myDate2 = myDate2.AddDays(-1)
                                 DueDate = myDate2
@@ -342,7 +342,7 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                             Dim dateString2 As String
                             Dim myDate2 As Date
                             dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & FirstHalfDate_Str & "-" & Year(DueDate).ToString
-                            myDate2 = CDate(dateString2)
+                            myDate2 = ToDateMdy(dateString2)
                             If Not firstRow Then
                                 myDate2 = myDate2.AddMonths(1)
                             End If
@@ -350,17 +350,17 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                         Else
                             ' A second-half day that does not exist in the month, such as 30 in
                             ' February, falls back to that month's last day.
-                            If IsDate((Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & SecondHalfDate_Str & "-" & Year(DueDate).ToString) Then
+                            If IsDateMdy((Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & SecondHalfDate_Str & "-" & Year(DueDate).ToString) Then
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-" & SecondHalfDate_Str & "-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 DueDate = myDate2
                             Else
                                 Dim dateString2 As String
                                 Dim myDate2 As Date
                                 dateString2 = (Microsoft.VisualBasic.Right("00" & Month(DueDate).ToString, 2)) & "-01-" & Year(DueDate).ToString
-                                myDate2 = CDate(dateString2)
+                                myDate2 = ToDateMdy(dateString2)
                                 myDate2 = myDate2.AddMonths(1)
                                 myDate2 = myDate2.AddDays(-1)
                                 DueDate = myDate2

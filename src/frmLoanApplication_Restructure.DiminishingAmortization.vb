@@ -132,23 +132,23 @@ Partial Public Class frmLoanApplication_Restructure
                         Dim myPaymentDateText As String = ""
                         If RadioButtonPayroll.Checked = True Then
                             myPaymentDateText = myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year
-                            If IsDate(myPaymentDateText) = True Then
-                                myPaymentDate = CDate(myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year)
+                            If IsDateMdy(myPaymentDateText) = True Then
+                                myPaymentDate = ToDateMdy(myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                Dim myMonthLastDay As Date = ToDateMdy(DateDate)
                                 myMonthLastDay = myMonthLastDay.AddMonths(1)
                                 myMonthLastDay = myMonthLastDay.AddDays(-1)
                                 myPaymentDate = myMonthLastDay
                             End If
                         Else
                             myPaymentDateText = myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year
-                            If IsDate(myPaymentDateText) = True Then
-                                myPaymentDate = CDate(myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year)
+                            If IsDateMdy(myPaymentDateText) = True Then
+                                myPaymentDate = ToDateMdy(myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = "00" & Month(myPaymentDate).ToString
                                 DateDate = Strings.Right(DateDate, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                Dim myMonthLastDay As Date = ToDateMdy(DateDate)
                                 myMonthLastDay = myMonthLastDay.AddMonths(1)
                                 myMonthLastDay = myMonthLastDay.AddDays(-1)
                                 myPaymentDate = myMonthLastDay
@@ -157,12 +157,12 @@ Partial Public Class frmLoanApplication_Restructure
 
                     Else
                         If FirstHalfPayment Then
-                            ' CDate and IsDate parse these month-day-year strings with the current
-                            ' culture, so they read as intended only under a month-first culture.
-                            ' The first-half day is not checked with IsDate, so it must exist in
-                            ' every month or CDate throws.
+                            ' ToDateMdy and IsDateMdy read these month-day-year strings so
+                            ' whatever the regional format.
+                            ' The first-half day is not checked with IsDateMdy, so it must exist in
+                            ' every month or ToDateMdy throws.
                             str3 = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(myPaymentDate).ToString
-                            Dim firstHalfDate As Date = CDate(str3)
+                            Dim firstHalfDate As Date = ToDateMdy(str3)
                             firstHalfDate = firstHalfDate.AddMonths(1)
                             myPaymentDate = firstHalfDate
                         Else
@@ -171,15 +171,15 @@ Partial Public Class frmLoanApplication_Restructure
                             ' A second-half day missing from the month, such as 30 in February,
                             ' falls back to the month's last day: the 1st, plus one month, minus
                             ' one day.
-                            If IsDate(str3) = False Then
+                            If IsDateMdy(str3) = False Then
                                 Dim DateDate As String = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim firstHalfDate As Date = CDate(DateDate)
+                                Dim firstHalfDate As Date = ToDateMdy(DateDate)
                                 firstHalfDate = firstHalfDate.AddMonths(1)
                                 firstHalfDate = firstHalfDate.AddDays(-1)
                                 myPaymentDate = firstHalfDate
                             Else
                                 str3 = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(myPaymentDate).ToString
-                                Dim firstHalfDate As Date = CDate(str3)
+                                Dim firstHalfDate As Date = ToDateMdy(str3)
                                 myPaymentDate = firstHalfDate
                             End If
                         End If
@@ -234,24 +234,24 @@ Partial Public Class frmLoanApplication_Restructure
                         ' on the first payment's day.
                         If RadioButtonPayroll.Checked = True Then
                             myPaymentDateText = myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year
-                            If IsDate(myPaymentDateText) = True Then
-                                myPaymentDate = CDate(myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year)
+                            If IsDateMdy(myPaymentDateText) = True Then
+                                myPaymentDate = ToDateMdy(myPaymentDate.Month & "/" & SecondHalfDate_Str & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = "00" & Month(myPaymentDate).ToString
                                 DateDate = Strings.Right(DateDate, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                Dim myMonthLastDay As Date = ToDateMdy(DateDate)
                                 myMonthLastDay = myMonthLastDay.AddMonths(1)
                                 myMonthLastDay = myMonthLastDay.AddDays(-1)
                                 myPaymentDate = myMonthLastDay
                             End If
                         Else
                             myPaymentDateText = myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year
-                            If IsDate(myPaymentDateText) = True Then
-                                myPaymentDate = CDate(myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year)
+                            If IsDateMdy(myPaymentDateText) = True Then
+                                myPaymentDate = ToDateMdy(myPaymentDate.Month & "/" & myPaymentDay.ToString & "/" & myPaymentDate.Year)
                             Else
                                 Dim DateDate As String = "00" & Month(myPaymentDate).ToString
                                 DateDate = Strings.Right(DateDate, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim myMonthLastDay As Date = CDate(DateDate)
+                                Dim myMonthLastDay As Date = ToDateMdy(DateDate)
                                 myMonthLastDay = myMonthLastDay.AddMonths(1)
                                 myMonthLastDay = myMonthLastDay.AddDays(-1)
                                 myPaymentDate = myMonthLastDay
@@ -281,7 +281,7 @@ Partial Public Class frmLoanApplication_Restructure
                     Else
                         If FirstHalfPayment Then
                             str3 = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(myPaymentDate).ToString
-                            Dim firstHalfDate As Date = CDate(str3)
+                            Dim firstHalfDate As Date = ToDateMdy(str3)
                             ' The first-half date moves on a month on every pass but the first.
                             ' The second-half date stays in the month of the preceding first-half
                             ' date, giving the 15th and 30th of one month, then the 15th of the
@@ -293,16 +293,16 @@ Partial Public Class frmLoanApplication_Restructure
                         Else
                             str3 = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(myPaymentDate).ToString
 
-                            If IsDate(str3) = False Then
+                            If IsDateMdy(str3) = False Then
                                 Dim DateDate As String = "00" & Month(myPaymentDate).ToString
                                 DateDate = Strings.Right(DateDate, 2) & "-01-" & Year(myPaymentDate).ToString
-                                Dim firstHalfDate As Date = CDate(DateDate)
+                                Dim firstHalfDate As Date = ToDateMdy(DateDate)
                                 firstHalfDate = firstHalfDate.AddMonths(1)
                                 firstHalfDate = firstHalfDate.AddDays(-1)
                                 myPaymentDate = firstHalfDate
                             Else
                                 str3 = Strings.Right("00" & Month(myPaymentDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(myPaymentDate).ToString
-                                Dim firstHalfDate As Date = CDate(str3)
+                                Dim firstHalfDate As Date = ToDateMdy(str3)
                                 myPaymentDate = firstHalfDate
                             End If
                         End If

@@ -137,49 +137,49 @@ Partial Public Class frmLoanApplication_Restructure2
                         Dim FirstPaymentDate2 As String = ""
                         If RadioButtonPayroll.Checked = True Then
                             FirstPaymentDate2 = myDate.Month & "/" & SecondHalfDate_Str & "/" & myDate.Year
-                            If Not IsDate(FirstPaymentDate2) Then
+                            If Not IsDateMdy(FirstPaymentDate2) Then
                                 Dim myDayString As String = ""
                                 myDayString = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-01-" & Year(myDate).ToString
-                                Dim myStringDate As Date = CDate(myDayString)
+                                Dim myStringDate As Date = ToDateMdy(myDayString)
                                 myStringDate = myStringDate.AddMonths(1)
                                 myStringDate = myStringDate.AddDays(-1)
                                 myDate = myStringDate
                             Else
-                                myDate = myDate.Month & "/" & SecondHalfDate_Str & "/" & myDate.Year
+                                myDate = ToDateMdy(myDate.Month & "/" & SecondHalfDate_Str & "/" & myDate.Year)
                             End If
                         Else
                             FirstPaymentDate2 = myDate.Month & "/" & intDay.ToString & "/" & myDate.Year
-                            If Not IsDate(FirstPaymentDate2) Then
+                            If Not IsDateMdy(FirstPaymentDate2) Then
                                 Dim myDayString As String = ""
                                 myDayString = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-01-" & Year(myDate).ToString
-                                Dim myStringDate As Date = CDate(myDayString)
+                                Dim myStringDate As Date = ToDateMdy(myDayString)
                                 myStringDate = myStringDate.AddMonths(1)
                                 myStringDate = myStringDate.AddDays(-1)
                                 myDate = myStringDate
                             Else
-                                myDate = myDate.Month & "/" & intDay.ToString & "/" & myDate.Year
+                                myDate = ToDateMdy(myDate.Month & "/" & intDay.ToString & "/" & myDate.Year)
                             End If
                         End If
                     Else
                         If myCheckPayDay = True Then
                             Dim myDateValue As Date
-                            myDateValue = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(myDate).ToString
+                            myDateValue = ToDateMdy(Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(myDate).ToString)
                             myDate = myDateValue
                             myDate = myDate.AddMonths(1)
                         Else
                             Dim myDateValue As String
                             myDateValue = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(myDate).ToString
 
-                            If Not IsDate(myDateValue) Then
+                            If Not IsDateMdy(myDateValue) Then
                                 Dim myDayString As String = ""
                                 myDayString = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-01" & "-" & Year(myDate).ToString
-                                Dim myStringDate As Date = CDate(myDayString)
+                                Dim myStringDate As Date = ToDateMdy(myDayString)
                                 myStringDate = myStringDate.AddMonths(1)
                                 myStringDate = myStringDate.AddDays(-1)
                                 myDate = myStringDate
                             Else
                                 myDateValue = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(myDate).ToString
-                                myDate = CDate(myDateValue)
+                                myDate = ToDateMdy(myDateValue)
                             End If
                         End If
                     End If
@@ -250,18 +250,18 @@ Partial Public Class frmLoanApplication_Restructure2
                         Dim FirstPaymentDate2 As String = ""
                         If RadioButtonPayroll.Checked = True Then
                             FirstPaymentDate2 = myDate.Month & "/" & SecondHalfDate_Str & "/" & myDate.Year
-                            If Not IsDate(FirstPaymentDate2) Then
+                            If Not IsDateMdy(FirstPaymentDate2) Then
                                 ' The first of the month plus one month minus one day gives that
                                 ' month's last day. A day of 30 in February becomes the 28th or
                                 ' 29th.
                                 Dim myDayString As String = ""
                                 myDayString = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-01-" & Year(myDate).ToString
-                                Dim myStringDate As Date = CDate(myDayString)
+                                Dim myStringDate As Date = ToDateMdy(myDayString)
                                 myStringDate = myStringDate.AddMonths(1)
                                 myStringDate = myStringDate.AddDays(-1)
                                 myDate = myStringDate
                             Else
-                                myDate = myDate.Month & "/" & SecondHalfDate_Str & "/" & myDate.Year
+                                myDate = ToDateMdy(myDate.Month & "/" & SecondHalfDate_Str & "/" & myDate.Year)
                             End If
                         Else
                             ' Non-payroll monthly dates are rebuilt from intDay every month, so a
@@ -269,15 +269,15 @@ Partial Public Class frmLoanApplication_Restructure2
                             ' first due on the 31st gets the last day of a 30-day month and then
                             ' the 31st again where it exists.
                             FirstPaymentDate2 = myDate.Month & "/" & intDay.ToString & "/" & myDate.Year
-                            If Not IsDate(FirstPaymentDate2) Then
+                            If Not IsDateMdy(FirstPaymentDate2) Then
                                 Dim myDayString As String = ""
                                 myDayString = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-01-" & Year(myDate).ToString
-                                Dim myStringDate As Date = CDate(myDayString)
+                                Dim myStringDate As Date = ToDateMdy(myDayString)
                                 myStringDate = myStringDate.AddMonths(1)
                                 myStringDate = myStringDate.AddDays(-1)
                                 myDate = myStringDate
                             Else
-                                myDate = myDate.Month & "/" & intDay.ToString & "/" & myDate.Year
+                                myDate = ToDateMdy(myDate.Month & "/" & intDay.ToString & "/" & myDate.Year)
                             End If
                         End If
 
@@ -335,13 +335,12 @@ Partial Public Class frmLoanApplication_Restructure2
                         ' and 30th of that month, then the 15th of the next.
                         If myCheckPayDay = True Then
                             Dim myDateValue As String
-                            ' These strings are month-first. CDate, IsDate and implicit
-                            ' string-to-Date conversion parse by the current culture, so a
-                            ' day-first culture reads them differently or throws.
+                            ' These strings are month-first. ToDateMdy and IsDateMdy read them so
+                            ' whatever the regional format.
                             myDateValue = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-" & FirstHalfDate_Str & "-" & Year(myDate).ToString
 
                             Dim myDate2 As Date
-                            myDate2 = myDateValue
+                            myDate2 = ToDateMdy(myDateValue)
                             If asFirstPayment = False Then
                                 myDate2 = myDate2.AddMonths(1)
                             End If
@@ -351,16 +350,16 @@ Partial Public Class frmLoanApplication_Restructure2
                             Dim myDateValue As String
                             myDateValue = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(myDate).ToString
 
-                            If Not IsDate(myDateValue) Then
+                            If Not IsDateMdy(myDateValue) Then
                                 Dim myDayString As String = ""
                                 myDayString = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-01" & "-" & Year(myDate).ToString
-                                Dim myStringDate As Date = CDate(myDayString)
+                                Dim myStringDate As Date = ToDateMdy(myDayString)
                                 myStringDate = myStringDate.AddMonths(1)
                                 myStringDate = myStringDate.AddDays(-1)
                                 myDate = myStringDate
                             Else
                                 myDateValue = Microsoft.VisualBasic.Right("00" & Month(myDate).ToString, 2) & "-" & SecondHalfDate_Str & "-" & Year(myDate).ToString
-                                myDate = CDate(myDateValue)
+                                myDate = ToDateMdy(myDateValue)
                             End If
                         End If
 
