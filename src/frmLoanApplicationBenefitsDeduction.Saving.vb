@@ -336,17 +336,6 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
                     Exit Sub
                 End If
 
-                ' Posting fields are reset so the new loan starts with no bank, check or voucher
-                ' attached.
-                IDTran = 0
-                IDBank = 0
-                IDBankGL = 0
-                IDCheck = 0
-                TextBoxBank.Text = ""
-                TextBoxCheckNumber.Text = ""
-                TextBoxCVDocNum.Text = ""
-                TextBoxCurrentAmortization.Text = ""
-
                 Dim iddoc_num_up As String = Nothing
                 Dim doc_num_up As String = Nothing
                 Dim doc_date As DateTime = Nothing
@@ -365,6 +354,16 @@ Partial Public Class frmLoanApplicationBenefitsDeduction
 
                 doc_date = GetServerDate()
 
+                ' Posting fields are reset so the new loan starts with no bank, check or voucher
+                ' attached.
+                IDTran = 0
+                IDBank = 0
+                IDBankGL = 0
+                IDCheck = 0
+                TextBoxBank.Text = ""
+                TextBoxCheckNumber.Text = ""
+                TextBoxCVDocNum.Text = ""
+                TextBoxCurrentAmortization.Text = ""
                 ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
                 If Me.btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
                 Loan_ID = 0

@@ -1020,18 +1020,6 @@ Partial Public Class frmLoanApplicationCar
             End If
 
 
-            ' Clear ids left over from the previously shown loan so they do not leak into the new
-            ' one.
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
             Dim doc_num As String = Nothing
 
 
@@ -1058,6 +1046,17 @@ Partial Public Class frmLoanApplicationCar
 
             current_date = GetServerDate()
 
+            ' Clear ids left over from the previously shown loan so they do not leak into the new
+            ' one.
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

@@ -101,16 +101,6 @@ Partial Public Class frmLoanApplicationStraight2
                 ButtonStartingNumber.Focus()
                 Exit Sub
             End If
-            ' These clear the bank and check selections left from the previous loan.
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
 
             Dim doc_num_pass As String = Nothing
             Dim iddoc_num_pass As String = Nothing
@@ -133,6 +123,16 @@ Partial Public Class frmLoanApplicationStraight2
             Dim dDate As Date
             dDate = Me.DateTimePickerDocDate.Value
 
+            ' These clear the bank and check selections left from the previous loan.
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

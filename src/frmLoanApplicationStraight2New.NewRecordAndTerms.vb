@@ -50,18 +50,6 @@ Partial Public Class frmLoanApplicationStraight2New
                 Exit Sub
             End If
 
-            ' These resets and text clears run before the picker, so cancelling it still leaves
-            ' them cleared.
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
             Dim SelectedID As String = Nothing
             Dim SelectedCode As String = Nothing
             fSelectDocumentUnused.iddoc_type_pass = DocType_ID
@@ -76,6 +64,17 @@ Partial Public Class frmLoanApplicationStraight2New
 
             value_date = GetServerDate()
 
+            ' These resets and text clears run after the picker, so cancelling it leaves the loan
+            ' shown as it was.
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

@@ -279,14 +279,6 @@ Partial Public Class frmLoanApplicationStraight_CMDM
                     ButtonStartingNumber.Focus()
                     Exit Sub
                 End If
-                IDTran = 0
-                IDBank = 0
-                IDBankGL = 0
-                IDCheck = 0
-                TextBoxBank.Text = ""
-                TextBoxCheckNumber.Text = ""
-                TextBoxCVDocNum.Text = ""
-                TextBoxCurrentAmortization.Text = ""
 
 
                 Dim iddoc_num As String = Nothing
@@ -303,6 +295,14 @@ Partial Public Class frmLoanApplicationStraight_CMDM
 
                 Dim Svrdate As Date = GetServerDate()
 
+                IDTran = 0
+                IDBank = 0
+                IDBankGL = 0
+                IDCheck = 0
+                TextBoxBank.Text = ""
+                TextBoxCheckNumber.Text = ""
+                TextBoxCVDocNum.Text = ""
+                TextBoxCurrentAmortization.Text = ""
                 ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
                 If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
                 Loan_ID = 0

@@ -300,15 +300,6 @@ Partial Public Class frmLoanApplicationStraight_Restructure
                 Exit Sub
             End If
 
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
             iddoc_num = Nothing
             doc_num = Nothing
             fSelectDocumentUnused.iddoc_type_pass = DocType_ID
@@ -323,6 +314,14 @@ Partial Public Class frmLoanApplicationStraight_Restructure
 
             ' Dates come from the server, not the local clock.
             MyServerDate = GetServerDate()
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

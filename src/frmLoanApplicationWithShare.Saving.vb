@@ -317,17 +317,6 @@ Partial Public Class frmLoanApplicationWithShare
                 Exit Sub
             End If
 
-            'Clear ID's
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
             Dim iddoc_num As String = Nothing
             Dim doc_num As String = Nothing
 
@@ -346,6 +335,16 @@ Partial Public Class frmLoanApplicationWithShare
             ' Dates come from the server, not the workstation clock.
             Dim ds As Date = GetServerDate()
 
+            'Clear ID's
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

@@ -364,15 +364,6 @@ Partial Public Class frmLoanApplication_NORVEVIA
                 Exit Sub
             End If
 
-            'clear temporary transaction, bank, bank_gl, and check no
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
             Dim myDocDate As Date
             Dim selected_doc_num As String
 
@@ -382,9 +373,9 @@ Partial Public Class frmLoanApplication_NORVEVIA
             fSelectDocumentUnused.iddoc_type_pass = DocType_ID
             fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
 
-            ' IDBank, IDBankGL, IDCheck and the bank, check, CV and amortization boxes are cleared
-            ' before this dialog opens, so cancelling it still leaves them blank even though no
-            ' new row is made.
+            ' IDTran, IDBank, IDBankGL, IDCheck and the bank, check, CV and amortization boxes are
+            ' cleared only once a number is picked here, so cancelling leaves the loan shown as it
+            ' was.
             If fSelectDocumentUnused.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Application.DoEvents()
                 iddoc_num = fSelectDocumentUnused.iddoc_num_return
@@ -395,6 +386,15 @@ Partial Public Class frmLoanApplication_NORVEVIA
 
             myDocDate = GetServerDate()
 
+            'clear temporary transaction, bank, bank_gl, and check no
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

@@ -370,19 +370,6 @@ Partial Public Class frmLoanApplication_Restructure
                 Exit Sub
             End If
 
-            'lookups/foreign key
-            IDTran = 0
-            IDBank = 0 'idclient FETCH
-            IDBankGL = 0 'idgl4 FETCH
-
-            IDCheck = 0
-
-            'text box
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
             'getting the document number
             fSelectDocumentUnused.iddoc_type_pass = DocType_ID
             fSelectDocumentUnused.iddoc_num_search_pass = StartingNumber_iddoc_num
@@ -402,6 +389,18 @@ Partial Public Class frmLoanApplication_Restructure
             ' those four match.
             doc_date = GetServerDate()
 
+            'lookups/foreign key
+            IDTran = 0
+            IDBank = 0 'idclient FETCH
+            IDBankGL = 0 'idgl4 FETCH
+
+            IDCheck = 0
+
+            'text box
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

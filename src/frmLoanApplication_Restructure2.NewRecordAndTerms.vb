@@ -23,18 +23,6 @@ Partial Public Class frmLoanApplication_Restructure2
                 Exit Sub
             End If
 
-            ' Bank, check and transaction links from the previously shown loan are dropped so they
-            ' do not carry over.
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
-
             Dim NewNumber As String = Nothing
             Dim NewNumberDoc As String = Nothing
 
@@ -59,6 +47,17 @@ Partial Public Class frmLoanApplication_Restructure2
             ' Dates come from the server, not the workstation clock.
             TransactionDate = GetServerDate()
 
+            ' Bank, check and transaction links from the previously shown loan are dropped so they
+            ' do not carry over.
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

@@ -411,15 +411,6 @@ Partial Public Class frmLoanApplication_ZALVATIA
                 ButtonStartingNumber.Focus()
                 Exit Sub
             End If
-            ' clear values
-            IDTran = 0
-            IDBank = 0
-            IDBankGL = 0
-            IDCheck = 0
-            TextBoxBank.Text = ""
-            TextBoxCheckNumber.Text = ""
-            TextBoxCVDocNum.Text = ""
-            TextBoxCurrentAmortization.Text = ""
             
             Dim dtDate As DateTime
             Dim doc_num As String = Nothing
@@ -438,6 +429,15 @@ Partial Public Class frmLoanApplication_ZALVATIA
 
             dtDate = GetServerDate()
 
+            ' clear values
+            IDTran = 0
+            IDBank = 0
+            IDBankGL = 0
+            IDCheck = 0
+            TextBoxBank.Text = ""
+            TextBoxCheckNumber.Text = ""
+            TextBoxCVDocNum.Text = ""
+            TextBoxCurrentAmortization.Text = ""
             ' The new loan has no id until it is saved; Cancel shows the loan kept here again.
             If btnClose.Text <> "Cancel" Then Loan_ID_BeforeAdd = Loan_ID
             Loan_ID = 0

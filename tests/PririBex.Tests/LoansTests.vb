@@ -988,7 +988,8 @@ Public Class LoansTests
     ''' <summary>
     ''' Add New on a screen showing a saved loan, then Create Amortization for the new, unsaved loan,
     ''' on every loan screen: it asks for a save first, the loan shown before keeps its (empty)
-    ''' schedule, and Cancel shows that loan again.
+    ''' schedule, and Cancel shows that loan again. Before that, an Add whose number picker is
+    ''' cancelled leaves the loan shown with its release voucher, so Check Voucher makes no second.
     ''' </summary>
     <Fact>
     Public Sub AddNewDoesNotScheduleTheLoanShownBefore()
@@ -1006,6 +1007,25 @@ Public Class LoansTests
                 Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0)", ProjectID, Field(f, "DocType_ID"), docno)
                 CType(Field(f, "TextBoxStartingNumber"), TextBox).Text = docno
                 SetField(f, "StartingNumber_iddoc_num", CStr(Scalar("SELECT iddoc_num FROM doc_num WHERE doc_num=@p0", docno)))
+                ' Loan A's release voucher by Check Voucher; then Add with its number picker cancelled,
+                ' and Check Voucher again (a second voucher's numbers are there too).
+                Dim code As String = Unique("V")
+                For Each line As Object() In {New Object() {"L", 1000D, 0D}, New Object() {"C", 0D, 1000D}}
+                    Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name) VALUES (@p0,@p1,@p1)", ProjectID, code & CStr(line(0)))
+                    Exec("INSERT INTO trandet_netproceed (idloan, idgl4, idclient, debit, credit, idloan_previous) SELECT @p0, idgl4, (SELECT idclient FROM loan WHERE idloan=@p0), @p1, @p2, IF(@p1>0,@p0,NULL) FROM gl4 WHERE gl4_code=@p3", idloan, line(1), line(2), code & CStr(line(0)))
+                Next
+                For Each t As String In {"DM/CM", "CASH DISBURSEMENT"}
+                    Exec("INSERT INTO doc_num (idproject, iddoc_type, doc_num, used) VALUES (@p0,@p1,@p2,0),(@p0,@p1,@p3,0)", ProjectID, GetDocTypeID(t), Unique("CV"), Unique("CV"))
+                Next
+                CallPrivate(f, "RefreshLoan")
+                Dim cv As Boolean = f.GetType().GetMethod("ButtonCheckVoucher_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) IsNot Nothing
+                If cv Then Raise(f, "ButtonCheckVoucher_Click")
+                OnDialog(Of frmSelectDocumentUnused)(Sub(d) CType(Field(d, "btnClose"), Button).PerformClick())
+                OnDialog(Of frmSelectDocumentUnusedLoan)(Sub(d) CType(Field(d, "btnClose"), Button).PerformClick())
+                Raise(f, "ButtonAdd_Click")
+                Pump(300)
+                If cv Then Raise(f, "ButtonCheckVoucher_Click")
+                Dim vouchers As String = CStr(Scalar("SELECT CONCAT(COUNT(DISTINCT td.idtran),' voucher') FROM trandet td JOIN trandet_loan tl ON tl.idtrandet=td.idtrandet WHERE tl.idloan=@p0", idloan))
                 ' The new loan's number, on either unused-number picker the screens use.
                 Dim pick As Action(Of Form) = Sub(d)
                                                   Dim grid As DataGridView = PickerList(d)
@@ -1023,8 +1043,8 @@ Public Class LoansTests
                 CreateSchedule(f, CInt(Val(Field(f, "Loan_ID") & "")), False, True)
                 Dim after As String = caption & ": " & CStr(CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)("doc_num") & "") & ", " & CStr(Scalar("SELECT CONCAT(COUNT(*),' rows') FROM amort WHERE idloan=@p0", idloan)) & ", " & MessagesText()
                 Raise(f, "btnClose_Click")
-                want.Add(caption & ": " & docno & ", 0 rows, " & caption & ": Please save the loan application first., Cancel shows " & idloan)
-                got.Add(after & ", Cancel shows " & CStr(CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)("idloan")))
+                want.Add(caption & ": " & docno & ", 0 rows, " & caption & ": Please save the loan application first., " & If(cv, 1, 0) & " voucher, Cancel shows " & idloan)
+                got.Add(after & ", " & vouchers & ", Cancel shows " & CStr(CType(Field(f, "myDataSetLoan"), DataSet).Tables(0).Rows(0)("idloan")))
                 CloseChildren(main)
             Next
         Finally
