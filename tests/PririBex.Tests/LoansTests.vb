@@ -1133,6 +1133,18 @@ Public Class LoansTests
         Assert.Equal(String.Join(vbLf, want), String.Join(vbLf, got))
     End Sub
 
+    ''' <summary>A loan type of their own (12% a year over 12 months, no fee) and the first payment date, on these loans, as posting needs.</summary>
+    Private Shared Sub GiveLoanType(ParamArray idloans() As Integer)
+        Dim code As String = Unique("P")
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
+        Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
+        Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
+        For Each idloan As Integer In idloans
+            Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=(SELECT MAX(idloan_charges_type) FROM loan_charges_type), interest_rate=12, service_rate=0, service_amount=0, idusers=@p2, " &
+                 "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, gsUserID)
+        Next
+    End Sub
+
     ''' <summary>
     ''' Post, answered Yes, stores the loan as posted on every loan screen (the straight screens only
     ''' checked the box).
@@ -1144,13 +1156,8 @@ Public Class LoansTests
         Dim want As New List(Of String), got As New List(Of String)
         Try
             For Each caption As String In MenuItemOf.Keys
-                Dim code As String = Unique("P")
-                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
-                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
-                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
                 Dim idloan As Integer = NewLoan(12000D)
-                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=(SELECT MAX(idloan_charges_type) FROM loan_charges_type), interest_rate=12, service_rate=0, service_amount=0, idusers=@p2, " &
-                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan=@p0", idloan, account, gsUserID)
+                GiveLoanType(idloan)
                 Dim f As Form = OpenVersion(main, caption)
                 CreateSchedule(f, idloan, False, True)
                 CallPrivate(f, "RefreshLoan")
@@ -1183,14 +1190,8 @@ Public Class LoansTests
         Dim want As New List(Of String), got As New List(Of String)
         Try
             For Each caption As String In MenuItemOf.Keys
-                ' The loan of PostStoresTheLoanAsPosted.
-                Dim code As String = Unique("P")
-                Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary) VALUES (@p0,@p1,@p1,1,1)", ProjectID, code)
-                Dim account As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
-                Exec("INSERT INTO loan_charges_type (loan_charges_type, idgl4, interest_rate, interest_type, terms, terms_type, service_rate) VALUES (@p0,@p1,12,'YEAR',12,'MONTH',0)", code, account)
                 Dim idloan As Integer = NewLoan(12000D), other As Integer = NewLoan(12000D)
-                Exec("UPDATE loan SET idgl4=@p1, idloan_charges_type=(SELECT MAX(idloan_charges_type) FROM loan_charges_type), interest_rate=12, service_rate=0, service_amount=0, idusers=@p2, " &
-                     "first_paydate='2026-02-05', maturity='2027-01-05', date_created=NOW() WHERE idloan IN (@p0,@p3)", idloan, account, gsUserID, other)
+                GiveLoanType(idloan, other)
                 ' The other loan posted, of the system date (Loan Application un-posts only such a loan).
                 Exec("UPDATE loan SET posted=1, doc_date=@p1 WHERE idloan=@p0", other, gsSystemDate)
                 Dim f As Form = OpenVersion(main, caption)

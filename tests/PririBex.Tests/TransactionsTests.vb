@@ -220,16 +220,8 @@ Public Class TransactionsTests
         EnsureAdmin()
         Dim cash As String = NewAccount("CASH")
         Dim income As String = NewAccount("INCOME")
-        Dim f As Form
-        If dmcm Then
-            f = NewDMCMView()
-        Else
-            Dim jv As frmTranJournalVoucher = NewVoucher(Of frmTranJournalVoucher)("JOURNAL VOUCHER")
-            jv.Close()
-            f = New frmTranJournalVoucher_View With {.iddoc_num_pass = Scalar("SELECT iddoc_num FROM tran WHERE idtran=@p0", Field(jv, "IDTran"))}
-            f.Show()
-            Pump(300)
-        End If
+        Dim f As Form = If(dmcm, NewView(NewVoucher(Of frmTranZALVATIA)("DM/CM"), New frmTranZALVATIA_View),
+                                 NewView(NewVoucher(Of frmTranJournalVoucher)("JOURNAL VOUCHER"), New frmTranJournalVoucher_View))
         Try
             Dim idtran As Integer = CInt(Field(f, "IDTran"))
             SetLines(f, {New Object() {cash, 100, 0}, New Object() {income, 0, 100}})
@@ -795,14 +787,13 @@ Public Class TransactionsTests
         AccountPickedForTheFirstLineOnly(Of frmTranSavingsInterest)("SAVINGS INTEREST")
     End Sub
 
-    ''' <summary>The DM/CM viewer, as a loan application's View Voucher opens it on its (new) voucher.</summary>
-    Private Shared Function NewDMCMView() As frmTranZALVATIA_View
-        Dim dmcm As frmTranZALVATIA = NewVoucher(Of frmTranZALVATIA)("DM/CM")
-        dmcm.Close()
-        Dim v As New frmTranZALVATIA_View With {.iddoc_num_pass = Scalar("SELECT iddoc_num FROM tran WHERE idtran=@p0", Field(dmcm, "IDTran"))}
-        v.Show()
+    ''' <summary>A voucher viewer on a new voucher of its screen, closed first, as a loan application's View Voucher opens the DM/CM one.</summary>
+    Private Shared Function NewView(ByVal voucher As Form, ByVal view As Form) As Form
+        voucher.Close()
+        CObj(view).iddoc_num_pass = Scalar("SELECT iddoc_num FROM tran WHERE idtran=@p0", Field(voucher, "IDTran"))
+        view.Show()
         Pump(300)
-        Return v
+        Return view
     End Function
 
     ''' <summary>A voucher's four saved lines, three still without an account: the account, the account register and the loan picked for those three go to those lines.</summary>
@@ -852,7 +843,7 @@ Public Class TransactionsTests
         AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranSavingsInterest)("SAVINGS INTEREST"), "SAVINGS INTEREST")
         AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranClosingEntry)("CLOSING ENTRY"), "CLOSING ENTRY")
         AccountAndLoanPickedForSavedLines(NewVoucher(Of frmTranZALVATIA)("DM/CM"), "DM/CM")
-        AccountAndLoanPickedForSavedLines(NewDMCMView(), "DM/CM view")
+        AccountAndLoanPickedForSavedLines(NewView(NewVoucher(Of frmTranZALVATIA)("DM/CM"), New frmTranZALVATIA_View), "DM/CM view")
     End Sub
 
     <Fact>
