@@ -443,7 +443,7 @@ Partial Public Class frmDividendComputation
                     ' the days it is held, until the next line's day (0 days for an earlier line of
                     ' the same day), the last one to the month end. Example: opening 1,000 and
                     ' +500 on the 31st of a 31-day month give (1,000 x 30 + 1,500) / 31 = 1,016.13.
-                    GetAverageDailyBalance = dAverage / iDays
+                    GetAverageDailyBalance = If(iDays > 0, dAverage / iDays, 0)
                 End If
             End With
         Catch ex As Exception

@@ -625,9 +625,9 @@ Pen:
                     Next afactor_count
 
                     ' With no transactions in the month, the opening balance is returned
-                    ' unchanged. If every running balance is negative, the count is 0 and the
-                    ' Double division gives NaN rather than throwing.
-                    function_amount = totalThisYear / dayprev_count
+                    ' unchanged. If no day counts (every running balance negative from the 1st),
+                    ' the average is 0.
+                    function_amount = If(dayprev_count > 0, totalThisYear / dayprev_count, 0)
 
                 End If
             End With

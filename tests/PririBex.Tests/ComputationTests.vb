@@ -63,6 +63,20 @@ Public Class ComputationTests
                 Assert.Equal(1106.45, CDbl(CallPrivate(f, "GetAverageDailyBalance", idaccount.ToString(), idgl4.ToString(), "2026-01-31", 0)), 2)
             End Using
         Next
+        ' Overdrawn from 1 January, so no day of the month counts: the average is 0, not NaN.
+        Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
+        Dim overdrawn As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        For Each line As Object() In {New Object() {#12/15/2025#, 0D, 1000D}, New Object() {#1/1/2026#, 1500D, 0D}}
+            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,0)", ProjectID, line(0))
+            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,@p2,@p3)", idgl4, idclient, line(1), line(2))
+            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", overdrawn)
+        Next
+        For Each f As Form In {New frmDividendComputation, New frmPatRefComputation}
+            Using f
+                CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
+                Assert.Equal(0.0, CDbl(CallPrivate(f, "GetAverageDailyBalance", overdrawn.ToString(), idgl4.ToString(), "2026-01-31", 0)))
+            End Using
+        Next
     End Sub
 
     <Fact>
