@@ -516,6 +516,8 @@ Public Class frmLoanSetup
             End If
 
             If fSelectGL_All.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                CheckforChanges()
+                If SaveFailed Then Exit Sub
                 com.Connection = myConn
                 ' Adding a loan inserts no row. It marks the chosen gl4 account with subsidiary =
                 ' '1', and the grid is then reloaded from the database.
@@ -574,6 +576,8 @@ Public Class frmLoanSetup
         Try
             If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset service fee code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            CheckforChanges()
+            If SaveFailed Then Exit Sub
 
             com.Connection = myConn
             Dim qstring As String = ""
@@ -588,8 +592,8 @@ Public Class frmLoanSetup
                 TextBoxServiceFeeCode.Text = ""
                 TextBoxServiceFeeTitle.Text = ""
                 ' The reset writes straight to the database and then reloads. FillData clears the
-                ' dataset, so any unsaved edits on other rows are dropped without the closing
-                ' prompt.
+                ' dataset, so unsaved edits on other rows were offered for saving first, with the
+                ' closing prompt.
                 FillData()
                 MsgBox("Reset Service fee successful.", MsgBoxStyle.Information)
             End With
@@ -607,6 +611,8 @@ Public Class frmLoanSetup
         Try
             If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset interest code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            CheckforChanges()
+            If SaveFailed Then Exit Sub
 
             com.Connection = myConn
             Dim qstring As String = ""
@@ -634,6 +640,8 @@ Public Class frmLoanSetup
         Try
             If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset Fines code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            CheckforChanges()
+            If SaveFailed Then Exit Sub
             com.Connection = myConn
             Dim qstring As String = ""
             With DataGridViewLoan
@@ -681,6 +689,8 @@ Public Class frmLoanSetup
         Try
             If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset interest code-diminishing. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            CheckforChanges()
+            If SaveFailed Then Exit Sub
             com.Connection = myConn
             Dim qstring As String = ""
             With DataGridViewLoan
@@ -706,6 +716,8 @@ Public Class frmLoanSetup
         Try
             If gbAdminStatus = False AndAlso AddRight = False Then Exit Sub
             If MsgBox("Reset service fee-diminishing code. Continue?", MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then Exit Sub
+            CheckforChanges()
+            If SaveFailed Then Exit Sub
             com.Connection = myConn
             Dim qstring As String = ""
             With DataGridViewLoan

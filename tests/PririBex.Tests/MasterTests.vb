@@ -476,7 +476,7 @@ Public Class MasterTests
     Public Sub LoanSetupAddsTheLoanAccountAndSavesItsFinesRate()
         Dim main As MDIParent1 = MainWindow()
         Dim code As String = Unique("8")
-        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p2,1,0,0)", ProjectID, code, "LOAN " & code)
+        Exec("INSERT INTO gl4 (idproject, gl4_code, gl4_name, debit, subsidiary, account) VALUES (@p0,@p1,@p2,1,0,0),(@p0,@p3,@p3,1,1,0)", ProjectID, code, "LOAN " & code, code & "B")
         Raise(main, "LoanSetupToolStripMenuItem_Click")
         Dim f As frmLoanSetup = main.MdiChildren.OfType(Of frmLoanSetup)().First()
         Try
@@ -492,6 +492,11 @@ Public Class MasterTests
             row("fines_rate") = 3
             f.ButtonSave.PerformClick()
             Assert.Equal(3D, CDec(Scalar("SELECT fines_rate FROM gl4 WHERE gl4_code=@p0", code)))
+            ' A rate typed on this loan and a reset on another: the prompt saves the rate.
+            row("fines_rate") = 4
+            f.DataGridViewLoan.CurrentCell = f.DataGridViewLoan.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("gl4_code").Value) = code & "B").Cells("gl4_code")
+            f.ButtonResetService.PerformClick()
+            Assert.Equal(4D, CDec(Scalar("SELECT fines_rate FROM gl4 WHERE gl4_code=@p0", code)))
         Finally
             f.Close()
         End Try
