@@ -30,12 +30,15 @@ Public Class ComputationTests
         Dim idgl4 As Object = Scalar("SELECT idgl4 FROM gl4 WHERE gl4_code=@p0", code)
         Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
         Dim idaccount As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
+        ' A posted line of an account of this client.
+        Dim post = Sub(account As Object, day As Date, debit As Decimal, credit As Decimal)
+                       Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,0)", ProjectID, day)
+                       Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,@p2,@p3)", idgl4, idclient, debit, credit)
+                       Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", account)
+                   End Sub
         ' 1,000 before January, 300 more on 21 January: 20 days at 1,000 and 11 at 1,300.
-        For Each line As Object() In {New Object() {#12/15/2025#, 1000D}, New Object() {#1/21/2026#, 300D}}
-            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,0)", ProjectID, line(0))
-            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,0,@p2)", idgl4, idclient, line(1))
-            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", idaccount)
-        Next
+        post(idaccount, #12/15/2025#, 0D, 1000D)
+        post(idaccount, #1/21/2026#, 0D, 300D)
 
         Using f As New frmSavingsInterestNew
             CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
@@ -66,11 +69,8 @@ Public Class ComputationTests
         ' Overdrawn from 1 January, so no day of the month counts: the average is 0, not NaN.
         Exec("INSERT INTO account_register (idproject, idgl4, idclient, posted, closed) VALUES (@p0,@p1,@p2,1,0)", ProjectID, idgl4, idclient)
         Dim overdrawn As Object = Scalar("SELECT MAX(idaccount_register) FROM account_register")
-        For Each line As Object() In {New Object() {#12/15/2025#, 0D, 1000D}, New Object() {#1/1/2026#, 1500D, 0D}}
-            Exec("INSERT INTO tran (idproject, doc_date, posted, cancelled) VALUES (@p0,@p1,1,0)", ProjectID, line(0))
-            Exec("INSERT INTO trandet (idtran, idgl4, idclient, debit, credit) VALUES ((SELECT MAX(idtran) FROM tran),@p0,@p1,@p2,@p3)", idgl4, idclient, line(1), line(2))
-            Exec("INSERT INTO trandet_account (idtrandet, idaccount_register) VALUES ((SELECT MAX(idtrandet) FROM trandet),@p0)", overdrawn)
-        Next
+        post(overdrawn, #12/15/2025#, 0D, 1000D)
+        post(overdrawn, #1/1/2026#, 1500D, 0D)
         For Each f As Form In {New frmDividendComputation, New frmPatRefComputation}
             Using f
                 CType(Field(f, "myCommand"), MySql.Data.MySqlClient.MySqlCommand).Connection = myConn
